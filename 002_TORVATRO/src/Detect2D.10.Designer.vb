@@ -1,0 +1,53 @@
+Partial Class Detect2D
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_gamInf_3 As NumericUpDown
+    Friend WithEvents NUD_pic_sta_3 As NumericUpDown
+    Friend WithEvents NUD_gamSup_3 As NumericUpDown
+    Friend WithEvents NUD_SelPhase As NumericUpDown
+    Friend WithEvents Pan_2 As Panel
+    Friend WithEvents lbl_2 As Label
+    Friend WithEvents Button3 As Button
+    Friend WithEvents NUD_pic_end_2 As NumericUpDown
+    Friend WithEvents NUD_Ph_2 As NumericUpDown
+    Friend WithEvents NUD_l_2 As NumericUpDown
+    Friend WithEvents NUD_k_2 As NumericUpDown
+    Friend WithEvents NUD_h_2 As NumericUpDown
+    Friend WithEvents NUD_gamInf_2 As NumericUpDown
+    Friend WithEvents NUD_pic_sta_2 As NumericUpDown
+    Friend WithEvents NUD_gamSup_2 As NumericUpDown
+    Friend WithEvents Pan_1 As Panel
+    Friend WithEvents lbl_1 As Label
+    Friend WithEvents Button2 As Button
+    Friend WithEvents NUD_pic_end_1 As NumericUpDown
+    Friend WithEvents NUD_Ph_1 As NumericUpDown
+    Friend WithEvents NUD_l_1 As NumericUpDown
+    Friend WithEvents NUD_k_1 As NumericUpDown
+    Friend WithEvents NUD_h_1 As NumericUpDown
+    Friend WithEvents NUD_gamInf_1 As NumericUpDown
+    Friend WithEvents NUD_pic_sta_1 As NumericUpDown
+    Friend WithEvents NUD_gamSup_1 As NumericUpDown
+    Friend WithEvents Pan_0 As Panel
+    Friend WithEvents lbl_0 As Label
+    Friend WithEvents Button1 As Button
+    Friend WithEvents NUD_pic_end_0 As NumericUpDown
+    Friend WithEvents NUD_Ph_0 As NumericUpDown
+    Friend WithEvents NUD_l_0 As NumericUpDown
+    Friend WithEvents NUD_k_0 As NumericUpDown
+    Friend WithEvents NUD_h_0 As NumericUpDown
+    Friend WithEvents NUD_gamInf_0 As NumericUpDown
+    Friend WithEvents NUD_gamSup_0 As NumericUpDown
+    Friend WithEvents NUD_pic_sta_0 As NumericUpDown
+    Friend WithEvents NUD_nbfigure As NumericUpDown
+    Friend WithEvents Label12 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Label39 As Label
+    Friend WithEvents Label31 As Label
+    Friend WithEvents lbl_h As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents lbl_2q_0 As Label
+    Friend WithEvents Btn_ADPlevel As Button
+    Friend WithEvents TP_Collection As TabPage
+    Friend WithEvents lbl_phikhi As Label
+    Friend WithEvents PictureBox2 As PictureBox
+End Class

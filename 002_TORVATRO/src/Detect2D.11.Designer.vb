@@ -1,0 +1,56 @@
+Partial Class Detect2D
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ListView1 As ListView
+    Friend WithEvents TP_Plot As TabPage
+    Friend WithEvents RB_Ellipse As RadioButton
+    Friend WithEvents RB_Line As RadioButton
+    Friend WithEvents btn_makesum As Button
+    Friend WithEvents btn_showSum As Button
+    Friend WithEvents Chart1 As DataVisualization.Charting.Chart
+    Friend WithEvents Label21 As Label
+    Friend WithEvents NUD_Interest_max As NumericUpDown
+    Friend WithEvents NUD_Interest_min As NumericUpDown
+    Friend WithEvents Btn_Reset_Max_Min As Button
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Friend WithEvents Chart2 As DataVisualization.Charting.Chart
+    Friend WithEvents Lbl_Filename As Label
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Panel7 As Panel
+    Friend WithEvents Panel8 As Panel
+    Friend WithEvents ToolStrip2 As ToolStrip
+    Friend WithEvents ToolStripBtn_Redraw As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolStripButton_Xray_Zoom_Plus As ToolStripButton
+    Friend WithEvents ToolStripButton_Xray_Zoom_moins As ToolStripButton
+    Friend WithEvents ToolStripButton_Xray_Zoom_Resize As ToolStripButton
+    Friend WithEvents ToolStripBtn_2Theta_Axis As ToolStripButton
+    Friend WithEvents ToolStrip_MinMax As ToolStripButton
+    Friend WithEvents ToolStripBtn_colorbar As ToolStripButton
+    Friend WithEvents ToolStripBtn_2Theta_Limits As ToolStripButton
+    Friend WithEvents ToolStripBtn_Integration_Limits As ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStrip_Compo As ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolStripBtn_Plot_2Theta As ToolStripButton
+    Friend WithEvents ToolStripBtn_Boule As ToolStripButton
+    Friend WithEvents ToolStripBtn_InstantGraph As ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolStripBtn_help As ToolStripButton
+    Friend WithEvents ColorDialogLine As ColorDialog
+    Friend WithEvents ColorDialogPoints As ColorDialog
+    Friend WithEvents ToolTip_2theta As ToolTip
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents SaveFileDialog_2D As SaveFileDialog
+    Friend WithEvents ColorDialog1 As ColorDialog
+    Friend WithEvents StatusStrip1 As StatusStrip
+    Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents ProgressBar1 As ToolStripProgressBar
+    Friend WithEvents StatusLabel As ToolStripStatusLabel
+    Friend WithEvents ToolStrip_lbl_TXI As ToolStripStatusLabel
+    Friend WithEvents ToolStrip_lbl_localval As ToolStripStatusLabel
+    Friend WithEvents Panel_Gonio As Panel
+    Friend WithEvents Lbl_Gonio As Label
+    Friend WithEvents Panel_Detector As Panel
+    Friend WithEvents Panel9 As Panel
+End Class

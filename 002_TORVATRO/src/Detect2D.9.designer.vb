@@ -1,0 +1,49 @@
+Partial Class Detect2D
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_pic_sta_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamSup_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamInf_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_6 As System.Windows.Forms.Panel
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents lbl_6 As System.Windows.Forms.Label
+    Friend WithEvents NUD_pic_end_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_sta_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamSup_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamInf_6 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_5 As System.Windows.Forms.Panel
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents lbl_5 As System.Windows.Forms.Label
+    Friend WithEvents NUD_pic_end_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_sta_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamInf_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamSup_5 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_4 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_4 As System.Windows.Forms.Label
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents NUD_pic_end_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamInf_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_sta_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamSup_4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_3 As System.Windows.Forms.Panel
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents lbl_3 As System.Windows.Forms.Label
+    Friend WithEvents NUD_pic_end_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_3 As System.Windows.Forms.NumericUpDown
+End Class

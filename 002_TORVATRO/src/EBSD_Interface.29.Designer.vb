@@ -1,0 +1,50 @@
+Partial Class EBSD_Interface
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents RB_Orient_Scale_AUTO As RadioButton
+    Friend WithEvents NUD_legende_colorbar_font As NumericUpDown
+    Friend WithEvents Panel72 As Panel
+    Friend WithEvents RB_distrib_curves As RadioButton
+    Friend WithEvents Label360 As Label
+    Friend WithEvents Panel71 As Panel
+    Friend WithEvents RB_grid_legende As RadioButton
+    Friend WithEvents RB_classic_legende As RadioButton
+    Friend WithEvents Label336 As Label
+    Friend WithEvents NUD_legende_scale_font As NumericUpDown
+    Friend WithEvents Panel66 As Panel
+    Friend WithEvents btn_show_unindexed As Button
+    Friend WithEvents Label24 As Label
+    Friend WithEvents TrackBar_superimposed As TrackBar
+    Friend WithEvents Panel_Maps As Panel
+    Friend WithEvents Panel43 As Panel
+    Friend WithEvents pic_zoom As PictureBox
+    Friend WithEvents lblGrInfo As Label
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents LblOpacity As Label
+    Friend WithEvents Panel_des_maps As Panel
+    Friend WithEvents btn_add_carto As Button
+    Friend WithEvents ListView1 As ListView
+    Friend WithEvents ToolStrip1 As ToolStrip
+    Friend WithEvents ToolStripBtnZoomPlus As ToolStripButton
+    Friend WithEvents ToolStripBtnZoomMoins As ToolStripButton
+    Friend WithEvents ToolStripBtnResize As ToolStripButton
+    Friend WithEvents ToolStripGlasses As ToolStripButton
+    Friend WithEvents ToolStripBtnSuper As ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents ToolStripBtnLegend As ToolStripButton
+    Friend WithEvents ToolStripBtnGrid As ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents ToolStripMeasure As ToolStripButton
+    Friend WithEvents ToolStripBtn_calc As ToolStripButton
+    Friend WithEvents ToolStripBtnSavePic As ToolStripButton
+    Friend WithEvents ToolStripSeparator10 As ToolStripSeparator
+    Friend WithEvents ToolStripBtnCell As ToolStripButton
+    Friend WithEvents ToolStripBtnProj As ToolStripButton
+    Friend WithEvents ToolStripButton_3D_EBSDmap As ToolStripButton
+    Friend WithEvents ToolStrip_btnshowmax As ToolStripButton
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents ToolStripBtnInfoGrain As ToolStripButton
+    Friend WithEvents ToolStripBtnNeigh As ToolStripButton
+    Friend WithEvents ToolStripBtnEllipse As ToolStripButton
+    Friend WithEvents ToolStripButton_GRnumber As ToolStripButton
+End Class

@@ -1,0 +1,57 @@
+Partial Class EBSD_Interface
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents SaveFileDialog_ebsd_to_ascii As SaveFileDialog
+    Friend WithEvents ContextMenuStrip_EBSD As ContextMenuStrip
+    Friend WithEvents AddMapToReportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AddAllMapsToReportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SaveAsImageToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CopyToClipboardToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripComboBox_EBSD As ToolStripComboBox
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents AddUnitCellToReportToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents SaveUnitCellToPngToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents ShowLatticeOrientationToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemThisGrain As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemThisPixel As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_export_text_file As ToolStripMenuItem
+    Friend WithEvents ColorDialog1 As ColorDialog
+    Friend WithEvents ColorDialogGND As ColorDialog
+    Friend WithEvents OpenFileDialogGND As OpenFileDialog
+    Friend WithEvents OpenFileDialogADDMAP As OpenFileDialog
+    Friend WithEvents OpenFileDialogKikuchi As OpenFileDialog
+    Friend WithEvents OpenFileDialogDCL As OpenFileDialog
+    Friend WithEvents StatusStripDataFile As StatusStrip
+    Friend WithEvents ToolStripStatusMapSize As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusPhase As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusMAD As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusBC As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusBS As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusMousePos As ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusEuler As ToolStripStatusLabel
+    Friend WithEvents ToolStriplocalvaluecurrentmap As ToolStripStatusLabel
+    Friend WithEvents SaveFileDialog_ctf As SaveFileDialog
+    Friend WithEvents rescaleDIAG As ColorDialog
+    Friend WithEvents Label1 As Label
+    Friend WithEvents NUD_min_reso_map As NumericUpDown
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Panel19 As Panel
+    Friend WithEvents Label5 As Label
+    Friend WithEvents NUD_Twin_Variant_AngMax As NumericUpDown
+    Friend WithEvents NUD_Twin_Variant_AngMin As NumericUpDown
+    Friend WithEvents NUD_Twin_Variant_diso_axe_tol As NumericUpDown
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents CB_Twin_Variant_Fullmap As ComboBox
+    Friend WithEvents btn_twin_variant_full_map As Button
+    Friend WithEvents Label9 As Label
+    Friend WithEvents CB_include_UnitCell_in_export_map As CheckBox
+    Friend WithEvents CB_include_UnitCell_Selection_in_export_map As CheckBox
+    Friend WithEvents btn_reset_selection_unitcell As Button
+    Friend WithEvents Label7 As Label
+    Friend WithEvents NUD_unitcell_line_thickness As NumericUpDown
+    Friend WithEvents ContextMenuStrip_colorcode As ContextMenuStrip
+    Friend WithEvents CopyforWhiteBackgroundToolStripMenuItem As ToolStripMenuItem
+End Class

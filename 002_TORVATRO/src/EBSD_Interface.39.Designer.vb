@@ -1,0 +1,57 @@
+Partial Class EBSD_Interface
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_reset_selection_traces As System.Windows.Forms.Button
+    Friend WithEvents CB_include_traces_Selection_in_export_map As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_include_traces_in_export_map As System.Windows.Forms.CheckBox
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents btn_all_traces_in_grains As System.Windows.Forms.Button
+    Friend WithEvents CB_Traces_Text As System.Windows.Forms.CheckBox
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents NUD_traces_thickness As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CB_traces_all_phases As System.Windows.Forms.CheckBox
+    Friend WithEvents NUD_traces_phases As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lbl_traces_phases As System.Windows.Forms.Label
+    Friend WithEvents DrawTracesOnThisMapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CurrentGrainToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CurrentPixelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents add_unitcell_to_map As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents add_to_map_traces As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label149 As System.Windows.Forms.Label
+    Friend WithEvents NUD_traces_transparent As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label154 As System.Windows.Forms.Label
+    Friend WithEvents NUD_unitcell_tranparent As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_MinAngle_par2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label181 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox_torvatro As System.Windows.Forms.PictureBox
+    Friend WithEvents CB_IPF_color_local_info As System.Windows.Forms.CheckBox
+    Friend WithEvents btn_my_layers As System.Windows.Forms.Button
+    Friend WithEvents btn_my_maps As System.Windows.Forms.Button
+    Friend WithEvents ListView_layers As System.Windows.Forms.ListView
+    Friend WithEvents Panel_GB_Triple_point As System.Windows.Forms.Panel
+    Friend WithEvents NUD_triple_size As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label109 As System.Windows.Forms.Label
+    Friend WithEvents btn_triple_points As System.Windows.Forms.Button
+    Friend WithEvents lbl_GB_Triple_point As System.Windows.Forms.Label
+    Friend WithEvents NUD_arrows_thickness As System.Windows.Forms.NumericUpDown
+    Friend WithEvents RB_TALLAZA_CUSTOM_THICKNESS As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_TALLAZA_DEFAUT_THICKNESS As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_normal_thick_custom As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_normal_thick_defaut As System.Windows.Forms.RadioButton
+    Friend WithEvents Label112 As System.Windows.Forms.Label
+    Friend WithEvents RB_normals_lenght_custom As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_normals_lenght_defaut As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel10 As System.Windows.Forms.Panel
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents RB_traces_thick_custom As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_traces_thick_defaut As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel27 As System.Windows.Forms.Panel
+    Friend WithEvents RB_unitcell_thick_custom As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_unitcell_thick_defaut As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_triple_size_custom As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_triple_size_defaut As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel36 As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,60 @@
+Partial Class EBSD_Interface
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents combo_machine_type As ComboBox
+    Friend WithEvents btn_interpolate As Button
+    Friend WithEvents Panel_NANO_Export As Panel
+    Friend WithEvents lbl_NANO_Export As Label
+    Friend WithEvents Combo_nano_Yaxis As ComboBox
+    Friend WithEvents Label328 As Label
+    Friend WithEvents Combo_nano_Xaxis As ComboBox
+    Friend WithEvents Label309 As Label
+    Friend WithEvents Label342 As Label
+    Friend WithEvents lbl_nano_line_thick_grid As Label
+    Friend WithEvents NUD_nano_line_thick_grid As NumericUpDown
+    Friend WithEvents Label345 As Label
+    Friend WithEvents Label343 As Label
+    Friend WithEvents NUD_nano_Trans As NumericUpDown
+    Friend WithEvents NUD_nano_point_size As NumericUpDown
+    Friend WithEvents Label364 As Label
+    Friend WithEvents RB_nano_Pickup_Hmax As RadioButton
+    Friend WithEvents RB_nano_Pickup_Fmax As RadioButton
+    Friend WithEvents TB_dataset_name_rotZ As TextBox
+    Friend WithEvents Label366 As Label
+    Friend WithEvents TB_gnd_nor_min As TextBox
+    Friend WithEvents Label341 As Label
+    Friend WithEvents TB_dataset_name_rotdata As TextBox
+    Friend WithEvents Label367 As Label
+    Friend WithEvents TB_dataset_name_clusters As TextBox
+    Friend WithEvents Label368 As Label
+    Friend WithEvents TB_dataset_name_filtres As TextBox
+    Friend WithEvents Label369 As Label
+    Friend WithEvents TB_dataset_name_phase As TextBox
+    Friend WithEvents Label370 As Label
+    Friend WithEvents btn_vire_les_grains_des_bords As Button
+    Friend WithEvents Panel87 As Panel
+    Friend WithEvents CB_TVD As CheckBox
+    Friend WithEvents Label376 As Label
+    Friend WithEvents Label374 As Label
+    Friend WithEvents NUD_TVD_maxiter As NumericUpDown
+    Friend WithEvents NUD_TVD_Tau As NumericUpDown
+    Friend WithEvents Label371 As Label
+    Friend WithEvents NUD_TVD_Lambda As NumericUpDown
+    Friend WithEvents btn_TVD As Button
+    Friend WithEvents Label373 As Label
+    Friend WithEvents Panel_EBSD_parti_binning As Panel
+    Friend WithEvents CB_map_binning_XY_different As CheckBox
+    Friend WithEvents NUD_Ybinning As NumericUpDown
+    Friend WithEvents Label377 As Label
+    Friend WithEvents NUD_Xbinning As NumericUpDown
+    Friend WithEvents btn_binning_map As Button
+    Friend WithEvents Label_EBSD_parti_binning As Label
+    Friend WithEvents CB_colorbar_phases_GND As CheckBox
+    Friend WithEvents AddAllMapsToPowerpointToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CB_partionning_stat As CheckBox
+    Friend WithEvents btn_repli_tabcontrol_ebsd As Button
+    Friend WithEvents Panel_map_title As Panel
+    Friend WithEvents ToolStripButton_TALLAZA As ToolStripButton
+    Friend WithEvents SavePoleFigureLocalOrientationToolStripMenuItem As ToolStripMenuItem
+End Class

@@ -1,0 +1,56 @@
+Partial Class EDUCATION_Miller_indices
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents FlowLayoutPanel_ATOM As FlowLayoutPanel
+    Friend WithEvents btn_atom1 As Button
+    Friend WithEvents btn_atom2 As Button
+    Friend WithEvents btn_atom3 As Button
+    Friend WithEvents btn_atom4 As Button
+    Friend WithEvents btn_atom5 As Button
+    Friend WithEvents btn_atom6 As Button
+    Friend WithEvents btn_atom7 As Button
+    Friend WithEvents btn_atom8 As Button
+    Friend WithEvents btn_atom9 As Button
+    Friend WithEvents btn_atom10 As Button
+    Friend WithEvents btn_atom11 As Button
+    Friend WithEvents btn_atom12 As Button
+    Friend WithEvents btn_atom13 As Button
+    Friend WithEvents btn_atom14 As Button
+    Friend WithEvents btn_atom15 As Button
+    Friend WithEvents btn_atom16 As Button
+    Friend WithEvents btn_atom17 As Button
+    Friend WithEvents btn_atom18 As Button
+    Friend WithEvents btn_atom19 As Button
+    Friend WithEvents btn_atom20 As Button
+    Friend WithEvents btn_atom21 As Button
+    Friend WithEvents btn_atom22 As Button
+    Friend WithEvents btn_atom23 As Button
+    Friend WithEvents Label57 As Label
+    Friend WithEvents Panel3D As Panel
+    Friend WithEvents Button1 As Button
+    Friend WithEvents TrB_Zoom As TrackBar
+    Friend WithEvents TrB_Alpha As TrackBar
+    Public WithEvents ElementHost1 As System.Windows.Forms.Integration.ElementHost
+    Friend WithEvents lbl_HROT As Label
+    Friend WithEvents lbl_ZOOM As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents TrB_Theta As TrackBar
+    Friend WithEvents Label3 As Label
+    Friend WithEvents lbl_VROT As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Panel17 As Panel
+    Friend WithEvents CB_trans_Occupancy As CheckBox
+    Friend WithEvents RB_No_Occupancy As RadioButton
+    Friend WithEvents RB_Occupancy As RadioButton
+    Friend WithEvents Label15 As Label
+    Friend WithEvents btn_color_face_or1 As Button
+    Friend WithEvents NUD_faces_transparency As NumericUpDown
+    Friend WithEvents Label6 As Label
+    Friend WithEvents NUD_Atom_Transparency As NumericUpDown
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label80 As Label
+    Friend WithEvents CB_showarrete As CheckBox
+    Friend WithEvents CB_showface As CheckBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class EVP_FFT
+    Inherits System.Windows.Forms.Form
+
+End Class

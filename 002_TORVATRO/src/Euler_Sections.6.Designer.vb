@@ -1,0 +1,50 @@
+Partial Class Euler_Sections
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Lbl_Colorbar_DirectProj As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents NUD_odfmaxphi1 As NumericUpDown
+    Friend WithEvents NUD_odfmaxphi2 As NumericUpDown
+    Friend WithEvents NUD_odfmaxphi0 As NumericUpDown
+    Friend WithEvents NUD_ODFangstep As NumericUpDown
+    Friend WithEvents btn_selectall As Button
+    Friend WithEvents ComboBoxType_Sections As ComboBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label14 As Label
+    Public WithEvents ListView_ODF_Sections As ListView
+    Friend WithEvents NUD_Font_Size As NumericUpDown
+    Friend WithEvents Label56 As Label
+    Friend WithEvents Panel11 As Panel
+    Friend WithEvents Panel15 As Panel
+    Friend WithEvents ToolStrip2 As ToolStrip
+    Friend WithEvents ToolStripBtn_EXE As ToolStripButton
+    Friend WithEvents ToolStripBtn_Redraw As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents ToolStripButton_ODF_Zoom_Plus As ToolStripButton
+    Friend WithEvents ToolStripButton_ODF_Zoom_moins As ToolStripButton
+    Friend WithEvents ToolStripButton_ODF_Zoom_Resize As ToolStripButton
+    Friend WithEvents ToolStripBtn_RefSys As ToolStripButton
+    Friend WithEvents ToolStrip_MinMax As ToolStripButton
+    Friend WithEvents ToolStripBtn_colorbar As ToolStripButton
+    Friend WithEvents ToolStripBtn_axes As ToolStripButton
+    Friend WithEvents ToolStripBtn_Grid As ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents ToolStrip_Compo As ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents ToolStripBtn_Dview As ToolStripButton
+    Friend WithEvents ToolStripBtn_Boule As ToolStripButton
+    Friend WithEvents ToolStrip_InstantPlot As ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolStripBtn_help As ToolStripButton
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+    Friend WithEvents Pict_ODF_1 As PictureBox
+    Friend WithEvents Pict_ODF_2 As PictureBox
+    Friend WithEvents Pict_ODF_3 As PictureBox
+    Friend WithEvents Pict_ODF_4 As PictureBox
+    Friend WithEvents Pict_ODF_5 As PictureBox
+    Friend WithEvents Pict_ODF_6 As PictureBox
+    Friend WithEvents Pict_ODF_7 As PictureBox
+End Class

@@ -1,0 +1,53 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel_BordDroit As System.Windows.Forms.Panel
+    Friend WithEvents Panel_BordGauche As System.Windows.Forms.Panel
+    Friend WithEvents Panel_Bas As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents TAB_Config As System.Windows.Forms.TabPage
+    Friend WithEvents TAB_Pattern As System.Windows.Forms.TabPage
+    Friend WithEvents ToolTip_HR_EBSD As System.Windows.Forms.ToolTip
+    Friend WithEvents Panel_TAB_Config_Configuration As System.Windows.Forms.Panel
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Config_CSd_TiltAngle As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Panel_TAB_Pattern_Display As System.Windows.Forms.Panel
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents PB_TAB_Pattern_Map As System.Windows.Forms.PictureBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents NUD_TAB_Pattern_Display_PixY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_Panel_DispPattSelection As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Pattern_Display_PixX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Pattern_Display_GrNb As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CB_TAB_Pattern_Display_QckFilt As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Pattern_Display_RefOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel_TAB_Pattern_Mask As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Pattern_Mask_Apply As System.Windows.Forms.CheckBox
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents Lbl_Panel_MASK As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_Pattern_Mask_Sub As System.Windows.Forms.Panel
+    Friend WithEvents Panel_TAB_Pattern_Mask_RB As System.Windows.Forms.Panel
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Pattern_Mask_RB_RegNb As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents CB_TAB_Pattern_Mask_RB As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Pattern_Mask_IB As System.Windows.Forms.CheckBox
+    Friend WithEvents btn_TAB_Pattern_Refresh2 As System.Windows.Forms.Button
+    Friend WithEvents TAB_Res As System.Windows.Forms.TabPage
+    Friend WithEvents Panel_TAB_Pattern_Filter As System.Windows.Forms.Panel
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label135 As System.Windows.Forms.Label
+    Friend WithEvents CB_TAB_Pattern_Gaussian_Apply As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Pattern_Median_Apply As System.Windows.Forms.CheckBox
+    Friend WithEvents NUD_TAB_Pattern_Gaussian_Rd As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Pattern_Gaussian_Nb As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Pattern_Median_Rd As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Pattern_Median_Nb As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Btn_TAB_Pattern_ImgBkgd_Load As System.Windows.Forms.Button
+    Friend WithEvents NUD_TAB_Pattern_FFT_Freq_High As System.Windows.Forms.NumericUpDown
+End Class

@@ -1,0 +1,56 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TB_Cijkl_10 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_05 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_00 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_34 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_11 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_24 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_03 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_14 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_23 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_04 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_31 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_33 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_30 As System.Windows.Forms.TextBox
+    Friend WithEvents TB_Cijkl_32 As System.Windows.Forms.TextBox
+    Friend WithEvents Btn_TAB_Sol_Material_Edit As System.Windows.Forms.Button
+    Friend WithEvents Panel_TAB_Sol_SolCmp As System.Windows.Forms.Panel
+    Friend WithEvents Lbl_Panel_TAB_Sol_Computation As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Sol_Cmp_Time As System.Windows.Forms.Label
+    Friend WithEvents lbl_import_dic As System.Windows.Forms.Label
+    Friend WithEvents CBox_TAB_DIC_SR_Interp As System.Windows.Forms.ComboBox
+    Friend WithEvents Panel_TAB_DIC_IG As System.Windows.Forms.Panel
+    Friend WithEvents Panel_TAB_DIC_IGCC_Options As System.Windows.Forms.Panel
+    Friend WithEvents CBox_TAB_DIC_IGCC_HomoInit As System.Windows.Forms.ComboBox
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Panel_TAB_DIC_IG As System.Windows.Forms.Label
+    Friend WithEvents CBox_TAB_DIC_IG_Method As System.Windows.Forms.ComboBox
+    Friend WithEvents Label120 As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_DIC_SR As System.Windows.Forms.Panel
+    Friend WithEvents Lbl_Panel_TAB_DIC_SR As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_DIC_OptDist As System.Windows.Forms.Panel
+    Friend WithEvents Label171 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_DIC_OptDist_PlotFact As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_DIC_OptDist_BC_OrderTg As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label142 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_DIC_OptDist_BC_OrderRd As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents DataGrid_TAB_DIC_OptDist_BC_Tg As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGrid_TAB_DIC_OptDist_BC_Rd As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents CBox_TAB_DIC_OptDist_Model As System.Windows.Forms.ComboBox
+    Friend WithEvents Lbl_Panel_TAB_DIC_OptDist As Label
+    Friend WithEvents PB_TAB_DIC_Kiku As Windows.Forms.PictureBox
+    Friend WithEvents Lbl_TAB_Map_CurrentValue As Label
+    Friend WithEvents PB_TAB_Map As Windows.Forms.PictureBox
+    Friend WithEvents Panel_TAB_Map_Refs As Windows.Forms.Panel
+End Class

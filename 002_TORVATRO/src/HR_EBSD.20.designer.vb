@@ -1,0 +1,52 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_TAB_Map_Refs_Cust_RefY As NumericUpDown
+    Friend WithEvents NUD_TAB_Map_Refs_Cust_RefX As NumericUpDown
+    Friend WithEvents Label93 As Label
+    Friend WithEvents Label94 As Label
+    Friend WithEvents Lbl_Panel_TAB_Map_Refs As Label
+    Friend WithEvents PB_TAB_Pattern_Kiku As PictureBox
+    Friend WithEvents TAB_Adv As TabPage
+    Friend WithEvents btn_reindextation As Button
+    Friend WithEvents Btn_Home_Reindexing As Button
+    Friend WithEvents Btn_Home_ResumeCmp As Button
+    Friend WithEvents Btn_Home_LoadResults As Button
+    Friend WithEvents Btn_Home_SolRecmp As Button
+    Friend WithEvents Btn_Home_AnalysisOnPrev As Button
+    Friend WithEvents Btn_Home_NewAnalysis As Button
+    Friend WithEvents Label184 As Label
+    Friend WithEvents PB_Residuals_TGT As PictureBox
+    Friend WithEvents PB_Residuals_REF As PictureBox
+    Friend WithEvents Panel9 As Panel
+    Friend WithEvents NumericUpDown21 As NumericUpDown
+    Friend WithEvents Label181 As Label
+    Friend WithEvents Btn_Shifts_Animate As Button
+    Friend WithEvents NumericUpDown22 As NumericUpDown
+    Friend WithEvents CheckBox5 As CheckBox
+    Friend WithEvents CheckBox7 As CheckBox
+    Friend WithEvents ComboBox2 As ComboBox
+    Friend WithEvents CheckBox8 As CheckBox
+    Friend WithEvents CheckBox9 As CheckBox
+    Friend WithEvents Label182 As Label
+    Friend WithEvents CheckBox10 As CheckBox
+    Friend WithEvents Label183 As Label
+    Friend WithEvents CheckBox11 As CheckBox
+    Friend WithEvents Lbl_TAB_DIC_IGCC_MinSize As Label
+    Friend WithEvents NUD_TAB_DIC_SR_X0_Y As NumericUpDown
+    Friend WithEvents NUD_TAB_DIC_IGCC_Size As NumericUpDown
+    Friend WithEvents NUD_TAB_DIC_SR_X0_X As NumericUpDown
+    Friend WithEvents Label186 As Label
+    Friend WithEvents Label187 As Label
+    Friend WithEvents RB_TAB_DIC_SR_Rectangle As RadioButton
+    Friend WithEvents RB_TAB_DIC_SR_Ellipse As RadioButton
+    Friend WithEvents NUD_TAB_DIC_SR_Ellipse_H As NumericUpDown
+    Friend WithEvents CB_TAB_DIC_SR_ExcludeMask As CheckBox
+    Friend WithEvents NUD_TAB_DIC_SR_Ellipse_W As NumericUpDown
+    Friend WithEvents NUD_TAB_DIC_SR_Rect_H As NumericUpDown
+    Friend WithEvents NUD_TAB_DIC_SR_Rect_W As NumericUpDown
+    Friend WithEvents Label192 As Label
+    Friend WithEvents Label193 As Label
+    Friend WithEvents Panel_TAB_Pattern_HPL As Panel
+    Friend WithEvents Label101 As Label
+End Class

@@ -1,0 +1,54 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_TAB_Pattern_HPL_Size As NumericUpDown
+    Friend WithEvents Panel_TAB_Pattern_FFT As Panel
+    Friend WithEvents Label97 As Label
+    Friend WithEvents Panel_TAB_Pattern_FilterSubBot As Panel
+    Friend WithEvents Label98 As Label
+    Friend WithEvents Label53 As Label
+    Friend WithEvents Panel_TAB_Pattern_FilterSubTop As Panel
+    Friend WithEvents Label100 As Label
+    Friend WithEvents Btn_TAB_Pattern_Mask_AdvParam As Button
+    Friend WithEvents RB_TAB_Pattern_Mask_IB_TKDonaxis As RadioButton
+    Friend WithEvents RB_TAB_Pattern_Mask_IB_Threshold As RadioButton
+    Friend WithEvents FlowPanel_TAB_FILTER As FlowLayoutPanel
+    Friend WithEvents FlowPanel_TAB_Pattern_Filter As FlowLayoutPanel
+    Friend WithEvents FlowPanel_TAB_DIC As FlowLayoutPanel
+    Friend WithEvents FlowLayoutPanel1 As FlowLayoutPanel
+    Friend WithEvents FlowPanel_TAB_REGION As FlowLayoutPanel
+    Friend WithEvents FlowPanel_TAB_SOLUTION As FlowLayoutPanel
+    Friend WithEvents Panel_TAB_Sol_Material As Panel
+    Friend WithEvents Lbl_Panel_TAB_Sol_Material As Label
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents lbl_nb_used_core As Label
+    Friend WithEvents NUD_TAB_Sol_Cmp_NbCoresUsed As NumericUpDown
+    Friend WithEvents Btn_TAB_Sol_Cmp_Refresh As Button
+    Friend WithEvents Btn_TAB_DIC_IGCC_Adv As Button
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Btn_TAB_Sol_Material_RefreshList As Button
+    Friend WithEvents OpenFileDialog_HR_EBSD As OpenFileDialog
+    Friend WithEvents TAB_Config_BackPnl As Panel
+    Friend WithEvents TAB_Config_BackLbl As Label
+    Friend WithEvents TAB_Config_BackIcon As Panel
+    Friend WithEvents TAB_Config_NextPnl As Panel
+    Friend WithEvents TAB_Config_NextLbl As Label
+    Friend WithEvents TAB_Config_NextIcon As Panel
+    Friend WithEvents Lbl_TAB_Config_CameraZ As Label
+    Friend WithEvents TrB_TAB_Config_CameraZ As TrackBar
+    Friend WithEvents TrB_TAB_Config_Camera_Zoom As TrackBar
+    Friend WithEvents Lbl_TAB_Config_CameraY As Label
+    Public WithEvents TAB_Config_ElementHost As Integration.ElementHost
+    Friend WithEvents Lbl_TAB_Config_Camera_Zoom As Label
+    Friend WithEvents TrB_TAB_Config_CameraY As TrackBar
+    Friend WithEvents Label50 As Label
+    Friend WithEvents Label49 As Label
+    Friend WithEvents Label42 As Label
+    Friend WithEvents SaveFileDialog_HR_EBSD As SaveFileDialog
+    Friend WithEvents Panel_TAB_Config_BackNext As Panel
+    Friend WithEvents Panel_TAB_Pattern_BackNext As Panel
+    Friend WithEvents TAB_Pattern_BackPnl As Panel
+    Friend WithEvents TAB_Pattern_BackLbl As Label
+    Friend WithEvents Tab_Pattern_BackIcon As Panel
+    Friend WithEvents TAB_Pattern_NextPnl As Panel
+End Class

@@ -1,0 +1,50 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TAB_Pattern_NextLbl As Label
+    Friend WithEvents TAB_Pattern_NextIcon As Panel
+    Friend WithEvents Panel_TAB_DIC_BackNext As Panel
+    Friend WithEvents TAB_DIC_BackPnl As Panel
+    Friend WithEvents TAB_DIC_BackLbl As Label
+    Friend WithEvents TAB_DIC_BackIcon As Panel
+    Friend WithEvents TAB_DIC_NextPnl As Panel
+    Friend WithEvents TAB_DIC_NextLbl As Label
+    Friend WithEvents TAB_DIC_NextIcon As Panel
+    Friend WithEvents Panel_TAB_Map_ShowKiku As Panel
+    Friend WithEvents CB_TAB_Map_SK As CheckBox
+    Friend WithEvents PB_TAB_Map_ShowKiku As PictureBox
+    Friend WithEvents Button1 As Button
+    Friend WithEvents Lbl_Panel_TAB_Map_ShowKiku As Label
+    Friend WithEvents Panel_TAB_Map_BackNext As Panel
+    Friend WithEvents TAB_Map_BackPnl As Panel
+    Friend WithEvents TAB_Map_BackLbl As Label
+    Friend WithEvents TAB_Map_BackIcon As Panel
+    Friend WithEvents TAB_Map_NextPnl As Panel
+    Friend WithEvents TAB_Map_NextLbl As Label
+    Friend WithEvents TAB_Map_NextIcon As Panel
+    Friend WithEvents RB_TAB_Map_ShowKiku_Filt As RadioButton
+    Friend WithEvents RB_TAB_Map_ShowKiku_Raw As RadioButton
+    Friend WithEvents TAB_Solution_BackNext As Panel
+    Friend WithEvents TAB_Sol_BackPnl As Panel
+    Friend WithEvents TAB_Sol_BackLbl As Label
+    Friend WithEvents TAB_Sol_BackIcon As Panel
+    Friend WithEvents TAB_Sol_NextPnl As Panel
+    Friend WithEvents TAB_Sol_NextLbl As Label
+    Friend WithEvents TAB_Sol_NextIcon As Panel
+    Friend WithEvents CBox_TAB_DIC_SR_GradMethod As ComboBox
+    Friend WithEvents Label30 As Label
+    Friend WithEvents CBox_TAB_DIC_SR_ErrorFct As ComboBox
+    Friend WithEvents Label89 As Label
+    Friend WithEvents Label29 As Label
+    Friend WithEvents Label28 As Label
+    Friend WithEvents Label109 As Label
+    Friend WithEvents Label111 As Label
+    Friend WithEvents NUD_TAB_DIC_SR_ConvCrit As NumericUpDown
+    Friend WithEvents NUD_TAB_DIC_SR_NbItMaxi As NumericUpDown
+    Friend WithEvents CBox_TAB_DIC_SR_Algo As ComboBox
+    Friend WithEvents Label119 As Label
+    Friend WithEvents Label33 As Label
+    Friend WithEvents Label34 As Label
+    Friend WithEvents NUD_TAB_DIC_SR_Donut_Rint As NumericUpDown
+    Friend WithEvents Label31 As Label
+End Class

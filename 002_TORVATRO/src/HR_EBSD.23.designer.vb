@@ -1,0 +1,52 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_TAB_DIC_SR_Donut_Rext As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents RB_TAB_DIC_SR_Donut As System.Windows.Forms.RadioButton
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents CB_TAB_DIC_PlotX0 As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_DIC_PlotPC As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel_TAB_DIC_SR_Options As System.Windows.Forms.Panel
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents CB_TAB_DIC_PlotSR_Fill As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_DIC_PlotIG_Fill As System.Windows.Forms.CheckBox
+    Friend WithEvents Btn_TAB_DIC_ColorSR As System.Windows.Forms.Button
+    Friend WithEvents Btn_TAB_DIC_ColorIG As System.Windows.Forms.Button
+    Friend WithEvents CB_TAB_DIC_PlotSR As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_DIC_PlotIG As System.Windows.Forms.CheckBox
+    Friend WithEvents Btn_TAB_DIC_ColorX0 As System.Windows.Forms.Button
+    Friend WithEvents Btn_TAB_DIC_ColorPC As System.Windows.Forms.Button
+    Friend WithEvents Lbl_TAB_Sol_PC_Config As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Sol_PC_Name As System.Windows.Forms.Label
+    Friend WithEvents Btn_TAB_Map_PlotRef_ColorCust As System.Windows.Forms.Button
+    Friend WithEvents CB_TAB_Map_PlotRef As System.Windows.Forms.CheckBox
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Map_Refs_Cust_GrID As System.Windows.Forms.NumericUpDown
+    Friend WithEvents RB_TAB_Map_Refs_Cust As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_TAB_Map_Refs_Auto As System.Windows.Forms.RadioButton
+    Friend WithEvents Btn_TAB_Map_Refs_Cust_SetRef As System.Windows.Forms.Button
+    Friend WithEvents Btn_TAB_Map_Refs_Cust_Default As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Label83 As System.Windows.Forms.Label
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents Label112 As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_Map_Refs_Cust_Opt As System.Windows.Forms.Panel
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Btn_Home_AboutThisModule As System.Windows.Forms.Button
+    Friend WithEvents Btn_Home_Tutorial As System.Windows.Forms.Button
+    Friend WithEvents Lbl_Home_ButtonDescription As System.Windows.Forms.Label
+    Friend WithEvents Label72 As Label
+    Friend WithEvents Label48 As Label
+    Friend WithEvents PictureBox3 As PictureBox
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents PB_TAB_Home_Logo_Analysis As PictureBox
+    Friend WithEvents DataGrid_TAB_Pattern_Mask_RB As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn6 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As DataGridViewTextBoxColumn
+    Friend WithEvents ColorDialog_HR_EBSD As ColorDialog
+    Friend WithEvents Label8 As Label
+End Class

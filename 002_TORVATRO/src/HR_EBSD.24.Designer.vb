@@ -1,0 +1,55 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel_TAB_Pattern_Display_SUBbot As Panel
+    Friend WithEvents Label73 As Label
+    Friend WithEvents Lbl_TAB_Map_CurrentPosit As Label
+    Friend WithEvents Label75 As Label
+    Friend WithEvents Label74 As Label
+    Friend WithEvents Lbl_TAB_Map_ShowKiku_XY As Label
+    Friend WithEvents Lbl_TAB_Pattern_Display_MouseMoveOn As Label
+    Friend WithEvents Panel_TAB_DIC_OptDist_BC As Panel
+    Friend WithEvents FlowPanel_TAB_DIC_OptDist As FlowLayoutPanel
+    Friend WithEvents Panel_TAB_DIC_OptDist_PlotFact As Panel
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Label20 As Label
+    Friend WithEvents Label12 As Label
+    Friend WithEvents NUD_TAB_DIC_OptDist_Xopt_Y As NumericUpDown
+    Friend WithEvents NUD_TAB_DIC_OptDist_Xopt_X As NumericUpDown
+    Friend WithEvents Label141 As Label
+    Friend WithEvents Panel_TAB_Pattern_Mask_Plot As Panel
+    Friend WithEvents Btn_TAB_Pattern_Mask_Plot As Button
+    Friend WithEvents Btn_TAB_Pattern_PlotPC_Color As Button
+    Friend WithEvents CB_TAB_Pattern_PlotPC As CheckBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents TAB_Map_ListView As ListView
+    Friend WithEvents Label95 As Label
+    Friend WithEvents Label90 As Label
+    Friend WithEvents Lbl_TAB_Map_Refs_Cust_Status As Label
+    Friend WithEvents Btn_TAB_Map_Refs_Cust_Color As Button
+    Friend WithEvents Label123 As Label
+    Friend WithEvents Label113 As Label
+    Friend WithEvents NUD_TAB_DIC_PlotRef_GrNb As NumericUpDown
+    Friend WithEvents Label36 As Label
+    Friend WithEvents FlowPanel_TAB_DIC_IG As FlowLayoutPanel
+    Friend WithEvents Btn_TAB_DIC_ColorXopt As Button
+    Friend WithEvents CB_TAB_DIC_PlotXopt As CheckBox
+    Friend WithEvents Label81 As Label
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label130 As Label
+    Friend WithEvents Label124 As Label
+    Friend WithEvents FlowPanel_TAB_Map_Area As FlowLayoutPanel
+    Friend WithEvents RB_TAB_Map_Area_AllGr As RadioButton
+    Friend WithEvents RB_TAB_Map_Area_List As RadioButton
+    Friend WithEvents Panel_TAB_Map_Area_List_Opt As Panel
+    Friend WithEvents Btn_TAB_Map_Area_List_SelectAll As Button
+    Friend WithEvents TB_TAB_Map_Area_List As TextBox
+    Friend WithEvents RB_TAB_Map_Area_Crit As RadioButton
+    Friend WithEvents Panel_TAB_Map_Area_Crit_Opt As Panel
+    Friend WithEvents NUD_TAB_Map_Area_Crit_Min As NumericUpDown
+    Friend WithEvents NUD_TAB_Map_Area_Crit_Max As NumericUpDown
+    Friend WithEvents Lbl_TAB_Map_Area_Crit_Betw2 As Label
+    Friend WithEvents Lbl_TAB_Map_Area_Crit_Thr2 As Label
+    Friend WithEvents Lbl_TAB_Map_Area_Crit_Thr1 As Label
+    Friend WithEvents CBox_TAB_Map_Area_Crit As ComboBox
+End Class

@@ -1,0 +1,55 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label51 As Label
+    Friend WithEvents Label38 As Label
+    Friend WithEvents NUD_TAB_Config_CS1_TiltAngle As NumericUpDown
+    Friend WithEvents Btn_TAB_Config_Edit As Button
+    Friend WithEvents Lbl_TAB_Config_Edit As Label
+    Friend WithEvents CBox_TAB_Config_ConfigurationName As ComboBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents Lbl_TAB_Config_Zm As Label
+    Friend WithEvents Lbl_TAB_Config_Ym As Label
+    Friend WithEvents Lbl_TAB_Config_Xm As Label
+    Friend WithEvents Label134 As Label
+    Friend WithEvents NUD_TAB_Config_CS1_Offset_E3 As NumericUpDown
+    Friend WithEvents Label82 As Label
+    Friend WithEvents NUD_TAB_Config_CS1_Offset_E2 As NumericUpDown
+    Friend WithEvents NUD_TAB_Config_Map_ScanRot As NumericUpDown
+    Friend WithEvents Label19 As Label
+    Friend WithEvents NUD_TAB_Config_CS1_Offset_E1 As NumericUpDown
+    Friend WithEvents Label145 As Label
+    Friend WithEvents Lbl_TAB_Config_Zc As Label
+    Friend WithEvents Lbl_TAB_Config_Yc As Label
+    Friend WithEvents Lbl_TAB_Config_Xc As Label
+    Friend WithEvents Lbl_TAB_Config_Zd As Label
+    Friend WithEvents Lbl_TAB_Config_Yd As Label
+    Friend WithEvents Lbl_TAB_Config_Xd As Label
+    Friend WithEvents NUD_TAB_Config_CSc_E3 As NumericUpDown
+    Friend WithEvents NUD_TAB_Config_CSc_E2 As NumericUpDown
+    Friend WithEvents NUD_TAB_Config_CSc_E1 As NumericUpDown
+    Friend WithEvents Lbl_TAB_Config_Ymap As Label
+    Friend WithEvents Lbl_TAB_Config_Xmap As Label
+    Friend WithEvents GBox_TAB_Config_Map As GroupBox
+    Friend WithEvents Label167 As Label
+    Friend WithEvents Label168 As Label
+    Friend WithEvents NUD_TAB_Config_Map_ScanRot_Offset As NumericUpDown
+    Friend WithEvents CBox_TAB_Config_Map_ScanRot_Direction As ComboBox
+    Friend WithEvents GBox_TAB_Config_CS1 As GroupBox
+    Friend WithEvents Lbl_TAB_Config_Z1 As Label
+    Friend WithEvents Lbl_TAB_Config_Y1 As Label
+    Friend WithEvents Label172 As Label
+    Friend WithEvents Lbl_TAB_Config_X1 As Label
+    Friend WithEvents Btn_TAB_Config_RefreshList As Button
+    Friend WithEvents GBox_TAB_Config_CS3 As GroupBox
+    Friend WithEvents NUD_TAB_Config_CS3_Offset_E1 As NumericUpDown
+    Friend WithEvents Label185 As Label
+    Friend WithEvents NUD_TAB_Config_CS3_Offset_E2 As NumericUpDown
+    Friend WithEvents NUD_TAB_Config_CS3_Offset_E3 As NumericUpDown
+    Friend WithEvents Label91 As Label
+    Friend WithEvents CBox_TAB_Config_CSd_TiltAxis As ComboBox
+    Friend WithEvents GBox_TAB_Config_Output As GroupBox
+    Friend WithEvents Panel_TAB_Config_CSc As Panel
+    Friend WithEvents NUD_TAB_Config_CSc_Vertex As NumericUpDown
+    Friend WithEvents Label4 As Label
+End Class

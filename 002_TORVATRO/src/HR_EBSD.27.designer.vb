@@ -1,0 +1,55 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_TAB_Config_CS1_Vertex As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Config_Map_Offset_E1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Config_Map_Offset_E2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Config_Map_Offset_E3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Btn_TAB_Config_Camera_DefaultView As System.Windows.Forms.Button
+    Friend WithEvents Label139 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Mat00 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Mat10 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Mat20 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_Config_PlotCS3_Orientation As System.Windows.Forms.Panel
+    Friend WithEvents Label85 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Config_CSd_Offset_E1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Config_CSd_Offset_E3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Config_CSd_Offset_E2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Panel_TAB_Config_AvrgProjGeom As System.Windows.Forms.Panel
+    Friend WithEvents NUD_TAB_Config_PCY As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents RB_TAB_Config_Unit_Ratio As System.Windows.Forms.RadioButton
+    Friend WithEvents NUD_TAB_Config_PCX As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lbl_PCX As System.Windows.Forms.Label
+    Friend WithEvents RB_TAB_Config_Unit_Pixel As System.Windows.Forms.RadioButton
+    Friend WithEvents NUD_TAB_Config_DD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lbl_DD As System.Windows.Forms.Label
+    Friend WithEvents btn_ProjGeo_Help As System.Windows.Forms.Button
+    Friend WithEvents Lbl_TAB_Config_AvrgProjGeom As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_Sol_ProbeDisp As System.Windows.Forms.Panel
+    Friend WithEvents FlowPnl_TAB_Sol_ProbeDisp As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents Pnl_TAB_Sol_FixedGeom As System.Windows.Forms.Panel
+    Friend WithEvents Lbl_TAB_Config_FixedGeom As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_Sol_VaryingGeom As System.Windows.Forms.Panel
+    Friend WithEvents Btn_TAB_Sol_LoadCali As System.Windows.Forms.Button
+    Friend WithEvents Lbl_TAB_Sol_LoadCali As System.Windows.Forms.Label
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents RB_TAB_Sol_ProjGeo_Fixed As System.Windows.Forms.RadioButton
+    Friend WithEvents Lbl_TAB_Sol_ProbeDisp As System.Windows.Forms.Label
+    Friend WithEvents RB_TAB_Sol_ProjGeo_Varying As System.Windows.Forms.RadioButton
+    Friend WithEvents Lbl_TAB_Config_X3 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Z3 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Y3 As System.Windows.Forms.Label
+    Friend WithEvents CB_TAB_Config_CS3_Plot As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Sol_ProbeDsp As System.Windows.Forms.Label
+    Friend WithEvents Panel_Lbl_CS3_XYZ As System.Windows.Forms.Panel
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Btn_TAB_Config_GenerateCali As System.Windows.Forms.Button
+    Friend WithEvents Lbl_TAB_Config_SEMConfig As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Mat02 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Mat12 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Config_Mat22 As System.Windows.Forms.Label
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,50 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel19 As System.Windows.Forms.Panel
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents Panel18 As System.Windows.Forms.Panel
+    Friend WithEvents Label127 As System.Windows.Forms.Label
+    Friend WithEvents FlowLayoutPanel3 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents Panel14 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_Wij_____CSc As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_Wij_____CS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_Wij As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_Wij_____Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_Wij_____Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_wij As System.Windows.Forms.Label
+    Friend WithEvents Panel13 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_Deso_______ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_Deso As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_Deso____Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_Deso____Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_deso As System.Windows.Forms.Label
+    Friend WithEvents Panel21 As System.Windows.Forms.Panel
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_Eij_____CS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_Eij_____CSc As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_Eij_____CS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_eij As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_Eij_____Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_Eij_____Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_eij As System.Windows.Forms.Label
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_EeqVM______ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_evm As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_EeqVM___Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_EeqVM___Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_EeqVM As System.Windows.Forms.Label
+    Friend WithEvents Panel20 As System.Windows.Forms.Panel
+    Friend WithEvents Panel22 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_Sij_____CS2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_Sij_____CSc As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_Sij_____CS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_Sij As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_Sij_____Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_Sij_____Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_Sij As System.Windows.Forms.Label
+    Friend WithEvents Panel23 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_SeqVM______ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_Svm As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_SeqVM___Max As System.Windows.Forms.NumericUpDown
+End Class

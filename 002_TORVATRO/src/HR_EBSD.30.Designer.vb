@@ -1,0 +1,49 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_TAB_Res_SeqVM___Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_SeqVM As System.Windows.Forms.Label
+    Friend WithEvents Panel24 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_Shydrostat_ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_Shy As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_Shydro__Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_Shydro__Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_Shydro As System.Windows.Forms.Label
+    Friend WithEvents Panel25 As System.Windows.Forms.Panel
+    Friend WithEvents Panel31 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_EnergyDensi As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_EnD As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_Energy__Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_Energy__Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_Energy As System.Windows.Forms.Label
+    Friend WithEvents Panel30 As System.Windows.Forms.Panel
+    Friend WithEvents Panel26 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_GND_____CSc As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_GND_____CS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_GND_1 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_GND_____Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_GND_____Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_aij As System.Windows.Forms.Label
+    Friend WithEvents Panel27 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_GNDcurv_CSc As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_GNDcurv_CS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_GND_2 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_GNDcurv_Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_GNDcurv_Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_a_curva As System.Windows.Forms.Label
+    Friend WithEvents Panel28 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_GNDcurl_CSc As System.Windows.Forms.CheckBox
+    Friend WithEvents CB_TAB_Res_Plot_GNDcurl_CS1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_GND_3 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_GNDcurl_Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_GNDcurl_Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_a_curlE As System.Windows.Forms.Label
+    Friend WithEvents Panel29 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Res_Plot_GNDnorm____ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Res_Unit_GND_4 As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Res_GNDnorm_Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Res_GNDnorm_Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_a_norm As System.Windows.Forms.Label
+    Friend WithEvents Panel32 As System.Windows.Forms.Panel
+    Friend WithEvents Panel33 As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,55 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CB_TAB_Res_Plot_ICGN_NbIter As CheckBox
+    Friend WithEvents Label128 As Label
+    Friend WithEvents NUD_TAB_Res_NbIter__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Res_NbIter__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_NbIter As Label
+    Friend WithEvents Panel11 As Panel
+    Friend WithEvents CB_TAB_Res_Plot_ICGN_RsdIni As CheckBox
+    Friend WithEvents Label24 As Label
+    Friend WithEvents NUD_TAB_Res_RsdIni__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Res_RsdIni__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_RsdIni As Label
+    Friend WithEvents Panel38 As Panel
+    Friend WithEvents CB_TAB_Res_Plot_ICGN_RsdFin As CheckBox
+    Friend WithEvents Label43 As Label
+    Friend WithEvents NUD_TAB_Res_RsdFin__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Res_RsdFin__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Res_Map_RsdFin As Label
+    Friend WithEvents Label189 As Label
+    Friend WithEvents Label190 As Label
+    Friend WithEvents Label191 As Label
+    Friend WithEvents Label194 As Label
+    Friend WithEvents Label195 As Label
+    Friend WithEvents Label196 As Label
+    Friend WithEvents Btn_TAB_Res_DrawMaps As Button
+    Friend WithEvents Label39 As Label
+    Friend WithEvents Lbl_Tab_Sol_Cmp_Progress As Label
+    Friend WithEvents Lbl_TaskPrg As Label
+    Friend WithEvents Lbl_Tab_Sol_Cmp_NbTaskRunning As Label
+    Friend WithEvents Btn_TAB_Sol_Cmp_Abort As Button
+    Friend WithEvents Lbl_Tab_Sol_Cmp_NbTasksCompleted As Label
+    Friend WithEvents Chart_TAB_Sol_PRG As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents Btn_TAB_Sol_Cmp_Start As Button
+    Friend WithEvents Panel_TAB_Sol_CmpOptions As Panel
+    Friend WithEvents Label118 As Label
+    Friend WithEvents Lbl_TAB_Sol_NbCoreTot As Label
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Panel_TAB_Res_PlotOpt_ShowRefOpt As Panel
+    Friend WithEvents Label137 As Label
+    Friend WithEvents Label136 As Label
+    Friend WithEvents Label107 As Label
+    Friend WithEvents CB_TAB_Res_PlotOpt_Logscale As CheckBox
+    Friend WithEvents Panel44 As Panel
+    Friend WithEvents Label140 As Label
+    Friend WithEvents RB_TAB_Res_PlotOpt_RefColor_Auto As RadioButton
+    Friend WithEvents RB_TAB_Res_PlotOpt_RefColor_Cust As RadioButton
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents Label138 As Label
+    Friend WithEvents RB_TAB_Res_PlotOpt_RefSize_Auto As RadioButton
+    Friend WithEvents RB_TAB_Res_PlotOpt_RefSize_Cust As RadioButton
+    Friend WithEvents Panel45 As Panel
+    Friend WithEvents CB_TAB_Res_Plot_GND_IND_CS1 As CheckBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Lbl_TAB_Res_PlotOpt_Exclu_Unit_Iter As Label
+    Friend WithEvents CB_TAB_Res_PlotOpt_Exclu_Deso As CheckBox
+    Friend WithEvents CB_TAB_Map_Refs_Uniq_IncludeUnindexed As CheckBox
+    Friend WithEvents CB_TAB_Config_CSc_Use As CheckBox
+    Friend WithEvents TAB_Exp As TabPage
+    Friend WithEvents Btn_TAB_Exp_WriteReport As Button
+    Friend WithEvents FlowLayoutPanel5 As FlowLayoutPanel
+    Friend WithEvents Label159 As Label
+    Friend WithEvents Panel51 As Panel
+    Friend WithEvents Label160 As Label
+    Friend WithEvents Panel54 As Panel
+    Friend WithEvents Label164 As Label
+    Friend WithEvents Panel56 As Panel
+    Friend WithEvents Label165 As Label
+    Friend WithEvents FlowLayoutPanel6 As FlowLayoutPanel
+    Friend WithEvents Panel57 As Panel
+    Friend WithEvents CB_TAB_Adv_Plot_Wij_IG__CS1 As CheckBox
+    Friend WithEvents CB_TAB_Adv_Plot_Wij_IG__CSd As CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_Wij_IG As Label
+    Friend WithEvents NUD_TAB_Adv_Wij_IG__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_Wij_IG__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_Wij_IG As Label
+    Friend WithEvents Panel60 As Panel
+    Friend WithEvents CB_TAB_Adv_Plot_Eij_SR__CSd As CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_Eij_SR As Label
+    Friend WithEvents NUD_TAB_Adv_Eij_SR__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_Eij_SR__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_Eij_SR As Label
+    Friend WithEvents Panel62 As Panel
+    Friend WithEvents Panel_TAB_Adv_FMTCC_PH As Panel
+    Friend WithEvents Lbl_TAB_Adv_Unit_FMT_PH As Label
+    Friend WithEvents NUD_TAB_Adv_FMT_PH__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_FMT_PH__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_FMTCC_PH As Label
+    Friend WithEvents Panel_TAB_Adv_FMTCC_SF As Panel
+    Friend WithEvents CB_TAB_Adv_Plot_FMT_Scale__ As CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_FMT_SF As Label
+    Friend WithEvents NUD_TAB_Adv_FMT_SF__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_FMT_SF__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_FMTCC_SF As Label
+    Friend WithEvents Panel_TAB_Adv_FMTCC_rZ As Panel
+    Friend WithEvents CB_TAB_Adv_Plot_FMT_RotZ___ As CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_FMT_rZ As Label
+    Friend WithEvents NUD_TAB_Adv_FMT_rZ__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_FMT_rZ__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_FMTCC_rZ As Label
+    Friend WithEvents Panel77 As Panel
+End Class

@@ -1,0 +1,52 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel_TAB_Adv_FTCC_PH As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Adv_Plot_FT__PH_____ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_FT__PH As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Adv_FT__PH__Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_FT__PH__Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_FTCC_PH As System.Windows.Forms.Label
+    Friend WithEvents Panel_TAB_Adv_FTCC_tX As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Adv_Plot_FT__tX_____ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_FT__tX As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Adv_FT__tX__Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_FT__tX__Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_FTCC_tX As System.Windows.Forms.Label
+    Friend WithEvents TB_TAB_Exp_RPT_Name As System.Windows.Forms.TextBox
+    Friend WithEvents Label150 As System.Windows.Forms.Label
+    Friend WithEvents Label154 As System.Windows.Forms.Label
+    Friend WithEvents Label155 As System.Windows.Forms.Label
+    Friend WithEvents Label156 As System.Windows.Forms.Label
+    Friend WithEvents Label158 As System.Windows.Forms.Label
+    Friend WithEvents Label161 As System.Windows.Forms.Label
+    Friend WithEvents Label162 As System.Windows.Forms.Label
+    Friend WithEvents Label163 As System.Windows.Forms.Label
+    Friend WithEvents Label170 As System.Windows.Forms.Label
+    Friend WithEvents Panel53 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Adv_Plot_Dis_IG_____ As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_Dis_IG As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Adv_Dis_IG__Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_Dis_IG__Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_Dis_IG As System.Windows.Forms.Label
+    Friend WithEvents Panel55 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Adv_Plot_Wij_SR__CSd As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_Wij_SR As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Adv_Wij_SR__Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_Wij_SR__Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_Wij_SR As System.Windows.Forms.Label
+    Friend WithEvents Panel58 As System.Windows.Forms.Panel
+    Friend WithEvents Lbl_TAB_Adv_Unit_INDvsSR_Dis As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Adv_INDvsSR_Dis_Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_INDvsSR_Dis_Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_INDvsSR_Dis As System.Windows.Forms.Label
+    Friend WithEvents Panel61 As System.Windows.Forms.Panel
+    Friend WithEvents CB_TAB_Adv_Plot_IGvsSR__Wij_CSd As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_TAB_Adv_Unit_IGvsSR_Wij As System.Windows.Forms.Label
+    Friend WithEvents NUD_TAB_Adv_IGvsSR__Wij_Max As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_IGvsSR__Wij_Min As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_IGvsSR_Wij As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Adv_MatDICM_02 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Adv_MatDICM_12 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_TAB_Adv_MatDICM_22 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class HR_EBSD
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Lbl_TAB_Adv_MatRESU_20 As Label
+    Friend WithEvents CB_TAB_Adv_INDvsSR_Dis_____Abs As CheckBox
+    Friend WithEvents CB_TAB_Adv_INDvsSR_Wij_CS1_Abs As CheckBox
+    Friend WithEvents CB_TAB_Adv_IGvsSR__Dis_____Abs As CheckBox
+    Friend WithEvents CB_TAB_Adv_IGvsSR__Wij_CSd_Abs As CheckBox
+    Friend WithEvents Panel52 As Panel
+    Friend WithEvents Btn_TAB_Adv_DrawMaps As Button
+    Friend WithEvents Label166 As Label
+    Friend WithEvents Panel59 As Panel
+    Friend WithEvents CB_TAB_Adv_Plot_hij_IG__CSd As CheckBox
+    Friend WithEvents Label147 As Label
+    Friend WithEvents NUD_TAB_Adv_hij_IG__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_hij_IG__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_hij_IG As Label
+    Friend WithEvents Panel69 As Panel
+    Friend WithEvents CB_TAB_Adv_Plot_hij_SR__CSd As CheckBox
+    Friend WithEvents Label169 As Label
+    Friend WithEvents NUD_TAB_Adv_hij_SR__Max As NumericUpDown
+    Friend WithEvents NUD_TAB_Adv_hij_SR__Min As NumericUpDown
+    Friend WithEvents Lbl_TAB_Adv_Map_hij_SR As Label
+    Friend WithEvents CB_TAB_Res_Plot_Wij_____CS2 As CheckBox
+    Friend WithEvents FolderBrowserDialog_HREBSD As FolderBrowserDialog
+    Friend WithEvents Pnl_TAB_Exp_Report As Panel
+    Friend WithEvents CB_TAB_Exp_RPT_Img As CheckBox
+    Friend WithEvents CB_TAB_Exp_RPT_Zip As CheckBox
+    Friend WithEvents Label149 As Label
+    Friend WithEvents Label173 As Label
+    Friend WithEvents Label174 As Label
+    Friend WithEvents CB_TAB_Exp_RPT_Pdf As CheckBox
+    Friend WithEvents CB_TAB_Exp_RPT_Wrd As CheckBox
+    Friend WithEvents CB_TAB_Res_Unit_Sij_SameRange As CheckBox
+    Friend WithEvents CB_TAB_Res_Unit_GND_SameRange As CheckBox
+    Friend WithEvents Panel70 As Panel
+    Friend WithEvents Panel72 As Panel
+    Friend WithEvents Panel73 As Panel
+    Friend WithEvents CB_TAB_Res_Unit_IND_SameRange As CheckBox
+    Friend WithEvents Label175 As Label
+    Friend WithEvents Btn_TAB_Exp_Reindexing As Button
+    Friend WithEvents Btn_TAB_Res_PlotOpt_Colorbar_PosNeg As Button
+    Friend WithEvents Btn_TAB_Res_PlotOpt_Colorbar_Pos As Button
+    Friend WithEvents Label157 As Label
+    Friend WithEvents NUD_TAB_Sol_Material_PhaseID As NumericUpDown
+    Friend WithEvents Label177 As Label
+    Friend WithEvents Lbl_TAB_Sol_Material_PhaseName As Label
+    Friend WithEvents Label180 As Label
+End Class

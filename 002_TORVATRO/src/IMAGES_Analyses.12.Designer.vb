@@ -1,0 +1,55 @@
+Partial Class IMAGES_Analyses
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NumericUpDown9 As NumericUpDown
+    Friend WithEvents Label107 As Label
+    Friend WithEvents Label108 As Label
+    Friend WithEvents Label109 As Label
+    Friend WithEvents Label110 As Label
+    Friend WithEvents Label111 As Label
+    Friend WithEvents RadioButton11 As RadioButton
+    Friend WithEvents Label112 As Label
+    Friend WithEvents Btn_menu_Sample As Button
+    Friend WithEvents Btn_menu_Treatement As Button
+    Friend WithEvents Btn_menu_Analysis As Button
+    Friend WithEvents Btn_menu_Results As Button
+    Friend WithEvents Btn_menu_Miscellaneous As Button
+    Friend WithEvents Panel_TabControl_EBSD As Panel
+    Friend WithEvents FlowLayoutPanel10 As FlowLayoutPanel
+    Friend WithEvents ToolStripBtnGrid As ToolStripButton
+    Friend WithEvents ToolStripBtn_Grain_ID As ToolStripButton
+    Friend WithEvents ToolStripBtnLegend As ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As ToolStripSeparator
+    Friend WithEvents ToolStripBtnSuper As ToolStripButton
+    Friend WithEvents ToolStripGlasses As ToolStripButton
+    Friend WithEvents ToolStripBtnResize As ToolStripButton
+    Friend WithEvents ToolStripBtnZoomMoins As ToolStripButton
+    Friend WithEvents ToolStripBtnZoomPlus As ToolStripButton
+    Friend WithEvents ToolStripBtnRedo As ToolStripButton
+    Friend WithEvents Histogram1 As Accord.Controls.Histogram
+    Friend WithEvents ToolStrip1 As ToolStrip
+    Friend WithEvents ToolStripMeasure As ToolStripButton
+    Friend WithEvents ToolStripBtn_Scale_Bar As ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents ToolStripBtnInstantPlot As ToolStripButton
+    Friend WithEvents ToolStripButton_3D_EBSDmap As ToolStripButton
+    Friend WithEvents ToolStrip_btnshowmax As ToolStripButton
+    Friend WithEvents ToolStripSeparator12 As ToolStripSeparator
+    Friend WithEvents ToolStripBT_Crop As ToolStripButton
+    Friend WithEvents ToolStripButton_Edit_Trait As ToolStripButton
+    Friend WithEvents ToolStripBtn_Grains As ToolStripButton
+    Friend WithEvents ListView1 As ListView
+    Friend WithEvents LblOpacity As Label
+    Friend WithEvents Panel_des_maps As Panel
+    Friend WithEvents pic_zoom As PictureBox
+    Friend WithEvents lblGrInfo As Label
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Panel_Image As Panel
+    Friend WithEvents Lbl_LocalVal As Label
+    Friend WithEvents Panel_Maps As Panel
+    Friend WithEvents btn_save_maps As Button
+    Friend WithEvents ToolTip_Image As ToolTip
+    Friend WithEvents lbl_mymaps As Label
+    Friend WithEvents btn_load_maps As Button
+    Friend WithEvents ColorDialog1 As ColorDialog
+End Class

@@ -1,0 +1,57 @@
+Partial Class IPF
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents TextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents TextBox6 As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Button5 As System.Windows.Forms.Button
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents TextBox4 As System.Windows.Forms.TextBox
+    Friend WithEvents CB_colorchannel As System.Windows.Forms.ComboBox
+    Friend WithEvents NUD_directSize As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Lbl_Colorbar_DirectProj As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Pict_IPF_1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_IPF_2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_IPF_3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_IPF_4 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_IPF_5 As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripBtn_EXE As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_Redraw As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton_Xray_Zoom_Plus As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Xray_Zoom_moins As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Xray_Zoom_Resize As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_RefSys As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_MinMax As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_colorbar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip_Compo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_Boule As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_InstantPlot As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As ToolStripSeparator
+    Friend WithEvents ToolStripBtn_help As ToolStripButton
+    Friend WithEvents NUD_Font_Size As NumericUpDown
+    Friend WithEvents Label56 As Label
+    Friend WithEvents lbl_localval As Label
+    Friend WithEvents Btn_Reset_Levels As Button
+End Class

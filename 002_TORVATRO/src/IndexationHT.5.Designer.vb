@@ -1,0 +1,4 @@
+Partial Class IndexationHT
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class MAIN
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Btn_Small_Exit As System.Windows.Forms.Button
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Btn_Small_mini As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_EBSD As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_GRLI As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_ORLI As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_RAMA As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_X2DX As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_PROF As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_XIPF As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_PATX As System.Windows.Forms.Button
+    Friend WithEvents lbl_TORVATRO As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Btn_Open_CLMN As System.Windows.Forms.Button
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Panel_Nospatial As System.Windows.Forms.Panel
+    Friend WithEvents Btn_Open_PAT_ As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_X2D_ As System.Windows.Forms.Button
+    Friend WithEvents Btn_Small_screen As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Btn_Small_ref As System.Windows.Forms.Button
+    Friend WithEvents Btn_Small_help As System.Windows.Forms.Button
+    Friend WithEvents Btn_Small_map As System.Windows.Forms.Button
+    Friend WithEvents Btn_Small_about As System.Windows.Forms.Button
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Btn_Small_licence As System.Windows.Forms.Button
+    Friend WithEvents Btn_Open_EB3D As System.Windows.Forms.Button
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents Btn_Open_TORVATRO2 As System.Windows.Forms.Button
+    Friend WithEvents btn_tools As System.Windows.Forms.Button
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents CB_Structure As System.Windows.Forms.ComboBox
+    Friend WithEvents Btn_Small_calculator As System.Windows.Forms.Button
+    Friend WithEvents btn_simulations As System.Windows.Forms.Button
+    Friend WithEvents Panel_Sim As System.Windows.Forms.Panel
+    Friend WithEvents btn_prop As System.Windows.Forms.Button
+    Friend WithEvents btn_simu As System.Windows.Forms.Button
+    Friend WithEvents btn_flowlines As System.Windows.Forms.Button
+    Friend WithEvents btn_Generate As System.Windows.Forms.Button
+    Friend WithEvents PB_MELNOVEL As System.Windows.Forms.PictureBox
+End Class

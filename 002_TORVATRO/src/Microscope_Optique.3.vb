@@ -1,0 +1,4 @@
+Partial Public Class Microscope_Optique
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,56 @@
+Partial Class Module_Education
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_AA4 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Mv As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_AA3 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ml As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Tab_Phase As System.Windows.Forms.TabPage
+    Friend WithEvents RB_FROM_AXISANGLE As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_FROM_MILLER As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_FROM_EULER As System.Windows.Forms.RadioButton
+    Friend WithEvents RB_FROM_QUAT As System.Windows.Forms.RadioButton
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Panel_From_Miller_2 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_uvw_2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_from_miller_2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_hkl_2 As System.Windows.Forms.Label
+    Friend WithEvents NUD_Mh_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Mw_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ml_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Mv_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Mu_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Mk_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Panel_From_Quat_2 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_from_quat_2 As System.Windows.Forms.Label
+    Friend WithEvents NUD_q4_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_q1_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_q3_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_q2_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Panel_from_axisangle_2 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_from_axisangle_2 As System.Windows.Forms.Label
+    Friend WithEvents NUD_AA1_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_AA3_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_AA2_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_AA4_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Panel_from_Euler_2 As System.Windows.Forms.Panel
+    Friend WithEvents lbl_from_euler_2 As System.Windows.Forms.Label
+    Friend WithEvents NUD_phi2_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_phi0_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_phi1_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Panel_From_Miller As System.Windows.Forms.Panel
+    Friend WithEvents lbl_from_miller As System.Windows.Forms.Label
+    Friend WithEvents Panel_From_Quat As System.Windows.Forms.Panel
+    Friend WithEvents lbl_from_quat As System.Windows.Forms.Label
+    Friend WithEvents Panel_from_axisangle As System.Windows.Forms.Panel
+    Friend WithEvents lbl_from_axisangle As System.Windows.Forms.Label
+    Friend WithEvents Panel_from_Euler As System.Windows.Forms.Panel
+    Friend WithEvents lbl_from_euler As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Tab_3Dview As System.Windows.Forms.TabPage
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Friend WithEvents NUD_Atom_Transparency As System.Windows.Forms.NumericUpDown
+End Class

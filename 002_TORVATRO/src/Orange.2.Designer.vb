@@ -1,0 +1,54 @@
+Partial Class Orange
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel6 As Panel
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents Panel_areas As Panel
+    Friend WithEvents Label20 As Label
+    Friend WithEvents NUD_CDF_App As NumericUpDown
+    Friend WithEvents Label19 As Label
+    Friend WithEvents NUD_CDF_Step As NumericUpDown
+    Friend WithEvents Chk_Mask_CDF As CheckBox
+    Friend WithEvents NUD_CDF_R As NumericUpDown
+    Friend WithEvents Label18 As Label
+    Friend WithEvents NUD_FSD_Position As NumericUpDown
+    Friend WithEvents DataGridView2 As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As DataGridViewTextBoxColumn
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label_areas As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Nud_Mask_Circulaire As NumericUpDown
+    Friend WithEvents Label15 As Label
+    Friend WithEvents NuD_Annulaire_R_int As NumericUpDown
+    Friend WithEvents Label16 As Label
+    Friend WithEvents NuD_Annulaire_R_Ext As NumericUpDown
+    Friend WithEvents Chk_Mask_Secteur_custom As CheckBox
+    Friend WithEvents NuD_Centre_X As NumericUpDown
+    Friend WithEvents NUD_Rext_Sect As NumericUpDown
+    Friend WithEvents Label12 As Label
+    Friend WithEvents NuD_Centre_Y As NumericUpDown
+    Friend WithEvents Chk_Mask_Secteur As CheckBox
+    Friend WithEvents ChK_Mask_Circulaire As CheckBox
+    Friend WithEvents NUD_Rint_Sect As NumericUpDown
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Chk_Mask_Jet As CheckBox
+    Friend WithEvents Chk_Mask_Annulaire As CheckBox
+    Friend WithEvents NUD_Secteur As NumericUpDown
+    Friend WithEvents Label5 As Label
+    Friend WithEvents CB_horizontal_FSD As CheckBox
+    Friend WithEvents Chk_Mask_FSD As CheckBox
+    Friend WithEvents ChK_Mask_Rectangulaire As CheckBox
+    Friend WithEvents NUD_FSD_Hauteur As NumericUpDown
+    Friend WithEvents NuD_Rectangle As NumericUpDown
+    Friend WithEvents Label2 As Label
+    Friend WithEvents NUD_custom_sector As NumericUpDown
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Label10 As Label
+End Class

@@ -1,0 +1,50 @@
+Partial Class PROFILES
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_gamma_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_SF_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Flow_prof_phase_1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_1 As System.Windows.Forms.Label
+    Friend WithEvents NUD_a_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_b_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_c_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_alpha_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_beta_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_gamma_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_SF_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label295 As System.Windows.Forms.Label
+    Friend WithEvents Label294 As System.Windows.Forms.Label
+    Friend WithEvents Panel78 As System.Windows.Forms.Panel
+    Friend WithEvents Pan_9 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lbl_9 As System.Windows.Forms.Label
+    Friend WithEvents btn_prof_10 As System.Windows.Forms.Button
+    Friend WithEvents NUD_pic_sta_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_end_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Zone_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_intens_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_FWHM_9 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_8 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lbl_8 As System.Windows.Forms.Label
+    Friend WithEvents btn_prof_9 As System.Windows.Forms.Button
+    Friend WithEvents NUD_pic_sta_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_end_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Zone_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_intens_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_FWHM_8 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_7 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lbl_7 As System.Windows.Forms.Label
+    Friend WithEvents btn_prof_8 As System.Windows.Forms.Button
+    Friend WithEvents NUD_pic_sta_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_end_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_7 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_7 As System.Windows.Forms.NumericUpDown
+End Class

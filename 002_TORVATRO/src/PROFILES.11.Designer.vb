@@ -1,0 +1,51 @@
+Partial Class PROFILES
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_Ph_7 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Zone_7 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_intens_7 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_FWHM_7 As Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_6 As Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lbl_6 As Windows.Forms.Label
+    Friend WithEvents btn_prof_7 As Windows.Forms.Button
+    Friend WithEvents NUD_pic_sta_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_end_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Zone_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_intens_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_FWHM_6 As Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_5 As Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lbl_5 As Windows.Forms.Label
+    Friend WithEvents btn_prof_6 As Windows.Forms.Button
+    Friend WithEvents NUD_pic_sta_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_end_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Zone_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_intens_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_FWHM_5 As Windows.Forms.NumericUpDown
+    Friend WithEvents PictureBox2 As Windows.Forms.PictureBox
+    Friend WithEvents Pan_0 As Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lbl_0 As Windows.Forms.Label
+    Friend WithEvents btn_prof_1 As Windows.Forms.Button
+    Friend WithEvents NUD_pic_sta_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_end_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_k_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_l_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Ph_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_Zone_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_intens_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_FWHM_0 As Windows.Forms.NumericUpDown
+    Friend WithEvents Pan_4 As Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lbl_4 As Windows.Forms.Label
+    Friend WithEvents btn_prof_5 As Windows.Forms.Button
+    Friend WithEvents NUD_pic_sta_4 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_pic_end_4 As Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_h_4 As Windows.Forms.NumericUpDown
+End Class

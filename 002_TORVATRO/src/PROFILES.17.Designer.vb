@@ -1,0 +1,54 @@
+Partial Class PROFILES
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Lbl_Crystal_3 As Label
+    Friend WithEvents Lbl_Crystal_2 As Label
+    Friend WithEvents Lbl_Crystal_1 As Label
+    Friend WithEvents Btn_Multi_Profile As Button
+    Friend WithEvents RdB_PROF_GammaPlot As RadioButton
+    Friend WithEvents RdB_PROF_PoleFigure As RadioButton
+    Friend WithEvents Lbl_Gamma_Step As Label
+    Friend WithEvents NUD_Gamma_Step As NumericUpDown
+    Friend WithEvents ToolStripStatusLabel1 As ToolStripStatusLabel
+    Friend WithEvents Panel_Prof_Integration_options As Panel
+    Friend WithEvents Label7 As Label
+    Friend WithEvents NUD_Integration_Pas_Khi As NumericUpDown
+    Friend WithEvents Label9 As Label
+    Friend WithEvents RB_Integration_Regular_Grid As RadioButton
+    Friend WithEvents RB_Integration_CRM As RadioButton
+    Friend WithEvents Label_Prof_Integration_Options As Label
+    Friend WithEvents NUD_Integration_Pas_Phi As NumericUpDown
+    Friend WithEvents CB_Keep_Parameters As CheckBox
+    Friend WithEvents Export_TIFF As ContextMenuStrip
+    Friend WithEvents Export_to_TIFF As ToolStripMenuItem
+    Friend WithEvents Export_all_to_TIFF As ToolStripMenuItem
+    Friend WithEvents TIFF_16 As ToolStripMenuItem
+    Friend WithEvents TIFF_32 As ToolStripMenuItem
+    Friend WithEvents ALL_TIFF_16 As ToolStripMenuItem
+    Friend WithEvents ALL_TIFF_32 As ToolStripMenuItem
+    Friend WithEvents CB_Prof_Show_Lines As CheckBox
+    Friend WithEvents CB_Prof_K_beta As CheckBox
+    Friend WithEvents Panel_TabControl_EBSD As Panel
+    Friend WithEvents FlowLayoutPanel10 As FlowLayoutPanel
+    Friend WithEvents Btn_menu_Plotting As Button
+    Friend WithEvents Btn_menu_Parameters As Button
+    Friend WithEvents Btn_menu_Analysis As Button
+    Friend WithEvents Btn_menu_Data_Info As Button
+    Friend WithEvents Panel81 As Panel
+    Friend WithEvents Panel83 As Panel
+    Friend WithEvents Tab_Control_PROF As TabControl
+    Friend WithEvents TAB_Plotting As TabPage
+    Friend WithEvents TAB_Parameters As TabPage
+    Friend WithEvents TAB_Analysis As TabPage
+    Friend WithEvents TAB_Data_Info As TabPage
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents Label36 As Label
+    Friend WithEvents PictureBox_torvatro As PictureBox
+    Friend WithEvents PictureBox_Top_View As PictureBox
+    Friend WithEvents Panel6 As Panel
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Panel_Sample_View As Panel
+    Friend WithEvents Label2 As Label
+    Friend WithEvents btn_3Dviewer As Button
+End Class

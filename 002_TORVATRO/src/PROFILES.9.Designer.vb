@@ -1,0 +1,51 @@
+Partial Class PROFILES
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Panel7 As Panel
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents Panel5 As Panel
+    Friend WithEvents Panel_PROF As Panel
+    Friend WithEvents SplitContainer1 As SplitContainer
+    Friend WithEvents SplitContainer3 As SplitContainer
+    Friend WithEvents Chart_prof_sum As DataVisualization.Charting.Chart
+    Friend WithEvents Btn_PROF_Scan_Moins As Button
+    Friend WithEvents Btn_PROF_Scan_plus As Button
+    Friend WithEvents Chart_prof As DataVisualization.Charting.Chart
+    Friend WithEvents FlowLayoutPanel5 As FlowLayoutPanel
+    Friend WithEvents btn_find_peaks As Button
+    Friend WithEvents btn_prof_fit_preview As Button
+    Friend WithEvents btn_prof_fit As Button
+    Friend WithEvents Btn_PROF_Apply_To_All As Button
+    Friend WithEvents btn_PROF_Save_Param As Button
+    Friend WithEvents PB_play As Button
+    Friend WithEvents LinkLabel_prof2 As LinkLabel
+    Friend WithEvents LinkLabel_prof1 As LinkLabel
+    Friend WithEvents Panel75 As Panel
+    Friend WithEvents NUD_nbphase_prof As NumericUpDown
+    Friend WithEvents Flow_prof_phase_4 As FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_4 As Label
+    Friend WithEvents NUD_a_4 As NumericUpDown
+    Friend WithEvents NUD_b_4 As NumericUpDown
+    Friend WithEvents NUD_c_4 As NumericUpDown
+    Friend WithEvents NUD_alpha_4 As NumericUpDown
+    Friend WithEvents NUD_beta_4 As NumericUpDown
+    Friend WithEvents NUD_gamma_4 As NumericUpDown
+    Friend WithEvents NUD_SF_4 As NumericUpDown
+    Friend WithEvents Flow_prof_phase_3 As FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_3 As Label
+    Friend WithEvents NUD_a_3 As NumericUpDown
+    Friend WithEvents NUD_b_3 As NumericUpDown
+    Friend WithEvents NUD_c_3 As NumericUpDown
+    Friend WithEvents NUD_alpha_3 As NumericUpDown
+    Friend WithEvents NUD_beta_3 As NumericUpDown
+    Friend WithEvents NUD_gamma_3 As NumericUpDown
+    Friend WithEvents NUD_SF_3 As NumericUpDown
+    Friend WithEvents Flow_prof_phase_2 As FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_2 As Label
+    Friend WithEvents NUD_a_2 As NumericUpDown
+    Friend WithEvents NUD_b_2 As NumericUpDown
+    Friend WithEvents NUD_c_2 As NumericUpDown
+    Friend WithEvents NUD_alpha_2 As NumericUpDown
+    Friend WithEvents NUD_beta_2 As NumericUpDown
+End Class

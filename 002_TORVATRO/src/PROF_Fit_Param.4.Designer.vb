@@ -1,0 +1,4 @@
+Partial Class PROF_Fit_Param
+    Inherits System.Windows.Forms.Form
+
+End Class

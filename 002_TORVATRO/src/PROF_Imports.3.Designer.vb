@@ -1,0 +1,55 @@
+Partial Class PROF_Imports
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_SYNC As Button
+    Friend WithEvents Panel_structure As Panel
+    Friend WithEvents NUD_nbphase_prof As NumericUpDown
+    Friend WithEvents Flow_prof_phase_4 As FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_4 As Label
+    Friend WithEvents Flow_prof_phase_3 As FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_3 As Label
+    Friend WithEvents Flow_prof_phase_2 As FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_2 As Label
+    Friend WithEvents Flow_prof_phase_1 As FlowLayoutPanel
+    Friend WithEvents Lbl_Phase_1 As Label
+    Friend WithEvents Label295 As Label
+    Friend WithEvents Label294 As Label
+    Friend WithEvents Btn_PulseTec As Button
+    Friend WithEvents btn_help_youtube2 As Button
+    Friend WithEvents btn_help_youtube As Button
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents Btn_Edit_Phase_4 As Button
+    Friend WithEvents Btn_Edit_Phase_3 As Button
+    Friend WithEvents Btn_Edit_Phase_2 As Button
+    Friend WithEvents Btn_Edit_Phase_1 As Button
+    Friend WithEvents Lbl_a_1 As Label
+    Friend WithEvents Lbl_b_1 As Label
+    Friend WithEvents Lbl_c_1 As Label
+    Friend WithEvents Lbl_al_1 As Label
+    Friend WithEvents Lbl_be_1 As Label
+    Friend WithEvents Lbl_ga_1 As Label
+    Friend WithEvents Lbl_a_4 As Label
+    Friend WithEvents Lbl_b_4 As Label
+    Friend WithEvents Lbl_c_4 As Label
+    Friend WithEvents Lbl_al_4 As Label
+    Friend WithEvents Lbl_be_4 As Label
+    Friend WithEvents Lbl_ga_4 As Label
+    Friend WithEvents Lbl_a_3 As Label
+    Friend WithEvents Lbl_b_3 As Label
+    Friend WithEvents Lbl_c_3 As Label
+    Friend WithEvents Lbl_al_3 As Label
+    Friend WithEvents Lbl_be_3 As Label
+    Friend WithEvents Lbl_ga_3 As Label
+    Friend WithEvents Lbl_a_2 As Label
+    Friend WithEvents Lbl_b_2 As Label
+    Friend WithEvents Lbl_c_2 As Label
+    Friend WithEvents Lbl_al_2 As Label
+    Friend WithEvents Lbl_be_2 As Label
+    Friend WithEvents Lbl_ga_2 As Label
+    Friend WithEvents Panel_Option_Pulstec As Panel
+    Friend WithEvents Label11 As Label
+    Friend WithEvents RdB_Pulstec_First_set As RadioButton
+    Friend WithEvents RdB_Pulstec_Second_set As RadioButton
+    Friend WithEvents CB_Export_Detector_TIFF As CheckBox
+    Friend WithEvents Label3 As Label
+End Class

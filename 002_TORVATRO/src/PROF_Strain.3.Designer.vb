@@ -1,0 +1,4 @@
+Partial Class PROF_Strain
+    Inherits System.Windows.Forms.Form
+
+End Class

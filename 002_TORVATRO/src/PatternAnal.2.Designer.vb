@@ -1,0 +1,56 @@
+Partial Class PatternAnal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents NUD_Y As System.Windows.Forms.NumericUpDown
+    Friend WithEvents btn_noisered As System.Windows.Forms.Button
+    Friend WithEvents NUD_X As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents NUD_Y0 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NUD_X0 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents CB_ROI As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_X0 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents CB_Profile As System.Windows.Forms.CheckBox
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As ColumnHeader
+    Friend WithEvents DataGridView2 As DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As DataGridViewTextBoxColumn
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents Chk_Mask_Secteur_custom As CheckBox
+    Friend WithEvents Chk_Mask_Secteur As CheckBox
+    Friend WithEvents ChK_Mask_Circulaire As CheckBox
+    Friend WithEvents Chk_Mask_Annulaire As CheckBox
+    Friend WithEvents ChK_Mask_Rectangulaire As CheckBox
+    Friend WithEvents NUD_custom_sector As NumericUpDown
+    Friend WithEvents NUD_Secteur As NumericUpDown
+    Friend WithEvents NUD_Rext_Sect As NumericUpDown
+    Friend WithEvents NuD_Annulaire_R_HAADF_Ext As NumericUpDown
+    Friend WithEvents NUD_Rint_Sect As NumericUpDown
+    Friend WithEvents Label12 As Label
+    Friend WithEvents NuD_Annulaire_R_HAADF_int As NumericUpDown
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label10 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents NuD_Rectangle As NumericUpDown
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents NuD_Centre_Y As NumericUpDown
+    Friend WithEvents NuD_Centre_X As NumericUpDown
+    Friend WithEvents NuD_Annulaire_R_Ext As NumericUpDown
+    Friend WithEvents NuD_Annulaire_R_int As NumericUpDown
+End Class

@@ -1,0 +1,51 @@
+Partial Class Pole_Figures
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Pict_PF_12 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_PF_13 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_PF_14 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_PF_15 As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripBtn_EXE As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_Redraw As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton_Xray_Zoom_Plus As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Xray_Zoom_moins As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton_Xray_Zoom_Resize As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_RefSys As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_MinMax As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_colorbar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_axes As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_Wulf As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStrip_Compo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripBtn_Boule As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStrip_InstantPlot As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripBtn_help As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CB_All_Same_Level As System.Windows.Forms.CheckBox
+    Friend WithEvents NUD_Font_Size As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStrip_XRay As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents toolstrip_btn_save As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PrintDialog1 As System.Windows.Forms.PrintDialog
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents SaveFileDialog_PF As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Panel20 As System.Windows.Forms.Panel
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Friend WithEvents ToolStrip_clipboard As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents Btn_Reset_Levels As System.Windows.Forms.Button
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Pict_PF_16 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pict_PF_17 As System.Windows.Forms.PictureBox
+End Class

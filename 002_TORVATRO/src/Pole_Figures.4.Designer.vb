@@ -1,0 +1,57 @@
+Partial Class Pole_Figures
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Pict_PF_18 As PictureBox
+    Friend WithEvents ToolStrip_Add_Report As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Friend WithEvents ToolStrip_btn_save_all As ToolStripMenuItem
+    Friend WithEvents ToolStrip_Add_Report_all As ToolStripMenuItem
+    Friend WithEvents NUD_DirtProj_StepSize As NumericUpDown
+    Friend WithEvents Label34 As Label
+    Friend WithEvents Save_All_to_One As ToolStripMenuItem
+    Friend WithEvents Save_All_to_several As ToolStripMenuItem
+    Friend WithEvents Add_All_to_One As ToolStripMenuItem
+    Friend WithEvents Add_All_to_Several As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As ToolStripSeparator
+    Friend WithEvents TB_lbl_Y As TextBox
+    Friend WithEvents TB_lbl_X As TextBox
+    Friend WithEvents CB_west As CheckBox
+    Friend WithEvents CB_north As CheckBox
+    Friend WithEvents Label38 As Label
+    Friend WithEvents btn_videohelp As Button
+    Friend WithEvents ToolStrip_Save_Txt As ToolStripMenuItem
+    Friend WithEvents btn_colorbar_PoleFig As Button
+    Friend WithEvents btn_colorbar_PoleFig_Levels As Button
+    Friend WithEvents btn_colorbar_PoleFig_Direct_Proj As Button
+    Friend WithEvents RB_DirProj As RadioButton
+    Friend WithEvents RB_ODF As RadioButton
+    Friend WithEvents btn_Calculate As Button
+    Friend WithEvents btn_redraw_1 As Button
+    Friend WithEvents btn_redraw_2 As Button
+    Friend WithEvents btn_redraw_6 As Button
+    Friend WithEvents btn_redraw_5 As Button
+    Friend WithEvents CB_ShowCompo As CheckBox
+    Friend WithEvents Lbl_Panel_Isolines As Label
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Panel80 As Panel
+    Friend WithEvents CB_circle As CheckBox
+    Friend WithEvents CB_Isolines As CheckBox
+    Friend WithEvents CB_Filled As CheckBox
+    Friend WithEvents Panel_levels As Panel
+    Friend WithEvents Panel21 As Panel
+    Friend WithEvents FlowLayoutPanel2 As FlowLayoutPanel
+    Friend WithEvents Panel22 As Panel
+    Friend WithEvents btn_redraw_4 As Button
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label40 As Label
+    Friend WithEvents Panel8 As Panel
+    Friend WithEvents ToolTip1 As ToolTip
+    Friend WithEvents CB_Show_Wulf As CheckBox
+    Friend WithEvents Orientation_Factor As TabPage
+    Friend WithEvents Panel_Kearns As Panel
+    Friend WithEvents Lb_Kearns_ND As Label
+    Friend WithEvents Btn_Kearns As Button
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Lb_Kearns_TD As Label
+    Friend WithEvents Lb_Kearns_RD As Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class PROFILES
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents NUD_k_4 As NumericUpDown
+    Friend WithEvents NUD_l_4 As NumericUpDown
+    Friend WithEvents NUD_Ph_4 As NumericUpDown
+    Friend WithEvents NUD_Zone_4 As NumericUpDown
+    Friend WithEvents NUD_intens_4 As NumericUpDown
+    Friend WithEvents NUD_FWHM_4 As NumericUpDown
+    Friend WithEvents Pan_3 As FlowLayoutPanel
+    Friend WithEvents lbl_3 As Label
+    Friend WithEvents btn_prof_4 As Button
+    Friend WithEvents NUD_pic_sta_3 As NumericUpDown
+    Friend WithEvents NUD_pic_end_3 As NumericUpDown
+    Friend WithEvents NUD_h_3 As NumericUpDown
+    Friend WithEvents NUD_k_3 As NumericUpDown
+    Friend WithEvents NUD_l_3 As NumericUpDown
+    Friend WithEvents NUD_Ph_3 As NumericUpDown
+    Friend WithEvents NUD_Zone_3 As NumericUpDown
+    Friend WithEvents NUD_intens_3 As NumericUpDown
+    Friend WithEvents NUD_FWHM_3 As NumericUpDown
+    Friend WithEvents Pan_2 As FlowLayoutPanel
+    Friend WithEvents lbl_2 As Label
+    Friend WithEvents btn_prof_3 As Button
+    Friend WithEvents NUD_pic_sta_2 As NumericUpDown
+    Friend WithEvents NUD_pic_end_2 As NumericUpDown
+    Friend WithEvents NUD_h_2 As NumericUpDown
+    Friend WithEvents NUD_k_2 As NumericUpDown
+    Friend WithEvents NUD_l_2 As NumericUpDown
+    Friend WithEvents NUD_Ph_2 As NumericUpDown
+    Friend WithEvents NUD_Zone_2 As NumericUpDown
+    Friend WithEvents NUD_intens_2 As NumericUpDown
+    Friend WithEvents NUD_FWHM_2 As NumericUpDown
+    Friend WithEvents Pan_1 As FlowLayoutPanel
+    Friend WithEvents lbl_1 As Label
+    Friend WithEvents btn_prof_2 As Button
+    Friend WithEvents NUD_pic_sta_1 As NumericUpDown
+    Friend WithEvents NUD_pic_end_1 As NumericUpDown
+    Friend WithEvents NUD_h_1 As NumericUpDown
+    Friend WithEvents NUD_k_1 As NumericUpDown
+    Friend WithEvents NUD_l_1 As NumericUpDown
+    Friend WithEvents NUD_Ph_1 As NumericUpDown
+    Friend WithEvents NUD_Zone_1 As NumericUpDown
+    Friend WithEvents NUD_intens_1 As NumericUpDown
+    Friend WithEvents NUD_FWHM_1 As NumericUpDown
+    Friend WithEvents Label303 As Label
+    Friend WithEvents Panel77 As Panel
+    Friend WithEvents Label349 As Label
+    Friend WithEvents Label298 As Label
+    Friend WithEvents Label299 As Label
+    Friend WithEvents Label300 As Label
+    Friend WithEvents Lbl_PROF_FWHM As Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class properties_ebsd
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class Raman_Form
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class XRAY_PF
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,64 @@
+Partial Class MAIN
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btn_PUB As Button
+    Friend WithEvents LinkLabel_bratavan As LinkLabel
+    Friend WithEvents Label2 As Label
+    Friend WithEvents PB_logo_entreprise As PictureBox
+    Friend WithEvents lbl_edition As Label
+    Friend WithEvents SelectLogoToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents OpenFileDialog_LOGO As OpenFileDialog
+
+    Friend WithEvents btn_plotter As Button
+    Friend WithEvents Label35 As Label
+    Friend WithEvents Label36 As Label
+    Friend WithEvents btn_tuto_presentation As Button
+    Friend WithEvents Panel_HAUT As Panel
+    Friend WithEvents Panel_GAUCHE As Panel
+    Friend WithEvents Panel_BAS As Panel
+    Friend WithEvents btn_Importdata As Button
+    Friend WithEvents btn_Optical_Microscopy As Button
+    Friend WithEvents Button6 As Button
+    Friend WithEvents btn_ECCI As Button
+    Friend WithEvents Label38 As Label
+    Friend WithEvents btn_Internal_length_FFT As Button
+    Friend WithEvents Label275 As Label
+    Friend WithEvents btn_education As Button
+    Friend WithEvents lbl_Acti_Mod_EVPFFT As Label
+    Friend WithEvents lbl_Acti_Mod_EDUC As Label
+    Friend WithEvents Panel_Learning As Panel
+    Friend WithEvents btn_Learning As Button
+    Friend WithEvents btn_Education_Miller As Button
+    Friend WithEvents LinkLabel_prirarex As LinkLabel
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label42 As Label
+    Friend WithEvents btn_diffraction As Button
+    Friend WithEvents btn_phases As Button
+    Friend WithEvents Label44 As Label
+    Friend WithEvents Timer2 As Timer
+    Friend WithEvents PictureBox3 As PictureBox
+    Friend WithEvents PictureBox5 As PictureBox
+    Friend WithEvents PictureBox4 As PictureBox
+    Friend WithEvents PictureBox10 As PictureBox
+    Friend WithEvents PictureBox9 As PictureBox
+    Friend WithEvents PictureBox8 As PictureBox
+    Friend WithEvents PictureBox7 As PictureBox
+    Friend WithEvents PictureBox6 As PictureBox
+    Friend WithEvents PB_diffraction As PictureBox
+    Friend WithEvents PB_flowlines As PictureBox
+    Friend WithEvents PB_prop As PictureBox
+    Friend WithEvents PB_Generate As PictureBox
+    Friend WithEvents PB_simu As PictureBox
+    Friend WithEvents PictureBox21 As PictureBox
+    Friend WithEvents PictureBox22 As PictureBox
+    Friend WithEvents PictureBox23 As PictureBox
+    Friend WithEvents PictureBox24 As PictureBox
+    Friend WithEvents PictureBox25 As PictureBox
+    Friend WithEvents PictureBox16 As PictureBox
+    Friend WithEvents PictureBox17 As PictureBox
+    Friend WithEvents PictureBox18 As PictureBox
+    Friend WithEvents PictureBox19 As PictureBox
+    Friend WithEvents PictureBox20 As PictureBox
+    Friend WithEvents PictureBox26 As PictureBox
+    Friend WithEvents PictureBox27 As PictureBox
+End Class

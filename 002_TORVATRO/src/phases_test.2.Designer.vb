@@ -1,0 +1,54 @@
+Partial Class phases_test
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label6 As Label
+    Friend WithEvents NUD_Atom_Transparency As NumericUpDown
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Label80 As Label
+    Friend WithEvents CB_showarrete As CheckBox
+    Friend WithEvents CB_showface As CheckBox
+    Friend WithEvents CB_ShowAtoms As CheckBox
+    Friend WithEvents NUD_Taille_Atome As NumericUpDown
+    Friend WithEvents Label9 As Label
+    Friend WithEvents CmB_Draw_Quality As ComboBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents NUD_Edges_Size As NumericUpDown
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Btn_SaveImage As Button
+    Friend WithEvents CB_Maille_Multiple As System.Windows.Forms.CheckBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents SaveFileDialog_phases As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents btn_apply As System.Windows.Forms.Button
+    Friend WithEvents CB_atom_1 As ComboBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents CB_filtre_atom3 As CheckBox
+    Friend WithEvents CB_filtre_atom2 As CheckBox
+    Friend WithEvents CB_filtre_atom1 As CheckBox
+    Friend WithEvents CB_atom_3 As ComboBox
+    Friend WithEvents CB_atom_2 As ComboBox
+    Friend WithEvents LinkLabel_atomcolor As LinkLabel
+    Friend WithEvents RB_atom_color_RASMOL As RadioButton
+    Friend WithEvents RB_atom_color_JMOL As RadioButton
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents Label_phase_list As Label
+    Friend WithEvents btn_cancel_exit As Button
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents Label57 As Label
+    Friend WithEvents btn_download_more_phases As Button
+    Friend WithEvents FlowLayoutPanel_ATOM As FlowLayoutPanel
+    Friend WithEvents btn_atom1 As Button
+    Friend WithEvents btn_atom2 As Button
+    Friend WithEvents btn_atom3 As Button
+    Friend WithEvents btn_atom4 As Button
+    Friend WithEvents btn_atom5 As Button
+    Friend WithEvents btn_atom6 As Button
+    Friend WithEvents btn_atom7 As Button
+    Friend WithEvents btn_atom8 As Button
+    Friend WithEvents btn_atom9 As Button
+    Friend WithEvents btn_atom10 As Button
+End Class
