@@ -342,7 +342,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
                 ' This overwrites the indices with Cartesian components, so the label must be
                 ' built before this line.
-                listealldir(itvec) = DirectionToCartesian(listealldir(itvec).X, listealldir(itvec).Y, listealldir(itvec).Z, les_phases(0), system)
+                listealldir(itvec) = Miller_To_Ortho_DIRECTION(listealldir(itvec).X, listealldir(itvec).Y, listealldir(itvec).Z, les_phases(0), system)
 
                 Dim vecprojete As vecteur = MULT_VEC_by_MAT_TO_VEC_2ondes(listealldir(itvec), Matrix_function_H)
 

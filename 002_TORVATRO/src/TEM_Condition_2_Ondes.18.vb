@@ -58,7 +58,7 @@ Partial Public Class TEM_Condition_2_Ondes
                     ' Zone axis 1 when RB_X_in_a is checked, else 2.
                     If Me.RB_X_in_a.Checked = True Then axe_zone = 1
 
-                    Dim hkl As vecteur = PlaneNormalToCartesian(tempo.h_int, tempo.k_int, tempo.l_int, les_phases.Item(0), axe_zone)
+                    Dim hkl As vecteur = calculnormal(tempo.h_int, tempo.k_int, tempo.l_int, les_phases.Item(0), axe_zone)
 
                     tempo.h = hkl.x
                     tempo.k = hkl.y

@@ -197,7 +197,7 @@ Partial Public Class TEM_Condition_2_Ondes
                     ' Mode 1 when X lies along a, otherwise mode 2, for the Cartesian conversion
                     ' of the plane normal.
                     If RB_X_in_a.Checked = True Then mode = 1
-                    Dim vecteur As vecteur = PlaneNormalToCartesian(un_plan.h_int, un_plan.k_int, un_plan.l_int, les_phases(0), mode)
+                    Dim vecteur As vecteur = calculnormal(un_plan.h_int, un_plan.k_int, un_plan.l_int, les_phases(0), mode)
                     un_plan.h = vecteur.X
                     un_plan.k = vecteur.Y
                     un_plan.l = vecteur.Z
@@ -252,7 +252,7 @@ Partial Public Class TEM_Condition_2_Ondes
                     un_plan.laphase = 0
                     Dim mode As Integer = 2
                     If RB_X_in_a.Checked = True Then mode = 1
-                    Dim vecteur As vecteur = PlaneNormalToCartesian(un_plan.h_int, un_plan.k_int, un_plan.l_int, les_phases(0), mode)
+                    Dim vecteur As vecteur = calculnormal(un_plan.h_int, un_plan.k_int, un_plan.l_int, les_phases(0), mode)
                     un_plan.h = vecteur.X
                     un_plan.k = vecteur.Y
                     un_plan.l = vecteur.Z
