@@ -2,6 +2,16 @@ Imports System.Runtime.InteropServices
 Imports System.Text
 
 Module HDF5Compat
+    ' H5Fcreate / H5Fopen flags and the default property list, under the C library's names.
+    Public Enum H5F_ACC As ULong
+        RDWR = 1
+        TRUNC = 2
+    End Enum
+
+    Public NotInheritable Class H5P
+        Public Const [DEFAULT] As Long = 0
+    End Class
+
     <DllImport("hdf5.dll", EntryPoint:="H5Fcreate", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.Cdecl)>
     Private Function H5Fcreate_raw(filename As IntPtr, flags As ULong, fcpl_id As Long, fapl_id As Long) As Long
     End Function
