@@ -45,10 +45,10 @@ Namespace HDF5DotNet
         End Sub
     End Class
 
-    ''' <summary>The managed array that H5D.read fills.</summary>
+    ''' <summary>The managed array (of T, any rank) that H5D.read fills.</summary>
     Public Class H5Array(Of T)
-        Friend ReadOnly Data As T()
-        Public Sub New(data As T())
+        Friend ReadOnly Data As Array
+        Public Sub New(data As Array)
             Me.Data = data
         End Sub
     End Class
