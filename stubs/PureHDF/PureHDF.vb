@@ -57,6 +57,10 @@ Namespace PureHDF.VOL.Native
             {GetType(Long), "H5T_NATIVE_INT64_g"}, {GetType(Single), "H5T_NATIVE_FLOAT_g"},
             {GetType(Double), "H5T_NATIVE_DOUBLE_g"}}
 
+        <DllImport("hdf5.dll", EntryPoint:="H5Tget_native_type", CallingConvention:=CallingConvention.Cdecl)>
+        Private Shared Function H5Tget_native_type(type_id As Long, direction As Integer) As Long
+        End Function
+
         Private ReadOnly File As NativeFile
         Private ReadOnly Path As String
 
@@ -77,6 +81,16 @@ Namespace PureHDF.VOL.Native
             If dset < 0 Then Throw New Exception("Unable to open the dataset " & Path)
             Dim fileSpace As Long = H5D.get_space(dset)
             Dim memSpace As Long = H5S.ALL
+            ' Values of the same kind and size are taken bit for bit (e.g. uint16 as Short), as
+            ' PureHDF copies them; others are converted by the library.
+            Dim fileType As Long = H5D.get_type(dset)
+            Dim memType As Long = H5.GlobalId(symbol)
+            Dim fileClass As H5T.class_t = H5T.get_class(fileType)
+            Dim isFloat As Boolean = elementType Is GetType(Single) OrElse elementType Is GetType(Double)
+            If CInt(H5T.get_size(fileType)) = Marshal.SizeOf(elementType) AndAlso
+                ((fileClass = H5T.class_t.FLOAT AndAlso isFloat) OrElse (fileClass = H5T.class_t.INTEGER AndAlso Not isFloat)) Then
+                memType = H5Tget_native_type(fileType, 0)
+            End If
             Dim handle As GCHandle
             Try
                 Dim count As Long
@@ -94,7 +108,7 @@ Namespace PureHDF.VOL.Native
                 End If
                 Dim result As Array = Array.CreateInstance(elementType, count)
                 handle = GCHandle.Alloc(result, GCHandleType.Pinned)
-                If H5D.read(dset, H5.GlobalId(symbol), memSpace, If(fileSelection Is Nothing, H5S.ALL, fileSpace), H5P.DEFAULT, handle.AddrOfPinnedObject()) < 0 Then
+                If H5D.read(dset, memType, memSpace, If(fileSelection Is Nothing, H5S.ALL, fileSpace), H5P.DEFAULT, handle.AddrOfPinnedObject()) < 0 Then
                     Throw New Exception("Unable to read the dataset " & Path)
                 End If
                 If GetType(T).IsArray Then Return CType(CObj(result), T)
@@ -102,6 +116,8 @@ Namespace PureHDF.VOL.Native
             Finally
                 If handle.IsAllocated Then handle.Free()
                 If memSpace <> H5S.ALL Then H5S.close(memSpace)
+                If memType <> H5.GlobalId(symbol) Then H5T.close(memType)
+                H5T.close(fileType)
                 H5S.close(fileSpace)
                 H5D.close(dset)
             End Try
