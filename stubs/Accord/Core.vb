@@ -1,0 +1,42 @@
+' Stand-in for Accord.NET core types (Accord namespace): integer and real points, integer range.
+Namespace Accord
+
+    Public Structure IntPoint
+        Public X As Integer
+        Public Y As Integer
+
+        Public Sub New(x As Integer, y As Integer)
+            Me.X = x
+            Me.Y = y
+        End Sub
+
+        Public Function DistanceTo(other As IntPoint) As Single
+            Return CSng(System.Math.Sqrt(CDbl(X - other.X) ^ 2 + CDbl(Y - other.Y) ^ 2))
+        End Function
+    End Structure
+
+    Public Structure Point
+        Public X As Single
+        Public Y As Single
+
+        Public Sub New(x As Single, y As Single)
+            Me.X = x
+            Me.Y = y
+        End Sub
+    End Structure
+
+    Public Structure IntRange
+        Public Min As Integer
+        Public Max As Integer
+
+        Public Sub New(min As Integer, max As Integer)
+            Me.Min = min
+            Me.Max = max
+        End Sub
+
+        Public Function IsInside(x As Integer) As Boolean
+            Return x >= Min AndAlso x <= Max
+        End Function
+    End Structure
+
+End Namespace
