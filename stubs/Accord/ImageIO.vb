@@ -111,7 +111,7 @@ Namespace Accord.Imaging
         Friend Function ToBitmap(planes As Byte()(,), Optional colorFormat As PixelFormat = PixelFormat.Format24bppRgb) As Bitmap
             Dim h = planes(0).GetLength(0), w = planes(0).GetLength(1)
             Dim fmt = If(planes.Length = 1, PixelFormat.Format8bppIndexed, colorFormat)
-            If fmt <> PixelFormat.Format8bppIndexed AndAlso fmt <> PixelFormat.Format32bppArgb AndAlso fmt <> PixelFormat.Format32bppRgb Then
+            If planes.Length > 1 AndAlso fmt <> PixelFormat.Format32bppArgb AndAlso fmt <> PixelFormat.Format32bppRgb Then
                 fmt = PixelFormat.Format24bppRgb
             End If
             Dim bmp As New Bitmap(System.Math.Max(w, 1), System.Math.Max(h, 1), fmt)
