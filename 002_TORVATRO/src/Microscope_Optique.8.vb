@@ -87,7 +87,7 @@ Partial Public Class Microscope_Optique
                 If checker.IsCircle(edgePoints, center, radius) = True Then
                     ' Blob coordinates are in full-image pixels. Dividing by divideBy places them
                     ' on the view that redraw scaled down by the same factor.
-                    objectsGraphics.DrawEllipse(myPen2, (center.X - radius) / divideBy, (center.Y - radius) / divideBy, radius * 2 / divideBy, radius * 2 / divideBy)
+                    objectsGraphics.DrawEllipse(myPen2, CSng((center.X - radius) / divideBy), CSng((center.Y - radius) / divideBy), CSng(radius * 2 / divideBy), CSng(radius * 2 / divideBy))
 
                     ' Diameter of a circle with the blob's area, d = 2·sqrt(A/π), then scaled by
                     ' pixel size / 1000. Example: A = 314.16 px² gives d = 20 px; with pixel size

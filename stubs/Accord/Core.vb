@@ -23,6 +23,20 @@ Namespace Accord
             Me.X = x
             Me.Y = y
         End Sub
+
+        ' A file that imports Accord sees this Point before System.Drawing.Point; these conversions
+        ' let such a file keep using it for screen and drawing coordinates.
+        Public Shared Widening Operator CType(p As System.Drawing.Point) As Point
+            Return New Point(p.X, p.Y)
+        End Operator
+
+        Public Shared Narrowing Operator CType(p As Point) As System.Drawing.Point
+            Return New System.Drawing.Point(CInt(p.X), CInt(p.Y))
+        End Operator
+
+        Public Shared Widening Operator CType(p As Point) As System.Drawing.PointF
+            Return New System.Drawing.PointF(p.X, p.Y)
+        End Operator
     End Structure
 
     Public Structure IntRange

@@ -1,4 +1,4 @@
-' Stand-in for Accord.NET math (Accord.Math, Accord.Math.Random, Accord.Math.Wavelets): array
+' Stand-in for Accord.NET math (Accord.Math, Accord.Math.Wavelets): array
 ' helpers, 3-D vector, random seed and the Haar wavelet.
 Namespace Accord.Math
 
@@ -95,31 +95,44 @@ Namespace Accord.Math
 
 End Namespace
 
-Namespace Accord.Math.Random
+Namespace Accord.Math
 
-    ''' <summary>Source of random numbers for the library; setting Seed makes runs repeatable.</summary>
-    Public NotInheritable Class Generator
-        Private Shared _seed As Integer?
-        Private Shared _random As New System.Random()
+    ''' <summary>Random numbers (System.Random). A class rather than a namespace, so that "New Random"
+    ''' in a file importing Accord.Math still makes a random number generator.</summary>
+    Public Class Random
+        Inherits System.Random
 
-        Private Sub New()
+        Public Sub New()
         End Sub
 
-        Public Shared Property Seed As Integer?
-            Get
-                Return _seed
-            End Get
-            Set(value As Integer?)
-                _seed = value
-                _random = If(value.HasValue, New System.Random(value.Value), New System.Random())
-            End Set
-        End Property
+        Public Sub New(seed As Integer)
+            MyBase.New(seed)
+        End Sub
 
-        Public Shared ReadOnly Property Random As System.Random
-            Get
-                Return _random
-            End Get
-        End Property
+        ''' <summary>Source of random numbers for the library; setting Seed makes runs repeatable.</summary>
+        Public NotInheritable Class Generator
+            Private Shared _seed As Integer?
+            Private Shared _random As New System.Random()
+
+            Private Sub New()
+            End Sub
+
+            Public Shared Property Seed As Integer?
+                Get
+                    Return _seed
+                End Get
+                Set(value As Integer?)
+                    _seed = value
+                    _random = If(value.HasValue, New System.Random(value.Value), New System.Random())
+                End Set
+            End Property
+
+            Public Shared ReadOnly Property Random As System.Random
+                Get
+                    Return _random
+                End Get
+            End Property
+        End Class
     End Class
 
 End Namespace
