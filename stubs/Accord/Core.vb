@@ -10,7 +10,7 @@ Namespace Accord
             Me.Y = y
         End Sub
 
-        Public Function DistanceTo(other As IntPoint) As Single
+        Friend Function DistanceTo(other As IntPoint) As Single
             Return CSng(System.Math.Sqrt(CDbl(X - other.X) ^ 2 + CDbl(Y - other.Y) ^ 2))
         End Function
     End Structure
@@ -48,7 +48,7 @@ Namespace Accord
             Me.Max = max
         End Sub
 
-        Public Function IsInside(x As Integer) As Boolean
+        Friend Function IsInside(x As Integer) As Boolean
             Return x >= Min AndAlso x <= Max
         End Function
     End Structure

@@ -113,7 +113,7 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Adds AdjustValue (-255..255) to every level.</summary>
     Public Class BrightnessCorrection
         Inherits LevelFilter
-        Public Property AdjustValue As Integer
+        Private ReadOnly AdjustValue As Integer
 
         Public Sub New(Optional adjustValue As Integer = 10)
             Me.AdjustValue = adjustValue
@@ -127,7 +127,7 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Stretches (Factor &gt; 0) or squeezes (Factor &lt; 0) levels around mid-grey.</summary>
     Public Class ContrastCorrection
         Inherits LevelFilter
-        Public Property Factor As Integer
+        Private ReadOnly Factor As Integer
 
         Public Sub New(Optional factor As Integer = 10)
             Me.Factor = factor
@@ -143,7 +143,7 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Level = 255 (level / 255) ^ (1 / Gamma); a gamma above 1 brightens.</summary>
     Public Class GammaCorrection
         Inherits LevelFilter
-        Public Property Gamma As Double
+        Private ReadOnly Gamma As Double
 
         Public Sub New(Optional gamma As Double = 2.2)
             Me.Gamma = gamma
@@ -166,7 +166,7 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Moves each colour away from (AdjustValue &gt; 0) or toward (&lt; 0) its grey level.</summary>
     Public Class SaturationCorrection
         Inherits BaseInPlacePartialFilter
-        Public Property AdjustValue As Single
+        Private ReadOnly AdjustValue As Single
 
         Public Sub New(Optional adjustValue As Single = 0.1F)
             Me.AdjustValue = adjustValue
@@ -192,9 +192,7 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Grey level = RedCoefficient R + GreenCoefficient G + BlueCoefficient B.</summary>
     Public Class Grayscale
         Inherits BaseFilter
-        Public Property RedCoefficient As Double
-        Public Property GreenCoefficient As Double
-        Public Property BlueCoefficient As Double
+        Private ReadOnly RedCoefficient, GreenCoefficient, BlueCoefficient As Double
 
         Public Sub New(cr As Double, cg As Double, cb As Double)
             RedCoefficient = cr
@@ -219,13 +217,6 @@ Namespace Accord.Imaging.Filters
     Public Class Threshold
         Inherits BaseInPlacePartialFilter
         Public Property ThresholdValue As Integer = 128
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(threshold As Integer)
-            ThresholdValue = threshold
-        End Sub
 
         Friend Overrides Function Process(planes As Byte()(,)) As Byte()(,)
             Dim g = ImageIO.GrayPlane(planes)
@@ -329,7 +320,7 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Niblack: white where level &gt; mean + K std - C over the local window.</summary>
     Public Class NiblackThreshold
         Inherits BaseFilter
-        Public Property Radius As Integer = 15
+        Private Const Radius As Integer = 15
         Public Property K As Double = 0.2
         Public Property C As Double = 0
 
@@ -359,7 +350,7 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Keeps the pixels of the rectangle.</summary>
     Public Class Crop
         Inherits BaseFilter
-        Public Property Rectangle As Rectangle
+        Private ReadOnly Rectangle As Rectangle
 
         Public Sub New(rect As Rectangle)
             Rectangle = rect

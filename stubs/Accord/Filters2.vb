@@ -200,8 +200,8 @@ Namespace Accord.Imaging.Filters
     ''' <summary>Convolution with an integer kernel divided by the sum of its weights (1 if that is 0).</summary>
     Public Class Convolution
         Inherits BaseUsingCopyPartialFilter
-        Public ReadOnly Property Kernel As Integer(,)
-        Public Property Divisor As Integer
+        Private ReadOnly Kernel As Integer(,)
+        Private ReadOnly Divisor As Integer
 
         Public Sub New(kernel As Integer(,))
             If kernel.GetLength(0) Mod 2 = 0 OrElse kernel.GetLength(1) Mod 2 = 0 Then Throw New ArgumentException("Kernel sizes must be odd.")
@@ -341,8 +341,8 @@ Namespace Accord.Imaging.Filters
     ''' gradient, then hysteresis between LowThreshold and HighThreshold.</summary>
     Public Class CannyEdgeDetector
         Inherits BaseUsingCopyPartialFilter
-        Public Property LowThreshold As Byte = 20
-        Public Property HighThreshold As Byte = 100
+        Private Const LowThreshold As Byte = 20
+        Private Const HighThreshold As Byte = 100
 
         Friend Overrides Function Process(planes As Byte()(,)) As Byte()(,)
             Dim gauss = New Double(,) {{2, 4, 5, 4, 2}, {4, 9, 12, 9, 4}, {5, 12, 15, 12, 5}, {4, 9, 12, 9, 4}, {2, 4, 5, 4, 2}}

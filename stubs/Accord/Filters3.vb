@@ -283,7 +283,7 @@ Namespace Accord.Imaging.Filters
         Public Property Green As New Accord.IntRange(0, 255)
         Public Property Blue As New Accord.IntRange(0, 255)
         Public Property FillOutsideRange As Boolean = True
-        Public Property FillColor As Color = Color.Black
+        Private ReadOnly FillColor As Color = Color.Black
 
         Friend Overrides Function Process(planes As Byte()(,)) As Byte()(,)
             Dim src = If(planes.Length = 1, {planes(0), planes(0), planes(0)}, planes)

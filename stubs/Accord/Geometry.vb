@@ -19,13 +19,13 @@ Namespace Accord.Math.Geometry
 
     Public Class SimpleShapeChecker
         ''' <summary>Mean distortion accepted below this many pixels, whatever the size.</summary>
-        Public Property MinAcceptableDistortion As Single = 0.5F
+        Private Const MinAcceptableDistortion As Single = 0.5F
         ''' <summary>Mean distortion accepted relative to the mean size of the shape.</summary>
-        Public Property RelativeDistortionLimit As Single = 0.03F
+        Private Const RelativeDistortionLimit As Single = 0.03F
         ''' <summary>Angle error (degrees) allowed in sub-type checks.</summary>
-        Public Property AngleError As Single = 7
+        Private Const AngleError As Single = 7
         ''' <summary>Relative length error allowed in sub-type checks.</summary>
-        Public Property LengthError As Single = 0.1F
+        Private Const LengthError As Single = 0.1F
 
         Private Function Limit(points As List(Of IntPoint)) As Double
             Dim minX = points.Min(Function(p) p.X), maxX = points.Max(Function(p) p.X)

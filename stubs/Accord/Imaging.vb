@@ -3,11 +3,10 @@ Namespace Accord.Imaging
 
     ''' <summary>A connected group of foreground pixels found by a BlobCounter.</summary>
     Public Class Blob
-        Public Property ID As Integer
+        Friend Property ID As Integer
         ''' <summary>Number of pixels of the blob.</summary>
         Public Property Area As Integer
-        Public Property Rectangle As Rectangle
-        Public Property CenterOfGravity As Accord.Point
+        Friend Property Rectangle As Rectangle
     End Class
 
     ''' <summary>Labels 8-connected groups of non-black pixels.</summary>
@@ -19,7 +18,7 @@ Namespace Accord.Imaging
         Public Property MaxHeight As Integer = Integer.MaxValue
         ''' <summary>One label per pixel, row by row; 0 is the background, blobs are 1..ObjectsCount.</summary>
         Public Property ObjectLabels As Integer()
-        Public ReadOnly Property ObjectsCount As Integer
+        Friend ReadOnly Property ObjectsCount As Integer
             Get
                 Return _blobs.Count
             End Get
@@ -46,13 +45,12 @@ Namespace Accord.Imaging
                 If labels(start) <> 0 OrElse Not mask(start \ w, start Mod w) Then Continue For
                 Dim id = found.Count + 1
                 Dim x0 = Integer.MaxValue, y0 = Integer.MaxValue, x1 = -1, y1 = -1, area = 0
-                Dim sx As Double = 0, sy As Double = 0
                 labels(start) = id
                 stack.Push(start)
                 While stack.Count > 0
                     Dim p = stack.Pop()
                     Dim y = p \ w, x = p Mod w
-                    area += 1 : sx += x : sy += y
+                    area += 1
                     If x < x0 Then x0 = x
                     If x > x1 Then x1 = x
                     If y < y0 Then y0 = y
@@ -71,8 +69,7 @@ Namespace Accord.Imaging
                         Next
                     Next
                 End While
-                found.Add(New Blob With {.ID = id, .Area = area, .Rectangle = New Rectangle(x0, y0, x1 - x0 + 1, y1 - y0 + 1),
-                                         .CenterOfGravity = New Accord.Point(CSng(sx / area), CSng(sy / area))})
+                found.Add(New Blob With {.ID = id, .Area = area, .Rectangle = New Rectangle(x0, y0, x1 - x0 + 1, y1 - y0 + 1)})
             Next
             If FilterBlobs Then
                 ' Blobs outside the size limits are dropped and the others renumbered 1..n.
@@ -97,10 +94,6 @@ Namespace Accord.Imaging
 
         Public Function GetObjectsInformation() As Blob()
             Return _blobs.ToArray()
-        End Function
-
-        Public Function GetObjectsRectangles() As Rectangle()
-            Return _blobs.Select(Function(b) b.Rectangle).ToArray()
         End Function
 
         ''' <summary>Left and right edge of each row and top and bottom edge of each column of the blob.</summary>
@@ -152,8 +145,6 @@ Namespace Accord.Imaging
     Public Class ImageStatistics
         Public ReadOnly Property Gray As ChannelHistogram
         Public ReadOnly Property Red As ChannelHistogram
-        Public ReadOnly Property Green As ChannelHistogram
-        Public ReadOnly Property Blue As ChannelHistogram
 
         Public Sub New(image As Bitmap)
             Dim planes = ImageIO.Read(image)
@@ -161,8 +152,6 @@ Namespace Accord.Imaging
                 Gray = New ChannelHistogram(planes(0))
             Else
                 Red = New ChannelHistogram(planes(0))
-                Green = New ChannelHistogram(planes(1))
-                Blue = New ChannelHistogram(planes(2))
             End If
         End Sub
 

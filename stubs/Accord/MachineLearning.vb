@@ -13,11 +13,10 @@ Namespace Accord.MachineLearning
     End Enum
 
     Public Class KMeans
-        Public ReadOnly Property K As Integer
+        Private ReadOnly K As Integer
+        Private Const MaxIterations As Integer = 100
+        Private Const Tolerance As Double = 0.00001
         Public Property UseSeeding As Seeding = Seeding.KMeansPlusPlus
-        Public Property MaxIterations As Integer = 100
-        Public Property Tolerance As Double = 0.00001
-        Public Property Iterations As Integer
 
         Public Sub New(k As Integer)
             If k < 1 Then Throw New ArgumentOutOfRangeException("k", "The number of clusters must be at least 1.")
@@ -25,36 +24,45 @@ Namespace Accord.MachineLearning
         End Sub
 
         ''' <summary>Groups the rows of x into K clusters.</summary>
-        Public Function Learn(x As Double()(), Optional weights As Double() = Nothing) As KMeansClusterCollection
+        Public Function Learn(x As Double()()) As KMeansClusterCollection
             If x Is Nothing OrElse x.Length = 0 Then Throw New ArgumentException("No data to cluster.", "x")
             If x.Length < K Then Throw New ArgumentException("There are fewer points than clusters.", "x")
             Dim rnd = Accord.Math.Random.Generator.Random
             Dim centroids = Seed(x, rnd)
             Dim labels(x.Length - 1) As Integer
-            Iterations = 0
+            Dim iterations = 0
             Do
-                Iterations += 1
+                iterations += 1
                 For i = 0 To x.Length - 1
                     labels(i) = Nearest(centroids, x(i))
                 Next
+                Dim dims = x(0).Length
+                Dim sums(K - 1)() As Double, counts(K - 1) As Integer
+                For c = 0 To K - 1
+                    ReDim sums(c)(dims - 1)
+                Next
+                For i = 0 To x.Length - 1
+                    counts(labels(i)) += 1
+                    For d = 0 To dims - 1
+                        sums(labels(i))(d) += x(i)(d)
+                    Next
+                Next
                 Dim moved = 0.0
                 For c = 0 To K - 1
-                    Dim members = Enumerable.Range(0, x.Length).Where(Function(i) labels(i) = c).ToList()
-                    Dim updated(x(0).Length - 1) As Double
-                    If members.Count = 0 Then
+                    Dim updated(dims - 1) As Double
+                    If counts(c) = 0 Then
                         ' An empty cluster restarts on the point farthest from its centroid.
                         Dim far = Enumerable.Range(0, x.Length).OrderByDescending(Function(i) Distance.SSD(x(i), centroids(labels(i)))).First()
                         updated = CType(x(far).Clone(), Double())
                     Else
-                        For d = 0 To updated.Length - 1
-                            Dim dd = d
-                            updated(d) = members.Average(Function(i) x(i)(dd))
+                        For d = 0 To dims - 1
+                            updated(d) = sums(c)(d) / counts(c)
                         Next
                     End If
                     moved = System.Math.Max(moved, Distance.SSD(updated, centroids(c)))
                     centroids(c) = updated
                 Next
-                If moved <= Tolerance OrElse Iterations >= MaxIterations Then Exit Do
+                If moved <= Tolerance OrElse iterations >= MaxIterations Then Exit Do
             Loop
             For i = 0 To x.Length - 1
                 labels(i) = Nearest(centroids, x(i))
@@ -133,7 +141,6 @@ Namespace Accord.MachineLearning
     End Class
 
     Public Class KMeansCluster
-        Public Property Index As Integer
         Public Property Centroid As Double()
         ''' <summary>Sample covariance matrix of the cluster's points, row by row.</summary>
         Public Property Covariance As Double()()
@@ -159,7 +166,7 @@ Namespace Accord.MachineLearning
                         End If
                     Next
                 Next
-                _clusters.Add(New KMeansCluster With {.Index = c, .Centroid = centroids(c), .Covariance = cov,
+                _clusters.Add(New KMeansCluster With {.Centroid = centroids(c), .Covariance = cov,
                                                       .Proportion = members.Count / CDbl(x.Length)})
             Next
         End Sub
@@ -182,7 +189,7 @@ Namespace Accord.MachineLearning
             End Get
         End Property
 
-        Public ReadOnly Property Centroids As Double()()
+        Friend ReadOnly Property Centroids As Double()()
             Get
                 Return _clusters.Select(Function(c) c.Centroid).ToArray()
             End Get

@@ -65,7 +65,7 @@ Namespace Accord.Math
             Me.Z = z
         End Sub
 
-        Public ReadOnly Property Norm As Single
+        Private ReadOnly Property Norm As Single
             Get
                 Return CSng(System.Math.Sqrt(X * X + Y * Y + Z * Z))
             End Get
@@ -127,7 +127,7 @@ Namespace Accord.Math
                 End Set
             End Property
 
-            Public Shared ReadOnly Property Random As System.Random
+            Friend Shared ReadOnly Property Random As System.Random
                 Get
                     Return _random
                 End Get
@@ -143,7 +143,7 @@ Namespace Accord.Math.Wavelets
     ''' the first half and the differences (a - b) / sqrt 2 in the second half.</summary>
     Public Class Haar
         Private Shared ReadOnly s As Double = System.Math.Sqrt(2)
-        Public ReadOnly Property Levels As Integer
+        Private ReadOnly Levels As Integer
 
         Public Sub New(levels As Integer)
             Me.Levels = levels

@@ -10,11 +10,9 @@ Namespace Accord.Video
     Public Delegate Sub NewFrameEventHandler(sender As Object, ByRef image As Bitmap)
 
     Public Interface IVideoSource
-        ReadOnly Property IsRunning As Boolean
         Sub Start()
         Sub SignalToStop()
         Sub WaitForStop()
-        Sub [Stop]()
     End Interface
 
 End Namespace
@@ -37,12 +35,9 @@ Namespace Accord.Video.FFMPEG
         Private ReadOnly _errors As New System.Text.StringBuilder()
         Private _fileName As String
 
-        Public ReadOnly Property Width As Integer
-        Public ReadOnly Property Height As Integer
-        Public ReadOnly Property FrameRate As Integer
-        Public ReadOnly Property Codec As VideoCodec
+        Private _width, _height As Integer
 
-        Public ReadOnly Property IsOpen As Boolean
+        Private ReadOnly Property IsOpen As Boolean
             Get
                 Return _ffmpeg IsNot Nothing
             End Get
@@ -53,7 +48,7 @@ Namespace Accord.Video.FFMPEG
             If width <= 0 OrElse height <= 0 Then Throw New ArgumentException("The frame size must be positive.")
             If frameRate <= 0 Then Throw New ArgumentException("The frame rate must be positive.", "frameRate")
             If Path.DirectorySeparatorChar = "/"c Then fileName = fileName.Replace("\"c, "/"c)
-            _Width = width : _Height = height : _FrameRate = frameRate : _Codec = codec
+            _width = width : _height = height
             _fileName = fileName
             Dim encoder = ""
             Select Case codec
@@ -77,15 +72,15 @@ Namespace Accord.Video.FFMPEG
         ''' <summary>Adds a frame; a frame of another size is scaled to the video size.</summary>
         Public Sub WriteVideoFrame(frame As Bitmap)
             If Not IsOpen Then Throw New IOException("The video file is not open.")
-            Using canvas As New Bitmap(Width, Height, PixelFormat.Format24bppRgb)
+            Using canvas As New Bitmap(_width, _height, PixelFormat.Format24bppRgb)
                 Using g = Graphics.FromImage(canvas)
-                    g.DrawImage(frame, 0, 0, Width, Height)
+                    g.DrawImage(frame, 0, 0, _width, _height)
                 End Using
-                Dim data = canvas.LockBits(New Rectangle(0, 0, Width, Height), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
+                Dim data = canvas.LockBits(New Rectangle(0, 0, _width, _height), ImageLockMode.ReadOnly, PixelFormat.Format24bppRgb)
                 Try
-                    Dim buffer(Width * 3 * Height - 1) As Byte
-                    For y = 0 To Height - 1
-                        Marshal.Copy(data.Scan0 + y * data.Stride, buffer, y * Width * 3, Width * 3)
+                    Dim buffer(_width * 3 * _height - 1) As Byte
+                    For y = 0 To _height - 1
+                        Marshal.Copy(data.Scan0 + y * data.Stride, buffer, y * _width * 3, _width * 3)
                     Next
                     _input.Write(buffer, 0, buffer.Length)
                 Finally
@@ -162,12 +157,10 @@ Namespace Accord.Video.DirectShow
     Public Class VideoCapabilities
         Public ReadOnly Property FrameSize As Size
         Public ReadOnly Property AverageFrameRate As Integer
-        Public ReadOnly Property MaximumFrameRate As Integer
 
         Public Sub New(frameSize As Size, averageFrameRate As Integer)
             Me.FrameSize = frameSize
             Me.AverageFrameRate = averageFrameRate
-            MaximumFrameRate = averageFrameRate
         End Sub
 
         Public Overrides Function ToString() As String
@@ -180,7 +173,6 @@ Namespace Accord.Video.DirectShow
     Public Class VideoCaptureDevice
         Implements Accord.Video.IVideoSource
 
-        Public Property Source As String
         Public Property VideoResolution As VideoCapabilities
         Public Property SnapshotResolution As VideoCapabilities
         Public Property ProvideSnapshots As Boolean
@@ -188,21 +180,8 @@ Namespace Accord.Video.DirectShow
         Public ReadOnly Property VideoCapabilities As VideoCapabilities() = New VideoCapabilities() {}
         Public ReadOnly Property SnapshotCapabilities As VideoCapabilities() = New VideoCapabilities() {}
 
-        Public Event NewFrame As Accord.Video.NewFrameEventHandler
-        Public Event SnapshotFrame As Accord.Video.NewFrameEventHandler
-
-        Public Sub New()
-        End Sub
-
         Public Sub New(deviceMoniker As String)
-            Source = deviceMoniker
         End Sub
-
-        Public ReadOnly Property IsRunning As Boolean Implements Accord.Video.IVideoSource.IsRunning
-            Get
-                Return False
-            End Get
-        End Property
 
         Public Sub Start() Implements Accord.Video.IVideoSource.Start
         End Sub
@@ -211,9 +190,6 @@ Namespace Accord.Video.DirectShow
         End Sub
 
         Public Sub WaitForStop() Implements Accord.Video.IVideoSource.WaitForStop
-        End Sub
-
-        Public Sub [Stop]() Implements Accord.Video.IVideoSource.Stop
         End Sub
 
         Public Sub DisplayPropertyPage(parentWindow As IntPtr)
@@ -253,12 +229,6 @@ Namespace Accord.Controls
             End Set
         End Property
 
-        Public ReadOnly Property IsRunning As Boolean
-            Get
-                Return _source IsNot Nothing AndAlso _source.IsRunning
-            End Get
-        End Property
-
         Public Sub Start()
             If _source IsNot Nothing Then _source.Start()
         End Sub
@@ -269,10 +239,6 @@ Namespace Accord.Controls
 
         Public Sub WaitForStop()
             If _source IsNot Nothing Then _source.WaitForStop()
-        End Sub
-
-        Public Sub [Stop]()
-            If _source IsNot Nothing Then _source.Stop()
         End Sub
 
         ''' <summary>Copy of the last frame shown, or Nothing before the first one.</summary>
