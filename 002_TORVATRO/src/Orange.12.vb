@@ -332,13 +332,9 @@ Partial Public Class Orange
             If LUCAM_Nb_Camera < 1 Then
                 Dim msgBoxRes As DialogResult
                 msgBoxRes = New MessageBox("There is no Lumenera camera connected.", False, False, "echec").ShowDialog()
-                ' The method continues only on Yes or No; any other answer leaves before
-                ' enumeration.
-                If msgBoxRes = DialogResult.Yes Or msgBoxRes = DialogResult.No Then
-
-                Else
-                    Exit Sub
-                End If
+                ' With no camera there is nothing to open: the method ends whatever the box returns
+                ' (its OK button returns Yes, and going on leaves a zero frame format for the NUDs).
+                Exit Sub
             End If
 
             ' Enumère les caméras, en acquiert une, la premiere.
