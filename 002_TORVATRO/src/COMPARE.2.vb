@@ -3,7 +3,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Partial Public Class COMPARE
     Inherits System.Windows.Forms.Form
 
-    Dim lecode_type_data_2 As String
 
 
     Private Sub ToolStrip_Compare_Save_Click(sender As Object, e As EventArgs) Handles ToolStrip_Compare_Save.Click

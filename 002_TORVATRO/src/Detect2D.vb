@@ -182,24 +182,17 @@ Partial Public Class Detect2D
     '         Format DT2  TL7800_c
     '*******************************************
 
-    Public DT2_Entete() As Char
     Public DT2_Num_Manip As Integer
-    Public DT2_Commentaires() As Char
-    Public DT2_Datte() As Char
-    Public DT2_Heure() As Char
-    Public DT2_Echantillon() As Char
     ''' <summary>
     ''' Single keeps about 7 significant digits. A step of 0.02 is stored as roughly 0.0199999996,
     ''' so repeated additions drift from exact decimal values.
     ''' </summary>
     Public DT2_Theta_Lu_R4 As Single
-    Public DT2_tube() As Char
     Public DT2_Pas2theta As Single
     Public DT2_2theta_Ini As Single
     Public DT2_2theta_Fin As Single
     Public DT2_Temps_PPas As Single
     Public DT2_Rayon_gonio As Single
-    Public Long_Onde_Moy As Single
     Public DT2_largColl As Single
     Public DT2_hautColl As Single
     Public DT2_kV As Integer

@@ -8,10 +8,6 @@ Imports Color = System.Drawing.Color
 Partial Public Class EBSD_Interface
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Boundary segments per grain. Rows 1 to nbgrain are read, and row 0 never is.
-    ''' </summary>
-    Dim lesjdg()() As Un_TALLAZA
     Dim Panel_GB_Bound_normal_taille As Taille
 
     Private Sub make_stat_bound_normal2(affiche_message As Boolean)

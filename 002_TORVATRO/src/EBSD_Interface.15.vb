@@ -11,11 +11,6 @@ Partial Public Class EBSD_Interface
 
 #Region "Variable definitions"
 
-    ''' <summary>
-    ''' Indexed first by grain number and then by the boundaries of that grain, each with its list
-    ''' of points.
-    ''' </summary>
-    Private lesjdg()() As Un_TALLAZA
 
     ' The bytes of the original image
     Private BytesIni() As Byte

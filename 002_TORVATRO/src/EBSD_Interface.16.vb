@@ -1,11 +1,6 @@
 Partial Public Class EBSD_Interface
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' The first index is a grain number and the second is the index of one of its neighbour
-    ''' boundaries.
-    ''' </summary>
-    Dim lesjdg()() As Un_TALLAZA
 
     ''' <summary>
     ''' Fills one grain's pixels and its border dots on a new transparent overlay bitmap, then shows

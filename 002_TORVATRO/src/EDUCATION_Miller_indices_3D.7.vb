@@ -12,9 +12,6 @@ Public Module EDUCATION_Miller_indices_3D
     Dim Atom_Coord_Y(,) As Single
     Dim Atom_Coord_Z(,) As Single
     Dim Atoms_Selected() As Integer
-    Dim PlanmeshGeometry3D_sample As MeshGeometry3D
-    Dim atomes As Model3DGroup
-    Dim PP() As System.Windows.Media.Media3D.Point3D
 
     ''' <summary>
     ''' Places every atom of a triclinic cell as a sphere in atomes and repeats atoms lying on the

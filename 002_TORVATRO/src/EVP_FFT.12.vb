@@ -228,7 +228,6 @@ Partial Public Class EVP_FFT
         End If
     End Sub
 
-    Private Delegate Sub AppendOutputTextDelegate(ByVal text As String)
 #End Region
 
 

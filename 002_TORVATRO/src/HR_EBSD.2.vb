@@ -203,7 +203,6 @@ Partial Public Class HR_EBSD
     ''' </summary>
     Dim TAB_Adv_MatPass_CS1_to_CSd_from_RESU(2, 2) As Single
     Dim TAB_Adv_MatPass_CS1_to_CSd_from_DICM(2, 2) As Single
-    Private Property HR_EBSD_Process As Process = New Process
 
     ''' <summary>
     ''' WPF objects belong to the thread that creates them, so this viewport and the 3D groups and

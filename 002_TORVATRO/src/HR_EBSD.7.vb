@@ -1,7 +1,7 @@
 Partial Public Class HR_EBSD
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents HR_EBSD_Process As Process
+    Private WithEvents HR_EBSD_Process As Process = New Process
 
     ''' <summary>
     ''' Starts the hidden shell, hides the tab headers, keeps only the home page and positions the

@@ -26,7 +26,6 @@ Partial Public Class Indexation
     Private CHECK_STEP_PHASEE As Boolean = False
     Private CHECK_STEP_FSD As Boolean = False
     Private CHECK_STEP_CALIBRATION As Boolean = False
-    Private Property MyProcess As System.Diagnostics.Process = New System.Diagnostics.Process()
     Private abort As Boolean = False
     Private leresize As Boolean = False
 

@@ -10,7 +10,7 @@ Imports System.Math
 Partial Public Class Indexation
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents MyProcess As Process
+    Private WithEvents MyProcess As Process = New Process
 
     Private Sub Indexation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Parenting each check icon to its label makes it draw inside the label. It stays hidden

@@ -85,7 +85,6 @@ Partial Class Pole_Figures
     ''' Starts at 0,0 until assigned.
     ''' </summary>
     Private Coord_Marque As PointF
-    Private Second_Point_OK As Boolean
     ''' <summary>
     ''' Both bounds start at 0, so their difference is 0 until one of them is assigned. Any scale
     ''' that divides by max minus min needs both set first; for example, min 0 and max 0 gives a

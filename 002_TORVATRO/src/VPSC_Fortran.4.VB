@@ -1,12 +1,6 @@
 Imports System.IO
 
 Partial Public Class VPSC_Fortran
-    Dim sg(,) As Double : Dim dg(,) As Double
-    Dim gamdot(,) As Double : Dim dbar() As Double
-    Dim s0av() As Double : Dim dav() As Double
-    Dim sav() As Double : Dim part(,) As Double
-    Dim db() As Double : Dim sb_int() As Double : Dim sc(,) As Double
-    Dim tau_int(,) As Double : Dim tinter(,) As Double : Dim cor() As Double
     '-----------------------------------------------------------------------
     Private Sub visc(ByRef sbar() As Double, ByRef dbar() As Double, ByRef s0av() As Double, ByRef dav() As Double, ByRef sav() As Double, ByRef isc As Integer, ByRef ierror As Integer)
         Dim var_S(5) As Double : Dim var_old(5) As Double

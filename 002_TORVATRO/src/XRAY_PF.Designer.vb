@@ -360,11 +360,6 @@ Partial Class XRAY_PF
     Private ix1 As Single
     Private iy1 As Single
     Private nbclick As Integer
-    Private Panel_Xray_SpecCorr_FromFile_Taille As ModulepublicDeclarations.Taille
-    Private Panel_Xray_SpecCorr_Rectangular_Taille As ModulepublicDeclarations.Taille
-    Private Panel_Xray_SpecCorr_ThinFilm_Taille As ModulepublicDeclarations.Taille
-    Private Panel_Xray_SpecCorr_Tubular_Taille As ModulepublicDeclarations.Taille
-    Private Panel_Xray_SpecCorr_Wire_Taille As ModulepublicDeclarations.Taille
     Private newpoint As Point
     Private leX As Integer
     Private leY As Integer

@@ -2,11 +2,6 @@ Partial Public Class projstereo_EBSD
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Pixel last drawn by traceaxemisor, used to skip redrawing the same pixel.
-    ''' </summary>
-    Private savlepixy2 As Integer
-
-    ''' <summary>
     ''' Draws on lepanel the misorientation axes of pixel (lepx, lepy), phase lp, in the
     ''' stereographic triangle of its crystal system. The two axes are passed as (levecXD, levecYD,
     ''' levecZD) and (levecXB, levecYB, levecZB). With CB_Show_AllP ticked, the axes of the pixels
