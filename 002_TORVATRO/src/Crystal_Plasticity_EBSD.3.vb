@@ -1,5 +1,4 @@
 Imports Accord.Math
-Imports Accord
 Imports PureHDF
 Imports PureHDF.VOL.Native
 Partial Public Class Crystal_Plasticity_EBSD

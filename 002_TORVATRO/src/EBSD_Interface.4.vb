@@ -1,7 +1,6 @@
 Imports System.Windows
 Imports TensileTest
 Imports System.Windows.Controls.Primitives
-Imports System.Windows.Forms
 Imports System.Windows.Controls
 Imports Accord.Video.FFMPEG
 Imports System.ComponentModel

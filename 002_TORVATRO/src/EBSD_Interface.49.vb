@@ -11,7 +11,6 @@ Imports TORVATRO.UC_manips_Combine_Phases
 Imports Accord.MachineLearning
 Imports Accord.Statistics
 Imports Accord.Math
-Imports Accord
 Imports System.Math
 Imports Accord.Math.Optimization
 Imports Accord.Statistics.Distributions.Univariate

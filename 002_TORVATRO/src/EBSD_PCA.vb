@@ -123,7 +123,7 @@ Partial Public Class EBSD_PCA
 
     'variables CLUSTERING
 
-    Dim lescouleurs() As Drawing.Color
+    Dim lescouleurs() As System.Drawing.Color
     ''' <summary>
     ''' These are Public so code outside the form can read the k-means result and the per-item
     ''' cluster labels. Both are Nothing until a clustering run assigns them.

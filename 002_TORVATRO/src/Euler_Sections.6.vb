@@ -1,4 +1,3 @@
-Imports Accord
 Imports Accord.Statistics
 
 Partial Public Class Euler_Sections

@@ -5,7 +5,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Drawing.Drawing2D
 Imports PureHDF
 Imports NationalInstruments
-Imports Accord
 Imports Accord.Math
 Partial Public Class Euler_Sections
     Inherits Form

@@ -479,7 +479,7 @@ Partial Public Class HR_EBSD
         TAB_Res_PlotOpt_Logscale = True
         '--JUST DISPLAY GRAIN
         TAB_Res_PlotOpt_TALLAZA = True
-        TAB_Res_PlotOpt_TALLAZA_Color = Drawing.Color.Black
+        TAB_Res_PlotOpt_TALLAZA_Color = System.Drawing.Color.Black
         TAB_Res_PlotOpt_TALLAZA_Thick = 1
         ' 5 / 10 is floating-point division in Visual Basic and gives 0.5 (integer division would
         ' be 5 \ 10 = 0). With a 0.5 step and two decimal places, the thickness runs from 0.5 to
@@ -497,7 +497,7 @@ Partial Public Class HR_EBSD
         TAB_Res_PlotOpt_RefSize = 25
         '---COLOR
         TAB_Res_PlotOpt_RefColor_Method = "AUTO" 'BLACK // WHITE // AUTO
-        TAB_Res_PlotOpt_RefColor = Drawing.Color.Black
+        TAB_Res_PlotOpt_RefColor = System.Drawing.Color.Black
 
 
         'EXCLUDE
@@ -513,7 +513,7 @@ Partial Public Class HR_EBSD
         TAB_Res_PlotOpt_Exclu_Evm__Thr = TAB_Res_EeqVM___Max
         TAB_Res_PlotOpt_Exclu_Svm__Thr = TAB_Res_SeqVM___Max
         '--Specific color
-        TAB_Res_PlotOpt_Exclu_Color = Drawing.Color.Black
+        TAB_Res_PlotOpt_Exclu_Color = System.Drawing.Color.Black
         CB_TAB_Res_PlotOpt_Exclu_Evm.Text = "Equiv. Strain " + ModulepublicDeclarations._epsil + Sub_vm + " >"
         CB_TAB_Res_PlotOpt_Exclu_Svm.Text = "Equiv. Stress " + ModulepublicDeclarations._sigma + Sub_vm + " >"
 

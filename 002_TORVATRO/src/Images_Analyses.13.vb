@@ -2,7 +2,6 @@ Imports System.Drawing.Imaging
 Imports System.Windows.Forms.DataVisualization.Charting
 
 
-Imports Accord
 Imports Accord.Imaging
 Imports Accord.Imaging.Filters
 Imports Point = System.Drawing.Point

@@ -8,7 +8,6 @@ Imports Accord.MachineLearning
 Imports Microsoft.VisualBasic.Logging
 Imports Accord.Controls.ComplexChart
 
-Imports Accord
 Imports Accord.Math.Optimization.Losses
 Imports System.Net.Mail
 Imports WpfControlLibrary3D

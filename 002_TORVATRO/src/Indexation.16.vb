@@ -1,4 +1,3 @@
-Imports Accord
 Imports Accord.Video
 Imports Accord.Video.FFMPEG
 Imports HDF5DotNet

@@ -6,7 +6,6 @@ Imports Accord.Math
 Imports System.Runtime.InteropServices
 Imports System.Drawing.Imaging
 Imports System.Reflection.Emit
-Imports Accord
 Imports System.Diagnostics.Eventing.Reader
 Imports System.IO.Compression
 

@@ -13,7 +13,6 @@ Imports PureHDF
 Imports Accord.Math.Transforms
 
 Imports System.Windows
-Imports System.Buffers
 Imports Accord.Imaging
 Imports TORVATRO.Lumenera_Camera
 Imports System.Windows.Forms

@@ -2,7 +2,6 @@ Imports System.Drawing
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Runtime.InteropServices
 
-Imports Accord
 Imports Accord.Controls
 Imports Accord.Math
 Imports Accord.Math.Optimization.Losses

@@ -1,4 +1,3 @@
-Imports Accord
 Imports Accord.Imaging
 Imports Accord.Math.Geometry
 Imports System.Runtime.InteropServices

@@ -8,8 +8,6 @@ Imports Microsoft.VisualBasic.FileIO
 Imports System.Math
 Imports TensileTest
 Imports System.Runtime.InteropServices
-Imports System.Numerics.Vector
-Imports System.Numerics.Vector2
 Imports System.Runtime.InteropServices.Marshal
 Partial Public Class MAP
 

@@ -4,7 +4,6 @@ Imports Accord.Video.FFMPEG
 Imports Accord.Video.DirectShow
 Imports System.Windows.Forms.DataVisualization
 Imports System.Windows.Forms.DataVisualization.Charting
-Imports Accord
 Imports Accord.Math
 Imports System.Drawing.Imaging
 Imports System.Windows.Forms

@@ -4,7 +4,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Windows.Forms
 Imports System.Runtime.CompilerServices
 
-Imports Accord
 Imports TensileTest
 Imports System.Runtime.InteropServices
 Imports Accord.Imaging

@@ -2,7 +2,7 @@ Imports System.Drawing.Drawing2D
 Imports Accord.Imaging.Converters
 Imports Accord.Imaging.Filters
 Imports Microsoft.Win32
-Imports OPTI
+Imports TORVATRO.OPTI
 
 
 

@@ -2,7 +2,7 @@ Imports System.ComponentModel
 Imports System.Drawing.Imaging
 Imports System.Runtime.InteropServices
 Imports Microsoft.Office.Interop
-Imports OPTI
+Imports TORVATRO.OPTI
 Imports System.Windows.Forms.DataVisualization.Charting
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _

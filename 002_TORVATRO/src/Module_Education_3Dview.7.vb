@@ -1,4 +1,4 @@
-Imports Accord
+Imports Point3D = System.Windows.Media.Media3D.Point3D
 Imports Accord.Video
 Imports Accord.Video.FFMPEG
 Imports System.Windows.Forms.DataVisualization.Charting

@@ -254,13 +254,13 @@ Public Class OPTI_LaBoule
     Private Sub Fais_les_faces()
 
 
-        Dim bmps0 As Drawing.Bitmap
+        Dim bmps0 As System.Drawing.Bitmap
 
         Dim brushes0 As ImageSource
 
         Try
 
-            bmps0 = Drawing.Image.FromFile(mypath & "\labouleimage.png")
+            bmps0 = System.Drawing.Image.FromFile(mypath & "\labouleimage.png")
             ImgBsh0 = New ImageBrush(brushes0)
             Windows.Media.RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
 

@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 Imports System.IO
 Imports System.Text
 Imports TensileTest.ImageProcessing
-Imports OPTI
+Imports TORVATRO.OPTI
 
 Partial Public Class Optical_Microscopy_Interface
 	Inherits System.Windows.Forms.Form

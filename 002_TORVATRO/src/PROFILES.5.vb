@@ -2,7 +2,6 @@ Imports System.Data.SqlClient
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Management
 Imports Microsoft.Win32
-Imports Accord
 Imports Accord.Math
 Imports Accord.Math.Optimization.Losses
 Imports Accord.Statistics

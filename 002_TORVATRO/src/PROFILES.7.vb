@@ -8,7 +8,6 @@ Imports NationalInstruments
 Imports System.Math
 Imports HDF5
 Imports PureHDF
-Imports System.Windows.Forms.DataVisualization.Charting.DataPoint
 Imports lumenera
 Imports Accord.Math.Distances
 

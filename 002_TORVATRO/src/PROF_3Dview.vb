@@ -1188,7 +1188,7 @@ Public Class PROF_3Dview
         SaveFileDialog1.Filter = "PNG files (*.png)|*.png"
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             myFileName = SaveFileDialog1.FileName
-            myBMP.Save(myFileName, Drawing.Imaging.ImageFormat.Png)
+            myBMP.Save(myFileName, System.Drawing.Imaging.ImageFormat.Png)
 
             lbl_info.Visible = True
         End If

@@ -9,7 +9,7 @@ Partial Public Class Properties_textures
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents Label41 As Label
-    Friend WithEvents OpenFileDialog_properties As OpenFileDialog
+    Friend WithEvents OpenFileDialog_properties As System.Windows.Forms.OpenFileDialog
     Friend WithEvents CB_Mprop As CheckBox
     Friend WithEvents CB_Tprop As CheckBox
     Friend WithEvents CB_Eprop As CheckBox

@@ -274,8 +274,8 @@ Public Class instantgraph
     ''' </summary>
     Private Sub SaveAsImageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsImageToolStripMenuItem.Click
         Dim savechoice As Integer
-        ' vbNone is 0, so the save-dialog branch is the one taken.
-        savechoice = vbNone
+        ' 0 (VB6's vbNone), so the save-dialog branch is the one taken.
+        savechoice = 0
         ' The chart is hidden while it is resized and recoloured, so the temporary look does not
         ' flash on screen.
         Chart1.Visible = False

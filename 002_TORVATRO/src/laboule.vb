@@ -243,8 +243,8 @@ Public Class laboule
     Private Sub fais_les_faces()
         Dim src As ImageSource
         Try
-            Dim Gbim As Drawing.Image = Drawing.Image.FromFile(mypath + "\labouleimage.png")
-            Dim Gb As Drawing.Bitmap = Gbim
+            Dim Gbim As System.Drawing.Image = System.Drawing.Image.FromFile(mypath + "\labouleimage.png")
+            Dim Gb As System.Drawing.Bitmap = Gbim
             ImgBsh0 = New ImageBrush(src)
             RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
             ImgBsh0.Stretch = Stretch.Fill
@@ -286,7 +286,7 @@ Public Class laboule
                 mVideoWriter.Open(DirName_TORVATRO + "\" + videofile, nwidth, nheight, NUD_video_FPS.Value, Accord.Video.FFMPEG.VideoCodec.H264)
         End Select
 
-        Dim renderArea = New Drawing.Bitmap(nwidth, nheight, Drawing.Imaging.PixelFormat.Format24bppRgb)
+        Dim renderArea = New System.Drawing.Bitmap(nwidth, nheight, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
         Dim Rot_H_debut As Single = NUD_video_ROT_H_START.Value
         Dim Rot_V_debut As Single = NUD_video_ROT_V_START.Value
         Dim Zoom_debut As Single = NUD_video_ZOOM_START.Value
@@ -396,7 +396,7 @@ Public Class laboule
             renderEncoder.Save(stream)
 
             ' Récupérer l'image depuis la mémoire et l'enregistrer dans la vidéo
-            Dim frameImage As New Drawing.Bitmap(stream)
+            Dim frameImage As New System.Drawing.Bitmap(stream)
             mVideoWriter.WriteVideoFrame(frameImage)
 
         Next

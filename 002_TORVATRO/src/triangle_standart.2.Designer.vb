@@ -2,7 +2,7 @@ Partial Class triangle_standart
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents PB_Triangle As PictureBox
-    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
     Friend WithEvents CB_BLACK_COLOR As CheckBox
     Friend WithEvents Button16 As Button
     Friend WithEvents Button17 As Button
