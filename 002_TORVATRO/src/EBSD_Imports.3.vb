@@ -1042,7 +1042,7 @@ FinLectureType4:
                 If InStr(sline, "Phase") Then
                     values = sline.Split({" ", "]", vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 Else
-                    values = sline.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    values = sline.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 End If
                 If values.Length > 0 Then
 
@@ -1436,7 +1436,7 @@ FinLectureType4:
 
                                     ' The pattern file name is the first tab field plus
                                     ' ".bmp", placed in DirName_TORVATRO.
-                                    values = sline.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                                    values = sline.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                                     param_scan.Calibration_patterns_File_Name(compt_pattern) = DirName_TORVATRO & "\" & Trim(values(0).Replace(vbTab, "")) & ".bmp"
 
                                 Catch ex As Exception

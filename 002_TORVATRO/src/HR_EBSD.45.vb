@@ -34,7 +34,7 @@ Partial Public Class HR_EBSD
             ' Empty entries are removed, so two tabs in a row count as one separator. An empty
             ' field shifts every later field left. An empty line gives an empty array, and reading
             ' Data(0) then throws into the Catch.
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
             '''''''Header which identifies the generic nature of the file 
             If Data(0) <> "HREBSD" Then
@@ -47,7 +47,7 @@ Partial Public Class HR_EBSD
 
             '''''''Header indicating that the file is a control file
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
             If Data(0) <> "CONTROL_FILE____" Then
                 MsgBox___Fail_OK("CONTROL FILE: The header [#2] is not ""CONTROL_FILE____"".")
@@ -57,7 +57,7 @@ Partial Public Class HR_EBSD
 
             '''''''Version of the whole TORVATRO software
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
             ' Version is later compared with the exact codes 20210200, 20210900 and 20220200.
             ' Those comparisons decide which lines of the phase section exist in the file.
@@ -71,7 +71,7 @@ Partial Public Class HR_EBSD
 
             '''''''ID associated to the loaded EBSD data. Will serve for checking is it the match between the map opened and the control file
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
             ' A file ID of 0 passes whatever map is open. Any other value must equal KIKU_CodeID.
             If Not CSng(Data(0)) = KIKU_CodeID And Not Data(0) = 0 Then
@@ -89,24 +89,24 @@ Partial Public Class HR_EBSD
             Dim TAB_Config_PCConfig As String = ""
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_ComputerName = Data(0)
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_PCConfig = Data(0)
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             Dim TAB_Config_NbCoresUsed As Integer = Data(0)
             Dim TAB_Config_NbCoresTot As Integer = Data(1)
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             Dim TAB_Config_CmpAutoSave As Single = Data(0)
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             Dim TAB_Config_Randomize As Boolean
             ' Only the exact text "1" gives True, and any other value gives False. The same
             ' applies to the hide-console flag.
@@ -149,7 +149,7 @@ Partial Public Class HR_EBSD
             line = StrmR.ReadLine
             line = StrmR.ReadLine
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_PCY = Data(0)
             TAB_Config_PCX = Data(1)
             ' The detector distance is kept as an absolute value, so a negative sign in the file
@@ -160,7 +160,7 @@ Partial Public Class HR_EBSD
 
             '"LOAD VARYING PROJECTION GEOMETRY GMO" In TORVATRO global, this variable is called "TAB_Sol_VaryingProjGeom".'' Check if the file is found or not + take the main geometry of its geometry
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             ' "1" is followed by one extra line naming the calibration file, and "0" by none. Any
             ' other value reads no extra line and leaves TAB_Sol_VaryingProjGeom unchanged.
             If Data(0) = "1" Then '' A pattern center file has been loaded
@@ -168,7 +168,7 @@ Partial Public Class HR_EBSD
                 TAB_Sol_VaryingProjGeom = True
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
                 ' The calibration file name is relative to the temporary analysis folder, not to
                 ' the folder of the control file.
@@ -225,23 +225,23 @@ Partial Public Class HR_EBSD
             End If
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             ' The whole line is stored, not Data(0), so a configuration name containing tabs is
             ' kept intact.
             TAB_Config_ConfigurationName = line
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_SEMConfig = Data(0)
 
             'Configuration reference frame
             line = StrmR.ReadLine
             ' This line is consumed only to keep position, and its fields are not stored.
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
             'Crystal Reference Frame
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_CS1_Euler.Phi1 = Data(0)
             TAB_Config_CS1_Euler.phi = Data(1)
             TAB_Config_CS1_Euler.phi2 = Data(2)
@@ -251,7 +251,7 @@ Partial Public Class HR_EBSD
 
             'CS of the map
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_Map_Euler.Phi1 = Data(0)
             TAB_Config_Map_Euler.phi = Data(1)
             TAB_Config_Map_Euler.phi2 = Data(2)
@@ -262,7 +262,7 @@ Partial Public Class HR_EBSD
 
             'Sample Reference Frame
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_CSd_Euler.Phi1 = Data(0)
             TAB_Config_CSd_Euler.phi = Data(1)
             TAB_Config_CSd_Euler.phi2 = Data(2)
@@ -271,7 +271,7 @@ Partial Public Class HR_EBSD
 
             'CSc in case CS1 is not the output reference frame
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_Output_Frame = Data(0)
             ' The match is case-sensitive. "CSC" is followed by one line of values and three
             ' skipped lines, while "CS1" has nothing extra. Any other value reads nothing more.
@@ -279,7 +279,7 @@ Partial Public Class HR_EBSD
                 Case "CS1"
                 Case "CSC"
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_Config_CSc_Euler_Sens = Data(0)
                     TAB_Config_CSc_Euler.Phi1 = Data(1)
                     TAB_Config_CSc_Euler.phi = Data(2)
@@ -291,7 +291,7 @@ Partial Public Class HR_EBSD
 
             'CS#3 Reference frame after DICs search:
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Config_CS3_Euler.Phi1 = Data(0)
             TAB_Config_CS3_Euler.phi = Data(1)
             TAB_Config_CS3_Euler.phi2 = Data(2)
@@ -331,7 +331,7 @@ Partial Public Class HR_EBSD
             '___________________________________________________________TAB_Pattern
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             If Data(0) = "1" Then
                 TAB_Pattern_Filter_Apply = True
             ElseIf Data(0) = "0" Then
@@ -345,7 +345,7 @@ Partial Public Class HR_EBSD
 
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 If Data(0) = "1" Then
                     TAB_Pattern_ImgBkgd_Apply = True
 
@@ -392,7 +392,7 @@ Partial Public Class HR_EBSD
 
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 If Data(0) = "1" Then
                     TAB_Pattern_RemoveDeadPix = True
                 ElseIf Data(0) = "0" Then
@@ -400,7 +400,7 @@ Partial Public Class HR_EBSD
                 End If
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 ' The line holds either "NO_FILTERING" or the filter type. Only HIGHPASSLOG_ and
                 ' FFT_BANDPASS are followed by a parameter line, and any other type reads none.
                 If Data(0) = "NO_FILTERING" Then
@@ -415,13 +415,13 @@ Partial Public Class HR_EBSD
                     Select Case TAB_Pattern_FilterBkgd_Type
                         Case "HIGHPASSLOG_"
                             line = StrmR.ReadLine
-                            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                             TAB_Pattern_HPL_Size = Data(0)
 
                         Case "FFT_BANDPASS"
 
                             line = StrmR.ReadLine
-                            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                             TAB_Pattern_FFT_Freq_High = Data(0)
                             TAB_Pattern_FFT_Freq_Low = Data(1)
                             TAB_Pattern_FFT_HWHM_High = Data(2)
@@ -433,7 +433,7 @@ Partial Public Class HR_EBSD
 
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 If Data(0) = "1" Then
                     TAB_Pattern_Median_Apply = True
                     TAB_Pattern_Median_Nb = Data(1)
@@ -443,7 +443,7 @@ Partial Public Class HR_EBSD
                 End If
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 If Data(0) = "1" Then
                     TAB_Pattern_Gaussian_Apply = True
                     TAB_Pattern_Gaussian_Nb = Data(1)
@@ -454,14 +454,14 @@ Partial Public Class HR_EBSD
 
                 '''''Patterns normalization
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_Pattern_NormThreshold = Data(0)
 
             End If
 
             'Check if a mask has been loaded
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
             ' Both mask flags are reset before reading, so a mask state left from an earlier
             ' analysis never survives a "0" in the file.
@@ -483,14 +483,14 @@ Partial Public Class HR_EBSD
             If TAB_Pattern_Mask_IB = True Then
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_Pattern_Mask_IB_Method = Data(0)
 
                 Select Case TAB_Pattern_Mask_IB_Method
 
                     Case "MASK_TKDOA"
                         line = StrmR.ReadLine
-                        Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                        Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                         TAB_Pattern_Mask_Adv_TKD_RawThr = Data(0)
                         TAB_Pattern_Mask_Adv_TKD_FiltThr = Data(1)
                         TAB_Pattern_Mask_Adv_TKD_PH_Thr = Data(2)
@@ -498,7 +498,7 @@ Partial Public Class HR_EBSD
 
                     Case "MASK_THRES"
                         line = StrmR.ReadLine
-                        Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                        Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                         TAB_Pattern_Mask_Adv_Threshold_Min = Data(0)
                         TAB_Pattern_Mask_Adv_Threshold_Max = Data(1)
 
@@ -510,7 +510,7 @@ Partial Public Class HR_EBSD
 
                 ' Read the number of agglomerations of pixels
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_Pattern_Mask_RB_RegNb = Data(0)
                 ' One grid column is created per region, followed by one line per region: a name
                 ' and four numbers. The grid must already have at least five rows.
@@ -518,7 +518,7 @@ Partial Public Class HR_EBSD
 
                 For i = 0 To TAB_Pattern_Mask_RB_RegNb - 1
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     DataGrid_TAB_Pattern_Mask_RB.Rows(0).Cells(i).Value = CStr(Data(0))
                     DataGrid_TAB_Pattern_Mask_RB.Rows(1).Cells(i).Value = CSng(Data(1))
                     DataGrid_TAB_Pattern_Mask_RB.Rows(2).Cells(i).Value = CSng(Data(2))
@@ -532,19 +532,19 @@ Partial Public Class HR_EBSD
 
             ' ""DIC Sub-Resolution""
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_DIC_SR_Interp = Data(0)
 
             ' ""DIC initial Guess""
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             ' The initial guess is stored Y first, then X.
             TAB_DIC_SR_X0_Y = Data(0)
             TAB_DIC_SR_X0_X = Data(1)
 
             '''''''Registration algorithm
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_DIC_IG_Method = Data(0)
 
             ' The cross-correlation block is present only for these two methods. For any other
@@ -554,16 +554,16 @@ Partial Public Class HR_EBSD
                 '''''CROSS-CORRELATION'''''
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_HomoInit = Data(0)
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_Size = Data(0)
                 TAB_DIC_IGCC_SizeMin = Data(1)
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 If Data(0) = "1" Then
                     TAB_DIC_IGCC_BP_Apply = True
                     TAB_DIC_IGCC_BP_FHigh = Data(1)
@@ -576,7 +576,7 @@ Partial Public Class HR_EBSD
 
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_FMT_XCFfit = False
                 If Data(0) = "1" Then TAB_DIC_IGCC_FMT_XCFfit = True
 
@@ -596,16 +596,16 @@ Partial Public Class HR_EBSD
 
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_FMT_WindowType = Data(0)
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_FMT_WindowDim = Data(0)
 
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_FT_XCFfit = False
                 If Data(0) = "1" Then TAB_DIC_IGCC_FT_XCFfit = True
 
@@ -614,15 +614,15 @@ Partial Public Class HR_EBSD
 
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_FT_WindowType = Data(0)
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_FT_WindowDim = Data(0)
 
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 TAB_DIC_IGCC_FitXCF_Thr = Data(0)
                 TAB_DIC_IGCC_FitXCF_Inc = Data(1)
 
@@ -630,7 +630,7 @@ Partial Public Class HR_EBSD
 
             '''''''Registration algorithm _ Part 2
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_DIC_SR_Algo = Data(0)
 
             Select Case TAB_DIC_SR_Algo
@@ -638,29 +638,29 @@ Partial Public Class HR_EBSD
 
                     '''''DIC global parameters'''''
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_DIC_SR_NbItMaxi = Data(0)
 
                     ' The convergence criterion is on the same line as the iteration limit.
                     TAB_DIC_SR_ConvCrit = Data(1)
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_DIC_SR_GradMeth = Data(0)
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_DIC_SR_ErrorFct = Data(0)
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_DIC_SR_Shape = Data(0)
 
                     ' For IC-GN this line is always read, whatever the shape. For an unknown shape
                     ' the two sizes are ignored, but the exclude-mask flag in the third field is
                     ' still applied.
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     Select Case TAB_DIC_SR_Shape
                         Case "RECTANGLE"
                             TAB_DIC_SR_Rect_H = Data(0)
@@ -682,7 +682,7 @@ Partial Public Class HR_EBSD
 
             '' the camera model
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_DIC_OptDist_Model = Data(0)
 
             Select Case TAB_DIC_OptDist_Model
@@ -691,13 +691,13 @@ Partial Public Class HR_EBSD
                 Case "BROWN_CONRADY_"
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     'optical center 
                     TAB_DIC_OptDist_Xopt_Y = Data(0)
                     TAB_DIC_OptDist_Xopt_X = Data(1)
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
                     'order of radial distortion polynom
                     TAB_DIC_OptDist_BC_OrderRd = Data(0)
@@ -709,7 +709,7 @@ Partial Public Class HR_EBSD
                     Next i
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     'order of tangential distortion polynom
                     TAB_DIC_OptDist_BC_OrderTg = Data(0)
                     ' The tangential line follows the same layout: the order first, then that many
@@ -726,7 +726,7 @@ Partial Public Class HR_EBSD
 
             'Define the AREA shape by which a list of grain will be defined on which resulting orientation must be average out
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Map_Area_Method = Data(0)
 
             'Define the AREA shape by which a list of grain will be defined on which resulting orientation must be average out
@@ -737,7 +737,7 @@ Partial Public Class HR_EBSD
                 Case "LIST"  'LIST OF GRAINS
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     Dim Nbr_Grain_in_List As Integer = Data(0)
 
                     ' The list is cleared first, and the count line is followed by exactly that
@@ -745,7 +745,7 @@ Partial Public Class HR_EBSD
                     TAB_Map_Area_GrainList.Clear()
                     For i = 0 To Nbr_Grain_in_List - 1
                         line = StrmR.ReadLine
-                        Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                        Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                         TAB_Map_Area_GrainList.Add(Data(0))
                     Next
 
@@ -756,17 +756,17 @@ Partial Public Class HR_EBSD
                 Case "CRIT"  'APPLY CRITERION ON A PARAMETER
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_Map_Area_Crit = Data(0)
 
                     Select Case TAB_Map_Area_Crit
                         Case "SMALLER", "BIGGER_"
                             line = StrmR.ReadLine
-                            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                             TAB_Map_Area_Crit_Thr = Data(0)
                         Case "BETWEEN"
                             line = StrmR.ReadLine
-                            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                             TAB_Map_Area_Crit_Min = Data(0)
                             TAB_Map_Area_Crit_Max = Data(1)
                     End Select
@@ -779,7 +779,7 @@ Partial Public Class HR_EBSD
                 Case "RECT"
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_Map_Area_Rect_Y1 = Data(0)
                     TAB_Map_Area_Rect_Y2 = Data(1)
                     TAB_Map_Area_Rect_X1 = Data(2)
@@ -788,7 +788,7 @@ Partial Public Class HR_EBSD
                 Case "FREE"
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     Dim Nbr_vertices As Integer = Data(0)
 
                     Dim TempPoint As PointF
@@ -797,7 +797,7 @@ Partial Public Class HR_EBSD
                     TAB_Map_Area_FreeShape_Vertices.Clear()
                     For i = 0 To Nbr_vertices - 1
                         line = StrmR.ReadLine
-                        Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                        Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                         Dim X As Single = Data(0)
                         Dim Y As Single = Data(1)
                         TempPoint.X = X
@@ -811,7 +811,7 @@ Partial Public Class HR_EBSD
             End Select
             '""Search Mode"  and "DICmode_LG"
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             Dim Nb_Of_grains As Integer = Data(0)
 
             ' The reference points below are read per grain, so the count must equal the grain
@@ -826,7 +826,7 @@ Partial Public Class HR_EBSD
             Dim patt_center_L As Point
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Map_Refs_Method = Data(0)
 
             Select Case TAB_Map_Refs_Method
@@ -834,7 +834,7 @@ Partial Public Class HR_EBSD
                 Case "AUTO"
                     For i_Grain = 0 To Nb_Of_grains - 1
                         line = StrmR.ReadLine
-                        Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                        Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                         patt_center_L.X = Data(0)
                         patt_center_L.Y = Data(1)
                         ' The reference arrays are indexed by grain number starting at 1, so line
@@ -845,7 +845,7 @@ Partial Public Class HR_EBSD
                 Case "CUST"
                     For i_Grain = 0 To Nb_Of_grains - 1
                         line = StrmR.ReadLine
-                        Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                        Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                         patt_center_L.X = Data(0)
                         patt_center_L.Y = Data(1)
                         Grain_Ref_Custom(i_Grain + 1) = patt_center_L
@@ -853,12 +853,12 @@ Partial Public Class HR_EBSD
 
                 Case "UNIQ"
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     TAB_Map_Refs_Uniq_X = Data(0)
                     TAB_Map_Refs_Uniq_Y = Data(1)
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                     ' Only 0 and 1 change the flag, and any other integer leaves it as it was.
                     Select Case CInt(Data(0))
                         Case 0
@@ -876,11 +876,11 @@ Partial Public Class HR_EBSD
             '''___End of "Registration setting"
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Sol_Cmp_Framework = Data(0)
 
             line = StrmR.ReadLine
-            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
             TAB_Sol_Material_TractionFree = False
             If Data(0) = "1" Then TAB_Sol_Material_TractionFree = True
             '''''''Phases index
@@ -904,7 +904,7 @@ Partial Public Class HR_EBSD
             ' Every other version must match the map's phase count exactly.
             If Version <> 20210200 Then
                 line = StrmR.ReadLine
-                Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 NbPhase_PrevAnalysis = Data(0)
 
                 If NbPhase_PrevAnalysis <> Map_NbPhase Then
@@ -931,11 +931,11 @@ Partial Public Class HR_EBSD
                         Case 20210900
                             '''''''Material material
                             line = StrmR.ReadLine
-                            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                         Case 20220200
 
                             line = StrmR.ReadLine
-                            Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                            Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
                             If Data(0) <> TAB_Sol_Material_PhaseNames(id) Then
                                 ' Answering Yes keeps the name from the map file, which is already
@@ -954,7 +954,7 @@ Partial Public Class HR_EBSD
                     End Select
 
                     line = StrmR.ReadLine
-                    Data = line.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    Data = line.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
 
                     MatID_PrevAnalysis = Data(0)
 
