@@ -29,7 +29,7 @@ Partial Public Class EDUCATION_Miller_indices
         ' swallowed, so the flag and button image stay changed even if the 3D view is not redrawn.
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -51,7 +51,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -70,7 +70,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -89,7 +89,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -108,7 +108,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -127,7 +127,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -146,7 +146,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -165,7 +165,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -184,7 +184,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -203,7 +203,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -222,7 +222,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -241,7 +241,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -260,7 +260,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -279,7 +279,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -292,7 +292,7 @@ Partial Public Class EDUCATION_Miller_indices
     Private Sub RB_Occupancy_CheckedChanged(sender As Object, e As EventArgs) Handles RB_Occupancy.CheckedChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -301,7 +301,7 @@ Partial Public Class EDUCATION_Miller_indices
     Private Sub CB_trans_Occupancy_CheckedChanged(sender As Object, e As EventArgs) Handles CB_trans_Occupancy.CheckedChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -331,7 +331,7 @@ Partial Public Class EDUCATION_Miller_indices
         draw_les_atoms_FP()
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -348,7 +348,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -364,7 +364,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -377,7 +377,7 @@ Partial Public Class EDUCATION_Miller_indices
     Private Sub NUD_dir_w_ValueChanged(sender As Object, e As EventArgs) Handles NUD_dir_w.ValueChanged, NUD_dir_v.ValueChanged, NUD_dir_u.ValueChanged, NUD_plan_l.ValueChanged, NUD_plan_k.ValueChanged, NUD_plan_h.ValueChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -390,7 +390,7 @@ Partial Public Class EDUCATION_Miller_indices
     Private Sub CB_plan_full_family_CheckedChanged(sender As Object, e As EventArgs) Handles CB_plan_full_family.CheckedChanged, CB_dir_family_colored.CheckedChanged, CB_dir_full_family.CheckedChanged, CB_plane_family_colored.CheckedChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -405,7 +405,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -419,7 +419,7 @@ Partial Public Class EDUCATION_Miller_indices
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -431,7 +431,7 @@ Partial Public Class EDUCATION_Miller_indices
     Private Sub NUD_planes_transparency_ValueChanged(sender As Object, e As EventArgs) Handles NUD_dir_shift_X.ValueChanged, NUD_dir_shift_Z.ValueChanged, NUD_dir_shift_Y.ValueChanged, NUD_planes_transparency.ValueChanged, NUD_dir_length.ValueChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            EDUCATION_Miller_indices_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try

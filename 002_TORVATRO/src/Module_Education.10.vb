@@ -21,10 +21,10 @@ Partial Public Class Module_Education
             Make_odf_section()
             Trace_Euler_Sections("Repere")
             Trace_Euler_Sections("Projection")
-            sequenceplot()
+            Module_Education_3Dview.sequenceplot()
             ' The boxes hold degrees, e.g. 90 becomes π/2 ≈ 1.5708 rad. The second set of angles
             ' comes from the _2 boxes.
-            change_Orientation(Convert.ToDouble(NUD_phi1.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, Convert.ToDouble(NUD_phi1_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2_2.Value) * Math.PI / 180)
+            Module_Education_3Dview.change_Orientation(Convert.ToDouble(NUD_phi1.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, Convert.ToDouble(NUD_phi1_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2_2.Value) * Math.PI / 180)
         Catch ex As Exception
 
         End Try
@@ -201,8 +201,8 @@ Partial Public Class Module_Education
             redraw_FDP_proj()
             redraw_IPF_axes()
             redraw_IPF_proj()
-            sequenceplot()
-            change_Orientation(Convert.ToDouble(NUD_phi1.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, Convert.ToDouble(NUD_phi1_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2_2.Value) * Math.PI / 180)
+            Module_Education_3Dview.sequenceplot()
+            Module_Education_3Dview.change_Orientation(Convert.ToDouble(NUD_phi1.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, Convert.ToDouble(NUD_phi1_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi0_2.Value) * Math.PI / 180, Convert.ToDouble(NUD_phi2_2.Value) * Math.PI / 180)
         Catch ex As Exception
 
         End Try

@@ -188,7 +188,7 @@ Partial Public Class Module_Education
                 ' change_Orientation takes orientation 1 (phi1, phi0, phi2), then the phase, then
                 ' orientation 2, all in radians. Each degree value is scaled by pi/180, e.g. 90
                 ' becomes about 1.5708.
-                change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
+                Module_Education_3Dview.change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
                    CDbl(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, _
                    CDbl(NUD_phi1_2.Value) * Math.PI / 180, CDbl(NUD_phi0_2.Value) * Math.PI / 180, _
                    CDbl(NUD_phi2_2.Value) * Math.PI / 180)
@@ -239,7 +239,7 @@ Partial Public Class Module_Education
     ''' </summary>
     Private Sub TrB_Alpha_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrB_Alpha.Scroll, TrB_Theta.Scroll, TrB_Zoom.Scroll
         Try
-            change_Position()
+            Module_Education_3Dview.change_Position()
         Catch ex As Exception
 
         End Try
@@ -253,8 +253,8 @@ Partial Public Class Module_Education
     ''' </summary>
     Private Sub NUD_Edges_Size_ValueChanged(sender As System.Object, e As System.EventArgs) Handles NUD_Edges_Size.ValueChanged, NUD_faces_transparency.ValueChanged, NUD_Atom_Transparency.ValueChanged, NUD_Taille_Atome.ValueChanged
         Try
-            sequenceplot()
-            change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
+            Module_Education_3Dview.sequenceplot()
+            Module_Education_3Dview.change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
               CDbl(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, _
               CDbl(NUD_phi1_2.Value) * Math.PI / 180, CDbl(NUD_phi0_2.Value) * Math.PI / 180, _
               CDbl(NUD_phi2_2.Value) * Math.PI / 180)
@@ -270,8 +270,8 @@ Partial Public Class Module_Education
     ''' </summary>
     Private Sub CB_ShowAtoms_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CB_ShowAtoms.CheckedChanged, CB_showface.CheckedChanged, CB_show_axes.CheckedChanged, CB_show_sample.CheckedChanged, CB_showarrete.CheckedChanged, CB_Maille_Multiple.CheckedChanged
         Try
-            sequenceplot()
-            change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
+            Module_Education_3Dview.sequenceplot()
+            Module_Education_3Dview.change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
               CDbl(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, _
               CDbl(NUD_phi1_2.Value) * Math.PI / 180, CDbl(NUD_phi0_2.Value) * Math.PI / 180, _
               CDbl(NUD_phi2_2.Value) * Math.PI / 180)
@@ -288,8 +288,8 @@ Partial Public Class Module_Education
     Private Sub CmB_Draw_Quality_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmB_Draw_Quality.SelectedIndexChanged
 
         Try
-            sequenceplot()
-            change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
+            Module_Education_3Dview.sequenceplot()
+            Module_Education_3Dview.change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
               CDbl(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, _
               CDbl(NUD_phi1_2.Value) * Math.PI / 180, CDbl(NUD_phi0_2.Value) * Math.PI / 180, _
               CDbl(NUD_phi2_2.Value) * Math.PI / 180)
@@ -383,8 +383,8 @@ Partial Public Class Module_Education
                 Trace_Euler_Sections("Projection")
 
 
-                sequenceplot()
-                change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
+                Module_Education_3Dview.sequenceplot()
+                Module_Education_3Dview.change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
                    CDbl(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, _
                    CDbl(NUD_phi1_2.Value) * Math.PI / 180, CDbl(NUD_phi0_2.Value) * Math.PI / 180, _
                    CDbl(NUD_phi2_2.Value) * Math.PI / 180)
@@ -403,8 +403,8 @@ Partial Public Class Module_Education
         End If
         Try
 
-            sequenceplot()
-            change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
+            Module_Education_3Dview.sequenceplot()
+            Module_Education_3Dview.change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
                CDbl(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, _
                CDbl(NUD_phi1_2.Value) * Math.PI / 180, CDbl(NUD_phi0_2.Value) * Math.PI / 180, _
                CDbl(NUD_phi2_2.Value) * Math.PI / 180)
@@ -423,8 +423,8 @@ Partial Public Class Module_Education
         End If
         Try
 
-            sequenceplot()
-            change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
+            Module_Education_3Dview.sequenceplot()
+            Module_Education_3Dview.change_Orientation(CDbl(NUD_phi1.Value) * Math.PI / 180, CDbl(NUD_phi0.Value) * Math.PI / 180, _
                 CDbl(NUD_phi2.Value) * Math.PI / 180, la_phase_courante, _
                 CDbl(NUD_phi1_2.Value) * Math.PI / 180, CDbl(NUD_phi0_2.Value) * Math.PI / 180, _
                 CDbl(NUD_phi2_2.Value) * Math.PI / 180)

@@ -37,7 +37,7 @@ Partial Public Class phases_test
         ' icon in place.
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -61,7 +61,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -81,7 +81,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -101,7 +101,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -121,7 +121,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -141,7 +141,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -161,7 +161,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -181,7 +181,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -201,7 +201,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -221,7 +221,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -241,7 +241,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -261,7 +261,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -281,7 +281,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -301,7 +301,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -321,7 +321,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -341,7 +341,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -361,7 +361,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -385,7 +385,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -398,7 +398,7 @@ Partial Public Class phases_test
     Private Sub RB_Occupancy_CheckedChanged(sender As Object, e As EventArgs) Handles RB_Occupancy.CheckedChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -410,7 +410,7 @@ Partial Public Class phases_test
     Private Sub CB_trans_Occupancy_CheckedChanged(sender As Object, e As EventArgs) Handles CB_trans_Occupancy.CheckedChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try

@@ -569,7 +569,7 @@ Partial Public Class phases_test
                         atoms.Checked = True
                     Next
                     draw_ok = True
-                    plot_maille_3D(laphase_common)
+                    Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
 
                     ' The conversion panel is shown only for hexagonal phases. hexa_conv is reset
                     ' to "X_in_A" for every newly selected phase, after drawing.

@@ -273,7 +273,7 @@ Partial Public Class phases_test
 
     Private Sub TrB_Theta_Scroll(sender As Object, e As EventArgs) Handles TrB_Theta.Scroll
         Try
-            change_Position()
+            Trace_une_maille_en_3D.change_Position()
         Catch ex As Exception
 
         End Try
@@ -281,7 +281,7 @@ Partial Public Class phases_test
 
     Private Sub TrB_Zoom_Scroll(sender As Object, e As EventArgs) Handles TrB_Zoom.Scroll
         Try
-            change_Position()
+            Trace_une_maille_en_3D.change_Position()
 
         Catch ex As Exception
 
@@ -290,7 +290,7 @@ Partial Public Class phases_test
 
     Private Sub TrB_Alpha_Scroll(sender As Object, e As EventArgs) Handles TrB_Alpha.Scroll
         Try
-            change_Position()
+            Trace_une_maille_en_3D.change_Position()
 
         Catch ex As Exception
 
@@ -301,7 +301,7 @@ Partial Public Class phases_test
             ' While draw_ok is False the cell is not replotted. The other drawing handlers share
             ' this guard.
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -309,7 +309,7 @@ Partial Public Class phases_test
     Private Sub NUD_Edges_Size_ValueChanged(sender As Object, e As EventArgs) Handles NUD_faces_transparency.ValueChanged, NUD_Atom_Transparency.ValueChanged, NUD_Taille_Atome.ValueChanged, NUD_Edges_Size.ValueChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -317,7 +317,7 @@ Partial Public Class phases_test
     Private Sub CmB_Draw_Quality_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CmB_Draw_Quality.SelectedIndexChanged
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -330,7 +330,7 @@ Partial Public Class phases_test
         ' The cell is replotted even when the colour dialog was cancelled.
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -409,7 +409,7 @@ Partial Public Class phases_test
             ' 100 px gives 90 degrees.
             BETA += (mouse_pos.X - e.X) / Panel3D.Width * 360
             ALPHA += (mouse_pos.Y - e.Y) / Panel3D.Height * 360
-            change_Position_from_mouse(ZOOM, ALPHA, BETA)
+            Trace_une_maille_en_3D.change_Position_from_mouse(ZOOM, ALPHA, BETA)
         End If
 
     End Sub
@@ -427,7 +427,7 @@ Partial Public Class phases_test
             BETA = (mouse_pos.X - e.X) / Panel3D.Width * 360
             ALPHA = (mouse_pos.Y - e.Y) / Panel3D.Height * 360
 
-            change_Position_from_mouse(ZOOM, ALPHA, BETA)
+            Trace_une_maille_en_3D.change_Position_from_mouse(ZOOM, ALPHA, BETA)
         End If
 
     End Sub
@@ -472,7 +472,7 @@ Partial Public Class phases_test
             End If
         End If
 
-        change_Position()
+        Trace_une_maille_en_3D.change_Position()
     End Sub
     Private Sub btn_apply_Click(sender As Object, e As EventArgs) Handles btn_apply.Click
         Try
@@ -583,7 +583,7 @@ Partial Public Class phases_test
 
 
                 draw_ok = True
-                plot_maille_3D(laphase_common)
+                Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
 
             Catch ex As Exception
 
@@ -595,7 +595,7 @@ Partial Public Class phases_test
     Private Sub TreeView_phase_atoms_AfterCheck(sender As Object, e As TreeViewEventArgs) Handles TreeView_phase_atoms.AfterCheck
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -627,7 +627,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -648,7 +648,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -667,7 +667,7 @@ Partial Public Class phases_test
         btn_atom3.BackgroundImage = une_image
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -686,7 +686,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
@@ -705,7 +705,7 @@ Partial Public Class phases_test
 
         Try
             If draw_ok = False Then Exit Sub
-            plot_maille_3D(laphase_common)
+            Trace_une_maille_en_3D.plot_maille_3D(laphase_common)
         Catch ex As Exception
 
         End Try
