@@ -26,7 +26,7 @@ Partial Public Class DesoAxesProj
         Dim dec As Integer
         Dim ecartlegende As Single
         Dim donphase As Integer = PROJ_NUDPhase.Value
-        Dim lescouleurs As Color() = currentmap.lescouleurdelamap
+        Dim lescouleurs As Color(,) = currentmap.lescouleurdelamap
         Dim X1 As Integer
         Dim X2 As Integer
         Dim Y1 As Integer

@@ -22,7 +22,7 @@ Partial Public Class DesoAxesProj
         Dim trou_idx, trou_idy As Single
         Dim xmax, ymin, ymax, lemeilleurrho, lemeilleurtheta, gripixX, centerx, centery As Integer
         Dim phase_choisie As Integer = PROJ_NUDPhase.Value
-        Dim lamap As Integer = ModulepublicDeclarations.currentmap.lescouleurdelamap
+        Dim lamap As Color(,) = ModulepublicDeclarations.currentmap.lescouleurdelamap
         ' The margin is 10 pixels per unit of scala_save. The circle's diameter is the height
         ' minus one margin at the top and one at the bottom, and its radius is kept in xmax.
         gripixX = CType(10 * scala_save, Integer)

@@ -245,7 +245,7 @@ Partial Public Class EBSD_Imports
 
             values = sline.Split(vbTab)
 
-            For pi = 0 To values.Length - 1
+            For pi As Integer = 0 To values.Length - 1
                 Select Case values(pi)
                     Case "Mag"
                         le_Magnification = CSng(values(pi + 1))

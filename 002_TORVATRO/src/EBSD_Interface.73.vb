@@ -152,7 +152,7 @@ Partial Public Class EBSD_Interface
         Next
 
 
-        Dim scale As Integer = Int(Raman_Form.NuD_Scale.Value) : Dim Max_Z_Scale As Double = colorbar_Max_Single_Peak
+        Dim scale As Integer = Int(Raman_Form.NuD_Scale.Value) : Dim Max_Z_Scale As une_colorbar = colorbar_Max_Single_Peak
         Max_Z_Scale = colorbar_Max_Single_Peak
 
         'cherche si il y a d'autre carte phase dans listme 

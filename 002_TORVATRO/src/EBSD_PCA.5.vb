@@ -133,8 +133,8 @@ Partial Public Class EBSD_PCA
         Dim nuD_scale As Integer = Int(Raman_Form.NuD_Scale.Value)
         Dim smooth_neig As Integer = Int(NuD_Smooth.Value)
 
-        Dim colorbar_Max_use As Single = ModulepublicDeclarations.colorbar_Max_Single_Peak
-        Dim colorbar_Max_pos_use As Single = ModulepublicDeclarations.colorbar_Max_Single_Peak
+        Dim colorbar_Max_use As une_colorbar = ModulepublicDeclarations.colorbar_Max_Single_Peak
+        Dim colorbar_Max_pos_use As une_colorbar = ModulepublicDeclarations.colorbar_Max_Single_Peak
 
 
         Try

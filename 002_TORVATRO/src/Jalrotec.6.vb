@@ -519,7 +519,7 @@ calculcouleur1:
             ReDim .Rec_Min(0 To .Nb_Fig_Exp - 1)
             ReDim .Rp(0 To .Nb_Fig_Exp - 1)
             ReDim .RP1(0 To .Nb_Fig_Exp - 1)
-            For ff = 0 To .Nb_Fig_Exp - 1
+            For ff As Integer = 0 To .Nb_Fig_Exp - 1
                 ' Placeholder label written for every figure.
                 .hkl(ff) = "unknwon"
             Next

@@ -168,7 +168,7 @@ Module MOD_Graphics
         ' Vertices are shifted so p becomes the origin and are stored from index 1, leaving index
         ' 0 unused. An empty list skips the loop and returns -1.
         Dim nb_v = list_of_vertices.Count : Dim v_X(nb_v), v_Y(nb_v) As Single
-        For e = 1 To nb_v
+        For e As Integer = 1 To nb_v
             v_X(e) = list_of_vertices(e - 1).X - p.X
             v_Y(e) = list_of_vertices(e - 1).Y - p.Y
         Next e

@@ -632,7 +632,7 @@ Partial Public Class Properties_textures
 
                     For aa = 0 To 2
                         For bb = 0 To 2
-                            For cc = 0 To 2
+                            For cc As Integer = 0 To 2
                                 For dd = 0 To 2
 
                                     ' Directional stiffness is the sum over all 81 index sets of

@@ -372,7 +372,7 @@ Partial Public Class Raman_Form
         ReDim list_som_int_interv(lo_RAMA.Nbpix - 1)
         Dim scale As Integer = Int(NuD_Scale.Value)
         Dim smooth As Integer = Int(NuD_Smooth.Value)
-        Dim Min_Single_Peak As Integer = colorbar_Max_Single_Peak
+        Dim Min_Single_Peak As une_colorbar = colorbar_Max_Single_Peak
         Min_Single_Peak = colorbar_Max_Single_Peak
         Dim actif_PGB As Boolean = True
         Dim i, j As Integer, pos_x As Integer, pos_y As Integer

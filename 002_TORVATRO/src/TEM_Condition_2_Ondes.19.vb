@@ -6,7 +6,7 @@ Partial Public Class TEM_Condition_2_Ondes
         Dim totalScore As Single = 0.0F
         ' Every experimental triplet is compared with every theoretical one, so one triplet can
         ' add to the score several times. Empty lists give 0.
-        For Each exp In bestExpTriplets
+        For Each exp As AngleTriplet In bestExpTriplets
             For Each theo In theoTriplets
                 Dim distance As Single = TripletDistance(exp.Angles, theo.Angles)
                 If distance < tol Then

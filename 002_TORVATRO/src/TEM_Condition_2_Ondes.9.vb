@@ -689,7 +689,7 @@ Partial Public Class TEM_Condition_2_Ondes
                     ' screen runs right, down through the bottom, to left. That closes the
                     ' first curve's polygon along the lower rim. The second polygon below is
                     ' closed along the upper rim, from 180 to 360.
-                    For angle = 0 To 180
+                    For angle As Integer = 0 To 180
                         alpha = angle * PI / 180
                         listpoints2.Add(New PointF((R * Math.Cos(alpha) + X0), (R * Math.Sin(alpha) + Y0)))
                     Next
@@ -701,7 +701,7 @@ Partial Public Class TEM_Condition_2_Ondes
                         ptsA(lapointeur) = listpoints2(lapointeur)
                     Next
 
-                    For angle = 180 To (360)
+                    For angle As Integer = 180 To (360)
                         alpha = angle * PI / 180
                         listpoints1.Add(New PointF((R * Math.Cos(alpha) + X0), (R * Math.Sin(alpha) + Y0)))
                     Next

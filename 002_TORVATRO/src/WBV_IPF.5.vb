@@ -60,7 +60,7 @@ Partial Public Class WBV_IPF
         Dim ini_pointsize As Integer
         Dim lag, lar, lre As Single
         Dim latt_al_rad, latt_be_rad, latt_ga_rad As Single
-        Dim lessym As String()
+        Dim lessym As String
 
         Dim Matsym_inv(,), Matsym_tempo(,), MatChangBase(,), MatChangBase_inv(,) As Single
         Dim LaMat1(), LaMat2(), LaMat3(), LaMat4(), LaMat5(), LaMat6(), LaMat7(), LaMat8(), LaMat9() As Double

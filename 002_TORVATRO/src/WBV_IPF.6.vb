@@ -15,7 +15,7 @@ Partial Public Class WBV_IPF
         fonttaille = NUD_font_size.Value
         Dim fonttaille2 As New Font(nochar, 10, FontStyle.Regular)
         Dim phi, lambda, mu As Single, posx, posy As Single, indice_phase As Integer, rect As Rectangle
-        Dim lescouleur As Integer
+        Dim lescouleur As Color(,)
         Dim ligne, colonne As Integer
         indice_phase = PROJ_NUDPhase.Value
         lescouleur = currentmap.lescouleurdelamap

@@ -40,7 +40,7 @@ Partial Public Class WBV_IPF
         Dim y_point_real As Single
         Dim x_point_real As Single
         Dim phase_selectionnee As Integer = PROJ_NUDPhase.Value
-        Dim couleurdemasquage As Color = currentmap.lescouleurdelamap
+        Dim couleurdemasquage As Color(,) = currentmap.lescouleurdelamap
         Dim labelpointsize = 2
 
         ' fin_wulf_bas is the vertical middle, and marge_bas is the x of the circle centre, set so
