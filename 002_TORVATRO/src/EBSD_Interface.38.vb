@@ -834,7 +834,7 @@ Partial Public Class EBSD_Interface
 
                         ' Every value gets a half-length tick across the bar edges; labelled
                         ' values get a full-length tick drawn over it below.
-                        gimage.DrawLine(tickpen, lacolorbar.X - length_tick / 2, lacolorbar.Y + lacolorbar.Height - lepohybonduit, lacolorbar.X + lacolorbar.Width + length_tick / 2, lacolorbar.Y + lacolorbar.Height - lepohybonduit)
+                        gimage.DrawLine(tickpen, lacolorbar.X - length_tick / 2.0F, lacolorbar.Y + lacolorbar.Height - lepohybonduit, lacolorbar.X + lacolorbar.Width + length_tick / 2.0F, lacolorbar.Y + lacolorbar.Height - lepohybonduit)
 
                         ' "And" binds tighter than "Or". The first and last values are always
                         ' labelled; a decade boundary is labelled only when at least five ticks
@@ -876,7 +876,7 @@ Partial Public Class EBSD_Interface
                         compteurtick += 1
                         Dim lepohybonduit As Single = Laposition.Width * Math.Log10(halfaxis(boucle)) / Math.Log10(fracneeded) - minmoinsepaisseur
 
-                        gimage.DrawLine(tickpen, lacolorbar.X + lepohybonduit, lacolorbar.Y + length_tick / 2 + lacolorbar.Height, lacolorbar.X + lepohybonduit, lacolorbar.Y - length_tick / 2)
+                        gimage.DrawLine(tickpen, lacolorbar.X + lepohybonduit, lacolorbar.Y + length_tick / 2.0F + lacolorbar.Height, lacolorbar.X + lepohybonduit, lacolorbar.Y - length_tick / 2.0F)
                         If boucle = 0 Or boucle = borne_boucle Or Math.Round(halfaxis(boucle) / 10 ^ halfaxisamps(boucle), 0) = 10 And compteurtick >= 5 Then
 
                             compteurtick = 0
@@ -1142,7 +1142,7 @@ Partial Public Class EBSD_Interface
                         compteurtick_neg += 1
                         ' The centre line is at Y + Height / 2, and lepohybonduit is subtracted
                         ' for the positive, upper side.
-                        gimage.DrawLine(tickpen, lacolorbar.X - length_tick / 2, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2, lacolorbar.X + lacolorbar.Width + length_tick / 2, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2)
+                        gimage.DrawLine(tickpen, lacolorbar.X - length_tick / 2.0F, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2.0F, lacolorbar.X + lacolorbar.Width + length_tick / 2.0F, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2.0F)
 
                         If boucle = 0 Or boucle = borne_boucle Or Math.Round(halfaxis(boucle) / 10 ^ halfaxisamps(boucle), 0) = 10 And compteurtick >= 5 Then
                             compteurtick = 0
@@ -1172,13 +1172,13 @@ Partial Public Class EBSD_Interface
                             Dim lataillelegende As SizeF = gimage.MeasureString(textlegende, tick)
 
 
-                            gimage.DrawLine(tickpen, lacolorbar.X - length_tick, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2, lacolorbar.X + lacolorbar.Width + length_tick, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2)
+                            gimage.DrawLine(tickpen, lacolorbar.X - length_tick, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2.0F, lacolorbar.X + lacolorbar.Width + length_tick, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lacolorbar.Height / 2.0F)
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(lacolorbar.X + lacolorbar.Width + length_tick + shift_text, lacolorbar.Y + lacolorbar.Height - lepohybonduit - lataillelegende.Height / 2 - lacolorbar.Height / 2))
                         End If
 
                         ' Mirror tick for the negative value, placed lepohybonduit below the
                         ' centre.
-                        gimage.DrawLine(tickpen, lacolorbar.X - length_tick / 2, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2, lacolorbar.X + lacolorbar.Width + length_tick / 2, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2)
+                        gimage.DrawLine(tickpen, lacolorbar.X - length_tick / 2.0F, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2.0F, lacolorbar.X + lacolorbar.Width + length_tick / 2.0F, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2.0F)
 
                         ' Negative labels keep their own counter, so their spacing follows the
                         ' same five-tick rule independently; the last index is always labelled as
@@ -1197,7 +1197,7 @@ Partial Public Class EBSD_Interface
                                 textlegende = tochange & Math.Round(halfaxis(boucle), 5).ToString
                             End If
                             Dim lataillelegende As SizeF = gimage.MeasureString(textlegende, tick)
-                            gimage.DrawLine(tickpen, lacolorbar.X - length_tick, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2, lacolorbar.X + lacolorbar.Width + length_tick, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2)
+                            gimage.DrawLine(tickpen, lacolorbar.X - length_tick, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2.0F, lacolorbar.X + lacolorbar.Width + length_tick, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lacolorbar.Height / 2.0F)
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(lacolorbar.X + lacolorbar.Width + length_tick + shift_text, lacolorbar.Y + lacolorbar.Height + lepohybonduit - lataillelegende.Height / 2 - lacolorbar.Height / 2))
                         End If
                     Next
@@ -1209,7 +1209,7 @@ Partial Public Class EBSD_Interface
                         Dim lepohybonduit As Single = Laposition.Width / 2 * Math.Log10(halfaxis(boucle)) / Math.Log10(fracneeded) - minmoinsepaisseur
                         compteurtick += 1
                         compteurtick_neg += 1
-                        gimage.DrawLine(tickpen, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y + length_tick / 2 + lacolorbar.Height, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y - length_tick / 2)
+                        gimage.DrawLine(tickpen, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y + length_tick / 2.0F + lacolorbar.Height, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y - length_tick / 2.0F)
                         If boucle = 0 Or boucle = borne_boucle Or Math.Round(halfaxis(boucle) / 10 ^ halfaxisamps(boucle), 0) = 10 And compteurtick >= 5 Then
                             compteurtick = 0
                             Dim textlegende As String = ""
@@ -1232,12 +1232,12 @@ Partial Public Class EBSD_Interface
                             End If
 
                             Dim lataillelegende As SizeF = gimage.MeasureString(textlegende, tick)
-                            gimage.DrawLine(tickpen, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y + length_tick + lacolorbar.Height, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y - length_tick)
+                            gimage.DrawLine(tickpen, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y + length_tick + lacolorbar.Height, lacolorbar.X + lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y - length_tick)
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(lacolorbar.X + lepohybonduit + lacolorbar.Width / 2 - lataillelegende.Width / 2, lacolorbar.Y + length_tick + shift_text + lacolorbar.Height))
 
                         End If
                         ' The negative side runs left from the centre by the same offset.
-                        gimage.DrawLine(tickpen, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y + length_tick / 2 + lacolorbar.Height, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y - length_tick / 2)
+                        gimage.DrawLine(tickpen, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y + length_tick / 2.0F + lacolorbar.Height, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y - length_tick / 2.0F)
 
                         If boucle = borne_boucle Or Math.Round(halfaxis(boucle) / 10 ^ halfaxisamps(boucle), 0) = 10 And compteurtick_neg >= 5 Then
                             compteurtick_neg = 0
@@ -1254,7 +1254,7 @@ Partial Public Class EBSD_Interface
                             End If
 
                             Dim lataillelegende As SizeF = gimage.MeasureString(textlegende, tick)
-                            gimage.DrawLine(tickpen, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y + length_tick + lacolorbar.Height, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2, lacolorbar.Y - length_tick)
+                            gimage.DrawLine(tickpen, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y + length_tick + lacolorbar.Height, lacolorbar.X - lepohybonduit + lacolorbar.Width / 2.0F, lacolorbar.Y - length_tick)
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(lacolorbar.X - lepohybonduit + lacolorbar.Width / 2 - lataillelegende.Width / 2, lacolorbar.Y + length_tick + shift_text + lacolorbar.Height))
 
                         End If

@@ -271,7 +271,6 @@ Partial Public Class EBSD_Interface
             Dim lamatricesyminv(,) As Single
             lamatricesyminv = New Single(2, 2) {}
             matrice_rota_inv = New Single(8) {}
-            lamatricesyminv = lo_EBSD.les_phases(iphase - 1).Groupe_Ponc2
             ' Each phase gets up to 49 symmetry operators (rows 0 to 48). They are copied once
             ' into arrays so the pixel loop does not read table rows for every pixel.
             Dim s11 As Double(,) = New Double(48, lo_EBSD.Nbphase - 1) {}

@@ -582,7 +582,7 @@ Partial Public Class IMAGES_Analyses
             divideByH = 1
             divideBy = Math.Max(divideByW, divideByH)
             If IsNumeric(divideBy) And divideBy > 0 Then
-                Dim map_bitmap As New Bitmap(map_width / divideBy, map_height / divideBy)
+                Dim map_bitmap As New Bitmap(CInt(map_width / divideBy), CInt(map_height / divideBy))
                 map_bitmap.SetResolution(image_actuelle.HorizontalResolution, image_actuelle.VerticalResolution)
                 Dim mapgraph As Graphics = Graphics.FromImage(map_bitmap)
                 mapgraph.InterpolationMode = InterpolationMode.NearestNeighbor
@@ -689,7 +689,7 @@ Partial Public Class IMAGES_Analyses
             'maxi memory stream on utilise = 500Mo me semble t-il
 
             If IsNumeric(divideBy) And divideBy > 0 Then
-                Dim nimage As New Bitmap(limage.Width / divideBy, limage.Height / divideBy)
+                Dim nimage As New Bitmap(CInt(limage.Width / divideBy), CInt(limage.Height / divideBy))
                 nimage.SetResolution(limage.HorizontalResolution, limage.VerticalResolution)
                 Dim nimagegraph As Graphics = Graphics.FromImage(nimage)
                 ' Nearest neighbour keeps the original pixel values instead of blending them, so
@@ -721,7 +721,7 @@ Partial Public Class IMAGES_Analyses
                 'toutefois, tant que divideby > 32767x32767 pour resize on continue
                 'maxi memory stream on utilise = 500Mo me semble t-il
                 If IsNumeric(divideBy) And divideBy > 0 Then
-                    Dim nimage As New Bitmap(image_super.Width / divideBy, image_super.Height / divideBy)
+                    Dim nimage As New Bitmap(CInt(image_super.Width / divideBy), CInt(image_super.Height / divideBy))
                     nimage.SetResolution(image_super.HorizontalResolution, image_super.VerticalResolution)
 
                     Dim nimagegraph As Graphics = Graphics.FromImage(nimage)

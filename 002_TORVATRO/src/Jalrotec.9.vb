@@ -104,7 +104,7 @@ Partial Public Class Jalrotec
         Next
 
         ' Volumes must start at zero because the loop below adds into them.
-        For Each item In lo_Components_Box_Near_JALROTEC
+        For Each item As Texture_Component In lo_Components_Box_Near_JALROTEC
             item.Volume = 0
         Next
 
@@ -250,7 +250,7 @@ Partial Public Class Jalrotec
             Next j
         Next i
 
-        For Each item In lo_Components_Box_Near_JALROTEC
+        For Each item As Texture_Component In lo_Components_Box_Near_JALROTEC
             ' Each volume becomes a percentage of the summed f(g) over the scanned grid.
             item.Volume = (item.Volume / Tot_Ampl) * 100
         Next

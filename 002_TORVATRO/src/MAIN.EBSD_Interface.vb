@@ -11,7 +11,7 @@ Partial Public Class EBSD_Interface
         ' the message, whatever the answer.
         If GrSize Is Nothing Then
             messg = "Please perform a grain detection before"
-            Dim apc = New MessageBox(messg, , , "info")
+            Dim apc = New MessageBox(messg, False, False, "info")
             Dim reponse = apc.ShowDialog()
             If reponse = DialogResult.Yes Then
 

@@ -92,7 +92,7 @@ Partial Public Class Orange
         ' empty.
         For i = 1 To Me.NUD_Secteur.Value
             Me.ListView1.Items.Add(i.ToString)
-            Me.ListView1.Items.Item(i - 1).Checked = True
+            Me.ListView1.Items.Item(CInt(i - 1)).Checked = True
         Next
 
         DataGridView2.RowCount = 4

@@ -666,7 +666,7 @@ Partial Public Class Orange
             ReDim arraylistview(Convert.ToInt32(Me.NUD_Secteur.Value - 1))
 
             For i = 0 To Me.NUD_Secteur.Value - 1
-                If (Me.ListView1.Items(i).Checked) Then
+                If (Me.ListView1.Items(CInt(i)).Checked) Then
                     arraylistview(i) = True
                 Else
                     arraylistview(i) = False

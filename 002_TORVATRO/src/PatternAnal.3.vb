@@ -157,7 +157,7 @@ Partial Public Class PatternAnal
         ' list empty.
         For i = 1 To NUD_Secteur.Value
             ListView1.Items.Add(i.ToString)
-            ListView1.Items(i - 1).Checked = True
+            ListView1.Items(CInt(i - 1)).Checked = True
         Next i
         DataGridView2.RowCount = 4
         DataGridView2.ColumnCount = NUD_custom_sector.Value
@@ -165,8 +165,8 @@ Partial Public Class PatternAnal
         For i = 0 To NUD_custom_sector.Value - 1
             ' Str puts a leading space before positive numbers, so headers read " 1", " 2" and so
             ' on.
-            DataGridView2.Columns.Item(i).HeaderText = Str(i + 1)
-            DataGridView2.Columns(i).Width = 50
+            DataGridView2.Columns.Item(CInt(i)).HeaderText = Str(i + 1)
+            DataGridView2.Columns(CInt(i)).Width = 50
         Next i
     End Sub
     Private Sub init_pattern_anal()

@@ -442,7 +442,7 @@ Partial Public Class PatternAnal
         ListView1.Columns(0).Width = 40
         For i As Decimal = 1 To NUD_Secteur.Value
             ListView1.Items.Add(i.ToString)
-            ListView1.Items.Item(i - 1).Checked = True
+            ListView1.Items.Item(CInt(i - 1)).Checked = True
         Next
         redraw()
     End Sub

@@ -518,7 +518,7 @@ Partial Public Class Raman_Form
         End If
 
         ReDim Unique_Values(0)
-        Unique_Values(0) = the_array(0)
+        Unique_Values.SetValue(the_array(0), 0)
 
         unique_indices = 0
         For Each candidate_value In the_array
@@ -526,7 +526,7 @@ Partial Public Class Raman_Form
 
                 unique_indices += 1
                 ReDim Preserve Unique_Values(unique_indices)
-                Unique_Values(unique_indices) = candidate_value
+                Unique_Values.SetValue(candidate_value, unique_indices)
             End If
         Next
     End Function

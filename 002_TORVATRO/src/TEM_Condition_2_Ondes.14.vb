@@ -326,7 +326,7 @@ Partial Public Class TEM_Condition_2_Ondes
         Next
 
         Dim uniqueDirs As New List(Of Single())
-        For Each dir In directions
+        For Each dir As Single() In directions
             If Not uniqueDirs.Any(Function(d) Enumerable.SequenceEqual(d, dir)) AndAlso
             Not uniqueDirs.Any(Function(d) Enumerable.SequenceEqual(d, New Single() {-dir(0), -dir(1), -dir(2)})) Then
                 uniqueDirs.Add(dir)
@@ -354,14 +354,14 @@ Partial Public Class TEM_Condition_2_Ondes
         New Single() {u, t, v, w}, New Single() {t, v, u, w}, New Single() {v, u, t, w}}
 
         Dim directions As New List(Of Single())
-        For Each dir In permutations
+        For Each dir As Single() In permutations
             directions.Add(dir)
             directions.Add({-dir(0), -dir(1), -dir(2), -dir(3)})
         Next
 
         Dim uniquePlanes As New List(Of vecteur4)
 
-        For Each dir In directions
+        For Each dir As Single() In directions
             Dim myvect As New vecteur4 With {
             .H = dir(0),
             .K = dir(1),
@@ -398,7 +398,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
         Dim uniqueDirections As New List(Of Single())
 
-        For Each dir In permutations
+        For Each dir As Single() In permutations
             If Not uniqueDirections.Any(Function(d) Enumerable.SequenceEqual(d, dir)) AndAlso
            Not uniqueDirections.Any(Function(d) Enumerable.SequenceEqual(d, New Single() {-dir(0), -dir(1), -dir(2)})) Then
                 uniqueDirections.Add(dir)
@@ -431,7 +431,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
         Dim uniqueDirections As New List(Of Single())
 
-        For Each dir In permutations
+        For Each dir As Single() In permutations
             If Not uniqueDirections.Any(Function(d) Enumerable.SequenceEqual(d, dir)) AndAlso
            Not uniqueDirections.Any(Function(d) Enumerable.SequenceEqual(d, New Single() {-dir(0), -dir(1), -dir(2)})) Then
                 uniqueDirections.Add(dir)
@@ -465,7 +465,7 @@ Partial Public Class TEM_Condition_2_Ondes
         Next
 
         Dim uniqueDirs As New List(Of Single())
-        For Each dir In directions
+        For Each dir As Single() In directions
             If Not uniqueDirs.Any(Function(d) Enumerable.SequenceEqual(d, dir)) AndAlso
             Not uniqueDirs.Any(Function(d) Enumerable.SequenceEqual(d, New Single() {-dir(0), -dir(1), -dir(2)})) Then
                 uniqueDirs.Add(dir)
@@ -498,7 +498,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
         Dim uniqueDirections As New List(Of Single())
 
-        For Each dir In permutations
+        For Each dir As Single() In permutations
             If Not uniqueDirections.Any(Function(d) Enumerable.SequenceEqual(d, dir)) AndAlso
            Not uniqueDirections.Any(Function(d) Enumerable.SequenceEqual(d, New Single() {-dir(0), -dir(1), -dir(2)})) Then
                 uniqueDirections.Add(dir)

@@ -247,7 +247,7 @@ Partial Module TORVATRO_HDF5
         Dim allgroups As New List(Of String)
         allgroups = ListRootGroups(lefilename, False)  'on liste toutes les données qui se trouvent dans lefilename
         Dim allgroup_needed_type As New List(Of String)
-        For Each item In allgroups 'on ne selectionne ensuite que les groupes de type voulu
+        For Each item As String In allgroups 'on ne selectionne ensuite que les groupes de type voulu
             ' The dataset type is always the last four characters of the group name, e.g. "3_ORLI"
             ' gives "ORLI". All type codes, including X_2D, are four characters long.
             If ledatasattype = item.Substring(item.Length - 4, 4) Then

@@ -222,7 +222,7 @@ Public Class TicTacToe
             Next
         End If
 
-        For Each move In list_legalmoves
+        For Each move As LegalMove In list_legalmoves
 
             If side = COMPUTER Then
                 Board(move.posX, move.posY).owner = COMPUTER_PIECE

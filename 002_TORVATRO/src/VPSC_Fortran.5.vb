@@ -745,7 +745,7 @@ Partial Public Class VPSC_Fortran
         Dim del, d2, sel As Double
         Dim i, j As Integer
         '     !----visc: viscoplastic response for the trial stress sbar
-        Call visc(sbar, dbar, s0av, dav, sav, isc)
+        Call visc(sbar, dbar, s0av, dav, sav, isc, 0)
         '     !----calculates residues and
         '     !    prepares jacobian matrix for use in newton_raphson
         iok = 1

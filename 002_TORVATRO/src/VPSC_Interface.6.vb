@@ -139,7 +139,7 @@ ByVal oneover As Integer)
                 Mi = New Single(2, 2) {}
                 ' The whole stored path is redrawn every call, in dark grey. The current grains
                 ' are drawn afterwards and cover it.
-                EUL = EULER(sav_OR_single_phi1(i), sav_OR_single_phi0(i), sav_OR_single_phi2(i))
+                EUL = Public_Functions.EULER(sav_OR_single_phi1(i), sav_OR_single_phi0(i), sav_OR_single_phi2(i))
 
                 For il As Integer = 0 To dt.Rows.Count / 1 - 1
 
@@ -263,7 +263,7 @@ ByVal oneover As Integer)
 
             Mi = New Single(2, 2) {}
 
-            EUL = EULER(lf1(i), lf0(i), lf2(i))
+            EUL = Public_Functions.EULER(lf1(i), lf0(i), lf2(i))
 
             For il As Integer = 0 To dt.Rows.Count / 1 - 1
 

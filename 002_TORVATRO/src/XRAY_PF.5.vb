@@ -84,9 +84,9 @@ Partial Public Class XRAY_PF
             Dim Police2 As New System.Drawing.Font(lo_XIPF.Les_figure_pole(num_fig).Ecriture_FontName, 8, FontStyle.Regular)
 
             'translation en coordonnee du repère de la figure inverse 
-            xm = lo_XIPF.Les_figure_pole(num_fig).xm()
-            ym = lo_XIPF.Les_figure_pole(num_fig).ym()
-            rayon = lo_XIPF.Les_figure_pole(num_fig).rayon()
+            xm = lo_XIPF.Les_figure_pole(num_fig).xm
+            ym = lo_XIPF.Les_figure_pole(num_fig).ym
+            rayon = lo_XIPF.Les_figure_pole(num_fig).rayon
 
             'Pas le tracé 
             PasKhi = lo_XIPF.Les_figure_pole(num_fig).PasKhi

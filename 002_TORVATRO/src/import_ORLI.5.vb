@@ -107,7 +107,7 @@ Partial Class import_ORLI
         nbpoint = nbpix
 
         If nbnan > 0 Then
-            MsgSystemBox = New MessageBox("# WARNING #: " & nbnan.ToString & " NaN values have been detected in your file and replaced by 0", ,, "info")
+            MsgSystemBox = New MessageBox("# WARNING #: " & nbnan.ToString & " NaN values have been detected in your file and replaced by 0", False, False, "info")
             Resultat = MsgSystemBox.ShowDialog()
 
             If Resultat = Windows.Forms.DialogResult.Yes Then
