@@ -196,26 +196,26 @@ Partial Public Class Components_XIPF
                     .Miller_Fibre_direction = RB_mil_fibre_direction.Checked
                     .Miller_Fibre_para = RB_parallele.Checked
 
-                    .uvw.Item(0) = TB_Mu.Text
-                    .uvw.Item(1) = TB_Mv.Text
-                    .uvw.Item(2) = TB_Mw.Text
+                    .uvw(0) = TB_Mu.Text
+                    .uvw(1) = TB_Mv.Text
+                    .uvw(2) = TB_Mw.Text
 
-                    .hkl.Item(0) = TB_Mh.Text
-                    .hkl.Item(1) = TB_Mk.Text
-                    .hkl.Item(2) = TB_Ml.Text
+                    .hkl(0) = TB_Mh.Text
+                    .hkl(1) = TB_Mk.Text
+                    .hkl(2) = TB_Ml.Text
 
                     ' Euler and min both take the lower-bound fields.
-                    .Euler.Item(0) = TB_P1.Text
-                    .Euler.Item(1) = TB_P0.Text
-                    .Euler.Item(2) = TB_P2.Text
+                    .Euler(0) = TB_P1.Text
+                    .Euler(1) = TB_P0.Text
+                    .Euler(2) = TB_P2.Text
 
-                    .min.Item(0) = TB_P1.Text
-                    .min.Item(1) = TB_P0.Text
-                    .min.Item(2) = TB_P2.Text
+                    .min(0) = TB_P1.Text
+                    .min(1) = TB_P0.Text
+                    .min(2) = TB_P2.Text
 
-                    .max.Item(0) = TB_P1max.Text
-                    .max.Item(1) = TB_P0max.Text
-                    .max.Item(2) = TB_P2max.Text
+                    .max(0) = TB_P1max.Text
+                    .max(1) = TB_P0max.Text
+                    .max(2) = TB_P2max.Text
 
                     .Component_Sample_Symmetry = CB_SampleSymIdeal.SelectedItem
 

@@ -46,7 +46,7 @@ Partial Public Class EBSD_Corrections_noise
         ' With one phase the operators are loaded once here; with several, they are copied from
         ' QuatSymcub for each phase inside the loop.
         If lo_EBSD.Nbphase = 1 Then
-            datatempsym = lo_EBSD.LesQuatSyms.Item(0)
+            datatempsym = lo_EBSD.LesQuatSyms(0)
             nbsym = datatempsym.Rows.Count
             For ooo = 0 To nbsym - 1
                 dblArrsym(ooo).q1 = datatempsym.Rows(ooo).Item(0)
@@ -59,8 +59,8 @@ Partial Public Class EBSD_Corrections_noise
         ReDim QuatSymcub(48, lo_EBSD.Nbphase - 1)
 
         For p = 0 To lo_EBSD.Nbphase - 1
-            datatempsym = lo_EBSD.LesQuatSyms.Item(p)
-            For ooo = 0 To lo_EBSD.LesQuatSyms.Item(p).Rows.Count - 1
+            datatempsym = lo_EBSD.LesQuatSyms(p)
+            For ooo = 0 To lo_EBSD.LesQuatSyms(p).Rows.Count - 1
                 QuatSymcub(ooo, p).q1 = datatempsym.Rows(ooo).Item(0)
                 QuatSymcub(ooo, p).q2 = datatempsym.Rows(ooo).Item(1)
                 QuatSymcub(ooo, p).q3 = datatempsym.Rows(ooo).Item(2)
@@ -94,7 +94,7 @@ Partial Public Class EBSD_Corrections_noise
                 ' LesQuatSyms.Item(iphase - 1), and only neighbours of phase iphase are averaged.
                 For iphase = 1 To lo_EBSD.Nbphase
                     If lo_EBSD.Nbphase > 1 Then
-                        nbsym = lo_EBSD.LesQuatSyms.Item(iphase - 1).Rows.Count
+                        nbsym = lo_EBSD.LesQuatSyms(iphase - 1).Rows.Count
                         For ooo = 0 To nbsym - 1
                             dblArrsym(ooo).q1 = QuatSymcub(ooo, iphase - 1).q1
                             dblArrsym(ooo).q2 = QuatSymcub(ooo, iphase - 1).q2

@@ -68,7 +68,7 @@ Partial Public Class EBSD_Interface
                     If lo_EBSD.Phase(nx, ny) <> 0 Then
 
                         ' LesQuatSyms is zero-based, so phase n uses entry n - 1.
-                        seqphase = lo_EBSD.LesQuatSyms.Item(CInt(lo_EBSD.Phase(nx, ny) - 1))
+                        seqphase = lo_EBSD.LesQuatSyms(CInt(lo_EBSD.Phase(nx, ny) - 1))
 
                         Dim nligne As Integer = seqphase.Rows.Count
                         Dim Angles(nligne - 1) As Single

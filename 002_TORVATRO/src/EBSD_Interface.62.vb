@@ -459,19 +459,19 @@ Partial Public Class EBSD_Interface
             ' and table indexes at 0.
             If lo_EBSD.Nbphase = 1 Then
 
-                nbsymmetrie = lo_EBSD.LesMatSyms.Item(0).Rows.Count
+                nbsymmetrie = lo_EBSD.LesMatSyms(0).Rows.Count
 
                 For i = 0 To nbsymmetrie - 1
 
-                    Matscolodata1_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(0)
-                    Matscolodata2_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(1)
-                    Matscolodata3_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(2)
-                    Matscolodata4_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(3)
-                    Matscolodata5_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(4)
-                    Matscolodata6_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(5)
-                    Matscolodata7_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(6)
-                    Matscolodata8_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(7)
-                    Matscolodata9_(i) = lo_EBSD.LesMatSyms.Item(0).Rows(i).Item(8)
+                    Matscolodata1_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(0)
+                    Matscolodata2_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(1)
+                    Matscolodata3_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(2)
+                    Matscolodata4_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(3)
+                    Matscolodata5_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(4)
+                    Matscolodata6_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(5)
+                    Matscolodata7_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(6)
+                    Matscolodata8_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(7)
+                    Matscolodata9_(i) = lo_EBSD.LesMatSyms(0).Rows(i).Item(8)
 
                 Next
             End If
@@ -503,20 +503,20 @@ Partial Public Class EBSD_Interface
                         symm1 = EULER1D(phi1new_2(mm, mi), phi0new_2(mm, mi), phi2new_2(mm, mi))
                         symm2 = EULER1D(phi1new_2(mm + 1, mi), phi0new_2(mm + 1, mi), phi2new_2(mm + 1, mi))
                         If lo_EBSD.Nbphase > 1 Then
-                            nbsymmetrie = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows.Count
+                            nbsymmetrie = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows.Count
 
 
                             For o = 0 To nbsymmetrie - 1
                                 '1eres colonnes des symtries
-                                Matscolodata1_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(0)
-                                Matscolodata2_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(1)
-                                Matscolodata3_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(2)
-                                Matscolodata4_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(3)
-                                Matscolodata5_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(4)
-                                Matscolodata6_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(5)
-                                Matscolodata7_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(6)
-                                Matscolodata8_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(7)
-                                Matscolodata9_(o) = lo_EBSD.LesMatSyms.Item(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(8)
+                                Matscolodata1_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(0)
+                                Matscolodata2_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(1)
+                                Matscolodata3_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(2)
+                                Matscolodata4_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(3)
+                                Matscolodata5_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(4)
+                                Matscolodata6_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(5)
+                                Matscolodata7_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(6)
+                                Matscolodata8_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(7)
+                                Matscolodata9_(o) = lo_EBSD.LesMatSyms(phasnew_2(mm + 1, mi) - 1).Rows(o).Item(8)
                             Next
 
                         End If

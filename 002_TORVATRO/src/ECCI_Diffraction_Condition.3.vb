@@ -42,7 +42,7 @@ Partial Public Class ECCI_Diffraction_Condition
             Dim phi22 As Single = 0
             Dim phi33, ch1, ch2, ch3 As Single
             phi33 = 0
-            YZYZ = ModulepublicDeclarations.EULER(phi11, phi22, phi33)
+            YZYZ = Public_Functions.EULER(phi11, phi22, phi33)
 
             Dim sy As Integer = LesMatSyms(0).Rows.Count
 
@@ -55,7 +55,7 @@ Partial Public Class ECCI_Diffraction_Condition
             For jjj = 0 To LesMatSyms(0).Rows.Count - 1
                 com += 1
                 'เปลี่ยนทิศระนาบให้ตรงกับสมมาตรและตามแนว X
-                YRT = ModulepublicDeclarations.MULTMATtable(YZYZ, LesMatSyms(0), jjj)
+                YRT = Public_Functions.MULTMATtable(YZYZ, LesMatSyms(0), jjj)
                 ' Component n uses column n of YRT, so (h k l) is multiplied as a row vector.
                 ch1 = YRT(0, 0) * hh + YRT(1, 0) * kk + YRT(2, 0) * ll
                 ch2 = YRT(0, 1) * hh + YRT(1, 1) * kk + YRT(2, 1) * ll

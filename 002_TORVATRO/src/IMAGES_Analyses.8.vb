@@ -10,7 +10,7 @@ Partial Public Class IMAGES_Analyses
         ' ItemSelectionChanged fires for deselection too, and only the newly selected item is
         ' acted on.
         If e.IsSelected = True Then
-            For Each item In ListView1.Items
+            For Each item As ListViewItem In ListView1.Items
                 item.ForeColor = Color.DodgerBlue
 
             Next

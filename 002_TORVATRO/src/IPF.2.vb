@@ -285,7 +285,7 @@ Partial Public Class IPF
 
         le_niveau = Lo_xipf_trace.Les_figure_pole_inverse(num_fig).Nb_Niveaux - 1
         ' phi is coloured on the jet scale between the first and last level.
-        Colorref = jetcolorbar(Lo_xipf_trace.Les_figure_pole_inverse(num_fig).Levels.Item(0), Lo_xipf_trace.Les_figure_pole_inverse(num_fig).Levels.Item(le_niveau), phi)
+        Colorref = jetcolorbar(Lo_xipf_trace.Les_figure_pole_inverse(num_fig).Levels(0), Lo_xipf_trace.Les_figure_pole_inverse(num_fig).Levels(le_niveau), phi)
 
         Dim vec1 As vecteur
         Dim vec2 As vecteur

@@ -656,7 +656,7 @@ Partial Public Class Optical_Microscopy_Interface
         If e.IsSelected Then
             ' Only runs when an item becomes selected. The event also fires for the item losing
             ' selection.
-            For Each item In ListView1.Items
+            For Each item As ListViewItem In ListView1.Items
                 item.ForeColor = System.Drawing.Color.DodgerBlue
             Next
 

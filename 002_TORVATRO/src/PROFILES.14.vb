@@ -112,9 +112,9 @@ Partial Public Class PROFILES
                 Next y
 
             End If
-            lemaxdugraph = Matrix.Max(maxintensityprofile)
-            lemax2theta = Matrix.Max(TwoTheta)
-            lemin2theta = Matrix.Min(TwoTheta)
+            lemaxdugraph = Accord.Math.Matrix.Max(maxintensityprofile)
+            lemax2theta = Accord.Math.Matrix.Max(TwoTheta)
+            lemin2theta = Accord.Math.Matrix.Min(TwoTheta)
 
             Chart_prof.Series.Add(2)
             Chart_prof.Series.Add(3)
@@ -158,7 +158,7 @@ Partial Public Class PROFILES
             End If
             ' Recomputed because the log pass above can replace values. Only the autoscale branch
             ' below reads lemaxdugraph.
-            lemaxdugraph = Matrix.Max(maxintensityprofile)
+            lemaxdugraph = Accord.Math.Matrix.Max(maxintensityprofile)
 
             '****************************************************
             'builds the summed profile

@@ -25,12 +25,12 @@ Partial Public Class Properties_textures
                 ' All four cases use the same 5° grid over 0–360, 0–180 and 0–360. Btn_prop reads
                 ' these steps back for the volume and the radian steps, so a change here changes
                 ' those results too.
-                lo_ODF_Sections_properties.Pas_Phi1 = 5.
-                lo_ODF_Sections_properties.Pas_Phi0 = 5.
-                lo_ODF_Sections_properties.Pas_Phi2 = 5.
-                lo_ODF_Sections_properties.Phi1MaxVal = 360.
-                lo_ODF_Sections_properties.Phi0MaxVal = 180.
-                lo_ODF_Sections_properties.Phi2MaxVal = 360.
+                lo_ODF_Sections_properties.Pas_Phi1 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi0 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi2 = 5.0
+                lo_ODF_Sections_properties.Phi1MaxVal = 360.0
+                lo_ODF_Sections_properties.Phi0MaxVal = 180.0
+                lo_ODF_Sections_properties.Phi2MaxVal = 360.0
                 lo_ODF_Sections_properties.Calcul_Sections_CLMN_VB(mypath, DirName_TORVATRO_properties)
             Case Is = "ORLI"
                 lo_ODF_Sections_properties = New Euler_Section
@@ -49,12 +49,12 @@ Partial Public Class Properties_textures
                 ' trace's sample.
                 lo_ODF_Sections_properties.l_ODF.la_phase = lo_ORLI.laphase
                 lo_ODF_Sections_properties.Type = 1
-                lo_ODF_Sections_properties.Pas_Phi1 = 5.
-                lo_ODF_Sections_properties.Pas_Phi0 = 5.
-                lo_ODF_Sections_properties.Pas_Phi2 = 5.
-                lo_ODF_Sections_properties.Phi1MaxVal = 360.
-                lo_ODF_Sections_properties.Phi0MaxVal = 180.
-                lo_ODF_Sections_properties.Phi2MaxVal = 360.
+                lo_ODF_Sections_properties.Pas_Phi1 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi0 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi2 = 5.0
+                lo_ODF_Sections_properties.Phi1MaxVal = 360.0
+                lo_ODF_Sections_properties.Phi0MaxVal = 180.0
+                lo_ODF_Sections_properties.Phi2MaxVal = 360.0
                 lo_ODF_Sections_properties.Calcul_Sections_VB(mypath, DirName_TORVATRO_properties)
             Case Is = "EBSD"
                 lo_ODF_Sections_properties = New Euler_Section
@@ -67,12 +67,12 @@ Partial Public Class Properties_textures
                 lo_ODF_Sections_properties.l_ODF = Lo_xipf_trace.l_ODF
                 lo_ODF_Sections_properties.l_ODF.la_phase = Lo_xipf_trace.Lo_Sample.la_Phase
                 lo_ODF_Sections_properties.Type = 1
-                lo_ODF_Sections_properties.Pas_Phi1 = 5.
-                lo_ODF_Sections_properties.Pas_Phi0 = 5.
-                lo_ODF_Sections_properties.Pas_Phi2 = 5.
-                lo_ODF_Sections_properties.Phi1MaxVal = 360.
-                lo_ODF_Sections_properties.Phi0MaxVal = 180.
-                lo_ODF_Sections_properties.Phi2MaxVal = 360.
+                lo_ODF_Sections_properties.Pas_Phi1 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi0 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi2 = 5.0
+                lo_ODF_Sections_properties.Phi1MaxVal = 360.0
+                lo_ODF_Sections_properties.Phi0MaxVal = 180.0
+                lo_ODF_Sections_properties.Phi2MaxVal = 360.0
                 lo_ODF_Sections_properties.Calcul_Sections_VB(mypath, DirName_TORVATRO_properties)
             Case Is = "E_3D"
                 lo_ODF_Sections_properties = New Euler_Section
@@ -85,12 +85,12 @@ Partial Public Class Properties_textures
                 lo_ODF_Sections_properties.l_ODF = Lo_xipf_trace.l_ODF
                 lo_ODF_Sections_properties.l_ODF.la_phase = Lo_xipf_trace.Lo_Sample.la_Phase
                 lo_ODF_Sections_properties.Type = 1
-                lo_ODF_Sections_properties.Pas_Phi1 = 5.
-                lo_ODF_Sections_properties.Pas_Phi0 = 5.
-                lo_ODF_Sections_properties.Pas_Phi2 = 5.
-                lo_ODF_Sections_properties.Phi1MaxVal = 360.
-                lo_ODF_Sections_properties.Phi0MaxVal = 180.
-                lo_ODF_Sections_properties.Phi2MaxVal = 360.
+                lo_ODF_Sections_properties.Pas_Phi1 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi0 = 5.0
+                lo_ODF_Sections_properties.Pas_Phi2 = 5.0
+                lo_ODF_Sections_properties.Phi1MaxVal = 360.0
+                lo_ODF_Sections_properties.Phi0MaxVal = 180.0
+                lo_ODF_Sections_properties.Phi2MaxVal = 360.0
                 lo_ODF_Sections_properties.Calcul_Sections_VB(mypath, DirName_TORVATRO_properties)
         End Select
     End Sub

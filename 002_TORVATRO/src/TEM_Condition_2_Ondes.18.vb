@@ -35,30 +35,30 @@ Partial Public Class TEM_Condition_2_Ondes
             If x.Checked = True Then
                 ' Each equivalent plane of a checked family becomes its own entry, carrying the
                 ' family's dhkl, structure factors, intensity and colour.
-                For A = 0 To les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).les_plans.count - 1
+                For A = 0 To les_phases(0).les_familles_de_plans(Unite_Selectionnee).les_plans.count - 1
 
 
                     Dim tempo As un_plan
                     tempo = New un_plan
 
-                    tempo.lafamille = "(" & CStr(les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).h) & CStr(les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).k) & CStr(les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).l) & ")"
+                    tempo.lafamille = "(" & CStr(les_phases(0).les_familles_de_plans(Unite_Selectionnee).h) & CStr(les_phases(0).les_familles_de_plans(Unite_Selectionnee).k) & CStr(les_phases(0).les_familles_de_plans(Unite_Selectionnee).l) & ")"
 
-                    tempo.h_int = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).les_plans.Item(A).h
-                    tempo.k_int = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).les_plans.Item(A).k
-                    tempo.l_int = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).les_plans.Item(A).l
+                    tempo.h_int = les_phases(0).les_familles_de_plans(Unite_Selectionnee).les_plans.Item(A).h
+                    tempo.k_int = les_phases(0).les_familles_de_plans(Unite_Selectionnee).les_plans.Item(A).k
+                    tempo.l_int = les_phases(0).les_familles_de_plans(Unite_Selectionnee).les_plans.Item(A).l
 
-                    tempo.dhkl = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).dhkl
-                    tempo.fact_struct = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).fact_structure_pour_1VOLT
-                    tempo.fact_struct_norm = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).fact_structure_pour_1VOLT_norm
-                    tempo.intensity = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).Intensity_Normalised
-                    tempo.couleur = les_phases.Item(0).les_familles_de_plans.Item(Unite_Selectionnee).couleur
+                    tempo.dhkl = les_phases(0).les_familles_de_plans(Unite_Selectionnee).dhkl
+                    tempo.fact_struct = les_phases(0).les_familles_de_plans(Unite_Selectionnee).fact_structure_pour_1VOLT
+                    tempo.fact_struct_norm = les_phases(0).les_familles_de_plans(Unite_Selectionnee).fact_structure_pour_1VOLT_norm
+                    tempo.intensity = les_phases(0).les_familles_de_plans(Unite_Selectionnee).Intensity_Normalised
+                    tempo.couleur = les_phases(0).les_familles_de_plans(Unite_Selectionnee).couleur
                     tempo.laphase = 0
 
                     Dim axe_zone As Integer = 2
                     ' Zone axis 1 when RB_X_in_a is checked, else 2.
                     If Me.RB_X_in_a.Checked = True Then axe_zone = 1
 
-                    Dim hkl As vecteur = PlaneNormalToCartesian(tempo.h_int, tempo.k_int, tempo.l_int, les_phases.Item(0), axe_zone)
+                    Dim hkl As vecteur = PlaneNormalToCartesian(tempo.h_int, tempo.k_int, tempo.l_int, les_phases(0), axe_zone)
 
                     tempo.h = hkl.x
                     tempo.k = hkl.y

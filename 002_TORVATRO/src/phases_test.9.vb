@@ -577,7 +577,7 @@ Partial Public Class phases_test
                 ' draw_ok stays False while every atom node is checked, so AfterCheck does not
                 ' replot once per node. A single plot follows.
                 draw_ok = False
-                For Each item In TreeView_phase_atoms.Nodes
+                For Each item As TreeNode In TreeView_phase_atoms.Nodes
                     item.Checked = True
                 Next
 

@@ -533,7 +533,7 @@ REDO:
             ' Returns the IPF colour plus the polar angle and the normalised radius of the
             ' direction inside the fundamental sector. The radius is scaled by b, or by 2·b for
             ' cubic.
-            lerhotheta = projection_IPF_couleur_NEW(axex, axey, axez, lo_EBSD.les_phases.Item(lp - 1), u, v, w, U1, V1, W1, h1, k1, l1, lo_EBSD.LesMatSyms(lp - 1).Rows.Count)
+            lerhotheta = projection_IPF_couleur_NEW(axex, axey, axez, lo_EBSD.les_phases(lp - 1), u, v, w, U1, V1, W1, h1, k1, l1, lo_EBSD.LesMatSyms(lp - 1).Rows.Count)
             lacouleur = lerhotheta.lacouleur
             ' From here on phi holds the angle returned by the projection, in radians as used by
             ' Cos and Sin. It no longer holds the sector angle in degrees.
@@ -626,7 +626,7 @@ REDO:
             If Not il_est_dans_le_plan_hexag Then
                 lesmillers = Vect_to_Miller_IPF(adxx, adyx, adzx)
             Else
-                lesmillers = Vect_to_Miller_IPF_HEX(adxx, adyx, adzx, lo_EBSD.les_phases.Item(lp - 1).latt_a, lo_EBSD.les_phases.Item(lp - 1).latt_c, lo_EBSD.les_phases.Item(lp - 1).latt_ga)
+                lesmillers = Vect_to_Miller_IPF_HEX(adxx, adyx, adzx, lo_EBSD.les_phases(lp - 1).latt_a, lo_EBSD.les_phases(lp - 1).latt_c, lo_EBSD.les_phases(lp - 1).latt_ga)
             End If
             Dim ledirection_indice_miller As String
             ' For example "< 1 ; 1 ; 1 >". The label takes the IPF colour of the mark.
@@ -779,7 +779,7 @@ REGOTO:
                 'I give it just a vector and IPF. It return the right color, theta and rho
 
                 'on recupere la couleur de lipf
-                lerhotheta = projection_IPF_couleur_NEW(adxx, adyx, adzx, lo_EBSD.les_phases.Item(lp - 1), u, v, w, U1, V1, W1, h1, k1, l1, lo_EBSD.LesMatSyms(lp - 1).Rows.Count)
+                lerhotheta = projection_IPF_couleur_NEW(adxx, adyx, adzx, lo_EBSD.les_phases(lp - 1), u, v, w, U1, V1, W1, h1, k1, l1, lo_EBSD.LesMatSyms(lp - 1).Rows.Count)
                 lacouleur = lerhotheta.lacouleur
                 phi = lerhotheta.theta
                 rhoipf = lerhotheta.rho
@@ -937,7 +937,7 @@ GoTo3:
                         axey1 = axey1 / Norme
                         axez1 = axez1 / Norme
 
-                        lerhotheta = projection_IPF_couleur_NEW(axex1, axey1, axez1, lo_EBSD.les_phases.Item(lp - 1), u, v, w, U1, V1, W1, h1, k1, l1, lo_EBSD.LesMatSyms(lp - 1).Rows.Count)
+                        lerhotheta = projection_IPF_couleur_NEW(axex1, axey1, axez1, lo_EBSD.les_phases(lp - 1), u, v, w, U1, V1, W1, h1, k1, l1, lo_EBSD.LesMatSyms(lp - 1).Rows.Count)
                         phi = lerhotheta.theta
                         rhoipf = lerhotheta.rho
 
@@ -1030,7 +1030,7 @@ next4:
                         If Not il_est_dans_le_plan_hexag Then
                             lesmillers = Vect_to_Miller_IPF(axex1, axey1, axez1)
                         Else
-                            lesmillers = Vect_to_Miller_IPF_HEX(axex1, axey1, axez1, lo_EBSD.les_phases.Item(lp - 1).latt_a, lo_EBSD.les_phases.Item(lp - 1).latt_c, lo_EBSD.les_phases.Item(lp - 1).latt_ga)
+                            lesmillers = Vect_to_Miller_IPF_HEX(axex1, axey1, axez1, lo_EBSD.les_phases(lp - 1).latt_a, lo_EBSD.les_phases(lp - 1).latt_c, lo_EBSD.les_phases(lp - 1).latt_ga)
                         End If
 
                         ' The angle is stored in radians and shown in degrees to one decimal. For
