@@ -246,8 +246,8 @@ Partial Public Class EBSD_Imports
 
                     Dim slice As Integer = 0
                     Dim tableau As Single(,) = LireSliceHyperslab(file_id, folder_name & "/EBSD/Header/StaticBackground", slice)
-                    Dim minima As Single = tableau.Cast(Of Single)().Min
-                    Dim maxima As Single = tableau.Cast(Of Single)().Max
+                    Dim minima As Single = tableau.Min
+                    Dim maxima As Single = tableau.Max
                     ' Indexed (column, row), which is the transpose of tableau. A 2×3 slice gives
                     ' a 3×2 colour array.
                     Dim lacouleur(tableau.GetLength(1) - 1, tableau.GetLength(0) - 1) As Color
