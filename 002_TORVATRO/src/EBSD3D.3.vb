@@ -9,7 +9,7 @@ Partial Public Class EBSD3D
     ''' Fills lesdata_EB3D with one value per voxel for the quantity named in laquantite. Names must
     ''' match exactly, including the leading space.
     ''' </summary>
-    Private Sub loadlesdata_EB3D(ByVal laquantite As String)
+    Friend Sub loadlesdata_EB3D(ByVal laquantite As String)
         ' The array is replaced before any quantity is read, so an early exit or an empty case
         ' leaves zeros, not the previous map.
         lesdata_EB3D = New Single(lo_E_3D.NbpixX - 1, lo_E_3D.NbpixY - 1, lo_E_3D.NbpixZ - 1) {}

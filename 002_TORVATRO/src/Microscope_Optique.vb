@@ -306,7 +306,7 @@ Partial Public Class Microscope_Optique
     ''' <summary>
     ''' liste_microscope is Nothing until filled, so its Length cannot be read before then.
     ''' </summary>
-    Dim liste_microscope As Opti_Microscope()
+    Dim liste_microscope As OPTI.Opti_Microscope()
     'Kernels of filters'
 
 
