@@ -7,6 +7,7 @@ Imports Accord.Video
 Imports Accord.Video.DirectShow
 
 Imports PureHDF
+Imports TORVATRO.Schmid_factor
 
 Partial Public Class Crystal_Plasticity_EBSD
     Inherits System.Windows.Forms.Form

@@ -20,6 +20,10 @@ Partial Public Class EBSD_Interface
     ''' </summary>
     Dim lesjdg(0)() As Un_TALLAZA
     Private IsDragging As Boolean = False
+    ' ends of the measuring / instant-plot line drawn on the map, as in MAIN and Raman_Form
+    Dim x1, x2, y1, y2 As Integer
+    Public LongueurMesure As Single
+    Public igraph As Boolean
     Private nbzoomcount As Integer = 0
     Dim Brush_instantplot As New System.Drawing.SolidBrush(Color.FromArgb(255, 38, 46, 54))
     Dim pen_instantplot As Pen = New Pen(Color.FromArgb(255, 38, 46, 54), 3.0F)

@@ -1,5 +1,6 @@
 Option Strict Off
 Option Explicit On
+Imports TORVATRO.PROF_Fit_Param
 
 Partial Public Class Grain_Detection
 

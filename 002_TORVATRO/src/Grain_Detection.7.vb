@@ -16,6 +16,7 @@ Imports System.Numerics
 Imports Accord.MachineLearning
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Runtime.InteropServices
+Imports TORVATRO.PROF_Fit_Param
 
 Partial Public Class Grain_Detection
 

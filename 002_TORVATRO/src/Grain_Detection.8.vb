@@ -1,3 +1,4 @@
+Imports TORVATRO.PROF_Fit_Param
 Partial Public Class Grain_Detection
 
 

@@ -31,7 +31,7 @@ Partial Public Class Jalrotec
 
             ' Without a chosen colorbar nothing is updated, not even the warning colours on the
             ' min and max controls.
-            If MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.name Is Nothing Then Exit Sub
+            If Me.colorbar_PF_jalrotec_isoline.name Is Nothing Then Exit Sub
             ' An empty or inverted range only marks the two limits in red. The level boxes and
             ' buttons keep their previous values.
             If Intens_Min >= Intens_Max Then
@@ -44,8 +44,8 @@ Partial Public Class Jalrotec
                 Dim colorbar_intervals() As Single
                 ' Both calls must take the same arguments so that the colours and intervals
                 ' describe the same colorbar.
-                colorbar_couleurs = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.progression_type).couleurs
-                colorbar_intervals = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.progression_type).intervals
+                colorbar_couleurs = Get_Colorbars_Structure(300, 100, Me.colorbar_PF_jalrotec_isoline.name, Me.colorbar_PF_jalrotec_isoline.Reverse, Me.colorbar_PF_jalrotec_isoline.custom_color1, Me.colorbar_PF_jalrotec_isoline.custom_color2, Me.colorbar_PF_jalrotec_isoline.mono_color, Me.colorbar_PF_jalrotec_isoline.progression_type).couleurs
+                colorbar_intervals = Get_Colorbars_Structure(300, 100, Me.colorbar_PF_jalrotec_isoline.name, Me.colorbar_PF_jalrotec_isoline.Reverse, Me.colorbar_PF_jalrotec_isoline.custom_color1, Me.colorbar_PF_jalrotec_isoline.custom_color2, Me.colorbar_PF_jalrotec_isoline.mono_color, Me.colorbar_PF_jalrotec_isoline.progression_type).intervals
                 levels(1) = Intens_Min
                 Select Case CB_evol_Textures.SelectedItem
                     Case "Linear"
@@ -135,11 +135,11 @@ Partial Public Class Jalrotec
                 levels(1) = Intens_Min
                 ' Unlike the pole-figure routine, the red or blue range check above still runs
                 ' when no ODF colorbar is chosen.
-                If MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.name Is Nothing Then Exit Sub
+                If Me.colorbar_EUL_jalrotec_isoline.name Is Nothing Then Exit Sub
                 Dim colorbar_couleurs() As System.Drawing.Color
                 Dim colorbar_intervals() As Single
-                colorbar_couleurs = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.progression_type).couleurs
-                colorbar_intervals = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.progression_type).intervals
+                colorbar_couleurs = Get_Colorbars_Structure(300, 100, Me.colorbar_EUL_jalrotec_isoline.name, Me.colorbar_EUL_jalrotec_isoline.Reverse, Me.colorbar_EUL_jalrotec_isoline.custom_color1, Me.colorbar_EUL_jalrotec_isoline.custom_color2, Me.colorbar_EUL_jalrotec_isoline.mono_color, Me.colorbar_EUL_jalrotec_isoline.progression_type).couleurs
+                colorbar_intervals = Get_Colorbars_Structure(300, 100, Me.colorbar_EUL_jalrotec_isoline.name, Me.colorbar_EUL_jalrotec_isoline.Reverse, Me.colorbar_EUL_jalrotec_isoline.custom_color1, Me.colorbar_EUL_jalrotec_isoline.custom_color2, Me.colorbar_EUL_jalrotec_isoline.mono_color, Me.colorbar_EUL_jalrotec_isoline.progression_type).intervals
                 Select Case CB_evol_ODF.SelectedItem
                     Case "Linear"
                         For k = 2 To NUD_nblevel_EUL.Value
@@ -204,12 +204,12 @@ Partial Public Class Jalrotec
 
         Try
             Dim levels(12) As Single
-            If MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.name Is Nothing Then Exit Sub
+            If Me.colorbar_PF_jalrotec_isoline.name Is Nothing Then Exit Sub
 
             Dim colorbar_couleurs() As System.Drawing.Color
             Dim colorbar_intervals() As Single
-            colorbar_couleurs = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.progression_type).couleurs
-            colorbar_intervals = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_PF_jalrotec_isoline.progression_type).intervals
+            colorbar_couleurs = Get_Colorbars_Structure(300, 100, Me.colorbar_PF_jalrotec_isoline.name, Me.colorbar_PF_jalrotec_isoline.Reverse, Me.colorbar_PF_jalrotec_isoline.custom_color1, Me.colorbar_PF_jalrotec_isoline.custom_color2, Me.colorbar_PF_jalrotec_isoline.mono_color, Me.colorbar_PF_jalrotec_isoline.progression_type).couleurs
+            colorbar_intervals = Get_Colorbars_Structure(300, 100, Me.colorbar_PF_jalrotec_isoline.name, Me.colorbar_PF_jalrotec_isoline.Reverse, Me.colorbar_PF_jalrotec_isoline.custom_color1, Me.colorbar_PF_jalrotec_isoline.custom_color2, Me.colorbar_PF_jalrotec_isoline.mono_color, Me.colorbar_PF_jalrotec_isoline.progression_type).intervals
             ' Levels are read back from the text boxes, so user edits take effect. Text that CSng
             ' cannot parse, including an empty box, ends in the Catch and closes the form. All
             ' twelve boxes are parsed, so unused ones must still hold a number.
@@ -251,12 +251,12 @@ Partial Public Class Jalrotec
 
         Try
             Dim levels(12) As Single
-            If MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.name Is Nothing Then Exit Sub
+            If Me.colorbar_EUL_jalrotec_isoline.name Is Nothing Then Exit Sub
 
             Dim colorbar_couleurs() As System.Drawing.Color
             Dim colorbar_intervals() As Single
-            colorbar_couleurs = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.progression_type).couleurs
-            colorbar_intervals = Get_Colorbars_Structure(300, 100, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.name, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.Reverse, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color1, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.custom_color2, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.mono_color, MODULE_JALROTEC.colorbar_EUL_jalrotec_isoline.progression_type).intervals
+            colorbar_couleurs = Get_Colorbars_Structure(300, 100, Me.colorbar_EUL_jalrotec_isoline.name, Me.colorbar_EUL_jalrotec_isoline.Reverse, Me.colorbar_EUL_jalrotec_isoline.custom_color1, Me.colorbar_EUL_jalrotec_isoline.custom_color2, Me.colorbar_EUL_jalrotec_isoline.mono_color, Me.colorbar_EUL_jalrotec_isoline.progression_type).couleurs
+            colorbar_intervals = Get_Colorbars_Structure(300, 100, Me.colorbar_EUL_jalrotec_isoline.name, Me.colorbar_EUL_jalrotec_isoline.Reverse, Me.colorbar_EUL_jalrotec_isoline.custom_color1, Me.colorbar_EUL_jalrotec_isoline.custom_color2, Me.colorbar_EUL_jalrotec_isoline.mono_color, Me.colorbar_EUL_jalrotec_isoline.progression_type).intervals
             ' ODF levels are read back from the text boxes, with the same parsing rule as the
             ' pole-figure boxes.
             levels(1) = CSng(TB_1.Text)

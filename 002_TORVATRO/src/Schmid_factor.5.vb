@@ -339,7 +339,7 @@ Partial Public Class Schmid_factor
     ''' outside borneinf to bornesup. Both bounds are inclusive: with -10 and 10, "10" passes and
     ''' "10.5" fails.
     ''' </summary>
-    Public Function checkTB(letext As String, borneinf As Single, bornesup As Single, leTB As TextBox) As Boolean
+    Public Shared Function checkTB(letext As String, borneinf As Single, bornesup As Single, leTB As TextBox) As Boolean
         Dim letexte As String
         letexte = leTB.Text.ToString
         Dim result As Boolean

@@ -1,3 +1,4 @@
+Imports TORVATRO.Schmid_factor
 Partial Public Class VPSC_Interface
     Inherits System.Windows.Forms.Form
 

@@ -1,0 +1,393 @@
+Imports System.Globalization
+
+''' <summary>
+''' Shared helpers of the maps, statistics and orientation code: text formatting, file names,
+''' statistics, colour scales and small vector/matrix operations.
+''' </summary>
+Module Missing_Functions
+
+#Region "Text and file names"
+
+    ''' <summary>
+    ''' Pads letexte with spaces to a fixed width: a positive largeur pads on the right (left
+    ''' aligned), a negative one on the left (right aligned). Longer texts are kept whole.
+    ''' </summary>
+    Public Function Fill_Space(ByVal largeur As Integer, ByVal letexte As String) As String
+        If largeur >= 0 Then Return letexte.PadRight(largeur)
+        Return letexte.PadLeft(-largeur)
+    End Function
+
+    ''' <summary>
+    ''' Short text of a value: at most six significant digits, in scientific notation when the
+    ''' value is very large or very small.
+    ''' </summary>
+    Public Function Single_to_string_max(ByVal lavaleur As Single) As String
+        Return lavaleur.ToString("G6")
+    End Function
+
+    ''' <summary>
+    ''' Writes lavaleur as a mantissa with nb decimals times a power of ten, the exponent in
+    ''' superscript digits: 12345 with nb 2 gives "1.23×10⁴".
+    ''' </summary>
+    Public Function SciE_to_10power(ByVal lavaleur As Single, ByVal nb As Integer) As String
+        If lavaleur = 0 Or Single.IsNaN(lavaleur) Or Single.IsInfinity(lavaleur) Then Return lavaleur.ToString
+        Dim exposant As Integer = CInt(Math.Floor(Math.Log10(Math.Abs(lavaleur))))
+        Dim mantisse As Double = Math.Round(lavaleur / 10 ^ exposant, nb)
+        If Math.Abs(mantisse) >= 10 Then
+            mantisse /= 10
+            exposant += 1
+        End If
+        Dim exposants As String = "⁰¹²³⁴⁵⁶⁷⁸⁹"
+        Dim texte_exp As String = If(exposant < 0, "⁻", "")
+        For Each chiffre As Char In Math.Abs(exposant).ToString
+            texte_exp &= exposants(AscW(chiffre) - AscW("0"c))
+        Next
+        Return mantisse.ToString("F" & nb.ToString) & "×10" & texte_exp
+    End Function
+
+    ''' <summary>
+    ''' Name of a new file next to fichier: its extension (e.g. ".ebsd.torvatro") is replaced by
+    ''' suffixe and the first number giving a file that does not exist yet, then the extension:
+    ''' "C:\d\s1.ebsd.torvatro" with "_SUB_" gives "C:\d\s1_SUB_1.ebsd.torvatro".
+    ''' </summary>
+    Public Function cree_nom_de_fichier_suffix(ByVal fichier As String, ByVal extension As String, ByVal suffixe As String) As String
+        Dim racine As String = fichier
+        If racine.EndsWith(extension, StringComparison.OrdinalIgnoreCase) Then racine = racine.Substring(0, racine.Length - extension.Length)
+        Dim n As Integer = 1
+        While System.IO.File.Exists(racine & suffixe & n.ToString & extension)
+            n += 1
+        End While
+        Return racine & suffixe & n.ToString & extension
+    End Function
+
+    ''' <summary>
+    ''' True when the path holds a character outside printable ASCII (accents, symbols...), which
+    ''' the external tools reading the files do not accept.
+    ''' </summary>
+    Public Function checkspecialchar(ByVal lechemin As String) As Boolean
+        For Each c As Char In lechemin
+            If AscW(c) < 32 Or AscW(c) > 126 Then Return True
+        Next
+        Return False
+    End Function
+
+#End Region
+
+#Region "Statistics"
+
+    Public Structure Moyenne_Ecart
+        Dim moy As Single
+        Dim ecartype As Single
+    End Structure
+
+    ''' <summary>
+    ''' Mean and (population) standard deviation over every element of the array.
+    ''' </summary>
+    Public Function average1D(ByVal tableau As Array) As Moyenne_Ecart
+        Return moyenne_ecart_de(tableau)
+    End Function
+
+    Public Function average1DINT(ByVal tableau As Array) As Moyenne_Ecart
+        Return moyenne_ecart_de(tableau)
+    End Function
+
+    Public Function average2D(ByVal tableau As Array) As Moyenne_Ecart
+        Return moyenne_ecart_de(tableau)
+    End Function
+
+    Private Function moyenne_ecart_de(ByVal tableau As Array) As Moyenne_Ecart
+        Dim resultat As Moyenne_Ecart
+        If tableau Is Nothing OrElse tableau.Length = 0 Then Return resultat
+        Dim somme, somme2 As Double
+        For Each v In tableau
+            somme += CDbl(v)
+            somme2 += CDbl(v) ^ 2
+        Next
+        Dim moy As Double = somme / tableau.Length
+        resultat.moy = CSng(moy)
+        resultat.ecartype = CSng(Math.Sqrt(Math.Max(0, somme2 / tableau.Length - moy * moy)))
+        Return resultat
+    End Function
+
+    Public Function Minifromarray1Ddouble(ByVal tableau() As Double) As Double
+        Return tableau.Min
+    End Function
+
+    Public Function Maxifromarray1Ddouble(ByVal tableau() As Double) As Double
+        Return tableau.Max
+    End Function
+
+    ''' <summary>
+    ''' Smallest non-zero value of the array (0 when every value is 0).
+    ''' </summary>
+    Public Function Minifromarray_SANS_ZEROS(ByVal tableau As Array) As Single
+        Dim mini As Single = Single.MaxValue
+        For Each v In tableau
+            If CSng(v) <> 0 And CSng(v) < mini Then mini = CSng(v)
+        Next
+        Return If(mini = Single.MaxValue, 0, mini)
+    End Function
+
+    Public Function Minifromarray1D_SANS_ZEROS(ByVal tableau As Array) As Single
+        Return Minifromarray_SANS_ZEROS(tableau)
+    End Function
+
+    ''' <summary>
+    ''' Copies a 2-D array into a 1-D one, the first index running fastest.
+    ''' </summary>
+    Public Function Table_2D_to_1D_single(ByVal tableau(,) As Single) As Single()
+        Dim nx As Integer = tableau.GetLength(0), ny As Integer = tableau.GetLength(1)
+        Dim resultat(nx * ny - 1) As Single
+        For j = 0 To ny - 1
+            For i = 0 To nx - 1
+                resultat(j * nx + i) = tableau(i, j)
+            Next
+        Next
+        Return resultat
+    End Function
+
+#End Region
+
+#Region "Maps and colour scales"
+
+    ''' <summary>
+    ''' Records the range and mean of a freshly made map as its own (leMinDelaMap, leMaxDelaMap,
+    ''' lamoyDelaMap), so that a later change of scale can come back to them.
+    ''' </summary>
+    Public Sub affectemap(ByRef lamap As MAP)
+        lamap.leMinDelaMap = lamap.leMin
+        lamap.leMaxDelaMap = lamap.leMax
+        lamap.lamoyDelaMap = lamap.lamoy
+    End Sub
+
+    ''' <summary>
+    ''' Colours of the fixed map scales.
+    ''' </summary>
+    Public Function Map_get_couleurs(ByVal lenom As String, ByVal lacouleur As Color) As Color()
+        Select Case lenom
+            Case "Gray Scale", "Black and White"
+                Return {Color.Black, Color.White}
+            Case "White and Black"
+                Return {Color.White, Color.Black}
+            Case "Rainbow Torvatro"
+                Return {Color.FromArgb(255, 0, 0, 128), Color.FromArgb(255, 0, 0, 255), Color.FromArgb(255, 0, 255, 255), Color.FromArgb(255, 0, 255, 0),
+                        Color.FromArgb(255, 255, 255, 0), Color.FromArgb(255, 255, 128, 0), Color.FromArgb(255, 255, 0, 0)}
+            Case Else
+                Return {Color.Black, lacouleur}
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' "lineaire_n": the n positions, evenly spaced from 0 to 1, of the colours of a scale.
+    ''' </summary>
+    Public Function Map_get_intervals(ByVal letype As String) As Single()
+        Dim n As Integer = CInt(letype.Substring(letype.LastIndexOf("_"c) + 1))
+        Dim resultat(n - 1) As Single
+        For i = 0 To n - 1
+            resultat(i) = CSng(i / Math.Max(n - 1, 1))
+        Next
+        Return resultat
+    End Function
+
+    Private Function fraction(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Single
+        If amaxvalue = aminvalue Then Return 0
+        Return CSng(Math.Min(1, Math.Max(0, (lavaleur - aminvalue) / (amaxvalue - aminvalue))))
+    End Function
+
+    ''' <summary>
+    ''' Gray level from black (minimum) to white (maximum).
+    ''' </summary>
+    Public Function graycolorbar(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
+        Dim g As Integer = CInt(255 * fraction(aminvalue, amaxvalue, lavaleur))
+        Return Color.FromArgb(255, g, g, g)
+    End Function
+
+    ''' <summary>
+    ''' Gray scale for a white background ("fond blanc"): white at the minimum, black at the
+    ''' maximum.
+    ''' </summary>
+    Public Function graycolorbar_FB(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
+        Dim g As Integer = 255 - CInt(255 * fraction(aminvalue, amaxvalue, lavaleur))
+        Return Color.FromArgb(255, g, g, g)
+    End Function
+
+    ''' <summary>
+    ''' Contour lines: light gray (200) at the lowest level to black at the highest, so every
+    ''' line stays visible on a white figure.
+    ''' </summary>
+    Public Function graycolorbar_Contour(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
+        Dim g As Integer = 200 - CInt(200 * fraction(aminvalue, amaxvalue, lavaleur))
+        Return Color.FromArgb(255, g, g, g)
+    End Function
+
+    ''' <summary>
+    ''' Contour lines for a dark background: dark gray (55) at the lowest level to white.
+    ''' </summary>
+    Public Function graycolorbar_Contour_FB(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
+        Dim g As Integer = 55 + CInt(200 * fraction(aminvalue, amaxvalue, lavaleur))
+        Return Color.FromArgb(255, g, g, g)
+    End Function
+
+    ''' <summary>
+    ''' Classic four-segment jet: blue, cyan, green, yellow, red.
+    ''' </summary>
+    Public Function jetcolorbarold(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
+        Dim t As Single = fraction(aminvalue, amaxvalue, lavaleur)
+        Dim r, g, b As Single
+        If t < 0.25 Then
+            r = 0 : g = 4 * t : b = 1
+        ElseIf t < 0.5 Then
+            r = 0 : g = 1 : b = 1 - 4 * (t - 0.25)
+        ElseIf t < 0.75 Then
+            r = 4 * (t - 0.5) : g = 1 : b = 0
+        Else
+            r = 1 : g = 1 - 4 * (t - 0.75) : b = 0
+        End If
+        Return Color.FromArgb(255, CInt(255 * r), CInt(255 * g), CInt(255 * b))
+    End Function
+
+    ''' <summary>
+    ''' Jet scale for a white background: white at the minimum, then blue to red.
+    ''' </summary>
+    Public Function jetcolorbarfb(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
+        If fraction(aminvalue, amaxvalue, lavaleur) <= 0 Then Return Color.White
+        Return jetcolorbarold(aminvalue, amaxvalue, lavaleur)
+    End Function
+
+    ''' <summary>
+    ''' The "jet" scale: dark blue, blue, cyan, yellow, red, dark red.
+    ''' </summary>
+    Public Function jetcolorbarJET(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
+        Dim t As Single = fraction(aminvalue, amaxvalue, lavaleur)
+        Dim r As Single = Math.Min(1, Math.Max(0, Math.Min(4 * t - 1.5, -4 * t + 4.5)))
+        Dim g As Single = Math.Min(1, Math.Max(0, Math.Min(4 * t - 0.5, -4 * t + 3.5)))
+        Dim b As Single = Math.Min(1, Math.Max(0, Math.Min(4 * t + 0.5, -4 * t + 2.5)))
+        Return Color.FromArgb(255, CInt(255 * r), CInt(255 * g), CInt(255 * b))
+    End Function
+
+    ''' <summary>
+    ''' Colour of a point near an ideal component: the component's colour at deviation
+    ''' minbound, fading as the deviation reaches maxbound, to black (type 0, "From Black"), to
+    ''' white (1, "From White"), to transparent (2) or not at all (3, "No Variation").
+    ''' </summary>
+    Public Function degradecolorbarideal(ByVal minbound As Single, ByVal maxbound As Single, ByVal ladeso As Single, ByVal lacouleur As Color, ByVal letype As Integer) As Color
+        Dim t As Single = fraction(minbound, maxbound, ladeso)
+        Select Case letype
+            Case 1
+                Return Color.FromArgb(255, CInt(lacouleur.R + (255 - lacouleur.R) * t), CInt(lacouleur.G + (255 - lacouleur.G) * t), CInt(lacouleur.B + (255 - lacouleur.B) * t))
+            Case 2
+                Return Color.FromArgb(CInt(255 * (1 - t)), lacouleur.R, lacouleur.G, lacouleur.B)
+            Case 3
+                Return lacouleur
+            Case Else
+                Return Color.FromArgb(255, CInt(lacouleur.R * (1 - t)), CInt(lacouleur.G * (1 - t)), CInt(lacouleur.B * (1 - t)))
+        End Select
+    End Function
+
+#End Region
+
+#Region "Vectors, matrices and orientations"
+
+    Public Function Norm_vect(ByVal v As VecteurIndexation) As Single
+        Return CSng(Math.Sqrt(v.x * v.x + v.y * v.y + v.z * v.z))
+    End Function
+
+    ''' <summary>
+    ''' Cosine of the angle between a and b (scalar product of the normalised vectors).
+    ''' </summary>
+    Public Function Prod_Scal_Norm(ByVal a As VecteurIndexation, ByVal b As VecteurIndexation) As Single
+        Dim na As Single = Norm_vect(a), nb As Single = Norm_vect(b)
+        If na = 0 Or nb = 0 Then Return 0
+        Return (a.x * b.x + a.y * b.y + a.z * b.z) / (na * nb)
+    End Function
+
+    ''' <summary>
+    ''' mat (3x3) times v.
+    ''' </summary>
+    Public Function Prod_Mat_Vect(ByVal mat(,) As Single, ByVal v As VecteurIndexation) As VecteurIndexation
+        Dim r As VecteurIndexation
+        r.x = mat(0, 0) * v.x + mat(0, 1) * v.y + mat(0, 2) * v.z
+        r.y = mat(1, 0) * v.x + mat(1, 1) * v.y + mat(1, 2) * v.z
+        r.z = mat(2, 0) * v.x + mat(2, 1) * v.y + mat(2, 2) * v.z
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' A 3x3 matrix stored row by row in nine values, times v.
+    ''' </summary>
+    Public Function Prod_Mat_Vect1D(ByVal mat As Array, ByVal v As VecteurIndexation) As VecteurIndexation
+        Dim r As VecteurIndexation
+        r.x = CSng(mat(0) * v.x + mat(1) * v.y + mat(2) * v.z)
+        r.y = CSng(mat(3) * v.x + mat(4) * v.y + mat(5) * v.z)
+        r.z = CSng(mat(6) * v.x + mat(7) * v.y + mat(8) * v.z)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Orientation matrix g of the Euler angles (Bunge, radians), row by row in nine values, in
+    ''' double precision.
+    ''' </summary>
+    Public Function EULER1D_DP(ByVal FI1 As Double, ByVal FI As Double, ByVal FI2 As Double) As Double()
+        Dim CFI As Double = Math.Cos(FI), SFI As Double = Math.Sin(FI)
+        Dim CFI1 As Double = Math.Cos(FI1), SFI1 As Double = Math.Sin(FI1)
+        Dim CFI2 As Double = Math.Cos(FI2), SFI2 As Double = Math.Sin(FI2)
+        Return {CFI1 * CFI2 - SFI1 * SFI2 * CFI, SFI1 * CFI2 + CFI1 * SFI2 * CFI, SFI2 * SFI,
+                -CFI1 * SFI2 - SFI1 * CFI2 * CFI, -SFI1 * SFI2 + CFI1 * CFI2 * CFI, CFI2 * SFI,
+                SFI1 * SFI, -CFI1 * SFI, CFI}
+    End Function
+
+    ''' <summary>
+    ''' Transpose of the orientation matrix (crystal to sample), row by row in nine values.
+    ''' </summary>
+    Public Function EULER1Dtrans(ByVal FI1 As Single, ByVal FI As Single, ByVal FI2 As Single) As Single()
+        Dim g() As Double = EULER1D_DP(FI1, FI, FI2)
+        Return {CSng(g(0)), CSng(g(3)), CSng(g(6)), CSng(g(1)), CSng(g(4)), CSng(g(7)), CSng(g(2)), CSng(g(5)), CSng(g(8))}
+    End Function
+
+    ''' <summary>
+    ''' Inverse of the n x n matrix held in indices 1 to n of a (index 0 unused, as in the
+    ''' callers), by Gauss-Jordan elimination with partial pivoting. The result has the same
+    ''' layout.
+    ''' </summary>
+    Public Function inversemat(ByVal a(,) As Single, ByVal n As Integer) As Single(,)
+        Dim m(n, 2 * n) As Double
+        For i = 1 To n
+            For j = 1 To n
+                m(i, j) = a(i, j)
+            Next
+            m(i, n + i) = 1
+        Next
+        For col = 1 To n
+            Dim pivot As Integer = col
+            For i = col + 1 To n
+                If Math.Abs(m(i, col)) > Math.Abs(m(pivot, col)) Then pivot = i
+            Next
+            If m(pivot, col) = 0 Then Throw New ArithmeticException("Singular matrix")
+            For j = 1 To 2 * n
+                Dim tmp As Double = m(col, j) : m(col, j) = m(pivot, j) : m(pivot, j) = tmp
+            Next
+            Dim p As Double = m(col, col)
+            For j = 1 To 2 * n
+                m(col, j) /= p
+            Next
+            For i = 1 To n
+                If i <> col And m(i, col) <> 0 Then
+                    Dim f As Double = m(i, col)
+                    For j = 1 To 2 * n
+                        m(i, j) -= f * m(col, j)
+                    Next
+                End If
+            Next
+        Next
+        Dim inv(n, n) As Single
+        For i = 1 To n
+            For j = 1 To n
+                inv(i, j) = CSng(m(i, n + j))
+            Next
+        Next
+        Return inv
+    End Function
+
+#End Region
+
+End Module
