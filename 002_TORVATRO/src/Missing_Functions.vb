@@ -390,4 +390,172 @@ Module Missing_Functions
 
 #End Region
 
+#Region "Quaternions, rotations and grains"
+
+    ''' <summary>
+    ''' Product of two quaternions (q1 is the scalar part): the rotation a followed by b.
+    ''' </summary>
+    Public Function Prod_Quat(ByVal a As Weldetec, ByVal b As Weldetec) As Weldetec
+        Dim r As Weldetec
+        r.q1 = a.q1 * b.q1 - a.q2 * b.q2 - a.q3 * b.q3 - a.q4 * b.q4
+        r.q2 = a.q1 * b.q2 + a.q2 * b.q1 + a.q3 * b.q4 - a.q4 * b.q3
+        r.q3 = a.q1 * b.q3 - a.q2 * b.q4 + a.q3 * b.q1 + a.q4 * b.q2
+        r.q4 = a.q1 * b.q4 + a.q2 * b.q3 - a.q3 * b.q2 + a.q4 * b.q1
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Inverse of a unit quaternion (its conjugate).
+    ''' </summary>
+    Public Function Inv_Quat(ByVal q As Weldetec) As Weldetec
+        Dim r As Weldetec
+        r.q1 = q.q1 : r.q2 = -q.q2 : r.q3 = -q.q3 : r.q4 = -q.q4
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Bunge Euler angles (radians, phi1 and phi2 in 0..2 pi) of a quaternion written as
+    ''' q1 = cos(Phi/2) cos((phi1+phi2)/2), q2 = sin(Phi/2) cos((phi1-phi2)/2),
+    ''' q3 = sin(Phi/2) sin((phi1-phi2)/2), q4 = cos(Phi/2) sin((phi1+phi2)/2). The quaternion
+    ''' is normalised first (averaged quaternions are not unit ones).
+    ''' </summary>
+    Public Function QuatToEul(ByVal q As Weldetec) As TripletEuler
+        Dim n As Double = Math.Sqrt(q.q1 ^ 2 + q.q2 ^ 2 + q.q3 ^ 2 + q.q4 ^ 2)
+        Dim e As TripletEuler
+        If n = 0 Then Return e
+        Dim a As Double = q.q1 / n, b As Double = q.q2 / n, c As Double = q.q3 / n, d As Double = q.q4 / n
+        Dim somme As Double = Math.Atan2(d, a)      ' (phi1+phi2)/2
+        Dim diff As Double = Math.Atan2(c, b)       ' (phi1-phi2)/2
+        e.fi = CSng(2 * Math.Atan2(Math.Sqrt(b * b + c * c), Math.Sqrt(a * a + d * d)))
+        If Math.Sqrt(b * b + c * c) < 0.000001 Then diff = 0
+        If Math.Sqrt(a * a + d * d) < 0.000001 Then somme = 0
+        Dim p1 As Double = somme + diff, p2 As Double = somme - diff
+        e.fi1 = CSng((p1 + 4 * Math.PI) Mod (2 * Math.PI))
+        e.fi2 = CSng((p2 + 4 * Math.PI) Mod (2 * Math.PI))
+        Return e
+    End Function
+
+    ''' <summary>
+    ''' Rotation matrix of the rotation by axeangle(3) radians about the axis axeangle(0..2)
+    ''' (the axis need not be unit).
+    ''' </summary>
+    Public Function axeangle_to_mat(ByVal axeangle() As Single) As Double(,)
+        Dim n As Double = Math.Sqrt(axeangle(0) ^ 2 + axeangle(1) ^ 2 + axeangle(2) ^ 2)
+        Dim x As Double = axeangle(0) / n, y As Double = axeangle(1) / n, z As Double = axeangle(2) / n
+        Dim c As Double = Math.Cos(axeangle(3)), s As Double = Math.Sin(axeangle(3)), t As Double = 1 - c
+        Return {{t * x * x + c, t * x * y - s * z, t * x * z + s * y},
+                {t * x * y + s * z, t * y * y + c, t * y * z - s * x},
+                {t * x * z - s * y, t * y * z + s * x, t * z * z + c}}
+    End Function
+
+    ''' <summary>
+    ''' Copy of an EBSD data set. Its arrays are shared with the original, so a caller changing
+    ''' the copy's data gives it new arrays, as the callers do.
+    ''' </summary>
+    Public Function copy_ebsd_object(ByVal lebsd As EBSD) As EBSD
+        Return CType(lebsd.Clone, EBSD)
+    End Function
+
+    ''' <summary>
+    ''' True when the lattice parameters give a crystal system the program handles.
+    ''' </summary>
+    Public Function detectsym_bonne(ByVal a As Single, ByVal b As Single, ByVal c As Single, ByVal alpha As Single, ByVal beta As Single, ByVal gamma As Single) As Boolean
+        Return detectsym_3d(a, b, c, alpha, beta, gamma) IsNot Nothing
+    End Function
+
+    ''' <summary>
+    ''' Gaussian kernel density of the values at each point of the support; it integrates to 1.
+    ''' </summary>
+    Public Function KernelDensityEstimation(ByVal valeurs() As Single, ByVal support() As Double, ByVal bandwidth As Double) As Double()
+        Dim kde(support.Length - 1) As Double
+        If valeurs.Length = 0 Or bandwidth <= 0 Then Return kde
+        Dim norme As Double = 1 / (valeurs.Length * bandwidth * Math.Sqrt(2 * Math.PI))
+        For i = 0 To support.Length - 1
+            Dim somme As Double = 0
+            For Each v In valeurs
+                somme += Math.Exp(-0.5 * ((support(i) - v) / bandwidth) ^ 2)
+            Next
+            kde(i) = somme * norme
+        Next
+        Return kde
+    End Function
+
+#End Region
+
+#Region "Windows"
+
+    ''' <summary>
+    ''' Shows an image in a picture box with the given size mode.
+    ''' </summary>
+    Public Sub Image_to_PB(ByVal limage As Image, ByVal lePB As PictureBox, ByVal lemode As PictureBoxSizeMode)
+        lePB.SizeMode = lemode
+        lePB.Image = limage
+    End Sub
+
+    ''' <summary>
+    ''' Fits the visible buttons of a side menu to the height available: each keeps the menu's
+    ''' width and gets an equal share of the height (at most 100 px, their designed height). With
+    ''' mode 2 hauteur_max is the form's height, less 40 px of border; otherwise the menu's own
+    ''' height, capped at hauteur_max.
+    ''' </summary>
+    Public Sub resize_bouton_menu(ByVal lemenu As FlowLayoutPanel, ByVal mode As Integer, ByVal hauteur_max As Integer)
+        Dim boutons = lemenu.Controls.OfType(Of Button).Where(Function(b) b.Visible).ToList
+        If boutons.Count = 0 Then Exit Sub
+        Dim dispo As Integer = If(mode = 2, hauteur_max - 40, Math.Min(hauteur_max, lemenu.Height))
+        Dim hauteur As Integer = Math.Max(20, Math.Min(100, dispo \ boutons.Count - 6))
+        For Each b In boutons
+            b.Height = hauteur
+            b.Width = lemenu.ClientSize.Width - b.Margin.Horizontal
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Fills the combo box with the materials that have a file mypath\phases\TORVATRO_name.xml
+    ''' holding physical properties (a properties block).
+    ''' </summary>
+    Public Sub init_CBox_list_materials_properties(ByVal laCB As ComboBox)
+        laCB.Items.Clear()
+        Dim dossier As String = mypath & "\phases"
+        If Not System.IO.Directory.Exists(dossier) Then Exit Sub
+        For Each fichier In System.IO.Directory.GetFiles(dossier, "TORVATRO_*.xml").OrderBy(Function(f) f)
+            If System.IO.File.ReadAllText(fichier).Contains("<properties>") Then
+                Dim nom As String = System.IO.Path.GetFileNameWithoutExtension(fichier)
+                laCB.Items.Add(nom.Substring("TORVATRO_".Length))
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Colour of a chemical element (charge and digits ignored) in the Jmol scheme, or in the
+    ''' RasMol CPK scheme when lascheme is "RASMOL". Unknown elements are deep pink.
+    ''' </summary>
+    Public Function get_atom_color(ByVal lesymbole As String, ByVal lascheme As String) As Color
+        Dim el As String = New String(lesymbole.Where(Function(ch) Char.IsLetter(ch)).ToArray)
+        If el.Length > 2 Then el = el.Substring(0, 2)
+        If el.Length = 2 AndAlso Not couleurs_jmol.ContainsKey(el) Then el = el.Substring(0, 1)
+        Dim table As Dictionary(Of String, String) = If(lascheme = "RASMOL", couleurs_rasmol, couleurs_jmol)
+        If table.ContainsKey(el) Then Return ColorTranslator.FromHtml("#" & table(el))
+        Return Color.FromArgb(255, 255, 20, 147)
+    End Function
+
+    Private ReadOnly couleurs_jmol As New Dictionary(Of String, String) From {
+        {"H", "FFFFFF"}, {"He", "D9FFFF"}, {"Li", "CC80FF"}, {"Be", "C2FF00"}, {"B", "FFB5B5"}, {"C", "909090"}, {"N", "3050F8"},
+        {"O", "FF0D0D"}, {"F", "90E050"}, {"Ne", "B3E3F5"}, {"Na", "AB5CF2"}, {"Mg", "8AFF00"}, {"Al", "BFA6A6"}, {"Si", "F0C8A0"},
+        {"P", "FF8000"}, {"S", "FFFF30"}, {"Cl", "1FF01F"}, {"Ar", "80D1E3"}, {"K", "8F40D4"}, {"Ca", "3DFF00"}, {"Sc", "E6E6E6"},
+        {"Ti", "BFC2C7"}, {"V", "A6A6AB"}, {"Cr", "8A99C7"}, {"Mn", "9C7AC7"}, {"Fe", "E06633"}, {"Co", "F090A0"}, {"Ni", "50D050"},
+        {"Cu", "C88033"}, {"Zn", "7D80B0"}, {"Ga", "C28F8F"}, {"Ge", "668F8F"}, {"As", "BD80E3"}, {"Se", "FFA100"}, {"Br", "A62929"},
+        {"Kr", "5CB8D1"}, {"Rb", "702EB0"}, {"Sr", "00FF00"}, {"Y", "94FFFF"}, {"Zr", "94E0E0"}, {"Nb", "73C2C9"}, {"Mo", "54B5B5"},
+        {"Tc", "3B9E9E"}, {"Ru", "248F8F"}, {"Rh", "0A7D8C"}, {"Pd", "006985"}, {"Ag", "C0C0C0"}, {"Cd", "FFD98F"}, {"In", "A67573"},
+        {"Sn", "668080"}, {"Sb", "9E63B5"}, {"Te", "D47A00"}, {"I", "940094"}, {"Xe", "429EB0"}, {"Cs", "57178F"}, {"Ba", "00C900"},
+        {"La", "70D4FF"}, {"Hf", "4DC2FF"}, {"Ta", "4DA6FF"}, {"W", "2194D6"}, {"Re", "267DAB"}, {"Os", "266696"}, {"Ir", "175487"},
+        {"Pt", "D0D0E0"}, {"Au", "FFD123"}, {"Hg", "B8B8D0"}, {"Tl", "A6544D"}, {"Pb", "575961"}, {"Bi", "9E4FB5"}, {"U", "008FFF"}}
+
+    Private ReadOnly couleurs_rasmol As New Dictionary(Of String, String) From {
+        {"H", "FFFFFF"}, {"He", "FFC0CB"}, {"Li", "B22222"}, {"B", "00FF00"}, {"C", "C8C8C8"}, {"N", "8F8FFF"}, {"O", "F00000"},
+        {"F", "DAA520"}, {"Na", "0000FF"}, {"Mg", "228B22"}, {"Al", "808090"}, {"Si", "DAA520"}, {"P", "FFA500"}, {"S", "FFC832"},
+        {"Cl", "00FF00"}, {"Ca", "808090"}, {"Ti", "808090"}, {"Cr", "808090"}, {"Mn", "808090"}, {"Fe", "FFA500"}, {"Ni", "A52A2A"},
+        {"Cu", "A52A2A"}, {"Zn", "A52A2A"}, {"Br", "A52A2A"}, {"Ag", "808090"}, {"I", "A020F0"}, {"Ba", "FFA500"}, {"Au", "DAA520"}}
+
+#End Region
+
 End Module
