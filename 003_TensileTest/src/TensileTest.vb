@@ -103,7 +103,7 @@ Public Class TensileTest
     ''' case-sensitive, and it returns Nothing when no domain matches. _domainList must already be
     ''' set by a subclass constructor, because the base class never assigns it.
     ''' </summary>
-    Default Public ReadOnly Property Domain(Name As String) As CurveDomain
+    Default Public ReadOnly Property Item(Name As String) As CurveDomain
         Get
             For Each d In _domainList
                 If d.Name.ToString = Name Then

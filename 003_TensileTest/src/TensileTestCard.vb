@@ -88,4 +88,19 @@ Public Class TensileTestCard
 
 #End Region
 
+    ''' <summary>
+    ''' Placeholder shown in the project's test list while it holds no test.
+    ''' </summary>
+    Public Class EmptyTensileTestCard
+        Inherits Label
+
+        Public Sub New()
+            Name = "EmptyTensileTestCard"
+            Text = "No tensile test yet: click Add Test."
+            ForeColor = Color.Gray
+            Size = New Size(243, 31)
+            TextAlign = ContentAlignment.MiddleCenter
+        End Sub
+    End Class
+
 End Class
