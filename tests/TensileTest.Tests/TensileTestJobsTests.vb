@@ -1,0 +1,224 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports System.Windows.Forms.DataVisualization.Charting
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' The jobs of the tensile-test module, run as MAIN opens it (behind its licence gate, which these
+''' tests start after): one test per job, then rules that are easy to get wrong.
+''' </summary>
+Public Class TensileTestJobsTests
+
+    ' True stress of the synthetic test: elastic (E = 200 GPa) to 300 MPa, Hollomon-like hardening,
+    ' then a drop after 15 % strain so the UTS lies inside the data.
+    Private Shared Function TrueStress(eps As Double) As Double
+        Dim s = Math.Min(200000 * eps, 300 + 600 * Math.Max(eps - 0.0015, 0) ^ 0.5)
+        Return If(eps > 0.15, s * (1 - 3 * (eps - 0.15)), s)
+    End Function
+
+    ''' <summary>A Metal with 400 points up to 20 % engineering strain, gauge 50 mm, section 10 mm².</summary>
+    Private Shared Function NewMetal() As TensileTest.Metal
+        Dim m As New TensileTest.Metal With {.Name = "synthetic", .DataCount = 400}
+        m.Sample.Length = 50 : m.Sample.Section = 10
+        m.Acquisition.Displacement.Value = Enumerable.Range(0, 400).Select(Function(i) 10 * (i / 399) ^ 2).ToArray
+        m.Acquisition.Force.Value = m.Acquisition.Displacement.Value.Select(Function(d) TrueStress(Math.Log(1 + d / 50)) * 10 / (1 + d / 50)).ToArray
+        m.UpdateValue()
+        m.InitRoi()
+        Return m
+    End Function
+
+    Private Shared Function Find(Of T As Control)(root As Control, name As String) As T
+        Return CType(root.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>Clicks OK on every open module dialog, as a user would.</summary>
+    Private Shared Function AnswerDialogs() As Timer
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.OfType(Of TensileTest.MessageBox).ToList
+                                   f.DialogResult = DialogResult.Yes
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub Job1_OpenWorkspaceFromMain()
+        Using m As New TensileTestModule(Nothing)
+            m.Show()
+            Assert.Empty(m.Project.TensileTestList)
+            Assert.True(Find(Of Control)(m, "EmptyTensileTestCard").Visible)
+            Assert.False(Find(Of Button)(m, "Button_SaveProject").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job2_LoaderMapsColumnsAndUnits()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "tt_loader.txt")
+        File.WriteAllLines(path, {"Machine X", "Time" & vbTab & "Disp" & vbTab & "Load", "0" & vbTab & "0" & vbTab & "0",
+                                  "1" & vbTab & "0.5" & vbTab & "1.5", "2" & vbTab & "1" & vbTab & "2.5"})
+        TensileTestLoader.Dialog.FileName = path
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.OfType(Of TensileTestLoader).FirstOrDefault
+                               If f Is Nothing OrElse Not f.Visible Then Return
+                               t.Stop()
+                               Find(Of NumericUpDown)(f, "NUD_HeaderOffset").Value = 2       ' the header line has as many columns as the data
+                               Dim grid = Find(Of TableLayoutPanel)(f, "TableLayoutPanel_ParserUnit")
+                               For Each col In {(1, "Displacement", "mm"), (2, "Force", "kN")}
+                                   CType(grid.GetControlFromPosition(col.Item1, 0), ComboBox).SelectedItem = col.Item2
+                                   CType(grid.GetControlFromPosition(col.Item1, 1), ComboBox).SelectedItem = col.Item3
+                               Next
+                               Find(Of NumericUpDown)(f, "NUD_SpecimenSection").Value = 10
+                               Find(Of NumericUpDown)(f, "NUD_SpecimenLength").Value = 50
+                               Find(Of Button)(f, "Button_LoadTensileTest").PerformClick()
+                           End Sub
+        t.Start()
+        Using loader As New TensileTestLoader(path)
+            Assert.True(loader.IsDataLoaded)
+            Dim test = CType(loader.TensileTest, TensileTest.Metal)
+            Assert.Equal(3, test.DataCount)
+            Assert.Equal({0.0, 1500, 2500}, test.Acquisition.Force.Value)          ' kN read, N stored
+            Assert.Equal(0.01, test.Acquisition.EngStrain.Value(1), 6)             ' 0.5 mm / 50 mm
+            Assert.Equal(150 * 1.01, test.Acquisition.TrueStress.Value(1), 6)      ' 1500 N / 10 mm² × (1 + e)
+            Assert.Null(test.Acquisition.Time.Value)                               ' column left unmapped
+            Dim project As New TENS
+            project.TensileTestList.Add(test)
+            Using m As New TensileTestModule(project), info As New TensileTestInfo(test)
+                m.Show()
+                Assert.Equal(Chartmodule.TORVATROPaletteColorList(0), DirectCast(test, TensileTest).Color)
+                Assert.Equal("10", Find(Of Label)(info, "Label_GaugeSection").Text)
+                Find(Of Button)(m, "Button_ShowHideCurve").PerformClick()
+                Assert.False(Find(Of Chart)(m, "Chart").Series(test.Id).Enabled)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job3_CleanCurve()
+        Dim project As New TENS
+        project.TensileTestList.Add(NewMetal())
+        Using m As New TensileTestModule(project)
+            m.Show()
+            Find(Of Button)(m, "ButtonTab_Cleaning").PerformClick()
+            Find(Of Button)(m, "Button_DoSmooth").PerformClick()
+            Find(Of Button)(m, "Button_removeNPts").PerformClick()                ' keeps every 10th point
+            Assert.Equal(40, project.TensileTestList(0).DataCount)
+            Find(Of Button)(m, "Button_AddROIzone").PerformClick()
+            Find(Of Button)(m, "Button_AddCleanedCurve").PerformClick()
+            Assert.Equal(2, project.TensileTestList.Count)
+            Assert.True(project.TensileTestList(1).DataCount < 40)                 ' the ROI zone's points are gone
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job4_FitHardeningLaws()
+        Dim metal = NewMetal()
+        Dim project As New TENS
+        project.TensileTestList.Add(metal)
+        Using m As New TensileTestModule(project)
+            m.Show()
+            Find(Of Button)(m, "ButtonTab_Fitting").PerformClick()
+            Find(Of Button)(m, "Button_FitAll").PerformClick()                     ' Elastic: Linear
+            Find(Of ComboBox)(m, "ComboBox_DomainSelector").SelectedItem = "Plastic"
+            Find(Of Button)(m, "Button_FitAll").PerformClick()                     ' Hollomon, Swift, Voce, Bouaziz
+        End Using
+        Assert.All(metal.FitModelList, Sub(f) Assert.True(f.IsParamFound AndAlso f.R2 > 0.9, f.Name))
+        Assert.InRange(metal.Stiffness, 180000, 220000)
+        Assert.InRange(metal.Yield.Item3, 280, 380)
+        Assert.InRange(metal.UTS.Item2, 0.14, 0.16)
+        Assert.InRange(metal.Elongation.Item2, 0.14, 0.15)                         ' UTS strain less its elastic part
+    End Sub
+
+    <Fact>
+    Public Sub Job5_PlotsAndExports()
+        Dim project As New TENS
+        project.TensileTestList.Add(NewMetal())
+        Using m As New TensileTestModule(project), t = AnswerDialogs()
+            m.Show()
+            Find(Of Button)(m, "Button_2x2").PerformClick()
+            Assert.Equal(4, m.Controls.Find("TableLayoutPanel_Charts", True)(0).Controls.Count)
+            Dim hardening = Find(Of Chart)(m, "Chart_Hardening")
+            ' In the elastic part dσ/dε is E = 200 GPa.
+            Assert.InRange(hardening.Series("Data").Points(2).YValues(0), 190000, 210000)
+            Chartmodule.ExportGraphToImage(hardening, True)
+            Assert.True(Clipboard.ContainsImage())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Job6_SaveAndReopenProject()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), $"tt_{Guid.NewGuid}.h5atex")
+        Dim project As New TENS With {.Name = "Steel", .H5FilePath = path}
+        Dim metal = NewMetal()
+        metal.FitModel("Linear").Params = {200000, 0}
+        metal.FitModel("Linear").IsParamFound = True
+        project.TensileTestList.Add(metal)
+        project.ToH5atex()
+
+        Dim reopened As New TENS
+        Assert.True(reopened.FromH5atex(path, project.H5DataSetName))
+        Dim back = CType(reopened.TensileTestList.Single, TensileTest.Metal)
+        Assert.Equal("Steel", reopened.Name)
+        Assert.Equal(metal.Acquisition.TrueStress.Value, back.Acquisition.TrueStress.Value)
+        Assert.Equal(metal("Plastic").XFrom, back("Plastic").XFrom)
+        Assert.True(back.FitModel("Linear").IsParamFound)
+        Assert.Equal(metal.Yield, back.Yield)
+        Using m As New TensileTestModule(reopened)
+            m.Show()
+        End Using
+    End Sub
+
+    ' ---------------------------------------------------------------- rules
+
+    <Fact>
+    Public Sub UnitsConvertThroughSIWithPrefixes()
+        Assert.Equal(59.055, New PhysicalQuantity.Length().ConvertTo({1500}, "in")(0), 3)  ' mm → in
+        Dim t As New PhysicalQuantity.Temperature With {.Unit = "°C"}
+        Assert.Equal(77, t.ConvertTo({25}, "°F")(0), 6)
+        Dim f As New PhysicalQuantity.Force With {.Unit = "kN"}
+        Assert.Equal(1000, f.ConvertTo({1}, "N")(0), 6)
+        Assert.Throws(Of Exception)(Function() f.ConvertTo({1}, "furlong"))
+    End Sub
+
+    <Fact>
+    Public Sub SampleRefusesNonPositiveDimensions()
+        Dim s As New Sample With {.Length = 50}
+        Assert.Throws(Of Exception)(Sub() s.Length = 0)
+        Assert.Equal(50, s.Length)
+    End Sub
+
+    <Fact>
+    Public Sub UtsKeepsTheFirstOfEqualMaxima()
+        Dim m As New TensileTest.Metal With {.DataCount = 4}
+        m.Sample.Length = 1 : m.Sample.Section = 1
+        m.Acquisition.Displacement.Value = {0, 0.1, 0.2, 0.3}
+        m.Acquisition.Force.Value = {0, 100 / 1.1, 100 / 1.2, 50}                  ' true stress 0, 100, 100, 65
+        m.UpdateValue()
+        Assert.Equal(1, m.UTS.Item1)
+    End Sub
+
+    <Fact>
+    Public Sub DomainRoiAndEnergyFollowTheBounds()
+        Dim m = NewMetal()
+        Dim elastic = m("Elastic")
+        elastic.XFrom = (0, 0) : elastic.XTo = (2, 0)
+        Assert.Equal(3, elastic.XROI.Length)
+        ' Work of the force over 0 → d(2), in joules.
+        Dim d = m.Acquisition.Displacement.Value, f = m.Acquisition.Force.Value
+        Assert.Equal(((f(0) + f(1)) * (d(1) - d(0)) + (f(1) + f(2)) * (d(2) - d(1))) / 2 / 1000, elastic.Energy, 9)
+        Assert.Null(m("elastic"))                                                   ' names match case-sensitively
+    End Sub
+
+    <Fact>
+    Public Sub SmoothingKeepsEndsAndFlattensNoise()
+        Dim x = Enumerable.Range(0, 9).Select(Function(i) CDbl(i)).ToArray
+        Dim y = {0.0, 1, 0, 1, 0, 1, 0, 1, 0}
+        Dim r = CurveSmooth.Adaptative(x, y, 0.5, 5)
+        Assert.Equal(y(0), r.Item2(0)) : Assert.Equal(y(8), r.Item2(8))
+        Assert.True(r.Item2.Skip(2).Take(5).Max - r.Item2.Skip(2).Take(5).Min < 0.5)
+    End Sub
+
+End Class
