@@ -19,7 +19,7 @@ Public Class TensileTestJobsTests
 
     ''' <summary>A Metal with 400 points up to 20 % engineering strain, gauge 50 mm, section 10 mm².</summary>
     Private Shared Function NewMetal() As TensileTest.Metal
-        Dim m As New TensileTest.Metal With {.Name = "synthetic", .DataCount = 400}
+        Dim m As New TensileTest.Metal With {.Name = "synthetic", .DataFileName = "synthetic.txt", .DataCount = 400}
         m.Sample.Length = 50 : m.Sample.Section = 10
         m.Acquisition.Displacement.Value = Enumerable.Range(0, 400).Select(Function(i) 10 * (i / 399) ^ 2).ToArray
         m.Acquisition.Force.Value = m.Acquisition.Displacement.Value.Select(Function(d) TrueStress(Math.Log(1 + d / 50)) * 10 / (1 + d / 50)).ToArray
@@ -36,7 +36,7 @@ Public Class TensileTestJobsTests
     Private Shared Function AnswerDialogs() As Timer
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
-                               For Each f In Application.OpenForms.OfType(Of TensileTest.MessageBox).ToList
+                               For Each f In Application.OpenForms.OfType(Of Global.TensileTest.MessageBox).ToList
                                    f.DialogResult = DialogResult.Yes
                                Next
                            End Sub
@@ -194,8 +194,8 @@ Public Class TensileTestJobsTests
     Public Sub UtsKeepsTheFirstOfEqualMaxima()
         Dim m As New TensileTest.Metal With {.DataCount = 4}
         m.Sample.Length = 1 : m.Sample.Section = 1
-        m.Acquisition.Displacement.Value = {0, 0.1, 0.2, 0.3}
-        m.Acquisition.Force.Value = {0, 100 / 1.1, 100 / 1.2, 50}                  ' true stress 0, 100, 100, 65
+        m.Acquisition.Displacement.Value = {0, 0.25, 1, 1.5}
+        m.Acquisition.Force.Value = {0, 80, 50, 20}                                 ' true stress 0, 100, 100, 50
         m.UpdateValue()
         Assert.Equal(1, m.UTS.Item1)
     End Sub
