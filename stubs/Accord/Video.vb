@@ -48,6 +48,8 @@ Namespace Accord.Video.FFMPEG
             If width <= 0 OrElse height <= 0 Then Throw New ArgumentException("The frame size must be positive.")
             If frameRate <= 0 Then Throw New ArgumentException("The frame rate must be positive.", "frameRate")
             If Path.DirectorySeparatorChar = "/"c Then fileName = fileName.Replace("\"c, "/"c)
+            Dim folder = Path.GetDirectoryName(Path.GetFullPath(fileName))
+            If Not Directory.Exists(folder) Then Throw New IOException("Cannot create " & fileName & ": no folder " & folder)
             _width = width : _height = height
             _fileName = fileName
             Dim encoder = ""
