@@ -274,7 +274,7 @@ Partial Public Class Orange
                     Tampon_Image12(indice) = Tampon_Image8(index_octets) * 16 + Tampon_Image8(index_octets + 1) / 16
                     indice += 1
                 Next
-                Fich_Bin.Write(Tampon_Image12)
+                For Each valeur In Tampon_Image12 : Fich_Bin.Write(valeur) : Next ' BinaryWriter has no Integer() overload: 4 bytes per pixel
 
 
             Case LucamPixelFormat.PIXELFORMAT8
