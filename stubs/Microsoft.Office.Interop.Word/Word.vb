@@ -20,6 +20,9 @@ Namespace Microsoft.Office.Interop.Word
     Public Class _Application
         Public Property Visible As Boolean
         Public ReadOnly Property Documents As New Documents
+
+        Public Sub Quit()
+        End Sub
     End Class
 
     <ProgId("Word.Application")>
@@ -28,31 +31,43 @@ Namespace Microsoft.Office.Interop.Word
     End Class
 
     Public Class Documents
-        ' The file is not read: the document starts empty.
+        ' The file is not read: the document starts empty, and Save writes it back to that file.
         Public Function Open(FileName As String) As Document
-            Return New Document
+            Return New Document With {.FullName = FileName}
         End Function
     End Class
 
     Public Class _Document
         Public ReadOnly Property PageSetup As New PageSetup
         Public ReadOnly Property Paragraphs As Paragraphs
-        ' The body the document starts with; added paragraphs follow it.
+        Public ReadOnly Property Tables As Tables
+        ' The body the document starts with; added paragraphs and tables follow it.
         Public ReadOnly Property Content As New Range
 
-        Friend ReadOnly Body As New List(Of Range)
+        Friend FullName As String
+        ' Ranges and tables in document order.
+        Friend ReadOnly Body As New List(Of Object)
 
         Public Sub New()
             Paragraphs = New Paragraphs(Me)
+            Tables = New Tables(Me)
             Body.Add(Content)
         End Sub
 
+        Public Sub Save()
+            WriteFile(FullName)
+        End Sub
+
         Public Sub ExportAsFixedFormat(OutputFileName As String, ExportFormat As WdExportFormat)
-            Using w As New StreamWriter(OutputFileName)
+            WriteFile(OutputFileName)
+        End Sub
+
+        Private Sub WriteFile(path As String)
+            Using w As New StreamWriter(path)
                 w.WriteLine("Page: " & PageSetup.Orientation.ToString() & ", margins (pt) top " & PageSetup.TopMargin & ", bottom " &
                             PageSetup.BottomMargin & ", left " & PageSetup.LeftMargin & ", right " & PageSetup.RightMargin)
-                For Each r In Body
-                    r.WriteTo(w)
+                For Each item In Body
+                    If TypeOf item Is Table Then DirectCast(item, Table).WriteTo(w) Else DirectCast(item, Range).WriteTo(w)
                 Next
             End Using
         End Sub
@@ -92,14 +107,46 @@ Namespace Microsoft.Office.Interop.Word
         Public ReadOnly Property Range As New Range
     End Class
 
+    Public Class Tables
+        Private ReadOnly document As _Document
+
+        Friend Sub New(owner As _Document)
+            document = owner
+        End Sub
+
+        ' The table goes right after the range it is given.
+        Public Function Add(Range As Range, NumRows As Integer, NumColumns As Integer) As Table
+            Dim t As New Table(NumRows, NumColumns)
+            document.Body.Insert(document.Body.IndexOf(Range) + 1, t)
+            Return t
+        End Function
+    End Class
+
     Public Class Table
-        Private ReadOnly cells As New Dictionary(Of String, Cell)
+        Private ReadOnly cells(,) As Cell
+
+        Friend Sub New(rows As Integer, columns As Integer)
+            ReDim cells(rows - 1, columns - 1)
+            For r = 0 To rows - 1
+                For c = 0 To columns - 1
+                    cells(r, c) = New Cell
+                Next
+            Next
+        End Sub
 
         Public Function Cell(Row As Integer, Column As Integer) As Cell
-            Dim key = Row & "," & Column
-            If Not cells.ContainsKey(key) Then cells(key) = New Cell
-            Return cells(key)
+            Return cells(Row - 1, Column - 1)
         End Function
+
+        Friend Sub WriteTo(w As TextWriter)
+            For r = 0 To cells.GetUpperBound(0)
+                For c = 0 To cells.GetUpperBound(1)
+                    w.Write("[cell " & (r + 1) & ", " & (c + 1) & "] ")
+                    cells(r, c).Range.WriteTo(w)
+                    w.WriteLine()
+                Next
+            Next
+        End Sub
     End Class
 
     Public Class Cell
