@@ -10,7 +10,6 @@ Imports System.Drawing.Imaging
 Imports System.Windows.Forms
 Imports PureHDF
 Imports PureHDF.VFD
-Imports TORVATRO.PROF_Fit_Param
 
 Partial Public Class Grain_Detection
 

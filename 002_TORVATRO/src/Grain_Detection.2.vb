@@ -1,4 +1,3 @@
-Imports TORVATRO.PROF_Fit_Param
 Partial Public Class Grain_Detection
     Private Sub graindetectionBC(GrTolAng As Single)
         Dim semia As Single, semib As Single, xce As Single, ecc As Single, ang As Single, yce As Single

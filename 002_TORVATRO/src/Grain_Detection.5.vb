@@ -1,5 +1,4 @@
 Imports Accord.Imaging.Converters
-Imports TORVATRO.PROF_Fit_Param
 
 Partial Public Class Grain_Detection
     ''' <summary>

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports TORVATRO.PROF_Fit_Param
 
 Partial Public Class Grain_Detection
 

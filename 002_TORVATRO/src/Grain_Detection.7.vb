@@ -16,7 +16,6 @@ Imports System.Numerics
 Imports Accord.MachineLearning
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Runtime.InteropServices
-Imports TORVATRO.PROF_Fit_Param
 
 Partial Public Class Grain_Detection
 

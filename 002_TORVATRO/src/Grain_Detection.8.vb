@@ -1,4 +1,3 @@
-Imports TORVATRO.PROF_Fit_Param
 Partial Public Class Grain_Detection
 
 

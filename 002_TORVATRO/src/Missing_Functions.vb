@@ -436,6 +436,22 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
+    ''' Orientation matrix (crystal to sample, the layout MatToEul reads) of a quaternion, through
+    ''' its Euler angles so that MatToEul(QuatToMat(q)) gives QuatToEul(q).
+    ''' </summary>
+    Public Function QuatToMat(ByVal q As Weldetec) As Single(,)
+        Dim e As TripletEuler = QuatToEul(q)
+        Dim g() As Double = EULER1D_DP(e.fi1, e.fi, e.fi2)
+        Dim m(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                m(i, j) = CSng(g(j * 3 + i))
+            Next
+        Next
+        Return m
+    End Function
+
+    ''' <summary>
     ''' Rotation matrix of the rotation by axeangle(3) radians about the axis axeangle(0..2)
     ''' (the axis need not be unit).
     ''' </summary>

@@ -159,7 +159,7 @@ Partial Public Class PROF_Fit_Param
     ''' qq(0) is the scalar part. The formulas assume a unit quaternion. For example, (1,0,0,0)
     ''' gives the identity.
     ''' </summary>
-    Public Shared Function QuatToMat(ByVal qq() As Single) As Array
+    Public Function QuatToMat(ByVal qq() As Single) As Array
         Dim mat(2, 2) As Single
         Dim L0, L1, L2, L3 As Single
         L0 = qq(0)
