@@ -75,28 +75,23 @@ Module Missing_Functions
 
 #Region "Statistics"
 
-    Public Structure Moyenne_Ecart
-        Dim moy As Single
-        Dim ecartype As Single
-    End Structure
-
     ''' <summary>
     ''' Mean and (population) standard deviation over every element of the array.
     ''' </summary>
-    Public Function average1D(ByVal tableau As Array) As Moyenne_Ecart
+    Public Function average1D(ByVal tableau As Array) As moy_ecartype
         Return moyenne_ecart_de(tableau)
     End Function
 
-    Public Function average1DINT(ByVal tableau As Array) As Moyenne_Ecart
+    Public Function average1DINT(ByVal tableau As Array) As moy_ecartype
         Return moyenne_ecart_de(tableau)
     End Function
 
-    Public Function average2D(ByVal tableau As Array) As Moyenne_Ecart
+    Public Function average2D(ByVal tableau As Array) As moy_ecartype
         Return moyenne_ecart_de(tableau)
     End Function
 
-    Private Function moyenne_ecart_de(ByVal tableau As Array) As Moyenne_Ecart
-        Dim resultat As Moyenne_Ecart
+    Private Function moyenne_ecart_de(ByVal tableau As Array) As moy_ecartype
+        Dim resultat As moy_ecartype
         If tableau Is Nothing OrElse tableau.Length = 0 Then Return resultat
         Dim somme, somme2 As Double
         For Each v In tableau
@@ -571,6 +566,497 @@ Module Missing_Functions
         {"F", "DAA520"}, {"Na", "0000FF"}, {"Mg", "228B22"}, {"Al", "808090"}, {"Si", "DAA520"}, {"P", "FFA500"}, {"S", "FFC832"},
         {"Cl", "00FF00"}, {"Ca", "808090"}, {"Ti", "808090"}, {"Cr", "808090"}, {"Mn", "808090"}, {"Fe", "FFA500"}, {"Ni", "A52A2A"},
         {"Cu", "A52A2A"}, {"Zn", "A52A2A"}, {"Br", "A52A2A"}, {"Ag", "808090"}, {"I", "A020F0"}, {"Ba", "FFA500"}, {"Au", "DAA520"}}
+
+#End Region
+
+#Region "Double precision and general matrices"
+
+    ''' <summary>
+    ''' Orientation matrix g of the Euler angles (Bunge, radians), 3x3, double precision.
+    ''' </summary>
+    Public Function EULER_DP(ByVal FI1 As Double, ByVal FI As Double, ByVal FI2 As Double) As Double(,)
+        Dim g() As Double = EULER1D_DP(FI1, FI, FI2)
+        Return {{g(0), g(1), g(2)}, {g(3), g(4), g(5)}, {g(6), g(7), g(8)}}
+    End Function
+
+    Public Function EULERtrans_DP(ByVal FI1 As Double, ByVal FI As Double, ByVal FI2 As Double) As Double(,)
+        Return Mat_transpose_DP(EULER_DP(FI1, FI, FI2))
+    End Function
+
+    ''' <summary>
+    ''' a times b for square matrices with indices 0 to n.
+    ''' </summary>
+    Public Function matmul_DP(ByVal a(,) As Double, ByVal b(,) As Double, ByVal n As Integer) As Double(,)
+        Dim c(n, n) As Double
+        For i = 0 To n
+            For j = 0 To n
+                For k = 0 To n
+                    c(i, j) += a(i, k) * b(k, j)
+                Next
+            Next
+        Next
+        Return c
+    End Function
+
+    Public Function MULTMAT_DOUBLE(ByVal a(,) As Double, ByVal b(,) As Double) As Double(,)
+        Return matmul_DP(a, b, 2)
+    End Function
+
+    ''' <summary>
+    ''' a (m x n) times b (n x p), any sizes.
+    ''' </summary>
+    Public Function matmul_GEN2(ByVal a(,) As Double, ByVal b(,) As Double) As Double(,)
+        Dim m As Integer = a.GetLength(0), n As Integer = a.GetLength(1), p As Integer = b.GetLength(1)
+        Dim c(m - 1, p - 1) As Double
+        For i = 0 To m - 1
+            For k = 0 To n - 1
+                Dim aik As Double = a(i, k)
+                If aik = 0 Then Continue For
+                For j = 0 To p - 1
+                    c(i, j) += aik * b(k, j)
+                Next
+            Next
+        Next
+        Return c
+    End Function
+
+    Public Function Mat_transpose_DP(ByVal a(,) As Double) As Double(,)
+        Dim t(a.GetLength(1) - 1, a.GetLength(0) - 1) As Double
+        For i = 0 To a.GetLength(0) - 1
+            For j = 0 To a.GetLength(1) - 1
+                t(j, i) = a(i, j)
+            Next
+        Next
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Transpose of a 3x3 matrix.
+    ''' </summary>
+    Public Function matriceMTrans(ByVal a(,) As Single) As Single(,)
+        Dim t(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                t(j, i) = a(i, j)
+            Next
+        Next
+        Return t
+    End Function
+
+    Public Function matriceGTrans(ByVal a(,) As Single) As Single(,)
+        Return matriceMTrans(a)
+    End Function
+
+    ''' <summary>
+    ''' A 3x3 matrix row by row in nine values.
+    ''' </summary>
+    Public Function mat2D_to_mat1D_DP(ByVal a(,) As Double) As Double()
+        Return {a(0, 0), a(0, 1), a(0, 2), a(1, 0), a(1, 1), a(1, 2), a(2, 0), a(2, 1), a(2, 2)}
+    End Function
+
+    ''' <summary>
+    ''' A 3x3 matrix given row by row in nine doubles, times v.
+    ''' </summary>
+    Public Function Prod_Mat_Vect1D_double(ByVal mat() As Double, ByVal v As VecteurIndexation) As VecteurIndexation
+        Dim r As VecteurIndexation
+        r.x = CSng(mat(0) * v.x + mat(1) * v.y + mat(2) * v.z)
+        r.y = CSng(mat(3) * v.x + mat(4) * v.y + mat(5) * v.z)
+        r.z = CSng(mat(6) * v.x + mat(7) * v.y + mat(8) * v.z)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Inverse of a 3x3 matrix (indices 0 to 2), by its adjugate.
+    ''' </summary>
+    Public Function InverseMatrice(ByVal a(,) As Single) As Single(,)
+        Dim det As Double = a(0, 0) * (a(1, 1) * a(2, 2) - a(1, 2) * a(2, 1)) - a(0, 1) * (a(1, 0) * a(2, 2) - a(1, 2) * a(2, 0)) + a(0, 2) * (a(1, 0) * a(2, 1) - a(1, 1) * a(2, 0))
+        If det = 0 Then Throw New ArithmeticException("Singular matrix")
+        Dim r(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                Dim i1 As Integer = (j + 1) Mod 3, i2 As Integer = (j + 2) Mod 3
+                Dim j1 As Integer = (i + 1) Mod 3, j2 As Integer = (i + 2) Mod 3
+                r(i, j) = CSng((a(i1, j1) * a(i2, j2) - a(i1, j2) * a(i2, j1)) / det)
+            Next
+        Next
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Row vector v times the 3x3 matrix mat.
+    ''' </summary>
+    Public Function MULT_VEC_by_MAT_TO_VEC(ByVal v As vecteur, ByVal mat(,) As Single) As vecteur
+        Dim r As vecteur
+        r.X = v.X * mat(0, 0) + v.Y * mat(1, 0) + v.Z * mat(2, 0)
+        r.Y = v.X * mat(0, 1) + v.Y * mat(1, 1) + v.Z * mat(2, 1)
+        r.Z = v.X * mat(0, 2) + v.Y * mat(1, 2) + v.Z * mat(2, 2)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' The 3x3 matrix mat times the column vector v.
+    ''' </summary>
+    Public Function MULTMATVEC_TO_VEC(ByVal mat(,) As Single, ByVal v As vecteur) As vecteur
+        Dim r As vecteur
+        r.X = mat(0, 0) * v.X + mat(0, 1) * v.Y + mat(0, 2) * v.Z
+        r.Y = mat(1, 0) * v.X + mat(1, 1) * v.Y + mat(1, 2) * v.Z
+        r.Z = mat(2, 0) * v.X + mat(2, 1) * v.Y + mat(2, 2) * v.Z
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Cross product a x b.
+    ''' </summary>
+    Public Function Prod_Vect(ByVal a As VecteurIndexation, ByVal b As VecteurIndexation) As VecteurIndexation
+        Dim r As VecteurIndexation
+        r.x = a.y * b.z - a.z * b.y
+        r.y = a.z * b.x - a.x * b.z
+        r.z = a.x * b.y - a.y * b.x
+        Return r
+    End Function
+
+    Public Function Prod_Vect2(ByVal a As vecteur, ByVal b As vecteur) As vecteur
+        Dim r As vecteur
+        r.X = a.Y * b.Z - a.Z * b.Y
+        r.Y = a.Z * b.X - a.X * b.Z
+        r.Z = a.X * b.Y - a.Y * b.X
+        Return r
+    End Function
+
+    Public Function Produit_Vectoriel(ByVal a As vecteur, ByVal b As vecteur) As vecteur
+        Return Prod_Vect2(a, b)
+    End Function
+
+    ''' <summary>
+    ''' Triple product a . (b x c).
+    ''' </summary>
+    Public Function Produit_Triple(ByVal a As VecteurIndexation, ByVal b As VecteurIndexation, ByVal c As VecteurIndexation) As Single
+        Dim bc As VecteurIndexation = Prod_Vect(b, c)
+        Return a.x * bc.x + a.y * bc.y + a.z * bc.z
+    End Function
+
+    ''' <summary>
+    ''' Angle (radians) between a and b.
+    ''' </summary>
+    Public Function Prod_Scalaire_angle(ByVal a As vecteur, ByVal b As vecteur) As Single
+        Dim na As Double = Math.Sqrt(a.X ^ 2 + a.Y ^ 2 + a.Z ^ 2), nb As Double = Math.Sqrt(b.X ^ 2 + b.Y ^ 2 + b.Z ^ 2)
+        If na = 0 Or nb = 0 Then Return 0
+        Return CSng(Math.Acos(Math.Max(-1, Math.Min(1, (a.X * b.X + a.Y * b.Y + a.Z * b.Z) / (na * nb)))))
+    End Function
+
+    ''' <summary>
+    ''' Unit vector, in the orthonormal frame of the crystal (x along a when x_in_a, else y along
+    ''' a; z along c), of the hexagonal direction given by its Miller-Bravais indices [u v t w]
+    ''' (t = -(u+v), so only u, v and w are given).
+    ''' </summary>
+    Public Function HEXAGONAL_direction_MB4_to_M3(ByVal u As Single, ByVal v As Single, ByVal w As Single, ByVal laphase As Structure_Phase, ByVal x_in_a As Boolean) As vecteur
+        ' three-index direction [U V W] = [2u+v, u+2v, w]
+        Dim U3 As Double = 2 * u + v, V3 As Double = u + 2 * v, W3 As Double = w
+        Dim a As Double = laphase.latt_a, c As Double = laphase.latt_c
+        Dim x, y As Double
+        If x_in_a Then
+            x = U3 * a - V3 * a / 2 : y = V3 * a * Math.Sqrt(3) / 2
+        Else
+            x = -V3 * a * Math.Sqrt(3) / 2 : y = U3 * a - V3 * a / 2
+        End If
+        Dim z As Double = W3 * c
+        Dim n As Double = Math.Sqrt(x * x + y * y + z * z)
+        Dim r As vecteur
+        If n = 0 Then Return r
+        r.X = CSng(x / n) : r.Y = CSng(y / n) : r.Z = CSng(z / n)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Misorientation of two orientation matrices (nine doubles, row by row) with the crystal
+    ''' symmetry operators split element-wise over MAT0..MAT8, as DesoFromMatandAXes2_3D; with
+    ''' echange the two orientations are swapped, which gives the axis in the frame of the other
+    ''' crystal (the angle is the same).
+    ''' </summary>
+    Public Function DesoFromMatandAXes2_DP(ByVal SC1() As Double, ByVal SC2() As Double, ByVal MAT0() As Double, ByVal MAT1() As Double, ByVal MAT2() As Double, ByVal MAT3() As Double, ByVal MAT4() As Double, ByVal MAT5() As Double, ByVal MAT6() As Double, ByVal MAT7() As Double, ByVal MAT8() As Double, ByVal nbsym As Integer, ByVal echange As Boolean) As quadruplet
+        If echange Then Return DesoFromMatandAXes2_3D(SC2, SC1, MAT0, MAT1, MAT2, MAT3, MAT4, MAT5, MAT6, MAT7, MAT8, nbsym)
+        Return DesoFromMatandAXes2_3D(SC1, SC2, MAT0, MAT1, MAT2, MAT3, MAT4, MAT5, MAT6, MAT7, MAT8, nbsym)
+    End Function
+
+#End Region
+
+#Region "Map operators and statistics"
+
+    Public Function YES_NO_if_1_ou_0(ByVal lavaleur As Boolean) As String
+        Return If(lavaleur, "Yes", "No")
+    End Function
+
+    Public Function absolutevalue1D(ByVal tableau() As Single) As Single()
+        Return tableau.Select(Function(v) Math.Abs(v)).ToArray
+    End Function
+
+    ''' <summary>
+    ''' Derivative of a map along an axis of the sample frame. leframe ("6_XG_YB_ZS" ...) gives
+    ''' where the sample axes point on the image: XD/XG, X to the right/left, XB/XH, X down/up
+    ''' (and the same for Y). The scheme is "forward", "backward" or "centered"; at the map edges
+    ''' the one-sided difference that exists is used.
+    ''' </summary>
+    Private Function gradient_repere(ByVal data(,) As Single, ByVal schema As String, ByVal lepas As Single, ByVal leframe As String, ByVal laxe As String) As Single(,)
+        Dim pos As Integer = leframe.IndexOf("_" & laxe) + 2
+        Dim sens As Char = If(pos >= 2 And pos < leframe.Length, leframe(pos), "D"c)
+        Dim horizontal As Boolean = (sens = "D"c Or sens = "G"c)
+        Dim signe As Integer = If(sens = "D"c Or sens = "B"c, 1, -1)
+        Dim nx As Integer = data.GetLength(0), ny As Integer = data.GetLength(1)
+        Dim res(nx - 1, ny - 1) As Single
+        For i = 0 To nx - 1
+            For j = 0 To ny - 1
+                Dim n As Integer = If(horizontal, nx, ny), k As Integer = If(horizontal, i, j)
+                Dim avant As Boolean = (schema = "backward" Or schema = "centered") And k > 0
+                Dim apres As Boolean = (schema = "forward" Or schema = "centered") And k < n - 1
+                If Not avant And Not apres Then
+                    avant = k > 0 : apres = k < n - 1 And Not avant
+                End If
+                Dim f0 As Single = data(i, j)
+                Dim fm As Single = If(avant, If(horizontal, data(i - 1, j), data(i, j - 1)), f0)
+                Dim fp As Single = If(apres, If(horizontal, data(i + 1, j), data(i, j + 1)), f0)
+                Dim h As Single = lepas * ((If(avant, 1, 0)) + (If(apres, 1, 0)))
+                res(i, j) = If(h = 0, 0, signe * (fp - fm) / h)
+            Next
+        Next
+        Return res
+    End Function
+
+    Public Function X_GRAD(ByVal data(,) As Single, ByVal schema As String, ByVal lepas As Single, ByVal leframe As String) As Single(,)
+        Return gradient_repere(data, schema, lepas, leframe, "X")
+    End Function
+
+    Public Function Y_GRAD(ByVal data(,) As Single, ByVal schema As String, ByVal lepas As Single, ByVal leframe As String) As Single(,)
+        Return gradient_repere(data, schema, lepas, leframe, "Y")
+    End Function
+
+    ''' <summary>
+    ''' Five-point Laplacian with spacing h in both directions; at the edges the missing
+    ''' neighbour is replaced by the point itself.
+    ''' </summary>
+    Public Function LAPLACIAN(ByVal data(,) As Single, ByVal h As Single) As Single(,)
+        Dim nx As Integer = data.GetLength(0), ny As Integer = data.GetLength(1)
+        Dim res(nx - 1, ny - 1) As Single
+        For i = 0 To nx - 1
+            For j = 0 To ny - 1
+                Dim f As Single = data(i, j)
+                Dim s As Single = If(i > 0, data(i - 1, j), f) + If(i < nx - 1, data(i + 1, j), f) + If(j > 0, data(i, j - 1), f) + If(j < ny - 1, data(i, j + 1), f)
+                res(i, j) = (s - 4 * f) / (h * h)
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Mean of the values over each detected grain (igrain); pixels outside any grain (label 0)
+    ''' get 0. valeur(x, y) gives the value of pixel (x, y).
+    ''' </summary>
+    Private Function moyennes_par_grain(ByVal valeur As Func(Of Integer, Integer, Single)) As Double()
+        Dim nbg As Integer = 0
+        For Each g In igrain
+            If g > nbg Then nbg = g
+        Next
+        Dim somme(nbg), nb(nbg) As Double
+        For x = 0 To igrain.GetLength(0) - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                somme(igrain(x, y)) += valeur(x, y)
+                nb(igrain(x, y)) += 1
+            Next
+        Next
+        For g = 0 To nbg
+            somme(g) = If(g = 0 Or nb(g) = 0, 0, somme(g) / nb(g))
+        Next
+        Return somme
+    End Function
+
+    ''' <summary>
+    ''' Map (pixel i = y*NbpixX + x) whose every pixel holds the mean of its grain.
+    ''' </summary>
+    Public Function average_per_grain_1D(ByVal map1D() As Single) As Single()
+        Dim nx As Integer = igrain.GetLength(0)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) map1D(y * nx + x))
+        Dim res(map1D.Length - 1) As Single
+        For x = 0 To nx - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                res(y * nx + x) = CSng(moy(igrain(x, y)))
+            Next
+        Next
+        Return res
+    End Function
+
+    Public Function average_per_grain_2D_to_1D(ByVal data(,) As Single) As Single()
+        Dim nx As Integer = igrain.GetLength(0)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) data(x, y))
+        Dim res(nx * igrain.GetLength(1) - 1) As Single
+        For x = 0 To nx - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                res(y * nx + x) = CSng(moy(igrain(x, y)))
+            Next
+        Next
+        Return res
+    End Function
+
+    Public Function average_per_grain_2D(ByVal data(,) As Single) As Single(,)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) data(x, y))
+        Dim res(data.GetLength(0) - 1, data.GetLength(1) - 1) As Single
+        For x = 0 To igrain.GetLength(0) - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                res(x, y) = CSng(moy(igrain(x, y)))
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Mean of the map over the pixels of grain legrain.
+    ''' </summary>
+    Public Function average_ONE_grain_2D_nbgrain(ByVal data(,) As Single, ByVal legrain As Integer) As Single
+        Dim somme As Double = 0, nb As Integer = 0
+        For x = 0 To igrain.GetLength(0) - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                If igrain(x, y) = legrain Then
+                    somme += data(x, y)
+                    nb += 1
+                End If
+            Next
+        Next
+        Return If(nb = 0, 0, CSng(somme / nb))
+    End Function
+
+    ''' <summary>
+    ''' Statistics of a list of values: mean, standard deviation, minimum, maximum, median, mode
+    ''' (centre of the fullest of 100 classes), skewness and excess kurtosis.
+    ''' </summary>
+    Private Function statistiques(ByVal valeurs As List(Of Single)) As moy_ecartype
+        Dim r As moy_ecartype
+        If valeurs.Count = 0 Then Return r
+        Dim n As Integer = valeurs.Count
+        Dim moy As Double = valeurs.Average(Function(v) CDbl(v))
+        Dim m2, m3, m4 As Double
+        For Each v In valeurs
+            Dim d As Double = v - moy
+            m2 += d * d : m3 += d * d * d : m4 += d * d * d * d
+        Next
+        m2 /= n : m3 /= n : m4 /= n
+        r.moy = CSng(moy)
+        r.ecartype = CSng(Math.Sqrt(m2))
+        r.lemin = valeurs.Min
+        r.lemax = valeurs.Max
+        If m2 > 0 Then
+            r.skewness = CSng(m3 / m2 ^ 1.5)
+            r.kurtosis = CSng(m4 / (m2 * m2) - 3)
+        End If
+        Dim tries = valeurs.OrderBy(Function(v) v).ToList
+        r.mediane = If(n Mod 2 = 1, tries(n \ 2), (tries(n \ 2 - 1) + tries(n \ 2)) / 2)
+        Dim largeur As Single = (r.lemax - r.lemin) / 100
+        If largeur > 0 Then
+            Dim classes(99) As Integer
+            For Each v In valeurs
+                classes(Math.Min(99, CInt(Math.Floor((v - r.lemin) / largeur)))) += 1
+            Next
+            Dim kmax As Integer = Array.IndexOf(classes, classes.Max)
+            r.mode = r.lemin + (kmax + 0.5F) * largeur
+        Else
+            r.mode = r.lemin
+        End If
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Statistics of a map over its indexed points (phase not 0).
+    ''' </summary>
+    Public Function average2D_nonindex(ByVal data(,) As Single, ByVal phase(,) As Single) As moy_ecartype
+        Dim valeurs As New List(Of Single)
+        For x = 0 To data.GetLength(0) - 1
+            For y = 0 To data.GetLength(1) - 1
+                If phase(x, y) <> 0 Then valeurs.Add(data(x, y))
+            Next
+        Next
+        Return statistiques(valeurs)
+    End Function
+
+    Public Function average2D_nonindex_from_listval(ByVal listeval As List(Of Single), ByVal listephase As List(Of Single)) As moy_ecartype
+        Dim valeurs As New List(Of Single)
+        For i = 0 To listeval.Count - 1
+            If listephase(i) <> 0 Then valeurs.Add(listeval(i))
+        Next
+        Return statistiques(valeurs)
+    End Function
+
+    ''' <summary>
+    ''' Shannon entropy (bits) of the distribution of the map values in 100 classes between their
+    ''' minimum and maximum; with seulement_indexes only the indexed points (lo_EBSD.Phase not 0)
+    ''' count.
+    ''' </summary>
+    Public Function entropy_from_map(ByVal lamap As MAP, ByVal seulement_indexes As Boolean) As Single
+        Dim valeurs As New List(Of Single)
+        Dim data(,) As Single = lamap.lesdonneesdelamap
+        For x = 0 To data.GetLength(0) - 1
+            For y = 0 To data.GetLength(1) - 1
+                If Not seulement_indexes OrElse lo_EBSD.Phase(x, y) <> 0 Then valeurs.Add(data(x, y))
+            Next
+        Next
+        If valeurs.Count = 0 Then Return 0
+        Dim vmin As Single = valeurs.Min, largeur As Single = (valeurs.Max - vmin) / 100
+        If largeur = 0 Then Return 0
+        Dim classes(99) As Integer
+        For Each v In valeurs
+            classes(Math.Min(99, CInt(Math.Floor((v - vmin) / largeur)))) += 1
+        Next
+        Dim entropie As Double = 0
+        For Each c In classes
+            If c > 0 Then
+                Dim p As Double = c / valeurs.Count
+                entropie -= p * Math.Log(p, 2)
+            End If
+        Next
+        Return CSng(entropie)
+    End Function
+
+#End Region
+
+#Region "Images and lists"
+
+    ''' <summary>
+    ''' The image scaled to fit within largeur x hauteur, keeping its proportions.
+    ''' </summary>
+    Public Function Resize_une_image(ByVal limage As Image, ByVal largeur As Integer, ByVal hauteur As Integer) As Bitmap
+        Dim ratio As Double = Math.Min(largeur / limage.Width, hauteur / limage.Height)
+        Return Resize_une_image_sans_respecter_ratio(limage, Math.Max(1, CInt(limage.Width * ratio)), Math.Max(1, CInt(limage.Height * ratio)))
+    End Function
+
+    ''' <summary>
+    ''' The image stretched to largeur x hauteur.
+    ''' </summary>
+    Public Function Resize_une_image_sans_respecter_ratio(ByVal limage As Image, ByVal largeur As Integer, ByVal hauteur As Integer) As Bitmap
+        Dim bmp As New Bitmap(largeur, hauteur, Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            g.DrawImage(limage, 0, 0, largeur, hauteur)
+        End Using
+        Return bmp
+    End Function
+
+    ''' <summary>
+    ''' The image as PNG in base-64 text, and back.
+    ''' </summary>
+    Public Function ImageToString(ByVal limage As Image) As String
+        Using ms As New System.IO.MemoryStream
+            limage.Save(ms, Imaging.ImageFormat.Png)
+            Return Convert.ToBase64String(ms.ToArray)
+        End Using
+    End Function
+
+    Public Function StringToImage(ByVal texte As String) As Image
+        Dim ms As New System.IO.MemoryStream(Convert.FromBase64String(texte))
+        Return Image.FromStream(ms)
+    End Function
+
+    ''' <summary>
+    ''' The items once each, in their first order (empty entries left out).
+    ''' </summary>
+    Public Function RemoveDuplicatedItems(ByVal items() As String) As List(Of String)
+        Return items.Where(Function(s) Not String.IsNullOrEmpty(s)).Distinct.ToList
+    End Function
 
 #End Region
 
