@@ -245,7 +245,7 @@ Partial Public Class EBSD_Imports
 
             values = sline.Split(vbTab)
 
-            For pi = 0 To values.Length - 1
+            For pi As Integer = 0 To values.Length - 1
                 Select Case values(pi)
                     Case "Mag"
                         le_Magnification = CSng(values(pi + 1))
@@ -1042,7 +1042,7 @@ FinLectureType4:
                 If InStr(sline, "Phase") Then
                     values = sline.Split({" ", "]", vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 Else
-                    values = sline.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                    values = sline.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                 End If
                 If values.Length > 0 Then
 
@@ -1436,7 +1436,7 @@ FinLectureType4:
 
                                     ' The pattern file name is the first tab field plus
                                     ' ".bmp", placed in DirName_TORVATRO.
-                                    values = sline.Split(vbTab, StringSplitOptions.RemoveEmptyEntries)
+                                    values = sline.Split({vbTab}, StringSplitOptions.RemoveEmptyEntries)
                                     param_scan.Calibration_patterns_File_Name(compt_pattern) = DirName_TORVATRO & "\" & Trim(values(0).Replace(vbTab, "")) & ".bmp"
 
                                 Catch ex As Exception
