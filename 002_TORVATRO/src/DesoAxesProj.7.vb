@@ -114,7 +114,7 @@ Partial Public Class DesoAxesProj
             Latt_al_rad = (lo_EBSD.les_phases(processedphase - 1).latt_al * Math.PI / 180)
             Latt_be_rad = (lo_EBSD.les_phases(processedphase - 1).latt_be * Math.PI / 180)
             Latt_ga_rad = (lo_EBSD.les_phases(processedphase - 1).latt_ga * Math.PI / 180)
-            Dim Lessym_in As Matrix4x3Single
+            Dim Lessym_in As String
 
             Lessym_in = lo_EBSD.LesSyms(processedphase - 1)
             Dim tbvoxel(,) As Single = New Single(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1) {}

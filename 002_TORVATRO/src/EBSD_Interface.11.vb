@@ -67,7 +67,7 @@ Partial Public Class EBSD_Interface
                     ' were written. Changing either loop alone shifts every row onto the wrong
                     ' pixel.
                     chain = myReader.ReadLine
-                    chain = vireespace(chain)
+                    chain = RIGAKU_FILE.vireespace(chain)
                     lestroga1 = chain.Split(" ")
 
                     ' Indices 2 to 6 follow the column order written above.

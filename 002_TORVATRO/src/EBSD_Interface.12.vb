@@ -58,7 +58,7 @@ Partial Public Class EBSD_Interface
                     ' Each ReadLine must match the pixel this loop is at, so the loop order and
                     ' the test above must stay the same as in the writing pass.
                     ligne = in_normal.ReadLine
-                    ligne = vireespace(ligne)
+                    ligne = RIGAKU_FILE.vireespace(ligne)
                     Dim liste() As String = ligne.Split(" "c)
                     ' Fields are taken by position (2 grain, 3 neighbour, 4 angle, 5 right, 6
                     ' down), so the column order written above must not change. Both IDs index

@@ -24,6 +24,10 @@ Partial Public Class EBSD_Interface
     Dim x1, x2, y1, y2 As Integer
     Public LongueurMesure As Single
     Public igraph As Boolean
+    ' sizes (normal / folded) of the option panels of the Partition, GND and Texture tabs
+    Dim Panel_EBSD_parti_trim_Taille, Panel_EBSD_parti_removing_taille, Panel_EBSD_parti_byrange_Taille, Panel_EBSD_parti_binning_taille, Panel_EBSD_parti_adding_taille As Taille
+    Dim Panel_EBSD_GND_plot_opt_Taille, Panel_EBSD_GND_Disclin_Taille, Panel_EBSD_GND_Calparam_Taille, Panel_EBSD_GND_3D_Taille As Taille
+    Dim Panel_Texture_Hexa_Conv_Taille, Panel_Texture_Rotate_Data_Taille As Taille
     Private nbzoomcount As Integer = 0
     Dim Brush_instantplot As New System.Drawing.SolidBrush(Color.FromArgb(255, 38, 46, 54))
     Dim pen_instantplot As Pen = New Pen(Color.FromArgb(255, 38, 46, 54), 3.0F)

@@ -200,7 +200,7 @@ Partial Public Module Indexation_Module
             End With
         Loop
         Acc.Close()
-        Dim sp As Structure_Systeme_reseau
+        Dim sp As Space_groupe
         sp = les_spaces_groupes(0)
     End Sub
 

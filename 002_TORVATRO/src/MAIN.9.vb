@@ -36,7 +36,7 @@ Partial Public Class MAIN
                     Case "bcf"
                         ' bcf, ina and df5 are converted straight to an TORVATRO HDF5 dataset and
                         ' saved. Exit Sub skips the import window for them.
-                        Dim h5_data As TORVATRO_HDF5.TORVATRO_File
+                        Dim h5_data As EBSD
                         h5_data = EBSD_Imports.readbcf_to_EBSD(datafilefull_TORVATRO)
                         TORVATRO_HDF5.Save_un_dataset_h5(h5_data, True)
                         Exit Sub
@@ -54,13 +54,13 @@ Partial Public Class MAIN
                         EBSD_Imports.read_OSC_header(datafilefull_TORVATRO, DirName_TORVATRO, FileSansExt)
 
                     Case "ina"
-                        Dim h5_data As TORVATRO_HDF5.TORVATRO_File
+                        Dim h5_data As EBSD
                         h5_data = EBSD_Imports.Read_H5oina_to_EBSD(datafilefull_TORVATRO, DirName_TORVATRO, FileSansExt)
                         Save_un_dataset_h5(h5_data, True)
                         Exit Sub
 
                     Case "df5"
-                        Dim h5_data As TORVATRO_HDF5.TORVATRO_File
+                        Dim h5_data As EBSD
                         h5_data = EBSD_Imports.Read_HDF5_to_EBSD(datafilefull_TORVATRO, DirName_TORVATRO, FileSansExt)
                         TORVATRO_HDF5.Save_un_dataset_h5(h5_data, True)
                         Exit Sub

@@ -432,7 +432,7 @@ Partial Public Class MAP
                                 Dim iphases As Integer = lo_EBSD.Phase(j, i)
                                 kb = lo_EBSD.LesMatSyms(iphases - 1).Rows.Count
                                 If iphases >= 1 Then
-                                    Dim LaSystemCrist As SystemCrist = lo_EBSD.les_phases(iphases - 1).SystemCrist
+                                    Dim LaSystemCrist As String = lo_EBSD.les_phases(iphases - 1).SystemCrist
                                     Dim axehexa As Integer = 2
                                     If (EBSD_Interface.RB_x_in_a.Checked) Then
                                         axehexa = 1

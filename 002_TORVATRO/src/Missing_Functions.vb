@@ -1060,4 +1060,111 @@ Module Missing_Functions
 
 #End Region
 
+#Region "Small types and conversions"
+
+    ''' <summary>
+    ''' Size of a NORDIF pattern folder grid (number of patterns along x and y).
+    ''' </summary>
+    Public Structure Range_x_y
+        Dim x As Integer
+        Dim y As Integer
+    End Structure
+
+    ''' <summary>
+    ''' Normal of a detected band (Hough peak) in the detector frame.
+    ''' </summary>
+    Public Structure Decl_VecBande
+        Dim x As Single
+        Dim y As Single
+        Dim z As Single
+    End Structure
+
+    ''' <summary>
+    ''' Position (column, row) of a point of a map.
+    ''' </summary>
+    Public Structure ObjCoord
+        Dim x As Integer
+        Dim y As Integer
+    End Structure
+
+    ''' <summary>
+    ''' One Kikuchi pattern read from an HDF5 file: bytes for 8-bit patterns, singles otherwise.
+    ''' </summary>
+    Public Class Image_LaGrosseDonneeDImage
+        Public data_Byte(,) As Byte
+        Public data_SNG(,) As Single
+    End Class
+
+    ''' <summary>
+    ''' Length of the extension (with its dot) of the files opened in Jalrotec: ".dat", ".jalrotec"
+    ''' and ".xrdml", as Extract_OpenDialogInfo_from_fullpath expects.
+    ''' </summary>
+    Public Enum type_FILE_OpenDialogInfo
+        COMPO = 4
+        PARAM = 9
+        XRDML2 = 6
+    End Enum
+
+    ''' <summary>
+    ''' Symmetry operator number k (row by row, nine values) of a list holding them one after
+    ''' the other.
+    ''' </summary>
+    Public Function extract_from_1D_sym1D(ByVal lessym() As Single, ByVal k As Integer) As Single()
+        Dim op(8) As Single
+        Array.Copy(lessym, k * 9, op, 0, 9)
+        Return op
+    End Function
+
+    ''' <summary>
+    ''' A path as the zero-terminated ANSI string the vendor library expects.
+    ''' </summary>
+    Public Function str2char(ByVal letexte As String) As Byte()
+        Dim octets() As Byte = System.Text.Encoding.Default.GetBytes(letexte)
+        ReDim Preserve octets(octets.Length)
+        Return octets
+    End Function
+
+    ''' <summary>
+    ''' Ratio of the variance to the mean of the values inside each grain, as a map (pixel i =
+    ''' y*NbpixX + x); pixels outside any grain, or of a grain with a zero mean, get 0.
+    ''' </summary>
+    Public Function varianc_over_average_per_grain_2D_to_1D(ByVal data(,) As Single) As Single()
+        Dim nx As Integer = igrain.GetLength(0)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) data(x, y))
+        Dim moy2() As Double = moyennes_par_grain(Function(x, y) data(x, y) * data(x, y))
+        Dim res(nx * igrain.GetLength(1) - 1) As Single
+        For x = 0 To nx - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                Dim g As Integer = igrain(x, y)
+                If g > 0 AndAlso moy(g) <> 0 Then res(y * nx + x) = CSng((moy2(g) - moy(g) ^ 2) / moy(g))
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Shows a map as the background of a picture box, scaled to fit the box and keeping its
+    ''' proportions (no smoothing, each map point stays a square). In AutoSize mode the box takes
+    ''' the size of the scaled image; CenterImage centres it.
+    ''' </summary>
+    Public Sub AutosizeImage_EBSDmap_BKG(ByVal limage As Image, ByVal lePB As PictureBox, ByVal lemode As PictureBoxSizeMode)
+        If limage Is Nothing Then
+            lePB.BackgroundImage = Nothing
+            Exit Sub
+        End If
+        Dim ratio As Double = Math.Min(lePB.ClientSize.Width / limage.Width, lePB.ClientSize.Height / limage.Height)
+        If ratio <= 0 Then Exit Sub
+        Dim bmp As New Bitmap(Math.Max(1, CInt(limage.Width * ratio)), Math.Max(1, CInt(limage.Height * ratio)), Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
+            g.PixelOffsetMode = Drawing2D.PixelOffsetMode.Half
+            g.DrawImage(limage, 0, 0, bmp.Width, bmp.Height)
+        End Using
+        lePB.BackgroundImage = bmp
+        lePB.BackgroundImageLayout = If(lemode = PictureBoxSizeMode.CenterImage, ImageLayout.Center, ImageLayout.None)
+        If lemode = PictureBoxSizeMode.AutoSize Then lePB.Size = bmp.Size
+    End Sub
+
+#End Region
+
 End Module

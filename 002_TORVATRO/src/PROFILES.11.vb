@@ -465,7 +465,7 @@ Transfert:
 
     Private Sub PROF_Rempli_Infos()
 
-        Dim La_Phase As PHASE
+        Dim La_Phase As Structure_Phase
         Dim co As Integer
 
         If lo_PROF Is Nothing Then Exit Sub

@@ -183,7 +183,7 @@ Partial Public Class Phases_Definition
         End While
         StreamReader.Close()
 
-        Dim temp_type_space_grp As Type_Space_Groups
+        Dim temp_type_space_grp As Space_groupe
         temp_type_space_grp = les_spaces_groupes(0)
 
     End Sub

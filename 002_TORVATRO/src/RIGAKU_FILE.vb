@@ -2652,7 +2652,7 @@ trop_grd:
     ''' Drops each space that is followed by another space, so runs shrink to one: "a   b" gives "a
     ''' b". A single leading or trailing space stays, and callers Trim afterwards.
     ''' </summary>
-    Public Function vireespace(ByRef letext As String) As String
+    Public Shared Function vireespace(ByRef letext As String) As String
         Dim nouv_ligne As String
         Dim Comment As String
         Dim i, j As Integer
