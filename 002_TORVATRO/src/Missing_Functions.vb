@@ -1167,4 +1167,193 @@ Module Missing_Functions
 
 #End Region
 
+#Region "More conversions"
+
+    ''' <summary>
+    ''' Shows an image as the background of a picture box: in AutoSize mode at its own size (the
+    ''' box takes it), otherwise stretched to the box keeping its proportions.
+    ''' </summary>
+    Public Sub Image_to_PB_background(ByVal limage As Image, ByVal lePB As PictureBox, ByVal lemode As PictureBoxSizeMode)
+        lePB.BackgroundImage = limage
+        If lemode = PictureBoxSizeMode.AutoSize Then
+            lePB.BackgroundImageLayout = ImageLayout.None
+            If limage IsNot Nothing Then lePB.Size = limage.Size
+        Else
+            lePB.BackgroundImageLayout = ImageLayout.Zoom
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Gray image (black at minimum, white at maximum) of a Taille_X x Taille_Y map stored in one
+    ''' dimension, row after row ("H") or column after column ("V").
+    ''' </summary>
+    Public Function Image_from_TAB_1D_Double(ByVal tableau() As Double, ByVal Taille_X As Integer, ByVal Taille_Y As Integer, ByVal minimum As Single, ByVal maximum As Single, ByVal sens As String) As Bitmap
+        Return Image_from_TAB_1D_single(tableau.Select(Function(v) CSng(v)).ToArray, Taille_X, Taille_Y, minimum, maximum, sens)
+    End Function
+
+    Public Function Image_from_TAB_1D_single(ByVal tableau() As Single, ByVal Taille_X As Integer, ByVal Taille_Y As Integer, ByVal minimum As Single, ByVal maximum As Single, ByVal sens As String) As Bitmap
+        Dim bmp As New Bitmap(Taille_X, Taille_Y, Imaging.PixelFormat.Format32bppArgb)
+        For y = 0 To Taille_Y - 1
+            For x = 0 To Taille_X - 1
+                Dim v As Single = If(sens = "V", tableau(x * Taille_Y + y), tableau(y * Taille_X + x))
+                bmp.SetPixel(x, y, graycolorbar(minimum, maximum, v))
+            Next
+        Next
+        Return bmp
+    End Function
+
+    ''' <summary>
+    ''' The extension of a file name, without its dot ("" when there is none).
+    ''' </summary>
+    Public Function GetFileExtension(ByVal lefichier As String) As String
+        Return System.IO.Path.GetExtension(lefichier).TrimStart("."c)
+    End Function
+
+    ''' <summary>
+    ''' n well separated colours, hues spread evenly around the colour wheel.
+    ''' </summary>
+    Public Function GenerateColors(ByVal n As Integer) As Color()
+        Dim couleurs(Math.Max(n, 0) - 1) As Color
+        For i = 0 To n - 1
+            Dim h As Double = 6.0 * i / n
+            Dim f As Double = h - Math.Floor(h)
+            Dim q As Integer = CInt(255 * (1 - f)), t As Integer = CInt(255 * f)
+            Select Case CInt(Math.Floor(h))
+                Case 0 : couleurs(i) = Color.FromArgb(255, 255, t, 0)
+                Case 1 : couleurs(i) = Color.FromArgb(255, q, 255, 0)
+                Case 2 : couleurs(i) = Color.FromArgb(255, 0, 255, t)
+                Case 3 : couleurs(i) = Color.FromArgb(255, 0, q, 255)
+                Case 4 : couleurs(i) = Color.FromArgb(255, t, 0, 255)
+                Case Else : couleurs(i) = Color.FromArgb(255, 255, 0, q)
+            End Select
+        Next
+        Return couleurs
+    End Function
+
+    ''' <summary>
+    ''' Product of two 3x3 matrices given row by row in nine values.
+    ''' </summary>
+    Public Function Multiply1DTo2D(ByVal a() As Single, ByVal b() As Single) As Double(,)
+        Dim c(2, 2) As Double
+        For i = 0 To 2
+            For j = 0 To 2
+                For k = 0 To 2
+                    c(i, j) += CDbl(a(i * 3 + k)) * b(k * 3 + j)
+                Next
+            Next
+        Next
+        Return c
+    End Function
+
+    Public Function EULERtransS1D_to_D2D(ByVal FI1 As Single, ByVal FI As Single, ByVal FI2 As Single) As Double(,)
+        Return EULERtrans_DP(FI1, FI, FI2)
+    End Function
+
+    ''' <summary>
+    ''' Euler angles {phi1, Phi, phi2} (radians, 0..2 pi) of an orientation matrix in the layout of
+    ''' EULERtrans (crystal to sample), as MatToEul reads it.
+    ''' </summary>
+    Public Function MatToEul_2D_Double(ByVal m(,) As Double) As Single()
+        Dim c As Double = Math.Max(-1, Math.Min(1, m(2, 2)))
+        Dim fi As Double = Math.Acos(c)
+        Dim fi1, fi2 As Double
+        If Math.Abs(c) >= 0.9999999 Then
+            fi2 = 0
+            fi1 = Math.Atan2(-m(0, 1), m(0, 0))
+        Else
+            fi2 = Math.Atan2(m(2, 0), m(2, 1))
+            fi1 = Math.Atan2(m(0, 2), -m(1, 2))
+        End If
+        If fi1 < 0 Then fi1 += 2 * Math.PI
+        If fi2 < 0 Then fi2 += 2 * Math.PI
+        Return {CSng(fi1), CSng(fi), CSng(fi2)}
+    End Function
+
+    ''' <summary>
+    ''' Misorientation angle (radians) of two orientation matrices (nine values each) with the
+    ''' first nbsym symmetry operators split element-wise over matsym0..matsym8.
+    ''' </summary>
+    Public Function DesoFromMatnew(ByVal mat1() As Single, ByVal mat2() As Single, ByVal matsym0() As Double, ByVal matsym1() As Double, ByVal matsym2() As Double, ByVal matsym3() As Double, ByVal matsym4() As Double, ByVal matsym5() As Double, ByVal matsym6() As Double, ByVal matsym7() As Double, ByVal matsym8() As Double, ByVal nbsym As Integer) As Single
+        Dim sc1() As Double = mat1.Select(Function(v) CDbl(v)).ToArray
+        Dim sc2() As Double = mat2.Select(Function(v) CDbl(v)).ToArray
+        Return CSng(DesoFromMatandAXes2_3D(sc1, sc2, matsym0, matsym1, matsym2, matsym3, matsym4, matsym5, matsym6, matsym7, matsym8, nbsym).deso)
+    End Function
+
+    ''' <summary>
+    ''' Mean orientation of a set of quaternions: each is put in the hemisphere of the first
+    ''' (q and -q are the same rotation), the sum is normalised and turned into Euler angles.
+    ''' The set is expected to hold equivalents already brought together by the crystal
+    ''' symmetry (lasym).
+    ''' </summary>
+    Public Function moyenne_quat(ByVal les_quat() As Weldetec, ByVal lasym As String) As TripletEuler
+        Dim somme As Weldetec
+        If les_quat Is Nothing OrElse les_quat.Length = 0 Then Return QuatToEul(somme)
+        Dim q0 As Weldetec = les_quat(0)
+        For Each q In les_quat
+            Dim s As Integer = If(q.q1 * q0.q1 + q.q2 * q0.q2 + q.q3 * q0.q3 + q.q4 * q0.q4 < 0, -1, 1)
+            somme.q1 += s * q.q1 : somme.q2 += s * q.q2 : somme.q3 += s * q.q3 : somme.q4 += s * q.q4
+        Next
+        Return QuatToEul(somme)
+    End Function
+
+    ''' <summary>
+    ''' The image turned a quarter turn clockwise (for vertical legends).
+    ''' </summary>
+    Public Function rotate_image(ByVal limage As Image) As Image
+        Dim bmp As New Bitmap(limage)
+        bmp.RotateFlip(RotateFlipType.Rotate90FlipNone)
+        Return bmp
+    End Function
+
+    ''' <summary>
+    ''' File name with every character outside letters, digits, '.', '-' and '_' replaced by '_'.
+    ''' </summary>
+    Public Function replace_checkspecialchar(ByVal lenom As String) As String
+        Return New String(lenom.Select(Function(c) If(AscW(c) < 128 AndAlso (Char.IsLetterOrDigit(c) Or c = "."c Or c = "-"c Or c = "_"c), c, "_"c)).ToArray)
+    End Function
+
+    ''' <summary>
+    ''' Mean, variance and (population) standard deviation of tab(0..arraysize), divided by
+    ''' arraysize as in the forms' calcecartype.
+    ''' </summary>
+    Public Function calcecartype(ByVal tab() As Single, ByVal arraysize As Integer) As statis
+        Dim result As statis
+        Dim moy As Double = 0, var As Double = 0
+        For t As Integer = 0 To arraysize
+            moy += tab(t)
+        Next
+        moy /= arraysize
+        For t As Integer = 0 To arraysize
+            var += (tab(t) - moy) ^ 2
+        Next
+        var /= arraysize
+        result.Moyenne = CSng(moy)
+        result.Variance = CSng(var)
+        result.Ecartype = CSng(Math.Sqrt(var))
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' calcecartype of row L of a table: its first n values tab(L, 0..n-1), population form.
+    ''' </summary>
+    Public Function calcecartype2(ByVal tab(,) As Single, ByVal n As Integer, ByVal L As Integer) As statis
+        Dim result As statis
+        If n <= 0 Then Return result
+        Dim moy As Double = 0, var As Double = 0
+        For t = 0 To n - 1
+            moy += tab(L, t)
+        Next
+        moy /= n
+        For t = 0 To n - 1
+            var += (tab(L, t) - moy) ^ 2
+        Next
+        var /= n
+        result.Moyenne = CSng(moy)
+        result.Variance = CSng(var)
+        result.Ecartype = CSng(Math.Sqrt(var))
+        Return result
+    End Function
+
+#End Region
+
 End Module
