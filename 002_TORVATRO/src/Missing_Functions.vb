@@ -1356,4 +1356,117 @@ Module Missing_Functions
 
 #End Region
 
+#Region "Arrow fields (quiver) on map layers"
+
+    ''' <summary>
+    ''' Draws one arrow per point: from lespoints(i) along lesvecteurs(i) ("cartesien": dx, dy;
+    ''' otherwise length and angle in radians), both in background-image pixels, on a layer
+    ''' lescale times larger, shifted by (x0, y0). The head is two strokes at 25 degrees, a
+    ''' quarter of the arrow long.
+    ''' </summary>
+    Private Sub dessine_fleches(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        For i = 0 To Math.Min(lespoints.Count, lesvecteurs.Count) - 1
+            Dim dx As Single = lesvecteurs(i).X, dy As Single = lesvecteurs(i).Y
+            If letype <> "cartesien" Then
+                Dim longueur As Single = dx
+                dx = CSng(longueur * Math.Cos(dy)) : dy = CSng(longueur * Math.Sin(dy))
+            End If
+            Dim xa As Single = x0 + lespoints(i).X * lescale, ya As Single = y0 + lespoints(i).Y * lescale
+            Dim xb As Single = xa + dx * lescale, yb As Single = ya + dy * lescale
+            Dim couleur As Color = If(lescouleurs IsNot Nothing AndAlso i < lescouleurs.Count, CType(lescouleurs(i), Color), Color.White)
+            Using crayon As New Pen(couleur, Math.Max(1, lescale / 2))
+                g.DrawLine(crayon, xa, ya, xb, yb)
+                Dim angle As Double = Math.Atan2(yb - ya, xb - xa)
+                Dim tete As Double = Math.Sqrt((xb - xa) ^ 2 + (yb - ya) ^ 2) / 4
+                For Each cote In {-1, 1}
+                    Dim a As Double = angle + Math.PI - cote * 25 * Math.PI / 180
+                    g.DrawLine(crayon, xb, yb, CSng(xb + tete * Math.Cos(a)), CSng(yb + tete * Math.Sin(a)))
+                Next
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Boundary normals, in white.
+    ''' </summary>
+    Public Sub QUIVERnormal(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, Nothing, g, x0, y0, lescale)
+    End Sub
+
+    ''' <summary>
+    ''' Misorientation axes, each arrow in its own colour.
+    ''' </summary>
+    Public Sub QUIVERaxis_graphics_AXIS(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, lescouleurs, g, x0, y0, lescale)
+    End Sub
+
+    ''' <summary>
+    ''' Gradient of a map, each arrow in its own colour.
+    ''' </summary>
+    Public Sub QUIVERaxis_graphics_GRADIENT(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, lescouleurs, g, x0, y0, lescale)
+    End Sub
+
+    ''' <summary>
+    ''' Weighted Burgers vectors, each arrow in its own colour.
+    ''' </summary>
+    Public Sub QUIVERaxis_graphics_WBV(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, lescouleurs, g, x0, y0, lescale)
+    End Sub
+
+#End Region
+
+#Region "Panels and contour lines"
+
+    ''' <summary>
+    ''' Folds the panel to its reduced height, or unfolds it to hauteur (instead of its usual
+    ''' height) when it is folded.
+    ''' </summary>
+    Public Sub repli_Petit_Panel_spec(ByVal lepanel As Panel, ByVal lataille As Taille, ByVal hauteur As Integer)
+        If lepanel.Height > lataille.reduite Then
+            lepanel.Height = CInt(lataille.reduite)
+        Else
+            lepanel.Height = hauteur
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Contour lines of a map (marching squares) drawn on the picture box: for each level, the
+    ''' segments where the map crosses it, linearly interpolated between map points, in the
+    ''' level's colour. Map point (x, y) is shown at ((x + 0.5) * mupic, (y + 0.5) * mupic).
+    ''' </summary>
+    Public Sub isoline(ByVal data(,) As Single, ByVal levels() As Single, ByVal couleurs() As Color, ByVal lePB As PictureBox, ByVal mupic As Single)
+        Dim g As Graphics = lePB.CreateGraphics
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        Dim nx As Integer = data.GetLength(0), ny As Integer = data.GetLength(1)
+        For n = 0 To levels.Length - 1
+            Dim niveau As Single = levels(n)
+            Using crayon As New Pen(couleurs(n), 1.5F)
+                For x = 0 To nx - 2
+                    For y = 0 To ny - 2
+                        ' corners in turn: (x,y) (x+1,y) (x+1,y+1) (x,y+1)
+                        Dim cx() As Integer = {x, x + 1, x + 1, x}
+                        Dim cy() As Integer = {y, y, y + 1, y + 1}
+                        Dim coupes As New List(Of PointF)
+                        For k = 0 To 3
+                            Dim v1 As Single = data(cx(k), cy(k)), v2 As Single = data(cx((k + 1) Mod 4), cy((k + 1) Mod 4))
+                            If (v1 < niveau) <> (v2 < niveau) Then
+                                Dim t As Single = (niveau - v1) / (v2 - v1)
+                                coupes.Add(New PointF((cx(k) + t * (cx((k + 1) Mod 4) - cx(k)) + 0.5F) * mupic,
+                                                      (cy(k) + t * (cy((k + 1) Mod 4) - cy(k)) + 0.5F) * mupic))
+                            End If
+                        Next
+                        For k = 0 To coupes.Count - 2 Step 2
+                            g.DrawLine(crayon, coupes(k), coupes(k + 1))
+                        Next
+                    Next
+                Next
+            End Using
+        Next
+        g.Dispose()
+    End Sub
+
+#End Region
+
 End Module
