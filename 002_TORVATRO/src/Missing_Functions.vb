@@ -1469,4 +1469,90 @@ Module Missing_Functions
 
 #End Region
 
+#Region "Boundary geometry"
+
+    ''' <summary>
+    ''' Angle (radians, 0 to pi) between two vectors; 0 when one of them is null.
+    ''' </summary>
+    Public Function AngleBetween(ByVal a As vecteur, ByVal b As vecteur) As Double
+        Return Prod_Scalaire_angle(a, b)
+    End Function
+
+    ''' <summary>
+    ''' Unit normal at each point of a boundary: the direction of least spread (principal axes of
+    ''' the covariance) of the points within demi_largeur places on either side in the list,
+    ''' turned to point away from the centre of all the points. Index-aligned with lespoints.
+    ''' </summary>
+    Public Function ComputeNormalsOriented(ByVal lespoints As List(Of Point2D), ByVal demi_largeur As Integer) As List(Of Point2D)
+        Dim normales As New List(Of Point2D)
+        If lespoints Is Nothing OrElse lespoints.Count = 0 Then Return normales
+        Dim cx As Double = lespoints.Average(Function(p) p.X), cy As Double = lespoints.Average(Function(p) p.Y)
+        For k = 0 To lespoints.Count - 1
+            Dim debut As Integer = Math.Max(0, k - demi_largeur), fin As Integer = Math.Min(lespoints.Count - 1, k + demi_largeur)
+            Dim mx, my, sxx, syy, sxy As Double
+            mx = 0 : my = 0 : sxx = 0 : syy = 0 : sxy = 0
+            For i = debut To fin
+                mx += lespoints(i).X : my += lespoints(i).Y
+            Next
+            Dim n As Integer = fin - debut + 1
+            mx /= n : my /= n
+            For i = debut To fin
+                Dim dx As Double = lespoints(i).X - mx, dy As Double = lespoints(i).Y - my
+                sxx += dx * dx : syy += dy * dy : sxy += dx * dy
+            Next
+            ' direction of the line (largest spread), then the normal at right angles to it
+            Dim theta As Double = 0.5 * Math.Atan2(2 * sxy, sxx - syy)
+            Dim nx As Double = -Math.Sin(theta), ny As Double = Math.Cos(theta)
+            If nx * (lespoints(k).X - cx) + ny * (lespoints(k).Y - cy) < 0 Then
+                nx = -nx : ny = -ny
+            End If
+            normales.Add(New Point2D(nx, ny))
+        Next
+        Return normales
+    End Function
+
+#End Region
+
+#Region "Triple points"
+
+    ''' <summary>
+    ''' Finds the triple (and quadruple) points of the grain map igrain: the corner shared by
+    ''' pixels (i, j), (i+1, j), (i, j+1) and (i+1, j+1) when three (four) different grains meet
+    ''' there (label 0, outside any grain, does not count). Fills itriple (number of grains there),
+    ''' itripleplot (1 triple, 2 quadruple), nbtriple and, for each grain, the number and the
+    ''' pixel positions (i, j) of its triple points.
+    ''' </summary>
+    Public Sub triple()
+        Dim nx As Integer = igrain.GetLength(0), ny As Integer = igrain.GetLength(1)
+        ReDim itriple(nx - 1, ny - 1)
+        ReDim itripleplot(nx - 1, ny - 1)
+        nbtriple = 0
+        ReDim nbtriplegrain(nbgrain)
+        ReDim triplelistgrain_X(nbgrain)
+        ReDim triplelistgrain_Y(nbgrain)
+        For g = 0 To nbgrain
+            triplelistgrain_X(g) = New List(Of Integer)
+            triplelistgrain_Y(g) = New List(Of Integer)
+        Next
+        For i = 0 To nx - 2
+            For j = 0 To ny - 2
+                Dim grains = New Integer() {igrain(i, j), igrain(i + 1, j), igrain(i, j + 1), igrain(i + 1, j + 1)}.Where(Function(g) g > 0).Distinct.ToList
+                If grains.Count >= 3 Then
+                    itriple(i, j) = grains.Count
+                    itripleplot(i, j) = grains.Count - 2
+                    nbtriple += 1
+                    For Each g In grains
+                        If g <= nbgrain Then
+                            nbtriplegrain(g) += 1
+                            triplelistgrain_X(g).Add(i)
+                            triplelistgrain_Y(g).Add(j)
+                        End If
+                    Next
+                End If
+            Next
+        Next
+    End Sub
+
+#End Region
+
 End Module
