@@ -1,12 +1,11 @@
-Imports Microsoft.Office.Interop
 
 Partial Public Class HR_EBSD
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
     ''' Writes the HR-EBSD report into the Word file copied from the template: it is opened, every
-    ''' selected map is added, then it is saved and closed. err comes back True when any step
-    ''' failed.
+    ''' selected map is added, then it is saved as it is closed. err comes back True when any
+    ''' step failed.
     ''' </summary>
     Private Sub RPT___Write_Word(word_file_info As OpenDialogInfo, ByRef err As Boolean)
         err = True
@@ -14,9 +13,7 @@ Partial Public Class HR_EBSD
         If err Then Exit Sub
         RPT___Ajoutes_toutes_les_cartes(err)
         Try
-            RPT_WordDoc.Save()
-            RPT_WordDoc.Close()
-            RPT_WordApp.Quit()
+            RPT_WordDoc.Close(True)
         Catch ex As Exception
             err = True
         End Try
@@ -50,37 +47,23 @@ Partial Public Class HR_EBSD
     End Sub
 
     ''' <summary>
-    ''' Two maps side by side in a one-row table (titles in a second row), for comparison.
+    ''' Two maps one after the other, for comparison.
     ''' </summary>
     Private Sub REPORT_ajout_compare_deux_cartes(lamap1 As MAP, lamap2 As MAP, map_only As Boolean, lasize As Integer)
-        RPT___Nouveau_Paragraphe("")
-        RPT_tlb = RPT_WordDoc.Tables.Add(paraimage.Range, 2, 2)
-        RPT___SaveClipboard_TABLE(lamap1, lasize, map_only, 1, 1)
-        RPT___SaveClipboard_TABLE(lamap2, lasize, map_only, 1, 2)
-        RPT_tlb.Cell(2, 1).Range.Text = lamap1.titre
-        RPT_tlb.Cell(2, 2).Range.Text = lamap2.titre
-        RPT___Nouveau_Paragraphe("")
-        paraimage.Range.InsertParagraphAfter()
+        REPORT_ajout_une_map_CC(lamap1, map_only, lasize)
+        REPORT_ajout_une_map_CC(lamap2, map_only, lasize)
     End Sub
 
     ''' <summary>
-    ''' Nine maps laid out as a 3x3 tensor (row by row), under the title letitre. Cells given
-    ''' the map titled "blank" stay empty.
+    ''' The nine maps of a 3x3 tensor (row by row) under the title letitre; the maps titled
+    ''' "blank" fill empty places of the tensor and are left out.
     ''' </summary>
     Private Sub REPORT_ajout_map_matrix(m11 As MAP, m12 As MAP, m13 As MAP, m21 As MAP, m22 As MAP, m23 As MAP, m31 As MAP, m32 As MAP, m33 As MAP,
                                         letitre As String, map_only As Boolean, lasize As Integer)
         RPT___Nouveau_Paragraphe(letitre)
-        RPT_tlb = RPT_WordDoc.Tables.Add(paraimage.Range, 3, 3)
-        Dim les_maps(,) As MAP = {{m11, m12, m13}, {m21, m22, m23}, {m31, m32, m33}}
-        For i = 0 To 2
-            For j = 0 To 2
-                If les_maps(i, j) IsNot Nothing AndAlso les_maps(i, j).titre <> "blank" Then
-                    RPT___SaveClipboard_TABLE(les_maps(i, j), lasize, map_only, i + 1, j + 1)
-                End If
-            Next
+        For Each lamap In {m11, m12, m13, m21, m22, m23, m31, m32, m33}
+            If lamap IsNot Nothing AndAlso lamap.titre <> "blank" Then REPORT_ajout_une_map_CC(lamap, map_only, lasize)
         Next
-        RPT___Nouveau_Paragraphe("")
-        paraimage.Range.InsertParagraphAfter()
     End Sub
 
 End Class

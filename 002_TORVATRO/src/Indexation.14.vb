@@ -253,7 +253,7 @@ Partial Public Class Indexation
                     Next
                 Else
                     ' kiku_filtre is sized before this call to receive the filtered pattern.
-                    SHOWPATTERN_SNG1D(Largeur, Hauteur, kiku_1D(0), 1, IsNormalised, NormThreshold, FilterCodeNb, DLL_Opt1, DLL_Opt2, DLL_Opt3, DLL_Opt4, kiku_filtre(0), affiche)
+                    ShowKiku.SHOWPATTERN_SNG1D(Largeur, Hauteur, kiku_1D(0), 1, IsNormalised, NormThreshold, FilterCodeNb, DLL_Opt1, DLL_Opt2, DLL_Opt3, DLL_Opt4, kiku_filtre(0), affiche)
                 End If
 
                 ' Needs an image already in the picture box, or this throws.

@@ -1555,4 +1555,25 @@ Module Missing_Functions
 
 #End Region
 
+    ''' <summary>
+    ''' Bitmap of a colour array (colour(x, y)), each point drawn as an ifois x ifois square, saved
+    ''' to lefichier (format from its extension) and returned.
+    ''' </summary>
+    Public Function faitunemapcolor(ByVal couleurs(,) As Color, ByVal ifois As Integer, ByVal lefichier As String) As Bitmap
+        Dim nx As Integer = couleurs.GetLength(0), ny As Integer = couleurs.GetLength(1)
+        Dim bmp As New Bitmap(nx * ifois, ny * ifois, Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            For x = 0 To nx - 1
+                For y = 0 To ny - 1
+                    Using pinceau As New SolidBrush(couleurs(x, y))
+                        g.FillRectangle(pinceau, x * ifois, y * ifois, ifois, ifois)
+                    End Using
+                Next
+            Next
+        End Using
+        Dim format As Imaging.ImageFormat = If(lefichier.EndsWith(".png", StringComparison.OrdinalIgnoreCase), Imaging.ImageFormat.Png, Imaging.ImageFormat.Bmp)
+        bmp.Save(lefichier, format)
+        Return bmp
+    End Function
+
 End Module

@@ -182,7 +182,7 @@ Public Class Pendule
 
             Try
 
-                objetdetection(image)
+                Call New Detect_Object().objetdetection(image)
             Catch ex As Exception
 
 
