@@ -5774,5 +5774,25 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property torrania_fond() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("torrania_fond", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Friend ReadOnly Property XRAY_kuleuven1() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("XRAY_kuleuven1", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
     End Module
 End Namespace
