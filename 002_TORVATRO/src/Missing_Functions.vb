@@ -75,28 +75,23 @@ Module Missing_Functions
 
 #Region "Statistics"
 
-    Public Structure Moyenne_Ecart
-        Dim moy As Single
-        Dim ecartype As Single
-    End Structure
-
     ''' <summary>
     ''' Mean and (population) standard deviation over every element of the array.
     ''' </summary>
-    Public Function average1D(ByVal tableau As Array) As Moyenne_Ecart
+    Public Function average1D(ByVal tableau As Array) As moy_ecartype
         Return moyenne_ecart_de(tableau)
     End Function
 
-    Public Function average1DINT(ByVal tableau As Array) As Moyenne_Ecart
+    Public Function average1DINT(ByVal tableau As Array) As moy_ecartype
         Return moyenne_ecart_de(tableau)
     End Function
 
-    Public Function average2D(ByVal tableau As Array) As Moyenne_Ecart
+    Public Function average2D(ByVal tableau As Array) As moy_ecartype
         Return moyenne_ecart_de(tableau)
     End Function
 
-    Private Function moyenne_ecart_de(ByVal tableau As Array) As Moyenne_Ecart
-        Dim resultat As Moyenne_Ecart
+    Private Function moyenne_ecart_de(ByVal tableau As Array) As moy_ecartype
+        Dim resultat As moy_ecartype
         If tableau Is Nothing OrElse tableau.Length = 0 Then Return resultat
         Dim somme, somme2 As Double
         For Each v In tableau
@@ -436,6 +431,22 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
+    ''' Orientation matrix (crystal to sample, the layout MatToEul reads) of a quaternion, through
+    ''' its Euler angles so that MatToEul(QuatToMat(q)) gives QuatToEul(q).
+    ''' </summary>
+    Public Function QuatToMat(ByVal q As Weldetec) As Single(,)
+        Dim e As TripletEuler = QuatToEul(q)
+        Dim g() As Double = EULER1D_DP(e.fi1, e.fi, e.fi2)
+        Dim m(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                m(i, j) = CSng(g(j * 3 + i))
+            Next
+        Next
+        Return m
+    End Function
+
+    ''' <summary>
     ''' Rotation matrix of the rotation by axeangle(3) radians about the axis axeangle(0..2)
     ''' (the axis need not be unit).
     ''' </summary>
@@ -557,5 +568,1012 @@ Module Missing_Functions
         {"Cu", "A52A2A"}, {"Zn", "A52A2A"}, {"Br", "A52A2A"}, {"Ag", "808090"}, {"I", "A020F0"}, {"Ba", "FFA500"}, {"Au", "DAA520"}}
 
 #End Region
+
+#Region "Double precision and general matrices"
+
+    ''' <summary>
+    ''' Orientation matrix g of the Euler angles (Bunge, radians), 3x3, double precision.
+    ''' </summary>
+    Public Function EULER_DP(ByVal FI1 As Double, ByVal FI As Double, ByVal FI2 As Double) As Double(,)
+        Dim g() As Double = EULER1D_DP(FI1, FI, FI2)
+        Return {{g(0), g(1), g(2)}, {g(3), g(4), g(5)}, {g(6), g(7), g(8)}}
+    End Function
+
+    Public Function EULERtrans_DP(ByVal FI1 As Double, ByVal FI As Double, ByVal FI2 As Double) As Double(,)
+        Return Mat_transpose_DP(EULER_DP(FI1, FI, FI2))
+    End Function
+
+    ''' <summary>
+    ''' a times b for square matrices with indices 0 to n.
+    ''' </summary>
+    Public Function matmul_DP(ByVal a(,) As Double, ByVal b(,) As Double, ByVal n As Integer) As Double(,)
+        Dim c(n, n) As Double
+        For i = 0 To n
+            For j = 0 To n
+                For k = 0 To n
+                    c(i, j) += a(i, k) * b(k, j)
+                Next
+            Next
+        Next
+        Return c
+    End Function
+
+    Public Function MULTMAT_DOUBLE(ByVal a(,) As Double, ByVal b(,) As Double) As Double(,)
+        Return matmul_DP(a, b, 2)
+    End Function
+
+    ''' <summary>
+    ''' a (m x n) times b (n x p), any sizes.
+    ''' </summary>
+    Public Function matmul_GEN2(ByVal a(,) As Double, ByVal b(,) As Double) As Double(,)
+        Dim m As Integer = a.GetLength(0), n As Integer = a.GetLength(1), p As Integer = b.GetLength(1)
+        Dim c(m - 1, p - 1) As Double
+        For i = 0 To m - 1
+            For k = 0 To n - 1
+                Dim aik As Double = a(i, k)
+                If aik = 0 Then Continue For
+                For j = 0 To p - 1
+                    c(i, j) += aik * b(k, j)
+                Next
+            Next
+        Next
+        Return c
+    End Function
+
+    Public Function Mat_transpose_DP(ByVal a(,) As Double) As Double(,)
+        Dim t(a.GetLength(1) - 1, a.GetLength(0) - 1) As Double
+        For i = 0 To a.GetLength(0) - 1
+            For j = 0 To a.GetLength(1) - 1
+                t(j, i) = a(i, j)
+            Next
+        Next
+        Return t
+    End Function
+
+    ''' <summary>
+    ''' Transpose of a 3x3 matrix.
+    ''' </summary>
+    Public Function matriceMTrans(ByVal a(,) As Single) As Single(,)
+        Dim t(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                t(j, i) = a(i, j)
+            Next
+        Next
+        Return t
+    End Function
+
+    Public Function matriceGTrans(ByVal a(,) As Single) As Single(,)
+        Return matriceMTrans(a)
+    End Function
+
+    ''' <summary>
+    ''' A 3x3 matrix row by row in nine values.
+    ''' </summary>
+    Public Function mat2D_to_mat1D_DP(ByVal a(,) As Double) As Double()
+        Return {a(0, 0), a(0, 1), a(0, 2), a(1, 0), a(1, 1), a(1, 2), a(2, 0), a(2, 1), a(2, 2)}
+    End Function
+
+    ''' <summary>
+    ''' A 3x3 matrix given row by row in nine doubles, times v.
+    ''' </summary>
+    Public Function Prod_Mat_Vect1D_double(ByVal mat() As Double, ByVal v As VecteurIndexation) As VecteurIndexation
+        Dim r As VecteurIndexation
+        r.x = CSng(mat(0) * v.x + mat(1) * v.y + mat(2) * v.z)
+        r.y = CSng(mat(3) * v.x + mat(4) * v.y + mat(5) * v.z)
+        r.z = CSng(mat(6) * v.x + mat(7) * v.y + mat(8) * v.z)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Inverse of a 3x3 matrix (indices 0 to 2), by its adjugate.
+    ''' </summary>
+    Public Function InverseMatrice(ByVal a(,) As Single) As Single(,)
+        Dim det As Double = a(0, 0) * (a(1, 1) * a(2, 2) - a(1, 2) * a(2, 1)) - a(0, 1) * (a(1, 0) * a(2, 2) - a(1, 2) * a(2, 0)) + a(0, 2) * (a(1, 0) * a(2, 1) - a(1, 1) * a(2, 0))
+        If det = 0 Then Throw New ArithmeticException("Singular matrix")
+        Dim r(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                Dim i1 As Integer = (j + 1) Mod 3, i2 As Integer = (j + 2) Mod 3
+                Dim j1 As Integer = (i + 1) Mod 3, j2 As Integer = (i + 2) Mod 3
+                r(i, j) = CSng((a(i1, j1) * a(i2, j2) - a(i1, j2) * a(i2, j1)) / det)
+            Next
+        Next
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Row vector v times the 3x3 matrix mat.
+    ''' </summary>
+    Public Function MULT_VEC_by_MAT_TO_VEC(ByVal v As vecteur, ByVal mat(,) As Single) As vecteur
+        Dim r As vecteur
+        r.X = v.X * mat(0, 0) + v.Y * mat(1, 0) + v.Z * mat(2, 0)
+        r.Y = v.X * mat(0, 1) + v.Y * mat(1, 1) + v.Z * mat(2, 1)
+        r.Z = v.X * mat(0, 2) + v.Y * mat(1, 2) + v.Z * mat(2, 2)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' The 3x3 matrix mat times the column vector v.
+    ''' </summary>
+    Public Function MULTMATVEC_TO_VEC(ByVal mat(,) As Single, ByVal v As vecteur) As vecteur
+        Dim r As vecteur
+        r.X = mat(0, 0) * v.X + mat(0, 1) * v.Y + mat(0, 2) * v.Z
+        r.Y = mat(1, 0) * v.X + mat(1, 1) * v.Y + mat(1, 2) * v.Z
+        r.Z = mat(2, 0) * v.X + mat(2, 1) * v.Y + mat(2, 2) * v.Z
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Cross product a x b.
+    ''' </summary>
+    Public Function Prod_Vect(ByVal a As VecteurIndexation, ByVal b As VecteurIndexation) As VecteurIndexation
+        Dim r As VecteurIndexation
+        r.x = a.y * b.z - a.z * b.y
+        r.y = a.z * b.x - a.x * b.z
+        r.z = a.x * b.y - a.y * b.x
+        Return r
+    End Function
+
+    Public Function Prod_Vect2(ByVal a As vecteur, ByVal b As vecteur) As vecteur
+        Dim r As vecteur
+        r.X = a.Y * b.Z - a.Z * b.Y
+        r.Y = a.Z * b.X - a.X * b.Z
+        r.Z = a.X * b.Y - a.Y * b.X
+        Return r
+    End Function
+
+    Public Function Produit_Vectoriel(ByVal a As vecteur, ByVal b As vecteur) As vecteur
+        Return Prod_Vect2(a, b)
+    End Function
+
+    ''' <summary>
+    ''' Triple product a . (b x c).
+    ''' </summary>
+    Public Function Produit_Triple(ByVal a As VecteurIndexation, ByVal b As VecteurIndexation, ByVal c As VecteurIndexation) As Single
+        Dim bc As VecteurIndexation = Prod_Vect(b, c)
+        Return a.x * bc.x + a.y * bc.y + a.z * bc.z
+    End Function
+
+    ''' <summary>
+    ''' Angle (radians) between a and b.
+    ''' </summary>
+    Public Function Prod_Scalaire_angle(ByVal a As vecteur, ByVal b As vecteur) As Single
+        Dim na As Double = Math.Sqrt(a.X ^ 2 + a.Y ^ 2 + a.Z ^ 2), nb As Double = Math.Sqrt(b.X ^ 2 + b.Y ^ 2 + b.Z ^ 2)
+        If na = 0 Or nb = 0 Then Return 0
+        Return CSng(Math.Acos(Math.Max(-1, Math.Min(1, (a.X * b.X + a.Y * b.Y + a.Z * b.Z) / (na * nb)))))
+    End Function
+
+    ''' <summary>
+    ''' Unit vector, in the orthonormal frame of the crystal (x along a when x_in_a, else y along
+    ''' a; z along c), of the hexagonal direction given by its Miller-Bravais indices [u v t w]
+    ''' (t = -(u+v), so only u, v and w are given).
+    ''' </summary>
+    Public Function HEXAGONAL_direction_MB4_to_M3(ByVal u As Single, ByVal v As Single, ByVal w As Single, ByVal laphase As Structure_Phase, ByVal x_in_a As Boolean) As vecteur
+        ' three-index direction [U V W] = [2u+v, u+2v, w]
+        Dim U3 As Double = 2 * u + v, V3 As Double = u + 2 * v, W3 As Double = w
+        Dim a As Double = laphase.latt_a, c As Double = laphase.latt_c
+        Dim x, y As Double
+        If x_in_a Then
+            x = U3 * a - V3 * a / 2 : y = V3 * a * Math.Sqrt(3) / 2
+        Else
+            x = -V3 * a * Math.Sqrt(3) / 2 : y = U3 * a - V3 * a / 2
+        End If
+        Dim z As Double = W3 * c
+        Dim n As Double = Math.Sqrt(x * x + y * y + z * z)
+        Dim r As vecteur
+        If n = 0 Then Return r
+        r.X = CSng(x / n) : r.Y = CSng(y / n) : r.Z = CSng(z / n)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Misorientation of two orientation matrices (nine doubles, row by row) with the crystal
+    ''' symmetry operators split element-wise over MAT0..MAT8, as DesoFromMatandAXes2_3D; with
+    ''' echange the two orientations are swapped, which gives the axis in the frame of the other
+    ''' crystal (the angle is the same).
+    ''' </summary>
+    Public Function DesoFromMatandAXes2_DP(ByVal SC1() As Double, ByVal SC2() As Double, ByVal MAT0() As Double, ByVal MAT1() As Double, ByVal MAT2() As Double, ByVal MAT3() As Double, ByVal MAT4() As Double, ByVal MAT5() As Double, ByVal MAT6() As Double, ByVal MAT7() As Double, ByVal MAT8() As Double, ByVal nbsym As Integer, ByVal echange As Boolean) As quadruplet
+        If echange Then Return DesoFromMatandAXes2_3D(SC2, SC1, MAT0, MAT1, MAT2, MAT3, MAT4, MAT5, MAT6, MAT7, MAT8, nbsym)
+        Return DesoFromMatandAXes2_3D(SC1, SC2, MAT0, MAT1, MAT2, MAT3, MAT4, MAT5, MAT6, MAT7, MAT8, nbsym)
+    End Function
+
+#End Region
+
+#Region "Map operators and statistics"
+
+    Public Function YES_NO_if_1_ou_0(ByVal lavaleur As Boolean) As String
+        Return If(lavaleur, "Yes", "No")
+    End Function
+
+    Public Function absolutevalue1D(ByVal tableau() As Single) As Single()
+        Return tableau.Select(Function(v) Math.Abs(v)).ToArray
+    End Function
+
+    ''' <summary>
+    ''' Derivative of a map along an axis of the sample frame. leframe ("6_XG_YB_ZS" ...) gives
+    ''' where the sample axes point on the image: XD/XG, X to the right/left, XB/XH, X down/up
+    ''' (and the same for Y). The scheme is "forward", "backward" or "centered"; at the map edges
+    ''' the one-sided difference that exists is used.
+    ''' </summary>
+    Private Function gradient_repere(ByVal data(,) As Single, ByVal schema As String, ByVal lepas As Single, ByVal leframe As String, ByVal laxe As String) As Single(,)
+        Dim pos As Integer = leframe.IndexOf("_" & laxe) + 2
+        Dim sens As Char = If(pos >= 2 And pos < leframe.Length, leframe(pos), "D"c)
+        Dim horizontal As Boolean = (sens = "D"c Or sens = "G"c)
+        Dim signe As Integer = If(sens = "D"c Or sens = "B"c, 1, -1)
+        Dim nx As Integer = data.GetLength(0), ny As Integer = data.GetLength(1)
+        Dim res(nx - 1, ny - 1) As Single
+        For i = 0 To nx - 1
+            For j = 0 To ny - 1
+                Dim n As Integer = If(horizontal, nx, ny), k As Integer = If(horizontal, i, j)
+                Dim avant As Boolean = (schema = "backward" Or schema = "centered") And k > 0
+                Dim apres As Boolean = (schema = "forward" Or schema = "centered") And k < n - 1
+                If Not avant And Not apres Then
+                    avant = k > 0 : apres = k < n - 1 And Not avant
+                End If
+                Dim f0 As Single = data(i, j)
+                Dim fm As Single = If(avant, If(horizontal, data(i - 1, j), data(i, j - 1)), f0)
+                Dim fp As Single = If(apres, If(horizontal, data(i + 1, j), data(i, j + 1)), f0)
+                Dim h As Single = lepas * ((If(avant, 1, 0)) + (If(apres, 1, 0)))
+                res(i, j) = If(h = 0, 0, signe * (fp - fm) / h)
+            Next
+        Next
+        Return res
+    End Function
+
+    Public Function X_GRAD(ByVal data(,) As Single, ByVal schema As String, ByVal lepas As Single, ByVal leframe As String) As Single(,)
+        Return gradient_repere(data, schema, lepas, leframe, "X")
+    End Function
+
+    Public Function Y_GRAD(ByVal data(,) As Single, ByVal schema As String, ByVal lepas As Single, ByVal leframe As String) As Single(,)
+        Return gradient_repere(data, schema, lepas, leframe, "Y")
+    End Function
+
+    ''' <summary>
+    ''' Five-point Laplacian with spacing h in both directions; at the edges the missing
+    ''' neighbour is replaced by the point itself.
+    ''' </summary>
+    Public Function LAPLACIAN(ByVal data(,) As Single, ByVal h As Single) As Single(,)
+        Dim nx As Integer = data.GetLength(0), ny As Integer = data.GetLength(1)
+        Dim res(nx - 1, ny - 1) As Single
+        For i = 0 To nx - 1
+            For j = 0 To ny - 1
+                Dim f As Single = data(i, j)
+                Dim s As Single = If(i > 0, data(i - 1, j), f) + If(i < nx - 1, data(i + 1, j), f) + If(j > 0, data(i, j - 1), f) + If(j < ny - 1, data(i, j + 1), f)
+                res(i, j) = (s - 4 * f) / (h * h)
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Mean of the values over each detected grain (igrain); pixels outside any grain (label 0)
+    ''' get 0. valeur(x, y) gives the value of pixel (x, y).
+    ''' </summary>
+    Private Function moyennes_par_grain(ByVal valeur As Func(Of Integer, Integer, Single)) As Double()
+        Dim nbg As Integer = 0
+        For Each g In igrain
+            If g > nbg Then nbg = g
+        Next
+        Dim somme(nbg), nb(nbg) As Double
+        For x = 0 To igrain.GetLength(0) - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                somme(igrain(x, y)) += valeur(x, y)
+                nb(igrain(x, y)) += 1
+            Next
+        Next
+        For g = 0 To nbg
+            somme(g) = If(g = 0 Or nb(g) = 0, 0, somme(g) / nb(g))
+        Next
+        Return somme
+    End Function
+
+    ''' <summary>
+    ''' Map (pixel i = y*NbpixX + x) whose every pixel holds the mean of its grain.
+    ''' </summary>
+    Public Function average_per_grain_1D(ByVal map1D() As Single) As Single()
+        Dim nx As Integer = igrain.GetLength(0)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) map1D(y * nx + x))
+        Dim res(map1D.Length - 1) As Single
+        For x = 0 To nx - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                res(y * nx + x) = CSng(moy(igrain(x, y)))
+            Next
+        Next
+        Return res
+    End Function
+
+    Public Function average_per_grain_2D_to_1D(ByVal data(,) As Single) As Single()
+        Dim nx As Integer = igrain.GetLength(0)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) data(x, y))
+        Dim res(nx * igrain.GetLength(1) - 1) As Single
+        For x = 0 To nx - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                res(y * nx + x) = CSng(moy(igrain(x, y)))
+            Next
+        Next
+        Return res
+    End Function
+
+    Public Function average_per_grain_2D(ByVal data(,) As Single) As Single(,)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) data(x, y))
+        Dim res(data.GetLength(0) - 1, data.GetLength(1) - 1) As Single
+        For x = 0 To igrain.GetLength(0) - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                res(x, y) = CSng(moy(igrain(x, y)))
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Mean of the map over the pixels of grain legrain.
+    ''' </summary>
+    Public Function average_ONE_grain_2D_nbgrain(ByVal data(,) As Single, ByVal legrain As Integer) As Single
+        Dim somme As Double = 0, nb As Integer = 0
+        For x = 0 To igrain.GetLength(0) - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                If igrain(x, y) = legrain Then
+                    somme += data(x, y)
+                    nb += 1
+                End If
+            Next
+        Next
+        Return If(nb = 0, 0, CSng(somme / nb))
+    End Function
+
+    ''' <summary>
+    ''' Statistics of a list of values: mean, standard deviation, minimum, maximum, median, mode
+    ''' (centre of the fullest of 100 classes), skewness and excess kurtosis.
+    ''' </summary>
+    Private Function statistiques(ByVal valeurs As List(Of Single)) As moy_ecartype
+        Dim r As moy_ecartype
+        If valeurs.Count = 0 Then Return r
+        Dim n As Integer = valeurs.Count
+        Dim moy As Double = valeurs.Average(Function(v) CDbl(v))
+        Dim m2, m3, m4 As Double
+        For Each v In valeurs
+            Dim d As Double = v - moy
+            m2 += d * d : m3 += d * d * d : m4 += d * d * d * d
+        Next
+        m2 /= n : m3 /= n : m4 /= n
+        r.moy = CSng(moy)
+        r.ecartype = CSng(Math.Sqrt(m2))
+        r.lemin = valeurs.Min
+        r.lemax = valeurs.Max
+        If m2 > 0 Then
+            r.skewness = CSng(m3 / m2 ^ 1.5)
+            r.kurtosis = CSng(m4 / (m2 * m2) - 3)
+        End If
+        Dim tries = valeurs.OrderBy(Function(v) v).ToList
+        r.mediane = If(n Mod 2 = 1, tries(n \ 2), (tries(n \ 2 - 1) + tries(n \ 2)) / 2)
+        Dim largeur As Single = (r.lemax - r.lemin) / 100
+        If largeur > 0 Then
+            Dim classes(99) As Integer
+            For Each v In valeurs
+                classes(Math.Min(99, CInt(Math.Floor((v - r.lemin) / largeur)))) += 1
+            Next
+            Dim kmax As Integer = Array.IndexOf(classes, classes.Max)
+            r.mode = r.lemin + (kmax + 0.5F) * largeur
+        Else
+            r.mode = r.lemin
+        End If
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Statistics of a map over its indexed points (phase not 0).
+    ''' </summary>
+    Public Function average2D_nonindex(ByVal data(,) As Single, ByVal phase(,) As Single) As moy_ecartype
+        Dim valeurs As New List(Of Single)
+        For x = 0 To data.GetLength(0) - 1
+            For y = 0 To data.GetLength(1) - 1
+                If phase(x, y) <> 0 Then valeurs.Add(data(x, y))
+            Next
+        Next
+        Return statistiques(valeurs)
+    End Function
+
+    Public Function average2D_nonindex_from_listval(ByVal listeval As List(Of Single), ByVal listephase As List(Of Single)) As moy_ecartype
+        Dim valeurs As New List(Of Single)
+        For i = 0 To listeval.Count - 1
+            If listephase(i) <> 0 Then valeurs.Add(listeval(i))
+        Next
+        Return statistiques(valeurs)
+    End Function
+
+    ''' <summary>
+    ''' Shannon entropy (bits) of the distribution of the map values in 100 classes between their
+    ''' minimum and maximum; with seulement_indexes only the indexed points (lo_EBSD.Phase not 0)
+    ''' count.
+    ''' </summary>
+    Public Function entropy_from_map(ByVal lamap As MAP, ByVal seulement_indexes As Boolean) As Single
+        Dim valeurs As New List(Of Single)
+        Dim data(,) As Single = lamap.lesdonneesdelamap
+        For x = 0 To data.GetLength(0) - 1
+            For y = 0 To data.GetLength(1) - 1
+                If Not seulement_indexes OrElse lo_EBSD.Phase(x, y) <> 0 Then valeurs.Add(data(x, y))
+            Next
+        Next
+        If valeurs.Count = 0 Then Return 0
+        Dim vmin As Single = valeurs.Min, largeur As Single = (valeurs.Max - vmin) / 100
+        If largeur = 0 Then Return 0
+        Dim classes(99) As Integer
+        For Each v In valeurs
+            classes(Math.Min(99, CInt(Math.Floor((v - vmin) / largeur)))) += 1
+        Next
+        Dim entropie As Double = 0
+        For Each c In classes
+            If c > 0 Then
+                Dim p As Double = c / valeurs.Count
+                entropie -= p * Math.Log(p, 2)
+            End If
+        Next
+        Return CSng(entropie)
+    End Function
+
+#End Region
+
+#Region "Images and lists"
+
+    ''' <summary>
+    ''' The image scaled to fit within largeur x hauteur, keeping its proportions.
+    ''' </summary>
+    Public Function Resize_une_image(ByVal limage As Image, ByVal largeur As Integer, ByVal hauteur As Integer) As Bitmap
+        Dim ratio As Double = Math.Min(largeur / limage.Width, hauteur / limage.Height)
+        Return Resize_une_image_sans_respecter_ratio(limage, Math.Max(1, CInt(limage.Width * ratio)), Math.Max(1, CInt(limage.Height * ratio)))
+    End Function
+
+    ''' <summary>
+    ''' The image stretched to largeur x hauteur.
+    ''' </summary>
+    Public Function Resize_une_image_sans_respecter_ratio(ByVal limage As Image, ByVal largeur As Integer, ByVal hauteur As Integer) As Bitmap
+        Dim bmp As New Bitmap(largeur, hauteur, Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+            g.DrawImage(limage, 0, 0, largeur, hauteur)
+        End Using
+        Return bmp
+    End Function
+
+    ''' <summary>
+    ''' The image as PNG in base-64 text, and back.
+    ''' </summary>
+    Public Function ImageToString(ByVal limage As Image) As String
+        Using ms As New System.IO.MemoryStream
+            limage.Save(ms, Imaging.ImageFormat.Png)
+            Return Convert.ToBase64String(ms.ToArray)
+        End Using
+    End Function
+
+    Public Function StringToImage(ByVal texte As String) As Image
+        Dim ms As New System.IO.MemoryStream(Convert.FromBase64String(texte))
+        Return Image.FromStream(ms)
+    End Function
+
+    ''' <summary>
+    ''' The items once each, in their first order (empty entries left out).
+    ''' </summary>
+    Public Function RemoveDuplicatedItems(ByVal items() As String) As List(Of String)
+        Return items.Where(Function(s) Not String.IsNullOrEmpty(s)).Distinct.ToList
+    End Function
+
+#End Region
+
+#Region "Small types and conversions"
+
+    ''' <summary>
+    ''' Size of a NORDIF pattern folder grid (number of patterns along x and y).
+    ''' </summary>
+    Public Structure Range_x_y
+        Dim x As Integer
+        Dim y As Integer
+    End Structure
+
+    ''' <summary>
+    ''' Normal of a detected band (Hough peak) in the detector frame.
+    ''' </summary>
+    Public Structure Decl_VecBande
+        Dim x As Single
+        Dim y As Single
+        Dim z As Single
+    End Structure
+
+    ''' <summary>
+    ''' Position (column, row) of a point of a map.
+    ''' </summary>
+    Public Structure ObjCoord
+        Dim x As Integer
+        Dim y As Integer
+    End Structure
+
+    ''' <summary>
+    ''' One Kikuchi pattern read from an HDF5 file: bytes for 8-bit patterns, singles otherwise.
+    ''' </summary>
+    Public Class Image_LaGrosseDonneeDImage
+        Public data_Byte(,) As Byte
+        Public data_SNG(,) As Single
+    End Class
+
+    ''' <summary>
+    ''' Length of the extension (with its dot) of the files opened in Jalrotec: ".dat", ".jalrotec"
+    ''' and ".xrdml", as Extract_OpenDialogInfo_from_fullpath expects.
+    ''' </summary>
+    Public Enum type_FILE_OpenDialogInfo
+        COMPO = 4
+        PARAM = 9
+        XRDML2 = 6
+    End Enum
+
+    ''' <summary>
+    ''' Symmetry operator number k (row by row, nine values) of a list holding them one after
+    ''' the other.
+    ''' </summary>
+    Public Function extract_from_1D_sym1D(ByVal lessym() As Single, ByVal k As Integer) As Single()
+        Dim op(8) As Single
+        Array.Copy(lessym, k * 9, op, 0, 9)
+        Return op
+    End Function
+
+    ''' <summary>
+    ''' A path as the zero-terminated ANSI string the vendor library expects.
+    ''' </summary>
+    Public Function str2char(ByVal letexte As String) As Byte()
+        Dim octets() As Byte = System.Text.Encoding.Default.GetBytes(letexte)
+        ReDim Preserve octets(octets.Length)
+        Return octets
+    End Function
+
+    ''' <summary>
+    ''' Ratio of the variance to the mean of the values inside each grain, as a map (pixel i =
+    ''' y*NbpixX + x); pixels outside any grain, or of a grain with a zero mean, get 0.
+    ''' </summary>
+    Public Function varianc_over_average_per_grain_2D_to_1D(ByVal data(,) As Single) As Single()
+        Dim nx As Integer = igrain.GetLength(0)
+        Dim moy() As Double = moyennes_par_grain(Function(x, y) data(x, y))
+        Dim moy2() As Double = moyennes_par_grain(Function(x, y) data(x, y) * data(x, y))
+        Dim res(nx * igrain.GetLength(1) - 1) As Single
+        For x = 0 To nx - 1
+            For y = 0 To igrain.GetLength(1) - 1
+                Dim g As Integer = igrain(x, y)
+                If g > 0 AndAlso moy(g) <> 0 Then res(y * nx + x) = CSng((moy2(g) - moy(g) ^ 2) / moy(g))
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Shows a map as the background of a picture box, scaled to fit the box and keeping its
+    ''' proportions (no smoothing, each map point stays a square). In AutoSize mode the box takes
+    ''' the size of the scaled image; CenterImage centres it.
+    ''' </summary>
+    Public Sub AutosizeImage_EBSDmap_BKG(ByVal limage As Image, ByVal lePB As PictureBox, ByVal lemode As PictureBoxSizeMode)
+        If limage Is Nothing Then
+            lePB.BackgroundImage = Nothing
+            Exit Sub
+        End If
+        Dim ratio As Double = Math.Min(lePB.ClientSize.Width / limage.Width, lePB.ClientSize.Height / limage.Height)
+        If ratio <= 0 Then Exit Sub
+        Dim bmp As New Bitmap(Math.Max(1, CInt(limage.Width * ratio)), Math.Max(1, CInt(limage.Height * ratio)), Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
+            g.PixelOffsetMode = Drawing2D.PixelOffsetMode.Half
+            g.DrawImage(limage, 0, 0, bmp.Width, bmp.Height)
+        End Using
+        lePB.BackgroundImage = bmp
+        lePB.BackgroundImageLayout = If(lemode = PictureBoxSizeMode.CenterImage, ImageLayout.Center, ImageLayout.None)
+        If lemode = PictureBoxSizeMode.AutoSize Then lePB.Size = bmp.Size
+    End Sub
+
+#End Region
+
+#Region "More conversions"
+
+    ''' <summary>
+    ''' Shows an image as the background of a picture box: in AutoSize mode at its own size (the
+    ''' box takes it), otherwise stretched to the box keeping its proportions.
+    ''' </summary>
+    Public Sub Image_to_PB_background(ByVal limage As Image, ByVal lePB As PictureBox, ByVal lemode As PictureBoxSizeMode)
+        lePB.BackgroundImage = limage
+        If lemode = PictureBoxSizeMode.AutoSize Then
+            lePB.BackgroundImageLayout = ImageLayout.None
+            If limage IsNot Nothing Then lePB.Size = limage.Size
+        Else
+            lePB.BackgroundImageLayout = ImageLayout.Zoom
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Gray image (black at minimum, white at maximum) of a Taille_X x Taille_Y map stored in one
+    ''' dimension, row after row ("H") or column after column ("V").
+    ''' </summary>
+    Public Function Image_from_TAB_1D_Double(ByVal tableau() As Double, ByVal Taille_X As Integer, ByVal Taille_Y As Integer, ByVal minimum As Single, ByVal maximum As Single, ByVal sens As String) As Bitmap
+        Return Image_from_TAB_1D_single(tableau.Select(Function(v) CSng(v)).ToArray, Taille_X, Taille_Y, minimum, maximum, sens)
+    End Function
+
+    Public Function Image_from_TAB_1D_single(ByVal tableau() As Single, ByVal Taille_X As Integer, ByVal Taille_Y As Integer, ByVal minimum As Single, ByVal maximum As Single, ByVal sens As String) As Bitmap
+        Dim bmp As New Bitmap(Taille_X, Taille_Y, Imaging.PixelFormat.Format32bppArgb)
+        For y = 0 To Taille_Y - 1
+            For x = 0 To Taille_X - 1
+                Dim v As Single = If(sens = "V", tableau(x * Taille_Y + y), tableau(y * Taille_X + x))
+                bmp.SetPixel(x, y, graycolorbar(minimum, maximum, v))
+            Next
+        Next
+        Return bmp
+    End Function
+
+    ''' <summary>
+    ''' The extension of a file name, without its dot ("" when there is none).
+    ''' </summary>
+    Public Function GetFileExtension(ByVal lefichier As String) As String
+        Return System.IO.Path.GetExtension(lefichier).TrimStart("."c)
+    End Function
+
+    ''' <summary>
+    ''' n well separated colours, hues spread evenly around the colour wheel.
+    ''' </summary>
+    Public Function GenerateColors(ByVal n As Integer) As Color()
+        Dim couleurs(Math.Max(n, 0) - 1) As Color
+        For i = 0 To n - 1
+            Dim h As Double = 6.0 * i / n
+            Dim f As Double = h - Math.Floor(h)
+            Dim q As Integer = CInt(255 * (1 - f)), t As Integer = CInt(255 * f)
+            Select Case CInt(Math.Floor(h))
+                Case 0 : couleurs(i) = Color.FromArgb(255, 255, t, 0)
+                Case 1 : couleurs(i) = Color.FromArgb(255, q, 255, 0)
+                Case 2 : couleurs(i) = Color.FromArgb(255, 0, 255, t)
+                Case 3 : couleurs(i) = Color.FromArgb(255, 0, q, 255)
+                Case 4 : couleurs(i) = Color.FromArgb(255, t, 0, 255)
+                Case Else : couleurs(i) = Color.FromArgb(255, 255, 0, q)
+            End Select
+        Next
+        Return couleurs
+    End Function
+
+    ''' <summary>
+    ''' Product of two 3x3 matrices given row by row in nine values.
+    ''' </summary>
+    Public Function Multiply1DTo2D(ByVal a() As Single, ByVal b() As Single) As Double(,)
+        Dim c(2, 2) As Double
+        For i = 0 To 2
+            For j = 0 To 2
+                For k = 0 To 2
+                    c(i, j) += CDbl(a(i * 3 + k)) * b(k * 3 + j)
+                Next
+            Next
+        Next
+        Return c
+    End Function
+
+    Public Function EULERtransS1D_to_D2D(ByVal FI1 As Single, ByVal FI As Single, ByVal FI2 As Single) As Double(,)
+        Return EULERtrans_DP(FI1, FI, FI2)
+    End Function
+
+    ''' <summary>
+    ''' Euler angles {phi1, Phi, phi2} (radians, 0..2 pi) of an orientation matrix in the layout of
+    ''' EULERtrans (crystal to sample), as MatToEul reads it.
+    ''' </summary>
+    Public Function MatToEul_2D_Double(ByVal m(,) As Double) As Single()
+        Dim c As Double = Math.Max(-1, Math.Min(1, m(2, 2)))
+        Dim fi As Double = Math.Acos(c)
+        Dim fi1, fi2 As Double
+        If Math.Abs(c) >= 0.9999999 Then
+            fi2 = 0
+            fi1 = Math.Atan2(-m(0, 1), m(0, 0))
+        Else
+            fi2 = Math.Atan2(m(2, 0), m(2, 1))
+            fi1 = Math.Atan2(m(0, 2), -m(1, 2))
+        End If
+        If fi1 < 0 Then fi1 += 2 * Math.PI
+        If fi2 < 0 Then fi2 += 2 * Math.PI
+        Return {CSng(fi1), CSng(fi), CSng(fi2)}
+    End Function
+
+    ''' <summary>
+    ''' Misorientation angle (radians) of two orientation matrices (nine values each) with the
+    ''' first nbsym symmetry operators split element-wise over matsym0..matsym8.
+    ''' </summary>
+    Public Function DesoFromMatnew(ByVal mat1() As Single, ByVal mat2() As Single, ByVal matsym0() As Double, ByVal matsym1() As Double, ByVal matsym2() As Double, ByVal matsym3() As Double, ByVal matsym4() As Double, ByVal matsym5() As Double, ByVal matsym6() As Double, ByVal matsym7() As Double, ByVal matsym8() As Double, ByVal nbsym As Integer) As Single
+        Dim sc1() As Double = mat1.Select(Function(v) CDbl(v)).ToArray
+        Dim sc2() As Double = mat2.Select(Function(v) CDbl(v)).ToArray
+        Return CSng(DesoFromMatandAXes2_3D(sc1, sc2, matsym0, matsym1, matsym2, matsym3, matsym4, matsym5, matsym6, matsym7, matsym8, nbsym).deso)
+    End Function
+
+    ''' <summary>
+    ''' Mean orientation of a set of quaternions: each is put in the hemisphere of the first
+    ''' (q and -q are the same rotation), the sum is normalised and turned into Euler angles.
+    ''' The set is expected to hold equivalents already brought together by the crystal
+    ''' symmetry (lasym).
+    ''' </summary>
+    Public Function moyenne_quat(ByVal les_quat() As Weldetec, ByVal lasym As String) As TripletEuler
+        Dim somme As Weldetec
+        If les_quat Is Nothing OrElse les_quat.Length = 0 Then Return QuatToEul(somme)
+        Dim q0 As Weldetec = les_quat(0)
+        For Each q In les_quat
+            Dim s As Integer = If(q.q1 * q0.q1 + q.q2 * q0.q2 + q.q3 * q0.q3 + q.q4 * q0.q4 < 0, -1, 1)
+            somme.q1 += s * q.q1 : somme.q2 += s * q.q2 : somme.q3 += s * q.q3 : somme.q4 += s * q.q4
+        Next
+        Return QuatToEul(somme)
+    End Function
+
+    ''' <summary>
+    ''' The image turned a quarter turn clockwise (for vertical legends).
+    ''' </summary>
+    Public Function rotate_image(ByVal limage As Image) As Image
+        Dim bmp As New Bitmap(limage)
+        bmp.RotateFlip(RotateFlipType.Rotate90FlipNone)
+        Return bmp
+    End Function
+
+    ''' <summary>
+    ''' File name with every character outside letters, digits, '.', '-' and '_' replaced by '_'.
+    ''' </summary>
+    Public Function replace_checkspecialchar(ByVal lenom As String) As String
+        Return New String(lenom.Select(Function(c) If(AscW(c) < 128 AndAlso (Char.IsLetterOrDigit(c) Or c = "."c Or c = "-"c Or c = "_"c), c, "_"c)).ToArray)
+    End Function
+
+    ''' <summary>
+    ''' Mean, variance and (population) standard deviation of tab(0..arraysize), divided by
+    ''' arraysize as in the forms' calcecartype.
+    ''' </summary>
+    Public Function calcecartype(ByVal tab() As Single, ByVal arraysize As Integer) As statis
+        Dim result As statis
+        Dim moy As Double = 0, var As Double = 0
+        For t As Integer = 0 To arraysize
+            moy += tab(t)
+        Next
+        moy /= arraysize
+        For t As Integer = 0 To arraysize
+            var += (tab(t) - moy) ^ 2
+        Next
+        var /= arraysize
+        result.Moyenne = CSng(moy)
+        result.Variance = CSng(var)
+        result.Ecartype = CSng(Math.Sqrt(var))
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' calcecartype of row L of a table: its first n values tab(L, 0..n-1), population form.
+    ''' </summary>
+    Public Function calcecartype2(ByVal tab(,) As Single, ByVal n As Integer, ByVal L As Integer) As statis
+        Dim result As statis
+        If n <= 0 Then Return result
+        Dim moy As Double = 0, var As Double = 0
+        For t = 0 To n - 1
+            moy += tab(L, t)
+        Next
+        moy /= n
+        For t = 0 To n - 1
+            var += (tab(L, t) - moy) ^ 2
+        Next
+        var /= n
+        result.Moyenne = CSng(moy)
+        result.Variance = CSng(var)
+        result.Ecartype = CSng(Math.Sqrt(var))
+        Return result
+    End Function
+
+#End Region
+
+#Region "Arrow fields (quiver) on map layers"
+
+    ''' <summary>
+    ''' Draws one arrow per point: from lespoints(i) along lesvecteurs(i) ("cartesien": dx, dy;
+    ''' otherwise length and angle in radians), both in background-image pixels, on a layer
+    ''' lescale times larger, shifted by (x0, y0). The head is two strokes at 25 degrees, a
+    ''' quarter of the arrow long.
+    ''' </summary>
+    Private Sub dessine_fleches(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        For i = 0 To Math.Min(lespoints.Count, lesvecteurs.Count) - 1
+            Dim dx As Single = lesvecteurs(i).X, dy As Single = lesvecteurs(i).Y
+            If letype <> "cartesien" Then
+                Dim longueur As Single = dx
+                dx = CSng(longueur * Math.Cos(dy)) : dy = CSng(longueur * Math.Sin(dy))
+            End If
+            Dim xa As Single = x0 + lespoints(i).X * lescale, ya As Single = y0 + lespoints(i).Y * lescale
+            Dim xb As Single = xa + dx * lescale, yb As Single = ya + dy * lescale
+            Dim couleur As Color = If(lescouleurs IsNot Nothing AndAlso i < lescouleurs.Count, CType(lescouleurs(i), Color), Color.White)
+            Using crayon As New Pen(couleur, Math.Max(1, lescale / 2))
+                g.DrawLine(crayon, xa, ya, xb, yb)
+                Dim angle As Double = Math.Atan2(yb - ya, xb - xa)
+                Dim tete As Double = Math.Sqrt((xb - xa) ^ 2 + (yb - ya) ^ 2) / 4
+                For Each cote In {-1, 1}
+                    Dim a As Double = angle + Math.PI - cote * 25 * Math.PI / 180
+                    g.DrawLine(crayon, xb, yb, CSng(xb + tete * Math.Cos(a)), CSng(yb + tete * Math.Sin(a)))
+                Next
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Boundary normals, in white.
+    ''' </summary>
+    Public Sub QUIVERnormal(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, Nothing, g, x0, y0, lescale)
+    End Sub
+
+    ''' <summary>
+    ''' Misorientation axes, each arrow in its own colour.
+    ''' </summary>
+    Public Sub QUIVERaxis_graphics_AXIS(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, lescouleurs, g, x0, y0, lescale)
+    End Sub
+
+    ''' <summary>
+    ''' Gradient of a map, each arrow in its own colour.
+    ''' </summary>
+    Public Sub QUIVERaxis_graphics_GRADIENT(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, lescouleurs, g, x0, y0, lescale)
+    End Sub
+
+    ''' <summary>
+    ''' Weighted Burgers vectors, each arrow in its own colour.
+    ''' </summary>
+    Public Sub QUIVERaxis_graphics_WBV(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
+        dessine_fleches(lespoints, letype, lesvecteurs, lescouleurs, g, x0, y0, lescale)
+    End Sub
+
+#End Region
+
+#Region "Panels and contour lines"
+
+    ''' <summary>
+    ''' Folds the panel to its reduced height, or unfolds it to hauteur (instead of its usual
+    ''' height) when it is folded.
+    ''' </summary>
+    Public Sub repli_Petit_Panel_spec(ByVal lepanel As Panel, ByVal lataille As Taille, ByVal hauteur As Integer)
+        If lepanel.Height > lataille.reduite Then
+            lepanel.Height = CInt(lataille.reduite)
+        Else
+            lepanel.Height = hauteur
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Contour lines of a map (marching squares) drawn on the picture box: for each level, the
+    ''' segments where the map crosses it, linearly interpolated between map points, in the
+    ''' level's colour. Map point (x, y) is shown at ((x + 0.5) * mupic, (y + 0.5) * mupic).
+    ''' </summary>
+    Public Sub isoline(ByVal data(,) As Single, ByVal levels() As Single, ByVal couleurs() As Color, ByVal lePB As PictureBox, ByVal mupic As Single)
+        Dim g As Graphics = lePB.CreateGraphics
+        g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
+        Dim nx As Integer = data.GetLength(0), ny As Integer = data.GetLength(1)
+        For n = 0 To levels.Length - 1
+            Dim niveau As Single = levels(n)
+            Using crayon As New Pen(couleurs(n), 1.5F)
+                For x = 0 To nx - 2
+                    For y = 0 To ny - 2
+                        ' corners in turn: (x,y) (x+1,y) (x+1,y+1) (x,y+1)
+                        Dim cx() As Integer = {x, x + 1, x + 1, x}
+                        Dim cy() As Integer = {y, y, y + 1, y + 1}
+                        Dim coupes As New List(Of PointF)
+                        For k = 0 To 3
+                            Dim v1 As Single = data(cx(k), cy(k)), v2 As Single = data(cx((k + 1) Mod 4), cy((k + 1) Mod 4))
+                            If (v1 < niveau) <> (v2 < niveau) Then
+                                Dim t As Single = (niveau - v1) / (v2 - v1)
+                                coupes.Add(New PointF((cx(k) + t * (cx((k + 1) Mod 4) - cx(k)) + 0.5F) * mupic,
+                                                      (cy(k) + t * (cy((k + 1) Mod 4) - cy(k)) + 0.5F) * mupic))
+                            End If
+                        Next
+                        For k = 0 To coupes.Count - 2 Step 2
+                            g.DrawLine(crayon, coupes(k), coupes(k + 1))
+                        Next
+                    Next
+                Next
+            End Using
+        Next
+        g.Dispose()
+    End Sub
+
+#End Region
+
+#Region "Boundary geometry"
+
+    ''' <summary>
+    ''' Angle (radians, 0 to pi) between two vectors; 0 when one of them is null.
+    ''' </summary>
+    Public Function AngleBetween(ByVal a As vecteur, ByVal b As vecteur) As Double
+        Return Prod_Scalaire_angle(a, b)
+    End Function
+
+    ''' <summary>
+    ''' Unit normal at each point of a boundary: the direction of least spread (principal axes of
+    ''' the covariance) of the points within demi_largeur places on either side in the list,
+    ''' turned to point away from the centre of all the points. Index-aligned with lespoints.
+    ''' </summary>
+    Public Function ComputeNormalsOriented(ByVal lespoints As List(Of Point2D), ByVal demi_largeur As Integer) As List(Of Point2D)
+        Dim normales As New List(Of Point2D)
+        If lespoints Is Nothing OrElse lespoints.Count = 0 Then Return normales
+        Dim cx As Double = lespoints.Average(Function(p) p.X), cy As Double = lespoints.Average(Function(p) p.Y)
+        For k = 0 To lespoints.Count - 1
+            Dim debut As Integer = Math.Max(0, k - demi_largeur), fin As Integer = Math.Min(lespoints.Count - 1, k + demi_largeur)
+            Dim mx, my, sxx, syy, sxy As Double
+            mx = 0 : my = 0 : sxx = 0 : syy = 0 : sxy = 0
+            For i = debut To fin
+                mx += lespoints(i).X : my += lespoints(i).Y
+            Next
+            Dim n As Integer = fin - debut + 1
+            mx /= n : my /= n
+            For i = debut To fin
+                Dim dx As Double = lespoints(i).X - mx, dy As Double = lespoints(i).Y - my
+                sxx += dx * dx : syy += dy * dy : sxy += dx * dy
+            Next
+            ' direction of the line (largest spread), then the normal at right angles to it
+            Dim theta As Double = 0.5 * Math.Atan2(2 * sxy, sxx - syy)
+            Dim nx As Double = -Math.Sin(theta), ny As Double = Math.Cos(theta)
+            If nx * (lespoints(k).X - cx) + ny * (lespoints(k).Y - cy) < 0 Then
+                nx = -nx : ny = -ny
+            End If
+            normales.Add(New Point2D(nx, ny))
+        Next
+        Return normales
+    End Function
+
+#End Region
+
+#Region "Triple points"
+
+    ''' <summary>
+    ''' Finds the triple (and quadruple) points of the grain map igrain: the corner shared by
+    ''' pixels (i, j), (i+1, j), (i, j+1) and (i+1, j+1) when three (four) different grains meet
+    ''' there (label 0, outside any grain, does not count). Fills itriple (number of grains there),
+    ''' itripleplot (1 triple, 2 quadruple), nbtriple and, for each grain, the number and the
+    ''' pixel positions (i, j) of its triple points.
+    ''' </summary>
+    Public Sub triple()
+        Dim nx As Integer = igrain.GetLength(0), ny As Integer = igrain.GetLength(1)
+        ReDim itriple(nx - 1, ny - 1)
+        ReDim itripleplot(nx - 1, ny - 1)
+        nbtriple = 0
+        ReDim nbtriplegrain(nbgrain)
+        ReDim triplelistgrain_X(nbgrain)
+        ReDim triplelistgrain_Y(nbgrain)
+        For g = 0 To nbgrain
+            triplelistgrain_X(g) = New List(Of Integer)
+            triplelistgrain_Y(g) = New List(Of Integer)
+        Next
+        For i = 0 To nx - 2
+            For j = 0 To ny - 2
+                Dim grains = New Integer() {igrain(i, j), igrain(i + 1, j), igrain(i, j + 1), igrain(i + 1, j + 1)}.Where(Function(g) g > 0).Distinct.ToList
+                If grains.Count >= 3 Then
+                    itriple(i, j) = grains.Count
+                    itripleplot(i, j) = grains.Count - 2
+                    nbtriple += 1
+                    For Each g In grains
+                        If g <= nbgrain Then
+                            nbtriplegrain(g) += 1
+                            triplelistgrain_X(g).Add(i)
+                            triplelistgrain_Y(g).Add(j)
+                        End If
+                    Next
+                End If
+            Next
+        Next
+    End Sub
+
+#End Region
+
+    ''' <summary>
+    ''' Bitmap of a colour array (colour(x, y)), each point drawn as an ifois x ifois square, saved
+    ''' to lefichier (format from its extension) and returned.
+    ''' </summary>
+    Public Function faitunemapcolor(ByVal couleurs(,) As Color, ByVal ifois As Integer, ByVal lefichier As String) As Bitmap
+        Dim nx As Integer = couleurs.GetLength(0), ny As Integer = couleurs.GetLength(1)
+        Dim bmp As New Bitmap(nx * ifois, ny * ifois, Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(bmp)
+            For x = 0 To nx - 1
+                For y = 0 To ny - 1
+                    Using pinceau As New SolidBrush(couleurs(x, y))
+                        g.FillRectangle(pinceau, x * ifois, y * ifois, ifois, ifois)
+                    End Using
+                Next
+            Next
+        End Using
+        Dim format As Imaging.ImageFormat = If(lefichier.EndsWith(".png", StringComparison.OrdinalIgnoreCase), Imaging.ImageFormat.Png, Imaging.ImageFormat.Bmp)
+        bmp.Save(lefichier, format)
+        Return bmp
+    End Function
 
 End Module
