@@ -106,10 +106,12 @@ Public Class TensileTestJobsTests
             Find(Of Button)(m, "Button_DoSmooth").PerformClick()
             Find(Of Button)(m, "Button_removeNPts").PerformClick()                ' keeps every 10th point
             Assert.Equal(40, project.TensileTestList(0).DataCount)
+            Find(Of Button)(m, "Button_RemoveSlip").PerformClick()                ' strain only grows: only point 0 goes
+            Assert.Equal(39, project.TensileTestList(0).DataCount)
             Find(Of Button)(m, "Button_AddROIzone").PerformClick()
             Find(Of Button)(m, "Button_AddCleanedCurve").PerformClick()
             Assert.Equal(2, project.TensileTestList.Count)
-            Assert.True(project.TensileTestList(1).DataCount < 40)                 ' the ROI zone's points are gone
+            Assert.True(project.TensileTestList(1).DataCount < 39)                 ' the ROI zone's points are gone
         End Using
     End Sub
 
