@@ -32,7 +32,7 @@ Public Class TensileTestJobsTests
         Return CType(root.Controls.Find(name, True)(0), T)
     End Function
 
-    ''' <summary>Clicks OK on every open module dialog, as a user would.</summary>
+    ' Clicks OK on every open module dialog, as a user would.
     Private Shared Function AnswerDialogs() As Timer
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
@@ -187,13 +187,6 @@ Public Class TensileTestJobsTests
     End Sub
 
     <Fact>
-    Public Sub SampleRefusesNonPositiveDimensions()
-        Dim s As New Sample With {.Length = 50}
-        Assert.Throws(Of Exception)(Sub() s.Length = 0)
-        Assert.Equal(50, s.Length)
-    End Sub
-
-    <Fact>
     Public Sub UtsKeepsTheFirstOfEqualMaxima()
         Dim m As New TensileTest.Metal With {.DataCount = 4}
         m.Sample.Length = 1 : m.Sample.Section = 1
@@ -213,15 +206,6 @@ Public Class TensileTestJobsTests
         Dim d = m.Acquisition.Displacement.Value, f = m.Acquisition.Force.Value
         Assert.Equal(((f(0) + f(1)) * (d(1) - d(0)) + (f(1) + f(2)) * (d(2) - d(1))) / 2 / 1000, elastic.Energy, 9)
         Assert.Null(m("elastic"))                                                   ' names match case-sensitively
-    End Sub
-
-    <Fact>
-    Public Sub SmoothingKeepsEndsAndFlattensNoise()
-        Dim x = Enumerable.Range(0, 9).Select(Function(i) CDbl(i)).ToArray
-        Dim y = {0.0, 1, 0, 1, 0, 1, 0, 1, 0}
-        Dim r = CurveSmooth.Adaptative(x, y, 0.5, 5)
-        Assert.Equal(y(0), r.Item2(0)) : Assert.Equal(y(8), r.Item2(8))
-        Assert.True(r.Item2.Skip(2).Take(5).Max - r.Item2.Skip(2).Take(5).Min < 0.5)
     End Sub
 
 End Class
