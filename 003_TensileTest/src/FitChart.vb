@@ -55,8 +55,8 @@ Partial Public Class TensileTest
             End Sub
 
             Private Sub UpdateProperties()
-                ' A chart replaced by another test's chart stops listening.
-                If IsDisposed Then
+                ' A chart replaced by another test's chart (taken out of its panel) stops listening.
+                If IsDisposed OrElse (Created AndAlso Parent Is Nothing) Then
                     RemoveHandler FitModelCard.FitDone, AddressOf UpdateProperties
                     Return
                 End If

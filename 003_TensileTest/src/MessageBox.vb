@@ -24,9 +24,10 @@ Public Class MessageBox
         Dim buttons As New FlowLayoutPanel With {.FlowDirection = FlowDirection.RightToLeft, .Dock = DockStyle.Bottom, .Height = 44}
         For Each b In {(showCancel, "Cancel", DialogResult.Cancel), (showNo, "No", DialogResult.No), (True, If(showNo, "Yes", "OK"), DialogResult.Yes)}
             If b.Item1 Then
-                Dim button As New Button With {.Text = b.Item2, .DialogResult = b.Item3, .FlatStyle = FlatStyle.Flat, .Size = New Size(72, 32)}
+                Dim button As New Button With {.Text = b.Item2, .DialogResult = b.Item3, .TabIndex = 1, .FlatStyle = FlatStyle.Flat, .Size = New Size(72, 32)}
                 button.FlatAppearance.BorderColor = frameColor
                 buttons.Controls.Add(button)
+                If b.Item3 = DialogResult.Yes Then AcceptButton = button : button.TabIndex = 0
             End If
         Next
         Controls.Add(buttons)
