@@ -1522,9 +1522,9 @@ ffinbis:
                     CartesianChart1.LegendLocation = LiveCharts.LegendLocation.Top
                     Dim myLegend As New LiveCharts.Wpf.DefaultLegend
                     If pourreport = True Then
-                        myLegend.Foreground = System.Windows.Media.Brushes.Black
+                        myLegend.Foreground = Color.Black
                     Else
-                        myLegend.Foreground = System.Windows.Media.Brushes.White
+                        myLegend.Foreground = Color.White
                     End If
 
                     CartesianChart1.DefaultLegend = myLegend

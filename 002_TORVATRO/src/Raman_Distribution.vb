@@ -413,9 +413,9 @@ Public Class Raman_Distribution
 
             Dim leg As New LiveCharts.Wpf.DefaultLegend
             If pourreport Then
-                leg.Foreground = Windows.Media.Brushes.Black
+                leg.Foreground = Color.Black
             Else
-                leg.Foreground = Windows.Media.Brushes.White
+                leg.Foreground = Color.White
             End If
             CartesianChart1.DefaultLegend = leg
         Else

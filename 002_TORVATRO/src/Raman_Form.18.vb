@@ -305,16 +305,15 @@ Partial Public Class Raman_Form
 
                             Dim AxisYmin(ind - 1) As Double
                             Dim AxisYmax(ind - 1) As Double
-                            Dim Colorplot(7) As System.Windows.Media.Brush
-                            Dim br As New System.Windows.Media.BrushConverter
-                            Colorplot(0) = br.ConvertFromString("#218EFE")
-                            Colorplot(1) = br.ConvertFromString("#F34336")
-                            Colorplot(2) = br.ConvertFromString("#FEC007")
-                            Colorplot(3) = br.ConvertFromString("#607D8A")
-                            Colorplot(4) = br.ConvertFromString("#E81E63")
-                            Colorplot(5) = br.ConvertFromString("#4CAE50")
-                            Colorplot(6) = br.ConvertFromString("#3F51B4")
-                            Colorplot(7) = br.ConvertFromString("#CCDB39")
+                            Dim Colorplot(7) As Color
+                            Colorplot(0) = ColorTranslator.FromHtml("#218EFE")
+                            Colorplot(1) = ColorTranslator.FromHtml("#F34336")
+                            Colorplot(2) = ColorTranslator.FromHtml("#FEC007")
+                            Colorplot(3) = ColorTranslator.FromHtml("#607D8A")
+                            Colorplot(4) = ColorTranslator.FromHtml("#E81E63")
+                            Colorplot(5) = ColorTranslator.FromHtml("#4CAE50")
+                            Colorplot(6) = ColorTranslator.FromHtml("#3F51B4")
+                            Colorplot(7) = ColorTranslator.FromHtml("#CCDB39")
 
                             For i2 As Integer = 0 To ind - 1
 

@@ -300,15 +300,14 @@ Public Class Raman_Instant_Plot
                 End If
                 ' Eight colours for the eight axes, by position. AfterCheck caps the selection at
                 ' eight, so every index has a colour.
-                Dim bc As New System.Windows.Media.BrushConverter()
-                Dim myBrush = DirectCast(bc.ConvertFromString("#218EFE"), System.Windows.Media.Brush)
-                Dim myBrush1 = DirectCast(bc.ConvertFromString("#F34336"), System.Windows.Media.Brush)
-                Dim myBrush2 = DirectCast(bc.ConvertFromString("#FEC007"), System.Windows.Media.Brush)
-                Dim myBrush3 = DirectCast(bc.ConvertFromString("#607D8A"), System.Windows.Media.Brush)
-                Dim myBrush4 = DirectCast(bc.ConvertFromString("#E81E63"), System.Windows.Media.Brush)
-                Dim myBrush5 = DirectCast(bc.ConvertFromString("#4CAE50"), System.Windows.Media.Brush)
-                Dim myBrush6 = DirectCast(bc.ConvertFromString("#3F51B4"), System.Windows.Media.Brush)
-                Dim myBrush7 = DirectCast(bc.ConvertFromString("#CCDB39"), System.Windows.Media.Brush)
+                Dim myBrush = ColorTranslator.FromHtml("#218EFE")
+                Dim myBrush1 = ColorTranslator.FromHtml("#F34336")
+                Dim myBrush2 = ColorTranslator.FromHtml("#FEC007")
+                Dim myBrush3 = ColorTranslator.FromHtml("#607D8A")
+                Dim myBrush4 = ColorTranslator.FromHtml("#E81E63")
+                Dim myBrush5 = ColorTranslator.FromHtml("#4CAE50")
+                Dim myBrush6 = ColorTranslator.FromHtml("#3F51B4")
+                Dim myBrush7 = ColorTranslator.FromHtml("#CCDB39")
                 If iii = 0 Then
                     arachnee(iii).Foreground = myBrush
                 End If
@@ -497,15 +496,14 @@ Public Class Raman_Instant_Plot
                     CartesianChart_instantplot.AxisY.Add(arachnee(iii))
 
                 End If
-                Dim bc As New System.Windows.Media.BrushConverter()
-                Dim myBrush = DirectCast(bc.ConvertFromString("#218EFE"), System.Windows.Media.Brush)
-                Dim myBrush1 = DirectCast(bc.ConvertFromString("#F34336"), System.Windows.Media.Brush)
-                Dim myBrush2 = DirectCast(bc.ConvertFromString("#FEC007"), System.Windows.Media.Brush)
-                Dim myBrush3 = DirectCast(bc.ConvertFromString("#607D8A"), System.Windows.Media.Brush)
-                Dim myBrush4 = DirectCast(bc.ConvertFromString("#E81E63"), System.Windows.Media.Brush)
-                Dim myBrush5 = DirectCast(bc.ConvertFromString("#4CAE50"), System.Windows.Media.Brush)
-                Dim myBrush6 = DirectCast(bc.ConvertFromString("#3F51B4"), System.Windows.Media.Brush)
-                Dim myBrush7 = DirectCast(bc.ConvertFromString("#CCDB39"), System.Windows.Media.Brush)
+                Dim myBrush = ColorTranslator.FromHtml("#218EFE")
+                Dim myBrush1 = ColorTranslator.FromHtml("#F34336")
+                Dim myBrush2 = ColorTranslator.FromHtml("#FEC007")
+                Dim myBrush3 = ColorTranslator.FromHtml("#607D8A")
+                Dim myBrush4 = ColorTranslator.FromHtml("#E81E63")
+                Dim myBrush5 = ColorTranslator.FromHtml("#4CAE50")
+                Dim myBrush6 = ColorTranslator.FromHtml("#3F51B4")
+                Dim myBrush7 = ColorTranslator.FromHtml("#CCDB39")
                 If iii = 0 Then
                     arachnee(iii).Foreground = myBrush
                 End If

@@ -99,16 +99,14 @@ Partial Public Class instantplot
                 End If
 
 
-                Dim converter = New BrushConverter()
-
-                Dim date_time_brush As Brush = converter.ConvertFromString("#218EFE")
-                Dim ipf_green_brush As Brush = converter.ConvertFromString("#F34336")
-                Dim ipf_blue_brush As Brush = converter.ConvertFromString("#FEC007")
-                Dim ipf_orange_brush As Brush = converter.ConvertFromString("#607D8A")
-                Dim ipf_yellow_brush As Brush = converter.ConvertFromString("#E81E63")
-                Dim ipf_pink_brush As Brush = converter.ConvertFromString("#4CAE50")
-                Dim ipf_brown_brush As Brush = converter.ConvertFromString("#3F51B4")
-                Dim ipf_grey_brush As Brush = converter.ConvertFromString("#CCDB39")
+                Dim date_time_brush = ColorTranslator.FromHtml("#218EFE")
+                Dim ipf_green_brush = ColorTranslator.FromHtml("#F34336")
+                Dim ipf_blue_brush = ColorTranslator.FromHtml("#FEC007")
+                Dim ipf_orange_brush = ColorTranslator.FromHtml("#607D8A")
+                Dim ipf_yellow_brush = ColorTranslator.FromHtml("#E81E63")
+                Dim ipf_pink_brush = ColorTranslator.FromHtml("#4CAE50")
+                Dim ipf_brown_brush = ColorTranslator.FromHtml("#3F51B4")
+                Dim ipf_grey_brush = ColorTranslator.FromHtml("#CCDB39")
 
                 ' Only the first eight curves get a set colour, and the axis and the points share
                 ' it. Curves from index 8 on keep the chart defaults.
@@ -381,16 +379,14 @@ Partial Public Class instantplot
                     CartesianChart_instantplot.AxisY.Add(y_axis(k))
                 End If
 
-                Dim converter = New BrushConverter()
-
-                Dim date_time_brush As Brush = converter.ConvertFromString("#218EFE")
-                Dim ipf_green_brush As Brush = converter.ConvertFromString("#F34336")
-                Dim ipf_blue_brush As Brush = converter.ConvertFromString("#FEC007")
-                Dim ipf_orange_brush As Brush = converter.ConvertFromString("#607D8A")
-                Dim ipf_yellow_brush As Brush = converter.ConvertFromString("#E81E63")
-                Dim ipf_pink_brush As Brush = converter.ConvertFromString("#4CAE50")
-                Dim ipf_brown_brush As Brush = converter.ConvertFromString("#3F51B4")
-                Dim ipf_grey_brush As Brush = converter.ConvertFromString("#CCDB39")
+                Dim date_time_brush = ColorTranslator.FromHtml("#218EFE")
+                Dim ipf_green_brush = ColorTranslator.FromHtml("#F34336")
+                Dim ipf_blue_brush = ColorTranslator.FromHtml("#FEC007")
+                Dim ipf_orange_brush = ColorTranslator.FromHtml("#607D8A")
+                Dim ipf_yellow_brush = ColorTranslator.FromHtml("#E81E63")
+                Dim ipf_pink_brush = ColorTranslator.FromHtml("#4CAE50")
+                Dim ipf_brown_brush = ColorTranslator.FromHtml("#3F51B4")
+                Dim ipf_grey_brush = ColorTranslator.FromHtml("#CCDB39")
 
                 If k = 0 Then
                     y_axis(k).Foreground = date_time_brush
