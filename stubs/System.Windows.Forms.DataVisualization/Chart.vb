@@ -423,6 +423,12 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     End If
                 Next
                 If ax.IsX AndAlso indexed Then vals.Add(0) : vals.Add(s.Points.Count + 1)
+                If ax.IsX AndAlso Not indexed AndAlso s.Points.Count > 0 AndAlso (s.ChartType = SeriesChartType.Column OrElse s.ChartType = SeriesChartType.Bar) Then
+                    ' Room for half a column on each side.
+                    Dim xs As List(Of Double) = s.Points.Select(Function(p) p.XValue).Distinct().OrderBy(Function(v) v).ToList()
+                    Dim gap As Double = If(xs.Count > 1, Enumerable.Range(1, xs.Count - 1).Min(Function(i) xs(i) - xs(i - 1)), 1)
+                    vals.Add(xs(0) - gap / 2) : vals.Add(xs.Last() + gap / 2)
+                End If
             Next
             ax.Shown = ax.Enabled = AxisEnabled.True OrElse (ax.Enabled = AxisEnabled.Auto AndAlso (Not ax.IsSecondary OrElse onAxis.Count > 0))
             If onAxis.Count = 0 AndAlso primary IsNot Nothing AndAlso Double.IsNaN(ax.MinimumSet) AndAlso Double.IsNaN(ax.MaximumSet) Then
