@@ -134,7 +134,6 @@ Namespace LiveCharts.WinForms
         Public Sub New()
             SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or
                      ControlStyles.ResizeRedraw Or ControlStyles.SupportsTransparentBackColor, True)
-            BackColor = Color.White
             AddHandler _timer.Tick, Sub()
                                         Dim s As String = State()
                                         If s <> _state Then _state = s : Invalidate()
@@ -294,7 +293,7 @@ Namespace LiveCharts.WinForms
                 Dim edge As Single = plot.Left
                 For k As Integer = 0 To yAxes.Count - 1
                     Dim ax As Wpf.Axis = yAxes(k), f As Font = fontOf(ax), rk As Double() = yr(k)
-                    Using br As New SolidBrush(ToColor(ax.Foreground, Color.DimGray))
+                    Using br As New SolidBrush(ToColor(ax.Foreground, Color.Gray))
                         Dim v As Double = rk(0)
                         Do While v <= rk(1) + rk(2) * 0.000000001
                             Dim y As Single = CSng(plot.Bottom - (v - rk(0)) / (rk(1) - rk(0)) * plot.Height)
@@ -314,7 +313,7 @@ Namespace LiveCharts.WinForms
                     End Using
                     edge -= widths(k)
                 Next
-                Using br As New SolidBrush(ToColor(xAxis.Foreground, Color.DimGray))
+                Using br As New SolidBrush(ToColor(xAxis.Foreground, Color.Gray))
                     Dim v As Double = xr(0)
                     Do While v <= xr(1) + xr(2) * 0.000000001
                         Dim x As Single = px(v)

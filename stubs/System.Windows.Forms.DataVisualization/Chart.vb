@@ -447,6 +447,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             If Double.IsNaN(ax.MinimumSet) Then lo = Math.Floor(lo / interval + 0.000000001) * interval
             If Double.IsNaN(ax.MaximumSet) Then hi = Math.Ceiling(hi / interval - 0.000000001) * interval
             ax.ScaleMin = lo : ax.ScaleMax = hi : ax.Interval2 = interval
+            If ax.ScaleView.Zoomed AndAlso ax.Interval <= 0 AndAlso Not ax.IsLogarithmic Then ax.Interval2 = NiceStep((ax.ScaleView.ZoomMax - ax.ScaleView.ZoomMin) / target)
         End Sub
 
         Private Shared Function NiceStep(raw As Double) As Double
@@ -525,7 +526,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End If
 
             Dim state As GraphicsState = g.Save()
-            g.IntersectClip(RectangleF.Inflate(plot, 6, 6))
+            ' Markers at the ends of the axes show whole, unless the user zoomed in.
+            Dim pad As Single = If(a.Axes.Any(Function(ax) ax.ScaleView.Zoomed), 0, 6)
+            g.IntersectClip(RectangleF.Inflate(plot, pad, pad))
             For Each s As Series In series
                 PaintSeries(g, s, a, plot)
             Next
