@@ -115,6 +115,8 @@ Namespace Accord.Imaging
                 fmt = PixelFormat.Format24bppRgb
             End If
             Dim bmp As New Bitmap(System.Math.Max(w, 1), System.Math.Max(h, 1), fmt)
+            ' libgdiplus leaves a new bitmap at 0 dpi, which SetResolution and printing refuse.
+            bmp.SetResolution(96, 96)
             If fmt = PixelFormat.Format8bppIndexed Then SetGrayPalette(bmp)
             Dim data = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.WriteOnly, fmt)
             Try
@@ -127,7 +129,9 @@ Namespace Accord.Imaging
 
         ''' <summary>Makes a new bitmap from planes, in the output format a filter gives for this source.</summary>
         Friend Function ToBitmapLike(planes As Byte()(,), source As Bitmap) As Bitmap
-            Return ToBitmap(planes, source.PixelFormat)
+            Dim bmp = ToBitmap(planes, source.PixelFormat)
+            If source.HorizontalResolution > 0 AndAlso source.VerticalResolution > 0 Then bmp.SetResolution(source.HorizontalResolution, source.VerticalResolution)
+            Return bmp
         End Function
 
         ''' <summary>Writes planes into locked bitmap data (grey planes fill R, G and B alike).</summary>
