@@ -27,4 +27,33 @@ Public Class DevicesTests
         Assert.EndsWith(" at 345, 0, 270 x 540 pt", lines(4))
     End Sub
 
+    ' Distrib's Excel export: a series with fewer than 3 points is left out, and the chart sheets
+    ' read the columns of their own series; two series on Y axes of the same title get
+    ' "Chart_Frequency" and "Chart_Frequency_1".
+    <Fact>
+    Public Sub ExcelExportOfALiveChartSkipsShortSeriesAndPointsEachChartAtItsColumns()
+        Dim chart As New LiveCharts.WinForms.CartesianChart
+        chart.AxisX.Add(New LiveCharts.Wpf.Axis With {.Title = "Size"})
+        For Each pts In {({1.0, 2.0, 3.0}), ({7.0, 8.0}), ({4.0, 5.0, 6.0})}
+            Dim s As New LiveCharts.Wpf.LineSeries With {.Values = New LiveCharts.ChartValues(Of LiveCharts.Defaults.ObservablePoint)}
+            For Each x In pts
+                s.Values.Add(New LiveCharts.Defaults.ObservablePoint(x, 10 * x))
+            Next
+            chart.Series.Add(s)
+        Next
+        chart.AxisY.Add(New LiveCharts.Wpf.Axis With {.Title = "Frequency"})
+        chart.AxisY.Add(New LiveCharts.Wpf.Axis With {.Title = "Frequency"})
+        Dim path = IO.Path.GetTempFileName()
+
+        ProgramModule("Chart_to_Excel").GetMethod("ExportLiveChartsToExcel").Invoke(Nothing, New Object() {chart, path})
+
+        Dim lines = File.ReadAllLines(path)
+        File.Delete(path)
+        Assert.Equal({"[Data]", "Size" & vbTab & "Frequency" & vbTab & "Size" & vbTab & "Frequency", "1" & vbTab & "10" & vbTab & "4" & vbTab & "40"}, lines.Take(3).ToArray())
+        Assert.Equal("[Chart_Frequency]", lines(5))
+        Assert.Contains(" X 'Data'!A2:A4 Y 'Data'!B2:B4;", lines(6))
+        Assert.Equal("[Chart_Frequency_1]", lines(7))
+        Assert.Contains(" X 'Data'!C2:C4 Y 'Data'!D2:D4;", lines(8))
+    End Sub
+
 End Class
