@@ -374,8 +374,8 @@ Partial Public Class MAP
             colorbartype = ""
 
             Dim angleslesplusproches(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1) As Single
-            For i = 0 To Me.lo_EBSD.NbpixY - 1
-                For j = 0 To Me.lo_EBSD.NbpixX - 1
+            For i = 0 To lo_EBSD.NbpixY - 1
+                For j = 0 To lo_EBSD.NbpixX - 1
                     ' Only cells holding a pair with two positive grain ids get a target angle.
                     ' All other cells stay 0.
                     If lecouple_bound(j, i, 0) > 0 And lecouple_bound(j, i, 1) > 0 Then

@@ -1054,8 +1054,8 @@ Module Missing_Functions
     ''' <summary>
     ''' The items once each, in their first order (empty entries left out).
     ''' </summary>
-    Public Function RemoveDuplicatedItems(ByVal items() As String) As List(Of String)
-        Return items.Where(Function(s) Not String.IsNullOrEmpty(s)).Distinct.ToList
+    Public Function RemoveDuplicatedItems(ByVal items() As String) As String()
+        Return items.Where(Function(s) Not String.IsNullOrEmpty(s)).Distinct.ToArray
     End Function
 
 #End Region
