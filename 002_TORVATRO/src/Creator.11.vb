@@ -207,7 +207,7 @@ Partial Public Class Creator
             Next
             ' The save button appears only after a map has been drawn.
             lacarte = plotmap2(tabpixcolor, 1)
-            AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
+            Indexation.AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
 
 
             Btn_Save_micgen.Visible = True
@@ -480,7 +480,7 @@ Partial Public Class Creator
 
 
                 lacarte = plotmap2(tabpixcolor, 1)
-                AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
+                Indexation.AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
 
                 Btn_Save_micgen.Visible = True
 

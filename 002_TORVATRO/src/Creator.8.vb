@@ -451,7 +451,7 @@ Partial Public Class Creator
             inclusion_only()
         End If
         lacarte = plotmap2(tabpixcolor, 1)
-        AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
+        Indexation.AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
         Btn_Save_micgen.Visible = True
     End Sub
 

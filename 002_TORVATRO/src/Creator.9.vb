@@ -610,7 +610,7 @@ fin:
 
             lacarte = plotmap2(tabpixcolor, 1)
 
-            AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
+            Indexation.AutosizeImageCCfromImage(lacarte, PB_map, PictureBoxSizeMode.AutoSize)
         Catch ex As Exception
 
         End Try

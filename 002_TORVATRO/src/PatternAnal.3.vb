@@ -143,7 +143,7 @@ Partial Public Class PatternAnal
         N_Step_G = 0
         I_Step_G = 0
 
-        AutosizeImageCCfromImage(map_GRAIN.limage, PB_Ki_Carto, PictureBoxSizeMode.AutoSize)
+        Indexation.AutosizeImageCCfromImage(map_GRAIN.limage, PB_Ki_Carto, PictureBoxSizeMode.AutoSize)
 
         ' Secteur personnalisé
         ListView1.Clear()
