@@ -631,12 +631,13 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
-    ''' Transpose of a 3x3 matrix.
+    ''' Transpose of a square matrix (3x3 rotations, 6x6 Voigt matrices).
     ''' </summary>
     Public Function matriceMTrans(ByVal a(,) As Single) As Single(,)
-        Dim t(2, 2) As Single
-        For i = 0 To 2
-            For j = 0 To 2
+        Dim n As Integer = a.GetLength(0)
+        Dim t(n - 1, n - 1) As Single
+        For i = 0 To n - 1
+            For j = 0 To n - 1
                 t(j, i) = a(i, j)
             Next
         Next
@@ -1575,5 +1576,102 @@ Module Missing_Functions
         bmp.Save(lefichier, format)
         Return bmp
     End Function
+
+#Region "Misorientations and symmetry"
+
+    ''' <summary>
+    ''' Misorientation (angle and axis, as DesoFromMatandAXes3D) of two 3x3 orientation matrices
+    ''' with the symmetry operators of the table.
+    ''' </summary>
+    Public Function DesoFromMatandAXes(ByVal mat1(,) As Single, ByVal mat2(,) As Single, ByVal lessym As DataTable) As quadruplet
+        Dim sc1(8), sc2(8) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                sc1(i * 3 + j) = mat1(i, j) : sc2(i * 3 + j) = mat2(i, j)
+            Next
+        Next
+        Return DesoFromMatandAXes3D(sc1, sc2, lessym)
+    End Function
+
+    ''' <summary>
+    ''' Misorientation across an interphase boundary: the smallest rotation between the two
+    ''' orientations (nine values each) over the symmetry operators of both phases (set 1 split
+    ''' element-wise over h1..w1 for nbsym1 operators, set 2 likewise).
+    ''' </summary>
+    Public Function DesoFromMatandAXes2_OR(ByVal SC1() As Single, ByVal SC2() As Single,
+                                           ByVal h1() As Double, ByVal k1() As Double, ByVal l1() As Double, ByVal h2() As Double, ByVal k2() As Double, ByVal l2() As Double, ByVal u1() As Double, ByVal v1() As Double, ByVal w1() As Double, ByVal nbsym1 As Integer,
+                                           ByVal h1b() As Double, ByVal k1b() As Double, ByVal l1b() As Double, ByVal h2b() As Double, ByVal k2b() As Double, ByVal l2b() As Double, ByVal u1b() As Double, ByVal v1b() As Double, ByVal w1b() As Double, ByVal nbsym2 As Integer) As quadruplet
+        Dim g1() As Double = SC1.Select(Function(v) CDbl(v)).ToArray
+        Dim best As quadruplet
+        best.deso = Double.MaxValue
+        For s = 0 To nbsym2 - 1
+            ' second orientation with operator s of its own phase: S^T g2
+            Dim op() As Double = {h1b(s), k1b(s), l1b(s), h2b(s), k2b(s), l2b(s), u1b(s), v1b(s), w1b(s)}
+            Dim g2(8) As Double
+            For i = 0 To 2
+                For j = 0 To 2
+                    g2(i * 3 + j) = op(0 * 3 + i) * SC2(0 * 3 + j) + op(1 * 3 + i) * SC2(1 * 3 + j) + op(2 * 3 + i) * SC2(2 * 3 + j)
+                Next
+            Next
+            Dim q As quadruplet = DesoFromMatandAXes2_3D(g1, g2, h1, k1, l1, h2, k2, l2, u1, v1, w1, nbsym1)
+            If q.deso < best.deso Then best = q
+        Next
+        Return best
+    End Function
+
+    ''' <summary>
+    ''' The symmetry operators of the phase followed by the same operators with the opposite sign
+    ''' (the inversion applied to each), as rows of nine values.
+    ''' </summary>
+    Public Function matrices_de_sym_and_negative(ByVal laphase As Structure_Phase) As DataTable
+        Dim table As DataTable = matrices_de_sym(laphase).Copy
+        Dim n As Integer = table.Rows.Count
+        For r = 0 To n - 1
+            Dim ligne(8) As Object
+            For c = 0 To 8
+                ligne(c) = -CDbl(table.Rows(r)(c))
+            Next
+            table.Rows.Add(ligne)
+        Next
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' 6x6 matrix turning Voigt-notation stresses (and, as P C P^T, stiffnesses) by the rotation
+    ''' a (3x3).
+    ''' </summary>
+    Public Function matriceP(ByVal a(,) As Single) As Single(,)
+        Dim p(5, 5) As Single
+        For i = 0 To 2
+            p(i, 0) = a(i, 0) ^ 2 : p(i, 1) = a(i, 1) ^ 2 : p(i, 2) = a(i, 2) ^ 2
+            p(i, 3) = 2 * a(i, 1) * a(i, 2) : p(i, 4) = 2 * a(i, 2) * a(i, 0) : p(i, 5) = 2 * a(i, 0) * a(i, 1)
+        Next
+        ' rows 4 to 6: the pairs (2,3), (3,1) and (1,2)
+        Dim paires(,) As Integer = {{1, 2}, {2, 0}, {0, 1}}
+        For r = 0 To 2
+            Dim i As Integer = paires(r, 0), k As Integer = paires(r, 1)
+            p(3 + r, 0) = a(i, 0) * a(k, 0) : p(3 + r, 1) = a(i, 1) * a(k, 1) : p(3 + r, 2) = a(i, 2) * a(k, 2)
+            p(3 + r, 3) = a(i, 1) * a(k, 2) + a(i, 2) * a(k, 1)
+            p(3 + r, 4) = a(i, 2) * a(k, 0) + a(i, 0) * a(k, 2)
+            p(3 + r, 5) = a(i, 0) * a(k, 1) + a(i, 1) * a(k, 0)
+        Next
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' Space group number 0: none given (it is then found from the lattice).
+    ''' </summary>
+    Public Enum sgGrp_Elements
+        aucune = 0
+    End Enum
+
+    ''' <summary>
+    ''' Channel of a 2-D X-ray frame shown in colour: 1 is the intensity.
+    ''' </summary>
+    Public Enum Color_Channels
+        color_Intensity = 1
+    End Enum
+
+#End Region
 
 End Module

@@ -167,7 +167,7 @@ Partial Public Class PROFILES
     ''' an 800x600 bitmap with doubled font sizes. The caller receives the new bitmap through
     ''' l_image.
     ''' </summary>
-    Private Sub Create_Image_fromChart(ByRef the_chart As Chart, ByRef l_image As Bitmap, ByRef coef As Single)
+    Friend Shared Sub Create_Image_fromChart(ByRef the_chart As Chart, ByRef l_image As Bitmap, ByRef coef As Single)
 
         Dim lab_colors() As Color
 

@@ -317,7 +317,7 @@ Partial Public Class PROF_Strain_Sin2
         Dim scale As Single = 1.0
         ' Rendered at the chart's on-screen size (scale 1).
         Dim bm As New Bitmap(Chart1.Width, Chart1.Height)
-        Create_Image_fromChart(Chart1, bm, scale)
+        PROFILES.Create_Image_fromChart(Chart1, bm, scale)
         Clipboard.SetImage(bm)
     End Sub
 
@@ -326,7 +326,7 @@ Partial Public Class PROF_Strain_Sin2
         Try
             Dim scale As Single = 1.0
             Dim bm As New Bitmap(Chart1.Width, Chart1.Height)
-            Create_Image_fromChart(Chart1, bm, scale)
+            PROFILES.Create_Image_fromChart(Chart1, bm, scale)
             SaveFileDialog_Prof.Filter = "Png files (*.png)|*.png"
             SaveFileDialog_Prof.InitialDirectory = DirName_TORVATRO
             ' Suggested name: at most the first 8 characters of the data file name, then the chart

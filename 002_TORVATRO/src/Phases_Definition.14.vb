@@ -336,7 +336,7 @@ Partial Public Class Phases_Definition
                 Try
 
 
-                    la_phase_courante = phase_from_fichier_material(filepath)
+                    la_phase_courante = phases_test.phase_from_fichier_xml(filepath)
 
                     ' Enable_DGW stays False while the grid is rebuilt and returns to True only
                     ' when the whole load succeeds.
