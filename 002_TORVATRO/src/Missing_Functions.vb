@@ -1674,4 +1674,128 @@ Module Missing_Functions
 
 #End Region
 
+#Region "Linear algebra of the Fortran ports (indices from 1)"
+
+    ''' <summary>
+    ''' LU decomposition in place of the n x n matrix a (indices 1 to n), with partial pivoting
+    ''' scaled by each row's largest element. indx records the row swaps and d is +1 or -1 after
+    ''' an even or odd number of them. LUBKSB then solves a x = b.
+    ''' </summary>
+    Public Sub LUDCMP(ByRef a(,) As Double, ByVal n As Integer, ByRef indx() As Integer, ByRef d As Double)
+        Dim echelle(n) As Double
+        d = 1
+        For i = 1 To n
+            Dim grand As Double = 0
+            For j = 1 To n
+                grand = Math.Max(grand, Math.Abs(a(i, j)))
+            Next
+            If grand = 0 Then Throw New ArithmeticException("Singular matrix")
+            echelle(i) = 1 / grand
+        Next
+        For k = 1 To n
+            Dim pivot As Integer = k, meilleur As Double = -1
+            For i = k To n
+                If echelle(i) * Math.Abs(a(i, k)) > meilleur Then meilleur = echelle(i) * Math.Abs(a(i, k)) : pivot = i
+            Next
+            If pivot <> k Then
+                For j = 1 To n
+                    Dim t As Double = a(pivot, j) : a(pivot, j) = a(k, j) : a(k, j) = t
+                Next
+                echelle(pivot) = echelle(k)
+                d = -d
+            End If
+            indx(k) = pivot
+            If a(k, k) = 0 Then a(k, k) = 1.0E-20
+            For i = k + 1 To n
+                a(i, k) /= a(k, k)
+                For j = k + 1 To n
+                    a(i, j) -= a(i, k) * a(k, j)
+                Next
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Solves a x = b with the LU decomposition from LUDCMP; b is replaced by x.
+    ''' </summary>
+    Public Sub LUBKSB(ByRef a(,) As Double, ByVal n As Integer, ByRef indx() As Integer, ByRef b() As Double)
+        For i = 1 To n
+            Dim t As Double = b(indx(i)) : b(indx(i)) = b(i) : b(i) = t
+        Next
+        For i = 2 To n
+            For j = 1 To i - 1
+                b(i) -= a(i, j) * b(j)
+            Next
+        Next
+        For i = n To 1 Step -1
+            For j = i + 1 To n
+                b(i) -= a(i, j) * b(j)
+            Next
+            b(i) /= a(i, i)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Eigenvalues (ascending, in wi) and eigenvectors (columns of vecteurs) of the symmetric
+    ''' nd x nd matrix given column by column in ain, by Jacobi rotations; indices from 1. ain,
+    ''' nm, matz and wr are left as they are; ierr is 0, or 1 when the rotations do not converge.
+    ''' </summary>
+    Public Sub eigrs(ByRef ain() As Double, ByVal nd As Integer, ByVal nm As Integer, ByRef wi() As Double, ByRef vecteurs(,) As Double, ByVal matz As Integer, ByRef wr() As Double, ByRef ierr As Integer)
+        Dim a(nd, nd) As Double
+        For j = 1 To nd
+            For i = 1 To nd
+                a(i, j) = ain((j - 1) * nd + i)
+                vecteurs(i, j) = If(i = j, 1, 0)
+            Next
+        Next
+        ierr = 1
+        For balayage = 1 To 100
+            Dim horsdiag As Double = 0
+            For p = 1 To nd - 1
+                For q = p + 1 To nd
+                    horsdiag += a(p, q) ^ 2
+                Next
+            Next
+            If horsdiag < 1.0E-30 Then ierr = 0 : Exit For
+            For p = 1 To nd - 1
+                For q = p + 1 To nd
+                    If a(p, q) = 0 Then Continue For
+                    Dim theta As Double = (a(q, q) - a(p, p)) / (2 * a(p, q))
+                    Dim t As Double = Math.Sign(theta + 1.0E-300) / (Math.Abs(theta) + Math.Sqrt(theta * theta + 1))
+                    Dim c As Double = 1 / Math.Sqrt(t * t + 1), s As Double = t * c
+                    For k = 1 To nd
+                        Dim akp As Double = a(k, p), akq As Double = a(k, q)
+                        a(k, p) = c * akp - s * akq : a(k, q) = s * akp + c * akq
+                    Next
+                    For k = 1 To nd
+                        Dim apk As Double = a(p, k), aqk As Double = a(q, k)
+                        a(p, k) = c * apk - s * aqk : a(q, k) = s * apk + c * aqk
+                    Next
+                    For k = 1 To nd
+                        Dim vkp As Double = vecteurs(k, p), vkq As Double = vecteurs(k, q)
+                        vecteurs(k, p) = c * vkp - s * vkq : vecteurs(k, q) = s * vkp + c * vkq
+                    Next
+                Next
+            Next
+        Next
+        ' ascending order
+        For i = 1 To nd
+            wi(i) = a(i, i)
+        Next
+        For i = 1 To nd - 1
+            Dim kmin As Integer = i
+            For k = i + 1 To nd
+                If wi(k) < wi(kmin) Then kmin = k
+            Next
+            If kmin <> i Then
+                Dim t As Double = wi(i) : wi(i) = wi(kmin) : wi(kmin) = t
+                For r = 1 To nd
+                    t = vecteurs(r, i) : vecteurs(r, i) = vecteurs(r, kmin) : vecteurs(r, kmin) = t
+                Next
+            End If
+        Next
+    End Sub
+
+#End Region
+
 End Module
