@@ -1798,4 +1798,99 @@ Module Missing_Functions
 
 #End Region
 
+#Region "Calibration files"
+
+    ''' <summary>
+    ''' Writes a projection-geometry calibration in the layout HR_EBSD___Write_CALI uses (and
+    ''' HR_EBSD___Read_CALI reads): the tags "HREBSD" and "CALIBRATION_FILE", the version, the
+    ''' data file's ID code, the three averages, the map size, then PCx, PCy and DD of every map
+    ''' point (x fastest).
+    ''' </summary>
+    Public Sub write_calibration(ByVal lefichier As String, ByVal lacali As structure_calibration)
+        Dim nx As Integer = lacali.Map_NbPixX, ny As Integer = lacali.Map_NbPixY
+        Dim pcx(nx * ny - 1), pcy(nx * ny - 1), dd(nx * ny - 1) As Single
+        For y = 0 To ny - 1
+            For x = 0 To nx - 1
+                pcx(y * nx + x) = lacali.PCX_pix(x, y)
+                pcy(y * nx + x) = lacali.PCY_pix(x, y)
+                dd(y * nx + x) = lacali.DD_pix(x, y)
+            Next
+        Next
+        If System.IO.File.Exists(lefichier) Then System.IO.File.Delete(lefichier)
+        Dim num As Integer = FreeFile()
+        FileOpen(num, lefichier, OpenMode.Binary)
+        Try
+            FilePut(num, "HREBSD")
+            FilePut(num, "CALIBRATION_FILE")
+            FilePut(num, lacali.CurrentVersion)
+            FilePut(num, lacali.lecodefichier)
+            FilePut(num, New Single() {lacali.PCX_avrg, lacali.PCY_avrg, lacali.DD_avrg})
+            FilePut(num, nx)
+            FilePut(num, ny)
+            FilePut(num, pcx)
+            FilePut(num, pcy)
+            FilePut(num, dd)
+        Finally
+            FileClose(num)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads a calibration file written by write_calibration or HR_EBSD___Write_CALI. A file
+    ''' without the two tags gives a calibration with calibration_OK False.
+    ''' </summary>
+    Public Function read_calibration(ByVal lefichier As String) As structure_calibration
+        Dim lacali As structure_calibration
+        Dim num As Integer = FreeFile()
+        FileOpen(num, lefichier, OpenMode.Binary, OpenAccess.Read)
+        Try
+            Dim tag1(5), tag2(15) As Char
+            For i = 0 To 5 : FileGet(num, tag1(i)) : Next
+            For i = 0 To 15 : FileGet(num, tag2(i)) : Next
+            If New String(tag1) <> "HREBSD" OrElse New String(tag2) <> "CALIBRATION_FILE" Then Return lacali
+            FileGet(num, lacali.CurrentVersion)
+            FileGet(num, lacali.lecodefichier)
+            FileGet(num, lacali.PCX_avrg)
+            FileGet(num, lacali.PCY_avrg)
+            FileGet(num, lacali.DD_avrg)
+            FileGet(num, lacali.Map_NbPixX)
+            FileGet(num, lacali.Map_NbPixY)
+            Dim nx As Integer = lacali.Map_NbPixX, ny As Integer = lacali.Map_NbPixY
+            Dim pcx(nx * ny - 1), pcy(nx * ny - 1), dd(nx * ny - 1) As Single
+            FileGet(num, pcx)
+            FileGet(num, pcy)
+            FileGet(num, dd)
+            ReDim lacali.PCX_pix(nx - 1, ny - 1)
+            ReDim lacali.PCY_pix(nx - 1, ny - 1)
+            ReDim lacali.DD_pix(nx - 1, ny - 1)
+            For y = 0 To ny - 1
+                For x = 0 To nx - 1
+                    lacali.PCX_pix(x, y) = pcx(y * nx + x)
+                    lacali.PCY_pix(x, y) = pcy(y * nx + x)
+                    lacali.DD_pix(x, y) = dd(y * nx + x)
+                Next
+            Next
+            lacali.calibration_OK = True
+        Finally
+            FileClose(num)
+        End Try
+        Return lacali
+    End Function
+
+    ''' <summary>
+    ''' Gray levels (mean of R, G and B) of a pattern bitmap, row after row (x fastest).
+    ''' </summary>
+    Public Function get_data_from_bmp(ByVal bmp As Bitmap) As Double()
+        Dim data(bmp.Width * bmp.Height - 1) As Double
+        For y = 0 To bmp.Height - 1
+            For x = 0 To bmp.Width - 1
+                Dim c As Color = bmp.GetPixel(x, y)
+                data(y * bmp.Width + x) = (CDbl(c.R) + c.G + c.B) / 3
+            Next
+        Next
+        Return data
+    End Function
+
+#End Region
+
 End Module
