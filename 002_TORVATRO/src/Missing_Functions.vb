@@ -1893,4 +1893,36 @@ Module Missing_Functions
 
 #End Region
 
+    ''' <summary>
+    ''' Rotation that best turns the three plane normals (plane n given by hkl.hn, .kn, .ln read
+    ''' as in Indexation_Module: h1 h2 h3 the first plane, k1 k2 k3 the second, l1 l2 l3 the
+    ''' third) onto the three band normals (p, q, r), in the least-squares sense (singular value
+    ''' decomposition of their correlation, Kabsch). Unlike Trouve_la_Matrice_2_sans_SVD the
+    ''' result is always a rotation.
+    ''' </summary>
+    Public Function Trouve_la_Matrice_2_avec_SVD(ByVal hkl As nonuplet_plan, ByVal pqr As nonuplet_bande) As Single(,)
+        Dim plans()() As Double = {New Double() {hkl.h1, hkl.h2, hkl.h3}, New Double() {hkl.k1, hkl.k2, hkl.k3}, New Double() {hkl.l1, hkl.l2, hkl.l3}}
+        Dim bandes()() As Double = {New Double() {pqr.p1, pqr.p2, pqr.p3}, New Double() {pqr.q1, pqr.q2, pqr.q3}, New Double() {pqr.r1, pqr.r2, pqr.r3}}
+        Dim h(2, 2) As Double
+        For n = 0 To 2
+            Dim np As Double = Math.Sqrt(plans(n).Sum(Function(v) v * v)), nb As Double = Math.Sqrt(bandes(n).Sum(Function(v) v * v))
+            For i = 0 To 2
+                For j = 0 To 2
+                    h(i, j) += bandes(n)(i) / nb * plans(n)(j) / np
+                Next
+            Next
+        Next
+        Dim svd = MathNet.Numerics.LinearAlgebra.Double.DenseMatrix.OfArray(h).Svd(True)
+        Dim u = svd.U, vt = svd.VT
+        Dim d(,) As Double = {{1, 0, 0}, {0, 1, 0}, {0, 0, Math.Sign((u * vt).Determinant())}}
+        Dim r = u * MathNet.Numerics.LinearAlgebra.Double.DenseMatrix.OfArray(d) * vt
+        Dim res(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                res(i, j) = CSng(r(i, j))
+            Next
+        Next
+        Return res
+    End Function
+
 End Module
