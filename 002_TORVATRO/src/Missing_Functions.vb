@@ -603,22 +603,45 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
-    ''' a (m x n) times b (n x p), any sizes.
+    ''' Matrix product in the column-first layout of the PCA code (a(i, j) read as row j, column
+    ''' i): the product a x b of that layout, that is b times a in (row, column) indexing. The
+    ''' number of columns of b must equal the number of rows of a.
     ''' </summary>
     Public Function matmul_GEN2(ByVal a(,) As Double, ByVal b(,) As Double) As Double(,)
-        Dim m As Integer = a.GetLength(0), n As Integer = a.GetLength(1), p As Integer = b.GetLength(1)
+        Dim m As Integer = b.GetLength(0), n As Integer = b.GetLength(1), p As Integer = a.GetLength(1)
         Dim c(m - 1, p - 1) As Double
         For i = 0 To m - 1
             For k = 0 To n - 1
-                Dim aik As Double = a(i, k)
-                If aik = 0 Then Continue For
+                Dim bik As Double = b(i, k)
+                If bik = 0 Then Continue For
                 For j = 0 To p - 1
-                    c(i, j) += aik * b(k, j)
+                    c(i, j) += bik * a(k, j)
                 Next
             Next
         Next
         Return c
     End Function
+
+    ''' <summary>
+    ''' Eigenvalues (largest first) and unit eigenvectors (one per row of vecteurs, in the same
+    ''' order) of a symmetric matrix, with each eigenvalue's share of their sum in percent.
+    ''' </summary>
+    Public Sub diagonalise_symetrique(ByVal m(,) As Double, ByRef valeurs() As Double, ByRef vecteurs(,) As Double, ByRef pourcentages() As Double)
+        Dim n As Integer = m.GetLength(0)
+        Dim evd = MathNet.Numerics.LinearAlgebra.Double.DenseMatrix.OfArray(m).Evd(MathNet.Numerics.LinearAlgebra.Symmetricity.Symmetric)
+        Dim ordre = Enumerable.Range(0, n).OrderByDescending(Function(k) evd.EigenValues(k).Real).ToArray
+        ReDim valeurs(n - 1) : ReDim vecteurs(n - 1, n - 1) : ReDim pourcentages(n - 1)
+        For r = 0 To n - 1
+            valeurs(r) = evd.EigenValues(ordre(r)).Real
+            For c = 0 To n - 1
+                vecteurs(r, c) = evd.EigenVectors(c, ordre(r))
+            Next
+        Next
+        Dim total As Double = valeurs.Sum
+        For r = 0 To n - 1
+            pourcentages(r) = If(total = 0, 0, 100 * valeurs(r) / total)
+        Next
+    End Sub
 
     Public Function Mat_transpose_DP(ByVal a(,) As Double) As Double(,)
         Dim t(a.GetLength(1) - 1, a.GetLength(0) - 1) As Double
