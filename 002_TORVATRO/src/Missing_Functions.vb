@@ -1948,4 +1948,15 @@ Module Missing_Functions
         Return res
     End Function
 
+    ''' <summary>
+    ''' Map point (column, row) under the mouse at (ex, ey) in a box of largeur x hauteur pixels
+    ''' showing the nx x ny map stretched over the whole box (so the steps do not change the
+    ''' answer); kept within the map.
+    ''' </summary>
+    Public Function trouve_le_num_pixel_dans_image(ByVal largeur As Integer, ByVal hauteur As Integer, ByVal nx As Integer, ByVal ny As Integer, ByVal stepx As Single, ByVal stepy As Single, ByVal ex As Integer, ByVal ey As Integer) As Point
+        Dim x As Integer = CInt(Math.Floor(ex * nx / Math.Max(largeur, 1)))
+        Dim y As Integer = CInt(Math.Floor(ey * ny / Math.Max(hauteur, 1)))
+        Return New Point(Math.Max(0, Math.Min(nx - 1, x)), Math.Max(0, Math.Min(ny - 1, y)))
+    End Function
+
 End Module
