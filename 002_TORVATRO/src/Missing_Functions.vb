@@ -1959,4 +1959,43 @@ Module Missing_Functions
         Return New Point(Math.Max(0, Math.Min(nx - 1, x)), Math.Max(0, Math.Min(ny - 1, y)))
     End Function
 
+    ''' <summary>
+    ''' Direct lattice vectors a, b, c in the orthonormal crystal frame (x along a, z along c*;
+    ''' lengths as given, angles in degrees).
+    ''' </summary>
+    Private Function base_directe(ByVal a As Double, ByVal b As Double, ByVal c As Double, ByVal al As Double, ByVal be As Double, ByVal ga As Double) As Double()()
+        Dim ca As Double = Math.Cos(al * Math.PI / 180), cb As Double = Math.Cos(be * Math.PI / 180)
+        Dim cg As Double = Math.Cos(ga * Math.PI / 180), sg As Double = Math.Sin(ga * Math.PI / 180)
+        Dim cy As Double = (ca - cb * cg) / sg
+        Return {New Double() {a, 0, 0}, New Double() {b * cg, b * sg, 0}, New Double() {c * cb, c * cy, c * Math.Sqrt(Math.Max(0, 1 - cb * cb - cy * cy))}}
+    End Function
+
+    Private Function unitaire(ByVal v() As Double) As vecteur
+        Dim n As Double = Math.Sqrt(v(0) ^ 2 + v(1) ^ 2 + v(2) ^ 2)
+        Dim r As vecteur
+        If n = 0 Then Return r
+        r.X = CSng(v(0) / n) : r.Y = CSng(v(1) / n) : r.Z = CSng(v(2) / n)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Unit normal of the plane (h k l) of a crystal, in its orthonormal frame (x along a, z
+    ''' along c*): h a* + k b* + l c*.
+    ''' </summary>
+    Public Function calculnormal_texgen(ByVal lasym As String, ByVal a As Single, ByVal b As Single, ByVal c As Single, ByVal al As Single, ByVal be As Single, ByVal ga As Single, ByVal h As Single, ByVal k As Single, ByVal l As Single) As vecteur
+        Dim d = base_directe(a, b, c, al, be, ga)
+        Dim croix = Function(u() As Double, v() As Double) New Double() {u(1) * v(2) - u(2) * v(1), u(2) * v(0) - u(0) * v(2), u(0) * v(1) - u(1) * v(0)}
+        Dim bc = croix(d(1), d(2)), ca = croix(d(2), d(0)), ab = croix(d(0), d(1))
+        ' the common 1/V of the reciprocal vectors does not change the direction
+        Return unitaire({h * bc(0) + k * ca(0) + l * ab(0), h * bc(1) + k * ca(1) + l * ab(1), h * bc(2) + k * ca(2) + l * ab(2)})
+    End Function
+
+    ''' <summary>
+    ''' Unit vector of the direction [u v w] of a crystal in the same frame: u a + v b + w c.
+    ''' </summary>
+    Public Function Ladirection_cristal(ByVal lasym As String, ByVal a As Single, ByVal b As Single, ByVal c As Single, ByVal al As Single, ByVal be As Single, ByVal ga As Single, ByVal u As Single, ByVal v As Single, ByVal w As Single) As vecteur
+        Dim d = base_directe(a, b, c, al, be, ga)
+        Return unitaire({u * d(0)(0) + v * d(1)(0) + w * d(2)(0), u * d(0)(1) + v * d(1)(1) + w * d(2)(1), u * d(0)(2) + v * d(1)(2) + w * d(2)(2)})
+    End Function
+
 End Module
