@@ -1998,4 +1998,19 @@ Module Missing_Functions
         Return unitaire({u * d(0)(0) + v * d(1)(0) + w * d(2)(0), u * d(0)(1) + v * d(1)(1) + w * d(2)(1), u * d(0)(2) + v * d(1)(2) + w * d(2)(2)})
     End Function
 
+    ''' <summary>
+    ''' Symmetric deviatoric 3x3 tensor t (indices 1 to 3) of its five components v (indices 1
+    ''' to 5) in the basis the VPSC port uses: v1 = (t22 - t11)/sqrt2, v2 = t33 sqrt3/sqrt2,
+    ''' v3, v4, v5 = (t23, t13, t12) sqrt2.
+    ''' </summary>
+    Public Sub conv(ByVal v() As Double, ByRef t(,) As Double)
+        Dim r2 As Double = Math.Sqrt(2), r6 As Double = Math.Sqrt(6)
+        t(1, 1) = -v(1) / r2 - v(2) / r6
+        t(2, 2) = v(1) / r2 - v(2) / r6
+        t(3, 3) = 2 * v(2) / r6
+        t(2, 3) = v(3) / r2 : t(3, 2) = t(2, 3)
+        t(1, 3) = v(4) / r2 : t(3, 1) = t(1, 3)
+        t(1, 2) = v(5) / r2 : t(2, 1) = t(1, 2)
+    End Sub
+
 End Module
