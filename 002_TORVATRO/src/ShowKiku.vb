@@ -287,7 +287,7 @@ Public Class ShowKiku
 
 
             'Affichage IMG
-            Call PicBox___Image_Zoom_and_TopLeftAlignment_raltenia_background(PB_ShowKiku, Img_Out_8bits, System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor)
+            Call PicBox___Image_Zoom_and_TopLeftAlignment_modifben_background(PB_ShowKiku, Img_Out_8bits, System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor)
         Else
             'Case Without Pattern
             Call ShowKiku___Case_NoPattern()
