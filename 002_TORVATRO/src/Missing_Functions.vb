@@ -2013,4 +2013,37 @@ Module Missing_Functions
         t(1, 2) = v(5) / r2 : t(2, 1) = t(1, 2)
     End Sub
 
+    ''' <summary>
+    ''' Misorientation (degrees) between two orientations given by their Euler angles in degrees,
+    ''' for the crystal system code_sym (1 cubic, 2 hexagonal, 3 tetragonal, 4 orthorhombic; any
+    ''' other code uses no symmetry): the smallest rotation from the first orientation to the
+    ''' second over the symmetry operators. num_sym returns the operator (from 1) giving it.
+    ''' </summary>
+    Public Sub Angle_Desorientation_2(ByVal code_sym As Integer, ByVal phi1a As Double, ByVal phia As Double, ByVal phi2a As Double,
+                                      ByVal phi1b As Double, ByVal phib As Double, ByVal phi2b As Double, ByRef deso As Double, ByRef num_sym As Integer)
+        Dim noms() As String = {"Triclinic", "Cubic", "Hexagonal", "Tetragonal", "Orthorhombic"}
+        Dim nom As String = If(code_sym >= 1 And code_sym <= 4, noms(code_sym), noms(0))
+        Dim ops As DataTable = SymMatLoad_3d(nom)
+        Dim d2r As Double = Math.PI / 180
+        Dim ga() As Double = EULER1D_DP(phi1a * d2r, phia * d2r, phi2a * d2r)
+        Dim gb() As Double = EULER1D_DP(phi1b * d2r, phib * d2r, phi2b * d2r)
+        Dim meilleur As Double = -2
+        num_sym = 1
+        For s = 0 To ops.Rows.Count - 1
+            ' trace of (S ga) gb^T = 1 + 2 cos(angle)
+            Dim trace As Double = 0
+            For i = 0 To 2
+                For j = 0 To 2
+                    Dim sga As Double = 0
+                    For k = 0 To 2
+                        sga += CDbl(ops.Rows(s)(i * 3 + k)) * ga(k * 3 + j)
+                    Next
+                    trace += sga * gb(i * 3 + j)
+                Next
+            Next
+            If trace > meilleur Then meilleur = trace : num_sym = s + 1
+        Next
+        deso = Math.Acos(Math.Max(-1, Math.Min(1, (meilleur - 1) / 2))) / d2r
+    End Sub
+
 End Module
