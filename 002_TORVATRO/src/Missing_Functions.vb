@@ -2046,4 +2046,82 @@ Module Missing_Functions
         deso = Math.Acos(Math.Max(-1, Math.Min(1, (meilleur - 1) / 2))) / d2r
     End Sub
 
+#Region "Optical microscopy report pages"
+
+    Private Sub rapport_ligne(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal texte As String)
+        Dim para = doc.Paragraphs.Add
+        para.Range.Text = texte
+        para.Range.InsertParagraphAfter()
+    End Sub
+
+    ''' <summary>
+    ''' Title page of the optical microscopy report: sample, author, company, microscope and date.
+    ''' </summary>
+    Public Sub rapport_opti_page_de_garde(ByVal doc As Microsoft.Office.Interop.Word._Document)
+        rapport_ligne(doc, "Optical microscopy report")
+        rapport_ligne(doc, "Sample: " & lo_OPTI.Nom_Echantillon)
+        rapport_ligne(doc, "Author: " & lo_OPTI.Nom_Auteur)
+        rapport_ligne(doc, "Company: " & lo_OPTI.Compagny)
+        rapport_ligne(doc, "Microscope: " & lo_OPTI.Microscope.Nom)
+        rapport_ligne(doc, "Date: " & Date.Now.ToString("dd.MM.yyyy"))
+    End Sub
+
+    ''' <summary>
+    ''' Page of one image: the image in gray levels (minimum black, maximum white), with its
+    ''' objective, pixel size, size, comment and processing history.
+    ''' </summary>
+    Public Sub rapport_opti_carto(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal limage As OPTI.Opti_Image)
+        rapport_ligne(doc, "Image")
+        rapport_ligne(doc, "Objective: " & limage.Objectif.Texte & " (x" & limage.Objectif.Grandissement.ToString & "), pixel " & limage.Objectif.Taille_Pixel_X.ToString & " x " & limage.Objectif.Taille_Pixel_Y.ToString)
+        rapport_ligne(doc, "Size: " & limage.Nbpix_X.ToString & " x " & limage.Nbpix_Y.ToString & " pixels")
+        If limage.Commentaire <> "" Then rapport_ligne(doc, "Comment: " & limage.Commentaire)
+        If limage.Traitement <> "" Then rapport_ligne(doc, "Processing: " & limage.Traitement)
+        If limage.L_Image IsNot Nothing AndAlso limage.Nbpix_X > 0 AndAlso limage.Nbpix_Y > 0 Then
+            Dim bmp As New Bitmap(limage.Nbpix_X, limage.Nbpix_Y, Imaging.PixelFormat.Format32bppArgb)
+            For y = 0 To limage.Nbpix_Y - 1
+                For x = 0 To limage.Nbpix_X - 1
+                    bmp.SetPixel(x, y, graycolorbar(limage.Min_Val, limage.Max_Val, limage.L_Image(y * limage.Nbpix_X + x)))
+                Next
+            Next
+            Dim fichier As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "opti_report_image.png")
+            bmp.Save(fichier, Imaging.ImageFormat.Png)
+            doc.Paragraphs.Add.Range.InlineShapes.AddPicture(fichier)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Page of the line-intercept results of an image: for each method computed, the number of
+    ''' lines, the mean intercepted fraction and the mean grain size index G.
+    ''' </summary>
+    Public Sub rapport_opti_intercepts(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal limage As OPTI.Opti_Image)
+        rapport_ligne(doc, "Intercepts")
+        Dim methodes() As String = {"Lines", "Heyn", "Hillard", "Abrams", "Heyn-Abrams", "Snyder 0°", "Snyder 45°", "Snyder 90°", "Snyder 135°"}
+        Dim resultats() As OPTI.Opti_Intercepts = {limage.Intercepts, limage.Intercepts_Heyn, limage.Intercepts_Hillard, limage.Intercepts_Abrams, limage.Intercepts_Heyn_Abrams,
+                                                   limage.Intercepts_Snyder_0, limage.Intercepts_Snyder_45, limage.Intercepts_Snyder_90, limage.Intercepts_Snyder_135}
+        Dim aucun As Boolean = True
+        For n = 0 To methodes.Length - 1
+            If resultats(n).Calcul_fait Then
+                aucun = False
+                rapport_ligne(doc, methodes(n) & ": " & resultats(n).Nb_lignes.ToString & " lines, mean intercepted fraction " & resultats(n).A_l_moyen.ToString("0.###") & ", G = " & resultats(n).indice_G_moyen.ToString("0.##"))
+            End If
+        Next
+        If aucun Then rapport_ligne(doc, "No intercept measurement.")
+    End Sub
+
+    ''' <summary>
+    ''' Page of the planimetry result of an image: number of grains, mean grain area and G.
+    ''' </summary>
+    Public Sub rapport_opti_planimetrie(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal limage As OPTI.Opti_Image)
+        rapport_ligne(doc, "Planimetry")
+        With limage.Planimetrie
+            If .Calcul_fait Then
+                rapport_ligne(doc, "Grains: " & .Nb_grain.ToString & ", mean grain area " & .Surf_Moyenne_Grain.ToString("0.###") & ", G = " & .Indice_G.ToString("0.##"))
+            Else
+                rapport_ligne(doc, "No planimetry measurement.")
+            End If
+        End With
+    End Sub
+
+#End Region
+
 End Module
