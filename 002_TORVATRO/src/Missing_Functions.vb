@@ -603,22 +603,45 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
-    ''' a (m x n) times b (n x p), any sizes.
+    ''' Matrix product in the column-first layout of the PCA code (a(i, j) read as row j, column
+    ''' i): the product a x b of that layout, that is b times a in (row, column) indexing. The
+    ''' number of columns of b must equal the number of rows of a.
     ''' </summary>
     Public Function matmul_GEN2(ByVal a(,) As Double, ByVal b(,) As Double) As Double(,)
-        Dim m As Integer = a.GetLength(0), n As Integer = a.GetLength(1), p As Integer = b.GetLength(1)
+        Dim m As Integer = b.GetLength(0), n As Integer = b.GetLength(1), p As Integer = a.GetLength(1)
         Dim c(m - 1, p - 1) As Double
         For i = 0 To m - 1
             For k = 0 To n - 1
-                Dim aik As Double = a(i, k)
-                If aik = 0 Then Continue For
+                Dim bik As Double = b(i, k)
+                If bik = 0 Then Continue For
                 For j = 0 To p - 1
-                    c(i, j) += aik * b(k, j)
+                    c(i, j) += bik * a(k, j)
                 Next
             Next
         Next
         Return c
     End Function
+
+    ''' <summary>
+    ''' Eigenvalues (largest first) and unit eigenvectors (one per row of vecteurs, in the same
+    ''' order) of a symmetric matrix, with each eigenvalue's share of their sum in percent.
+    ''' </summary>
+    Public Sub diagonalise_symetrique(ByVal m(,) As Double, ByRef valeurs() As Double, ByRef vecteurs(,) As Double, ByRef pourcentages() As Double)
+        Dim n As Integer = m.GetLength(0)
+        Dim evd = MathNet.Numerics.LinearAlgebra.Double.DenseMatrix.OfArray(m).Evd(MathNet.Numerics.LinearAlgebra.Symmetricity.Symmetric)
+        Dim ordre = Enumerable.Range(0, n).OrderByDescending(Function(k) evd.EigenValues(k).Real).ToArray
+        ReDim valeurs(n - 1) : ReDim vecteurs(n - 1, n - 1) : ReDim pourcentages(n - 1)
+        For r = 0 To n - 1
+            valeurs(r) = evd.EigenValues(ordre(r)).Real
+            For c = 0 To n - 1
+                vecteurs(r, c) = evd.EigenVectors(c, ordre(r))
+            Next
+        Next
+        Dim total As Double = valeurs.Sum
+        For r = 0 To n - 1
+            pourcentages(r) = If(total = 0, 0, 100 * valeurs(r) / total)
+        Next
+    End Sub
 
     Public Function Mat_transpose_DP(ByVal a(,) As Double) As Double(,)
         Dim t(a.GetLength(1) - 1, a.GetLength(0) - 1) As Double
@@ -631,12 +654,13 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
-    ''' Transpose of a 3x3 matrix.
+    ''' Transpose of a square matrix (3x3 rotations, 6x6 Voigt matrices).
     ''' </summary>
     Public Function matriceMTrans(ByVal a(,) As Single) As Single(,)
-        Dim t(2, 2) As Single
-        For i = 0 To 2
-            For j = 0 To 2
+        Dim n As Integer = a.GetLength(0)
+        Dim t(n - 1, n - 1) As Single
+        For i = 0 To n - 1
+            For j = 0 To n - 1
                 t(j, i) = a(i, j)
             Next
         Next
@@ -1054,8 +1078,8 @@ Module Missing_Functions
     ''' <summary>
     ''' The items once each, in their first order (empty entries left out).
     ''' </summary>
-    Public Function RemoveDuplicatedItems(ByVal items() As String) As List(Of String)
-        Return items.Where(Function(s) Not String.IsNullOrEmpty(s)).Distinct.ToList
+    Public Function RemoveDuplicatedItems(ByVal items() As String) As String()
+        Return items.Where(Function(s) Not String.IsNullOrEmpty(s)).Distinct.ToArray
     End Function
 
 #End Region
@@ -1575,5 +1599,529 @@ Module Missing_Functions
         bmp.Save(lefichier, format)
         Return bmp
     End Function
+
+#Region "Misorientations and symmetry"
+
+    ''' <summary>
+    ''' Misorientation (angle and axis, as DesoFromMatandAXes3D) of two 3x3 orientation matrices
+    ''' with the symmetry operators of the table.
+    ''' </summary>
+    Public Function DesoFromMatandAXes(ByVal mat1(,) As Single, ByVal mat2(,) As Single, ByVal lessym As DataTable) As quadruplet
+        Dim sc1(8), sc2(8) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                sc1(i * 3 + j) = mat1(i, j) : sc2(i * 3 + j) = mat2(i, j)
+            Next
+        Next
+        Return DesoFromMatandAXes3D(sc1, sc2, lessym)
+    End Function
+
+    ''' <summary>
+    ''' Misorientation across an interphase boundary: the smallest rotation between the two
+    ''' orientations (nine values each) over the symmetry operators of both phases (set 1 split
+    ''' element-wise over h1..w1 for nbsym1 operators, set 2 likewise).
+    ''' </summary>
+    Public Function DesoFromMatandAXes2_OR(ByVal SC1() As Single, ByVal SC2() As Single,
+                                           ByVal h1() As Double, ByVal k1() As Double, ByVal l1() As Double, ByVal h2() As Double, ByVal k2() As Double, ByVal l2() As Double, ByVal u1() As Double, ByVal v1() As Double, ByVal w1() As Double, ByVal nbsym1 As Integer,
+                                           ByVal h1b() As Double, ByVal k1b() As Double, ByVal l1b() As Double, ByVal h2b() As Double, ByVal k2b() As Double, ByVal l2b() As Double, ByVal u1b() As Double, ByVal v1b() As Double, ByVal w1b() As Double, ByVal nbsym2 As Integer) As quadruplet
+        Dim g1() As Double = SC1.Select(Function(v) CDbl(v)).ToArray
+        Dim best As quadruplet
+        best.deso = Double.MaxValue
+        For s = 0 To nbsym2 - 1
+            ' second orientation with operator s of its own phase: S^T g2
+            Dim op() As Double = {h1b(s), k1b(s), l1b(s), h2b(s), k2b(s), l2b(s), u1b(s), v1b(s), w1b(s)}
+            Dim g2(8) As Double
+            For i = 0 To 2
+                For j = 0 To 2
+                    g2(i * 3 + j) = op(0 * 3 + i) * SC2(0 * 3 + j) + op(1 * 3 + i) * SC2(1 * 3 + j) + op(2 * 3 + i) * SC2(2 * 3 + j)
+                Next
+            Next
+            Dim q As quadruplet = DesoFromMatandAXes2_3D(g1, g2, h1, k1, l1, h2, k2, l2, u1, v1, w1, nbsym1)
+            If q.deso < best.deso Then best = q
+        Next
+        Return best
+    End Function
+
+    ''' <summary>
+    ''' The symmetry operators of the phase followed by the same operators with the opposite sign
+    ''' (the inversion applied to each), as rows of nine values.
+    ''' </summary>
+    Public Function matrices_de_sym_and_negative(ByVal laphase As Structure_Phase) As DataTable
+        Dim table As DataTable = matrices_de_sym(laphase).Copy
+        Dim n As Integer = table.Rows.Count
+        For r = 0 To n - 1
+            Dim ligne(8) As Object
+            For c = 0 To 8
+                ligne(c) = -CDbl(table.Rows(r)(c))
+            Next
+            table.Rows.Add(ligne)
+        Next
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' 6x6 matrix turning Voigt-notation stresses (and, as P C P^T, stiffnesses) by the rotation
+    ''' a (3x3).
+    ''' </summary>
+    Public Function matriceP(ByVal a(,) As Single) As Single(,)
+        Dim p(5, 5) As Single
+        For i = 0 To 2
+            p(i, 0) = a(i, 0) ^ 2 : p(i, 1) = a(i, 1) ^ 2 : p(i, 2) = a(i, 2) ^ 2
+            p(i, 3) = 2 * a(i, 1) * a(i, 2) : p(i, 4) = 2 * a(i, 2) * a(i, 0) : p(i, 5) = 2 * a(i, 0) * a(i, 1)
+        Next
+        ' rows 4 to 6: the pairs (2,3), (3,1) and (1,2)
+        Dim paires(,) As Integer = {{1, 2}, {2, 0}, {0, 1}}
+        For r = 0 To 2
+            Dim i As Integer = paires(r, 0), k As Integer = paires(r, 1)
+            p(3 + r, 0) = a(i, 0) * a(k, 0) : p(3 + r, 1) = a(i, 1) * a(k, 1) : p(3 + r, 2) = a(i, 2) * a(k, 2)
+            p(3 + r, 3) = a(i, 1) * a(k, 2) + a(i, 2) * a(k, 1)
+            p(3 + r, 4) = a(i, 2) * a(k, 0) + a(i, 0) * a(k, 2)
+            p(3 + r, 5) = a(i, 0) * a(k, 1) + a(i, 1) * a(k, 0)
+        Next
+        Return p
+    End Function
+
+    ''' <summary>
+    ''' Space group number 0: none given (it is then found from the lattice).
+    ''' </summary>
+    Public Enum sgGrp_Elements
+        aucune = 0
+    End Enum
+
+    ''' <summary>
+    ''' Channel of a 2-D X-ray frame shown in colour: 1 is the intensity.
+    ''' </summary>
+    Public Enum Color_Channels
+        color_Intensity = 1
+    End Enum
+
+#End Region
+
+#Region "Linear algebra of the Fortran ports (indices from 1)"
+
+    ''' <summary>
+    ''' LU decomposition in place of the n x n matrix a (indices 1 to n), with partial pivoting
+    ''' scaled by each row's largest element. indx records the row swaps and d is +1 or -1 after
+    ''' an even or odd number of them. LUBKSB then solves a x = b.
+    ''' </summary>
+    Public Sub LUDCMP(ByRef a(,) As Double, ByVal n As Integer, ByRef indx() As Integer, ByRef d As Double)
+        Dim echelle(n) As Double
+        d = 1
+        For i = 1 To n
+            Dim grand As Double = 0
+            For j = 1 To n
+                grand = Math.Max(grand, Math.Abs(a(i, j)))
+            Next
+            If grand = 0 Then Throw New ArithmeticException("Singular matrix")
+            echelle(i) = 1 / grand
+        Next
+        For k = 1 To n
+            Dim pivot As Integer = k, meilleur As Double = -1
+            For i = k To n
+                If echelle(i) * Math.Abs(a(i, k)) > meilleur Then meilleur = echelle(i) * Math.Abs(a(i, k)) : pivot = i
+            Next
+            If pivot <> k Then
+                For j = 1 To n
+                    Dim t As Double = a(pivot, j) : a(pivot, j) = a(k, j) : a(k, j) = t
+                Next
+                echelle(pivot) = echelle(k)
+                d = -d
+            End If
+            indx(k) = pivot
+            If a(k, k) = 0 Then a(k, k) = 1.0E-20
+            For i = k + 1 To n
+                a(i, k) /= a(k, k)
+                For j = k + 1 To n
+                    a(i, j) -= a(i, k) * a(k, j)
+                Next
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Solves a x = b with the LU decomposition from LUDCMP; b is replaced by x.
+    ''' </summary>
+    Public Sub LUBKSB(ByRef a(,) As Double, ByVal n As Integer, ByRef indx() As Integer, ByRef b() As Double)
+        For i = 1 To n
+            Dim t As Double = b(indx(i)) : b(indx(i)) = b(i) : b(i) = t
+        Next
+        For i = 2 To n
+            For j = 1 To i - 1
+                b(i) -= a(i, j) * b(j)
+            Next
+        Next
+        For i = n To 1 Step -1
+            For j = i + 1 To n
+                b(i) -= a(i, j) * b(j)
+            Next
+            b(i) /= a(i, i)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Eigenvalues (ascending, in wi) and eigenvectors (columns of vecteurs) of the symmetric
+    ''' nd x nd matrix given column by column in ain, by Jacobi rotations; indices from 1. ain,
+    ''' nm, matz and wr are left as they are; ierr is 0, or 1 when the rotations do not converge.
+    ''' </summary>
+    Public Sub eigrs(ByRef ain() As Double, ByVal nd As Integer, ByVal nm As Integer, ByRef wi() As Double, ByRef vecteurs(,) As Double, ByVal matz As Integer, ByRef wr() As Double, ByRef ierr As Integer)
+        Dim a(nd, nd) As Double
+        For j = 1 To nd
+            For i = 1 To nd
+                a(i, j) = ain((j - 1) * nd + i)
+                vecteurs(i, j) = If(i = j, 1, 0)
+            Next
+        Next
+        ierr = 1
+        For balayage = 1 To 100
+            Dim horsdiag As Double = 0
+            For p = 1 To nd - 1
+                For q = p + 1 To nd
+                    horsdiag += a(p, q) ^ 2
+                Next
+            Next
+            If horsdiag < 1.0E-30 Then ierr = 0 : Exit For
+            For p = 1 To nd - 1
+                For q = p + 1 To nd
+                    If a(p, q) = 0 Then Continue For
+                    Dim theta As Double = (a(q, q) - a(p, p)) / (2 * a(p, q))
+                    Dim t As Double = Math.Sign(theta + 1.0E-300) / (Math.Abs(theta) + Math.Sqrt(theta * theta + 1))
+                    Dim c As Double = 1 / Math.Sqrt(t * t + 1), s As Double = t * c
+                    For k = 1 To nd
+                        Dim akp As Double = a(k, p), akq As Double = a(k, q)
+                        a(k, p) = c * akp - s * akq : a(k, q) = s * akp + c * akq
+                    Next
+                    For k = 1 To nd
+                        Dim apk As Double = a(p, k), aqk As Double = a(q, k)
+                        a(p, k) = c * apk - s * aqk : a(q, k) = s * apk + c * aqk
+                    Next
+                    For k = 1 To nd
+                        Dim vkp As Double = vecteurs(k, p), vkq As Double = vecteurs(k, q)
+                        vecteurs(k, p) = c * vkp - s * vkq : vecteurs(k, q) = s * vkp + c * vkq
+                    Next
+                Next
+            Next
+        Next
+        ' ascending order
+        For i = 1 To nd
+            wi(i) = a(i, i)
+        Next
+        For i = 1 To nd - 1
+            Dim kmin As Integer = i
+            For k = i + 1 To nd
+                If wi(k) < wi(kmin) Then kmin = k
+            Next
+            If kmin <> i Then
+                Dim t As Double = wi(i) : wi(i) = wi(kmin) : wi(kmin) = t
+                For r = 1 To nd
+                    t = vecteurs(r, i) : vecteurs(r, i) = vecteurs(r, kmin) : vecteurs(r, kmin) = t
+                Next
+            End If
+        Next
+    End Sub
+
+#End Region
+
+#Region "Calibration files"
+
+    ''' <summary>
+    ''' Writes a projection-geometry calibration in the layout HR_EBSD___Write_CALI uses (and
+    ''' HR_EBSD___Read_CALI reads): the tags "HREBSD" and "CALIBRATION_FILE", the version, the
+    ''' data file's ID code, the three averages, the map size, then PCx, PCy and DD of every map
+    ''' point (x fastest).
+    ''' </summary>
+    Public Sub write_calibration(ByVal lefichier As String, ByVal lacali As structure_calibration)
+        Dim nx As Integer = lacali.Map_NbPixX, ny As Integer = lacali.Map_NbPixY
+        Dim pcx(nx * ny - 1), pcy(nx * ny - 1), dd(nx * ny - 1) As Single
+        For y = 0 To ny - 1
+            For x = 0 To nx - 1
+                pcx(y * nx + x) = lacali.PCX_pix(x, y)
+                pcy(y * nx + x) = lacali.PCY_pix(x, y)
+                dd(y * nx + x) = lacali.DD_pix(x, y)
+            Next
+        Next
+        If System.IO.File.Exists(lefichier) Then System.IO.File.Delete(lefichier)
+        Dim num As Integer = FreeFile()
+        FileOpen(num, lefichier, OpenMode.Binary)
+        Try
+            FilePut(num, "HREBSD")
+            FilePut(num, "CALIBRATION_FILE")
+            FilePut(num, lacali.CurrentVersion)
+            FilePut(num, lacali.lecodefichier)
+            FilePut(num, New Single() {lacali.PCX_avrg, lacali.PCY_avrg, lacali.DD_avrg})
+            FilePut(num, nx)
+            FilePut(num, ny)
+            FilePut(num, pcx)
+            FilePut(num, pcy)
+            FilePut(num, dd)
+        Finally
+            FileClose(num)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads a calibration file written by write_calibration or HR_EBSD___Write_CALI. A file
+    ''' without the two tags gives a calibration with calibration_OK False.
+    ''' </summary>
+    Public Function read_calibration(ByVal lefichier As String) As structure_calibration
+        Dim lacali As structure_calibration
+        Dim num As Integer = FreeFile()
+        FileOpen(num, lefichier, OpenMode.Binary, OpenAccess.Read)
+        Try
+            Dim tag1(5), tag2(15) As Char
+            For i = 0 To 5 : FileGet(num, tag1(i)) : Next
+            For i = 0 To 15 : FileGet(num, tag2(i)) : Next
+            If New String(tag1) <> "HREBSD" OrElse New String(tag2) <> "CALIBRATION_FILE" Then Return lacali
+            FileGet(num, lacali.CurrentVersion)
+            FileGet(num, lacali.lecodefichier)
+            FileGet(num, lacali.PCX_avrg)
+            FileGet(num, lacali.PCY_avrg)
+            FileGet(num, lacali.DD_avrg)
+            FileGet(num, lacali.Map_NbPixX)
+            FileGet(num, lacali.Map_NbPixY)
+            Dim nx As Integer = lacali.Map_NbPixX, ny As Integer = lacali.Map_NbPixY
+            Dim pcx(nx * ny - 1), pcy(nx * ny - 1), dd(nx * ny - 1) As Single
+            FileGet(num, pcx)
+            FileGet(num, pcy)
+            FileGet(num, dd)
+            ReDim lacali.PCX_pix(nx - 1, ny - 1)
+            ReDim lacali.PCY_pix(nx - 1, ny - 1)
+            ReDim lacali.DD_pix(nx - 1, ny - 1)
+            For y = 0 To ny - 1
+                For x = 0 To nx - 1
+                    lacali.PCX_pix(x, y) = pcx(y * nx + x)
+                    lacali.PCY_pix(x, y) = pcy(y * nx + x)
+                    lacali.DD_pix(x, y) = dd(y * nx + x)
+                Next
+            Next
+            lacali.calibration_OK = True
+        Finally
+            FileClose(num)
+        End Try
+        Return lacali
+    End Function
+
+    ''' <summary>
+    ''' Gray levels (mean of R, G and B) of a pattern bitmap, row after row (x fastest).
+    ''' </summary>
+    Public Function get_data_from_bmp(ByVal bmp As Bitmap) As Double()
+        Dim data(bmp.Width * bmp.Height - 1) As Double
+        For y = 0 To bmp.Height - 1
+            For x = 0 To bmp.Width - 1
+                Dim c As Color = bmp.GetPixel(x, y)
+                data(y * bmp.Width + x) = (CDbl(c.R) + c.G + c.B) / 3
+            Next
+        Next
+        Return data
+    End Function
+
+#End Region
+
+    ''' <summary>
+    ''' Rotation that best turns the three plane normals (plane n given by hkl.hn, .kn, .ln read
+    ''' as in Indexation_Module: h1 h2 h3 the first plane, k1 k2 k3 the second, l1 l2 l3 the
+    ''' third) onto the three band normals (p, q, r), in the least-squares sense (singular value
+    ''' decomposition of their correlation, Kabsch). Unlike Trouve_la_Matrice_2_sans_SVD the
+    ''' result is always a rotation.
+    ''' </summary>
+    Public Function Trouve_la_Matrice_2_avec_SVD(ByVal hkl As nonuplet_plan, ByVal pqr As nonuplet_bande) As Single(,)
+        Dim plans()() As Double = {New Double() {hkl.h1, hkl.h2, hkl.h3}, New Double() {hkl.k1, hkl.k2, hkl.k3}, New Double() {hkl.l1, hkl.l2, hkl.l3}}
+        Dim bandes()() As Double = {New Double() {pqr.p1, pqr.p2, pqr.p3}, New Double() {pqr.q1, pqr.q2, pqr.q3}, New Double() {pqr.r1, pqr.r2, pqr.r3}}
+        Dim h(2, 2) As Double
+        For n = 0 To 2
+            Dim np As Double = Math.Sqrt(plans(n).Sum(Function(v) v * v)), nb As Double = Math.Sqrt(bandes(n).Sum(Function(v) v * v))
+            For i = 0 To 2
+                For j = 0 To 2
+                    h(i, j) += bandes(n)(i) / nb * plans(n)(j) / np
+                Next
+            Next
+        Next
+        Dim svd = MathNet.Numerics.LinearAlgebra.Double.DenseMatrix.OfArray(h).Svd(True)
+        Dim u = svd.U, vt = svd.VT
+        Dim d(,) As Double = {{1, 0, 0}, {0, 1, 0}, {0, 0, Math.Sign((u * vt).Determinant())}}
+        Dim r = u * MathNet.Numerics.LinearAlgebra.Double.DenseMatrix.OfArray(d) * vt
+        Dim res(2, 2) As Single
+        For i = 0 To 2
+            For j = 0 To 2
+                res(i, j) = CSng(r(i, j))
+            Next
+        Next
+        Return res
+    End Function
+
+    ''' <summary>
+    ''' Map point (column, row) under the mouse at (ex, ey) in a box of largeur x hauteur pixels
+    ''' showing the nx x ny map stretched over the whole box (so the steps do not change the
+    ''' answer); kept within the map.
+    ''' </summary>
+    Public Function trouve_le_num_pixel_dans_image(ByVal largeur As Integer, ByVal hauteur As Integer, ByVal nx As Integer, ByVal ny As Integer, ByVal stepx As Single, ByVal stepy As Single, ByVal ex As Integer, ByVal ey As Integer) As Point
+        Dim x As Integer = CInt(Math.Floor(ex * nx / Math.Max(largeur, 1)))
+        Dim y As Integer = CInt(Math.Floor(ey * ny / Math.Max(hauteur, 1)))
+        Return New Point(Math.Max(0, Math.Min(nx - 1, x)), Math.Max(0, Math.Min(ny - 1, y)))
+    End Function
+
+    ''' <summary>
+    ''' Direct lattice vectors a, b, c in the orthonormal crystal frame (x along a, z along c*;
+    ''' lengths as given, angles in degrees).
+    ''' </summary>
+    Private Function base_directe(ByVal a As Double, ByVal b As Double, ByVal c As Double, ByVal al As Double, ByVal be As Double, ByVal ga As Double) As Double()()
+        Dim ca As Double = Math.Cos(al * Math.PI / 180), cb As Double = Math.Cos(be * Math.PI / 180)
+        Dim cg As Double = Math.Cos(ga * Math.PI / 180), sg As Double = Math.Sin(ga * Math.PI / 180)
+        Dim cy As Double = (ca - cb * cg) / sg
+        Return {New Double() {a, 0, 0}, New Double() {b * cg, b * sg, 0}, New Double() {c * cb, c * cy, c * Math.Sqrt(Math.Max(0, 1 - cb * cb - cy * cy))}}
+    End Function
+
+    Private Function unitaire(ByVal v() As Double) As vecteur
+        Dim n As Double = Math.Sqrt(v(0) ^ 2 + v(1) ^ 2 + v(2) ^ 2)
+        Dim r As vecteur
+        If n = 0 Then Return r
+        r.X = CSng(v(0) / n) : r.Y = CSng(v(1) / n) : r.Z = CSng(v(2) / n)
+        Return r
+    End Function
+
+    ''' <summary>
+    ''' Unit normal of the plane (h k l) of a crystal, in its orthonormal frame (x along a, z
+    ''' along c*): h a* + k b* + l c*.
+    ''' </summary>
+    Public Function calculnormal_texgen(ByVal lasym As String, ByVal a As Single, ByVal b As Single, ByVal c As Single, ByVal al As Single, ByVal be As Single, ByVal ga As Single, ByVal h As Single, ByVal k As Single, ByVal l As Single) As vecteur
+        Dim d = base_directe(a, b, c, al, be, ga)
+        Dim croix = Function(u() As Double, v() As Double) New Double() {u(1) * v(2) - u(2) * v(1), u(2) * v(0) - u(0) * v(2), u(0) * v(1) - u(1) * v(0)}
+        Dim bc = croix(d(1), d(2)), ca = croix(d(2), d(0)), ab = croix(d(0), d(1))
+        ' the common 1/V of the reciprocal vectors does not change the direction
+        Return unitaire({h * bc(0) + k * ca(0) + l * ab(0), h * bc(1) + k * ca(1) + l * ab(1), h * bc(2) + k * ca(2) + l * ab(2)})
+    End Function
+
+    ''' <summary>
+    ''' Unit vector of the direction [u v w] of a crystal in the same frame: u a + v b + w c.
+    ''' </summary>
+    Public Function Ladirection_cristal(ByVal lasym As String, ByVal a As Single, ByVal b As Single, ByVal c As Single, ByVal al As Single, ByVal be As Single, ByVal ga As Single, ByVal u As Single, ByVal v As Single, ByVal w As Single) As vecteur
+        Dim d = base_directe(a, b, c, al, be, ga)
+        Return unitaire({u * d(0)(0) + v * d(1)(0) + w * d(2)(0), u * d(0)(1) + v * d(1)(1) + w * d(2)(1), u * d(0)(2) + v * d(1)(2) + w * d(2)(2)})
+    End Function
+
+    ''' <summary>
+    ''' Symmetric deviatoric 3x3 tensor t (indices 1 to 3) of its five components v (indices 1
+    ''' to 5) in the basis the VPSC port uses: v1 = (t22 - t11)/sqrt2, v2 = t33 sqrt3/sqrt2,
+    ''' v3, v4, v5 = (t23, t13, t12) sqrt2.
+    ''' </summary>
+    Public Sub conv(ByVal v() As Double, ByRef t(,) As Double)
+        Dim r2 As Double = Math.Sqrt(2), r6 As Double = Math.Sqrt(6)
+        t(1, 1) = -v(1) / r2 - v(2) / r6
+        t(2, 2) = v(1) / r2 - v(2) / r6
+        t(3, 3) = 2 * v(2) / r6
+        t(2, 3) = v(3) / r2 : t(3, 2) = t(2, 3)
+        t(1, 3) = v(4) / r2 : t(3, 1) = t(1, 3)
+        t(1, 2) = v(5) / r2 : t(2, 1) = t(1, 2)
+    End Sub
+
+    ''' <summary>
+    ''' Misorientation (degrees) between two orientations given by their Euler angles in degrees,
+    ''' for the crystal system code_sym (1 cubic, 2 hexagonal, 3 tetragonal, 4 orthorhombic; any
+    ''' other code uses no symmetry): the smallest rotation from the first orientation to the
+    ''' second over the symmetry operators. num_sym returns the operator (from 1) giving it.
+    ''' </summary>
+    Public Sub Angle_Desorientation_2(ByVal code_sym As Integer, ByVal phi1a As Double, ByVal phia As Double, ByVal phi2a As Double,
+                                      ByVal phi1b As Double, ByVal phib As Double, ByVal phi2b As Double, ByRef deso As Double, ByRef num_sym As Integer)
+        Dim noms() As String = {"Triclinic", "Cubic", "Hexagonal", "Tetragonal", "Orthorhombic"}
+        Dim nom As String = If(code_sym >= 1 And code_sym <= 4, noms(code_sym), noms(0))
+        Dim ops As DataTable = SymMatLoad_3d(nom)
+        Dim d2r As Double = Math.PI / 180
+        Dim ga() As Double = EULER1D_DP(phi1a * d2r, phia * d2r, phi2a * d2r)
+        Dim gb() As Double = EULER1D_DP(phi1b * d2r, phib * d2r, phi2b * d2r)
+        Dim meilleur As Double = -2
+        num_sym = 1
+        For s = 0 To ops.Rows.Count - 1
+            ' trace of (S ga) gb^T = 1 + 2 cos(angle)
+            Dim trace As Double = 0
+            For i = 0 To 2
+                For j = 0 To 2
+                    Dim sga As Double = 0
+                    For k = 0 To 2
+                        sga += CDbl(ops.Rows(s)(i * 3 + k)) * ga(k * 3 + j)
+                    Next
+                    trace += sga * gb(i * 3 + j)
+                Next
+            Next
+            If trace > meilleur Then meilleur = trace : num_sym = s + 1
+        Next
+        deso = Math.Acos(Math.Max(-1, Math.Min(1, (meilleur - 1) / 2))) / d2r
+    End Sub
+
+#Region "Optical microscopy report pages"
+
+    Private Sub rapport_ligne(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal texte As String)
+        Dim para = doc.Paragraphs.Add
+        para.Range.Text = texte
+        para.Range.InsertParagraphAfter()
+    End Sub
+
+    ''' <summary>
+    ''' Title page of the optical microscopy report: sample, author, company, microscope and date.
+    ''' </summary>
+    Public Sub rapport_opti_page_de_garde(ByVal doc As Microsoft.Office.Interop.Word._Document)
+        rapport_ligne(doc, "Optical microscopy report")
+        rapport_ligne(doc, "Sample: " & lo_OPTI.Nom_Echantillon)
+        rapport_ligne(doc, "Author: " & lo_OPTI.Nom_Auteur)
+        rapport_ligne(doc, "Company: " & lo_OPTI.Compagny)
+        rapport_ligne(doc, "Microscope: " & lo_OPTI.Microscope.Nom)
+        rapport_ligne(doc, "Date: " & Date.Now.ToString("dd.MM.yyyy"))
+    End Sub
+
+    ''' <summary>
+    ''' Page of one image: the image in gray levels (minimum black, maximum white), with its
+    ''' objective, pixel size, size, comment and processing history.
+    ''' </summary>
+    Public Sub rapport_opti_carto(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal limage As OPTI.Opti_Image)
+        rapport_ligne(doc, "Image")
+        rapport_ligne(doc, "Objective: " & limage.Objectif.Texte & " (x" & limage.Objectif.Grandissement.ToString & "), pixel " & limage.Objectif.Taille_Pixel_X.ToString & " x " & limage.Objectif.Taille_Pixel_Y.ToString)
+        rapport_ligne(doc, "Size: " & limage.Nbpix_X.ToString & " x " & limage.Nbpix_Y.ToString & " pixels")
+        If limage.Commentaire <> "" Then rapport_ligne(doc, "Comment: " & limage.Commentaire)
+        If limage.Traitement <> "" Then rapport_ligne(doc, "Processing: " & limage.Traitement)
+        If limage.L_Image IsNot Nothing AndAlso limage.Nbpix_X > 0 AndAlso limage.Nbpix_Y > 0 Then
+            Dim bmp As New Bitmap(limage.Nbpix_X, limage.Nbpix_Y, Imaging.PixelFormat.Format32bppArgb)
+            For y = 0 To limage.Nbpix_Y - 1
+                For x = 0 To limage.Nbpix_X - 1
+                    bmp.SetPixel(x, y, graycolorbar(limage.Min_Val, limage.Max_Val, limage.L_Image(y * limage.Nbpix_X + x)))
+                Next
+            Next
+            Dim fichier As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "opti_report_image.png")
+            bmp.Save(fichier, Imaging.ImageFormat.Png)
+            doc.Paragraphs.Add.Range.InlineShapes.AddPicture(fichier)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Page of the line-intercept results of an image: for each method computed, the number of
+    ''' lines, the mean intercepted fraction and the mean grain size index G.
+    ''' </summary>
+    Public Sub rapport_opti_intercepts(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal limage As OPTI.Opti_Image)
+        rapport_ligne(doc, "Intercepts")
+        Dim methodes() As String = {"Lines", "Heyn", "Hillard", "Abrams", "Heyn-Abrams", "Snyder 0°", "Snyder 45°", "Snyder 90°", "Snyder 135°"}
+        Dim resultats() As OPTI.Opti_Intercepts = {limage.Intercepts, limage.Intercepts_Heyn, limage.Intercepts_Hillard, limage.Intercepts_Abrams, limage.Intercepts_Heyn_Abrams,
+                                                   limage.Intercepts_Snyder_0, limage.Intercepts_Snyder_45, limage.Intercepts_Snyder_90, limage.Intercepts_Snyder_135}
+        Dim aucun As Boolean = True
+        For n = 0 To methodes.Length - 1
+            If resultats(n).Calcul_fait Then
+                aucun = False
+                rapport_ligne(doc, methodes(n) & ": " & resultats(n).Nb_lignes.ToString & " lines, mean intercepted fraction " & resultats(n).A_l_moyen.ToString("0.###") & ", G = " & resultats(n).indice_G_moyen.ToString("0.##"))
+            End If
+        Next
+        If aucun Then rapport_ligne(doc, "No intercept measurement.")
+    End Sub
+
+    ''' <summary>
+    ''' Page of the planimetry result of an image: number of grains, mean grain area and G.
+    ''' </summary>
+    Public Sub rapport_opti_planimetrie(ByVal doc As Microsoft.Office.Interop.Word._Document, ByVal limage As OPTI.Opti_Image)
+        rapport_ligne(doc, "Planimetry")
+        With limage.Planimetrie
+            If .Calcul_fait Then
+                rapport_ligne(doc, "Grains: " & .Nb_grain.ToString & ", mean grain area " & .Surf_Moyenne_Grain.ToString("0.###") & ", G = " & .Indice_G.ToString("0.##"))
+            Else
+                rapport_ligne(doc, "No planimetry measurement.")
+            End If
+        End With
+    End Sub
+
+#End Region
 
 End Module
