@@ -374,8 +374,8 @@ Partial Public Class MAP
             colorbartype = ""
 
             Dim angleslesplusproches(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1) As Single
-            For i = 0 To Me.lo_EBSD.NbpixY - 1
-                For j = 0 To Me.lo_EBSD.NbpixX - 1
+            For i = 0 To lo_EBSD.NbpixY - 1
+                For j = 0 To lo_EBSD.NbpixX - 1
                     ' Only cells holding a pair with two positive grain ids get a target angle.
                     ' All other cells stay 0.
                     If lecouple_bound(j, i, 0) > 0 And lecouple_bound(j, i, 1) > 0 Then
@@ -432,7 +432,7 @@ Partial Public Class MAP
                                 Dim iphases As Integer = lo_EBSD.Phase(j, i)
                                 kb = lo_EBSD.LesMatSyms(iphases - 1).Rows.Count
                                 If iphases >= 1 Then
-                                    Dim LaSystemCrist As SystemCrist = lo_EBSD.les_phases(iphases - 1).SystemCrist
+                                    Dim LaSystemCrist As String = lo_EBSD.les_phases(iphases - 1).SystemCrist
                                     Dim axehexa As Integer = 2
                                     If (EBSD_Interface.RB_x_in_a.Checked) Then
                                         axehexa = 1
