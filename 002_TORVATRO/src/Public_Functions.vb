@@ -199,13 +199,17 @@ Module Public_Functions
     End Function
 
     ''' <summary>
-    ''' M.v for a 3x3 matrix and a vector.
+    ''' M.v for a 3x3 matrix given as M(3, 3) or row by row in 9 elements.
     ''' </summary>
-    Public Function RotVECT(ByVal M(,) As Single, ByVal v As vecteur) As vecteur
+    Public Function RotVECT(ByVal M As Array, ByVal v As vecteur) As vecteur
+        Dim g(2, 2) As Single
+        For i = 0 To 8
+            g(i \ 3, i Mod 3) = CSng(If(M.Rank = 1, M.GetValue(i), M.GetValue(i \ 3, i Mod 3)))
+        Next
         Dim r As vecteur
-        r.X = M(0, 0) * v.X + M(0, 1) * v.Y + M(0, 2) * v.Z
-        r.Y = M(1, 0) * v.X + M(1, 1) * v.Y + M(1, 2) * v.Z
-        r.Z = M(2, 0) * v.X + M(2, 1) * v.Y + M(2, 2) * v.Z
+        r.X = g(0, 0) * v.X + g(0, 1) * v.Y + g(0, 2) * v.Z
+        r.Y = g(1, 0) * v.X + g(1, 1) * v.Y + g(1, 2) * v.Z
+        r.Z = g(2, 0) * v.X + g(2, 1) * v.Y + g(2, 2) * v.Z
         Return r
     End Function
 
@@ -337,10 +341,8 @@ Module Public_Functions
     ''' <summary>
     ''' Unit vector along v (a zero vector is returned as it is).
     ''' </summary>
-    Public Function normvec(ByVal v() As Single) As Single()
-        Dim n As Double = Math.Sqrt(v(0) * v(0) + v(1) * v(1) + v(2) * v(2))
-        If n = 0 Then Return v
-        Return New Single() {v(0) / n, v(1) / n, v(2) / n}
+    Public Function normvec(ByVal v As vecteur) As vecteur
+        Return v.Normalize()
     End Function
 
     ''' <summary>
@@ -864,16 +866,16 @@ Module Public_Functions
     Public Function faislIPF(ByVal lephi As TripletEuler, ByVal SystemCrist As String, ByVal table As DataTable) As Color
         Dim g() As Single = EULER1D(lephi.fi1, lephi.fi, lephi.fi2)
         Dim n As Integer = table.Rows.Count
-        Dim S(8)() As Double
+        Dim Sk(8)() As Double
         For k = 0 To 8
-            ReDim S(k)(Math.Max(n, 1) - 1)
-            For s = 0 To n - 1
-                S(k)(s) = table.Rows(s)(k)
+            ReDim Sk(k)(Math.Max(n, 1) - 1)
+            For isym = 0 To n - 1
+                Sk(k)(isym) = table.Rows(isym)(k)
             Next
         Next
         Dim p As New Structure_Phase
         p.SystemCrist = SystemCrist
-        Return projection_IPF_couleur_NEW(g(2), g(5), g(8), p, S(0), S(1), S(2), S(3), S(4), S(5), S(6), S(7), S(8), n).lacouleur
+        Return projection_IPF_couleur_NEW(g(2), g(5), g(8), p, Sk(0), Sk(1), Sk(2), Sk(3), Sk(4), Sk(5), Sk(6), Sk(7), Sk(8), n).lacouleur
     End Function
 
     ''' <summary>
