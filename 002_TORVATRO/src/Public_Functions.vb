@@ -535,12 +535,29 @@ Module Public_Functions
     ''' symmetric equivalents S.mat1 of the first: acos((trace((S.mat1).mat2^T) - 1) / 2).
     ''' </summary>
     Public Function DesoFromMat(ByVal mat1(,) As Single, ByVal mat2(,) As Single, ByVal MAT As DataTable) As Single
+        Return DesoMin(mat1, mat2, SymArray(MAT))
+    End Function
+
+    ''' <summary>
+    ''' The operators of a symmetry table as ops(s, k), element k (row-major) of operator s.
+    ''' </summary>
+    Private Function SymArray(ByVal MAT As DataTable) As Double(,)
+        Dim ops(MAT.Rows.Count - 1, 8) As Double
+        For s = 0 To MAT.Rows.Count - 1
+            For k = 0 To 8
+                ops(s, k) = MAT.Rows(s)(k)
+            Next
+        Next
+        Return ops
+    End Function
+
+    Private Function DesoMin(ByVal mat1(,) As Single, ByVal mat2(,) As Single, ByVal ops(,) As Double) As Single
         Dim best As Double = -4
-        For Each row As DataRow In MAT.Rows
+        For s = 0 To ops.GetLength(0) - 1
             Dim tr As Double = 0
             For i = 0 To 2
                 For j = 0 To 2
-                    tr += (row(3 * i) * mat1(0, j) + row(3 * i + 1) * mat1(1, j) + row(3 * i + 2) * mat1(2, j)) * mat2(i, j)
+                    tr += (ops(s, 3 * i) * mat1(0, j) + ops(s, 3 * i + 1) * mat1(1, j) + ops(s, 3 * i + 2) * mat1(2, j)) * mat2(i, j)
                 Next
             Next
             If tr > best Then best = tr
@@ -579,7 +596,7 @@ Module Public_Functions
             If syms IsNot Nothing Then
                 Dim bt As Double = -4
                 For k = 0 To syms.Rows.Count - 1
-                    Dim sg(,) As Single = Mat_transpose(MULTMATtable(g, syms, k))
+                    Dim sg(,) As Single = MULTMATtable(g, syms, k)
                     Dim tr As Double = 0
                     For i = 0 To 8
                         tr += sg(i \ 3, i Mod 3) * ref(i \ 3, i Mod 3)
@@ -734,7 +751,7 @@ Module Public_Functions
         Const nb As Integer = 20000
         For g = 0 To groups.Length - 1
             Dim rnd As New Random(1234)
-            Dim table As DataTable = SymMatLoad_3d(groups(g))
+            Dim ops(,) As Double = SymArray(SymMatLoad_3d(groups(g)))
             Dim freq(180) As Single
             Dim deso(180) As Single
             Dim id(,) As Single = EULER(0, 0, 0)
@@ -744,7 +761,7 @@ Module Public_Functions
                 Dim q As Weldetec
                 q.q1 = CSng(Math.Sqrt(1 - u1) * Math.Sin(u2)) : q.q2 = CSng(Math.Sqrt(1 - u1) * Math.Cos(u2))
                 q.q3 = CSng(Math.Sqrt(u1) * Math.Sin(u3)) : q.q4 = CSng(Math.Sqrt(u1) * Math.Cos(u3))
-                Dim a As Double = DesoFromMat(id, QuatToMat(q), table) * 180 / Math.PI
+                Dim a As Double = DesoMin(id, QuatToMat(q), ops) * 180 / Math.PI
                 freq(Math.Min(180, CInt(Math.Floor(a)))) += 1.0F / nb
             Next
             For i = 0 To 180
@@ -891,10 +908,10 @@ Module Public_Functions
 
     ''' <summary>
     ''' Jet colour (blue, cyan, yellow, red, dark red) of lavaleur between aminvalue and amaxvalue,
-    ''' as jetcolorbar_3D draws it from blue.
+    ''' as jetcolorbar_3D draws it from dark blue (its first kind).
     ''' </summary>
     Public Function jetcolorbar(ByVal aminvalue As Single, ByVal amaxvalue As Single, ByVal lavaleur As Single) As Color
-        Return jetcolorbar_3D(aminvalue, amaxvalue, lavaleur, 2)
+        Return jetcolorbar_3D(aminvalue, amaxvalue, lavaleur, 1)
     End Function
 
     ''' <summary>
