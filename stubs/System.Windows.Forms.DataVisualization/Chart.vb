@@ -476,10 +476,17 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Private Sub PaintArea(g As Graphics, a As ChartArea, rect As RectangleF)
             Dim series As List(Of Series) = Me.Series.Where(Function(s) s.Enabled AndAlso AreaOf(s) Is a).ToList()
-            ComputeRange(a.AxisX, series, Nothing, Math.Max(2, CInt(rect.Width / 90)))
-            ComputeRange(a.AxisY, series, Nothing, Math.Max(2, CInt(rect.Height / 45)))
-            ComputeRange(a.AxisX2, series, a.AxisX, Math.Max(2, CInt(rect.Width / 90)))
-            ComputeRange(a.AxisY2, series, a.AxisY, Math.Max(2, CInt(rect.Height / 45)))
+            ' Bar charts turn the area: X runs up the side, Y along the bottom.
+            Dim swapped As Boolean = series.Any(Function(s) s.ChartType = SeriesChartType.Bar)
+            For Each ax As Axis In a.Axes
+                ax.Horizontal = ax.IsX Xor swapped
+            Next
+            Dim alongX As Integer = Math.Max(2, CInt(If(swapped, rect.Height / 45, rect.Width / 90)))
+            Dim alongY As Integer = Math.Max(2, CInt(If(swapped, rect.Width / 90, rect.Height / 45)))
+            ComputeRange(a.AxisX, series, Nothing, alongX)
+            ComputeRange(a.AxisY, series, Nothing, alongY)
+            ComputeRange(a.AxisX2, series, a.AxisX, alongX)
+            ComputeRange(a.AxisY2, series, a.AxisY, alongY)
             Dim polar As Boolean = series.Any(Function(s) s.ChartType = SeriesChartType.Polar)
 
             ' The plot rectangle: as set, or what is left once the labels and titles of the shown axes have room.
@@ -491,13 +498,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 For Each ax As Axis In a.Axes
                     If Not ax.Shown Then Continue For
                     Dim labelSize As Single
-                    If ax.IsX Then
+                    If ax.Horizontal Then
                         labelSize = ax.LabelStyle.Font.GetHeight(g)
                     Else
                         labelSize = Ticks(ax, ax.Interval2).Select(Function(v) g.MeasureString(LabelOf(ax, v), ax.LabelStyle.Font).Width).DefaultIfEmpty(0).Max()
                     End If
                     Dim size As Single = If(ax.LabelStyle.Enabled, labelSize, 0) + 6 + If(ax.Title = "", 0, ax.TitleFont.GetHeight(g) + 4)
-                    m(If(ax.IsX, If(ax.IsSecondary, 1, 3), If(ax.IsSecondary, 2, 0))) = size
+                    m(If(ax.Horizontal, If(ax.IsSecondary, 1, 3), If(ax.IsSecondary, 2, 0))) = size
                 Next
                 m(0) = Math.Max(m(0), 8) : m(1) = Math.Max(m(1), 8) : m(2) = Math.Max(m(2), 14) : m(3) = Math.Max(m(3), 8)
                 plot = New RectangleF(rect.X + m(0), rect.Y + m(1), Math.Max(1, rect.Width - m(0) - m(2)), Math.Max(1, rect.Height - m(1) - m(3)))
@@ -508,8 +515,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End If
             _plots(a) = plot
             For Each ax As Axis In a.Axes
-                ax.PixelMin = If(ax.IsX, plot.Left, plot.Bottom)
-                ax.PixelMax = If(ax.IsX, plot.Right, plot.Top)
+                ax.PixelMin = If(ax.Horizontal, plot.Left, plot.Bottom)
+                ax.PixelMax = If(ax.Horizontal, plot.Right, plot.Top)
             Next
 
             If a.BackColor.A > 0 Then
@@ -553,7 +560,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Using p As Pen = MakePen(grid.LineColor, grid.LineWidth, grid.LineDashStyle)
                     For Each v As Double In Ticks(ax, interval)
                         Dim px As Single = CSng(ax.ValueToPixelPosition(ax.Unscale(v)))
-                        If ax.IsX Then g.DrawLine(p, px, plot.Top, px, plot.Bottom) Else g.DrawLine(p, plot.Left, px, plot.Right, px)
+                        If ax.Horizontal Then g.DrawLine(p, px, plot.Top, px, plot.Bottom) Else g.DrawLine(p, plot.Left, px, plot.Right, px)
                     Next
                 End Using
             Next
@@ -561,10 +568,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>Axis line, tick marks, labels (the points' axis labels where the series have some) and title.</summary>
         Private Sub PaintAxis(g As Graphics, ax As Axis, plot As RectangleF)
-            Dim edge As Single = If(ax.IsX, If(ax.IsSecondary, plot.Top, plot.Bottom), If(ax.IsSecondary, plot.Right, plot.Left))
-            Dim outward As Integer = If(ax.IsSecondary, -1, 1) * If(ax.IsX, 1, -1)
+            Dim edge As Single = If(ax.Horizontal, If(ax.IsSecondary, plot.Top, plot.Bottom), If(ax.IsSecondary, plot.Right, plot.Left))
+            Dim outward As Integer = If(ax.IsSecondary, -1, 1) * If(ax.Horizontal, 1, -1)
             Using p As New Pen(ax.LineColor, Math.Max(1, ax.LineWidth))
-                If ax.IsX Then g.DrawLine(p, plot.Left, edge, plot.Right, edge) Else g.DrawLine(p, edge, plot.Top, edge, plot.Bottom)
+                If ax.Horizontal Then g.DrawLine(p, plot.Left, edge, plot.Right, edge) Else g.DrawLine(p, edge, plot.Top, edge, plot.Bottom)
             End Using
             Dim labels As New List(Of Tuple(Of Double, String))
             If ax.IsX Then
@@ -582,11 +589,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 For Each l In labels
                     Dim px As Single = CSng(ax.ValueToPixelPosition(ax.Unscale(l.Item1)))
                     If px < Math.Min(ax.PixelMin, ax.PixelMax) - 1 OrElse px > Math.Max(ax.PixelMin, ax.PixelMax) + 1 Then Continue For
-                    If ax.IsX Then g.DrawLine(p, px, edge, px, edge + outward * tick) Else g.DrawLine(p, edge, px, edge + outward * tick, px)
+                    If ax.Horizontal Then g.DrawLine(p, px, edge, px, edge + outward * tick) Else g.DrawLine(p, edge, px, edge + outward * tick, px)
                     If Not ax.LabelStyle.Enabled Then Continue For
                     Dim sz As SizeF = g.MeasureString(l.Item2, ax.LabelStyle.Font)
-                    extent = Math.Max(extent, If(ax.IsX, sz.Height, sz.Width))
-                    If ax.IsX Then
+                    extent = Math.Max(extent, If(ax.Horizontal, sz.Height, sz.Width))
+                    If ax.Horizontal Then
                         g.DrawString(l.Item2, ax.LabelStyle.Font, br, px - sz.Width / 2, If(outward > 0, edge + tick, edge - tick - sz.Height))
                     Else
                         g.DrawString(l.Item2, ax.LabelStyle.Font, br, If(outward < 0, edge - tick - sz.Width, edge + tick), px - sz.Height / 2)
@@ -597,7 +604,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim tsz As SizeF = g.MeasureString(ax.Title, ax.TitleFont)
             Dim away As Single = tick + extent + 2
             Using br As New SolidBrush(ax.TitleForeColor)
-                If ax.IsX Then
+                If ax.Horizontal Then
                     g.DrawString(ax.Title, ax.TitleFont, br, plot.X + (plot.Width - tsz.Width) / 2, If(outward > 0, edge + away, edge - away - tsz.Height))
                 Else
                     Dim st As GraphicsState = g.Save()
@@ -640,7 +647,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim r As Double = y / ya.ScaleMax * plot.Width / 2, t As Double = x * Math.PI / 180
                 Return New PointF(plot.X + plot.Width / 2 + CSng(r * Math.Sin(t)), plot.Y + plot.Height / 2 - CSng(r * Math.Cos(t)))
             End If
-            Return New PointF(CSng(Clamp(xa.ValueToPixelPosition(x))), CSng(Clamp(ya.ValueToPixelPosition(y))))
+            Dim px As Single = CSng(Clamp(xa.ValueToPixelPosition(x))), py As Single = CSng(Clamp(ya.ValueToPixelPosition(y)))
+            Return If(xa.Horizontal, New PointF(px, py), New PointF(py, px))
         End Function
 
         Private Shared Function Clamp(v As Double) As Double
@@ -657,6 +665,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim p As PointF? = PixelOf(s, i, xa, ya, indexed, plot, 0)
                 If p.HasValue Then idx.Add(i) : pts.Add(p.Value)
             Next
+            ' The pixel of Y = 0 (or of the lowest Y shown), where columns and areas start.
             Dim baseY As Single = CSng(Clamp(ya.ValueToPixelPosition(ya.Unscale(Math.Max(ya.ScaleView.ViewMinimum, Math.Min(ya.ScaleView.ViewMaximum, If(ya.IsLogarithmic, ya.ScaleMin, 0)))))))
             Select Case s.ChartType
                 Case SeriesChartType.Line, SeriesChartType.FastLine, SeriesChartType.Spline, SeriesChartType.StepLine, SeriesChartType.Polar
@@ -677,16 +686,17 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                         End Using
                     End If
                 Case SeriesChartType.Column, SeriesChartType.Bar
-                    Dim gap As Single = If(pts.Count > 1, Enumerable.Range(1, pts.Count - 1).Select(Function(i) Math.Abs(pts(i).X - pts(i - 1).X)).Where(Function(d) d > 0).DefaultIfEmpty(plot.Width / 2).Min(), plot.Width / 2)
+                    Dim bar As Boolean = s.ChartType = SeriesChartType.Bar
+                    Dim gap As Single = If(pts.Count > 1, Enumerable.Range(1, pts.Count - 1).Select(Function(i) If(bar, Math.Abs(pts(i).Y - pts(i - 1).Y), Math.Abs(pts(i).X - pts(i - 1).X))).Where(Function(d) d > 0).DefaultIfEmpty(plot.Width / 2).Min(), plot.Width / 2)
                     Dim ppw As Single
                     Dim w As Single = If(Single.TryParse(s("PixelPointWidth"), ppw), ppw, gap * 0.8F)
                     For k As Integer = 0 To pts.Count - 1
                         Dim pc As Color = s.Points(idx(k)).Color
-                        Dim bar As New RectangleF(pts(k).X - w / 2, Math.Min(pts(k).Y, baseY), w, Math.Abs(pts(k).Y - baseY))
+                        Dim rect As RectangleF = If(bar, New RectangleF(Math.Min(pts(k).X, baseY), pts(k).Y - w / 2, Math.Abs(pts(k).X - baseY), w), New RectangleF(pts(k).X - w / 2, Math.Min(pts(k).Y, baseY), w, Math.Abs(pts(k).Y - baseY)))
                         Using br As New SolidBrush(If(pc.IsEmpty, c, pc))
-                            g.FillRectangle(br, bar)
+                            g.FillRectangle(br, rect)
                         End Using
-                        _hits.Add(Tuple.Create(s, idx(k), bar))
+                        _hits.Add(Tuple.Create(s, idx(k), rect))
                     Next
                 Case SeriesChartType.Area, SeriesChartType.SplineArea, SeriesChartType.StackedArea100
                     If pts.Count >= 2 Then
@@ -728,6 +738,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Dim f As Font = If(p.Font, Font)
                     Dim sz As SizeF = g.MeasureString(text, f)
                     Dim lr As New RectangleF(pts(k).X - sz.Width / 2, pts(k).Y - sz.Height - Math.Max(p.MarkerSize, 4) / 2.0F, sz.Width, sz.Height)
+                    If s.ChartType = SeriesChartType.Bar Then lr.Location = New PointF(pts(k).X + 2, pts(k).Y - sz.Height / 2)
                     If p.LabelBackColor.A > 0 Then
                         Using br As New SolidBrush(p.LabelBackColor)
                             g.FillRectangle(br, lr)

@@ -183,9 +183,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Friend ScaleMin As Double = 0, ScaleMax As Double = 1, Interval2 As Double = 1
         Friend PixelMin As Single, PixelMax As Single
         Friend Shown As Boolean
+        ' Whether the axis runs along the bottom/top (X, unless a Bar chart turns the area).
+        Friend Horizontal As Boolean
 
         Friend Sub New(isX As Boolean, isSecondary As Boolean)
-            Me.IsX = isX : Me.IsSecondary = isSecondary
+            Me.IsX = isX : Me.IsSecondary = isSecondary : Horizontal = isX
             ScaleView = New AxisScaleView(Me)
             If isSecondary Then MajorGrid.Enabled = False
         End Sub
