@@ -375,10 +375,13 @@ Module Public_Functions
 
     ''' <summary>
     ''' Rotation operators of a family named as SymMatLoad_3d names them ("Cubic", "CUBICm3",
-    ''' "Hexagonal", ...), one row-major 3x3 per row.
+    ''' "Hexagonal", ...), one row-major 3x3 per row; other crystal system names (Trigonal, or
+    ''' names in capitals) as SymMatLoad_general reads them.
     ''' </summary>
     Public Function SymMatLoad(ByRef QuelleSym As String) As DataTable
-        Return SymMatLoad_3d(QuelleSym)
+        Dim table As DataTable = SymMatLoad_3d(QuelleSym)
+        If table.Rows.Count = 0 Then table = SymMatLoad_general(QuelleSym)
+        Return table
     End Function
 
     ''' <summary>
@@ -1000,13 +1003,14 @@ Module Public_Functions
         Next
         Dim w As Integer = Math.Max(1, largeur), hh As Integer = Math.Max(1, hauteur)
         Dim bh As New Bitmap(w, hh), bv As New Bitmap(hh, w)
-        For x = 0 To w - 1
-            Dim col As Color = Map_colorbar(0, w - 1, x, cols, cb.intervals, progression_type)
-            For y = 0 To hh - 1
-                bh.SetPixel(x, y, col)
-                bv.SetPixel(y, w - 1 - x, col)
+        Using gh As Graphics = Graphics.FromImage(bh), gv As Graphics = Graphics.FromImage(bv)
+            For x = 0 To w - 1
+                Using br As New SolidBrush(Map_colorbar(0, w - 1, x, cols, cb.intervals, progression_type))
+                    gh.FillRectangle(br, x, 0, 1, hh)
+                    gv.FillRectangle(br, 0, w - 1 - x, hh, 1)
+                End Using
             Next
-        Next
+        End Using
         cb.Image_Colorbar_H = bh
         cb.Image_Colorbar_V = bv
         Return cb
