@@ -869,7 +869,7 @@ Module Public_Functions
         r.theta = CSng(theta)
         ' radius of the sector's outer edge at this azimuth
         Dim rmax As Double = 1
-        If cubic Then rmax = Math.Tan(Math.Atan(1 / Math.Cos(theta)) / 2)
+        If cubic Then rmax = Math.Tan(Math.Atan(1 / Math.Max(Math.Cos(theta), Math.Sin(theta))) / 2)
         Dim fr As Double = Math.Min(1, r.rho / rmax)
         Dim ft As Double = Math.Min(1, theta / tmax)
         Dim red As Double = 1 - fr, green As Double = fr * (1 - ft), blue As Double = fr * ft
@@ -1213,8 +1213,6 @@ Module Public_Functions
 #End Region
 
 #Region "Windows"
-
-    Private PGB_step_text As String = ""
 
     ''' <summary>
     ''' Opens the progress window with letext; with N_step > 0 it also shows step I_step of
