@@ -1097,19 +1097,19 @@ Module Public_Functions
     End Function
 
     Public Function Minifromarray1D(ByVal array() As Single) As Single
-        Return Minifromarray(ToSingle2D(array))
+        Dim m As Single = Single.MaxValue
+        For Each v As Single In array
+            m = Math.Min(m, v)
+        Next
+        Return m
     End Function
 
     Public Function Maxifromarray1D(ByVal array() As Single) As Single
-        Return Maxifromarray(ToSingle2D(array))
-    End Function
-
-    Private Function ToSingle2D(ByVal array() As Single) As Single(,)
-        Dim r(0, array.Length - 1) As Single
-        For i = 0 To array.Length - 1
-            r(0, i) = array(i)
+        Dim m As Single = Single.MinValue
+        For Each v As Single In array
+            m = Math.Max(m, v)
         Next
-        Return r
+        Return m
     End Function
 
     Public Function Minifromarray1DInt(ByVal array() As Integer) As Integer
