@@ -114,7 +114,7 @@ Partial Public Class Detect2D
 
     End Sub
 
-    Private Sub Trace_tout()
+    Friend Sub Trace_tout()
 
         Dim PictureBox_Image As Bitmap
 

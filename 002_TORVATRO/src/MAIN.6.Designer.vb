@@ -31,6 +31,9 @@ Partial Class MAIN
     Friend WithEvents LinkLabel4 As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
     Friend WithEvents LinkLabel_clement As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel_olivier As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel_vincent As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel_stephane As System.Windows.Forms.LinkLabel
     Friend WithEvents Label314 As System.Windows.Forms.Label
     Friend WithEvents Panel_save_param As System.Windows.Forms.Panel
     Friend WithEvents btn_default_param As System.Windows.Forms.Button

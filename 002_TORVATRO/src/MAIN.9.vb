@@ -184,9 +184,9 @@ Partial Public Class MAIN
                 Select Case FileExtension_CLMN
                     Case "txt"
                         Dim CLMN As New KU_Velvitec_File
-                        CLMN.read_Alredor_txt(DataFileFull_CLMN)
+                        CLMN.read_Jiin_txt(DataFileFull_CLMN)
                         Dim TORVATRO_file_clmn As New CLMN
-                        TORVATRO_file_clmn = CLMN.Convert_to_CLMN_Alredor()
+                        TORVATRO_file_clmn = CLMN.Convert_to_CLMN_Jiin()
                         Save_un_dataset_h5(TORVATRO_file_clmn, True)
 
 

@@ -57,6 +57,31 @@ Module ModulepublicDeclarations
 
     Public flag_dongle As Boolean = False
 
+    ''' <summary>
+    ''' Licence holder of the USB dongle (or of a floating licence). MAIN.detect_USB_plug fills it
+    ''' from the vendor's licence list when the dongle is plugged; nom stays empty otherwise.
+    ''' </summary>
+    Structure user_dongle
+        Dim nom As String
+        Dim prenom As String
+        Dim compagny As String
+        Dim address As String
+        Dim email As String
+        Dim EDTION As String
+        Dim LOGO_USER As Image
+        Dim dongle As String
+        Dim categorie As Integer
+        Dim options_INDEXATION As Boolean
+        Dim options_____HREBSD As Boolean
+        Dim options_______XRAY As Boolean
+        Dim options____DEVICES As Boolean
+        Dim options_____EVPFFT As Boolean
+        Dim options_EDUCTIONAL As Boolean
+        Dim options_TENS_TESTS As Boolean
+        Dim MODULE_USER_CUSTOM As Boolean
+    End Structure
+    Public usernamedongle As user_dongle
+
 #Region "déclaration objet graphique instanciés"
 
     Structure TripletEuler

@@ -252,7 +252,7 @@ Public Class Pole_Figure
     Public xm As Single                     '  centre du cercle
     Public ym As Single                     '  milieu de la figure Y
     ' -> Tracés du reperes et des SyTudes Sphériques Partielles (SSP)
-    Private LesMatSyms As Data.DataTable
+    Private LesMatSyms As System.Data.DataTable
     Private PasKhi_rad As Single            ' pas khi en radians
     Private PasPhi_rad As Single            ' pas khi en radians
     Private Max_Khi_rad As Single
