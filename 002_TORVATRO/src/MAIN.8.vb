@@ -259,10 +259,16 @@ sortie:
 
         ' Joins the serial numbers of all Win32_BaseBoard instances. For boards "A" and "B" the
         ' text ", A, B" becomes "A, B"; with none, the result is "".
-        Dim wmi As Object = GetObject("WinMgmts:")
+        Dim wmi As Object
         Dim MotherBoardSet As Object
         Dim Temp As String = vbNullString
         Dim SN As String = ""
+        ' WMI is reached through COM, which exists on Windows only; elsewhere there is no serial.
+        Try
+            wmi = GetObject("WinMgmts:")
+        Catch ex As Exception
+            Return ""
+        End Try
         MotherBoardSet = wmi.InstancesOf("Win32_BaseBoard")
 
         For Each WmiMotherBoard In MotherBoardSet
@@ -278,9 +284,15 @@ sortie:
         ' "." names the local machine in the WMI moniker
         ' "winmgmts:{impersonationLevel=impersonate}!\\.\root\cimv2".
         Dim returnValue As String = "."
-        Dim managClass As Object = GetObject(("winmgmts:" _
+        Dim managClass As Object
+        ' As for SystemSerialNumber: no WMI without COM, so no processor id.
+        Try
+            managClass = GetObject(("winmgmts:" _
                     + ("{impersonationLevel=impersonate}!\\" _
                     + (returnValue + "\root\cimv2"))))
+        Catch ex As Exception
+            Return ""
+        End Try
         Dim colProcessorIDs As Object = managClass.ExecQuery("Select * from Win32_Processor")
         Dim ProcessorIDs As String = ""
         For Each objClass In colProcessorIDs
