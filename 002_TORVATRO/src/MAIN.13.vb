@@ -146,10 +146,11 @@ Partial Public Class MAIN
     ''' Builds lemask_mapEBSD, the mark of the unlicensed edition that the map drawers lay over
     ''' their pixels (indexed by output pixel): 0 on the letters of "TORVATRO - unregistered
     ''' version" repeated over the canvas, 1 elsewhere. The canvas is twice the export resolution
-    ''' or the screen, whichever is larger.
+    ''' or the screen, whichever is larger; it is built once for that size.
     ''' </summary>
     Private Sub faislemask()
         Dim taille As Integer = 2 * Math.Max(Resol_Export_EBSD, Math.Max(Screen.PrimaryScreen.Bounds.Width, Screen.PrimaryScreen.Bounds.Height))
+        If lemask_mapEBSD IsNot Nothing AndAlso lemask_mapEBSD.GetLength(0) = taille Then Exit Sub
         Dim motif As New Bitmap(400, 100)
         Using g As Graphics = Graphics.FromImage(motif)
             g.Clear(Color.Black)
