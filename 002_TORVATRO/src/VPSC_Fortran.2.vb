@@ -906,7 +906,7 @@ Partial Public Class VPSC_Fortran
                     km2 = nstep_VPSC
                     ' pcys is called with flag 1 before the stress solution and with flag 2
                     ' after it.
-                    Call pcys(iii, km2, icalc, dbar, sav, 1, km1, ngrain)
+                    Call VPSC_Interface.pcys(iii, km2, icalc, dbar, sav, 1, km1, ngrain)
                 End If
 10:
                 ' initial guess of the stress
@@ -1404,7 +1404,7 @@ Partial Public Class VPSC_Fortran
                 End If
 
                 If (icalc <> 0) Then
-                    Call pcys(iii, km2, icalc, dbar, sav, 2, km1, ngrain)
+                    Call VPSC_Interface.pcys(iii, km2, icalc, dbar, sav, 2, km1, ngrain)
                     ' The jump back to label 10 repeats the stress solution until km1 reaches
                     ' lank_max.
                     If (km1 < lank_max) Then

@@ -254,7 +254,7 @@ Partial Public Class VPSC_Interface
     ''' direction comes from the step count. With iopt 2, the stress sav steers theta toward a
     ''' stress angle of 210 degrees.
     ''' </summary>
-    Private Sub pcys(ByRef istep As Integer, ByRef nsteps As Integer, ByRef ipcys As Integer, ByRef dbar() As Single, ByRef sav() As Single, ByRef iopt As Integer, ByRef lank As Integer, ByRef nor As Integer)
+    Friend Shared Sub pcys(ByRef istep As Integer, ByRef nsteps As Integer, ByRef ipcys As Integer, ByRef dbar() As Double, ByRef sav() As Double, ByRef iopt As Integer, ByRef lank As Integer, ByRef nor As Integer)
         Dim sigmam, thetam As Single
         Dim NX As Integer = 9999
         Dim d(3, 3) As Double
