@@ -1,0 +1,28 @@
+Partial Public Class PROFILES
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Shows the loaded profile in the window: first scan selected, its phases in the phase boxes,
+    ''' its fit parameters and information, then the plot. Runs after any stored parameters were
+    ''' transferred into lo_PROF.
+    ''' </summary>
+    Private Sub InitVal_Prof()
+        If lo_PROF Is Nothing OrElse lo_PROF.Nb_Scans < 1 Then Exit Sub
+        Prof_Initialisation = True
+        NUD_profil.Minimum = 1
+        NUD_profil.Maximum = lo_PROF.Nb_Scans
+        NUD_profil.Value = 1
+        PRF_Profile = 1
+        lo_PROF.le_scan_marque = 1
+        Dim nb_phases As Integer = Math.Max(1, Math.Min(lo_PROF.les_Phases.Count, CInt(NUD_nbphase_prof.Maximum)))
+        NUD_nbphase_prof.Value = nb_phases
+        For i_ph As Integer = 0 To Math.Min(nb_phases, lo_PROF.les_Phases.Count) - 1
+            Rempli_NUD_Phase(i_ph)
+        Next
+        PROF_Lecture_Fit_Param()
+        PROF_Rempli_Infos()
+        Prof_Initialisation = False
+        PROF_actualisegraph(PRF_Profile)
+    End Sub
+
+End Class
