@@ -375,7 +375,7 @@ Partial Public Class Detect2D
 
     End Sub
 
-    Private Sub ToolStripBtn_Save_Click(sender As Object, e As EventArgs) Handles ToolStripBtn_Save.Click
+    Private Sub ToolStripBtn_Save_Click(sender As Object, e As EventArgs) Handles ToolStripBtn_Save.Click, btn_save.Click
         Save_un_dataset_h5(Lo_X_2D, True)
     End Sub
 

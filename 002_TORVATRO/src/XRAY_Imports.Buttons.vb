@@ -9,6 +9,7 @@ Partial Public Class XRAY_Imports
         Panel_load_file_xray.Visible = False
         Panel_structure.Visible = False
         Panel_xray_loaded.Visible = False
+        CB_filetypePF.Items.Clear()
         For Each lebouton As Button In {btn_SELBEVEL, btn_RIGAKU, btn_ResMat, btn_LABOTEX, btn_BRUKER, btn_Pana, btn_SEIFERT,
                                         btn_phikhi, btn_profiles, btn_2D, btn_SYNC, btn_KU_Velvitec, btn_Beartex, Btn_Neutron}
             lebouton.BackColor = Color.WhiteSmoke
