@@ -230,6 +230,17 @@ Partial Public Class Lattice3D
         Me.Cursor = Cursors.Default
     End Sub
 
+    ''' <summary>
+    ''' Adds the current 3-D view of the unit cell to a report, as savedview saves it to a file.
+    ''' </summary>
+    Sub savedviewreport()
+        Dim cap As New System.IO.MemoryStream
+        Dim encoder As PngBitmapEncoder = New PngBitmapEncoder()
+        encoder.Frames.Add(BitmapFrame.Create(Me.ConvertToBitmap(Me.UserControl11, 96)))
+        encoder.Save(cap)
+        Ajoute_Images_Report(New List(Of System.Drawing.Bitmap) From {New System.Drawing.Bitmap(cap)}, "Unit_cell_")
+    End Sub
+
     Private Sub Panel1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)
 
         ' The cursor offset inside the form is kept, so dragging does not make the window jump.

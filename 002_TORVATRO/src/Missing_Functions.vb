@@ -998,7 +998,7 @@ Module Missing_Functions
         Return statistiques(valeurs)
     End Function
 
-    Public Function average2D_nonindex_from_listval(ByVal listeval As List(Of Single), ByVal listephase As List(Of Single)) As moy_ecartype
+    Public Function average2D_nonindex_from_listval(ByVal listeval As List(Of Single), ByVal listephase As List(Of Integer)) As moy_ecartype
         Dim valeurs As New List(Of Single)
         For i = 0 To listeval.Count - 1
             If listephase(i) <> 0 Then valeurs.Add(listeval(i))

@@ -2420,6 +2420,46 @@ Public Class RAMA
     End Sub
 
     ''' <summary>
+    ''' Fits the Fit_Nb_Peak peaks over the fit window: intensity, position, width and shape of each
+    ''' peak are searched by Dichotomie around the current values (the position within its
+    ''' Fit_Wave_Num_Largeur, the others between 0 and twice their value), then Fit_Rp holds the
+    ''' residual and the fitted profile is recomputed.
+    ''' </summary>
+    Sub Calcul_Profile_Fit()
+        Calcul_Profile()
+        Dim Param(4 * Fit_Nb_Peak - 1), Param_inf(4 * Fit_Nb_Peak - 1), Param_sup(4 * Fit_Nb_Peak - 1) As Double
+        For k_temp = 0 To Fit_Nb_Peak - 1
+            Param(4 * k_temp) = Fit_Intens(k_temp) : Param_sup(4 * k_temp) = 2 * Fit_Intens(k_temp)
+            Param(4 * k_temp + 1) = Fit_Wave_Num(k_temp)
+            Param_inf(4 * k_temp + 1) = Fit_Wave_Num(k_temp) - Fit_Wave_Num_Largeur(k_temp) / 2
+            Param_sup(4 * k_temp + 1) = Fit_Wave_Num(k_temp) + Fit_Wave_Num_Largeur(k_temp) / 2
+            Param(4 * k_temp + 2) = Fit_FWHM(k_temp) : Param_sup(4 * k_temp + 2) = 2 * Fit_FWHM(k_temp)
+            Param(4 * k_temp + 3) = Fit_Fact_Form(k_temp) : Param_sup(4 * k_temp + 3) = 2 * Fit_Fact_Form(k_temp)
+        Next
+        Dichotomie(Param, Param_inf, Param_sup)
+        For k_temp = 0 To Fit_Nb_Peak - 1
+            If Fit_Wave_Num(k_temp) > 0.0 Then
+                Fit_Intens(k_temp) = CSng(Param(4 * k_temp))
+                Fit_Wave_Num(k_temp) = CSng(Param(4 * k_temp + 1))
+                Fit_FWHM(k_temp) = CSng(Param(4 * k_temp + 2))
+                Fit_Fact_Form(k_temp) = CSng(Param(4 * k_temp + 3))
+            End If
+        Next
+        Dim Rp As Single = CSng(Calcul_RP(Param))
+        For k_temp = 0 To Fit_Nb_Peak - 1
+            Fit_Rp(k_temp) = Rp
+        Next
+        Calcul_Profile()
+    End Sub
+
+    ''' <summary>
+    ''' Test of the routines: writes the synthetic spectra of Genere_Profile.
+    ''' </summary>
+    Sub test_les_routines()
+        Genere_Profile()
+    End Sub
+
+    ''' <summary>
     ''' Param holds four values per peak in the order intensity, position, width, shape. Peak k uses
     ''' Param(4k) to Param(4k+3).
     ''' </summary>
