@@ -454,7 +454,8 @@ Module Public_Functions
 
     ''' <summary>
     ''' Fills les_spaces_groupes (group n at index n - 1) with the crystal system, lattice
-    ''' centring, point groups, rotation group and reduced Euler space of the 230 space groups.
+    ''' centring, rotation group (Groupe_Ponc1, and SYM in Schoenflies symbols), point group
+    ''' (Groupe_Ponc2) and reduced Euler space of the 230 space groups.
     ''' </summary>
     Public Sub read_space_groupe()
         Dim centring As New Dictionary(Of Integer, String)
@@ -464,13 +465,14 @@ Module Public_Functions
         For Each n In {23, 24, 44, 45, 46, 71, 72, 73, 74, 79, 80, 82, 87, 88, 97, 98, 107, 108, 109, 110, 119, 120, 121, 122,
                        139, 140, 141, 142, 197, 199, 204, 206, 211, 214, 217, 220, 229, 230} : centring(n) = "I" : Next
         For Each n In {146, 148, 155, 160, 161, 166, 167} : centring(n) = "R" : Next
+        ' rotation group in Hermann-Mauguin symbols
+        Dim ponc1 As New Dictionary(Of String, String) From {{"C1", "1"}, {"C2", "2"}, {"D2", "222"}, {"C4", "4"}, {"D4", "422"}, {"C3", "3"}, {"D3", "32"}, {"C6", "6"}, {"D6", "622"}, {"T", "23"}, {"O", "432"}}
         Dim p As New Structure_Phase
         For num = 1 To 230
             Dim g As Space_groupe = les_spaces_groupes(num - 1)
             g.Numero = num
             g.Reseau = p.System_from_SpcGrp(num)
             g.Motif = If(centring.ContainsKey(num), centring(num), "P")
-            g.Groupe_Ponc1 = p.Laue_from_SpcGrp(num)
             Dim pg As String = "", sy As String = ""
             Dim eul() As Single = {360, 90, 90}
             Dim dmax As Single = 180
@@ -524,6 +526,7 @@ Module Public_Functions
             End Select
             g.Groupe_Ponc2 = pg
             g.SYM = sy
+            g.Groupe_Ponc1 = ponc1(sy)
             g.flag_ODF = True
             g.eul_max_phi1 = eul(0)
             g.eul_max_phi0 = eul(1)
