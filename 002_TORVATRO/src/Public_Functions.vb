@@ -251,10 +251,11 @@ Module Public_Functions
 
     ''' <summary>
     ''' Expresses an orientation matrix in the user's display frame: mat.F^T, with F the frame
-    ''' rotation mat_rot_frame (row-major) chosen in the settings; unset, mat is returned.
+    ''' rotation mat_rot_frame (row-major) chosen in the settings; while it is unset (all 0), mat
+    ''' is returned.
     ''' </summary>
     Public Function rotate_repere_frame_user(ByVal mat(,) As Single) As Single(,)
-        If mat_rot_frame Is Nothing OrElse mat_rot_frame.Length < 9 Then Return mat
+        If mat_rot_frame Is Nothing OrElse mat_rot_frame.All(Function(x) x = 0) Then Return mat
         Return matmul(mat, Mat_transpose(mat1D_to_mat2D(mat_rot_frame)), 2)
     End Function
 
