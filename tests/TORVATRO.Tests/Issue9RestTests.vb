@@ -2,8 +2,8 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
 
-' The rest of issue 9: VPSC hardening and twinning, the HR-EBSD progress and merge of the cores'
-' files, Bruker XML maps and the session report, through the program's own code.
+' The rest of issue 9: VPSC hardening and twinning, Bruker XML maps and the session report,
+' through the program's own code. (HR_EBSD holds WPF fields, so it cannot load under Mono.)
 Public Class Issue9RestTests
 
     Private Const Tout As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
@@ -56,73 +56,6 @@ Public Class Issue9RestTests
         Assert.Equal(-1.0, a(2, 2), 10)
         Assert.Equal(1.0, a(3, 3), 10)
         Assert.Equal(0.0, a(1, 2), 10)
-    End Sub
-
-    Private Shared Function Hr_Ebsd_sur(dossier As String, nb_cores As Integer, nb_taches As Integer, nb_points As Integer) As Object
-        Dim hr = FormatterServices.GetUninitializedObject(Programme("HR_EBSD"))
-        Pose(hr, "Path_Folder_PARA", dossier & Path.DirectorySeparatorChar)
-        Pose(hr, "Path_Folder_PARA_Merge", Path.Combine(dossier, "Merge") & Path.DirectorySeparatorChar)
-        Pose(hr, "Path_Folder_HREMtmp", dossier & Path.DirectorySeparatorChar)
-        Pose(hr, "Fich_RESU", "results.hrem") : Pose(hr, "Fich_DICM", "dic_measures.hrem")
-        Pose(hr, "Fich_Core_RESU_sans_ext", "RESU_core") : Pose(hr, "Fich_Core_RESU_Ext", ".hrem")
-        Pose(hr, "Fich_Core_DICM_sans_ext", "DICM_core") : Pose(hr, "Fich_Core_DICM_Ext", ".hrem")
-        Pose(hr, "Fich_Core_PRG_sans_ext", "prg_core") : Pose(hr, "Fich_Core_PRG_Ext", ".txt")
-        Pose(hr, "TAB_Sol_PC_NbCoresUsed", nb_cores)
-        Pose(hr, "PARA_Tasks_Nb", nb_taches)
-        Pose(hr, "PARA_NbPts_To_Analyze", nb_points)
-        Pose(hr, "TAB_Sol_Cmp_Time", New Integer() {0, 0, 0, 10})
-        For k = 1 To nb_cores
-            Directory.CreateDirectory(Path.Combine(dossier, "Core_" & k))
-        Next
-        Return hr
-    End Function
-
-    ' Core 1 has finished tasks 1 and 2 (40 points), core 2 is half through task 3 (10 of 20):
-    ' 2 tasks of 4 completed, 50 of 100 points, 5 points per second over 10 s.
-    <Fact>
-    Public Sub HrEbsdProgress_ReadFromTheCoresFiles()
-        Dim dossier = Path.Combine(Path.GetTempPath(), "hrebsd_prg_" & Guid.NewGuid().ToString("N"))
-        Dim hr = Hr_Ebsd_sur(dossier, 2, 4, 100)
-        File.WriteAllText(Path.Combine(dossier, "Core_1", "prg_core.txt"), "-1" & vbLf & "40" & vbLf & "2" & vbLf & "1 20" & vbLf & "2 20" & vbLf)
-        File.WriteAllText(Path.Combine(dossier, "Core_2", "prg_core.txt"), "3" & vbLf & "10 of 20" & vbLf & "0" & vbLf & "0" & vbLf)
-        Dim args() As Object = {True}
-
-        Appelle(hr, "Computation___Update_Progress_GV", args)
-
-        Assert.False(CBool(args(0)))
-        Dim prct = CType(Lit(hr, "PARA_PRG_AllTasks_Prct"), Single())
-        Assert.Equal(100.0F, prct(1)) : Assert.Equal(100.0F, prct(2)) : Assert.Equal(50.0F, prct(3)) : Assert.Equal(0.0F, prct(4))
-        Assert.Equal(2, CInt(Lit(hr, "PARA_PRG_NbTasksCompleted")))
-        Assert.Equal(50.0F, CSng(Lit(hr, "PARA_PRG_Total_Prct")))
-        Assert.Equal(5.0F, CSng(Lit(hr, "PARA_PRG_Avrg_Speed")))
-    End Sub
-
-    ' Two cores' result files, same header, each with its own pixels (zeros elsewhere): the
-    ' merged file holds the header and both cores' values.
-    <Fact>
-    Public Sub HrEbsdMerge_JoinsTheCoresPixels()
-        Dim dossier = Path.Combine(Path.GetTempPath(), "hrebsd_merge_" & Guid.NewGuid().ToString("N"))
-        Dim hr = Hr_Ebsd_sur(dossier, 2, 2, 4)
-        Dim entete() As Byte = Text.Encoding.ASCII.GetBytes("HREBSDRESULTS_FILE____")
-        Dim pixels1 = {1.5F, 0.0F, -2.25F, 0.0F}
-        Dim pixels2 = {0.0F, 3.0F, 0.0F, 1.0E-20F}
-        For Each c In {1, 2}
-            Dim p = If(c = 1, pixels1, pixels2)
-            Dim octets = entete.Concat(p.SelectMany(Function(v) BitConverter.GetBytes(v))).ToArray()
-            File.WriteAllBytes(Path.Combine(dossier, "Core_" & c, "RESU_core.hrem"), octets)
-        Next
-        Dim args() As Object = {True}
-
-        Appelle(hr, "Computation___Merge_Core_RESU_and_DICM_Files", args)
-
-        Assert.False(CBool(args(0)))
-        Dim fusion = File.ReadAllBytes(Path.Combine(dossier, "results.hrem"))
-        Assert.Equal("HREBSDRESULTS_FILE____", Text.Encoding.ASCII.GetString(fusion, 0, 22))
-        Dim attendu = {1.5F, 3.0F, -2.25F, 1.0E-20F}
-        For i = 0 To 3
-            Assert.Equal(attendu(i), BitConverter.ToSingle(fusion, 22 + 4 * i))
-        Next
-        Assert.False(File.Exists(Path.Combine(dossier, "dic_measures.hrem")))
     End Sub
 
     ' A Bruker XML map: the element's Base64 gives one Single a pixel.
