@@ -436,7 +436,7 @@ Partial Public Class PROFILES
 
 #Region "Bouton Play"
 
-    Private Sub PB_play_Click(sender As Object, e As EventArgs) Handles PB_play.Click
+    Private Sub PB_play_Click(sender As Object, e As EventArgs) Handles PB_play.Click, btn_prof_integration.Click
 
         Dim meth As Integer
         ' Only the last checked button counts. If none is checked, meth stays 0, no Case matches,
@@ -665,7 +665,7 @@ Partial Public Class PROFILES
         PROF_actualisegraph(PRF_Profile)
 
     End Sub
-    Private Sub CB_Prof_Show_Lines_CheckedChanged(sender As Object, e As EventArgs) Handles CB_Prof_Show_Lines.CheckedChanged
+    Private Sub CB_Prof_Show_Lines_CheckedChanged(sender As Object, e As EventArgs) Handles CB_Prof_Show_Lines.CheckedChanged, CB_SUM.CheckedChanged, CB_Sum_BGD.CheckedChanged, CB_autoscale.CheckedChanged, CB_bgd.CheckedChanged, CB_charttype.SelectedIndexChanged, RB_fittinf.CheckedChanged, RB_scale_lin.CheckedChanged, RB_scale_log.CheckedChanged, RB_scale_rac.CheckedChanged, NUD_profil.ValueChanged, NUD_degree.ValueChanged, NUD_interval_bgd.ValueChanged, NUD_linewidth.ValueChanged, NUD_markersize.ValueChanged, NUD_Interest_max.ValueChanged, NUD_Interest_min.ValueChanged, NUD_MaxVal.ValueChanged, NUD_MinVal.ValueChanged, NUD_scale_WRP.ValueChanged
 
         If Prof_Initialisation Then Exit Sub
         PRF_Profile = Convert.ToInt32(NUD_profil.Value)
