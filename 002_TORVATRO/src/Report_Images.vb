@@ -19,4 +19,19 @@ Module Report_Images
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The images side by side, ncol per row, each in a cell the size of the first one.
+    ''' </summary>
+    Public Function Assemble_Images(images As List(Of Bitmap), ncol As Integer) As Bitmap
+        ncol = Math.Max(1, Math.Min(ncol, images.Count))
+        Dim nlin As Integer = CInt(Math.Ceiling(images.Count / ncol))
+        Dim lebmp As New Bitmap(images(0).Width * ncol, images(0).Height * nlin, Imaging.PixelFormat.Format32bppArgb)
+        Using g As Graphics = Graphics.FromImage(lebmp)
+            For i As Integer = 0 To images.Count - 1
+                g.DrawImage(images(i), (i Mod ncol) * images(0).Width, (i \ ncol) * images(0).Height)
+            Next
+        End Using
+        Return lebmp
+    End Function
+
 End Module
