@@ -1401,30 +1401,31 @@ Module Public_Functions
     End Function
 
     ''' <summary>
-    ''' Reads a material properties text file: name, comment, source and temperature lines, then
-    ''' the rows of Cijkl (6 x 6), Mech_loss, Therm_Exp, Therm_Con, Elec_Resi (3 x 3 each) and
-    ''' piez_elec (3 x 6), numbers separated by blanks, tabs or semicolons. Nothing if unreadable.
+    ''' Reads the properties block of a phase file (phases\TORVATRO_name.xml, as phases_test writes it):
+    ''' name, comments, source and temperature_K, then one tag per row of Cijkl (_11_to_16 ...),
+    ''' Mech_loss, Therm_Exp, Therm_Con, Elec_Resi (_11_to_13 ...) and piez_elec (_11_to_16 ...),
+    ''' numbers separated by blanks. Nothing when the file has no properties block or is unreadable.
     ''' </summary>
     Public Function properties_from_fichier_material(ByVal fichier As String) As Structure_properties
         Try
-            Dim lines() As String = IO.File.ReadAllLines(fichier)
+            Dim texte As String = IO.File.ReadAllText(fichier)
+            Dim bloc As String = read_xml_balise("properties", 0, texte)
+            If bloc = "" Then Return Nothing
             Dim p As New Structure_properties
-            p.Nom = lines(0) : p.Comment = lines(1) : p.source = lines(2) : p.temperature = lines(3)
-            Dim nums As New List(Of Single)
-            For i = 4 To lines.Length - 1
-                For Each t In lines(i).Split({" "c, ControlChars.Tab, ";"c}, StringSplitOptions.RemoveEmptyEntries)
-                    nums.Add(Single.Parse(t, Globalization.CultureInfo.InvariantCulture))
-                Next
-            Next
-            Dim k As Integer = 0
-            Dim fill As Action(Of Single(,)) = Sub(m)
-                                                   For r = 0 To m.GetLength(0) - 1
-                                                       For c = 0 To m.GetLength(1) - 1
-                                                           m(r, c) = nums(k) : k += 1
-                                                       Next
-                                                   Next
-                                               End Sub
-            fill(p.Cijkl) : fill(p.Mech_loss) : fill(p.Therm_Exp) : fill(p.Therm_Con) : fill(p.Elec_Resi) : fill(p.piez_elec)
+            p.Nom = read_xml_balise("name", 0, texte) : p.Comment = read_xml_balise("comments", 0, texte)
+            p.source = read_xml_balise("source", 0, texte) : p.temperature = read_xml_balise("temperature_K", 0, texte)
+            Dim fill As Action(Of String, Single(,)) = Sub(balise, m)
+                                                           Dim tenseur As String = read_xml_balise(balise, 0, bloc)
+                                                           For r = 0 To m.GetLength(0) - 1
+                                                               Dim ligne() As String = read_xml_balise("_" & (r + 1) & "1_to_" & (r + 1) & m.GetLength(1), 0, tenseur).Split({" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+                                                               For c = 0 To m.GetLength(1) - 1
+                                                                   m(r, c) = Single.Parse(ligne(c), Globalization.CultureInfo.InvariantCulture)
+                                                               Next
+                                                           Next
+                                                       End Sub
+            fill("Elastic_Constants", p.Cijkl) : fill("Mechanical_Loss_Coefficients_tan_delta", p.Mech_loss)
+            fill("Thermal_Expansion_coefficients_ustrain_per_C", p.Therm_Exp) : fill("Thermal_Conductivity_W_per_m_per_C", p.Therm_Con)
+            fill("Electrical_Resistivity_uohm_cm", p.Elec_Resi) : fill("piezo_electric", p.piez_elec)
             Return p
         Catch ex As Exception
             Return Nothing
