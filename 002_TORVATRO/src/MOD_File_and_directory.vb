@@ -5,7 +5,7 @@ Imports System.IO
 ''' Path helpers shared by the dialogs. Folders returned here end with "\" so that folder + file
 ''' name rebuilds a full path by plain concatenation.
 ''' </summary>
-Friend Module MOD_File_and_Directory
+Public Module MOD_File_and_Directory
 
     ''' <summary>
     ''' Parts of one chosen path. extension_avec_pt keeps its leading dot. For an Ext_TORVATRO file it

@@ -1,4 +1,4 @@
-Module ModulepublicDeclarations
+Public Module ModulepublicDeclarations
 
 
 #Region "public variables"
@@ -1351,6 +1351,21 @@ Module ModulepublicDeclarations
             Dim scalarProduct As Double = norm1.X * norm2.X + norm1.Y * norm2.Y + norm1.Z * norm2.Z
             Return Math.Abs(Math.Abs(scalarProduct) - 1) < tolerance
         End Function
+
+        ''' <summary>
+        ''' A plane and its opposite are the same plane.
+        ''' </summary>
+        Public Function EstIdentiqueAuPlan(ByVal other As vecteur) As Boolean
+            Return Me = other OrElse (X = -other.X AndAlso Y = -other.Y AndAlso Z = -other.Z)
+        End Function
+
+        Public Shared Operator =(ByVal a As vecteur, ByVal b As vecteur) As Boolean
+            Return a.X = b.X AndAlso a.Y = b.Y AndAlso a.Z = b.Z
+        End Operator
+
+        Public Shared Operator <>(ByVal a As vecteur, ByVal b As vecteur) As Boolean
+            Return Not a = b
+        End Operator
     End Structure
 
     Structure vecteur_couleur

@@ -407,37 +407,6 @@ Partial Public Class TEM_Condition_2_Ondes
 
   End Structure
 
-  Public Structure vecteur
-    Public X As Single
-    Public Y As Single
-    Public Z As Single
-
-    Public Function Normalize() As vecteur
-      Dim len As Double = Math.Sqrt(X * X + Y * Y + Z * Z)
-      If len = 0 Then Return Me
-      Return New vecteur With {
-        .X = CSng(X / len),
-        .Y = CSng(Y / len),
-        .Z = CSng(Z / len)
-    }
-    End Function
-
-    ''' <summary>
-    ''' |dot| is used, so opposite directions also count as colinear. A zero vector normalizes to
-    ''' itself, gives dot 0, and is never colinear.
-    ''' </summary>
-    Public Function IsColinear(other As vecteur,
-            Optional tolerance As Double = 0.000001) As Boolean
-
-      Dim u = Normalize()
-      Dim v = other.Normalize()
-
-      Dim dot = u.X * v.X + u.Y * v.Y + u.Z * v.Z
-
-      Return Math.Abs(Math.Abs(dot) - 1.0) < tolerance
-    End Function
-  End Structure
-
   ''' <summary>
   ''' IsEquivalent accepts any common ratio, including a negative one. So (1,1,0) matches (2,2,0)
   ''' and (-1,-1,0). The ratios are compared exactly as floats. An all-zero plane matches only
@@ -503,6 +472,17 @@ Partial Public Class TEM_Condition_2_Ondes
       Dim dot = u.H * v.H + u.K * v.K + u.I * v.I + u.L * v.L
 
       Return Math.Abs(Math.Abs(dot) - 1.0) < tolerance
+    End Function
+
+    ''' <summary>
+    ''' A plane and its opposite are the same plane.
+    ''' </summary>
+    Public Function EstIdentiqueAuPlan(other As vecteur4) As Boolean
+      Return EstIdentiqueADirection(other) OrElse (H = -other.H AndAlso K = -other.K AndAlso I = -other.I AndAlso L = -other.L)
+    End Function
+
+    Public Function EstIdentiqueADirection(other As vecteur4) As Boolean
+      Return H = other.H AndAlso K = other.K AndAlso I = other.I AndAlso L = other.L
     End Function
   End Structure
 
