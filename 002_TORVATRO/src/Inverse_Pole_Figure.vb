@@ -65,7 +65,7 @@ Public Class Inverse_Pole_Figure
     Public La_ODF As New Param_ODF
     Public Les_Composantes As New List(Of TORVATRO.Texture_Component)
 
-    Public Wulf_axe As Vector3D
+    Public Wulf_axe As vecteur
     Public Wulf_Rot As Single
     Public Wulf_Pas As Single
     Public Wulf_Brush As SolidBrush

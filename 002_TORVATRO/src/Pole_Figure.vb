@@ -173,7 +173,7 @@ Public Class Pole_Figure
 
     '*************************************************************************************************************************
     '-> parametres de tracé 
-    Public Wulf_axe As Vector3D             ' axe de rotation de trage du Wulf par rapport a la bases crystal 
+    Public Wulf_axe As vecteur             ' axe de rotation de trage du Wulf par rapport a la bases crystal 
     Public Wulf_Rot As Single               ' decalage en degres par rapport a la base sample 
     Public Wulf_Pas As Single               ' pas angulaire des lignes du Wulf
     Public Wulf_Brush As SolidBrush         ' couleur du pinceau pour le tracé des spheres partielle
