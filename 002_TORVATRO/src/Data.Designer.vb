@@ -35,6 +35,8 @@ Partial Class Data
         '
         'ListBox_examples
         '
+        Me.ListBox_examples.BackColor = System.Drawing.Color.FromArgb(CType(CType(56, Byte), Integer), CType(CType(56, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ListBox_examples.ForeColor = System.Drawing.Color.GhostWhite
         Me.ListBox_examples.Location = New System.Drawing.Point(15, 32)
         Me.ListBox_examples.Name = "ListBox_examples"
         Me.ListBox_examples.Size = New System.Drawing.Size(300, 250)
@@ -51,6 +53,8 @@ Partial Class Data
         '
         'ListBox_phases
         '
+        Me.ListBox_phases.BackColor = System.Drawing.Color.FromArgb(CType(CType(56, Byte), Integer), CType(CType(56, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ListBox_phases.ForeColor = System.Drawing.Color.GhostWhite
         Me.ListBox_phases.Location = New System.Drawing.Point(330, 32)
         Me.ListBox_phases.Name = "ListBox_phases"
         Me.ListBox_phases.Size = New System.Drawing.Size(300, 250)

@@ -32,6 +32,8 @@ Partial Class Tutos_Presentations
         '
         'ListBox_tutos
         '
+        Me.ListBox_tutos.BackColor = System.Drawing.Color.FromArgb(CType(CType(56, Byte), Integer), CType(CType(56, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ListBox_tutos.ForeColor = System.Drawing.Color.GhostWhite
         Me.ListBox_tutos.Location = New System.Drawing.Point(15, 32)
         Me.ListBox_tutos.Name = "ListBox_tutos"
         Me.ListBox_tutos.Size = New System.Drawing.Size(400, 250)

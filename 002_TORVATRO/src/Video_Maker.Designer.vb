@@ -27,6 +27,8 @@ Partial Class Video_Maker
         '
         'ListBox_images
         '
+        Me.ListBox_images.BackColor = System.Drawing.Color.FromArgb(CType(CType(56, Byte), Integer), CType(CType(56, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ListBox_images.ForeColor = System.Drawing.Color.GhostWhite
         Me.ListBox_images.Location = New System.Drawing.Point(15, 15)
         Me.ListBox_images.Name = "ListBox_images"
         Me.ListBox_images.Size = New System.Drawing.Size(400, 200)

@@ -75,6 +75,8 @@ Partial Class import_EB3D
         '
         'ListBox_sections
         '
+        Me.ListBox_sections.BackColor = System.Drawing.Color.FromArgb(CType(CType(56, Byte), Integer), CType(CType(56, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.ListBox_sections.ForeColor = System.Drawing.Color.GhostWhite
         Me.ListBox_sections.Location = New System.Drawing.Point(15, 90)
         Me.ListBox_sections.Name = "ListBox_sections"
         Me.ListBox_sections.Size = New System.Drawing.Size(400, 200)
