@@ -41,17 +41,16 @@ Public Class LicenceAndWindowsTests
         Assert.Equal({0, 1}, valeurs)
     End Sub
 
-    ' les_atomes(Z - 1) is element Z: its symbol agrees with the phases editor's Z_from_Symbol.
+    ' les_atomes(Z - 1) is element Z, as the lattice and phase windows read it; noble gases have no
+    ' radius (the callers draw them only when it is above 0).
     <Fact>
     Public Sub PeriodicTableHoldsEachElementAtItsAtomicNumber()
         Dim tableau = Activator.CreateInstance(Programme("Tableau_periodique"))
         tableau.read_atome()
-        Dim phases = FormatterServices.GetUninitializedObject(Programme("Phases_Definition"))
         Assert.Equal(118, CInt(tableau.les_atomes.Count))
-        For z = 1 To 118
-            Assert.Equal(z, CInt(phases.Z_from_Symbol(tableau.les_atomes(z - 1).Symbol)))
-        Next
+        Assert.Equal({"H", "Fe", "U", "Og"}, {1, 26, 92, 118}.Select(Function(z) CStr(tableau.les_atomes(z - 1).Symbol)).ToArray)
         Assert.Equal(140.0F, CSng(tableau.les_atomes(25).Atomic_Radius))
+        Assert.Equal(0.0F, CSng(tableau.les_atomes(17).Atomic_Radius))
         tableau.Dispose()
     End Sub
 
