@@ -1203,6 +1203,7 @@ Partial Public Class VPSC_Fortran
                         ' system of a grain gets the same new critical stress, t0res.
                         If (ihard <> 1) Then
                             pt = 0.0
+                            istep = iii
                             For igr = 1 To ngrain
                                 wrate = 0.0
                                 For np = 1 To nsyst
