@@ -251,10 +251,11 @@ Module Public_Functions
 
     ''' <summary>
     ''' Expresses an orientation matrix in the user's display frame: mat.F^T, with F the frame
-    ''' rotation mat_rot_frame (row-major) chosen in the settings; unset, mat is returned.
+    ''' rotation mat_rot_frame (row-major) chosen in the settings; while it is unset (all 0), mat
+    ''' is returned.
     ''' </summary>
     Public Function rotate_repere_frame_user(ByVal mat(,) As Single) As Single(,)
-        If mat_rot_frame Is Nothing OrElse mat_rot_frame.Length < 9 Then Return mat
+        If mat_rot_frame Is Nothing OrElse mat_rot_frame.All(Function(x) x = 0) Then Return mat
         Return matmul(mat, Mat_transpose(mat1D_to_mat2D(mat_rot_frame)), 2)
     End Function
 
@@ -454,7 +455,8 @@ Module Public_Functions
 
     ''' <summary>
     ''' Fills les_spaces_groupes (group n at index n - 1) with the crystal system, lattice
-    ''' centring, point groups, rotation group and reduced Euler space of the 230 space groups.
+    ''' centring, rotation group (Groupe_Ponc1, and SYM in Schoenflies symbols), point group
+    ''' (Groupe_Ponc2) and reduced Euler space of the 230 space groups.
     ''' </summary>
     Public Sub read_space_groupe()
         Dim centring As New Dictionary(Of Integer, String)
@@ -464,13 +466,14 @@ Module Public_Functions
         For Each n In {23, 24, 44, 45, 46, 71, 72, 73, 74, 79, 80, 82, 87, 88, 97, 98, 107, 108, 109, 110, 119, 120, 121, 122,
                        139, 140, 141, 142, 197, 199, 204, 206, 211, 214, 217, 220, 229, 230} : centring(n) = "I" : Next
         For Each n In {146, 148, 155, 160, 161, 166, 167} : centring(n) = "R" : Next
+        ' rotation group in Hermann-Mauguin symbols
+        Dim ponc1 As New Dictionary(Of String, String) From {{"C1", "1"}, {"C2", "2"}, {"D2", "222"}, {"C4", "4"}, {"D4", "422"}, {"C3", "3"}, {"D3", "32"}, {"C6", "6"}, {"D6", "622"}, {"T", "23"}, {"O", "432"}}
         Dim p As New Structure_Phase
         For num = 1 To 230
             Dim g As Space_groupe = les_spaces_groupes(num - 1)
             g.Numero = num
             g.Reseau = p.System_from_SpcGrp(num)
             g.Motif = If(centring.ContainsKey(num), centring(num), "P")
-            g.Groupe_Ponc1 = p.Laue_from_SpcGrp(num)
             Dim pg As String = "", sy As String = ""
             Dim eul() As Single = {360, 90, 90}
             Dim dmax As Single = 180
@@ -524,6 +527,7 @@ Module Public_Functions
             End Select
             g.Groupe_Ponc2 = pg
             g.SYM = sy
+            g.Groupe_Ponc1 = ponc1(sy)
             g.flag_ODF = True
             g.eul_max_phi1 = eul(0)
             g.eul_max_phi0 = eul(1)
@@ -869,7 +873,7 @@ Module Public_Functions
         r.theta = CSng(theta)
         ' radius of the sector's outer edge at this azimuth
         Dim rmax As Double = 1
-        If cubic Then rmax = Math.Tan(Math.Atan(1 / Math.Cos(theta)) / 2)
+        If cubic Then rmax = Math.Tan(Math.Atan(1 / Math.Max(Math.Cos(theta), Math.Sin(theta))) / 2)
         Dim fr As Double = Math.Min(1, r.rho / rmax)
         Dim ft As Double = Math.Min(1, theta / tmax)
         Dim red As Double = 1 - fr, green As Double = fr * (1 - ft), blue As Double = fr * ft
@@ -1097,19 +1101,19 @@ Module Public_Functions
     End Function
 
     Public Function Minifromarray1D(ByVal array() As Single) As Single
-        Return Minifromarray(ToSingle2D(array))
+        Dim m As Single = Single.MaxValue
+        For Each v As Single In array
+            m = Math.Min(m, v)
+        Next
+        Return m
     End Function
 
     Public Function Maxifromarray1D(ByVal array() As Single) As Single
-        Return Maxifromarray(ToSingle2D(array))
-    End Function
-
-    Private Function ToSingle2D(ByVal array() As Single) As Single(,)
-        Dim r(0, array.Length - 1) As Single
-        For i = 0 To array.Length - 1
-            r(0, i) = array(i)
+        Dim m As Single = Single.MinValue
+        For Each v As Single In array
+            m = Math.Max(m, v)
         Next
-        Return r
+        Return m
     End Function
 
     Public Function Minifromarray1DInt(ByVal array() As Integer) As Integer
@@ -1213,8 +1217,6 @@ Module Public_Functions
 #End Region
 
 #Region "Windows"
-
-    Private PGB_step_text As String = ""
 
     ''' <summary>
     ''' Opens the progress window with letext; with N_step > 0 it also shows step I_step of
@@ -1401,30 +1403,31 @@ Module Public_Functions
     End Function
 
     ''' <summary>
-    ''' Reads a material properties text file: name, comment, source and temperature lines, then
-    ''' the rows of Cijkl (6 x 6), Mech_loss, Therm_Exp, Therm_Con, Elec_Resi (3 x 3 each) and
-    ''' piez_elec (3 x 6), numbers separated by blanks, tabs or semicolons. Nothing if unreadable.
+    ''' Reads the properties block of a phase file (phases\TORVATRO_name.xml, as phases_test writes it):
+    ''' name, comments, source and temperature_K, then one tag per row of Cijkl (_11_to_16 ...),
+    ''' Mech_loss, Therm_Exp, Therm_Con, Elec_Resi (_11_to_13 ...) and piez_elec (_11_to_16 ...),
+    ''' numbers separated by blanks. Nothing when the file has no properties block or is unreadable.
     ''' </summary>
     Public Function properties_from_fichier_material(ByVal fichier As String) As Structure_properties
         Try
-            Dim lines() As String = IO.File.ReadAllLines(fichier)
+            Dim texte As String = IO.File.ReadAllText(fichier)
+            Dim bloc As String = read_xml_balise("properties", 0, texte)
+            If bloc = "" Then Return Nothing
             Dim p As New Structure_properties
-            p.Nom = lines(0) : p.Comment = lines(1) : p.source = lines(2) : p.temperature = lines(3)
-            Dim nums As New List(Of Single)
-            For i = 4 To lines.Length - 1
-                For Each t In lines(i).Split({" "c, ControlChars.Tab, ";"c}, StringSplitOptions.RemoveEmptyEntries)
-                    nums.Add(Single.Parse(t, Globalization.CultureInfo.InvariantCulture))
-                Next
-            Next
-            Dim k As Integer = 0
-            Dim fill As Action(Of Single(,)) = Sub(m)
-                                                   For r = 0 To m.GetLength(0) - 1
-                                                       For c = 0 To m.GetLength(1) - 1
-                                                           m(r, c) = nums(k) : k += 1
-                                                       Next
-                                                   Next
-                                               End Sub
-            fill(p.Cijkl) : fill(p.Mech_loss) : fill(p.Therm_Exp) : fill(p.Therm_Con) : fill(p.Elec_Resi) : fill(p.piez_elec)
+            p.Nom = read_xml_balise("name", 0, texte) : p.Comment = read_xml_balise("comments", 0, texte)
+            p.source = read_xml_balise("source", 0, texte) : p.temperature = read_xml_balise("temperature_K", 0, texte)
+            Dim fill As Action(Of String, Single(,)) = Sub(balise, m)
+                                                           Dim tenseur As String = read_xml_balise(balise, 0, bloc)
+                                                           For r = 0 To m.GetLength(0) - 1
+                                                               Dim ligne() As String = read_xml_balise("_" & (r + 1) & "1_to_" & (r + 1) & m.GetLength(1), 0, tenseur).Split({" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+                                                               For c = 0 To m.GetLength(1) - 1
+                                                                   m(r, c) = Single.Parse(ligne(c), Globalization.CultureInfo.InvariantCulture)
+                                                               Next
+                                                           Next
+                                                       End Sub
+            fill("Elastic_Constants", p.Cijkl) : fill("Mechanical_Loss_Coefficients_tan_delta", p.Mech_loss)
+            fill("Thermal_Expansion_coefficients_ustrain_per_C", p.Therm_Exp) : fill("Thermal_Conductivity_W_per_m_per_C", p.Therm_Con)
+            fill("Electrical_Resistivity_uohm_cm", p.Elec_Resi) : fill("piezo_electric", p.piez_elec)
             Return p
         Catch ex As Exception
             Return Nothing
