@@ -736,7 +736,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub Btn_SELBEVEL_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_SELBEVEL_Click(sender As Object, e As EventArgs) Handles Btn_SELBEVEL.Click
 
         ' Ignored during programmatic updates. Clearing FileType and the filename format makes the
         ' rebuild apply this vendor's defaults.
@@ -751,7 +751,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub Btn_OXFORD_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_OXFORD_Click(sender As Object, e As EventArgs) Handles Btn_OXFORD.Click
 
         If EventsOn = True Then
 
@@ -764,7 +764,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub Btn_BRUKER_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_BRUKER_Click(sender As Object, e As EventArgs) Handles Btn_BRUKER.Click
 
         If EventsOn = True Then
 
@@ -777,7 +777,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub Btn_EDAX_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_EDAX_Click(sender As Object, e As EventArgs) Handles Btn_EDAX.Click
 
         If EventsOn = True Then
 
@@ -789,7 +789,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub Btn_NTNU_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_NTNU_Click(sender As Object, e As EventArgs) Handles Btn_NTNU.Click
 
         If EventsOn = True Then
 
@@ -801,7 +801,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub RB_Config_EBSD_Click(sender As Object, e As EventArgs)
+    Private Sub RB_Config_EBSD_Click(sender As Object, e As EventArgs) Handles RB_Config_EBSD.Click
 
         If EventsOn = True Then
 
@@ -817,7 +817,7 @@ Partial Public Class import_patterns
         End If
 
     End Sub
-    Private Sub RB_Config_TKDonaxis_Click(sender As Object, e As EventArgs)
+    Private Sub RB_Config_TKDonaxis_Click(sender As Object, e As EventArgs) Handles RB_Config_TKDonaxis.Click
 
         If EventsOn = True Then
 
@@ -832,7 +832,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub RB_Config_TKDoffaxis_Click(sender As Object, e As EventArgs)
+    Private Sub RB_Config_TKDoffaxis_Click(sender As Object, e As EventArgs) Handles RB_Config_TKDoffaxis.Click
 
         If EventsOn = True Then
 
@@ -847,7 +847,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub CBox_FileType_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CBox_FileType_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CBox_FileType.SelectedIndexChanged
 
         If EventsOn = True Then
 
@@ -861,7 +861,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub NUD_SELBEVEL_Kiku_W_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NUD_SELBEVEL_Kiku_W_ValueChanged(sender As Object, e As EventArgs) Handles NUD_SELBEVEL_Kiku_W.ValueChanged
 
         If EventsOn = True Then
 
@@ -873,7 +873,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub NUD_SELBEVEL_Kiku_H_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NUD_SELBEVEL_Kiku_H_ValueChanged(sender As Object, e As EventArgs) Handles NUD_SELBEVEL_Kiku_H.ValueChanged
 
         If EventsOn = True Then
 
@@ -883,7 +883,7 @@ Partial Public Class import_patterns
 
     End Sub
 
-    Private Sub CBox_SELBEVEL_Kiku_NbBits_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CBox_SELBEVEL_Kiku_NbBits_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CBox_SELBEVEL_Kiku_NbBits.SelectedIndexChanged
 
         If EventsOn = True Then
 
@@ -905,7 +905,7 @@ Partial Public Class import_patterns
     End Sub
 
 
-    Private Sub RB_SELBEVEL_Kiku_LittleEndian_Click(sender As Object, e As EventArgs)
+    Private Sub RB_SELBEVEL_Kiku_LittleEndian_Click(sender As Object, e As EventArgs) Handles RB_SELBEVEL_Kiku_LittleEndian.Click
 
         If EventsOn = True Then
 
@@ -924,7 +924,7 @@ Partial Public Class import_patterns
     End Sub
 
 
-    Private Sub RB_SELBEVEL_Kiku_BigEndian_Click(sender As Object, e As EventArgs)
+    Private Sub RB_SELBEVEL_Kiku_BigEndian_Click(sender As Object, e As EventArgs) Handles RB_SELBEVEL_Kiku_BigEndian.Click
 
         If EventsOn = True Then
 
@@ -941,7 +941,7 @@ Partial Public Class import_patterns
     End Sub
 
 
-    Private Sub CBox_SELBEVEL_Filename_Format_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CBox_SELBEVEL_Filename_Format_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CBox_SELBEVEL_Filename_Format.SelectedIndexChanged
 
         If EventsOn = True Then
 

@@ -106,7 +106,7 @@ Partial Public Class import_patterns
     ''' kiku/cali files, prepare the export folders, pick the source file, then read it. Nothing is
     ''' created or deleted on disk until the first two checks pass.
     ''' </summary>
-    Private Sub Btn_import_Pattern_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_import_Pattern_Click(sender As Object, e As EventArgs) Handles Btn_import_Pattern.Click
         If EventsOn = True Then
 
             ' *************************************************************************************************************
