@@ -145,7 +145,7 @@ Partial Public Class EBSD_Interface
         End Try
     End Sub
 
-    Private Sub ResetToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetToolStripMenuItem1.Click
+    Private Sub ResetToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ResetToolStripMenuItem1.Click, btn_reset_selection_unitcell.Click
         Try
             ' Same reset for the unit-cell selection. The trace selection is left untouched.
             unit_cell_compt_grains = 0
