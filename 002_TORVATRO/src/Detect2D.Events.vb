@@ -199,7 +199,7 @@ Partial Public Class Detect2D
     End Sub
 
     Private Sub ToolStrip_Cliche_Add_to_Report_Click(sender As Object, e As EventArgs) Handles ToolStrip_Cliche_Add_to_Report.Click
-        If PictureBox1.Image IsNot Nothing Then Ajoute_Images_Report(New List(Of Bitmap) From {Image_Cliche()}, Lo_X_2D.FileName_Sans_Ext)
+        If PictureBox1.Image IsNot Nothing Then Ajoute_image_au_rapport(Image_Cliche(), "2D detector frame: " & Lo_X_2D.FileName_Sans_Ext)
     End Sub
 
     Private Sub ToolStrip_2theta_Save_Image_Click(sender As Object, e As EventArgs) Handles ToolStrip_2theta_Save_Image.Click
@@ -211,7 +211,7 @@ Partial Public Class Detect2D
     End Sub
 
     Private Sub ToolStrip_2theta_Add_Report_Click(sender As Object, e As EventArgs) Handles ToolStrip_2theta_Add_Report.Click
-        Ajoute_Images_Report(New List(Of Bitmap) From {Image_2theta()}, Lo_X_2D.FileName_Sans_Ext)
+        Ajoute_image_au_rapport(Image_2theta(), "2theta profile: " & Lo_X_2D.FileName_Sans_Ext)
     End Sub
 
     ''' <summary>

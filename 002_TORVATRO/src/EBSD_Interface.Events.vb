@@ -20,7 +20,7 @@ Partial Public Class EBSD_Interface
     End Sub
 
     Private Sub AddMapToReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddMapToReportToolStripMenuItem.Click
-        Ajoute_Images_Report(New List(Of Bitmap) From {savemapasclipboard2(currentmap, True, False, CB_Map_Only.Checked, False)}, H5TORVATRO_File_Info.filename_sans_ext)
+        Ajoute_image_au_rapport(savemapasclipboard2(currentmap, True, False, CB_Map_Only.Checked, False), currentmap.titre)
     End Sub
 
     ''' <summary>
@@ -28,12 +28,10 @@ Partial Public Class EBSD_Interface
     ''' PowerPoint export.
     ''' </summary>
     Private Sub AddAllMapsToReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddAllMapsToReportToolStripMenuItem.Click
-        Dim les_images As New List(Of Bitmap)
         For i = 0 To listmap.Count - 1
             currentmap = listmap(i)
-            les_images.Add(savemapasclipboard2(currentmap, True, False, CB_Map_Only.Checked, False))
+            Ajoute_image_au_rapport(savemapasclipboard2(currentmap, True, False, CB_Map_Only.Checked, False), currentmap.titre)
         Next
-        Ajoute_Images_Report(les_images, H5TORVATRO_File_Info.filename_sans_ext)
     End Sub
 
     Private Sub CopyforDarkBackgroundToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyforDarkBackgroundToolStripMenuItem.Click

@@ -8,7 +8,7 @@ Partial Public Class Euler_Sections
         Dim Index_Section_Tableau As Integer = If(La_Section_Marque = 1220, 0, La_Section_Marque - 1)
         Dim bmp As Bitmap = CType(Trace_Figure_Papier(lo_ODF_Sections.Les_Sections.Item(Index_Section_Tableau), False), Bitmap)
         Trace_Figure()
-        Ajoute_Images_Report(New List(Of Bitmap) From {bmp}, FileSansExt)
+        Ajoute_image_au_rapport(bmp, "Euler section: " & FileSansExt)
     End Sub
 
     ''' <summary>
@@ -20,7 +20,7 @@ Partial Public Class Euler_Sections
             If Euler_Section.Affiche_section Then les_images.Add(CType(Trace_Figure_Papier(Euler_Section, False), Bitmap))
         Next
         Trace_Figure()
-        Ajoute_Images_Report(les_images, FileSansExt)
+        Ajoute_Images_Report(les_images, "Euler sections: " & FileSansExt)
     End Sub
 
 End Class

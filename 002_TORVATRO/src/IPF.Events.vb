@@ -2,7 +2,7 @@ Partial Public Class IPF
     Inherits System.Windows.Forms.Form
 
     Private Sub Add2ReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Add2ReportToolStripMenuItem.Click
-        Ajoute_Images_Report(New List(Of Bitmap) From {CType(Trace_Figure_papier(Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1)), Bitmap)}, FileSansExt)
+        Ajoute_image_au_rapport(Trace_Figure_papier(Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1)), "Inverse pole figure: " & FileSansExt)
     End Sub
 
     ''' <summary>
@@ -13,7 +13,7 @@ Partial Public Class IPF
         For Each laxipf_trace As Inverse_Pole_Figure In Lo_xipf_trace.Les_figure_pole_inverse
             les_images.Add(CType(Trace_Figure_papier(laxipf_trace), Bitmap))
         Next
-        Ajoute_Images_Report(les_images, FileSansExt)
+        Ajoute_Images_Report(les_images, "Inverse pole figures: " & FileSansExt)
     End Sub
 
 End Class

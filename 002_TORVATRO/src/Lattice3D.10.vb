@@ -238,7 +238,7 @@ Partial Public Class Lattice3D
         Dim encoder As PngBitmapEncoder = New PngBitmapEncoder()
         encoder.Frames.Add(BitmapFrame.Create(Me.ConvertToBitmap(Me.UserControl11, 96)))
         encoder.Save(cap)
-        Ajoute_Images_Report(New List(Of System.Drawing.Bitmap) From {New System.Drawing.Bitmap(cap)}, "Unit_cell_")
+        Ajoute_image_au_rapport(New System.Drawing.Bitmap(cap), "Unit cell")
     End Sub
 
     Private Sub Panel1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs)

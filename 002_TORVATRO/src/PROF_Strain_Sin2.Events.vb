@@ -40,7 +40,7 @@ Partial Public Class PROF_Strain_Sin2
     Private Sub AddToReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddToReportToolStripMenuItem.Click
         Dim bm As New Bitmap(Chart1.Width, Chart1.Height)
         PROFILES.Create_Image_fromChart(Chart1, bm, 1.0F)
-        Ajoute_Images_Report(New List(Of Bitmap) From {bm}, FileSansExt)
+        Ajoute_image_au_rapport(bm, "Strain sin2psi: " & FileSansExt)
     End Sub
 
 End Class

@@ -147,11 +147,11 @@ Partial Public Class Properties_Figures
     End Sub
 
     Private Sub ToolStrip_Add_Report_Click(sender As Object, e As EventArgs) Handles ToolStrip_Add_Report.Click
-        Ajoute_Images_Report(New List(Of Bitmap) From {Image_Figure(Figure_Courante())}, FileSansExt)
+        Ajoute_image_au_rapport(Image_Figure(Figure_Courante()), "Pole figure: " & FileSansExt)
     End Sub
 
     Private Sub ToolStrip_Add_Report_all_Click(sender As Object, e As EventArgs) Handles ToolStrip_Add_Report_all.Click
-        Ajoute_Images_Report(Images_Figures(), FileSansExt)
+        Ajoute_Images_Report(Images_Figures(), "Pole figures: " & FileSansExt)
     End Sub
 
     ''' <summary>

@@ -10,20 +10,20 @@ Partial Public Class XRAY_PF
     End Function
 
     Private Sub ToolStrip_Add_Report_Click(sender As Object, e As EventArgs) Handles ToolStrip_Add_Report.Click
-        Ajoute_Images_Report(New List(Of Bitmap) From {CType(Plot_PF_Papier(lo_XIPF.Les_figure_pole(La_Figure_Marque - 1), False), Bitmap)}, FileSansExt)
+        Ajoute_image_au_rapport(Plot_PF_Papier(lo_XIPF.Les_figure_pole(La_Figure_Marque - 1), False), "Pole figure: " & FileSansExt)
     End Sub
 
     Private Sub Report_All_Separate_Images_Click(sender As Object, e As EventArgs) Handles Report_All_Separate_Images.Click
-        Ajoute_Images_Report(Images_PF(), FileSansExt)
+        Ajoute_Images_Report(Images_PF(), "Pole figures: " & FileSansExt)
     End Sub
 
     ''' <summary>
-    ''' All pole figures in one image, in rows of up to three.
+    ''' All pole figures side by side in one image.
     ''' </summary>
     Private Sub Report_All_One_Image_Click(sender As Object, e As EventArgs) Handles Report_All_One_Image.Click
         Dim les_images As List(Of Bitmap) = Images_PF()
         If les_images.Count = 0 Then Exit Sub
-        Ajoute_Images_Report(New List(Of Bitmap) From {Assemble_Images(les_images, 3)}, FileSansExt)
+        Ajoute_image_au_rapport(Images_en_ligne(les_images.Cast(Of Image).ToList()), "Pole figures: " & FileSansExt)
     End Sub
 
 End Class

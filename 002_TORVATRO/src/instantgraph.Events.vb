@@ -7,7 +7,7 @@ Partial Public Class instantgraph
     Private Sub AddToReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AddToReportToolStripMenuItem.Click
         Dim bmp As New Bitmap(Chart1.Width, Chart1.Height)
         PROFILES.Create_Image_fromChart(Chart1, bmp, 1.0F)
-        Ajoute_Images_Report(New List(Of Bitmap) From {bmp}, FileSansExt)
+        Ajoute_image_au_rapport(bmp, "Graph: " & FileSansExt)
     End Sub
 
 End Class

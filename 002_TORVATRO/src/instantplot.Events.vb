@@ -10,7 +10,7 @@ Partial Public Class instantplot
         Dim bmp As New Bitmap(CartesianChart_instantplot.Width, CartesianChart_instantplot.Height, Imaging.PixelFormat.Format32bppArgb)
         CartesianChart_instantplot.DrawToBitmap(bmp, New Rectangle(0, 0, CartesianChart_instantplot.Width, CartesianChart_instantplot.Height))
         CartesianChart_instantplot.BackColor = Color.Transparent
-        Ajoute_Images_Report(New List(Of Bitmap) From {bmp}, treetext)
+        Ajoute_image_au_rapport(bmp, "Instant plot: " & treetext)
     End Sub
 
 End Class
