@@ -134,8 +134,12 @@ Public Class AccordJobsTests
             frames.Add(b)
         Next
         Dim answer As New Timer With {.Interval = 200}
+        Dim ticks = 0
         AddHandler answer.Tick, Sub()
+                                    ticks += 1
                                     For Each dialog In Application.OpenForms.Cast(Of Form)().ToList()
+                                        ' A dialog that can't be answered is closed, so the test fails instead of hanging.
+                                        If ticks > 50 Then dialog.Close() : Continue For
                                         Dim all = Descendants(dialog).ToList()
                                         Dim name = all.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
                                         Dim save = all.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
