@@ -154,6 +154,7 @@ Public Class AccordJobsTests
         answer.Start()
 
         ProgramModule("TORVATRO_Video").GetMethod("make_mpg4_from_image").Invoke(Nothing, New Object() {frames, "Pole_Figures.mp4", 5})
+        answer.Dispose()
 
         Assert.True(File.Exists(target))
         Dim probe As New Process With {.StartInfo = New ProcessStartInfo("ffprobe",
