@@ -18,7 +18,7 @@ Public Class AccordJobsTests
     End Function
 
     Private Shared Function ProgramModule(name As String) As Type
-        Return Assembly.Load("TORVATRO").GetType("TORVATRO." & name, True)
+        Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & name, True)
     End Function
 
     Private Shared Sub Click(form As Object, radio As String, handler As String)

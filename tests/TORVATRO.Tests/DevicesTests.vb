@@ -7,7 +7,7 @@ Imports System.Reflection
 Public Class DevicesTests
 
     Private Shared Function ProgramModule(name As String) As Type
-        Return Assembly.Load("TORVATRO").GetType("TORVATRO." & name, True)
+        Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & name, True)
     End Function
 
     ' 640 x 320 px at 96 dpi is 480 x 240 pt: on a 960 x 540 slide the width limits the scale to 2,

@@ -9,7 +9,7 @@ Public Class Issue9RestTests
     Private Const Tout As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 
     Private Shared Function Programme(name As String) As Type
-        Return Assembly.Load("TORVATRO").GetType("TORVATRO." & name, True)
+        Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & name, True)
     End Function
 
     Private Shared Sub Pose(objet As Object, champ As String, valeur As Object)

@@ -7,7 +7,7 @@ Imports System.Runtime.Serialization
 Public Class LicenceAndWindowsTests
 
     Private Shared Function Programme(name As String) As Type
-        Return Assembly.Load("TORVATRO").GetType("TORVATRO." & name, True)
+        Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & name, True)
     End Function
 
     ' MAIN's routines that touch no control, on a MAIN whose window is never built.

@@ -7,7 +7,7 @@ Imports System.Windows.Forms
 ' so they are reached by reflection.
 Public Class MissingNamesTests
 
-    Private Shared ReadOnly Prog As Assembly = Assembly.Load("TORVATRO")
+    Private Shared ReadOnly Prog As Assembly = GetType(TORVATRO.ModulepublicDeclarations).Assembly
 
     Private Shared Function Run(moduleName As String, method As String, ParamArray args As Object()) As Object
         Dim m = Prog.GetType("TORVATRO." & moduleName, True).GetMethods(BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Static).

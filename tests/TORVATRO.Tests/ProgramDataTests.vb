@@ -8,7 +8,7 @@ Public Class ProgramDataTests
     Private Shared ReadOnly Dossier As String = AppDomain.CurrentDomain.BaseDirectory
 
     Private Shared Function Proprietes(fichier As String) As Object
-        Dim m = Assembly.Load("TORVATRO").GetType("TORVATRO.Public_Functions", True).GetMethod("properties_from_fichier_material")
+        Dim m = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Public_Functions", True).GetMethod("properties_from_fichier_material")
         Return m.Invoke(Nothing, New Object() {Path.Combine(Dossier, "phases", fichier)})
     End Function
 

@@ -6,7 +6,7 @@ Imports System.Reflection
 ' triangle and the ends of a colour bar. The module is Friend, so it is reached by reflection.
 Public Class PublicFunctionsTests
 
-    Private Shared ReadOnly Prog As Assembly = Assembly.Load("TORVATRO")
+    Private Shared ReadOnly Prog As Assembly = GetType(TORVATRO.ModulepublicDeclarations).Assembly
     Private Const Deg As Double = Math.PI / 180
 
     Private Shared Function Run(method As String, ParamArray args As Object()) As Object
