@@ -350,64 +350,12 @@ Partial Public Class EBSD_Interface
                 End With
             End If
 
-            If Lattice3D.IsHandleCreated = True Then
-
-
-                Dim lbNumPixX As Integer = Int(Xposition / lo_EBSD.stepX)
-                Dim lbNumPixY As Integer = Int(Yposition / lo_EBSD.stepY)
-                If lbNumPixX >= 0 And lbNumPixX <= (lo_EBSD.NbpixX - 1) And lbNumPixY >= 0 And lbNumPixY <= (lo_EBSD.NbpixY - 1) Then
-                    Dim phi1 As Single = lo_EBSD.Phi1(lbNumPixX, lbNumPixY)
-                    Dim phi As Single = lo_EBSD.Phi0(lbNumPixX, lbNumPixY)
-                    Dim phi2 As Single = lo_EBSD.Phi2(lbNumPixX, lbNumPixY)
-
-                    Dim a As Single
-                    Dim b As Single
-                    Dim c As Single
-                    Dim albet As Single
-                    Dim gambet As Single
-                    Dim gamal As Single
-                    Dim symm As String
-                    ' Phase 0 is shown as unindexed with zero angles, and the lattice values stay
-                    ' unset.
-                    If lo_EBSD.Phase(lbNumPixX, lbNumPixY) <> 0 Then
-                        a = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_a
-                        b = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).Latt_b
-                        c = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_c
-                        albet = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_al
-                        gambet = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_be
-                        gamal = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_ga
-                        symm = lo_EBSD.LesSyms(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1)
-                    Else
-                        symm = "NONINDEX"
-                        phi1 = 0
-                        phi = 0
-                        phi2 = 0
-                    End If
-                    la_phase_courante = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1)
-                    Lattice3D.change_Orientation(phi1, phi, phi2, la_phase_courante, currentmap.lescouleurdelamap(lbNumPixX, lbNumPixY))
-                    Lattice3D.lblPhase.Text = "Phase: " & lo_EBSD.Phase(lbNumPixX, lbNumPixY).ToString
-                    Lattice3D.lblEuler.Text = "Euler: " & Math.Round(lo_EBSD.Phi1(lbNumPixX, lbNumPixY) * 180 / 3.1416, 2).ToString & ", " & Math.Round(lo_EBSD.Phi0(lbNumPixX, lbNumPixY) * 180 / 3.1416, 2).ToString & ", " & Math.Round(lo_EBSD.Phi2(lbNumPixX, lbNumPixY) * 180 / 3.1416, 2).ToString
-                    Lattice3D.lblMAD.Text = "MAD: " & CSng(lo_EBSD.MAD(lbNumPixX, lbNumPixY)).ToString
-                    Lattice3D.lblBC.Text = "BC: " & lo_EBSD.BC(lbNumPixX, lbNumPixY).ToString
-                    Lattice3D.lblBS.Text = "BS: " & lo_EBSD.BS(lbNumPixX, lbNumPixY).ToString
-                    Lattice3D.lblPosition.Text = "X= " & Math.Round(Xposition, 2) & ", Y= " & Math.Round(Yposition, 2)
-                    ''coor Miller
-                    Dim vteuler_ As Single() = New Single(2) {}
-                    ' Euler_To_Miller takes the angles in degrees.
-                    vteuler_(0) = lo_EBSD.Phi1(lbNumPixX, lbNumPixY) * 180 / PI
-                    vteuler_(1) = lo_EBSD.Phi0(lbNumPixX, lbNumPixY) * 180 / PI
-                    vteuler_(2) = lo_EBSD.Phi2(lbNumPixX, lbNumPixY) * 180 / PI
-                    Dim one_millerself1 As Single() = New Single(5) {}
-                    Dim thesymsline_ As String = lo_EBSD.LesSyms(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1)
-                    ' The phase number is kept as a string. The "- 1" below converts it back to a
-                    ' number.
-                    Dim indiceDelaphasenum As String = CStr(lo_EBSD.Phase(lbNumPixX, lbNumPixY))
-                    one_millerself1 = PROF_Fit_Param.Euler_To_Miller(vteuler_, thesymsline_, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_a, lo_EBSD.les_phases(indiceDelaphasenum - 1).Latt_b, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_c, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_al, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_be, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_ga, RB_x_in_a.Checked)
-                    ' The first three values are the plane whose normal lies along z, and the last
-                    ' three the direction along x.
-                    Lattice3D.lbl_miller.Text = "(" & Math.Round(one_millerself1(0), 2).ToString & " " & Math.Round(one_millerself1(1), 2).ToString & " " & Math.Round(one_millerself1(2), 2).ToString & " ) // z" & vbCrLf & "[" & Math.Round(one_millerself1(3), 2).ToString & " " & Math.Round(one_millerself1(4), 2).ToString & " " & Math.Round(one_millerself1(5), 2).ToString & " ] // x"
-                End If
-            End If
+            ' Lattice3D hosts WPF, which Mono lacks: there the call fails to load, and the rest of
+            ' the local information still runs.
+            Try
+                local_info_Lattice3D(Xposition, Yposition)
+            Catch exp As TypeLoadException
+            End Try
 
             ''ici on trace les traces de l'utilisateur prévu donc id mais choisi par l'utilisateur
             If CB_ShowTrace.Checked Then
@@ -887,6 +835,68 @@ Partial Public Class EBSD_Interface
 
         Catch exp As Exception
         End Try
+    End Sub
+
+    ' Shows the orientation and lattice of the point under the cursor in the Lattice3D window, when open.
+    Private Sub local_info_Lattice3D(ByVal Xposition As Single, ByVal Yposition As Single)
+        If Lattice3D.IsHandleCreated = True Then
+
+
+            Dim lbNumPixX As Integer = Int(Xposition / lo_EBSD.stepX)
+            Dim lbNumPixY As Integer = Int(Yposition / lo_EBSD.stepY)
+            If lbNumPixX >= 0 And lbNumPixX <= (lo_EBSD.NbpixX - 1) And lbNumPixY >= 0 And lbNumPixY <= (lo_EBSD.NbpixY - 1) Then
+                Dim phi1 As Single = lo_EBSD.Phi1(lbNumPixX, lbNumPixY)
+                Dim phi As Single = lo_EBSD.Phi0(lbNumPixX, lbNumPixY)
+                Dim phi2 As Single = lo_EBSD.Phi2(lbNumPixX, lbNumPixY)
+
+                Dim a As Single
+                Dim b As Single
+                Dim c As Single
+                Dim albet As Single
+                Dim gambet As Single
+                Dim gamal As Single
+                Dim symm As String
+                ' Phase 0 is shown as unindexed with zero angles, and the lattice values stay
+                ' unset.
+                If lo_EBSD.Phase(lbNumPixX, lbNumPixY) <> 0 Then
+                    a = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_a
+                    b = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).Latt_b
+                    c = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_c
+                    albet = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_al
+                    gambet = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_be
+                    gamal = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1).latt_ga
+                    symm = lo_EBSD.LesSyms(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1)
+                Else
+                    symm = "NONINDEX"
+                    phi1 = 0
+                    phi = 0
+                    phi2 = 0
+                End If
+                la_phase_courante = lo_EBSD.les_phases(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1)
+                Lattice3D.change_Orientation(phi1, phi, phi2, la_phase_courante, currentmap.lescouleurdelamap(lbNumPixX, lbNumPixY))
+                Lattice3D.lblPhase.Text = "Phase: " & lo_EBSD.Phase(lbNumPixX, lbNumPixY).ToString
+                Lattice3D.lblEuler.Text = "Euler: " & Math.Round(lo_EBSD.Phi1(lbNumPixX, lbNumPixY) * 180 / 3.1416, 2).ToString & ", " & Math.Round(lo_EBSD.Phi0(lbNumPixX, lbNumPixY) * 180 / 3.1416, 2).ToString & ", " & Math.Round(lo_EBSD.Phi2(lbNumPixX, lbNumPixY) * 180 / 3.1416, 2).ToString
+                Lattice3D.lblMAD.Text = "MAD: " & CSng(lo_EBSD.MAD(lbNumPixX, lbNumPixY)).ToString
+                Lattice3D.lblBC.Text = "BC: " & lo_EBSD.BC(lbNumPixX, lbNumPixY).ToString
+                Lattice3D.lblBS.Text = "BS: " & lo_EBSD.BS(lbNumPixX, lbNumPixY).ToString
+                Lattice3D.lblPosition.Text = "X= " & Math.Round(Xposition, 2) & ", Y= " & Math.Round(Yposition, 2)
+                ''coor Miller
+                Dim vteuler_ As Single() = New Single(2) {}
+                ' Euler_To_Miller takes the angles in degrees.
+                vteuler_(0) = lo_EBSD.Phi1(lbNumPixX, lbNumPixY) * 180 / PI
+                vteuler_(1) = lo_EBSD.Phi0(lbNumPixX, lbNumPixY) * 180 / PI
+                vteuler_(2) = lo_EBSD.Phi2(lbNumPixX, lbNumPixY) * 180 / PI
+                Dim one_millerself1 As Single() = New Single(5) {}
+                Dim thesymsline_ As String = lo_EBSD.LesSyms(lo_EBSD.Phase(lbNumPixX, lbNumPixY) - 1)
+                ' The phase number is kept as a string. The "- 1" below converts it back to a
+                ' number.
+                Dim indiceDelaphasenum As String = CStr(lo_EBSD.Phase(lbNumPixX, lbNumPixY))
+                one_millerself1 = PROF_Fit_Param.Euler_To_Miller(vteuler_, thesymsline_, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_a, lo_EBSD.les_phases(indiceDelaphasenum - 1).Latt_b, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_c, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_al, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_be, lo_EBSD.les_phases(indiceDelaphasenum - 1).latt_ga, RB_x_in_a.Checked)
+                ' The first three values are the plane whose normal lies along z, and the last
+                ' three the direction along x.
+                Lattice3D.lbl_miller.Text = "(" & Math.Round(one_millerself1(0), 2).ToString & " " & Math.Round(one_millerself1(1), 2).ToString & " " & Math.Round(one_millerself1(2), 2).ToString & " ) // z" & vbCrLf & "[" & Math.Round(one_millerself1(3), 2).ToString & " " & Math.Round(one_millerself1(4), 2).ToString & " " & Math.Round(one_millerself1(5), 2).ToString & " ] // x"
+            End If
+        End If
     End Sub
 
 End Class

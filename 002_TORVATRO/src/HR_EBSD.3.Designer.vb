@@ -131,7 +131,8 @@ Partial Class HR_EBSD
         '
         'ImgList_Colorbar
         '
-        Me.ImgList_Colorbar.ImageStream = CType(resources.GetObject("ImgList_Colorbar.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The stream's three colour-bar images are not in the sources: blank placeholders stand for them.
+        Me.ImgList_Colorbar.Images.AddRange({New Bitmap(100, 16), New Bitmap(100, 16), New Bitmap(100, 16)})
         Me.ImgList_Colorbar.TransparentColor = System.Drawing.Color.Transparent
         Me.ImgList_Colorbar.Images.SetKeyName(0, "COLORBAR_TORVATRO_100.jpg")
         Me.ImgList_Colorbar.Images.SetKeyName(1, "COLORBAR_TORVATRO_JET_100.jpg")

@@ -139,6 +139,12 @@ Partial Public Class IPF
     End Sub
 
 
+    ' EBSD3D hosts WPF, which Mono lacks: its a-axis choice is read apart, so that the routines
+    ' naming it still load there for the other data types.
+    Private Function EBSD3D_RB(ByVal y_in_a As Boolean) As RadioButton
+        Return If(y_in_a, EBSD3D.RB_y_in_a, EBSD3D.RB_x_in_a)
+    End Function
+
     ''' <summary>
     ''' Copies the form's display settings into figure lafig. It needs an item selected in
     ''' CB_colorchannel, and in CB_evol when all figures share levels, otherwise
@@ -284,9 +290,9 @@ Partial Public Class IPF
                     End If
 
                 Case "E_3D"
-                    If EBSD3D.RB_x_in_a.Checked Then
+                    If EBSD3D_RB(False).Checked Then
                         .la_phase.hexa_conv = "X_in_A"   'x // a
-                    ElseIf EBSD3D.RB_y_in_a.Checked Then
+                    ElseIf EBSD3D_RB(True).Checked Then
                         .la_phase.hexa_conv = "Y_in_A"   'y // a
                     End If
 

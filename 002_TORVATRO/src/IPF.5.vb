@@ -302,9 +302,9 @@ Partial Public Class IPF
                                         End If
                                     End With
                                 Case "E_3D"
-                                    With EBSD3D
+                                    With EBSD3D_RB(False)
 
-                                        If .RB_x_in_a.Checked = True Then
+                                        If .Checked = True Then
                                             Le_point.X = laconvergence_cut_off * Math.Cos((30 - Phi_actuel) * rad) * Math.Sin(Khi_actuel * rad)
                                             Le_point.Y = laconvergence_cut_off * Math.Sin((30 - Phi_actuel) * rad) * Math.Sin(Khi_actuel * rad)
                                             Le_point.Z = laconvergence_cut_off * Math.Cos(Khi_actuel * rad)

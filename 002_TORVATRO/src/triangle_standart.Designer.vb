@@ -879,7 +879,8 @@ Partial Class triangle_standart
         '
         'ImageList1
         '
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The stream's three colour-bar images are not in the sources: blank placeholders stand for them.
+        Me.ImageList1.Images.AddRange({New Bitmap(100, 16), New Bitmap(100, 16), New Bitmap(100, 16)})
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
         Me.ImageList1.Images.SetKeyName(0, "COLORBAR_TORVATRO_100.jpg")
         Me.ImageList1.Images.SetKeyName(1, "COLORBAR_TORVATRO_JET_100.jpg")
