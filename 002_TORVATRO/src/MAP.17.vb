@@ -58,6 +58,16 @@ Partial Public Class MAP
             leMin = EBSD_Interface.NUD_MinAngle_Int.Value
             leMax = EBSD_Interface.NUD_MaxAngle_Int.Value
         End If
+        ' The grain shape maps take the custom scale of the shape factor panel when it is ticked.
+        If EBSD_Interface.CB_custom_aspect_ratio.Checked Then
+            If nommap = "Aspect Rat" Then
+                leMin = EBSD_Interface.NUD_aspect_ratio_min.Value
+                leMax = EBSD_Interface.NUD_aspect_ratio_max.Value
+            ElseIf nommap = "Inclinatio" Then
+                leMin = EBSD_Interface.NUD_aspect_angle_min.Value
+                leMax = EBSD_Interface.NUD_aspect_angle_max.Value
+            End If
+        End If
 
 
         'Calcul de la scale de couleur
