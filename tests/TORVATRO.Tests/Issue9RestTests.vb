@@ -90,4 +90,43 @@ Public Class Issue9RestTests
         Assert.True(File.Exists(Path.Combine(dossier, "TORVATRO_report_2.png")))
     End Sub
 
+    ' The tables of an irregular pole figure whose points sit at cell centres of the standard
+    ' 5-degree grid are those of the grid: P(l,n) and its ring integral at the point's
+    ' declination, cos of the azimuth orders at the point.
+    <Fact>
+    Public Sub XrayIrregularTables_MatchTheGridAtCellCentres()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Dim pas = 5 * Math.PI / 180
+        Pose(tf, "Lmaxp", 6) : Pose(tf, "Nb_Case", 72) : Pose(tf, "Nb_Couronne", 18) : Pose(tf, "Nb_Couronne_Exp", 18)
+        Pose(tf, "Pas_Azimuth_deg", 5.0F) : Pose(tf, "Pas_Azimuth_rad", pas) : Pose(tf, "Pas_Decli_deg", 5.0F) : Pose(tf, "Pas_Decli_rad", pas)
+        For Each t In {"TCOS", "TSIN", "PCOS", "PSIN"}
+            Pose(tf, t, New Double(72, 47) {})
+        Next
+        Appelle(tf, "Calcul_Qlmn")
+        Appelle(tf, "CALCSP_XRAY_GR")
+        Dim plnk = CType(CType(Lit(tf, "PLNK"), Double(,)).Clone(), Double(,))
+        Dim pplnk = CType(CType(Lit(tf, "PPLNK"), Double(,)).Clone(), Double(,))
+        ' Point 1 in ring 4 (17.5 degrees), point 2 in ring 13 (62.5 degrees), cell 3 (12.5 degrees).
+        Dim decli(2, 1), azim(2, 1), pas_d(2, 1), pas_a(2, 1) As Double
+        decli(1, 1) = 3.5 * pas : decli(2, 1) = 12.5 * pas
+        For k = 1 To 2
+            azim(k, 1) = 2.5 * pas : pas_d(k, 1) = pas : pas_a(k, 1) = pas
+        Next
+        Pose(tf, "Decli_Rec", decli) : Pose(tf, "Azimuth_Rec", azim) : Pose(tf, "Pas_Decli_Rec", pas_d) : Pose(tf, "Pas_Azimuth_Rec", pas_a)
+        CType(Lit(tf, "Nb_data_Rec"), Integer())(1) = 2
+
+        Appelle(tf, "CALCSP_Xray", 1)
+
+        Dim plnk_i = CType(Lit(tf, "PLNK_irreg"), Double(,,))
+        Dim pplnk_i = CType(Lit(tf, "PPLNK_irreg"), Double(,,))
+        ' Rows of PLNK: degree 2 orders 0..2 are 1..3, degree 4 orders 0..4 are 4..8, degree 6 9..15.
+        For Each ligne In {({1, 1, 1}), ({3, 1, 3}), ({4, 2, 1}), ({6, 2, 3}), ({13, 3, 5})}
+            Assert.Equal(plnk(ligne(0), 4), plnk_i(ligne(1), ligne(2), 1), 9)
+            Assert.Equal(plnk(ligne(0), 13), plnk_i(ligne(1), ligne(2), 2), 9)
+            Assert.Equal(pplnk(ligne(0), 4), pplnk_i(ligne(1), ligne(2), 1), 9)
+            Assert.Equal(pplnk(ligne(0), 13), pplnk_i(ligne(1), ligne(2), 2), 9)
+        Next
+        Assert.Equal(Math.Cos(3 * 2.5 * pas), CType(Lit(tf, "TCOS"), Double(,))(1, 4), 9)
+    End Sub
+
 End Class
