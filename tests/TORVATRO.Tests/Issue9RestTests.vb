@@ -129,4 +129,52 @@ Public Class Issue9RestTests
         Assert.Equal(Math.Cos(3 * 2.5 * pas), CType(Lit(tf, "TCOS"), Double(,))(1, 4), 9)
     End Sub
 
+    ' Cubic X-ray analysis: the pole figure coefficients computed from a cubic ODF (degrees 4 to 8)
+    ' for the (100), (111) and (110) figures give that ODF back through the least-squares fit.
+    <Fact>
+    Public Sub CubicPoleFigureCoefficients_GiveTheOdfBack()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Dim pas = 5 * Math.PI / 180
+        Pose(tf, "Lmaxp", 8) : Pose(tf, "Nb_Case", 72) : Pose(tf, "Nb_Couronne", 18) : Pose(tf, "Nb_Couronne_Exp", 18)
+        Pose(tf, "Pas_Azimuth_deg", 5.0F) : Pose(tf, "Pas_Azimuth_rad", pas) : Pose(tf, "Pas_Decli_deg", 5.0F) : Pose(tf, "Pas_Decli_rad", pas)
+        Pose(tf, "NbFigure", 3) : Pose(tf, "Nb_Figure_Exp", 3) : Pose(tf, "Nb_Figure_Sup", 0)
+        For Each t In {"TCOS", "TSIN", "PCOS", "PSIN"}
+            Pose(tf, t, New Double(72, 47) {})
+        Next
+        Pose(tf, "vfpp", New Double(72, 19, 3) {})
+        Appelle(tf, "MdeL_Cub", Lit(tf, "MdL"))
+        Appelle(tf, "Calcul_Qlmn")
+        Appelle(tf, "CSYMP", 8)
+        Appelle(tf, "CALCSP_XRAY_GR")
+        Dim hir = CType(Lit(tf, "HIR"), Double(,))
+        hir(2, 1) = Math.PI / 4 : hir(2, 2) = Math.Acos(1 / Math.Sqrt(3))
+        hir(3, 2) = Math.PI / 4
+        Appelle(tf, "CKLMHi")
+        Dim c = CType(Lit(tf, "Coef_C"), Double(,,)), ci = CType(Lit(tf, "Coef_CI"), Double(,,))
+        Dim mdl = CType(Lit(tf, "MdL"), Integer())
+        Dim hasard As New Random(3)
+        Dim odf(8, 1, 9), odf_i(8, 1, 9) As Double
+        For l = 4 To 8 Step 2
+            For n = 1 To l + 1
+                odf(l, 1, n) = hasard.NextDouble() - 0.5
+                If n > 1 Then odf_i(l, 1, n) = hasard.NextDouble() - 0.5
+                c(l, 1, n) = odf(l, 1, n) : ci(l, 1, n) = odf_i(l, 1, n)
+            Next
+        Next
+        For k = 1 To 3
+            Appelle(tf, "CALFPW_XRAY_CUB_GR", k, 0)
+        Next
+        Array.Clear(c, 0, c.Length) : Array.Clear(ci, 0, ci.Length)
+
+        Appelle(tf, "CLMUNC_CUB")
+
+        For l = 4 To 8 Step 2
+            Assert.Equal(1, mdl(l))
+            For n = 1 To l + 1
+                Assert.Equal(odf(l, 1, n), c(l, 1, n), 8)
+                Assert.Equal(odf_i(l, 1, n), ci(l, 1, n), 8)
+            Next
+        Next
+    End Sub
+
 End Class
