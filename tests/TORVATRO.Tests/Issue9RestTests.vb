@@ -2,9 +2,8 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
 
-' The rest of issue 9: VPSC hardening and twinning, Bruker XML maps and the cubic X-ray texture
-' analysis, through the program's own code. (HR_EBSD holds WPF fields, so it cannot load under
-' Mono.)
+' The rest of issue 9: VPSC hardening and twinning, Bruker XML maps and the session report,
+' through the program's own code. (HR_EBSD holds WPF fields, so it cannot load under Mono.)
 Public Class Issue9RestTests
 
     Private Const Tout As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
@@ -70,6 +69,25 @@ Public Class Issue9RestTests
         Dim lu = CType(Programme("EBSD").GetMethod("findxmlbalise", Tout).Invoke(Nothing, New Object() {"PhaseMap", fichier}), Single())
 
         Assert.Equal(valeurs, lu)
+    End Sub
+
+    ' Two figures added to the session report: one report file, both titles in order.
+    <Fact>
+    Public Sub SessionReport_GathersTheAddedFigures()
+        Dim decl = Programme("ModulepublicDeclarations")
+        Dim dossier = Path.Combine(Path.GetTempPath(), "report_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dossier)
+        decl.GetField("DIR_REPORT").SetValue(Nothing, dossier)
+        decl.GetField("RPT_ouvert").SetValue(Nothing, False)
+        Dim ajoute = Programme("Rapport_Functions").GetMethod("Ajoute_image_au_rapport", Tout)
+
+        ajoute.Invoke(Nothing, New Object() {New Drawing.Bitmap(8, 6), "Distribution: GOS"})
+        ajoute.Invoke(Nothing, New Object() {New Drawing.Bitmap(4, 4), "Pole figures: sample"})
+
+        Dim texte = File.ReadAllText(Path.Combine(dossier, "TORVATRO_report.pdf"))
+        Assert.True(texte.IndexOf("Distribution: GOS") >= 0)
+        Assert.True(texte.IndexOf("Pole figures: sample") > texte.IndexOf("Distribution: GOS"))
+        Assert.True(File.Exists(Path.Combine(dossier, "TORVATRO_report_2.png")))
     End Sub
 
     ' The tables of an irregular pole figure whose points sit at cell centres of the standard
