@@ -34,6 +34,7 @@ Partial Public Class Detect2D
             NUD_pic_end_6.ValueChanged, NUD_pic_end_7.ValueChanged, NUD_pic_end_8.ValueChanged, _
             NUD_pic_end_9.ValueChanged, NUD_Distance.ValueChanged, NUD_Xcentre.ValueChanged, _
             NUD_Ycentre.ValueChanged
+        If Not IsHandleCreated Then Exit Sub
         Check_All_NUD()
         If Lo_X_2D IsNot Nothing AndAlso Flag_Calcul_Auto Then
             Trace_Cliche_Courant()
@@ -45,6 +46,7 @@ Partial Public Class Detect2D
     ''' peak count of each phase in lecture_param.
     ''' </summary>
     Private Sub NUD_nbfigure_ValueChanged(sender As Object, e As EventArgs) Handles NUD_nbfigure.ValueChanged
+        If Not IsHandleCreated Then Exit Sub
         Dim les_pans() As Panel = {Pan_0, Pan_1, Pan_2, Pan_3, Pan_4, Pan_5, Pan_6, Pan_7, Pan_8, Pan_9}
         For i As Integer = 0 To 9
             Pan_FDP_Visible(i) = i < NUD_nbfigure.Value
@@ -59,6 +61,7 @@ Partial Public Class Detect2D
     ''' The phase panels follow the number of phases, and a row can only name one of them.
     ''' </summary>
     Private Sub NUD_nbphase_ValueChanged(sender As Object, e As EventArgs) Handles NUD_nbphase.ValueChanged
+        If Not IsHandleCreated Then Exit Sub
         For Each NUD As NumericUpDown In {NUD_Ph_0, NUD_Ph_1, NUD_Ph_2, NUD_Ph_3, NUD_Ph_4, NUD_Ph_5, NUD_Ph_6, NUD_Ph_7, NUD_Ph_8, NUD_Ph_9}
             NUD.Maximum = NUD_nbphase.Value
         Next
@@ -68,6 +71,7 @@ Partial Public Class Detect2D
     End Sub
 
     Private Sub CB_Auto_Redraw_CheckedChanged(sender As Object, e As EventArgs) Handles CB_Auto_Redraw.CheckedChanged
+        If Not IsHandleCreated Then Exit Sub
         Flag_Calcul_Auto = CB_Auto_Redraw.Checked
     End Sub
 
@@ -88,7 +92,7 @@ Partial Public Class Detect2D
     ''' one.
     ''' </summary>
     Private Sub RdB_Canal_CheckedChanged(sender As Object, e As EventArgs) Handles RdB_Canal_Intensite.CheckedChanged, RdB_Canal_2Theta.CheckedChanged, RdB_Canal_Gamma.CheckedChanged, RdB_Canal_Phi.CheckedChanged, RdB_Canal_Khi.CheckedChanged, RdB_Canal_Sum.CheckedChanged
-        If CType(sender, RadioButton).Checked AndAlso Lo_X_2D IsNot Nothing AndAlso Flag_Calcul_Auto Then
+        If IsHandleCreated AndAlso CType(sender, RadioButton).Checked AndAlso Lo_X_2D IsNot Nothing AndAlso Flag_Calcul_Auto Then
             Trace_tout()
         End If
     End Sub

@@ -55,7 +55,7 @@ Partial Public Class EBSD_Interface
     ''' (which rebuilds the variants) and its angle window is preset.
     ''' </summary>
     Private Sub CB_Twin_Variant_Fullmap_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CB_Twin_Variant_Fullmap.SelectedIndexChanged
-        If CB_Twin_Variant_Fullmap.SelectedItem Is Nothing Or lo_EBSD Is Nothing Then Exit Sub
+        If Not IsHandleCreated OrElse CB_Twin_Variant_Fullmap.SelectedItem Is Nothing OrElse lo_EBSD Is Nothing Then Exit Sub
         CB_Ideal.SelectedItem = CB_Twin_Variant_Fullmap.SelectedItem
         Try
             read_twin_variant(True)

@@ -11,6 +11,7 @@ Partial Public Class PROFILES
             NUD_bgd_sta_0.ValueChanged, NUD_bgd_end_0.ValueChanged, NUD_bgd_sta_1.ValueChanged, NUD_bgd_end_1.ValueChanged, _
             NUD_bgd_sta_2.ValueChanged, NUD_bgd_end_2.ValueChanged, NUD_bgd_sta_3.ValueChanged, NUD_bgd_end_3.ValueChanged, _
             NUD_bgd_sta_4.ValueChanged, NUD_bgd_end_4.ValueChanged
+        If Not IsHandleCreated Then Exit Sub
         checknud_bgd(NUD_bgd_sta_0, NUD_bgd_end_0)
         checknud_bgd(NUD_bgd_sta_1, NUD_bgd_end_1)
         checknud_bgd(NUD_bgd_sta_2, NUD_bgd_end_2)

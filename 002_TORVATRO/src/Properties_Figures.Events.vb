@@ -27,7 +27,7 @@ Partial Public Class Properties_Figures
     End Sub
 
     Private Sub Levels_Changed(sender As Object, e As EventArgs) Handles NUD_nblevel.ValueChanged, CB_evol_Textures.SelectedIndexChanged, CB_levelcolor_Textures.SelectedIndexChanged
-        If Lo_XIPF_Properties Is Nothing Then Exit Sub
+        If Not IsHandleCreated OrElse Lo_XIPF_Properties Is Nothing Then Exit Sub
         actualise_Panel_levels(CSng(NUD_maxlevel.Value), CSng(NUD_minlevel.Value))
         Trace_Figure()
     End Sub

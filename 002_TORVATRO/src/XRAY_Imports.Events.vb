@@ -54,6 +54,17 @@ Partial Public Class XRAY_Imports
         choix_constructeur(btn_ResMat, "RESMAT", "FP2", "FAS", "HPF", "EPF", "TCF")
     End Sub
 
+    ''' <summary>
+    ''' KU Velvitec plf files carry no khi range: the Khi min and max boxes are shown for it.
+    ''' </summary>
+    Private Sub btn_KU_Velvitec_Click(sender As Object, e As EventArgs) Handles btn_KU_Velvitec.Click
+        choix_constructeur(btn_KU_Velvitec, "KU", "PLF", "PVH")
+        Lbl_Khi_Max.Visible = True
+        Lbl_Khi_Min.Visible = True
+        TB_Khi_Max.Visible = True
+        TB_Khi_Min.Visible = True
+    End Sub
+
     Private Sub btn_LABOTEX_Click(sender As Object, e As EventArgs) Handles btn_LABOTEX.Click
         choix_constructeur(btn_LABOTEX, "LABOTEX", "PPF", "POW")
     End Sub
