@@ -102,7 +102,11 @@ Partial Public Class Detect2D
     ''' </summary>
     Private Sub Btn_ADPlevel_Click(sender As Object, e As EventArgs) Handles Btn_ADPlevel.Click
         If Lo_X_2D Is Nothing Then Exit Sub
+        ' The rows are filled with the redraw held back, then the frame is drawn once.
+        Dim auto As Boolean = Flag_Calcul_Auto
+        Flag_Calcul_Auto = False
         Trouve_2theta()
+        Flag_Calcul_Auto = auto
         Corrige_tout()
         Trace_tout()
     End Sub
