@@ -16,7 +16,7 @@ Partial Public Class Dico_Indexation
         init_panel_data_info()
 
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini") 'read intensities or wyckoff positions for atoms
+        Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini") 'read intensities or wyckoff positions for atoms
         Tableau_periodique.read_atome() 'read atom type and symbol
         ' Items(0) throws if CbB_Color has no entries, so the list must already be filled.
         Me.CbB_Color.SelectedItem = Me.CbB_Color.Items(0)

@@ -254,7 +254,7 @@ Partial Public Class Dico_Indexation
 
         'on charge les res diffraction pour la phase courante ainsi que le motif associe
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
 
         asy = la_phase_courante.latt_a

@@ -98,7 +98,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 1
                 t_parent = False
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "K.-S.: {111}g//{110}a - <1-10>g//<1-11>a"
                 h1 = 1
                 k1 = 1
@@ -114,7 +114,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 1
                 t_parent = False
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "N.-W.: {111}g//{110}a - <0-11>g//<001>a"
                 h1 = 1
                 k1 = 1
@@ -130,7 +130,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 1
                 t_parent = False
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "G.-T.: {111}g//{110}a - <-12-1>g//<1-10>a"
                 h1 = 1
                 k1 = 1
@@ -146,7 +146,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = False
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "G.T'.: {110}g//{111}a - <133>g//<123>a"
                 h1 = 1
                 k1 = 1
@@ -162,7 +162,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 3
                 t_parent = False
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Pitsch: {001}g//{-101}a - <110>g//<111>a"
                 h1 = 0
                 k1 = 0
@@ -178,7 +178,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 1
                 t_parent = False
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Ti2/Alum: {110}//{001} - <1-11>//<110>"
                 h1 = 1
                 k1 = 1
@@ -194,7 +194,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = False
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Nishi: {0001}//{111} - <10-10>//<1-10>"
                 h1 = 0
                 k1 = 0
@@ -210,7 +210,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Burgers: {0001}//{110} - <11-20>//<1-11>"
                 h1 = 0
                 k1 = 0
@@ -226,7 +226,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 1
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Crawley: {0001}//{111} - <11-20>//<11-2>"
                 h1 = 0
                 k1 = 0
@@ -242,7 +242,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = -2
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Gjonnes-Ostmoe: {0001}//{110} - <11-20>//<1-12>"
                 h1 = 0
                 k1 = 0
@@ -258,7 +258,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 2
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Porter: {1-21-1}//{110} - <10-10>//<1-10>"
                 h1 = 1
                 k1 = -2
@@ -274,7 +274,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "gTi/Alum: {0001}//{111} - <11-20>hcp//<1-10>"
                 h1 = 0
                 k1 = 0
@@ -290,7 +290,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Nishi: {0001}//{111} - <11-20>//<1-10>"
                 h1 = 0
                 k1 = 0
@@ -306,7 +306,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Burgers: {0001}//{110} - <10-10>//<1-11>"
                 h1 = 0
                 k1 = 0
@@ -322,7 +322,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 1
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Crawley: {0001}//{111} - <10-10>//<11-2>"
                 h1 = 0
                 k1 = 0
@@ -338,7 +338,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = -2
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Gjonnes-Ostmoe: {0001}//{110} - <10-10>//<1-12>"
                 h1 = 0
                 k1 = 0
@@ -354,7 +354,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 2
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "Porter: {0-11-1}//{110} - <2-1-10>//<1-10>"
                 h1 = 0
                 k1 = -1
@@ -370,7 +370,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
             Case "gTi/Alum: {0001}//{111}- <10-10>hcp//<1-10>"
                 h1 = 0
                 k1 = 0
@@ -386,7 +386,7 @@ Module EBSD_Grain_Reconstruction
                 l22 = 0
                 t_parent = True
                 t_child = False
-                structure_phase = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+                structure_phase = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
         End Select
 
         Ri.x = h1

@@ -103,7 +103,7 @@ Partial Public Class EBSD_Interface
                 m = 1
 
                 ' Every Case loads the same phase file into slot 3 of phases_test.
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Bai"
             Case "K.-S.: {111}g//{110}a - <1-10>g//<1-11>a"
                 a = 1
@@ -122,7 +122,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 1
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "K-S"
             Case "N.-W.: {111}g//{110}a - <0-11>g//<001>a"
                 a = 1
@@ -141,7 +141,7 @@ Partial Public Class EBSD_Interface
                 l = 0
                 m = 1
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "N-W"
             Case "G.-T.: {111}g//{110}a - <-12-1>g//<1-10>a"
                 a = 1
@@ -160,7 +160,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "G-T"
             Case "G.T'.: {110}g//{111}a - <133>g//<123>a"
                 a = 1
@@ -179,7 +179,7 @@ Partial Public Class EBSD_Interface
                 l = 2
                 m = 3
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "GT'"
             Case "Pitsch: {001}g//{-101}a - <110>g//<111>a"
                 a = 0
@@ -198,7 +198,7 @@ Partial Public Class EBSD_Interface
                 l = 1
                 m = 1
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Pit"
             Case "Ti2/Alum: {110}//{001} - <1-11>//<110>"
                 a = 1
@@ -217,7 +217,7 @@ Partial Public Class EBSD_Interface
                 l = 1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Ti2"
             Case "Nishi: {0001}//{111} - <10-10>//<1-10>"
                 a = 0
@@ -236,7 +236,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Nishi"
             Case "Burgers: {0001}//{110} - <11-20>//<1-11>"
                 a = 0
@@ -255,7 +255,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 1
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Burgers"
             Case "Crawley: {0001}//{111} - <11-20>//<11-2>"
                 a = 0
@@ -274,7 +274,7 @@ Partial Public Class EBSD_Interface
                 l = 1
                 m = -2
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Crawley"
             Case "Gjonnes-Ostmoe: {0001}//{110} - <11-20>//<1-12>"
                 a = 0
@@ -293,7 +293,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 2
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Gjonnes"
             Case "Porter: {1-21-1}//{110} - <10-10>//<1-10>"
                 a = 1
@@ -312,7 +312,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Porter"
             Case "gTi/Alum: {0001}//{111} - <11-20>hcp//<1-10>"
                 a = 0
@@ -331,7 +331,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "gTi"
             Case "Nishi: {0001}//{111} - <11-20>//<1-10>"
                 a = 0
@@ -350,7 +350,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Nishi"
             Case "Burgers: {0001}//{110} - <10-10>//<1-11>"
                 a = 0
@@ -369,7 +369,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 1
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Burgers"
             Case "Crawley: {0001}//{111} - <10-10>//<11-2>"
                 a = 0
@@ -388,7 +388,7 @@ Partial Public Class EBSD_Interface
                 l = 1
                 m = -2
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Crawley"
             Case "Gjonnes-Ostmoe: {0001}//{110} - <10-10>//<1-12>"
                 a = 0
@@ -407,7 +407,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 2
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Gjonnes"
             Case "Porter: {0-11-1}//{110} - <2-1-10>//<1-10>"
                 a = 0
@@ -426,7 +426,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "Porter"
             Case "gTi/Alum: {0001}//{111} - <10-10>hcp//<1-10>"
                 a = 0
@@ -445,7 +445,7 @@ Partial Public Class EBSD_Interface
                 l = -1
                 m = 0
 
-                TORVATRO.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                TORVATRO.Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
                 GR_csl_nickname(0) = "gTi"
         End Select
         ' ReDim Preserve keeps what index 0 already held. Gr_csl_dir_tol is resized but not

@@ -19,7 +19,7 @@ Partial Public Class ECCI_Diffraction_Condition
         ' The default frame uses the Euler angles (pi, 0, 0) in radians, the same as btn_3_Click.
         mat_rot_frame = EULER1D(s1, s2, s3)
         mat_rot_frame = clean_mat_rot(mat_rot_frame, 0.000001!)
-        la_phase_courante = phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+        la_phase_courante = Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
 
         actualise_la_phase()
         ' From here on, ticking a node or choosing a frame button recalculates straight away.

@@ -95,7 +95,7 @@ Partial Public Class ECCI_Diffraction_Condition
         lbl_phase_name.Text = la_phase_courante.Nom
         lbl_sym.Text = la_phase_courante.SystemCrist
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
         ' NumericUpDown rejects a Value outside its Minimum and Maximum with an exception, so the
         ' phase lattice values must fit the control ranges.

@@ -15,12 +15,12 @@ Partial Public Class EDUCATION_Miller_indices
         ' The default phase must be loaded before the labels read its name and crystal system, and
         ' before laphase_common takes its copy.
         numero_phase_courante = 1
-        phases_test.load_default_phases()
+        Phases_IO.load_default_phases()
         lbl_phase_name.Text = la_phase_courante.Nom
         lbl_system.Text = la_phase_courante.SystemCrist
         laphase_common = la_phase_courante
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
 
         ' Only the first 16 flags are set, so btn_atom_CS must already hold at least 16 entries
@@ -44,7 +44,7 @@ Partial Public Class EDUCATION_Miller_indices
     Public Sub load_default_phases()
 
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
         la_phase_courante = phase_from_fichier_xml(mypath + "\torvatro_xml_db\TORVATRO_Al.xml")
 

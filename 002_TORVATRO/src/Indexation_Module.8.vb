@@ -854,7 +854,7 @@ Partial Public Module Indexation_Module
                     VectCoord_Z(i, 0) = Vect_Ref(2)
 
                     For a = 1 To Le_Wyck(.Spatial_Grp - 1).Multi(indice_Spt) - 1
-                        Mat_Transfo = Phases_Definition.Decortique_sym(Le_Wyck(.Spatial_Grp - 1).Equi(indice_Spt).Txt(a))
+                        Mat_Transfo = Phases_IO.Decortique_sym(Le_Wyck(.Spatial_Grp - 1).Equi(indice_Spt).Txt(a))
 
                         vecteur.X = Phases_Definition.Produit_Matrice_Vecteur(Mat_Transfo, Vect_Ref).X
                         vecteur.Y = Phases_Definition.Produit_Matrice_Vecteur(Mat_Transfo, Vect_Ref).Y

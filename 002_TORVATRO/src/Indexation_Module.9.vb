@@ -343,7 +343,7 @@ Partial Module Indexation_Module
                     ' Position 0 is the atom itself; each further operator of the site adds one
                     ' equivalent position, at most 199 per atom.
                     For i = 1 To Le_Wyck(.Spatial_Grp - 1).Multi(piHKL) - 1
-                        OrbSpe = Phases_Definition.Decortique_sym((Le_Wyck(.Spatial_Grp - 1).Equi(piHKL).Txt(i)))
+                        OrbSpe = Phases_IO.Decortique_sym((Le_Wyck(.Spatial_Grp - 1).Equi(piHKL).Txt(i)))
                         Creux_vect.x = CSng(Phases_Definition.Produit_Matrice_Vecteur(OrbSpe, OrbTemp).x)
                         Creux_vect.y = CSng(Phases_Definition.Produit_Matrice_Vecteur(OrbSpe, OrbTemp).y)
                         Creux_vect.z = CSng(Phases_Definition.Produit_Matrice_Vecteur(OrbSpe, OrbTemp).z)

@@ -30,7 +30,7 @@ Partial Public Class Lattice3D
         la_phase_courante = lo_EBSD.les_phases(0)
 
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
 
         Relit_Param()

@@ -89,7 +89,7 @@ Partial Public Class Module_Education
         ' With 0 the default phases load without a dialog. Any other value shows the phase dialog
         ' modally.
         If init = 0 Then
-            phases_test.load_default_phases()
+            Phases_IO.load_default_phases()
         Else
             phases_test.ShowDialog()
         End If
@@ -104,7 +104,7 @@ Partial Public Class Module_Education
         lbl_phase_spg.Text = la_phase_courante.Spatial_Grp.ToString
 
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
 
         la_phase_courante.rempli_structure_phase_from_space_groupe(229)

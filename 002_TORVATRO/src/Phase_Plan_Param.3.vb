@@ -31,7 +31,7 @@ Partial Public Class Phase_Plan_Param
     End Sub
 
     Private Sub Phase_Plan_Param_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        phases_test.load_default_phases()
+        Phases_IO.load_default_phases()
 
         NbPhases = 1
         ReDim les_phases(NbPhases - 1)

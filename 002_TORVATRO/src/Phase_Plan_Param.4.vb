@@ -246,7 +246,7 @@ Partial Public Class Phase_Plan_Param
         read_space_groupe()
         'on rempli la phase courante
         la_phase_courante.rempli_structure_phase_from_space_groupe(la_phase_courante.Spatial_Grp)
-        Phases_Definition.read_Wyckoff_ini(mypath & "\" & "INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath & "\" & "INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome() ' remplie : nom_de_famille()
         ReDim la_phase_courante.LesMatSyms(0)
         la_phase_courante.LesMatSyms(0) = matrices_de_sym(la_phase_courante) ' cree table lesmatsyms
@@ -367,7 +367,7 @@ Partial Public Class Phase_Plan_Param
             ' Slot 0 already holds the reduced base position, so operations start at index 1 and
             ' stop at Multi - 1.
             For pp = 1 To Le_Wyck(lephase.Spatial_Grp - 1).Multi(wyck_pos) - 1
-                mat = Phases_Definition.Decortique_sym(Le_Wyck(lephase.Spatial_Grp - 1).Equi(wyck_pos).Txt(pp))
+                mat = Phases_IO.Decortique_sym(Le_Wyck(lephase.Spatial_Grp - 1).Equi(wyck_pos).Txt(pp))
 
                 V1.X = Phases_Definition.Produit_Matrice_Vecteur(mat, VAt1).X
                 V1.Y = Phases_Definition.Produit_Matrice_Vecteur(mat, VAt1).Y

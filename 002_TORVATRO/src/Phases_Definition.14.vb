@@ -287,7 +287,7 @@ Partial Public Class Phases_Definition
                     ' Only Multi - 1 further positions are generated, and higher slots stay zero.
                     For j = 1 To Le_Wyck(.Spatial_Grp - 1).Multi(temp_Wyck) - 1
 
-                        Matrice_Sym = Decortique_sym(Le_Wyck(.Spatial_Grp - 1).Equi(temp_Wyck).Txt(j))
+                        Matrice_Sym = Phases_IO.Decortique_sym(Le_Wyck(.Spatial_Grp - 1).Equi(temp_Wyck).Txt(j))
 
                         Dim resultat As Point3D = Produit_Matrice_Vecteur(Matrice_Sym, tempo_coord)
                         '   On garde la position dans la maille
@@ -336,7 +336,7 @@ Partial Public Class Phases_Definition
                 Try
 
 
-                    la_phase_courante = phases_test.phase_from_fichier_xml(filepath)
+                    la_phase_courante = Phases_IO.phase_from_fichier_xml(filepath)
 
                     ' Enable_DGW stays False while the grid is rebuilt and returns to True only
                     ' when the whole load succeeds.

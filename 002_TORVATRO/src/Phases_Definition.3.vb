@@ -72,7 +72,7 @@ Partial Public Class Phases_Definition
 
             ' Only files that parse to a phase are listed, so combo box indices follow old_num_ok,
             ' not files_name.
-            structure_phases_temp = phases_test.phase_from_fichier_xml(files_name(i))
+            structure_phases_temp = Phases_IO.phase_from_fichier_xml(files_name(i))
             If Not structure_phases_temp Is Nothing Then
                 not_null = not_null + 1
                 ReDim Preserve old_num_ok(not_null - 1)

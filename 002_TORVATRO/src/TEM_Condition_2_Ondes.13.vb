@@ -373,7 +373,7 @@ Partial Public Class TEM_Condition_2_Ondes
         lbl_GR_ponc1.Text = la_phase_courante.Groupe_Ponc1
         lbl_GR_ponc2.Text = la_phase_courante.Groupe_Ponc2
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
         ' Setting a NumericUpDown value outside its Minimum..Maximum throws
         ' ArgumentOutOfRangeException, so lattice parameters must fit those ranges.
@@ -485,7 +485,7 @@ Partial Public Class TEM_Condition_2_Ondes
         phases_test.ShowDialog()
         ' The phase is re-read with the current maximum index, so a changed NUD_max_indices only
         ' takes effect on the next load.
-        la_phase_courante = phases_test.phase_from_fichier_xml(la_phase_courante.nom_du_fichier, CInt(NUD_max_indices.Value))
+        la_phase_courante = Phases_IO.phase_from_fichier_xml(la_phase_courante.nom_du_fichier, CInt(NUD_max_indices.Value))
         actualise_la_phase()
         actualise_Listview_famille()
         redraw_all()

@@ -10,7 +10,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
         If active_interface = True Then
             If les_phases(0) IsNot Nothing Then
-                la_phase_courante = phases_test.phase_from_fichier_xml(les_phases(0).nom_du_fichier, NUD_max_indices.Value)
+                la_phase_courante = Phases_IO.phase_from_fichier_xml(les_phases(0).nom_du_fichier, NUD_max_indices.Value)
                 actualise_la_phase()
                 actualise_Listview_famille()
                 redraw_all()

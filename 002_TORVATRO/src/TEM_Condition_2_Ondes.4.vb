@@ -117,7 +117,7 @@ Partial Public Class TEM_Condition_2_Ondes
         mat_rot_frame = clean_mat_rot(mat_rot_frame, 0.000001)
 
         '           LA PHASE COURANTE
-        la_phase_courante = phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_CoCrV.xml", NUD_max_indices.Value)
+        la_phase_courante = Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_CoCrV.xml", NUD_max_indices.Value)
 
         '           mise à jour pour la famille de plan considérée
         actualise_la_phase()

@@ -115,7 +115,7 @@ Partial Module TORVATRO_HDF5
         struct_TORVATRO_Phase.Electrical_Resistivity_uohm_cm = hdf5_read_single_H5T_NATIVE_FLOAT_2Darray(fileID, Chemin & "Electrical_Resistivity_uohm_cm")
         struct_TORVATRO_Phase.piezo_electric = hdf5_read_single_H5T_NATIVE_FLOAT_2Darray(fileID, Chemin & "piezo_electric")
         read_space_groupe()
-        Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
         '----Infer Spatial Grp from the crystallo-----
         If struct_TORVATRO_Phase.Spatial_Grp = 0 Or struct_TORVATRO_Phase.Spatial_Grp >= 231 Then

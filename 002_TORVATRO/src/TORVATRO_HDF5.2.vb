@@ -40,7 +40,7 @@ Partial Module TORVATRO_HDF5
             lEBSD.Nbphase = 1
             ReDim lEBSD.les_phases(0)
             ' The file path is built from mypath, so the phases folder must sit under it.
-            lEBSD.les_phases(0) = phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+            lEBSD.les_phases(0) = Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
         End If
 
         'Acquisition

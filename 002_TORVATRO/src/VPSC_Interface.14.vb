@@ -455,7 +455,7 @@ Partial Public Class VPSC_Interface
         Try
             ' A default phase is loaded first. If that fails, the dialog below still opens.
             la_phase_vpsc = New Structure_Phase
-            la_phase_vpsc = My.Forms.phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+            la_phase_vpsc = Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
         Catch ex As Exception
 
             Dim messIdChang2 As New MessageBox("Check your phase parameters", True, True, "echec")

@@ -125,9 +125,9 @@ ByVal oneover As Integer)
         If lbl_systcrist.Text = "Hexagonal" Then
             ' Symmetry always comes from these fixed phase files, chosen only by the crystal
             ' system label, and read from the phases folder under mypath.
-            DIFFRAC = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Mg.xml", 3)
+            DIFFRAC = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Mg.xml", 3)
         Else
-            DIFFRAC = phases_test.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
+            DIFFRAC = Phases_IO.phase_from_fichier_xml(mypath + "\phases\TORVATRO_Fe_alpha.xml", 3)
         End If
         Dim dt As DataTable = matrices_de_sym(DIFFRAC)
 

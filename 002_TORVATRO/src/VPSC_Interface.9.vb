@@ -284,7 +284,7 @@ Partial Public Class VPSC_Interface
         la_phase_vpsc = New Structure_Phase
         ' The default phase fills the lattice boxes before the control file is read, so they hold
         ' values even if both control files fail.
-        la_phase_vpsc = phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+        la_phase_vpsc = Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
         TB_a.Text = la_phase_vpsc.latt_a.ToString
         TB_b.Text = la_phase_vpsc.Latt_b.ToString
         TB_c.Text = la_phase_vpsc.latt_c.ToString
@@ -512,9 +512,9 @@ Partial Public Class VPSC_Interface
                 ' Compared as text after CDbl, so "120.0" also matches. Only gamma = 120 loads the
                 ' Mg phase file; everything else loads Fe alpha.
                 If TB_ga.Text = "120" Then
-                    la_phase_vpsc = phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Mg.xml", 3)
+                    la_phase_vpsc = Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Mg.xml", 3)
                 Else
-                    la_phase_vpsc = phases_test.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
+                    la_phase_vpsc = Phases_IO.phase_from_fichier_xml(mypath & "\phases\TORVATRO_Fe_alpha.xml", 3)
 
                 End If
 

@@ -9,7 +9,6 @@ Partial Public Class phases_test
     'Requise par le Concepteur Windows Form
 
     Private listsym() As Boolean = {False, False, False, False, False, False, False}
-    Dim atom_colorbar As String = "JMOL"
     Dim draw_ok As Boolean = False
     Dim flag_rempli_phases As Boolean = True
 

@@ -19,7 +19,7 @@ Partial Public Class phases_test
 
         Public_Functions.read_space_groupe()
 
-        Phases_Definition.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
+        Phases_IO.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
         Tableau_periodique.read_atome()
 
         CmB_Draw_Quality.SelectedItem = CmB_Draw_Quality.Items(2)
@@ -68,20 +68,6 @@ Partial Public Class phases_test
         Timer1.Start()
 
         fin_PGB()
-
-    End Sub
-    ''' <summary>
-    ''' This reads the same reference tables as the Load handler before parsing the aluminium file
-    ''' into la_phase_courante.
-    ''' </summary>
-    Public Sub load_default_phases()
-
-        Public_Functions.read_space_groupe()
-
-        Phases_Definition.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
-        Tableau_periodique.read_atome()
-
-        la_phase_courante = phase_from_fichier_xml(mypath & "\phases\TORVATRO_Al.xml", 3)
 
     End Sub
 End Class

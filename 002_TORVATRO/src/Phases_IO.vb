@@ -1,7 +1,7 @@
 Imports System.Math
 
-Partial Public Class phases_test
-    Inherits Form
+Partial Module Phases_IO
+    Public atom_colorbar As String = "JMOL"
 
     ''' <summary>
     ''' This returns Nothing when the crystallographic_info tag is absent or when anything inside
@@ -13,7 +13,7 @@ Partial Public Class phases_test
         Dim token As String
         'Travail sur les fichiers ini
         Public_Functions.read_space_groupe()
-        Call Phases_Definition.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
+        Call Phases_IO.read_Wyckoff_ini(mypath & "\INI_FILE_TORVATRO_wyckoff.ini")
         'charge le tableau d'element
         Call Tableau_periodique.read_atome
         'lit seules les phases et non les orientation, mise en donnée ..etc
@@ -218,7 +218,7 @@ Partial Public Class phases_test
                     Next
                 Next
                 'tri des familles : d'abord par indice maximal, puis par h, k et l
-                Array.Sort(Read_phase.les_familles_de_plans, Function(a As une_famille_de_plan, b As une_famille_de_plan)
+                Array.Sort(Read_phase.les_familles_de_plans, Function(a As phases_test.une_famille_de_plan, b As phases_test.une_famille_de_plan)
                                                                  Dim max_a As Integer = Math.Max(Math.Abs(a.h), Math.Max(Math.Abs(a.k), Math.Abs(a.l)))
                                                                  Dim max_b As Integer = Math.Max(Math.Abs(b.h), Math.Max(Math.Abs(b.k), Math.Abs(b.l)))
                                                                  If max_a <> max_b Then
@@ -412,7 +412,7 @@ Partial Public Class phases_test
 
                             'positions suivantes : on applique la matrice de symetrie a la position de l'atome
                             For j_atome_pos As Integer = 1 To Le_Wyck(Read_phase.Spatial_Grp - 1).Multi(wycoff_notation_identified_index) - 1
-                                matrix = Phases_Definition.Decortique_sym(Le_Wyck(Read_phase.Spatial_Grp - 1).Equi(wycoff_notation_identified_index).Txt(j_atome_pos))
+                                matrix = Phases_IO.Decortique_sym(Le_Wyck(Read_phase.Spatial_Grp - 1).Equi(wycoff_notation_identified_index).Txt(j_atome_pos))
                                 atome_position_xyz_select_wyck.X = Phases_Definition.Produit_Matrice_Vecteur(matrix, atome_position_xyz).X
                                 atome_position_xyz_select_wyck.Y = Phases_Definition.Produit_Matrice_Vecteur(matrix, atome_position_xyz).Y
                                 atome_position_xyz_select_wyck.Z = Phases_Definition.Produit_Matrice_Vecteur(matrix, atome_position_xyz).Z
@@ -623,4 +623,18 @@ Partial Public Class phases_test
         Next
         Return Mi
     End Function
-End Class
+    ''' <summary>
+    ''' This reads the same reference tables as the Load handler before parsing the aluminium file
+    ''' into la_phase_courante.
+    ''' </summary>
+    Public Sub load_default_phases()
+
+        Public_Functions.read_space_groupe()
+
+        Phases_IO.read_Wyckoff_ini(mypath + "\INI_FILE_TORVATRO_wyckoff.ini")
+        Tableau_periodique.read_atome()
+
+        la_phase_courante = phase_from_fichier_xml(mypath & "\phases\TORVATRO_Al.xml", 3)
+
+    End Sub
+End Module

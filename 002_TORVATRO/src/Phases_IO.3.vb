@@ -1,7 +1,7 @@
 Imports Accord.Math
+Imports System.IO
 
-Partial Public Class Phases_Definition
-    Inherits Form
+Partial Module Phases_IO
 
     ''' <summary>
     ''' Parses one symmetry operation into a 4x4 Single matrix. Row i gives output coordinate i as
@@ -331,4 +331,75 @@ Partial Public Class Phases_Definition
     End Function
 
 
-End Class
+    ''' <summary>
+    ''' Expected layout: three header lines, then for each of the 230 space groups a line
+    ''' "number;count[;comment]". That line is followed by count lines
+    ''' "multi;letter;sym;pos1;...;posMulti" and one separator line. Fields may be split by ';' or
+    ''' tab. Empty fields are dropped, so a blank field shifts every later column.
+    ''' </summary>
+    Public Sub read_Wyckoff_ini(ByVal FileName As String)
+        'ouverture du fichier contenant les positions de wyckoff
+        Dim lecture As StreamReader
+
+        Dim text() As String
+        Dim nb_wyck As Integer
+
+        lecture = New StreamReader(FileName)
+        lecture.ReadLine()
+        lecture.ReadLine()
+        lecture.ReadLine()
+
+        For isg As Integer = 0 To 229
+
+            text = lecture.ReadLine.Split((";" & vbTab).ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
+            ' A mismatched group number only warns, and reading continues with the same line
+            ' layout.
+            If CInt(text(0)) <> isg + 1 Then
+                MsgBox("Space Group does not corresponds!")
+
+            End If
+            If text.GetLength(0) > 2 Then
+                Le_Wyck(isg).comment = text(2)
+            End If
+
+            nb_wyck = CInt(text(1))
+            Le_Wyck(isg).Nb_Wyck = nb_wyck
+
+            ' When nb_wyck is 0, the arrays are re-dimensioned as 0 To -1, which makes them empty.
+            ReDim Le_Wyck(isg).Multi(0 To nb_wyck - 1)
+            ReDim Le_Wyck(isg).letter(0 To nb_wyck - 1)
+            ReDim Le_Wyck(isg).Position_string(0 To nb_wyck - 1)
+            ReDim Le_Wyck(isg).Position(0 To nb_wyck - 1)
+            ReDim Le_Wyck(isg).Sym(0 To nb_wyck - 1)
+            ReDim Le_Wyck(isg).Equi(0 To nb_wyck - 1)
+            For iW As Integer = 0 To nb_wyck - 1
+                text = lecture.ReadLine.Split((";" & vbTab).ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
+                Le_Wyck(isg).Multi(iW) = CInt(text(0))
+                Le_Wyck(isg).letter(iW) = text(1)
+                Le_Wyck(isg).Sym(iW) = text(2)
+
+                ' Each Wyckoff position holds exactly Multi equivalent-position strings, from
+                ' columns 3 through 3 + Multi - 1.
+                ReDim Le_Wyck(isg).Equi(iW).Txt(0 To Le_Wyck(isg).Multi(iW) - 1)
+                ReDim Le_Wyck(isg).Equi(iW).X(0 To Le_Wyck(isg).Multi(iW) - 1)
+                ReDim Le_Wyck(isg).Equi(iW).Y(0 To Le_Wyck(isg).Multi(iW) - 1)
+                ReDim Le_Wyck(isg).Equi(iW).Z(0 To Le_Wyck(isg).Multi(iW) - 1)
+                For iEq As Integer = 0 To Le_Wyck(isg).Multi(iW) - 1
+                    Le_Wyck(isg).Equi(iW).Txt(iEq) = text(3 + iEq)
+                Next iEq
+            Next iW
+            lecture.ReadLine()
+        Next isg
+
+        For isg As Integer = 0 To 229
+            For iW As Integer = 0 To Le_Wyck(isg).Nb_Wyck - 1
+                For iEq As Integer = 0 To Le_Wyck(isg).Multi(iW) - 1
+                    Decortique_sym(Le_Wyck(isg).Equi(iW).Txt(iEq))
+                Next iEq
+            Next iW
+        Next isg
+
+        lecture.Close()
+
+    End Sub
+End Module

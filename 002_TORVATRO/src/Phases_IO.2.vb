@@ -1,5 +1,4 @@
-Partial Public Class phases_test
-    Inherits System.Windows.Forms.Form
+Partial Module Phases_IO
 
     ''' <summary>
     ''' Construit la matrice des vecteurs de maille directe à partir des 6 paramètres (a,b,c,alpha,beta,gamma) en degrés.
@@ -506,4 +505,4 @@ Partial Public Class phases_test
 
     End Function
 
-End Class
+End Module
