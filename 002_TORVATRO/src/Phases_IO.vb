@@ -413,9 +413,9 @@ Partial Module Phases_IO
                             'positions suivantes : on applique la matrice de symetrie a la position de l'atome
                             For j_atome_pos As Integer = 1 To Le_Wyck(Read_phase.Spatial_Grp - 1).Multi(wycoff_notation_identified_index) - 1
                                 matrix = Phases_IO.Decortique_sym(Le_Wyck(Read_phase.Spatial_Grp - 1).Equi(wycoff_notation_identified_index).Txt(j_atome_pos))
-                                atome_position_xyz_select_wyck.X = Phases_Definition.Produit_Matrice_Vecteur(matrix, atome_position_xyz).X
-                                atome_position_xyz_select_wyck.Y = Phases_Definition.Produit_Matrice_Vecteur(matrix, atome_position_xyz).Y
-                                atome_position_xyz_select_wyck.Z = Phases_Definition.Produit_Matrice_Vecteur(matrix, atome_position_xyz).Z
+                                atome_position_xyz_select_wyck.X = MatrixVECT_Sng(matrix, atome_position_xyz)(0)
+                                atome_position_xyz_select_wyck.Y = MatrixVECT_Sng(matrix, atome_position_xyz)(1)
+                                atome_position_xyz_select_wyck.Z = MatrixVECT_Sng(matrix, atome_position_xyz)(2)
                                 select_wyck(i_atome, j_atome_pos) = atome_position_xyz_select_wyck.X - Int(atome_position_xyz_select_wyck.X)
                                 select_wyck_yline(i_atome, j_atome_pos) = atome_position_xyz_select_wyck.Y - Int(atome_position_xyz_select_wyck.Y)
                                 select_wyck_zline(i_atome, j_atome_pos) = atome_position_xyz_select_wyck.Z - Int(atome_position_xyz_select_wyck.Z)

@@ -1,0 +1,24 @@
+Imports System.IO
+
+' Phase files read by the program's own reader (Phases_IO.phase_from_fichier_xml), which every job
+' that loads a phase calls, with no WPF window loaded.
+Public Class PhaseFilesTests
+
+    ' Ferrite: bcc, a = 0.28665 nm, Im-3m (229), iron on 2a. The second 2a site (1/2,1/2,1/2),
+    ' built from the Wyckoff table, cancels the {100} reflection and doubles {110}.
+    <Fact>
+    Public Sub FerritePhaseFileGivesItsLatticeAndSpaceGroup()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        ' MAIN's start-up fills the 24-colour family palette that the reader hands out.
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = New Drawing.Color(23) {}
+        Dim lire = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml")
+        Dim p = lire.Invoke(Nothing, New Object() {Path.Combine(TORVATRO.ModulepublicDeclarations.mypath, "phases", "TORVATRO_Fe_alpha.xml"), 3})
+        Assert.NotNull(p)
+        Assert.Equal(0.28665F, CSng(p.latt_a))
+        Assert.Equal(229, CInt(p.Spatial_Grp))
+        Assert.Equal(0, CInt(p.les_familles_de_plans(0).h + p.les_familles_de_plans(0).k))
+        Assert.True(p.les_familles_de_plans(0).fact_structure_pour_1VOLT < 0.001F)
+        Assert.True(p.les_familles_de_plans(1).fact_structure_pour_1VOLT > 1.0F)
+    End Sub
+
+End Class
