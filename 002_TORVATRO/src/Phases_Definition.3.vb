@@ -54,9 +54,9 @@ Partial Public Class Phases_Definition
                 ReDim Preserve num_ok(nb_files - 1)
                 ReDim Preserve files_name(nb_files - 1)
                 num_ok(nb_files - 1) = System.IO.Path.GetFileNameWithoutExtension(foundFile)
-                ' Drops the first five characters of the file name, so "0012_Iron" lists as
-                ' "Iron"; a name shorter than five characters makes Substring throw.
-                num_ok(nb_files - 1) = num_ok(nb_files - 1).Substring(5, num_ok(nb_files - 1).Length - 5)
+                ' Drops the "TORVATRO_" prefix of the file name, so "TORVATRO_Fe_alpha" lists as
+                ' "Fe_alpha"; a name shorter than nine characters makes Substring throw.
+                num_ok(nb_files - 1) = num_ok(nb_files - 1).Substring(9, num_ok(nb_files - 1).Length - 9)
                 files_name(nb_files - 1) = foundFile
             End If
         Next

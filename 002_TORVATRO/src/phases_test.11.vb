@@ -38,10 +38,9 @@ Partial Public Class phases_test
                 ReDim Preserve xfild_n(p - 1)
                 ReDim Preserve xfild_u(p - 1)
                 xfild_n(p - 1) = Path.GetFileNameWithoutExtension(xmlfile)
-                ' Drops the first five characters of the base name, so "abcdefgh" is written as
-                ' TORVATRO_fgh.xml. A name shorter than five characters makes Substring throw, and one
-                ' of exactly five gives TORVATRO_.xml.
-                xfild_n(p - 1) = xfild_n(p - 1).Substring(5, xfild_n(p - 1).Length - 5)
+                ' Drops the "TORVATRO_" prefix of the base name, so "TORVATRO_Fe_alpha" is written as
+                ' TORVATRO_Fe_alpha.xml. A name shorter than nine characters makes Substring throw.
+                xfild_n(p - 1) = xfild_n(p - 1).Substring(9, xfild_n(p - 1).Length - 9)
                 xfild_u(p - 1) = xmlfile
 
 
