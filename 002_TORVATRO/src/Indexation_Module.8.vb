@@ -856,9 +856,9 @@ Partial Public Module Indexation_Module
                     For a = 1 To Le_Wyck(.Spatial_Grp - 1).Multi(indice_Spt) - 1
                         Mat_Transfo = Phases_IO.Decortique_sym(Le_Wyck(.Spatial_Grp - 1).Equi(indice_Spt).Txt(a))
 
-                        vecteur.X = Phases_Definition.Produit_Matrice_Vecteur(Mat_Transfo, Vect_Ref).X
-                        vecteur.Y = Phases_Definition.Produit_Matrice_Vecteur(Mat_Transfo, Vect_Ref).Y
-                        vecteur.Z = Phases_Definition.Produit_Matrice_Vecteur(Mat_Transfo, Vect_Ref).Z
+                        vecteur.X = MatrixVECT_Sng(Mat_Transfo, Vect_Ref)(0)
+                        vecteur.Y = MatrixVECT_Sng(Mat_Transfo, Vect_Ref)(1)
+                        vecteur.Z = MatrixVECT_Sng(Mat_Transfo, Vect_Ref)(2)
                         VectCoord_X(i, a) = vecteur.X - Int(vecteur.X)
                         VectCoord_Y(i, a) = vecteur.Y - Int(vecteur.Y)
                         VectCoord_Z(i, a) = vecteur.Z - Int(vecteur.Z)

@@ -344,9 +344,9 @@ Partial Module Indexation_Module
                     ' equivalent position, at most 199 per atom.
                     For i = 1 To Le_Wyck(.Spatial_Grp - 1).Multi(piHKL) - 1
                         OrbSpe = Phases_IO.Decortique_sym((Le_Wyck(.Spatial_Grp - 1).Equi(piHKL).Txt(i)))
-                        Creux_vect.x = CSng(Phases_Definition.Produit_Matrice_Vecteur(OrbSpe, OrbTemp).x)
-                        Creux_vect.y = CSng(Phases_Definition.Produit_Matrice_Vecteur(OrbSpe, OrbTemp).y)
-                        Creux_vect.z = CSng(Phases_Definition.Produit_Matrice_Vecteur(OrbSpe, OrbTemp).z)
+                        Creux_vect.x = CSng(MatrixVECT_Sng(OrbSpe, OrbTemp)(0))
+                        Creux_vect.y = CSng(MatrixVECT_Sng(OrbSpe, OrbTemp)(1))
+                        Creux_vect.z = CSng(MatrixVECT_Sng(OrbSpe, OrbTemp)(2))
 
                         WyckV_x(j, i) = Creux_vect.x - Int(Creux_vect.x)
                         WyckV_y(j, i) = Creux_vect.y - Int(Creux_vect.y)

@@ -369,9 +369,9 @@ Partial Public Class Phase_Plan_Param
             For pp = 1 To Le_Wyck(lephase.Spatial_Grp - 1).Multi(wyck_pos) - 1
                 mat = Phases_IO.Decortique_sym(Le_Wyck(lephase.Spatial_Grp - 1).Equi(wyck_pos).Txt(pp))
 
-                V1.X = Phases_Definition.Produit_Matrice_Vecteur(mat, VAt1).X
-                V1.Y = Phases_Definition.Produit_Matrice_Vecteur(mat, VAt1).Y
-                V1.Z = Phases_Definition.Produit_Matrice_Vecteur(mat, VAt1).Z
+                V1.X = MatrixVECT_Sng(mat, VAt1)(0)
+                V1.Y = MatrixVECT_Sng(mat, VAt1)(1)
+                V1.Z = MatrixVECT_Sng(mat, VAt1)(2)
                 'on retombe ds l intervalle 0 à 1
                 Atom_Coord_X(i, pp) = V1.X - Int(V1.X)
                 Atom_Coord_Y(i, pp) = V1.Y - Int(V1.Y)
