@@ -2,8 +2,9 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
 
-' The rest of issue 9: VPSC hardening and twinning, Bruker XML maps and the session report,
-' through the program's own code. (HR_EBSD holds WPF fields, so it cannot load under Mono.)
+' The rest of issue 9: VPSC hardening and twinning, Bruker XML maps, the session report and the
+' cubic X-ray texture analysis, through the program's own code. (HR_EBSD holds WPF fields, so it
+' cannot load under Mono.)
 Public Class Issue9RestTests
 
     Private Const Tout As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
@@ -88,6 +89,93 @@ Public Class Issue9RestTests
         Assert.True(texte.IndexOf("Distribution: GOS") >= 0)
         Assert.True(texte.IndexOf("Pole figures: sample") > texte.IndexOf("Distribution: GOS"))
         Assert.True(File.Exists(Path.Combine(dossier, "TORVATRO_report_2.png")))
+    End Sub
+
+    ' The tables of an irregular pole figure whose points sit at cell centres of the standard
+    ' 5-degree grid are those of the grid: P(l,n) and its ring integral at the point's
+    ' declination, cos of the azimuth orders at the point.
+    <Fact>
+    Public Sub XrayIrregularTables_MatchTheGridAtCellCentres()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Dim pas = 5 * Math.PI / 180
+        Pose(tf, "Lmaxp", 6) : Pose(tf, "Nb_Case", 72) : Pose(tf, "Nb_Couronne", 18) : Pose(tf, "Nb_Couronne_Exp", 18)
+        Pose(tf, "Pas_Azimuth_deg", 5.0F) : Pose(tf, "Pas_Azimuth_rad", pas) : Pose(tf, "Pas_Decli_deg", 5.0F) : Pose(tf, "Pas_Decli_rad", pas)
+        For Each t In {"TCOS", "TSIN", "PCOS", "PSIN"}
+            Pose(tf, t, New Double(72, 47) {})
+        Next
+        Appelle(tf, "Calcul_Qlmn")
+        Appelle(tf, "CALCSP_XRAY_GR")
+        Dim plnk = CType(CType(Lit(tf, "PLNK"), Double(,)).Clone(), Double(,))
+        Dim pplnk = CType(CType(Lit(tf, "PPLNK"), Double(,)).Clone(), Double(,))
+        ' Point 1 in ring 4 (17.5 degrees), point 2 in ring 13 (62.5 degrees), cell 3 (12.5 degrees).
+        Dim decli(2, 1), azim(2, 1), pas_d(2, 1), pas_a(2, 1) As Double
+        decli(1, 1) = 3.5 * pas : decli(2, 1) = 12.5 * pas
+        For k = 1 To 2
+            azim(k, 1) = 2.5 * pas : pas_d(k, 1) = pas : pas_a(k, 1) = pas
+        Next
+        Pose(tf, "Decli_Rec", decli) : Pose(tf, "Azimuth_Rec", azim) : Pose(tf, "Pas_Decli_Rec", pas_d) : Pose(tf, "Pas_Azimuth_Rec", pas_a)
+        CType(Lit(tf, "Nb_data_Rec"), Integer())(1) = 2
+
+        Appelle(tf, "CALCSP_Xray", 1)
+
+        Dim plnk_i = CType(Lit(tf, "PLNK_irreg"), Double(,,))
+        Dim pplnk_i = CType(Lit(tf, "PPLNK_irreg"), Double(,,))
+        ' Rows of PLNK: degree 2 orders 0..2 are 1..3, degree 4 orders 0..4 are 4..8, degree 6 9..15.
+        For Each ligne In {({1, 1, 1}), ({3, 1, 3}), ({4, 2, 1}), ({6, 2, 3}), ({13, 3, 5})}
+            Assert.Equal(plnk(ligne(0), 4), plnk_i(ligne(1), ligne(2), 1), 9)
+            Assert.Equal(plnk(ligne(0), 13), plnk_i(ligne(1), ligne(2), 2), 9)
+            Assert.Equal(pplnk(ligne(0), 4), pplnk_i(ligne(1), ligne(2), 1), 9)
+            Assert.Equal(pplnk(ligne(0), 13), pplnk_i(ligne(1), ligne(2), 2), 9)
+        Next
+        Assert.Equal(Math.Cos(3 * 2.5 * pas), CType(Lit(tf, "TCOS"), Double(,))(1, 4), 9)
+    End Sub
+
+    ' Cubic X-ray analysis: the pole figure coefficients computed from a cubic ODF (degrees 4 to 8)
+    ' for the (100), (111) and (110) figures give that ODF back through the least-squares fit.
+    <Fact>
+    Public Sub CubicPoleFigureCoefficients_GiveTheOdfBack()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Dim pas = 5 * Math.PI / 180
+        Pose(tf, "Lmaxp", 8) : Pose(tf, "Nb_Case", 72) : Pose(tf, "Nb_Couronne", 18) : Pose(tf, "Nb_Couronne_Exp", 18)
+        Pose(tf, "Pas_Azimuth_deg", 5.0F) : Pose(tf, "Pas_Azimuth_rad", pas) : Pose(tf, "Pas_Decli_deg", 5.0F) : Pose(tf, "Pas_Decli_rad", pas)
+        Pose(tf, "NbFigure", 3) : Pose(tf, "Nb_Figure_Exp", 3) : Pose(tf, "Nb_Figure_Sup", 0)
+        For Each t In {"TCOS", "TSIN", "PCOS", "PSIN"}
+            Pose(tf, t, New Double(72, 47) {})
+        Next
+        Pose(tf, "vfpp", New Double(72, 19, 3) {})
+        Appelle(tf, "MdeL_Cub", Lit(tf, "MdL"))
+        Appelle(tf, "Calcul_Qlmn")
+        Appelle(tf, "CSYMP", 8)
+        Appelle(tf, "CALCSP_XRAY_GR")
+        Dim hir = CType(Lit(tf, "HIR"), Double(,))
+        hir(2, 1) = Math.PI / 4 : hir(2, 2) = Math.Acos(1 / Math.Sqrt(3))
+        hir(3, 2) = Math.PI / 4
+        Appelle(tf, "CKLMHi")
+        Dim c = CType(Lit(tf, "Coef_C"), Double(,,)), ci = CType(Lit(tf, "Coef_CI"), Double(,,))
+        Dim mdl = CType(Lit(tf, "MdL"), Integer())
+        Dim hasard As New Random(3)
+        Dim odf(8, 1, 9), odf_i(8, 1, 9) As Double
+        For l = 4 To 8 Step 2
+            For n = 1 To l + 1
+                odf(l, 1, n) = hasard.NextDouble() - 0.5
+                If n > 1 Then odf_i(l, 1, n) = hasard.NextDouble() - 0.5
+                c(l, 1, n) = odf(l, 1, n) : ci(l, 1, n) = odf_i(l, 1, n)
+            Next
+        Next
+        For k = 1 To 3
+            Appelle(tf, "CALFPW_XRAY_CUB_GR", k, 0)
+        Next
+        Array.Clear(c, 0, c.Length) : Array.Clear(ci, 0, ci.Length)
+
+        Appelle(tf, "CLMUNC_CUB")
+
+        For l = 4 To 8 Step 2
+            Assert.Equal(1, mdl(l))
+            For n = 1 To l + 1
+                Assert.Equal(odf(l, 1, n), c(l, 1, n), 8)
+                Assert.Equal(odf_i(l, 1, n), ci(l, 1, n), 8)
+            Next
+        Next
     End Sub
 
 End Class
