@@ -14,7 +14,8 @@ Partial Public Class Crystal_Plasticity_EBSD
         ' and its output is streamed into the text box.
         MyProcess = New Process()
         With MyProcess.StartInfo
-            .FileName = "CMD.EXE"
+            ' Where there is no CMD.EXE (Mono on Linux), the system shell stands in.
+            .FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "sh", "CMD.EXE")
             .UseShellExecute = False
             .CreateNoWindow = True
             .RedirectStandardInput = True

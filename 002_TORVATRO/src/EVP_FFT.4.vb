@@ -21,7 +21,8 @@ Partial Public Class EVP_FFT
         'Configure MyProcess
         MyProcess = New Process
         With MyProcess.StartInfo
-            .FileName = "CMD.EXE"
+            ' Where there is no CMD.EXE (Mono on Linux), the system shell stands in.
+            .FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "sh", "CMD.EXE")
             .UseShellExecute = False 'Set UseShellExecute to false for redirection
             .CreateNoWindow = True 'Set CreateNoWindow to true to avoid new window being created
             .RedirectStandardInput = True 'Re-direct the standard input of the command

@@ -29,7 +29,8 @@ Partial Public Class FDDM_EVPFFT
         ' launch, is written to its standard input.
         MyProcess = New Process()
         With MyProcess.StartInfo()
-            .FileName = "CMD.EXE"
+            ' Where there is no CMD.EXE (Mono on Linux), the system shell stands in.
+            .FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "sh", "CMD.EXE")
             ' Redirection of the standard streams requires UseShellExecute to be False.
             .UseShellExecute = False '# required for redirection
             .CreateNoWindow = True '# don't show anything

@@ -303,9 +303,13 @@ Partial Public Class Schmid_factor
             End If
         Next i
         GC.Collect()
-        ' The lattice window is closed and disposed together with this form.
-        Lattice3D.Close()
-        Lattice3D.Dispose()
+        ' The lattice window is closed and disposed together with this form. It hosts WPF, which
+        ' Mono lacks, so there it cannot be made and there is none to close.
+        Try
+            Lattice3D.Close()
+            Lattice3D.Dispose()
+        Catch ex As TypeLoadException
+        End Try
         Me.Dispose()
     End Sub
 
