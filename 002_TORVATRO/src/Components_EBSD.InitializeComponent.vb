@@ -28,14 +28,18 @@ Partial Public Class Components_EBSD
         Me.btn_save.Name = "btn_save"
         Me.ComboBoxColoringBGideal = New ComboBox()
         Me.ComboBoxColoringBGideal.Name = "ComboBoxColoringBGideal"
+        ' Load picks from these lists: their entries are the ones the map code reads, as in Components_XIPF.
+        Me.ComboBoxColoringBGideal.Items.AddRange(New Object() {"Band Contrast", "Band Slope", "M. A. D.", "Custom Color..."})
         Me.Label13 = New Label()
         Me.Label13.Name = "Label13"
         Me.CB_SampleSymIdeal = New ComboBox()
         Me.CB_SampleSymIdeal.Name = "CB_SampleSymIdeal"
+        Me.CB_SampleSymIdeal.Items.AddRange(New Object() {"Triclinic", "Monoclinic / X", "Monoclinic / Y", "Monoclinic / Z", "Orthorhombic"})
         Me.Label5 = New Label()
         Me.Label5.Name = "Label5"
         Me.CB_colorbartype = New ComboBox()
         Me.CB_colorbartype.Name = "CB_colorbartype"
+        Me.CB_colorbartype.Items.AddRange(New Object() {"From White", "From Black", "Transparent", "No Variation"})
         Me.Labelmod = New Label()
         Me.Labelmod.Name = "Labelmod"
         Me.RotationAngle = New TextBox()
