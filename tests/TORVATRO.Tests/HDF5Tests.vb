@@ -1,0 +1,89 @@
+Imports System.IO
+
+' The program's .h5atex writers, readers and dataset manager, run through the HDF5 stand-ins in
+' stubs/ over Debian's HDF5 library.
+Public Class HDF5Tests
+
+    Private Shared Function Run(moduleName As String, method As String, ParamArray args() As Object) As Object
+        Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & moduleName, True).GetMethod(method).Invoke(Nothing, args)
+    End Function
+
+    ' A new .h5atex file with its "0_FILE HEADER" group, left open; the id is returned.
+    Private Shared Function NewH5atex(path As String) As Long
+        Dim fileId As Long = CLng(Run("HDF5Compat", "H5FCreateUTF8", path, 2UL, 0L, 0L))
+        Run("TORVATRO_HDF5", "write_enetete_dans_H5atex", fileId)
+        Return fileId
+    End Function
+
+    Private Shared Function Ferrite() As TORVATRO.Structure_Phase
+        Return New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .formule = "Fe", .temperature = "20", .Spatial_Grp = 229,
+            .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90,
+            .couleur = Drawing.Color.FromArgb(255, 10, 20, 30)}
+    End Function
+
+    Private Shared Function Orientations() As TORVATRO.ORLI
+        Return New TORVATRO.ORLI With {.nbpoint_orli = 2, .Origine = "test", .phi1 = {10, 20}, .phi0 = {30, 40}, .phi2 = {50, 60},
+            .volfrac = {0.25F, 0.75F}, .C1 = {1, 2}, .C2 = {0, 0}, .C3 = {0, 0}, .C4 = {0, 0}, .C5 = {0, 0}, .laphase = Ferrite()}
+    End Function
+
+    <Fact(Skip:="Under Mono write_torvatro_hdf5_EBSD cannot be compiled: it names phases_test.phase_from_fichier_xml, and phases_test (a WPF window) cannot load; the round trip passes once that routine is reachable.")>
+    Public Sub EbsdMapWithItsPhaseRoundTripsThroughH5atex()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim fileId = NewH5atex(path)
+            Dim map As New TORVATRO.EBSD With {.NbpixX = 3, .NbpixY = 2, .stepX = 0.5F, .stepY = 0.5F, .Nbphase = 1, .les_phases = {Ferrite()},
+                .Phase = New Single(,) {{1, 1}, {1, 0}, {1, 1}}, .Phi1 = New Single(,) {{0, 0.1F}, {0.2F, 0.3F}, {0.4F, 0.5F}},
+                .Phi0 = New Single(,) {{1, 1}, {1, 1}, {1, 1}}, .Phi2 = New Single(,) {{1, 2}, {3, 4}, {5, 6}}}
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_EBSD", fileId, map, -1)
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            Dim back As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", path, "1_EBSD")
+            Assert.Equal(3, back.NbpixX)
+            Assert.Equal(2, back.NbpixY)
+            Assert.Equal(0.4F, back.Phi1(2, 0))
+            Assert.Equal(0.0F, back.Phase(1, 1))
+            Assert.Equal("Ferrite", back.les_phases(0).Nom)
+            Assert.Equal(229, back.les_phases(0).Spatial_Grp)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+
+    <Fact(Skip:="Under Mono read_une_phase_dans_H5atex stops at Phases_Definition.read_Wyckoff_ini: Phases_Definition (a WPF window) cannot load; the round trip passes once that routine is reachable.")>
+    Public Sub OrientationListRoundTripsThroughH5atex()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim fileId = NewH5atex(path)
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_ORLI", fileId, Orientations(), -1)
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            Dim back As TORVATRO.ORLI = Run("TORVATRO_HDF5", "read_torvatro_hdf5_ORLI", path, "1_ORLI", False)
+            Assert.Equal(2, back.nbpoint_orli)
+            Assert.Equal(New Single() {30, 40}, back.phi0)
+            Assert.Equal(New Single() {0.25F, 0.75F}, back.volfrac)
+            Assert.Equal("Ferrite", back.laphase.Nom)
+            Assert.Equal(2.866F, back.laphase.latt_a)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DatasetManagerListsAndDeletesTheDatasetsOfAFile()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim fileId = NewH5atex(path)
+            ' A negative index numbers each new dataset after the groups already at the root.
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_ORLI", fileId, Orientations(), -1)
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_ORLI", fileId, Orientations(), -1)
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+            Assert.Equal({"0_FILE HEADER", "1_ORLI", "2_ORLI"}, Run("TORVATRO_HDF5", "ListRootGroups", path, True))
+
+            Run("h5_function_viewer", "delete_un_group", path, "1_ORLI")
+            Assert.Equal({"0_FILE HEADER", "2_ORLI"}, Run("TORVATRO_HDF5", "ListRootGroups", path, True))
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+
+End Class
