@@ -4,6 +4,11 @@ Imports System.IO
 ' stubs/ over Debian's HDF5 library.
 Public Class HDF5Tests
 
+    Public Sub New()
+        ' The phase routines read the program's data files from mypath, which MAIN sets at start.
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+    End Sub
+
     Private Shared Function Run(moduleName As String, method As String, ParamArray args() As Object) As Object
         Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & moduleName, True).GetMethod(method).Invoke(Nothing, args)
     End Function
@@ -26,7 +31,7 @@ Public Class HDF5Tests
             .volfrac = {0.25F, 0.75F}, .C1 = {1, 2}, .C2 = {0, 0}, .C3 = {0, 0}, .C4 = {0, 0}, .C5 = {0, 0}, .laphase = Ferrite()}
     End Function
 
-    <Fact(Skip:="Under Mono write_torvatro_hdf5_EBSD cannot be compiled: it names phases_test.phase_from_fichier_xml, and phases_test (a WPF window) cannot load; the round trip passes once that routine is reachable.")>
+    <Fact>
     Public Sub EbsdMapWithItsPhaseRoundTripsThroughH5atex()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
         Try
@@ -49,7 +54,7 @@ Public Class HDF5Tests
         End Try
     End Sub
 
-    <Fact(Skip:="Under Mono read_une_phase_dans_H5atex stops at Phases_Definition.read_Wyckoff_ini: Phases_Definition (a WPF window) cannot load; the round trip passes once that routine is reachable.")>
+    <Fact>
     Public Sub OrientationListRoundTripsThroughH5atex()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
         Try
