@@ -1330,10 +1330,10 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
-    ''' File name with every character outside letters, digits, '.', '-' and '_' replaced by '_'.
+    ''' File name, with its leading path separator, with every other character outside letters, digits, '.', '-' and '_' replaced by '_'.
     ''' </summary>
     Public Function replace_checkspecialchar(ByVal lenom As String) As String
-        Return New String(lenom.Select(Function(c) If(AscW(c) < 128 AndAlso (Char.IsLetterOrDigit(c) Or c = "."c Or c = "-"c Or c = "_"c), c, "_"c)).ToArray)
+        Return New String(lenom.Select(Function(c) If(AscW(c) < 128 AndAlso (Char.IsLetterOrDigit(c) Or c = "."c Or c = "-"c Or c = "_"c Or c = "\"c Or c = "/"c), c, "_"c)).ToArray)
     End Function
 
     ''' <summary>

@@ -29,7 +29,7 @@ Partial Module TORVATRO_HDF5
                 Dim a1 = ""
                 If result = DialogResult.OK AndAlso saveFileDialog.FileName <> String.Empty Then
                     filename_with_path = saveFileDialog.FileName
-                    Dim ps1 As Integer = filename_with_path.LastIndexOf("\"c)
+                    Dim ps1 As Integer = filename_with_path.LastIndexOfAny({"\"c, IO.Path.DirectorySeparatorChar})
                     ' If the last dot came before the last backslash, Substring would throw and
                     ' the Catch would show the failure message.
                     Dim ps2 As Integer = filename_with_path.LastIndexOf(".")

@@ -13,11 +13,24 @@ Namespace HDF.PInvoke
         End Enum
 
         <DllImport("hdf5.dll", EntryPoint:="H5Fcreate", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.Cdecl)>
-        Public Shared Function create(filename As String, flags As UInteger, Optional create_plist As Long = H5P.DEFAULT, Optional access_plist As Long = H5P.DEFAULT) As Long
+        Private Shared Function create_raw(filename As String, flags As UInteger, create_plist As Long, access_plist As Long) As Long
         End Function
 
         <DllImport("hdf5.dll", EntryPoint:="H5Fopen", CharSet:=CharSet.Ansi, CallingConvention:=CallingConvention.Cdecl)>
+        Private Shared Function open_raw(filename As String, flags As UInteger, plist As Long) As Long
+        End Function
+
+        ' The callers write Windows paths; off Windows the C library needs slashes.
+        Private Shared Function NativePath(filename As String) As String
+            Return If(IO.Path.DirectorySeparatorChar = "/"c, filename.Replace("\"c, "/"c), filename)
+        End Function
+
+        Public Shared Function create(filename As String, flags As UInteger, Optional create_plist As Long = H5P.DEFAULT, Optional access_plist As Long = H5P.DEFAULT) As Long
+            Return create_raw(NativePath(filename), flags, create_plist, access_plist)
+        End Function
+
         Public Shared Function open(filename As String, flags As UInteger, Optional plist As Long = H5P.DEFAULT) As Long
+            Return open_raw(NativePath(filename), flags, plist)
         End Function
 
         <DllImport("hdf5.dll", EntryPoint:="H5Fclose", CallingConvention:=CallingConvention.Cdecl)>

@@ -74,6 +74,24 @@ Public Class HDF5Tests
     End Sub
 
     <Fact>
+    Public Sub SavedDatasetGoesToTheWorkingFolderUnderItsCleanedName()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "my sample"
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", Orientations(), False)
+
+            Dim saved = IO.Path.Combine(dir, "my_sample.h5atex")
+            Assert.True(File.Exists(saved))
+            Dim back As TORVATRO.ORLI = Run("TORVATRO_HDF5", "read_torvatro_hdf5_ORLI", saved, "1_ORLI", False)
+            Assert.Equal(New Single() {0.25F, 0.75F}, back.volfrac)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DatasetManagerListsAndDeletesTheDatasetsOfAFile()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
         Try
