@@ -582,6 +582,10 @@ angle_negatif:
 
         End Try
     End Sub
+    ' Widths of the tab panel and of its header cache as laid out (458 and 320 in the designer,
+    ' more once the form's font scaling has grown the layout), taken before the first change.
+    Private Largeur_Panel_Onglets, Largeur_Panel_Cache As Integer
+
     Private Sub Fait_le_lien_Btn_Tab(mybutton As Button)
 
 
@@ -601,11 +605,15 @@ angle_negatif:
             mybutton.ForeColor = buttoncolor
             mybutton.FlatAppearance.BorderColor = buttoncolor
             mybutton.FlatAppearance.BorderSize = 1
+            If Largeur_Panel_Onglets = 0 Then
+                Largeur_Panel_Onglets = Panel_TabControl_EBSD.Width
+                Largeur_Panel_Cache = Panel_cache.Width
+            End If
             Select Case mybutton.Name
                 Case "Btn_menu_Acquisition"
 
-                    Panel_TabControl_EBSD.Width = 458
-                    Panel_cache.Width = 320
+                    Panel_TabControl_EBSD.Width = Largeur_Panel_Onglets
+                    Panel_cache.Width = Largeur_Panel_Cache
                     If Camera_Running = True Then
                         PictureBox1.Visible = False
                         VideoSourcePlayer1.Visible = True
@@ -622,17 +630,17 @@ angle_negatif:
                     Tab_Control_OPTI.SelectedTab = TAB_Acqui
                 Case "Btn_menu_Sample"
 
-                    Panel_TabControl_EBSD.Width = 458
-                    Panel_cache.Width = 320
+                    Panel_TabControl_EBSD.Width = Largeur_Panel_Onglets
+                    Panel_cache.Width = Largeur_Panel_Cache
                     Tab_Control_OPTI.SelectedTab = TAB_Sample
                 Case "Btn_menu_Analysis"
 
-                    Panel_TabControl_EBSD.Width = 458
-                    Panel_cache.Width = 320
+                    Panel_TabControl_EBSD.Width = Largeur_Panel_Onglets
+                    Panel_cache.Width = Largeur_Panel_Cache
                     Tab_Control_OPTI.SelectedTab = TAB_Analyses
                 Case "Btn_menu_Results"
                     ' Only Results widens the panels, to the form width minus the map panel and a
-                    ' 30-pixel margin. Every other tab goes back to 458 and 320.
+                    ' 30-pixel margin. Every other tab goes back to the laid-out widths.
                     Panel_TabControl_EBSD.Width = Me.Width - Panel_des_maps.Width - 30
                     Panel_cache.Width = Me.Width - Panel_des_maps.Width - 30
 
@@ -641,14 +649,14 @@ angle_negatif:
                     Rempli_DataGrid()
                 Case "Btn_menu_Miscellaneous"
 
-                    Panel_TabControl_EBSD.Width = 458
-                    Panel_cache.Width = 320
+                    Panel_TabControl_EBSD.Width = Largeur_Panel_Onglets
+                    Panel_cache.Width = Largeur_Panel_Cache
                     Tab_Control_OPTI.SelectedTab = TAB_Miscellaneous
 
                 Case "Btn_menu_Treatement"
 
-                    Panel_TabControl_EBSD.Width = 458
-                    Panel_cache.Width = 320
+                    Panel_TabControl_EBSD.Width = Largeur_Panel_Onglets
+                    Panel_cache.Width = Largeur_Panel_Cache
                     Tab_Control_OPTI.SelectedTab = TAB_Treatment
                 Case Else
             End Select
