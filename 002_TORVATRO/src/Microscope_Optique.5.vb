@@ -284,6 +284,7 @@ Partial Public Class Microscope_Optique
             liste_microscope(0).Camera_type = "CCD USB"
             liste_microscope(0).Connection_type = "USB"
             liste_microscope(0).Nb_Objectifs = 4
+            ReDim liste_microscope(0).Les_objectifs(liste_microscope(0).Nb_Objectifs - 1)
             liste_microscope(0).Les_objectifs(0).Texte = "X5"
             ' For this first microscope, magnification times pixel size stays at 250: 50 x 5, 100
             ' x 2.5, 200 x 1.25, 500 x 0.5.
@@ -307,6 +308,7 @@ Partial Public Class Microscope_Optique
             liste_microscope(1).Camera_type = "CCD USB"
             liste_microscope(1).Connection_type = "USB"
             liste_microscope(1).Nb_Objectifs = 6
+            ReDim liste_microscope(1).Les_objectifs(liste_microscope(1).Nb_Objectifs - 1)
             liste_microscope(1).Les_objectifs(0).Texte = "X2.5"
             liste_microscope(1).Les_objectifs(0).Grandissement = 50
             liste_microscope(1).Les_objectifs(0).Taille_Pixel_X = 5

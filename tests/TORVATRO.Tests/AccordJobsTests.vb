@@ -62,6 +62,19 @@ Public Class AccordJobsTests
         End Using
     End Sub
 
+    ' The Treatment menu puts the tab panel back to its laid-out width, so on the shown (font-
+    ' scaled) form the filter panel's Apply button stays inside it.
+    <Fact>
+    Public Sub ImageAnalysis_treatment_menu_keeps_the_apply_button_in_view()
+        Using f As New TORVATRO.Microscope_Optique()
+            f.Show()
+            CType([Get](f, "Btn_menu_Treatement"), Button).PerformClick()
+            Dim panel = CType([Get](f, "Panel_TabControl_EBSD"), Panel)
+            Dim apply = CType([Get](f, "Btn_Apply_Filtrage"), Button)
+            Assert.InRange(panel.RectangleToClient(apply.RectangleToScreen(apply.ClientRectangle)).Right, 1, panel.ClientSize.Width)
+        End Using
+    End Sub
+
     ' Principal-component scores in three groups: the k-means clustering of the EBSD PCA window
     ' (PAM BUILD seeding) puts each group in its own cluster and lists a third of the points in
     ' each, with its centroid.
