@@ -182,6 +182,8 @@ Partial Public Class Phase_Plan_Param
         Me.DataGridViewTextBoxColumn4.Name = "DataGridViewTextBoxColumn4"
         Me.CmB_Lambda = New System.Windows.Forms.ComboBox()
         Me.CmB_Lambda.Name = "CmB_Lambda"
+        ' Load selects the first entry; Traite_Lambda reads these names.
+        Me.CmB_Lambda.Items.AddRange(New Object() {"Cu", "Co", "Cr", "Mo", "V", "Fe", "Ag", "User defined", "Electrons"})
         Me.Chart_prof = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.Chart_prof.Name = "Chart_prof"
         Me.Label27 = New System.Windows.Forms.Label()
