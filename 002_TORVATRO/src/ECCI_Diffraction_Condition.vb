@@ -110,9 +110,9 @@ Partial Public Class ECCI_Diffraction_Condition
     Dim LaSym As String
 
     ''' <summary>
-    ''' Both phase arrays are also Nothing until sized, while nbphase starts at 0.
+    ''' LesMatSyms is also Nothing until sized, while nbphase starts at 0. The phases go in
+    ''' Declaration_indexation.les_phases, which the family generation reads.
     ''' </summary>
-    Dim les_phases() As Structure_Phase
     Dim LesMatSyms() As DataTable
     Dim nbphase As Integer
 
