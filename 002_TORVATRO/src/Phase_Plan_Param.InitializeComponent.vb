@@ -186,6 +186,8 @@ Partial Public Class Phase_Plan_Param
         Me.CmB_Lambda.Items.AddRange(New Object() {"Cu", "Co", "Cr", "Mo", "V", "Fe", "Ag", "User defined", "Electrons"})
         Me.Chart_prof = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.Chart_prof.Name = "Chart_prof"
+        ' Calcul_Profile draws in the chart's first area.
+        Me.Chart_prof.ChartAreas.Add(New System.Windows.Forms.DataVisualization.Charting.ChartArea("ChartArea1"))
         Me.Label27 = New System.Windows.Forms.Label()
         Me.Label27.Name = "Label27"
         Me.btn_color_planes = New System.Windows.Forms.Button()
