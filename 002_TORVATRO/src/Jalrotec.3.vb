@@ -56,7 +56,8 @@ Partial Public Class Jalrotec
 
         ' Start the cmd process
         With Me.MyProcess.StartInfo
-            .FileName = "CMD.EXE"
+            ' Where there is no CMD.EXE (Mono on Linux), the system shell stands in.
+            .FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "sh", "CMD.EXE")
             ' Redirecting the standard streams requires UseShellExecute to be False. Otherwise
             ' Start throws.
             .UseShellExecute = False
@@ -88,7 +89,8 @@ Partial Public Class Jalrotec
 
         ' Start the cmd process
         With Me.MyProcess2.StartInfo
-            .FileName = "CMD.EXE"
+            ' Where there is no CMD.EXE (Mono on Linux), the system shell stands in.
+            .FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "sh", "CMD.EXE")
             .UseShellExecute = False
             .CreateNoWindow = True
 
