@@ -9,7 +9,7 @@ Partial Public Class report_EBSD
     ''' title and comment, saved as PDF.
     ''' </summary>
     Private Sub do_un_rapport()
-        DIR_REPORT = DirName_TORVATRO & "\" & FileSansExt & "_report"
+        DIR_REPORT = Path.Combine(DirName_TORVATRO, FileSansExt & "_report")
         Directory.CreateDirectory(DIR_REPORT)
         Dim choix As New List(Of KeyValuePair(Of CheckBox, MAP)) From {
             New KeyValuePair(Of CheckBox, MAP)(CB_band_Contrast, map_BC), New KeyValuePair(Of CheckBox, MAP)(CB_Band_slope, map_BS),
@@ -33,7 +33,7 @@ Partial Public Class report_EBSD
             ajoute_une_ligne("Map: " & lo_EBSD.NbpixX & " x " & lo_EBSD.NbpixY & " points, steps " & lo_EBSD.stepX & " x " & lo_EBSD.stepY & " µm, " & lo_EBSD.Nbphase & " phase(s)")
         End If
         For k = 0 To les_maps.Count - 1
-            Dim fichier As String = DIR_REPORT & "\" & (k + 1).ToString("00") & "_" & String.Join("_", les_maps(k).titre.Split(Path.GetInvalidFileNameChars)) & ".png"
+            Dim fichier As String = Path.Combine(DIR_REPORT, (k + 1).ToString("00") & "_" & String.Join("_", les_maps(k).titre.Split(Path.GetInvalidFileNameChars)) & ".png")
             EBSD_Interface.savemapasclipboard2(les_maps(k), True, False).Save(fichier, Imaging.ImageFormat.Png)
             If CB_word_doc.Checked Then
                 ajoute_une_ligne(les_maps(k).titre)

@@ -168,7 +168,7 @@ Namespace Microsoft.Office.Interop.Word
             End Get
             Set(value As String)
                 items.Clear()
-                items.Add(value)
+                items.Add(If(value, ""))
             End Set
         End Property
 
