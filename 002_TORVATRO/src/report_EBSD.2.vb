@@ -43,7 +43,7 @@ Partial Public Class report_EBSD
             End If
         Next
         If CB_word_doc.Checked Then
-            word_doc.ExportAsFixedFormat(DIR_REPORT & "\" & FileSansExt & "_report.pdf", Microsoft.Office.Interop.Word.WdExportFormat.wdExportFormatPDF)
+            word_doc.ExportAsFixedFormat(Path.Combine(DIR_REPORT, FileSansExt & "_report.pdf"), Microsoft.Office.Interop.Word.WdExportFormat.wdExportFormatPDF)
             word_doc.Close(SaveChanges:=False)
         End If
     End Sub

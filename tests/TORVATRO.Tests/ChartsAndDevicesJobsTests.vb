@@ -1,0 +1,192 @@
+Imports System.Drawing
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Jobs tested: the Distrib histogram of a plotted map drawn and saved as PNG (LiveCharts chart),
+' the instant graph drawn and saved as PNG (MS Chart), Traction's Start acquisition and Orange's
+' Camera On without a device, and the EBSD report of a map. The program's dialogs are modal: a
+' timer answers them (file name for a save dialog, the first button otherwise) and keeps their text.
+Public Class ChartsAndDevicesJobsTests
+
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Function Membre(o As Object, name As String) As Object
+        Return o.GetType().GetProperty(name, Tous).GetValue(o)
+    End Function
+
+    Private Shared Sub Appelle(o As Object, name As String, ParamArray args As Object())
+        o.GetType().GetMethod(name, Tous).Invoke(o, args)
+    End Sub
+
+    Private Shared Function Tous_Controles(c As Control) As List(Of Control)
+        Dim l As New List(Of Control)
+        For Each k As Control In c.Controls
+            l.Add(k)
+            l.AddRange(Tous_Controles(k))
+        Next
+        Return l
+    End Function
+
+    ' A dialog is answered on the tick after it is first seen, once Mono's file view has settled.
+    Private Shared Function Repond(saveAs As String, dit As List(Of String)) As Timer
+        Dim vus As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 400}
+        AddHandler t.Tick,
+            Sub()
+                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                    If vus.Add(f) Then Continue For
+                    Dim cs = Tous_Controles(f)
+                    Dim nom = cs.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*"))
+                    Dim save = cs.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+                    If nom IsNot Nothing AndAlso save IsNot Nothing Then
+                        nom.Text = saveAs
+                        save.PerformClick()
+                    Else
+                        dit.AddRange(cs.Select(Function(c) c.Text))
+                        dit.AddRange(f.GetType().GetFields(Tous).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f))))
+                        f.DialogResult = DialogResult.Yes
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ' Pixels of a strong colour: the curve, not the white, grey or black of the axes and text.
+    Private Shared Function PixelsColores(fichier As String) As Integer
+        Dim n = 0
+        Using b As New Bitmap(fichier)
+            For x = 0 To b.Width - 1
+                For y = 0 To b.Height - 1
+                    Dim c = b.GetPixel(x, y)
+                    If Math.Max(c.R, Math.Max(c.G, c.B)) - Math.Min(c.R, Math.Min(c.G, c.B)) > 100 Then n += 1
+                Next
+            Next
+        End Using
+        Return n
+    End Function
+
+    ' A 20 x 20 single-phase map whose values spread around 10, current and listed, as the EBSD
+    ' window leaves it after drawing a map.
+    Private Shared Function CarteCourante() As TORVATRO.MAP
+        Dim e As New TORVATRO.EBSD With {.NbpixX = 20, .NbpixY = 20, .Nbphase = 1, .nbpix = 400, .stepX = 1, .stepY = 1}
+        e.les_phases = {New TORVATRO.Structure_Phase With {.Nom = "Iron"}}
+        Dim m As New TORVATRO.MAP With {.titre = "Test map", .limage = New Bitmap(20, 20)}
+        ReDim e.Phase(19, 19), m.lesdonneesdelamap(19, 19)
+        For i = 0 To 19
+            For j = 0 To 19
+                e.Phase(i, j) = 1
+                m.lesdonneesdelamap(i, j) = 10 + 3 * Math.Sin(i * 7 + j * 13)
+                m.limage.SetPixel(i, j, Color.FromArgb(200, 20, CInt(m.lesdonneesdelamap(i, j) * 15)))
+            Next
+        Next
+        TORVATRO.ModulepublicDeclarations.lo_EBSD = e
+        TORVATRO.ModulepublicDeclarations.listmap.Clear()
+        TORVATRO.ModulepublicDeclarations.listmap.Add(m)
+        TORVATRO.ModulepublicDeclarations.currentmap = m
+        Return m
+    End Function
+
+    <Fact>
+    Public Sub DistribDrawsTheHistogramOfTheCurrentMapAndSavesItAsPng()
+        CarteCourante()
+        Dim png = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".png")
+        Dim dit As New List(Of String)
+        Dim d As New TORVATRO.Distrib
+        d.Show()
+        Dim serie = Membre(d, "CartesianChart1").Series(0)
+        Assert.Equal("Iron", serie.Title)
+        Assert.True(serie.Values.Count > 5)
+
+        Using t = Repond(png, dit)
+            Appelle(d, "save_as_png")
+        End Using
+        d.Close()
+
+        Assert.Contains("The graphic has been saved", dit)
+        Assert.True(PixelsColores(png) > 200)
+        File.Delete(png)
+    End Sub
+
+    <Fact>
+    Public Sub InstantGraphDrawsGivenPointsAndSavesThemAsPng()
+        Dim png = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".png")
+        Dim dit As New List(Of String)
+        Dim g As New TORVATRO.instantgraph
+        g.select_type(2)
+        g.Show()
+        Dim chart = Membre(g, "Chart1")
+        For i = 0 To 99
+            chart.Series(0).Points.AddXY(i, 50 + 40 * Math.Sin(i / 10))
+        Next
+        chart.Visible = True
+
+        Using t = Repond(png, dit)
+            Appelle(g, "SaveAsImageToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        End Using
+        g.Close()
+
+        Assert.Contains(dit, Function(s) s IsNot Nothing AndAlso s.Contains("The graphic has been saved"))
+        Assert.True(PixelsColores(png) > 200)
+        File.Delete(png)
+    End Sub
+
+    <Fact>
+    Public Sub TractionStartAcquisitionWithoutBoardShowsTheDaqErrorMessage()
+        Dim avant = Directory.GetFiles(".", "data_*.csv")
+        Dim dit As New List(Of String)
+        Using t = Repond(Nothing, dit)
+            Dim f As New TORVATRO.Traction
+            f.Show()
+            Appelle(f, "startButton_Click_1", Nothing, EventArgs.Empty)
+            f.Close()
+        End Using
+        For Each fichier In Directory.GetFiles(".", "data_*.csv").Except(avant)
+            File.Delete(fichier)
+        Next
+
+        Assert.Contains(dit, Function(s) s IsNot Nothing AndAlso s.StartsWith("Erreur lors de l'ouverture de la carte d'aquisition") AndAlso s.Contains("No DAQ device"))
+    End Sub
+
+    <Fact>
+    Public Sub OrangeCameraOnWithoutCameraSaysNoneIsConnected()
+        Dim dit As New List(Of String)
+        Using t = Repond(Nothing, dit)
+            Dim f As New TORVATRO.Orange
+            f.Show()
+            Appelle(f, "btn_camera_tkd_on_Click", Nothing, EventArgs.Empty)
+            f.Close()
+        End Using
+
+        Assert.Contains("There is no Lumenera camera connected.", dit)
+    End Sub
+
+    ' The ticked band-contrast map goes to the report folder as a PNG, and the Word document
+    ' (written as text by the stand-in) names it as its picture.
+    <Fact>
+    Public Sub EbsdReportWritesTheTickedMapAndTheDocumentInTheReportFolder()
+        TORVATRO.ModulepublicDeclarations.map_BC = CarteCourante()
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(dossier)
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dossier
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "essai"
+        Dim dit As New List(Of String)
+        Dim r As New TORVATRO.report_EBSD
+        r.Show()
+        Membre(r, "CB_band_Contrast").Checked = True
+
+        Using t = Repond(Nothing, dit)
+            Appelle(r, "Btn_do_report_Click", Nothing, EventArgs.Empty)
+        End Using
+        r.Close()
+
+        Dim rapport = Path.Combine(dossier, "essai_report")
+        Assert.Contains("Your report is over, it is located in " & rapport, dit)
+        Assert.True(PixelsColores(Path.Combine(rapport, "01_Test map.png")) > 1000)
+        Assert.Contains("[picture " & Path.Combine(rapport, "01_Test map.png"), File.ReadAllText(Path.Combine(rapport, "essai_report.pdf")))
+        Directory.Delete(dossier, True)
+    End Sub
+
+End Class
