@@ -698,6 +698,9 @@ Public Class Choix_Data_H5
         Return System.Text.Encoding.UTF8.GetString(buffer)
     End Function
     Private Sub NUD_imagelist_ValueChanged(sender As Object, e As EventArgs) Handles NUD_imagelist.ValueChanged
+        ' Mono raises this while InitializeComponent sets Minimum (.NET waits for EndInit); no
+        ' dataset is shown yet then.
+        If Not IsHandleCreated Then Exit Sub
         Call h5_function_viewer.ReadDatasetAndDisplay_main(datasetpath_courant, H5TORVATRO_File_Info.fullpath, lbl_H5_value, DataGridView1, PictureBox_imagelist, NUD_imagelist)
     End Sub
 
