@@ -20,6 +20,9 @@ Partial Public Class MAIN
             ' The last four characters of the dataset name choose the viewer, so a name shorter
             ' than four characters throws here.
             TORVATRO_TYPE = H5_data_set_to_be_open.Substring(H5_data_set_to_be_open.Length - 4)
+            ' The mask is made before the viewer is shown, whatever the dataset type: the viewers
+            ' draw their first maps over it while loading.
+            If Not FULLVERSION Then faislemask()
             Select Case TORVATRO_TYPE
                 Case "RAMA"
                     TORVATRO_TYPE = "RAMA"
@@ -174,8 +177,6 @@ Partial Public Class MAIN
                 Case "PALI"
 
             End Select
-            ' The mask is applied after the viewer is shown, whatever the dataset type.
-            If Not FULLVERSION Then faislemask()
 
             Select Case TORVATRO_TYPE
                 Case "XIPF"
