@@ -28,7 +28,7 @@ Partial Public Class EBSD
         ReDim couleurIPF(NbpixX - 1, NbpixY - 1)
         Dim NbGrSym As Integer = LesMatSyms(laphase - 1).Rows.Count     'nombre d'opération de symétrie
         Dim ipf_color As Color
-        Dim Groupe_Ponc As Integer = lo_EBSD.les_phases(laphase - 1).Groupe_Ponc2
+        Dim Groupe_Ponc As String = lo_EBSD.les_phases(laphase - 1).Groupe_Ponc2
 
         Dim M(2, 2) As Single
 
@@ -260,7 +260,7 @@ Partial Public Class EBSD
         ReDim couleurIPF_grains(nbgrain)
         Dim NbGrSym As Integer = LesMatSyms(laphase - 1).Rows.Count     'nombre d'opération de symétrie
         Dim ipf_color As Color
-        Dim Groupe_Ponc As Integer = lo_EBSD.les_phases(laphase - 1).Groupe_Ponc2
+        Dim Groupe_Ponc As String = lo_EBSD.les_phases(laphase - 1).Groupe_Ponc2
 
         Dim M(2, 2) As Single
 
