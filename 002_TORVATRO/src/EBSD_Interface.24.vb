@@ -305,7 +305,8 @@ Partial Public Class EBSD_Interface
         ' IPF_NUDPhase counts phases from 1 while les_phases is indexed from 0.
         fileName = select_IPF_colorcode_file("BLACK", lo_EBSD.les_phases(lephase - 1).Groupe_Ponc2, reper)
 
-        PB_ipfcolorcode.BackgroundImage = Image.FromFile(fileName)
+        ' The image library opens the file itself, so the path is written as the system writes it.
+        PB_ipfcolorcode.BackgroundImage = Image.FromFile(fileName.Replace("\"c, IO.Path.DirectorySeparatorChar))
 
         TreeView_ipf.Nodes.Clear()
         TreeView_ipf.Nodes.Add("Nb. Phases: " + lo_EBSD.Nbphase.ToString)
