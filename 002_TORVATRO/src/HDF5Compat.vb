@@ -28,7 +28,7 @@ Module HDF5Compat
         ' The terminator is appended before encoding so the native side reads a C string; "é"
         ' encodes to 2 bytes, giving a 3-byte buffer.
         ' The C library takes the path as it is: off Windows, the program's backslashes become slashes.
-        If IO.Path.DirectorySeparatorChar = "/"c Then path = path.Replace("\"c, "/"c)
+        If IO.Path.DirectorySeparatorChar = "/"c Then path = Replace(path, "\", "/")
         Dim bytes = System.Text.Encoding.UTF8.GetBytes(path & vbNullChar)
         ' The caller owns this unmanaged buffer and must release it with FreeHGlobal.
         Dim p = System.Runtime.InteropServices.Marshal.AllocHGlobal(bytes.Length)
