@@ -352,7 +352,7 @@ Partial Class XRAY_PF
     Friend WithEvents SaveFileDialog_Images As SaveFileDialog
     Friend WithEvents RB_No_Background As RadioButton
 
-    Private Xray_Zoom_Factor As Single
+    Private Xray_Zoom_Factor As Single = 0.9
     Private La_Figure_Marque As Integer
     Private Coord_Marque As Point
     Private ix2 As Single
