@@ -2598,7 +2598,8 @@ Suivant:
                     End If
 
 
-                    If X_4 > -100 And X_2 > -100 Then
+                    ' A cell flat at the level gives 0/0: GDI+ on Windows draws nothing for such a point, libgdiplus a line to the corner.
+                    If X_4 > -100 And X_2 > -100 And Not Single.IsNaN(X_4 + Y_4 + X_2 + Y_2) Then
 
                         ' projection fills X along the azimuth cosine and Y along the sine. The
                         ' swap and negation below put azimuth 0 at the top and turn
@@ -2650,7 +2651,7 @@ Suivant:
                     End If
 
 
-                    If X_4 > -100 And X_2 > -100 Then
+                    If X_4 > -100 And X_2 > -100 And Not Single.IsNaN(X_4 + Y_4 + X_2 + Y_2) Then
                         projection(X_1, Y_1, Me.rayon, Y_4, X_4)
                         projection(X_3, Y_3, Me.rayon, Y_2, X_2)
 
@@ -2702,7 +2703,7 @@ Suivant:
                         End If
                     End If
 
-                    If X_4 > -100 And X_2 > -100 Then
+                    If X_4 > -100 And X_2 > -100 And Not Single.IsNaN(X_4 + Y_4 + X_2 + Y_2) Then
 
                         projection(X_1, Y_1, Me.rayon, Y_4, X_4)
                         projection(X_3, Y_3, Me.rayon, Y_2, X_2)
@@ -2750,7 +2751,7 @@ Suivant:
                         End If
                     End If
 
-                    If X_4 > -100 And X_2 > -100 Then
+                    If X_4 > -100 And X_2 > -100 And Not Single.IsNaN(X_4 + Y_4 + X_2 + Y_2) Then
                         projection(X_1, Y_1, Me.rayon, Y_4, X_4)
                         projection(X_3, Y_3, Me.rayon, Y_2, X_2)
 
