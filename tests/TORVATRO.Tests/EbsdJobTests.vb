@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
 
 ' Job 20: an Oxford .ctf map read by the import window's own header and data routines.
 Public Class EbsdJobTests
@@ -38,6 +40,18 @@ Public Class EbsdJobTests
             Assert.Equal(CSng(20 * Math.PI / 180), map.Phi0(0, 1), 4)
             Assert.Equal("Iron bcc", map.les_phases(0).Nom.Trim())
             Assert.Equal(229, map.les_phases(0).Spatial_Grp)
+
+            ' Job 23: the phase map of the unlicensed edition, over the mask MAIN makes, one image
+            ' pixel per map point.
+            Dim main = GetType(TORVATRO.MAIN)
+            main.GetMethod("faislemask", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(FormatterServices.GetUninitializedObject(main), Nothing)
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            map.findminmax()
+            Dim phases As New TORVATRO.MAP
+            phases.faitunemap_phase(map.Phase, "phasemap", Drawing.Color.White, map.PhaseMin, map.PhaseMax, 1, dir & "\PHASES    grains__.png", False)
+            Assert.Equal(4, phases.limage.Width)
+            Assert.Equal(3, phases.limage.Height)
         Finally
             Directory.Delete(dir, True)
         End Try
