@@ -5,6 +5,15 @@ Imports System.Runtime.Serialization
 ' Job 20: an Oxford .ctf map read by the import window's own header and data routines.
 Public Class EbsdJobTests
 
+    ' What MAIN's start-up sets: the data folder, the phase colours and, in the unlicensed
+    ' edition, the mask the maps are drawn over.
+    Public Sub New()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+        Dim main = GetType(TORVATRO.MAIN)
+        main.GetMethod("faislemask", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(FormatterServices.GetUninitializedObject(main), Nothing)
+    End Sub
+
     ' A 4 x 3 map of Iron bcc: the first two columns one grain, the rest another.
     Private Shared Function WriteCtf(path As String) As String
         Dim lines As New List(Of String) From {"Channel Text File", "Prj" & vbTab & "test.cpr", "Author" & vbTab & "[Unknown]", "JobMode" & vbTab & "Grid",
@@ -41,10 +50,7 @@ Public Class EbsdJobTests
             Assert.Equal("Iron bcc", map.les_phases(0).Nom.Trim())
             Assert.Equal(229, map.les_phases(0).Spatial_Grp)
 
-            ' Job 23: the phase map of the unlicensed edition, over the mask MAIN makes, one image
-            ' pixel per map point.
-            Dim main = GetType(TORVATRO.MAIN)
-            main.GetMethod("faislemask", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(FormatterServices.GetUninitializedObject(main), Nothing)
+            ' Job 23: the phase map, one image pixel per map point.
             TORVATRO.ModulepublicDeclarations.lo_EBSD = map
             TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
             map.findminmax()
@@ -52,6 +58,36 @@ Public Class EbsdJobTests
             phases.faitunemap_phase(map.Phase, "phasemap", Drawing.Color.White, map.PhaseMin, map.PhaseMax, 1, dir & "\PHASES    grains__.png", False)
             Assert.Equal(4, phases.limage.Width)
             Assert.Equal(3, phases.limage.Height)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+    Private Shared Function Run(moduleName As String, method As String, ParamArray args() As Object) As Object
+        Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & moduleName, True).GetMethod(method).Invoke(Nothing, args)
+    End Function
+
+    ' Jobs 15 and 28: the imported map saved as .h5atex, opened again, and its IPF map drawn.
+    <Fact>
+    Public Sub SavedCtfMapReopensAndDrawsItsIpfMap()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim ctf = WriteCtf(IO.Path.Combine(dir, "grains.ctf"))
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "grains___")
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+
+            Run("Public_Functions", "read_space_groupe")
+            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            map.IPF_EBSD(0, 0, 1, 1, False)
+            Dim ipf = TORVATRO.ModulepublicDeclarations.map_IPF.limage
+            Assert.Equal(4 * map.ifois, ipf.Width)
+            Assert.Equal(3 * map.ifois, ipf.Height)
+            ' The two grains get different colours.
+            Assert.NotEqual(ipf.GetPixel(0, 0), ipf.GetPixel(ipf.Width - 1, 0))
         Finally
             Directory.Delete(dir, True)
         End Try
