@@ -7,6 +7,12 @@ Imports System.Windows.Forms
 ' the instant graph drawn and saved as PNG (MS Chart), Traction's Start acquisition and Orange's
 ' Camera On without a device, and the EBSD report of a map. The program's dialogs are modal: a
 ' timer answers them (file name for a save dialog, the first button otherwise) and keeps their text.
+' The timer sees every open window, so these tests run alone.
+<CollectionDefinition("Fenetres modales", DisableParallelization:=True)>
+Public Class FenetresModales
+End Class
+
+<Collection("Fenetres modales")>
 Public Class ChartsAndDevicesJobsTests
 
     Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
