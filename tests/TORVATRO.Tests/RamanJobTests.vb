@@ -33,14 +33,18 @@ Public Class RamanJobTests
         Dim hdf = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.TORVATRO_HDF5", True)
         hdf.GetMethod("Save_un_dataset_h5").Invoke(Nothing, {lu, False})
         ' MAIN opens the dataset the way its file list does after the save.
-        Dim errs As New List(Of Exception)
-        AddHandler Windows.Forms.Application.ThreadException, Sub(o, ev) errs.Add(ev.Exception)
+        Dim fautes As New List(Of String)
+        Dim garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
+        AddHandler Windows.Forms.Application.ThreadException, garde
         TORVATRO.ModulepublicDeclarations.H5_data_set_to_be_open = "1_RAMA"
         Using principal As New TORVATRO.MAIN
             principal.open_un_dataset_dun_fichier_h5(Path.Combine(dir, "map.h5atex"))
-            If errs.Count > 0 Then Throw New Exception("LOADFAIL", errs(0))
+            RemoveHandler Windows.Forms.Application.ThreadException, garde
+            Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
             Assert.Equal(6, TORVATRO.ModulepublicDeclarations.lo_RAMA.Nbpix)
-            Assert.True(Windows.Forms.Application.OpenForms.OfType(Of TORVATRO.Raman_Form).Single().Visible)
+            Dim fenetre = Windows.Forms.Application.OpenForms.OfType(Of TORVATRO.Raman_Form).Single()
+            Assert.True(fenetre.Visible)
+            fenetre.Close()
         End Using
         Directory.Delete(dir, True)
     End Sub
