@@ -129,6 +129,8 @@ Partial Public Class ODF_CLMN
                         End If
 
                     Case "E_3D"
+                        ' Late bound: Mono cannot load the WPF-hosting EBSD3D class, which would stop the whole method from compiling.
+                        Dim EBSD3D As Object = My.Forms.EBSD3D
                         With clmn_temp
                             If EBSD3D.RB_x_in_a.Checked = True Then
                                 .la_phase.hexa_conv = "X_in_A"
@@ -205,6 +207,7 @@ Partial Public Class ODF_CLMN
                 End If
 
             Case "E_3D"
+                Dim EBSD3D As Object = My.Forms.EBSD3D ' late bound, as in Read_Param_CLMN
                 E_3D_to_XIPF(Convert.ToInt32(EBSD3D.NUD_phase_tex_ebsd.Value))
                 If lo_xipf_trace.Lo_Sample.la_Phase.SystemCrist = "Triclinic" Then
                     MsgBox("This crystal symmetry is not yet supported.")
