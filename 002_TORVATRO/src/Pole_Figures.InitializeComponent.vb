@@ -38,6 +38,7 @@ Partial Public Class Pole_Figures
         Me.Label43.Name = "Label43"
         Me.CB_evol_Textures = New ComboBox()
         Me.CB_evol_Textures.Name = "CB_evol_Textures"
+        Me.CB_evol_Textures.Items.AddRange(New Object() {"Linear", "Sqrt(2)", "Sqrt(3)", "Fixed"})
         Me.Btn_ADPlevel = New Button()
         Me.Btn_ADPlevel.Name = "Btn_ADPlevel"
         Me.CB_ShowCompo_Only = New CheckBox()
@@ -54,6 +55,7 @@ Partial Public Class Pole_Figures
         Me.Label1.Name = "Label1"
         Me.CB_colorchannel = New ComboBox()
         Me.CB_colorchannel.Name = "CB_colorchannel"
+        Me.CB_colorchannel.Items.AddRange(New Object() {"Current Map", "Phi1", "Phi", "Phi2", "Vol. Fraction", "Channel 1", "Channel 2", "Channel 3", "Channel 4", "Channel 5"})
         Me.NUD_directSize = New NumericUpDown()
         Me.NUD_directSize.Name = "NUD_directSize"
         Me.Lbl_colorbar_DirectProj = New Label()
