@@ -781,6 +781,8 @@ Partial Public Class Pole_Figures
         Me.Controls.Add(Me.CB_make_movie)
         Me.ContextMenuStrip_XRay.Items.Add(Me.ExportToPowerpointToolStripMenuItem)
         Me.Controls.Add(Me.CB_keep_scale)
+        ' The figures are drawn into the picture boxes of FlowLayoutPanel1, one per pole, in order.
+        Me.FlowLayoutPanel1.Controls.AddRange(New Control() {Me.Pict_PF_1, Me.Pict_PF_2, Me.Pict_PF_3, Me.Pict_PF_4, Me.Pict_PF_5, Me.Pict_PF_6, Me.Pict_PF_7, Me.Pict_PF_8, Me.Pict_PF_9, Me.Pict_PF_10, Me.Pict_PF_11, Me.Pict_PF_12, Me.Pict_PF_13, Me.Pict_PF_14, Me.Pict_PF_15, Me.Pict_PF_16, Me.Pict_PF_17, Me.Pict_PF_18})
         Me.Name = "Pole_Figures"
         Me.ResumeLayout(False)
     End Sub
