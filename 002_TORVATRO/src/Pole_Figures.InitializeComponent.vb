@@ -333,14 +333,18 @@ Partial Public Class Pole_Figures
         Me.Label50.Name = "Label50"
         Me.TB_Wulfrot = New TextBox()
         Me.TB_Wulfrot.Name = "TB_Wulfrot"
+        Me.TB_Wulfrot.Text = "0"
         Me.Label51 = New Label()
         Me.Label51.Name = "Label51"
         Me.TB_Wulfax3 = New TextBox()
         Me.TB_Wulfax3.Name = "TB_Wulfax3"
+        Me.TB_Wulfax3.Text = "1"
         Me.TB_Wulfax2 = New TextBox()
         Me.TB_Wulfax2.Name = "TB_Wulfax2"
+        Me.TB_Wulfax2.Text = "0"
         Me.TB_Wulfax1 = New TextBox()
         Me.TB_Wulfax1.Name = "TB_Wulfax1"
+        Me.TB_Wulfax1.Text = "0"
         Me.NUDNbPole = New NumericUpDown()
         Me.NUDNbPole.Name = "NUDNbPole"
         Me.Label8 = New Label()
@@ -351,6 +355,7 @@ Partial Public Class Pole_Figures
         Me.Panel7.Name = "Panel7"
         Me.DataGridView_PoleFig = New DataGridView()
         Me.DataGridView_PoleFig.Name = "DataGridView_PoleFig"
+        Me.DataGridView_PoleFig.AllowUserToAddRows = False
         Me.Label29 = New Label()
         Me.Label29.Name = "Label29"
         Me.Label6 = New Label()

@@ -33,7 +33,11 @@ Public Class OrientationListJobTests
             Assert.Equal(3, TORVATRO.ModulepublicDeclarations.lo_ORLI.nbpoint_orli)
             CType(fenetre.Controls.Find("btn_PolFig", True).Single(), Button).PerformClick()
             Application.DoEvents()
-            Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) f.Name = "Pole_Figures")
+            Dim figures = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "Pole_Figures")
+            Dim premiere = CType(figures.Controls.Find("Pict_PF_1", True).Single(), PictureBox)
+            Dim image = If(premiere.Image, premiere.BackgroundImage)
+            Assert.NotNull(image)
+            image.Save("/tmp/orli_pf.png")
         Finally
             RemoveHandler Application.ThreadException, garde
             For Each f In Application.OpenForms.Cast(Of Form).ToList()
