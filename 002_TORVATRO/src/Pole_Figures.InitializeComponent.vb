@@ -170,6 +170,9 @@ Partial Public Class Pole_Figures
         Me.CB_All_Same_Level.Name = "CB_All_Same_Level"
         Me.NUD_Font_Size = New System.Windows.Forms.NumericUpDown()
         Me.NUD_Font_Size.Name = "NUD_Font_Size"
+        Me.NUD_Font_Size.Maximum = New Decimal(New Integer() {40, 0, 0, 0})
+        Me.NUD_Font_Size.Minimum = New Decimal(New Integer() {2, 0, 0, 0})
+        Me.NUD_Font_Size.Value = New Decimal(New Integer() {8, 0, 0, 0})
         Me.Label56 = New System.Windows.Forms.Label()
         Me.Label56.Name = "Label56"
         Me.ContextMenuStrip_XRay = New System.Windows.Forms.ContextMenuStrip()

@@ -35,9 +35,8 @@ Public Class OrientationListJobTests
             Application.DoEvents()
             Dim figures = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "Pole_Figures")
             Dim premiere = CType(figures.Controls.Find("Pict_PF_1", True).Single(), PictureBox)
-            Dim image = If(premiere.Image, premiere.BackgroundImage)
-            Assert.NotNull(image)
-            image.Save("/tmp/orli_pf.png")
+            Dim figure = If(premiere.Image, premiere.BackgroundImage)
+            Assert.NotNull(figure)
         Finally
             RemoveHandler Application.ThreadException, garde
             For Each f In Application.OpenForms.Cast(Of Form).ToList()
