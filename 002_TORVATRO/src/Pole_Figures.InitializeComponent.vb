@@ -38,6 +38,7 @@ Partial Public Class Pole_Figures
         Me.Label43.Name = "Label43"
         Me.CB_evol_Textures = New ComboBox()
         Me.CB_evol_Textures.Name = "CB_evol_Textures"
+        Me.CB_evol_Textures.Items.AddRange(New Object() {"Linear", "Sqrt(2)", "Sqrt(3)", "Fixed"})
         Me.Btn_ADPlevel = New Button()
         Me.Btn_ADPlevel.Name = "Btn_ADPlevel"
         Me.CB_ShowCompo_Only = New CheckBox()
@@ -54,6 +55,7 @@ Partial Public Class Pole_Figures
         Me.Label1.Name = "Label1"
         Me.CB_colorchannel = New ComboBox()
         Me.CB_colorchannel.Name = "CB_colorchannel"
+        Me.CB_colorchannel.Items.AddRange(New Object() {"Current Map", "Phi1", "Phi", "Phi2", "Vol. Fraction", "Channel 1", "Channel 2", "Channel 3", "Channel 4", "Channel 5"})
         Me.NUD_directSize = New NumericUpDown()
         Me.NUD_directSize.Name = "NUD_directSize"
         Me.Lbl_colorbar_DirectProj = New Label()
@@ -168,6 +170,9 @@ Partial Public Class Pole_Figures
         Me.CB_All_Same_Level.Name = "CB_All_Same_Level"
         Me.NUD_Font_Size = New System.Windows.Forms.NumericUpDown()
         Me.NUD_Font_Size.Name = "NUD_Font_Size"
+        Me.NUD_Font_Size.Maximum = New Decimal(New Integer() {40, 0, 0, 0})
+        Me.NUD_Font_Size.Minimum = New Decimal(New Integer() {2, 0, 0, 0})
+        Me.NUD_Font_Size.Value = New Decimal(New Integer() {8, 0, 0, 0})
         Me.Label56 = New System.Windows.Forms.Label()
         Me.Label56.Name = "Label56"
         Me.ContextMenuStrip_XRay = New System.Windows.Forms.ContextMenuStrip()
@@ -331,14 +336,18 @@ Partial Public Class Pole_Figures
         Me.Label50.Name = "Label50"
         Me.TB_Wulfrot = New TextBox()
         Me.TB_Wulfrot.Name = "TB_Wulfrot"
+        Me.TB_Wulfrot.Text = "0"
         Me.Label51 = New Label()
         Me.Label51.Name = "Label51"
         Me.TB_Wulfax3 = New TextBox()
         Me.TB_Wulfax3.Name = "TB_Wulfax3"
+        Me.TB_Wulfax3.Text = "1"
         Me.TB_Wulfax2 = New TextBox()
         Me.TB_Wulfax2.Name = "TB_Wulfax2"
+        Me.TB_Wulfax2.Text = "0"
         Me.TB_Wulfax1 = New TextBox()
         Me.TB_Wulfax1.Name = "TB_Wulfax1"
+        Me.TB_Wulfax1.Text = "0"
         Me.NUDNbPole = New NumericUpDown()
         Me.NUDNbPole.Name = "NUDNbPole"
         Me.Label8 = New Label()
@@ -349,6 +358,7 @@ Partial Public Class Pole_Figures
         Me.Panel7.Name = "Panel7"
         Me.DataGridView_PoleFig = New DataGridView()
         Me.DataGridView_PoleFig.Name = "DataGridView_PoleFig"
+        Me.DataGridView_PoleFig.AllowUserToAddRows = False
         Me.Label29 = New Label()
         Me.Label29.Name = "Label29"
         Me.Label6 = New Label()
@@ -779,6 +789,8 @@ Partial Public Class Pole_Figures
         Me.Controls.Add(Me.CB_make_movie)
         Me.ContextMenuStrip_XRay.Items.Add(Me.ExportToPowerpointToolStripMenuItem)
         Me.Controls.Add(Me.CB_keep_scale)
+        ' The figures are drawn into the picture boxes of FlowLayoutPanel1, one per pole, in order.
+        Me.FlowLayoutPanel1.Controls.AddRange(New Control() {Me.Pict_PF_1, Me.Pict_PF_2, Me.Pict_PF_3, Me.Pict_PF_4, Me.Pict_PF_5, Me.Pict_PF_6, Me.Pict_PF_7, Me.Pict_PF_8, Me.Pict_PF_9, Me.Pict_PF_10, Me.Pict_PF_11, Me.Pict_PF_12, Me.Pict_PF_13, Me.Pict_PF_14, Me.Pict_PF_15, Me.Pict_PF_16, Me.Pict_PF_17, Me.Pict_PF_18})
         Me.Name = "Pole_Figures"
         Me.ResumeLayout(False)
     End Sub
