@@ -313,9 +313,10 @@ Partial Public Class EBSD_Interface
         Dim yy As Single = YG(legraintrace)
         ' While HR_EBSD has a window handle, its reference point replaces the centroid. That point
         ' is in pixels, so it is scaled by the step to match XG and YG.
-        If HR_EBSD.IsHandleCreated Then
-            xx = HR_EBSD.Grain_Ref_HREBSD(legraintrace).X * lo_EBSD.stepX
-            yy = HR_EBSD.Grain_Ref_HREBSD(legraintrace).Y * lo_EBSD.stepY
+        Dim HR_EBSD_ouvert As Object = Application.OpenForms("HR_EBSD")
+        If HR_EBSD_ouvert IsNot Nothing Then
+            xx = HR_EBSD_ouvert.Grain_Ref_HREBSD(legraintrace).X * lo_EBSD.stepX
+            yy = HR_EBSD_ouvert.Grain_Ref_HREBSD(legraintrace).Y * lo_EBSD.stepY
         End If
         Dim taille_text As SizeF = legraphics.MeasureString(legraintrace.ToString(), drawFont)
         ' The label sits cercle px to the right of the cross. It flips to the left of the cross,
@@ -344,9 +345,10 @@ Partial Public Class EBSD_Interface
         Dim Numero_grain_2 As Integer = lesjdg(legrain)(index_voision).ID_Grain_2
         Dim xsecond As Single = XG(Numero_grain_2)
         Dim ysecond As Single = YG(Numero_grain_2)
-        If HR_EBSD.IsHandleCreated Then
-            xsecond = HR_EBSD.Grain_Ref_HREBSD(Numero_grain_2).X * lo_EBSD.stepX
-            ysecond = HR_EBSD.Grain_Ref_HREBSD(Numero_grain_2).Y * lo_EBSD.stepY
+        Dim HR_EBSD_ouvert As Object = Application.OpenForms("HR_EBSD")
+        If HR_EBSD_ouvert IsNot Nothing Then
+            xsecond = HR_EBSD_ouvert.Grain_Ref_HREBSD(Numero_grain_2).X * lo_EBSD.stepX
+            ysecond = HR_EBSD_ouvert.Grain_Ref_HREBSD(Numero_grain_2).Y * lo_EBSD.stepY
         End If
         xsecond = xsecond * ratio
         ysecond = ysecond * ratio

@@ -32,9 +32,10 @@ Partial Public Class EBSD_Interface
 
         ' When the HR_EBSD form has a handle, its reference point replaces the grain centroid.
         ' That point is in map pixel indices, so it is scaled by the step first.
-        If HR_EBSD.IsHandleCreated Then
-            lexgrain = HR_EBSD.Grain_Ref_HREBSD(legraintrace).X * lo_EBSD.stepX
-            leygrain = HR_EBSD.Grain_Ref_HREBSD(legraintrace).Y * lo_EBSD.stepY
+        Dim HR_EBSD_ouvert As Object = Application.OpenForms("HR_EBSD")
+        If HR_EBSD_ouvert IsNot Nothing Then
+            lexgrain = HR_EBSD_ouvert.Grain_Ref_HREBSD(legraintrace).X * lo_EBSD.stepX
+            leygrain = HR_EBSD_ouvert.Grain_Ref_HREBSD(legraintrace).Y * lo_EBSD.stepY
         End If
 
 

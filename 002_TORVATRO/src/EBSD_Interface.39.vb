@@ -130,9 +130,10 @@ Partial Public Class EBSD_Interface
 
             ' Reference points from HR_EBSD are pixel indices, so they are multiplied by the
             ' step to be in the same map units as XG and YG.
-            If HR_EBSD.IsHandleCreated And HR_EBSD.Grain_Ref_HREBSD IsNot Nothing Then
-                x_grain_barycentre = HR_EBSD.Grain_Ref_HREBSD(igrain).X * lo_EBSD.stepX
-                y_grain_barycentre = HR_EBSD.Grain_Ref_HREBSD(igrain).Y * lo_EBSD.stepY
+            Dim HR_EBSD_ouvert As Object = Application.OpenForms("HR_EBSD")
+            If HR_EBSD_ouvert IsNot Nothing AndAlso HR_EBSD_ouvert.Grain_Ref_HREBSD IsNot Nothing Then
+                x_grain_barycentre = HR_EBSD_ouvert.Grain_Ref_HREBSD(igrain).X * lo_EBSD.stepX
+                y_grain_barycentre = HR_EBSD_ouvert.Grain_Ref_HREBSD(igrain).Y * lo_EBSD.stepY
             End If
 
 

@@ -44,7 +44,7 @@ Partial Public Class Grain_Detection
         Dim sameg_down As Boolean    'True: the neighbouring pixel is outside the map or beyond the tolerance angle
         Dim t As Integer            'Column or row index while scanning the neighbouring pixels
         Dim ipix As Integer         'Index of the neighbouring pixel
-        Dim nbpixingrain() As Integer
+        Dim PixInGrain() As Integer
         Dim ik As Integer
         Dim jk As Integer
         Dim Nbl As Integer
@@ -69,7 +69,7 @@ Partial Public Class Grain_Detection
         XGsum = 0
         YGsum = 0
         GrEul = Nothing
-        ReDim nbpixingrain(lo_EBSD.nbpix - 1)
+        ReDim PixInGrain(lo_EBSD.nbpix - 1)
 
         If PGB = True Then
             debut_PGB("Detecting Grains", i_step, N_step)
@@ -214,7 +214,7 @@ Partial Public Class Grain_Detection
                     k = 0
                     ' Unfilled slots stay 0, and the stop test below treats a 0 read as the end of
                     ' the pixel list.
-                    ReDim nbpixingrain(lo_EBSD.nbpix - 1)
+                    ReDim PixInGrain(lo_EBSD.nbpix - 1)
 
                     Dim plk As Integer
                     plk = 0
@@ -229,15 +229,15 @@ Partial Public Class Grain_Detection
                                 'Take one pixel from the table and look for the neighbouring pixels belonging 
                                 'to the same grain
                                 plk = plk + 1
-                                If nbpixingrain IsNot Nothing Then
-                                    n = nbpixingrain(plk)
+                                If PixInGrain IsNot Nothing Then
+                                    n = PixInGrain(plk)
                                 Else
-                                    ReDim nbpixingrain(lo_EBSD.nbpix - 1)
+                                    ReDim PixInGrain(lo_EBSD.nbpix - 1)
                                     n = 0
                                 End If
                             Else
                                 'First pixel
-                                nbpixingrain(1) = j * lo_EBSD.NbpixX + i
+                                PixInGrain(1) = j * lo_EBSD.NbpixX + i
                             End If
 
                             'Test wether the grain extends to a contiguous pixel
@@ -302,8 +302,8 @@ Partial Public Class Grain_Detection
                                 XGsum = 0
                                 YGsum = 0
                                 ' The phase is taken from the pixel stored in slot 1.
-                                m = Int(nbpixingrain(1) Mod lo_EBSD.NbpixX)
-                                nbgim = CInt(Int(nbpixingrain(1) / lo_EBSD.NbpixX))
+                                m = Int(PixInGrain(1) Mod lo_EBSD.NbpixX)
+                                nbgim = CInt(Int(PixInGrain(1) / lo_EBSD.NbpixX))
                                 If lo_EBSD.Phase(m, nbgim) = 0 Then
                                     k = 0
                                 End If
@@ -312,7 +312,7 @@ Partial Public Class Grain_Detection
 
                                 ' The seed is stored in slot 0, so the written list starts at slot
                                 ' 0.
-                                nbpixingrain(0) = j * lo_EBSD.NbpixX + i
+                                PixInGrain(0) = j * lo_EBSD.NbpixX + i
 
                                 If plk >= 0 Then
 
@@ -326,19 +326,19 @@ Partial Public Class Grain_Detection
                                     If plk = lo_EBSD.nbpix - nbpixnonindex - 1 Then
                                         FilePut(44, NbPixInGrain(NbGs) + 1)
                                         For ipiki As Integer = 0 To NbPixInGrain(NbGs)
-                                            FilePut(44, nbpixingrain(ipiki))
+                                            FilePut(44, PixInGrain(ipiki))
                                         Next
                                     Else
                                         FilePut(44, NbPixInGrain(NbGs))
                                         For ipiki As Integer = 0 To NbPixInGrain(NbGs) - 1
-                                            FilePut(44, nbpixingrain(ipiki))
+                                            FilePut(44, PixInGrain(ipiki))
                                         Next
                                     End If
                                 End If
 
                                 ' The per-grain list is dropped here, and the next seed allocates
                                 ' a new one.
-                                Erase nbpixingrain
+                                Erase PixInGrain
 
                                 ' Leaves both scan loops and continues with the next column of the
                                 ' seeding scan.
@@ -367,7 +367,7 @@ Partial Public Class Grain_Detection
                                         surface(NbGs) = surface(NbGs) + lo_EBSD.surfpix
                                         XGsum = XGsum + t * lo_EBSD.stepX * lo_EBSD.surfpix
                                         YGsum = YGsum + nbgim * lo_EBSD.stepY * lo_EBSD.surfpix
-                                        nbpixingrain(Nbl) = ipix
+                                        PixInGrain(Nbl) = ipix
                                     Else
                                         Exit For
                                     End If
@@ -391,7 +391,7 @@ Partial Public Class Grain_Detection
                                         surface(NbGs) = surface(NbGs) + lo_EBSD.surfpix
                                         XGsum = XGsum + t * lo_EBSD.stepX * lo_EBSD.surfpix
                                         YGsum = YGsum + nbgim * lo_EBSD.stepY * lo_EBSD.surfpix
-                                        nbpixingrain(Nbl) = ipix
+                                        PixInGrain(Nbl) = ipix
                                     Else
                                         Exit For
                                     End If
@@ -417,7 +417,7 @@ Partial Public Class Grain_Detection
                                         XGsum = XGsum + m * lo_EBSD.stepX * lo_EBSD.surfpix
                                         YGsum = YGsum + t * lo_EBSD.stepY * lo_EBSD.surfpix
 
-                                        nbpixingrain(Nbl) = ipix
+                                        PixInGrain(Nbl) = ipix
 
                                     Else
                                         Exit For
@@ -442,7 +442,7 @@ Partial Public Class Grain_Detection
                                         surface(NbGs) = surface(NbGs) + lo_EBSD.surfpix
                                         XGsum = XGsum + m * lo_EBSD.stepX * lo_EBSD.surfpix
                                         YGsum = YGsum + t * lo_EBSD.stepY * lo_EBSD.surfpix
-                                        nbpixingrain(Nbl) = ipix
+                                        PixInGrain(Nbl) = ipix
                                     Else
                                         Exit For
                                     End If
@@ -460,7 +460,7 @@ nnext:
                 nbgrain = NbGs
             Next i
         Next j
-        Erase nbpixingrain
+        Erase PixInGrain
 
         ' Cleared, with one entry per grain index.
         ReDim NbNbg(nbgrain)
