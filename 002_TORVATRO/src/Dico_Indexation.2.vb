@@ -30,11 +30,7 @@ Partial Public Class Dico_Indexation
     Dim x_nk As Integer = -1 'numéro de l'image dans le lot
     Dim x_sommax As Double = 0.0 ' Le maximum de l'image
     Dim x_lasom As Integer = 0 ' Numéro d'une image dans un lot
-    ''' <summary>
-    ''' Read once, while the form is being built and before InitializeComponent runs, so later
-    ''' changes to Pattern_Width are not seen here.
-    ''' </summary>
-    Dim x_largeur_pat As Integer = lo_EBSD.Pattern_Width
+    Dim x_largeur_pat As Integer ' pattern width of the loaded map, set in Load
 
     Public Sub New()
         InitializeComponent()

@@ -2,6 +2,14 @@ Partial Public Class Dico_Indexation
     Inherits System.Windows.Forms.Form
 
     Private Sub Dico_Indexation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Every tab works on the Kikuchi patterns of the loaded map: without them, the same message as the map's pattern buttons.
+        If Not flagkiku Then
+            Dim MsgBox As New MessageBox("Please first load the kikuchi patterns to create a *.kiku.torvatro file", False, False, "info")
+            MsgBox.ShowDialog()
+            Me.Close()
+            Exit Sub
+        End If
+        x_largeur_pat = lo_EBSD.Pattern_Width
         Me.Tab_Control_INDEXATION.Appearance = TabAppearance.FlatButtons
         Me.Tab_Control_INDEXATION.ItemSize = New Size(0, 1)
         ' Appearance, ItemSize and SizeMode together shrink the tab strip to one pixel so the tab

@@ -1,0 +1,80 @@
+Imports System.IO
+Imports System.Reflection
+
+' Jobs 12 and 53: MAIN's version label opens Dico_Indexation on the loaded map's Kikuchi patterns;
+' a phase goes in, the dictionary is made and the point's pattern is indexed.
+Public Class DicoIndexationJobTests
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Function Membre(o As Object, nom As String) As Object
+        Dim p = o.GetType().GetProperty(nom, Tous)
+        Return If(p IsNot Nothing, p.GetValue(o), o.GetType().GetField(nom, Tous).GetValue(o))
+    End Function
+
+    Private Shared Sub Appelle(o As Object, nom As String, ParamArray args() As Object)
+        o.GetType().GetMethod(nom, Tous).Invoke(o, args)
+    End Sub
+
+    <Fact>
+    Public Sub PatternOfAMapPointIsIndexedWithTheDictionary()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 200).ToArray()
+        ' A 2 x 1 map with one 160 x 120 8-bit pattern per point, as import_patterns leaves it.
+        Dim carte As New TORVATRO.EBSD With {.NbpixX = 2, .NbpixY = 1, .nbpix = 2, .stepX = 1, .stepY = 1, .Tension = 20, .TiltAngle = 70,
+            .Pattern_Width = 160, .Pattern_Height = 120, .KIKU_largeur = 160, .KIKU_hauteur = 120, .KIKU_pixoct = 1, .KIKU_coormap = {1, 2}}
+        carte.Phi1 = New Single(1, 0) {} : carte.Phi0 = New Single(1, 0) {} : carte.Phi2 = New Single(1, 0) {}
+        carte.DD = New Single(,) {{0.6}, {0.6}} : carte.PCX = New Single(,) {{0.5}, {0.5}} : carte.PCY = New Single(,) {{0.5}, {0.5}}
+        TORVATRO.ModulepublicDeclarations.lo_EBSD = carte
+        TORVATRO.ModulepublicDeclarations.map_BC = New TORVATRO.MAP With {.limage = New Drawing.Bitmap(2, 1)}
+        Dim kiku = Path.GetTempFileName()
+        Dim cliches(2 * 160 * 120 - 1) As Byte
+        File.WriteAllBytes(kiku, cliches)
+        TORVATRO.ModulepublicDeclarations.datafilefull_KIKU = kiku
+        TORVATRO.ModulepublicDeclarations.flagkiku = True
+
+        Using principal As New TORVATRO.MAIN
+            Appelle(principal, "lbl_version_licence_Click", principal, EventArgs.Empty)
+        End Using
+        Dim f = Windows.Forms.Application.OpenForms.OfType(Of TORVATRO.Dico_Indexation).Single()
+        Try
+            ' phases_test, the phase chooser, hosts WPF and cannot open under Mono: its phase goes in
+            ' as btn_add_phase_Click puts it, one grid column (rows 3-5: d_hkl, F limits, max index).
+            Dim phase As TORVATRO.Structure_Phase = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml").Invoke(Nothing, {TORVATRO.ModulepublicDeclarations.mypath & "\phases\TORVATRO_Fe_alpha.xml", 3})
+            phase.Motif = TORVATRO.ModulepublicDeclarations.les_spaces_groupes(phase.Spatial_Grp - 1).Motif
+            Dim grille As Windows.Forms.DataGridView = Membre(f, "DGW_Indexation_Phases")
+            grille.ColumnCount = 1 : grille.RowCount = 12
+            grille.Rows(3).Cells(0).Value = 0.9 : grille.Rows(4).Cells(0).Value = 0.05 : grille.Rows(5).Cells(0).Value = 2
+            f.GetType().GetField("les_phases", Tous).SetValue(f, New TORVATRO.Structure_Phase() {phase})
+            TORVATRO.Declaration_indexation.NbPhases = 1
+            Appelle(f, "actualise_phase_famille")
+            Dim reflecteurs As Windows.Forms.TreeView = Membre(f, "TreeView_reflectors")
+            Assert.True(reflecteurs.Nodes(0).Nodes.Cast(Of Windows.Forms.TreeNode).Any(Function(n) n.Checked))
+
+            ' Create the dictionary on a 10-degree grid (simulated Kikuchi bands, zone axes).
+            CType(Membre(f, "nud_step_phi"), Windows.Forms.NumericUpDown).Value = 10
+            Appelle(f, "btn_simul_pattern_Click", f, EventArgs.Empty)
+            Dim dico As Array = CType(Membre(f, "le_dico"), Array).GetValue(0)
+            Dim zones = Function(i As Integer, j As Integer, k As Integer) CType(dico.GetValue(i, j, k), IEnumerable).Cast(Of Object).Select(Function(z) Membre(z, "X").ToString & "," & Membre(z, "Y").ToString).ToList()
+
+            ' The first point's pattern: bright squares on the zone axes of (30, 20, 40).
+            Dim attendu = zones(3, 2, 4)
+            For Each z In CType(dico.GetValue(3, 2, 4), IEnumerable)
+                Dim w As Integer = Membre(z, "W")
+                For y = CInt(Membre(z, "Y")) - w To CInt(Membre(z, "Y")) + w - 1
+                    For x = CInt(Membre(z, "X")) - w To CInt(Membre(z, "X")) + w - 1
+                        cliches(y * 160 + x) = 255
+                    Next
+                Next
+            Next
+            File.WriteAllBytes(kiku, cliches)
+            Appelle(f, "btn_index_point_Click", f, EventArgs.Empty)
+            Dim trouve = Function(nom As String) CInt(CDec(CType(Membre(f, nom), Windows.Forms.NumericUpDown).Value) / 10)
+            ' The orientation found (or a symmetric one) puts its zone axes on the same squares.
+            Assert.Equal(attendu, zones(trouve("NUD_phi1"), trouve("NUD_phi0"), trouve("NUD_phi2")))
+        Finally
+            f.Close()
+            File.Delete(kiku)
+            TORVATRO.ModulepublicDeclarations.flagkiku = False
+        End Try
+    End Sub
+End Class
