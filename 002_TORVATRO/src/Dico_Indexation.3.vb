@@ -2,7 +2,9 @@ Partial Public Class Dico_Indexation
     Inherits System.Windows.Forms.Form
 
     Private Sub Dico_Indexation_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Every tab works on the Kikuchi patterns of the loaded map: without them, the same message as the map's pattern buttons.
+        ' Every tab works on the Kikuchi patterns of the loaded map: they are looked for, and
+        ' without them comes the same message as from the map's pattern buttons.
+        If lo_EBSD IsNot Nothing Then MAIN.check_if_kiku_H5()
         If Not flagkiku Then
             Dim MsgBox As New MessageBox("Please first load the kikuchi patterns to create a *.kiku.torvatro file", False, False, "info")
             MsgBox.ShowDialog()

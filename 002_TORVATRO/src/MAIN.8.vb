@@ -22,9 +22,9 @@ Partial Class MAIN
         ' to Read_kiku2.
         For i = 0 To UBound(uneinfoexfoistipe)
             Dim filename As String = uneinfoexfoistipe(i)
-            ' Compares the last 10 characters in lower case, so "Scan.KIKU.TORVATRO" matches as well
+            ' Compares the last 14 characters in lower case, so "Scan.KIKU.TORVATRO" matches as well
             ' as "scan.kiku.torvatro".
-            If StrConv(filename.Substring(filename.Length - 10, 10), VbStrConv.Lowercase) = ".kiku.torvatro" Then
+            If StrConv(filename.Substring(filename.Length - 14, 14), VbStrConv.Lowercase) = ".kiku.torvatro" Then
                 ' Every candidate reuses file number 66, and FileOpen fails on a number still in
                 ' use, so a handle left by an earlier candidate is released first.
                 FileClose(66)
@@ -62,10 +62,10 @@ Partial Class MAIN
         Dim i As Integer
         For i = 0 To UBound(uneinfoexfoistipe)
             Dim filename As String = uneinfoexfoistipe(i)
-            ' Only the file whose full path is the opened file's folder plus its base name plus
-            ' ".kiku.torvatro" is considered.
-            If filename = H5TORVATRO_File_Info.folder & H5TORVATRO_File_Info.filename_sans_ext & ".kiku.torvatro" Then
-                If StrConv(filename.Substring(filename.Length - 10, 10), VbStrConv.Lowercase) = ".kiku.torvatro" Then
+            ' Only the file named as the opened file's base name plus ".kiku.torvatro" is considered
+            ' (the folder listed is the opened file's; its "\" separator is not Mono's).
+            If Path.GetFileName(filename) = H5TORVATRO_File_Info.filename_sans_ext & ".kiku.torvatro" Then
+                If StrConv(filename.Substring(filename.Length - 14, 14), VbStrConv.Lowercase) = ".kiku.torvatro" Then
 
                     FileClose(66)
                     FileOpen(66, filename, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)

@@ -19,20 +19,36 @@ Public Class DicoIndexationJobTests
     Public Sub PatternOfAMapPointIsIndexedWithTheDictionary()
         TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
         TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 200).ToArray()
-        ' A 2 x 1 map with one 160 x 120 8-bit pattern per point, as import_patterns leaves it.
-        Dim carte As New TORVATRO.EBSD With {.NbpixX = 2, .NbpixY = 1, .nbpix = 2, .stepX = 1, .stepY = 1, .Tension = 20, .TiltAngle = 70,
-            .Pattern_Width = 160, .Pattern_Height = 120, .KIKU_largeur = 160, .KIKU_hauteur = 120, .KIKU_pixoct = 1, .KIKU_coormap = {1, 2}}
+        ' A 2 x 1 map opened from dir/map.h5atex, with one 160 x 120 8-bit pattern per point in the
+        ' map.kiku.torvatro file next to it, laid out as Read_kiku2 reads it.
+        Dim carte As New TORVATRO.EBSD With {.NbpixX = 2, .NbpixY = 1, .nbpix = 2, .stepX = 1, .stepY = 1, .Tension = 20, .TiltAngle = 70, .Pattern_Width = 160, .Pattern_Height = 120}
         carte.Phi1 = New Single(1, 0) {} : carte.Phi0 = New Single(1, 0) {} : carte.Phi2 = New Single(1, 0) {}
         carte.DD = New Single(,) {{0.6}, {0.6}} : carte.PCX = New Single(,) {{0.5}, {0.5}} : carte.PCY = New Single(,) {{0.5}, {0.5}}
         TORVATRO.ModulepublicDeclarations.lo_EBSD = carte
         TORVATRO.ModulepublicDeclarations.map_BC = New TORVATRO.MAP With {.limage = New Drawing.Bitmap(2, 1)}
-        Dim kiku = Path.GetTempFileName()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        TORVATRO.ModulepublicDeclarations.H5TORVATRO_File_Info = TORVATRO.MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(Path.Combine(dir, "map.h5atex"), 7)
+        Dim kiku = Path.Combine(dir, "map.kiku.torvatro")
         Dim cliches(2 * 160 * 120 - 1) As Byte
-        File.WriteAllBytes(kiku, cliches)
-        TORVATRO.ModulepublicDeclarations.datafilefull_KIKU = kiku
-        TORVATRO.ModulepublicDeclarations.flagkiku = True
-
+        Dim ecrit = Sub()
+                        Using w As New BinaryWriter(New FileStream(kiku, FileMode.Create, FileAccess.Write, FileShare.ReadWrite))
+                            w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & Space(14) & "KIKU"))
+                            w.Write(0.0F) ' code 0: the patterns of any map
+                            w.Write(Text.Encoding.ASCII.GetBytes("OXFORDEBSD__"))
+                            For Each v In {160, 120, 1, 2, 2, 1, 2} ' width, height, bytes per pixel, count, map of pattern numbers
+                                w.Write(v)
+                            Next
+                            w.Write(78L) ' where the first pattern starts
+                            w.Write(cliches)
+                        End Using
+                    End Sub
+        ecrit()
         Using principal As New TORVATRO.MAIN
+            ' What Load does first; without the patterns it would wait on its message.
+            principal.check_if_kiku_H5()
+            Assert.True(TORVATRO.ModulepublicDeclarations.flagkiku)
             Appelle(principal, "lbl_version_licence_Click", principal, EventArgs.Empty)
         End Using
         Dim f = Windows.Forms.Application.OpenForms.OfType(Of TORVATRO.Dico_Indexation).Single()
@@ -66,15 +82,16 @@ Public Class DicoIndexationJobTests
                     Next
                 Next
             Next
-            File.WriteAllBytes(kiku, cliches)
+            ecrit()
             Appelle(f, "btn_index_point_Click", f, EventArgs.Empty)
             Dim trouve = Function(nom As String) CInt(CDec(CType(Membre(f, nom), Windows.Forms.NumericUpDown).Value) / 10)
             ' The orientation found (or a symmetric one) puts its zone axes on the same squares.
             Assert.Equal(attendu, zones(trouve("NUD_phi1"), trouve("NUD_phi0"), trouve("NUD_phi2")))
         Finally
             f.Close()
-            File.Delete(kiku)
+            FileClose(66)
             TORVATRO.ModulepublicDeclarations.flagkiku = False
+            Directory.Delete(dir, True)
         End Try
     End Sub
 End Class
