@@ -87,6 +87,10 @@ Public Class DicoIndexationJobTests
             Dim trouve = Function(nom As String) CInt(CDec(CType(Membre(f, nom), Windows.Forms.NumericUpDown).Value) / 10)
             ' The orientation found (or a symmetric one) puts its zone axes on the same squares.
             Assert.Equal(attendu, zones(trouve("NUD_phi1"), trouve("NUD_phi0"), trouve("NUD_phi2")))
+            ' The simulated Kikuchi pattern of that orientation is drawn.
+            Appelle(f, "Tra_kikuchi")
+            Dim sim As Drawing.Bitmap = CType(Membre(f, "PB_pattern_sim"), Windows.Forms.PictureBox).Image
+            Assert.True(Enumerable.Range(0, sim.Width).Any(Function(x) sim.GetPixel(x, sim.Height \ 2).A > 0))
         Finally
             f.Close()
             FileClose(66)
