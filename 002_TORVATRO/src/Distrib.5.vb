@@ -413,9 +413,9 @@ Partial Public Class Distrib
             result = mymessagebox.ShowDialog()
             If result = DialogResult.Yes Then
                 new_kiku_path = datafilefull_KIKU
-                ' This drops the last 10 characters, the length of ".ebsd.torvatro", so file_de_sortie
+                ' This drops the last 14 characters, the length of ".ebsd.torvatro", so file_de_sortie
                 ' must end with that suffix.
-                newTORVATRO_est_kiku = file_de_sortie.Substring(0, file_de_sortie.Length - 10)
+                newTORVATRO_est_kiku = file_de_sortie.Substring(0, file_de_sortie.Length - 14)
                 newTORVATRO_est_kiku = newTORVATRO_est_kiku + ".kiku.torvatro"
             ElseIf result = DialogResult.No Then
             End If

@@ -22,22 +22,22 @@ Partial Public Class MAIN
         'found as well the root name used for writing files
         FileSansExt = System.IO.Path.GetFileNameWithoutExtension(lefile)
 
-        ' Runs before the Try, so a full path shorter than 10 characters throws to the caller. The
+        ' Runs before the Try, so a full path shorter than 14 characters throws to the caller. The
         ' test ignores case.
-        If (StrConv(datafilefull_TORVATRO.Substring(datafilefull_TORVATRO.Length - 10, 10), vbLowerCase) = ".kiku.torvatro") Then
+        If (StrConv(datafilefull_TORVATRO.Substring(datafilefull_TORVATRO.Length - 14, 14), vbLowerCase) = ".kiku.torvatro") Then
 
             ' A kiku file is opened through its sibling, for example "D:\m\s1.kiku.torvatro" becomes
-            ' "D:\m\s1.ebsd.torvatro". Both suffixes are 10 characters, so the directory and base name
+            ' "D:\m\s1.ebsd.torvatro". Both suffixes are 14 characters, so the directory and base name
             ' are kept.
-            datafilefull_TORVATRO = datafilefull_TORVATRO.Substring(0, datafilefull_TORVATRO.Length - 10) + ".ebsd.torvatro"
+            datafilefull_TORVATRO = datafilefull_TORVATRO.Substring(0, datafilefull_TORVATRO.Length - 14) + ".ebsd.torvatro"
 
             FileSansExt = FileSansExt.Substring(0, FileSansExt.Length) + ".ebsd"
             lefile = datafilefull_TORVATRO
         End If
         TORVATRO_File_Info = Extract_OpenDialogInfo_from_fullpath(datafilefull_TORVATRO, 5)
-        ' The kiku path is built by swapping the last 10 characters. It names a real sibling only
-        ' when the path ends in a 10-character suffix such as ".ebsd.torvatro".
-        KIKU_File_Info = Extract_OpenDialogInfo_from_fullpath(datafilefull_TORVATRO.Substring(0, datafilefull_TORVATRO.Length - 10) + ".kiku.torvatro", 5)
+        ' The kiku path is built by swapping the last 14 characters. It names a real sibling only
+        ' when the path ends in a 14-character suffix such as ".ebsd.torvatro".
+        KIKU_File_Info = Extract_OpenDialogInfo_from_fullpath(datafilefull_TORVATRO.Substring(0, datafilefull_TORVATRO.Length - 14) + ".kiku.torvatro", 5)
 
         ' Pads the name to at least 8 characters so the later Length - 5 cuts stay valid, for
         ' example "ab.ebsd" becomes "ab.ebsd_".
@@ -210,8 +210,8 @@ Partial Public Class MAIN
 
                             Dim nn As String = System.IO.Path.GetFileName(datafilefull_TORVATRO)
                             lo_EBSD.Project_label = nn
-                            If nn.Length > 10 Then
-                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 10)
+                            If nn.Length > 14 Then
+                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 14)
                             End If
 
 
@@ -261,13 +261,13 @@ Partial Public Class MAIN
 
                         If testatex = DialogResult.Yes Then  '' il veut sauver en h5
 
-                            ' The label is the file name without its 10-character suffix, for
-                            ' example "s1.ebsd.torvatro" gives "s1". Names of 10 characters or fewer
+                            ' The label is the file name without its 14-character suffix, for
+                            ' example "s1.ebsd.torvatro" gives "s1". Names of 14 characters or fewer
                             ' are kept whole.
                             Dim nn As String = System.IO.Path.GetFileName(datafilefull_TORVATRO)
                             lo_EBSD.Project_label = nn
-                            If nn.Length > 10 Then
-                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 10)
+                            If nn.Length > 14 Then
+                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 14)
                             End If
 
 
@@ -322,8 +322,8 @@ Partial Public Class MAIN
 
                             Dim nn As String = System.IO.Path.GetFileName(datafilefull_TORVATRO)
                             lo_EBSD.Project_label = nn
-                            If nn.Length > 10 Then
-                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 10)
+                            If nn.Length > 14 Then
+                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 14)
                             End If
 
 
@@ -371,8 +371,8 @@ Partial Public Class MAIN
 
                             Dim nn As String = System.IO.Path.GetFileName(datafilefull_TORVATRO)
                             lo_EBSD.Project_label = nn
-                            If nn.Length > 10 Then
-                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 10)
+                            If nn.Length > 14 Then
+                                lo_EBSD.Project_label = nn.Substring(0, nn.Length - 14)
                             End If
 
 
