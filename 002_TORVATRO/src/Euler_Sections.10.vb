@@ -27,7 +27,7 @@ Partial Public Class Euler_Sections
         Else
             ' The window is reached only if its handle exists. A window that was closed or not yet
             ' shown gets nothing from this click.
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 ' Sends the same pixel point that a right-click would have stored, along with the
                 ' section index 80 for this image.
                 transfert_to_dview(e.X, e.Y, 80)
@@ -49,7 +49,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 81)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -67,7 +67,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 82)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -85,7 +85,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 83)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -103,7 +103,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 84)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -121,7 +121,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 85)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -139,7 +139,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 86)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -157,7 +157,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 87)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -175,7 +175,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 88)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -193,7 +193,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 89)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -211,7 +211,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 90)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -229,7 +229,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 91)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -247,7 +247,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 92)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -265,7 +265,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 93)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -283,7 +283,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 94)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -301,7 +301,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 95)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -319,7 +319,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 96)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -337,7 +337,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 97)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -355,7 +355,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 98)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -373,7 +373,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 99)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -391,7 +391,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 100)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -409,7 +409,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 101)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -427,7 +427,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 102)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -445,7 +445,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 103)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -463,7 +463,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 104)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -481,7 +481,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 105)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -499,7 +499,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 106)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -517,7 +517,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 107)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -535,7 +535,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 108)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -553,7 +553,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 109)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -571,7 +571,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 110)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -589,7 +589,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 111)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -607,7 +607,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 112)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -625,7 +625,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 113)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -643,7 +643,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 114)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -661,7 +661,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 115)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -679,7 +679,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 116)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -697,7 +697,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 117)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -715,7 +715,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 118)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -733,7 +733,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 119)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
@@ -751,7 +751,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Dview IsNot Nothing And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 120)
             End If
             If instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then

@@ -80,7 +80,7 @@ Partial Public Class Euler_Sections
         ' Forwarding happens only while a detail window instance exists and its handle has been
         ' created. The live graph check below is independent, so a click can go to either window,
         ' both or neither.
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 0)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 0)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 0)
     End Sub
     ''' <summary>
@@ -91,7 +91,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 2
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 1)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 1)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 1)
     End Sub
     Private Sub Pict_ODF_3_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_3.MouseDown
@@ -99,7 +99,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 3
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 2)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 2)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 2)
     End Sub
     Private Sub Pict_ODF_4_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_4.MouseDown
@@ -107,7 +107,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 4
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 3)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 3)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 3)
     End Sub
     Private Sub Pict_ODF_5_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_5.MouseDown
@@ -115,7 +115,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 5
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 4)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 4)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 4)
     End Sub
     Private Sub Pict_ODF_6_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_6.MouseDown
@@ -123,7 +123,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 6
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 5)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 5)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 5)
     End Sub
     Private Sub Pict_ODF_7_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_7.MouseDown
@@ -131,7 +131,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 7
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 6)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 6)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 6)
     End Sub
     Private Sub Pict_ODF_8_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_8.MouseDown
@@ -139,7 +139,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 8
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 7)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 7)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 7)
     End Sub
     Private Sub Pict_ODF_9_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_9.MouseDown
@@ -147,7 +147,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 9
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 8)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 8)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 8)
     End Sub
     Private Sub Pict_ODF_10_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_10.MouseDown
@@ -155,7 +155,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 10
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 9)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 9)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 9)
     End Sub
     Private Sub Pict_ODF_11_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_11.MouseDown
@@ -163,7 +163,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 11
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 10)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 10)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 10)
     End Sub
     Private Sub Pict_ODF_12_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_12.MouseDown
@@ -171,7 +171,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 12
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 11)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 11)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 11)
     End Sub
     Private Sub Pict_ODF_13_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_13.MouseDown
@@ -179,7 +179,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 13
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 12)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 12)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 12)
     End Sub
     Private Sub Pict_ODF_14_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_14.MouseDown
@@ -187,7 +187,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 14
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 13)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 13)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 13)
     End Sub
     Private Sub Pict_ODF_15_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_15.MouseDown
@@ -195,7 +195,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 15
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 14)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 14)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 14)
     End Sub
     Private Sub Pict_ODF_16_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_16.MouseDown
@@ -203,7 +203,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 16
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 15)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 15)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 15)
     End Sub
     Private Sub Pict_ODF_17_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_17.MouseDown
@@ -211,7 +211,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 17
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 16)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 16)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 16)
     End Sub
     Private Sub Pict_ODF_18_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_18.MouseDown
@@ -219,7 +219,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 18
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 17)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 17)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 17)
     End Sub
     Private Sub Pict_ODF_19_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_19.MouseDown
@@ -227,7 +227,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 19
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 18)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 18)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 18)
     End Sub
     Private Sub Pict_ODF_20_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_20.MouseDown
@@ -235,7 +235,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 20
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 19)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 19)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 19)
     End Sub
     Private Sub Pict_ODF_21_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_21.MouseDown
@@ -243,7 +243,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 21
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 20)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 20)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 20)
     End Sub
     Private Sub Pict_ODF_22_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_22.MouseDown
@@ -251,7 +251,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 22
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 21)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 21)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 21)
     End Sub
     Private Sub Pict_ODF_23_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_23.MouseDown
@@ -259,7 +259,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 23
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 22)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 22)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 22)
     End Sub
     Private Sub Pict_ODF_24_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_24.MouseDown
@@ -267,7 +267,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 24
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 23)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 23)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 23)
     End Sub
     Private Sub Pict_ODF_25_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_25.MouseDown
@@ -275,7 +275,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 25
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 24)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 24)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 24)
     End Sub
     Private Sub Pict_ODF_26_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_26.MouseDown
@@ -283,7 +283,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 26
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 25)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 25)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 25)
     End Sub
     Private Sub Pict_ODF_27_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_27.MouseDown
@@ -291,7 +291,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 27
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 26)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 26)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 26)
     End Sub
     Private Sub Pict_ODF_28_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_28.MouseDown
@@ -299,7 +299,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 28
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 27)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 27)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 27)
     End Sub
     Private Sub Pict_ODF_29_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_29.MouseDown
@@ -307,7 +307,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 29
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 28)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 28)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 28)
     End Sub
     Private Sub Pict_ODF_30_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_30.MouseDown
@@ -315,7 +315,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 30
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 29)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 29)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 29)
     End Sub
     Private Sub Pict_ODF_31_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_31.MouseDown
@@ -323,7 +323,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 31
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 30)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 30)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 30)
     End Sub
     Private Sub Pict_ODF_32_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_32.MouseDown
@@ -331,7 +331,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 32
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 31)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 31)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 31)
     End Sub
     Private Sub Pict_ODF_33_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_33.MouseDown
@@ -339,7 +339,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 33
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 32)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 32)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 32)
     End Sub
     Private Sub Pict_ODF_34_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_34.MouseDown
@@ -347,7 +347,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 34
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 33)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 33)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 33)
     End Sub
     Private Sub Pict_ODF_35_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_35.MouseDown
@@ -355,7 +355,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 35
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 34)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 34)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 34)
     End Sub
     Private Sub Pict_ODF_36_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_36.MouseDown
@@ -363,7 +363,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 36
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 35)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 35)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 35)
     End Sub
     Private Sub Pict_ODF_37_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_37.MouseDown
@@ -371,7 +371,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 37
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 36)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 36)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 36)
     End Sub
     ''' <summary>
@@ -383,7 +383,7 @@ Partial Public Class Euler_Sections
             La_Section_Marque = 38
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y : Exit Sub
         End If
-        If My.Forms.m_Dview IsNot Nothing And My.Forms.Dview.IsHandleCreated Then Call transfert_to_dview(e.X, e.Y, 37)
+        If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 37)
         If My.Forms.m_instantgraph IsNot Nothing And My.Forms.instantgraph.IsHandleCreated Then Call transfert_to_instantgraph(e.X, e.Y, 37)
     End Sub
 #End Region

@@ -26,7 +26,7 @@ Partial Public Class Euler_Sections
             ' keeps this offset of one. Changing it in a single handler would send that picture's
             ' clicks to the neighbouring section, while its right-click mark would keep the
             ' unshifted number.
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 38)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 38)
             ' The graph receives the same position and index as the data viewer, after it. The two
             ' checks are separate, so either target can be updated when the other is absent or
             ' closed.
@@ -39,7 +39,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 39)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 39)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 39)
         End If
     End Sub
@@ -49,7 +49,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 40)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 40)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 40)
         End If
     End Sub
@@ -59,7 +59,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 41)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 41)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 41)
         End If
     End Sub
@@ -69,7 +69,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 42)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 42)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 42)
         End If
     End Sub
@@ -79,7 +79,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 43)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 43)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 43)
         End If
     End Sub
@@ -89,7 +89,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 44)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 44)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 44)
         End If
     End Sub
@@ -99,7 +99,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 45)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 45)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 45)
         End If
     End Sub
@@ -109,7 +109,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 46)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 46)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 46)
         End If
     End Sub
@@ -119,7 +119,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 47)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 47)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 47)
         End If
     End Sub
@@ -129,7 +129,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 48)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 48)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 48)
         End If
     End Sub
@@ -139,7 +139,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 49)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 49)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 49)
         End If
     End Sub
@@ -149,7 +149,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 50)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 50)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 50)
         End If
     End Sub
@@ -159,7 +159,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 51)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 51)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 51)
         End If
     End Sub
@@ -169,7 +169,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 52)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 52)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 52)
         End If
     End Sub
@@ -179,7 +179,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 53)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 53)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 53)
         End If
     End Sub
@@ -189,7 +189,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 54)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 54)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 54)
         End If
     End Sub
@@ -199,7 +199,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 55)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 55)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 55)
         End If
     End Sub
@@ -209,7 +209,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 56)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 56)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 56)
         End If
     End Sub
@@ -219,7 +219,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 57)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 57)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 57)
         End If
     End Sub
@@ -229,7 +229,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 58)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 58)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 58)
         End If
     End Sub
@@ -239,7 +239,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 59)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 59)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 59)
         End If
     End Sub
@@ -249,7 +249,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 60)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 60)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 60)
         End If
     End Sub
@@ -259,7 +259,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 61)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 61)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 61)
         End If
     End Sub
@@ -269,7 +269,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 62)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 62)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 62)
         End If
     End Sub
@@ -279,7 +279,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 63)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 63)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 63)
         End If
     End Sub
@@ -289,7 +289,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 64)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 64)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 64)
         End If
     End Sub
@@ -299,7 +299,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 65)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 65)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 65)
         End If
     End Sub
@@ -309,7 +309,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 66)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 66)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 66)
         End If
     End Sub
@@ -319,7 +319,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 67)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 67)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 67)
         End If
     End Sub
@@ -329,7 +329,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 68)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 68)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 68)
         End If
     End Sub
@@ -339,7 +339,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 69)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 69)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 69)
         End If
     End Sub
@@ -349,7 +349,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 70)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 70)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 70)
         End If
     End Sub
@@ -359,7 +359,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 71)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 71)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 71)
         End If
     End Sub
@@ -369,7 +369,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 72)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 72)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 72)
         End If
     End Sub
@@ -379,7 +379,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 73)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 73)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 73)
         End If
     End Sub
@@ -389,7 +389,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 74)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 74)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 74)
         End If
     End Sub
@@ -399,7 +399,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 75)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 75)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 75)
         End If
     End Sub
@@ -409,7 +409,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 76)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 76)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 76)
         End If
     End Sub
@@ -419,7 +419,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 77)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 77)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 77)
         End If
     End Sub
@@ -429,7 +429,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 78)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 78)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 78)
         End If
     End Sub
@@ -443,7 +443,7 @@ Partial Public Class Euler_Sections
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If Not Dview Is Nothing And Dview.IsHandleCreated Then transfert_to_dview(e.X, e.Y, 79)
+            If Application.OpenForms("Dview") IsNot Nothing Then transfert_to_dview(e.X, e.Y, 79)
             If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then transfert_to_instantgraph(e.X, e.Y, 79)
         End If
     End Sub
