@@ -115,12 +115,12 @@ Partial Public Class Une_Euler_Section
                             If uhk <> 0 Then
                                 ur = ur / uhk : vr = vr / uhk : wr = wr / uhk
                             End If
-                            Mat_Rot0 = Lattice3D.Mat_Axe_Angle(ur, vr, wr, uhkr)
+                            Mat_Rot0 = Mat_Axe_Angle(ur, vr, wr, uhkr)
                             ' calcul des subdivisions des composantes obtenues en faisant tourner autour de l'axe de la fibre. 
                             Dim imax As Single = (360 / cp.pas_omega) - 1
                             For i = 0 To imax
                                 uhk = i * cp.pas_omega
-                                Mat_Rot = Lattice3D.Mat_Axe_Angle(uc, vc, wc, uhk)
+                                Mat_Rot = Mat_Axe_Angle(uc, vc, wc, uhk)
                                 For ii = 0 To 2
                                     For jj = 0 To 2
                                         ' MatTempo = Mat_Rot × Mat_Rot0, so the tilt onto the
@@ -241,6 +241,16 @@ Partial Public Class Une_Euler_Section
             Next
         End If
     End Sub
+    ' Lattice3D's rotation about a unit axis (angle in degrees), kept here because that WPF window
+    ' cannot load under Mono and the fibre components need only this.
+    Private Function Mat_Axe_Angle(ByVal ux As Single, ByVal uy As Single, ByVal uz As Single, ByVal angle As Single) As Single(,)
+        Dim a As Single = Math.Cos(angle * rad)
+        Dim s As Single = Math.Sin(angle * rad)
+        Dim m_aa(,) As Single = {{ux * ux + (1 - ux * ux) * a, ux * uy * (1 - a) - uz * s, ux * uz * (1 - a) + uy * s},
+                                 {ux * uy * (1 - a) + uz * s, uy * uy + (1 - uy * uy) * a, uy * uz * (1 - a) - ux * s},
+                                 {ux * uz * (1 - a) - uy * s, uy * uz * (1 - a) + ux * s, uz * uz + (1 - uz * uz) * a}}
+        Return m_aa
+    End Function
     ''' <summary>
     ''' The ByRef arguments are only read here. Callers' variables are never changed.
     ''' </summary>

@@ -282,7 +282,7 @@ Partial Public Class Une_Euler_Section
                                 If anorm <> 0 Then
                                     M1 = M1 / anorm : M2 = M2 / anorm : M3 = M3 / anorm
                                 End If
-                                MatC = Lattice3D.Mat_Axe_Angle(M1, M2, M3, ANGLEFIN)
+                                MatC = Mat_Axe_Angle(M1, M2, M3, ANGLEFIN)
                                 Dim nbchir As Single
                                 ' This is the number of spins about the fibre axis minus one.
                                 ' Example: pas_omega 5 gives OmC = 0..71, which is 72 orientations
@@ -290,7 +290,7 @@ Partial Public Class Une_Euler_Section
                                 nbchir = 360 / Composante.pas_omega - 1
                                 For OmC = 0 To nbchir
                                     TFiC1 = OmC * Composante.pas_omega
-                                    BoatC = Lattice3D.Mat_Axe_Angle(hkl1, hkl2, hkl3, TFiC1) 'appliquer a differents tour de matrice apres
+                                    BoatC = Mat_Axe_Angle(hkl1, hkl2, hkl3, TFiC1) 'appliquer a differents tour de matrice apres
                                     Dim cpt1, cpt2 As Integer
                                     For cpt1 = 0 To 2
                                         For cpt2 = 0 To 2
