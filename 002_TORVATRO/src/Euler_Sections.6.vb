@@ -378,6 +378,7 @@ Partial Public Class Euler_Sections
         Catch ex As Exception
             ' Any failure during initialisation ends here and the form is discarded.
             MsgBox("Error during initialisation, please contact the TORVATRO team.")
+            Texturex_Succes = False
             Dispose()
             Close()
         End Try
