@@ -1,0 +1,104 @@
+Imports System.Threading
+Imports System.Windows.Forms
+
+' Issue 13: ORIENTATION_LIST's Sections button opens Euler_Sections on an orientation list written
+' by the program's own .h5atex writer; the sections are drawn, a fibre component shows, and two
+' left clicks on a section give the profile in the open instantgraph window.
+Public Class EulerSectionsJobTests
+
+    Private Shared Function Ouvre_Liste(groupe_spatial As Integer) As String
+        Dim programme = GetType(TORVATRO.ModulepublicDeclarations).Assembly
+        Dim hdf5 = programme.GetType("TORVATRO.TORVATRO_HDF5", True)
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .formule = "Fe", .temperature = "20", .Spatial_Grp = groupe_spatial,
+            .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
+        Dim liste As New TORVATRO.ORLI With {.nbpoint_orli = 3, .Origine = "test", .phi1 = {0.1F, 1, 2}, .phi0 = {0.5F, 0.7F, 0.2F},
+            .phi2 = {0.3F, 0.4F, 1.2F}, .volfrac = {0.2F, 0.3F, 0.5F}, .C1 = {1, 1, 1}, .C2 = {0, 0, 0}, .C3 = {0, 0, 0}, .C4 = {0, 0, 0}, .C5 = {0, 0, 0}, .laphase = phase}
+        Dim fileId As Long = CLng(programme.GetType("TORVATRO.HDF5Compat", True).GetMethod("H5FCreateUTF8").Invoke(Nothing, {path, 2UL, 0L, 0L}))
+        hdf5.GetMethod("write_enetete_dans_H5atex").Invoke(Nothing, {fileId})
+        hdf5.GetMethod("write_torvatro_hdf5_ORLI").Invoke(Nothing, {fileId, liste, -1})
+        programme.GetType("TORVATRO.h5_function_viewer", True).GetMethod("H5_CloseAllObjects").Invoke(Nothing, {fileId})
+        TORVATRO.ModulepublicDeclarations.H5_data_set_to_be_open = "1_ORLI"
+        Dim main As New TORVATRO.MAIN()
+        main.open_un_dataset_dun_fichier_h5(path)
+        Application.DoEvents()
+        Return path
+    End Function
+
+    Private Shared Function Fenetre(nom As String) As Form
+        Return Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = nom AndAlso Not f.IsDisposed)
+    End Function
+
+    <Fact>
+    Public Sub SectionsAreDrawnShowAFibreAndAClickedLineGoesToTheProfileWindow()
+        Dim fautes As New List(Of String)
+        Dim garde As ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Dim path = Ouvre_Liste(229)
+        Try
+            CType(Fenetre("ORIENTATION_LIST").Controls.Find("btn_Sections", True).Single(), Button).PerformClick()
+            Application.DoEvents()
+            Dim sections = Fenetre("Euler_Sections")
+            Dim premiere = CType(sections.Controls.Find("Pict_ODF_1", True).Single(), PictureBox)
+            Dim avant = premiere.Image
+            Assert.NotNull(avant)
+            Dim outils = CType(sections.Controls.Find("ToolStrip2", True).Single(), ToolStrip)
+            TORVATRO.ModulepublicDeclarations.lo_Components = New List(Of TORVATRO.Texture_Component) From {
+                New TORVATRO.Texture_Component With {.Nom = "fibre", .Symbole = "F", .Couleur = Drawing.Color.Blue, .Checked = True,
+                    .Fibre = True, .Miller_Fibre = True, .hkl = {1, 1, 1}, .uvw = {1, -1, 0}, .pas_omega = 10}}
+            outils.Items("ToolStrip_Compo").PerformClick()
+            ' Trace_Figure swallows a failure and keeps the old picture: a new one means the fibre was drawn.
+            Assert.NotSame(avant, premiere.Image)
+
+            outils.Items("ToolStrip_InstantPlot").PerformClick()
+            Application.DoEvents()
+            Dim clic = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            clic.Invoke(premiere, {New MouseEventArgs(MouseButtons.Left, 1, 30, 20, 0)})
+            clic.Invoke(premiere, {New MouseEventArgs(MouseButtons.Left, 1, 200, 40, 0)})
+            Dim profil = CType(Fenetre("instantgraph").Controls.Find("DataGridView1", True).Single(), DataGridView)
+            Assert.True(profil.RowCount > 10)
+        Finally
+            TORVATRO.ModulepublicDeclarations.lo_Components = New List(Of TORVATRO.Texture_Component)
+            RemoveHandler Application.ThreadException, garde
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            IO.File.Delete(path)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' A failure inside InitVal_ODF disposes the window; Load must then leave instead of reaching
+    ' its disposed controls. A space group past the table's end makes InitVal_ODF fail.
+    <Fact>
+    Public Sub FailedInitialisationClosesTheWindowWithoutDisposedObjectError()
+        Dim fautes As New List(Of String)
+        Dim garde As ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Dim path = Ouvre_Liste(229)
+        Dim ferme As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler ferme.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
+                                       f.Close()
+                                   Next
+                               End Sub
+        Try
+            TORVATRO.ModulepublicDeclarations.lo_ORLI.laphase.Spatial_Grp = 300
+            ferme.Start()
+            CType(Fenetre("ORIENTATION_LIST").Controls.Find("btn_Sections", True).Single(), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Throws(Of InvalidOperationException)(Function() Fenetre("Euler_Sections"))
+        Finally
+            ferme.Stop()
+            RemoveHandler Application.ThreadException, garde
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            IO.File.Delete(path)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+End Class
