@@ -19,9 +19,22 @@ Partial Public Class PROFILES
         For i_ph As Integer = 0 To Math.Min(nb_phases, lo_PROF.les_Phases.Count) - 1
             Rempli_NUD_Phase(i_ph)
         Next
+        ' The four phase boxes are read back into les_Phases(0 to 3) (Readdroites); unused ones
+        ' hold the default phase, as in the import window.
+        Do While lo_PROF.les_Phases.Count < 4
+            Dim une_phase As New Structure_Phase()
+            une_phase.Set_Phase_to_default_Cubic()
+            lo_PROF.les_Phases.Add(une_phase)
+        Loop
+        ' The file keeps no hkl list: each phase gets the one the phase dialog gives it.
+        For Each une_phase In lo_PROF.les_Phases
+            une_phase.Rempli_Plan_Phase()
+        Next
         PROF_Lecture_Fit_Param()
         PROF_Rempli_Infos()
         Prof_Initialisation = False
+        ' The summed profile is drawn with the scan; the file keeps no sum to read back.
+        lo_PROF.Calcul_Somme(1, lo_PROF.Nb_Scans, CB_Sum_BGD.Checked)
         PROF_actualisegraph(PRF_Profile)
     End Sub
 

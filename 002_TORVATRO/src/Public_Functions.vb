@@ -290,10 +290,11 @@ Module Public_Functions
     End Function
 
     ''' <summary>
-    ''' Inverse of a square matrix with indices 0..n by Gauss-Jordan elimination with partial
-    ''' pivoting. A singular matrix gives a matrix of NaN.
+    ''' Inverse of a square matrix with indices 0..n+1 by Gauss-Jordan elimination with partial
+    ''' pivoting (the fits pass a 1-based n+1 block with (0,0) = 1). A singular matrix gives NaN.
     ''' </summary>
     Public Function inversemat2(ByVal A(,) As Double, ByVal n As Integer) As Double(,)
+        n += 1
         Dim M(n, 2 * n + 1) As Double
         For i = 0 To n
             For j = 0 To n
@@ -1202,7 +1203,7 @@ Module Public_Functions
                 Next
             Next
         Next
-        Dim inv(,) As Double = inversemat2(A, deg)
+        Dim inv(,) As Double = inversemat2(A, deg - 1)
         Dim c(deg) As Double
         For j = 0 To deg
             Dim s As Double = 0
