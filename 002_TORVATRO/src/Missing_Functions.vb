@@ -61,14 +61,14 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
-    ''' True when the path holds a character outside printable ASCII (accents, symbols...), which
-    ''' the external tools reading the files do not accept.
+    ''' False when the path holds a character outside printable ASCII (accents, symbols...), which
+    ''' the external tools reading the files do not accept; the callers go on only on True.
     ''' </summary>
     Public Function checkspecialchar(ByVal lechemin As String) As Boolean
         For Each c As Char In lechemin
-            If AscW(c) < 32 Or AscW(c) > 126 Then Return True
+            If AscW(c) < 32 Or AscW(c) > 126 Then Return False
         Next
-        Return False
+        Return True
     End Function
 
 #End Region

@@ -478,7 +478,8 @@ Partial Public Class PROF
                             err = 1 / (1 + ((Dteta) / Large_mid) ^ 2)
                             ' ∂/∂x0 of I/(1+Δ²/w²) equals 2·I·w²·Δ/(w²+Δ²)².
                             deriv_large = 2 * Intens_mid * Large_mid * Large_mid * Dteta / ((Large_mid * Large_mid + Dteta * Dteta) ^ 2)
-                            d_large = -2 * Intens_mid / (1 + Dteta * Dteta / Large_mid / Large_mid) ^ 2 * Dteta * Dteta / Large_mid / Large_mid / Large_mid
+                            ' ∂/∂w of the same term is 2·I·Δ²/w³/(1+Δ²/w²)².
+                            d_large = 2 * Intens_mid / (1 + Dteta * Dteta / Large_mid / Large_mid) ^ 2 * Dteta * Dteta / Large_mid / Large_mid / Large_mid
 
                             P(k - h_deb, 0) = err
                             P(k - h_deb, 1) = deriv_large

@@ -360,7 +360,8 @@ Partial Public Class PROFILES
             Dim bmpcopyresize As Bitmap
             bmpcopyresize = New Bitmap(tailleX, tailleY, PixelFormat.Format32bppArgb)
 
-            bmpcopyresize.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
+            ' libgdiplus leaves a new 8bpp bitmap at 0 dpi, which SetResolution refuses.
+            If bmp.HorizontalResolution > 0 Then bmpcopyresize.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
 
             ' Draw the source image into the target bitmap.
             Dim g As Graphics = Graphics.FromImage(bmpcopyresize)

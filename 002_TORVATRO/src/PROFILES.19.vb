@@ -16,7 +16,7 @@ Partial Public Class PROFILES
         '-----------------------------
 
 
-        pathout = DirName_TORVATRO & "\" & "all_scans.bmp"
+        pathout = IO.Path.Combine(DirName_TORVATRO, "all_scans.bmp")
         ' When timestamps are present, each scan gets its interval to the next scan. The last scan
         ' reuses the previous interval. This step reads the scan at index Nb_Scans - 2.
         Dim echtime(lo_PROF.Nb_Scans - 1) As Double
