@@ -30,6 +30,10 @@ Partial Public Class PROFILES
         For Each une_phase In lo_PROF.les_Phases
             une_phase.Rempli_Plan_Phase()
         Next
+        ' The model and minimisation lists start on their first entries, as a fit with another
+        ' model falls back to the first one.
+        CB_Math_Func_prof.SelectedIndex = 0
+        CB_minimethod.SelectedIndex = 0
         PROF_Lecture_Fit_Param()
         PROF_Rempli_Infos()
         Prof_Initialisation = False

@@ -1,0 +1,230 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' X-ray profile jobs (MAIN ▸ Import data ▸ X-ray ▸ profiles): generic text .dat files go through
+' PROF_Imports into a .h5atex file, which MAIN opens in PROFILES; then peaks, fits, austenite,
+' all-scan views and exports are run from PROFILES' own buttons, the dialogs answered as a user does.
+Public Class ProfilesJobTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Programme As Assembly = GetType(TORVATRO.ModulepublicDeclarations).Assembly
+    Private ReadOnly vus As New List(Of String)
+    Private ReadOnly fautes As New List(Of String)
+    Private ReadOnly dossier As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+    Private ReadOnly minuterie As New Timer With {.Interval = 200}
+    Private ReadOnly garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
+    ' The name the next save dialog gets.
+    Private aSauver As String
+
+    Public Sub New()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = New Drawing.Color(23) {}
+        Directory.CreateDirectory(dossier)
+        AddHandler Application.ThreadException, garde
+        AddHandler minuterie.Tick, AddressOf Repond
+        minuterie.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        minuterie.Stop()
+        RemoveHandler Application.ThreadException, garde
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        Directory.Delete(dossier, True)
+    End Sub
+
+    ' The program's default instance of a form (My.Forms), as MAIN and its windows name them.
+    Private Shared Function Defaut(nom As String) As Form
+        Dim formes = Programme.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formes.GetType().GetProperty(nom).GetValue(formes), Form)
+    End Function
+
+    ' A click on a button or menu item, also on the pages the window keeps hidden until its menu
+    ' shows them.
+    Private Shared Sub Clique(f As Form, nom As String)
+        Dim cible = f.GetType().GetProperty(nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(f)
+        Dim base As Type = If(TypeOf cible Is Control, GetType(Control), GetType(ToolStripItem))
+        base.GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(cible, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Ctrl(Of T As Control)(f As Control, nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    ' Answers the modal dialogs: a file dialog gets aSauver, the program's messages get OK / Yes,
+    ' Mono's message boxes are closed; each text is kept in vus.
+    Private Sub Repond(sender As Object, e As EventArgs)
+        Const champs = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "DialogForm" Then
+                Dim dlg = f.GetType().GetField("owner", champs).GetValue(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", champs).GetValue(dlg), ComboBox).Text = aSauver
+                CType(GetType(FileDialog).GetField("openSaveButton", champs).GetValue(dlg), Button).PerformClick()
+            ElseIf TypeOf f Is TORVATRO.MessageBox Then
+                vus.Add(Ctrl(Of Label)(f, "Label_info").Text)
+                Ctrl(Of Button)(f, "btn_OK").PerformClick()
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
+                vus.Add(CStr(f.GetType().GetField("msgbox_text", champs).GetValue(f)))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ' A 2θ scan (step 0.05°) with a "lambda = ..." header line and Gaussian peaks (2θ, height,
+    ' FWHM) on 20 counts.
+    Private Function Scan(nom As String, lambda As Double, debut As Double, fin As Double, ParamArray pics As Double()()) As String
+        Dim lignes As New List(Of String) From {"# synthetic scan", "lambda = " & lambda.ToString(Globalization.CultureInfo.InvariantCulture)}
+        For k = 0 To CInt((fin - debut) / 0.05)
+            Dim t = debut + 0.05 * k
+            lignes.Add(t.ToString("0.00", Globalization.CultureInfo.InvariantCulture) & " " & (20 + pics.Sum(Function(p) p(1) * Math.Exp(-Math.Log(2) * ((t - p(0)) / (p(2) / 2)) ^ 2))).ToString("0.0", Globalization.CultureInfo.InvariantCulture))
+        Next
+        Dim f = Path.Combine(dossier, nom)
+        File.WriteAllLines(f, lignes)
+        Return f
+    End Function
+
+    ' MAIN ▸ profiles ▸ SELBEVEL ▸ DAT: the files are chosen in the import window's dialog, the
+    ' columns it found are imported, the .h5atex is saved and MAIN opens it in PROFILES.
+    Private Function Importe(nbPhases As Integer, ParamArray fichiers As String()) As Form
+        Appelle(Defaut("MAIN"), "Btn_Open_PROF_Click", Nothing, EventArgs.Empty)
+        Dim imp = Defaut("PROF_Imports")
+        Application.DoEvents()
+        Ctrl(Of NumericUpDown)(imp, "NUD_nbphase_prof").Value = nbPhases
+        Ctrl(Of Button)(imp, "btn_SELBEVEL").PerformClick()
+        Ctrl(Of ComboBox)(imp, "CB_filetypePF").SelectedItem = "DAT"
+        Dim dlg = CType(imp.GetType().GetField("_OpenFileDialogPROF", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(imp), OpenFileDialog)
+        dlg.Multiselect = True
+        dlg.FileName = fichiers(0)
+        GetType(FileDialog).GetField("fileNames", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(dlg, fichiers)
+        GetType(FileDialog).GetMethod("OnFileOk", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {New System.ComponentModel.CancelEventArgs()})
+        Application.DoEvents()
+        aSauver = Path.Combine(dossier, "profils.h5atex")
+        Ctrl(Of Button)(imp, "Btn_Import_XRAY").PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "PROFILES")
+    End Function
+
+    Private Shared Sub Appelle(cible As Object, nom As String, ParamArray args As Object())
+        cible.GetType().GetMethod(nom, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(cible, args)
+    End Sub
+
+    Private Sub PasDeFaute()
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.False(vus.Any(Function(v) v.Contains("rror") OrElse v.Contains("could not") OrElse v.Contains("went wrong")), String.Join(" | ", vus))
+    End Sub
+
+    ' Job 89: a Cu scan of aluminium ((111) and (200) peaks) opens in PROFILES with its 601 points
+    ' and the Cu wave lengths.
+    <Fact>
+    Public Sub DatScanIsImportedAndOpensInProfiles()
+        Dim pr = Importe(1, Scan("al.dat", 1.5406, 30, 60, {38.45, 1000, 0.3}, {44.7, 480, 0.3}))
+        PasDeFaute()
+        Assert.True(pr.Visible)
+        Dim lu = TORVATRO.ModulepublicDeclarations.lo_PROF
+        Assert.Equal(601, lu.les_scans(0).Nb_Donnees_lu)
+        Assert.Equal(1.540592, lu.les_scans(0).Long_Onde_Ka1, 6)
+        Assert.Equal(38.45F, lu.les_scans(0).Deux_theta(169), 3)
+        Assert.Equal(1020.0F, lu.les_scans(0).X_intensTOUT(169), 0)
+    End Sub
+
+    ' Job 90: find peaks puts (111) and (200) of the aluminium phase in the first two peak rows;
+    ' with the two rows, the fitting method and the region of interest set, the Gauss fit and then
+    ' the Lorentz fit give back a = 0.405 nm; Advanced shows the fit settings.
+    <Fact>
+    Public Sub PeaksAreFoundAndGaussAndLorentzFitsGiveTheLattice()
+        Dim pr = Importe(1, Scan("al.dat", 1.5406, 30, 60, {38.45, 1000, 0.3}, {44.7, 480, 0.3}))
+        Clique(pr, "btn_find_peaks")
+        Assert.Equal({1D, 1D, 1D, 2D, 0D, 0D}, {"NUD_h_0", "NUD_k_0", "NUD_l_0", "NUD_h_1", "NUD_k_1", "NUD_l_1"}.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value))
+        Ctrl(Of NumericUpDown)(pr, "NUD_prof_nbpeak").Value = 2
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_max").Value = 60
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_min").Value = 30
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        Dim sc = TORVATRO.ModulepublicDeclarations.lo_PROF.les_scans(0)
+        For Each modele In {"Gauss", "Lorentz"}
+            Ctrl(Of ComboBox)(pr, "CB_Math_Func_prof").SelectedItem = modele
+            Clique(pr, "btn_prof_fit")
+            Assert.Equal(0.405, sc.Fit_param_a(0), 3)
+            Assert.InRange(sc.Fit_FWHM(0, 0), 0.2F, 0.32F)
+        Next
+        Clique(pr, "Btn_Prof_advanced")
+        PasDeFaute()
+        Assert.Equal(5000D, Ctrl(Of NumericUpDown)(Defaut("PROF_Param_Fit"), "NUD_Nb_calls").Value)
+    End Sub
+
+    ' Job 92: with a Cr tube, a ferrite (211) and an austenite (220) peak fitted in two phases (the
+    ' lattice boxes set to 0.2866 and 0.3593 nm), the austenite window gives the austenite share.
+    <Fact>
+    Public Sub AusteniteWindowOpensOnFerriteAndAustenitePeaks()
+        Dim pr = Importe(2, Scan("acier.dat", 2.2897, 120, 165, {156.1, 800, 0.8}, {128.7, 300, 0.8}))
+        Ctrl(Of NumericUpDown)(pr, "NUD_a_1").Value = 0.2866D
+        Ctrl(Of NumericUpDown)(pr, "NUD_a_2").Value = 0.3593D
+        ' The import keeps the fit values of the first phase only: the second one's peak shape
+        ' factor is typed in as the first one's.
+        Ctrl(Of NumericUpDown)(pr, "NUD_SF_2").Value = Ctrl(Of NumericUpDown)(pr, "NUD_SF_1").Value
+        Ctrl(Of NumericUpDown)(pr, "NUD_prof_nbpeak").Value = 2
+        For Each r In {({"0", "2", "1", "1", "154.5", "157.5", "1"}), ({"1", "2", "2", "0", "127", "130.4", "2"})}
+            Ctrl(Of NumericUpDown)(pr, "NUD_Ph_" & r(0)).Value = CDec(r(6))
+            Ctrl(Of NumericUpDown)(pr, "NUD_h_" & r(0)).Value = CDec(r(1))
+            Ctrl(Of NumericUpDown)(pr, "NUD_k_" & r(0)).Value = CDec(r(2))
+            Ctrl(Of NumericUpDown)(pr, "NUD_l_" & r(0)).Value = CDec(r(3))
+            Ctrl(Of NumericUpDown)(pr, "NUD_pic_end_" & r(0)).Value = CDec(r(5))
+            Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_" & r(0)).Value = CDec(r(4))
+        Next
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_max").Value = 165
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_min").Value = 120
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        Ctrl(Of ComboBox)(pr, "CB_Math_Func_prof").SelectedItem = "Gauss"
+        Clique(pr, "btn_prof_fit")
+        Clique(pr, "btn_PROF_Austenite")
+        PasDeFaute()
+        Dim aus = Defaut("PROF_Austenite")
+        Assert.True(aus.Visible)
+        ' Same widths: the fitted areas go as the heights, 300 / (800 + 300) = 27 %.
+        Dim texte = Ctrl(Of Label)(aus, "lbl_Moyenne_Intens_Fit").Text
+        Assert.InRange(CDbl(Text.RegularExpressions.Regex.Match(texte, "[0-9.]+").Value), 25, 29)
+    End Sub
+
+    ' Job 93: two scans to one map (all_scans.bmp, a row per scan) and to the multi-profile graph,
+    ' whose series go to a csv file.
+    <Fact>
+    Public Sub AllScansGoToOneMapAndToTheMultiProfileGraph()
+        Dim pr = Importe(1, Scan("a.dat", 1.5406, 30, 60, {38.45, 1000, 0.3}), Scan("b.dat", 1.5406, 30, 60, {38.45, 500, 0.3}))
+        Assert.Equal(2, TORVATRO.ModulepublicDeclarations.lo_PROF.Nb_Scans)
+        Clique(pr, "SaveAllScansToOneImageToolStripMenuItem")
+        Using carte As New Drawing.Bitmap(Path.Combine(dossier, "all_scans.bmp"))
+            Assert.Equal(601, carte.Width)
+            Assert.Equal(2, carte.Height)
+        End Using
+        Clique(pr, "Btn_Multi_Profile")
+        Dim multi = Defaut("PROF_Multi_Graph")
+        aSauver = Path.Combine(dossier, "Graph_profile.csv")
+        Clique(multi, "btn_Export_Series")
+        PasDeFaute()
+        Assert.True(File.ReadLines(aSauver).Count() > 600)
+    End Sub
+
+    ' Job 94: the sum and current scan go to _SUM.txt / JSON, the graph to png, and the profile is
+    ' saved to a new .h5atex that MAIN opens again in PROFILES.
+    <Fact>
+    Public Sub ProfileIsExportedAndSavedToH5Again()
+        Dim pr = Importe(1, Scan("al.dat", 1.5406, 30, 60, {38.45, 1000, 0.3}, {44.7, 480, 0.3}))
+        Clique(pr, "ExportSumAndCurrentProfileToFileToolStripMenuItem")
+        Dim somme = Directory.GetFiles(dossier, "*_SUM.txt").Single()
+        Assert.Equal(603, File.ReadLines(somme).Count())
+        aSauver = Path.Combine(dossier, "graphe.png")
+        Clique(pr, "SaveGraphToImageToolStripMenuItem")
+        Assert.True(File.Exists(aSauver))
+        aSauver = Path.Combine(dossier, "copie.h5atex")
+        Dim avant = TORVATRO.ModulepublicDeclarations.lo_PROF
+        Clique(pr, "btn_PROF_Save_Param")
+        PasDeFaute()
+        Assert.True(File.Exists(aSauver))
+        Assert.NotSame(avant, TORVATRO.ModulepublicDeclarations.lo_PROF)
+        Assert.Equal(601, TORVATRO.ModulepublicDeclarations.lo_PROF.les_scans(0).Nb_Donnees_lu)
+        Assert.True(Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "PROFILES").Visible)
+    End Sub
+
+End Class
