@@ -131,6 +131,7 @@ Partial Public Class PROF_Imports
 
         Panel_xray_loaded.Visible = True
 
+        Save_un_dataset_h5(PF, True)
     End Sub
     Private Sub Read_Pulsetec_ASTS()
         Dim PF As New PROF

@@ -227,4 +227,54 @@ Public Class ProfilesJobTests
         Assert.True(Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "PROFILES").Visible)
     End Sub
 
+    ' Job 91: a PULSETEC ring (cos α) file, 36 scans of a ferrite (211) peak whose 2θ follows
+    ' 156.1 + 0.3 cos α, is imported, fitted on all scans (Gauss) and opens the strain window.
+    <Fact>
+    Public Sub PulstecRingIsFittedAndOpensTheStrainWindow()
+        Const n = 201
+        Dim angles = Enumerable.Range(0, n).Select(Function(k) 162 - 0.06 * k).ToArray()
+        Dim lignes As New List(Of String) From {"Sample distance(Monitor),40.0 mm", "Sample distance(Analysis),40.0 mm", "X-ray incidence angle,35.0 deg", "Profile", "Pixel",
+            String.Join(",", Enumerable.Range(1, n + 2)), String.Join(",", angles.Select(Function(a) a.ToString("0.00", Globalization.CultureInfo.InvariantCulture))), "start,0"}
+        For i = 0 To 35
+            Dim centre = 156.1 + 0.3 * Math.Cos(i * 10 * Math.PI / 180)
+            lignes.Add("alpha " & (i * 10) & "," & String.Join(",", angles.Select(Function(a) CInt(1000 * (20 + 800 * Math.Exp(-Math.Log(2) * ((a - centre) / 0.4) ^ 2))))))
+        Next
+        Dim f = Path.Combine(dossier, "anneau.csv")
+        File.WriteAllLines(f, lignes)
+        Appelle(Defaut("MAIN"), "Btn_Open_PROF_Click", Nothing, EventArgs.Empty)
+        Dim imp = Defaut("PROF_Imports")
+        Application.DoEvents()
+        Ctrl(Of Button)(imp, "Btn_PulseTec").PerformClick()
+        Ctrl(Of ComboBox)(imp, "CB_filetypePF").SelectedItem = "CSV"
+        Dim dlg = CType(imp.GetType().GetField("_OpenFileDialogPROF", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(imp), OpenFileDialog)
+        dlg.FileName = f
+        aSauver = Path.Combine(dossier, "anneau.h5atex")
+        GetType(FileDialog).GetMethod("OnFileOk", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dlg, {New System.ComponentModel.CancelEventArgs()})
+        Application.DoEvents()
+        Dim pr = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "PROFILES")
+        Assert.Equal(36, TORVATRO.ModulepublicDeclarations.lo_PROF.Nb_Scans)
+        Ctrl(Of ComboBox)(pr, "CB_Math_Func_prof").SelectedItem = "Gauss"
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        Ctrl(Of NumericUpDown)(pr, "NUD_a_1").Value = 0.2866D
+        Ctrl(Of NumericUpDown)(pr, "NUD_Ph_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_h_0").Value = 2
+        Ctrl(Of NumericUpDown)(pr, "NUD_k_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_l_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_end_0").Value = 157.7D
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_0").Value = 154.5D
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_max").Value = 162
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_min").Value = 150
+        Clique(pr, "PB_play")
+        Dim sc = TORVATRO.ModulepublicDeclarations.lo_PROF.les_scans
+        ' The peak sits higher at α = 0 than at 180°: a smaller lattice spacing there.
+        Assert.True(sc(0).Fit_param_a(0) < sc(18).Fit_param_a(0))
+        Clique(pr, "btn_PROF_Strain")
+        Dim st = TORVATRO.ModulepublicDeclarations.lo_PROF.Les_Strains
+        ' A cos α term only: the cos fit carries the strain, the sin fit none.
+        Assert.True(Math.Abs(st.Regress_Lin_Eps1_a) > 20 * Math.Abs(st.Regress_Lin_Eps2_a))
+        Assert.True(Math.Abs(st.Sigma(0, 0)) > 10)
+        PasDeFaute()
+        Assert.True(Defaut("PROF_Strain").Visible)
+    End Sub
+
 End Class
