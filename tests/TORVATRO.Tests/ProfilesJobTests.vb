@@ -277,4 +277,37 @@ Public Class ProfilesJobTests
         Assert.True(Defaut("PROF_Strain").Visible)
     End Sub
 
+    ' Job 91, sin²ψ: five scans of the aluminium (111) peak at ψ = 0 to 60°, the peak 0.3° higher
+    ' at sin²ψ = 1, are fitted (one scan, applied to all, all scans) and the sin²ψ window opens on
+    ' them. The .dat reader gives no ψ: the profile gets the sin²ψ type and ψ a sin²ψ set carries.
+    <Fact>
+    Public Sub SinSquarePsiScansOpenTheSin2Window()
+        Dim psis = {0, 15, 30, 45, 60}
+        Dim pr = Importe(1, psis.Select(Function(p) Scan("psi" & p & ".dat", 1.5406, 34, 43, {38.45 + 0.3 * Math.Sin(p * Math.PI / 180) ^ 2, 1000, 0.3})).ToArray())
+        Dim lu = TORVATRO.ModulepublicDeclarations.lo_PROF
+        lu.type_scan = 201
+        For i = 0 To 4
+            lu.khi(i) = psis(i)
+            lu.les_scans(i).Khi = psis(i)
+        Next
+        Ctrl(Of ComboBox)(pr, "CB_Math_Func_prof").SelectedItem = "Gauss"
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        Ctrl(Of NumericUpDown)(pr, "NUD_Ph_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_h_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_k_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_l_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_end_0").Value = 40
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_0").Value = 37
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_max").Value = 43
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_min").Value = 34
+        Clique(pr, "btn_prof_fit")
+        Clique(pr, "Btn_PROF_Apply_To_All")
+        Clique(pr, "PB_play")
+        Clique(pr, "btn_PROF_Strain")
+        PasDeFaute()
+        Assert.True(Defaut("PROF_Strain_Sin2").Visible)
+        ' ε against sin²ψ: the slope is -cot θ Δθ = -cot 19.2° · 0.15° = -0.0075.
+        Assert.InRange(lu.Les_Strains.Regress_Lin_a(0), -0.008F, -0.007F)
+    End Sub
+
 End Class
