@@ -796,6 +796,8 @@ Partial Public Class PROF_Param_Fit
             Me.CB_use_old_fit_routine})
         Dim x, y As Integer
         For Each c As Control In Me.Controls
+            If TypeOf c Is Panel Then c.Size = New System.Drawing.Size(4, 4)
+            If TypeOf c Is Label Then c.AutoSize = True
             If x + c.Width > 1000 Then x = 0 : y += 28
             c.Location = New System.Drawing.Point(x, y)
             x += c.Width + 4
