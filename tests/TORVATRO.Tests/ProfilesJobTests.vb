@@ -188,7 +188,7 @@ Public Class ProfilesJobTests
     End Sub
 
     ' Job 93: two scans to one map (all_scans.bmp, a row per scan) and to the multi-profile graph,
-    ' whose series go to a csv file.
+    ' whose series go to a csv file and which is saved as png.
     <Fact>
     Public Sub AllScansGoToOneMapAndToTheMultiProfileGraph()
         Dim pr = Importe(1, Scan("a.dat", 1.5406, 30, 60, {38.45, 1000, 0.3}), Scan("b.dat", 1.5406, 30, 60, {38.45, 500, 0.3}))
@@ -202,8 +202,11 @@ Public Class ProfilesJobTests
         Dim multi = Defaut("PROF_Multi_Graph")
         aSauver = Path.Combine(dossier, "Graph_profile.csv")
         Clique(multi, "btn_Export_Series")
-        PasDeFaute()
         Assert.True(File.ReadLines(aSauver).Count() > 600)
+        aSauver = Path.Combine(dossier, "Graph_profile.png")
+        Clique(multi, "btn_savegraphinstantplot")
+        PasDeFaute()
+        Assert.True(File.Exists(aSauver))
     End Sub
 
     ' Job 94: the sum and current scan go to _SUM.txt / JSON, the graph to png, and the profile is
