@@ -113,7 +113,7 @@ Partial Public Class IPF
         Else
             '* send to DView
 
-            If (Dview Is Nothing = False) And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 0)
             End If
             '* send to Instant gaphe 
@@ -131,7 +131,7 @@ Partial Public Class IPF
             La_Figure_Marque = 2
         Else
             '* send to DView
-            If (Dview Is Nothing = False) And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 1)
             End If
             '* send to Instant gaphe 
@@ -149,7 +149,7 @@ Partial Public Class IPF
             La_Figure_Marque = 3
         Else
             '* send to DView
-            If (Dview Is Nothing = False) And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 2)
             End If
             '* send to Instant gaphe 
@@ -167,7 +167,7 @@ Partial Public Class IPF
             La_Figure_Marque = 4
         Else
             '* send to DView
-            If (Dview Is Nothing = False) And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 3)
             End If
             '* send to Instant gaphe 
@@ -184,7 +184,7 @@ Partial Public Class IPF
             La_Figure_Marque = 5
         Else
             '* send to DView
-            If (Dview Is Nothing = False) And Dview.IsHandleCreated = True Then
+            If Application.OpenForms("Dview") IsNot Nothing Then
                 transfert_to_dview(e.X, e.Y, 4)
             End If
             '* send to Instant gaphe 
@@ -210,10 +210,11 @@ Partial Public Class IPF
 
             La_figure.BorderStyle = BorderStyle.FixedSingle
 
-            If latole.IsHandleCreated = True Then
+            Dim tole As Object = Application.OpenForms("latole")
+            If tole IsNot Nothing Then
                 Me.Cursor = Cursors.WaitCursor
-                latole.Text = " - 3D Inverse Pole Figure " & Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1).Label_IPF
-                latole.sequenceplot(Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1))
+                tole.Text = " - 3D Inverse Pole Figure " & Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1).Label_IPF
+                tole.sequenceplot(Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1))
                 Me.Cursor = Cursors.Default
             End If
         Catch ex As Exception

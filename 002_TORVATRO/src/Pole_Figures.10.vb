@@ -239,8 +239,9 @@ Partial Public Class Pole_Figures
                 Btn_Isoline_Color_1.BackColor = .Couleurs(0)
 
             End With
-            ' The companion view is redrawn only once its window handle exists.
-            If laboule.IsHandleCreated Then laboule.sequenceplot(Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1))
+            ' The companion view is redrawn only while it is open.
+            Dim boule As Object = Application.OpenForms("laboule")
+            If boule IsNot Nothing Then boule.sequenceplot(Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1))
         Catch ex As Exception
             MsgBox("Erreur dans 'Marque la figure'")
         End Try

@@ -131,7 +131,7 @@ Partial Public Class Pole_Figures
         Else
             ' Each window is checked on its own, so either can be fed while the other is closed.
             ' The 3D viewer is updated before the graph.
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 0)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 0)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 0)
         End If
         ' This runs after either branch, so La_Figure_Marque always ends as this figure's number
@@ -148,7 +148,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 1)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 1)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 1)
         End If
         La_Figure_Marque = 2
@@ -161,7 +161,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 2)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 2)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 2)
         End If
         La_Figure_Marque = 3
@@ -174,7 +174,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 3)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 3)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 3)
         End If
         La_Figure_Marque = 4
@@ -187,7 +187,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 4)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 4)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 4)
         End If
         La_Figure_Marque = 5
@@ -200,7 +200,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 5)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 5)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 5)
         End If
         La_Figure_Marque = 6
@@ -213,7 +213,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 6)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 6)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 6)
         End If
         La_Figure_Marque = 7
@@ -226,7 +226,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 7)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 7)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 7)
         End If
         La_Figure_Marque = 8
@@ -239,7 +239,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 8)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 8)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 8)
         End If
         La_Figure_Marque = 9
@@ -252,7 +252,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 9)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 9)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 9)
         End If
         La_Figure_Marque = 10
@@ -265,7 +265,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 10)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 10)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 10)
         End If
         La_Figure_Marque = 11
@@ -278,7 +278,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 11)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 11)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 11)
         End If
         La_Figure_Marque = 12
@@ -291,7 +291,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 12)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 12)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 12)
         End If
         La_Figure_Marque = 13
@@ -304,7 +304,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 13)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 13)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 13)
         End If
         La_Figure_Marque = 14
@@ -317,7 +317,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 14)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 14)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 14)
         End If
         La_Figure_Marque = 15
@@ -330,7 +330,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 15)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 15)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 15)
         End If
         La_Figure_Marque = 16
@@ -343,7 +343,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 16)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 16)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 16)
         End If
         La_Figure_Marque = 17
@@ -356,7 +356,7 @@ Partial Public Class Pole_Figures
             Coord_Marque.X = e.X
             Coord_Marque.Y = e.Y
         Else
-            If (Not (Dview Is Nothing) And Dview.IsHandleCreated) Then Call transfert_to_dview(e.X, e.Y, 17)
+            If Application.OpenForms("Dview") IsNot Nothing Then Call transfert_to_dview(e.X, e.Y, 17)
             If (Not (Instantgraph Is Nothing) And instantgraph.IsHandleCreated) Then Call transfert_to_instantgraph(e.X, e.Y, 17)
         End If
         La_Figure_Marque = 18
