@@ -638,10 +638,10 @@ Partial Public Class Pole_Figures
         Me.ContextMenuStrip_XRay.Items.Add(Me.ToolStrip_Add_Report_all)
         Me.Controls.Add(Me.NUD_DirtProj_StepSize)
         Me.Controls.Add(Me.Label34)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Save_All_to_One)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Save_All_to_several)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Add_All_to_One)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Add_All_to_Several)
+        Me.ToolStrip_btn_save_all.DropDownItems.Add(Me.Save_All_to_One)
+        Me.ToolStrip_btn_save_all.DropDownItems.Add(Me.Save_All_to_several)
+        Me.ToolStrip_Add_Report_all.DropDownItems.Add(Me.Add_All_to_One)
+        Me.ToolStrip_Add_Report_all.DropDownItems.Add(Me.Add_All_to_Several)
         Me.ToolStrip2.Items.Add(Me.ToolStripSeparator7)
         Me.Controls.Add(Me.TB_lbl_Y)
         Me.Controls.Add(Me.TB_lbl_X)
@@ -803,6 +803,24 @@ Partial Public Class Pole_Figures
         Me.FlowLayoutPanel1.Anchor = Me.Panel15.Anchor
         Me.FlowLayoutPanel1.AutoScroll = True
         Me.ClientSize = New Size(1267, 742)
+        ' The figures' menu with the texts of XRAY_PF's, where this menu (ContextMenuStrip_XRay) comes from.
+        For Each figure As Control In Me.FlowLayoutPanel1.Controls
+            figure.ContextMenuStrip = Me.ContextMenuStrip_XRay
+        Next
+        Me.ToolStripMenuItem1.Text = "Set First Point"
+        Me.ToolStripMenuItem2.Text = "Set Second Point"
+        Me.toolstrip_btn_save.Text = "Save as Image"
+        Me.ToolStrip_clipboard.Text = "Copy to Clipboard"
+        Me.ToolStrip_Add_Report.Text = "Add to Report"
+        Me.ToolStrip_Save_Txt.Text = "Save as text file"
+        Me.ToolStrip_btn_save_all.Text = "Save all as Image"
+        Me.ToolStrip_Add_Report_all.Text = "Add all to Report"
+        Me.Save_All_to_One.Text = "One Image"
+        Me.Add_All_to_One.Text = "One Image"
+        Me.Save_All_to_several.Text = "Several Images"
+        Me.Add_All_to_Several.Text = "Several Images"
+        Me.Save_As_Measured_PF.Text = "Save as Measured Pole Figures"
+        Me.ExportToPowerpointToolStripMenuItem.Text = "Export to Powerpoint"
         Me.Name = "Pole_Figures"
         Me.ResumeLayout(False)
     End Sub
