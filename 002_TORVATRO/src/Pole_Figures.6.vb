@@ -614,7 +614,8 @@ Partial Public Class Pole_Figures
             Taille_Initiale()
         Catch ex As Exception
             ' Any error during setup disposes and closes the form, so a partly initialised window
-            ' is never left open.
+            ' is never left open; Load then stops, as for an unsupported symmetry.
+            Texturex_Succes = False
             MyBase.Dispose()
             Me.Close()
         End Try
