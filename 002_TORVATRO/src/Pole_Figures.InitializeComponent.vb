@@ -791,9 +791,9 @@ Partial Public Class Pole_Figures
         Me.Controls.Add(Me.CB_keep_scale)
         ' The figures are drawn into the picture boxes of FlowLayoutPanel1, one per pole, in order.
         Me.FlowLayoutPanel1.Controls.AddRange(New Control() {Me.Pict_PF_1, Me.Pict_PF_2, Me.Pict_PF_3, Me.Pict_PF_4, Me.Pict_PF_5, Me.Pict_PF_6, Me.Pict_PF_7, Me.Pict_PF_8, Me.Pict_PF_9, Me.Pict_PF_10, Me.Pict_PF_11, Me.Pict_PF_12, Me.Pict_PF_13, Me.Pict_PF_14, Me.Pict_PF_15, Me.Pict_PF_16, Me.Pict_PF_17, Me.Pict_PF_18})
-        ' Geometry as in the sibling windows IPF and Euler_Sections, whose figures are sized from
-        ' FlowLayoutPanel1 as here (Pole_Figures.7.vb): the tool strip down the left of Panel15,
-        ' FlowLayoutPanel1 beside it.
+        ' Geometry and background as in the sibling windows IPF and Euler_Sections, whose figures are
+        ' sized from FlowLayoutPanel1 as here (Pole_Figures.7.vb) and labelled in light colours: the
+        ' tool strip down the left of Panel15, FlowLayoutPanel1 beside it.
         Me.Panel15.Controls.AddRange(New Control() {Me.FlowLayoutPanel1, Me.ToolStrip2})
         Me.Panel15.SetBounds(334, 12, 929, 705)
         Me.Panel15.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
@@ -803,6 +803,7 @@ Partial Public Class Pole_Figures
         Me.FlowLayoutPanel1.Anchor = Me.Panel15.Anchor
         Me.FlowLayoutPanel1.AutoScroll = True
         Me.ClientSize = New Size(1267, 742)
+        Me.BackColor = Color.FromArgb(38, 46, 54)
         ' The figures' menu with the texts of XRAY_PF's, where this menu (ContextMenuStrip_XRay) comes from.
         For Each figure As Control In Me.FlowLayoutPanel1.Controls
             figure.ContextMenuStrip = Me.ContextMenuStrip_XRay
