@@ -638,10 +638,10 @@ Partial Public Class Pole_Figures
         Me.ContextMenuStrip_XRay.Items.Add(Me.ToolStrip_Add_Report_all)
         Me.Controls.Add(Me.NUD_DirtProj_StepSize)
         Me.Controls.Add(Me.Label34)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Save_All_to_One)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Save_All_to_several)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Add_All_to_One)
-        Me.ContextMenuStrip_XRay.Items.Add(Me.Add_All_to_Several)
+        Me.ToolStrip_btn_save_all.DropDownItems.Add(Me.Save_All_to_One)
+        Me.ToolStrip_btn_save_all.DropDownItems.Add(Me.Save_All_to_several)
+        Me.ToolStrip_Add_Report_all.DropDownItems.Add(Me.Add_All_to_One)
+        Me.ToolStrip_Add_Report_all.DropDownItems.Add(Me.Add_All_to_Several)
         Me.ToolStrip2.Items.Add(Me.ToolStripSeparator7)
         Me.Controls.Add(Me.TB_lbl_Y)
         Me.Controls.Add(Me.TB_lbl_X)
@@ -791,6 +791,37 @@ Partial Public Class Pole_Figures
         Me.Controls.Add(Me.CB_keep_scale)
         ' The figures are drawn into the picture boxes of FlowLayoutPanel1, one per pole, in order.
         Me.FlowLayoutPanel1.Controls.AddRange(New Control() {Me.Pict_PF_1, Me.Pict_PF_2, Me.Pict_PF_3, Me.Pict_PF_4, Me.Pict_PF_5, Me.Pict_PF_6, Me.Pict_PF_7, Me.Pict_PF_8, Me.Pict_PF_9, Me.Pict_PF_10, Me.Pict_PF_11, Me.Pict_PF_12, Me.Pict_PF_13, Me.Pict_PF_14, Me.Pict_PF_15, Me.Pict_PF_16, Me.Pict_PF_17, Me.Pict_PF_18})
+        ' Geometry and background as in the sibling windows IPF and Euler_Sections, whose figures are
+        ' sized from FlowLayoutPanel1 as here (Pole_Figures.7.vb) and labelled in light colours: the
+        ' tool strip down the left of Panel15, FlowLayoutPanel1 beside it.
+        Me.Panel15.Controls.AddRange(New Control() {Me.FlowLayoutPanel1, Me.ToolStrip2})
+        Me.Panel15.SetBounds(334, 12, 929, 705)
+        Me.Panel15.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+        Me.ToolStrip2.Dock = DockStyle.Left
+        Me.ToolStrip2.LayoutStyle = ToolStripLayoutStyle.VerticalStackWithOverflow
+        Me.FlowLayoutPanel1.SetBounds(38, 3, 888, 699)
+        Me.FlowLayoutPanel1.Anchor = Me.Panel15.Anchor
+        Me.FlowLayoutPanel1.AutoScroll = True
+        Me.ClientSize = New Size(1267, 742)
+        Me.BackColor = Color.FromArgb(38, 46, 54)
+        ' The figures' menu with the texts of XRAY_PF's, where this menu (ContextMenuStrip_XRay) comes from.
+        For Each figure As Control In Me.FlowLayoutPanel1.Controls
+            figure.ContextMenuStrip = Me.ContextMenuStrip_XRay
+        Next
+        Me.ToolStripMenuItem1.Text = "Set First Point"
+        Me.ToolStripMenuItem2.Text = "Set Second Point"
+        Me.toolstrip_btn_save.Text = "Save as Image"
+        Me.ToolStrip_clipboard.Text = "Copy to Clipboard"
+        Me.ToolStrip_Add_Report.Text = "Add to Report"
+        Me.ToolStrip_Save_Txt.Text = "Save as text file"
+        Me.ToolStrip_btn_save_all.Text = "Save all as Image"
+        Me.ToolStrip_Add_Report_all.Text = "Add all to Report"
+        Me.Save_All_to_One.Text = "One Image"
+        Me.Add_All_to_One.Text = "One Image"
+        Me.Save_All_to_several.Text = "Several Images"
+        Me.Add_All_to_Several.Text = "Several Images"
+        Me.Save_As_Measured_PF.Text = "Save as Measured Pole Figures"
+        Me.ExportToPowerpointToolStripMenuItem.Text = "Export to Powerpoint"
         Me.Name = "Pole_Figures"
         Me.ResumeLayout(False)
     End Sub
