@@ -202,7 +202,7 @@ Partial Public Class Creator
                 Ncross_produit_norm.Y = Ncross_produit_norm.Y / delta
                 Ncross_produit_norm.Z = Ncross_produit_norm.Z / delta
                 'Matrice de rotation correspondante
-                Q_Crist = Dview.Mat_Axe_Angle(Ncross_produit_norm.X, Ncross_produit_norm.Y, Ncross_produit_norm.Z, deltatheta / rad)
+                Q_Crist = Mat_Axe_Angle(Ncross_produit_norm.X, Ncross_produit_norm.Y, Ncross_produit_norm.Z, deltatheta / rad)
 
                 ' Cells 8 and 9 bound the rotation about the fibre axis, and each orientation
                 ' draws its angle uniformly between them. Cell 10 is the spread and cell 11 the
@@ -213,7 +213,7 @@ Partial Public Class Creator
 
                 For k = lid To lid + CInt(DGV_Generate_Fibre.Rows.Item(i - 1).Cells(11).Value) - 1
                     the_long_Y1 = the_deltatheta + Rnd() * (the_long_X1 - the_deltatheta)
-                    Q_Fibre_Loc = Dview.Mat_Axe_Angle(Ladire_dirrection_fibre.X, Ladire_dirrection_fibre.Y, Ladire_dirrection_fibre.Z, the_long_Y1)
+                    Q_Fibre_Loc = Mat_Axe_Angle(Ladire_dirrection_fibre.X, Ladire_dirrection_fibre.Y, Ladire_dirrection_fibre.Z, the_long_Y1)
                     For i1 = 0 To 2
                         For j1 = 0 To 2
                             ' Q_Fibre_Glob = Q_Fibre_Loc × Q_Crist, so the crystal alignment is

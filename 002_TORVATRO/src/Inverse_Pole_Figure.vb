@@ -1069,14 +1069,14 @@ Public Class Inverse_Pole_Figure
                             MonAxeRet.Z = MonAxeRet.Z / la_norm
                         End If
 
-                        MonMatRot = My.Forms.Lattice3D.Mat_Axe_Angle(MonAxeRet.X, MonAxeRet.Y, MonAxeRet.Z, MonAngle)
+                        MonMatRot = Mat_Axe_Angle(MonAxeRet.X, MonAxeRet.Y, MonAxeRet.Z, MonAngle)
                         F_est_vide = True
 
                         ' Sweeps the fibre in pas_omega-degree steps about uvw. Example: pas_omega
                         ' 5 gives 72 orientations, from 0° to 355°. pas_omega must not be zero.
                         For iRot = 0 To 360 / une_composante.pas_omega - 1
                             MonAngleRot = iRot * une_composante.pas_omega
-                            MatFibre1 = My.Forms.Lattice3D.Mat_Axe_Angle(rigr, rjgr, rlgr, MonAngleRot)
+                            MatFibre1 = Mat_Axe_Angle(rigr, rjgr, rlgr, MonAngleRot)
                             For satom1 = 0 To 2
                                 For satom2 = 0 To 2
                                     ' Applies MatFibre1 after MonMatRot, so the fibre spin acts on

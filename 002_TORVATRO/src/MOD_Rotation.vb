@@ -937,4 +937,26 @@ Sortie:
 
 #End Region 'EULER ANGLES
 
+    ''' <summary>
+    ''' This builds a rotation about the axis (ux, uy, uz), which must be a unit vector for the
+    ''' result to be a true rotation. The angle is multiplied by rad before cos and sin, so its unit
+    ''' depends on rad. For example, the axis (0,0,1) at a quarter turn gives rows (0,-1,0), (1,0,0)
+    ''' and (0,0,1).
+    ''' </summary>
+    Public Function Mat_Axe_Angle(ux As Single, uy As Single, uz As Single, angle As Single) As Array
+        Dim mat(2, 2) As Single
+        Dim cos_a As Single = CSng(Math.Cos(angle * rad))
+        Dim sin_a As Single = CSng(Math.Sin(angle * rad))
+        mat(0, 0) = ux * ux + (1 - ux * ux) * cos_a
+        mat(0, 1) = ux * uy * (1 - cos_a) - uz * sin_a
+        mat(0, 2) = ux * uz * (1 - cos_a) + uy * sin_a
+        mat(1, 0) = ux * uy * (1 - cos_a) + uz * sin_a
+        mat(1, 1) = uy * uy + (1 - uy * uy) * cos_a
+        mat(1, 2) = uy * uz * (1 - cos_a) - ux * sin_a
+        mat(2, 0) = ux * uz * (1 - cos_a) - uy * sin_a
+        mat(2, 1) = uy * uz * (1 - cos_a) + ux * sin_a
+        mat(2, 2) = uz * uz + (1 - uz * uz) * cos_a
+        Return mat
+    End Function
+
 End Module

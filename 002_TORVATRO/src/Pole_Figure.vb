@@ -1960,7 +1960,7 @@ Public Class Pole_Figure
                         VectorC(1) = VectorC(1) / m1
                         VectorC(2) = VectorC(2) / m1
                         Dim MatAxerotation(2, 2) As Single
-                        MatAxerotation = CType(My.Forms.Lattice3D.Mat_Axe_Angle(VectorC(0), VectorC(1), VectorC(2), Kapa), Single(,))
+                        MatAxerotation = CType(Mat_Axe_Angle(VectorC(0), VectorC(1), VectorC(2), Kapa), Single(,))
 
                         MatAxerotation = Public_Functions.MULTMAT(CType(Public_Functions.EULER(Me.Affiche_Rotation * PI / 180, 0, 0), Single(,)), MatAxerotation)
                         Dim mat_matrot(2, 2) As Single
@@ -1978,7 +1978,7 @@ Public Class Pole_Figure
                             ' must be positive.
                             For Ind2 = 0 To 360 / cb.pas_omega - 1
                                 teta = Ind2 * cb.pas_omega
-                                matmatrot = CType(My.Forms.Lattice3D.Mat_Axe_Angle(ph0, pk0, pl0, teta), Single(,))
+                                matmatrot = CType(Mat_Axe_Angle(ph0, pk0, pl0, teta), Single(,))
                                 For i = 0 To 2
                                     For j = 0 To 2
                                         mat_matrot(i, j) = matmatrot(i, 0) * MatAxerotation(j, 0) + matmatrot(i, 1) * MatAxerotation(j, 1) + matmatrot(i, 2) * MatAxerotation(j, 2)

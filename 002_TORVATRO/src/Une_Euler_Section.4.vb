@@ -241,16 +241,6 @@ Partial Public Class Une_Euler_Section
             Next
         End If
     End Sub
-    ' Lattice3D's rotation about a unit axis (angle in degrees), kept here because that WPF window
-    ' cannot load under Mono and the fibre components need only this.
-    Private Function Mat_Axe_Angle(ByVal ux As Single, ByVal uy As Single, ByVal uz As Single, ByVal angle As Single) As Single(,)
-        Dim a As Single = Math.Cos(angle * rad)
-        Dim s As Single = Math.Sin(angle * rad)
-        Dim m_aa(,) As Single = {{ux * ux + (1 - ux * ux) * a, ux * uy * (1 - a) - uz * s, ux * uz * (1 - a) + uy * s},
-                                 {ux * uy * (1 - a) + uz * s, uy * uy + (1 - uy * uy) * a, uy * uz * (1 - a) - ux * s},
-                                 {ux * uz * (1 - a) - uy * s, uy * uz * (1 - a) + ux * s, uz * uz + (1 - uz * uz) * a}}
-        Return m_aa
-    End Function
     ''' <summary>
     ''' The ByRef arguments are only read here. Callers' variables are never changed.
     ''' </summary>

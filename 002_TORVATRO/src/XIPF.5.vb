@@ -231,7 +231,7 @@ Partial Public Class XIPF
         l_axe_y = l_axe_y / norme
         l_axe_z = l_axe_z / norme
 
-        MatDG = Dview.Mat_Axe_Angle(l_axe_x, l_axe_y, l_axe_z, theta * 180 / Math.PI)
+        MatDG = Mat_Axe_Angle(l_axe_x, l_axe_y, l_axe_z, theta * 180 / Math.PI)
 
         'calcul du minimum apres rotations elementaires
         Minimum = 1000
@@ -241,7 +241,7 @@ Partial Public Class XIPF
             ' tries 180 angles, from 0 to 358.
             For iom = 0 To 360 / pas_omega - 1
                 omega = iom * pas_omega
-                Mrs = Dview.Mat_Axe_Angle(r1_prem_loc, r2_prem_loc, r3_prem_loc, omega)
+                Mrs = Mat_Axe_Angle(r1_prem_loc, r2_prem_loc, r3_prem_loc, omega)
                 For i = 0 To 2
                     For j = 0 To 2
                         ' Multiplies Mrs by the transpose of MatDG.
