@@ -311,9 +311,9 @@ Partial Public Class Properties_Figures
         Button1.BackColor = figure.Couleurs(0)
 
         figure = Nothing
-        ' The sphere view is replotted only once its window handle exists, so nothing is drawn
-        ' into a form that was never shown.
-        If laboule.IsHandleCreated Then laboule.sequenceplot(Lo_XIPF_Properties.Les_figure_pole(La_Figure_Marque - 1))
+        ' The sphere view is replotted only while its window is open, so nothing is drawn into a
+        ' form that was never shown.
+        If Application.OpenForms("laboule") IsNot Nothing Then laboule.sequenceplot(Lo_XIPF_Properties.Les_figure_pole(La_Figure_Marque - 1))
 
 
     End Sub
