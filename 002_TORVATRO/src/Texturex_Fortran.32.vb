@@ -738,7 +738,7 @@ Partial Friend Class Texturex_Fortran
                     N = LPhi + M_
                     ' Impair is True when LPhi + M_ is even, and then the cosine sum is taken.
                     ' Otherwise it is a sine sum, which starts at N2 = 1 because sin(0) = 0.
-                    If N \ 2 * 2 - N <> 0 Then
+                    If (N \ 2) * 2 - N <> 0 Then
                         Impair = False
                     Else
                         Impair = True

@@ -134,9 +134,14 @@ Public Class OdfClmnJobTests
                 Dim export = File.ReadAllLines(Path.Combine(dossier, "CASC.001")).Skip(3).Select(Function(s) Single.Parse(s, Globalization.CultureInfo.InvariantCulture))
                 Assert.Equal(Valeurs.Select(Function(s) Single.Parse(s, Globalization.CultureInfo.InvariantCulture)), export)
                 Assert.True(File.Exists(Path.Combine(dossier, "C.001")))
-                ' 30 degrees about the sample Z axis keeps the n = 0 terms.
+                ' 30 degrees about the sample Z axis keeps the n = 0 terms and turns the n = 2 term
+                ' by 60 degrees in the complex plane.
                 Assert.True(File.Exists(rot))
-                Assert.Equal(1.2F, TORVATRO.ModulepublicDeclarations.lo_CLMN.CLMN_R(3), 4)
+                Dim tourne = TORVATRO.ModulepublicDeclarations.lo_CLMN
+                Assert.Equal(1.2F, tourne.CLMN_R(3), 4)
+                Dim re = tourne.CLMN_R(3 + 2 * 2116), im = tourne.CLMN_I(3 + 2 * 2116)
+                Assert.Equal(0.4 / Math.Sqrt(2), Math.Sqrt(re * re + im * im), 4)
+                Assert.Equal(60, Math.Abs(Math.Atan2(im, re) * 180 / Math.PI), 2)
                 Dim figures = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "Pole_Figures")
                 Dim premiere = CType(figures.Controls.Find("Pict_PF_1", True).Single(), PictureBox)
                 Assert.NotNull(If(premiere.Image, premiere.BackgroundImage))
