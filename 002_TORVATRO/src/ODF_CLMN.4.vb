@@ -150,6 +150,7 @@ Partial Public Class ODF_CLMN
         ReDim Lo_xipf_trace.Color_Map(nelem)
 
         If Lo_xipf_trace.Lo_Sample.la_Phase.SystemCrist = "Hexagonal" Then
+            Dim EBSD3D As Object = My.Forms.EBSD3D ' late bound, as in Read_Param_CLMN
             If EBSD3D.RB_x_in_a.Checked = True Then
                 Lo_xipf_trace.Lo_Sample.la_Phase.hexa_conv = "x_in_A"
                 la_phase_courante.hexa_conv = "X_in_A"
