@@ -272,14 +272,14 @@ Partial Friend Class Texturex_Fortran
         For N = 0 To Lmaxp
             ' N Mod 2 by integer division. Odd N flips the sign of the even-numbered CTLMP2
             ' terms below.
-            NREST = N - N \ 2 * 2   ' parite de N
+            NREST = N - (N \ 2) * 2   ' parite de N
 
             If N <= 2 Then
                 KN = 2
             Else
                 ' Smallest even value not below N, and never below 2: N = 3 or 4 gives 4, N =
                 ' 5 gives 6. Entries with L below KN are not written for this N.
-                KN = (N + 1) \ 2 * 2
+                KN = ((N + 1) \ 2) * 2
             End If
             NP1 = N + 1
             NO2JP = N / 2   ' NO2JP=INTEGER PART DE (N/2)
@@ -455,11 +455,11 @@ Partial Friend Class Texturex_Fortran
         ANLP = 0.0
 
         For N = 0 To Lmaxp
-            NREST = N - N \ 2 * 2   ' parite de N
+            NREST = N - (N \ 2) * 2   ' parite de N
             If N <= 2 Then
                 KN = 2
             Else
-                KN = (N + 1) \ 2 * 2
+                KN = ((N + 1) \ 2) * 2
             End If
             NP1 = N + 1
             NO2JP = N / 2   ' NO2JP=INTEGER PART DE (N/2)

@@ -220,7 +220,7 @@ Partial Class Texturex_Fortran
                                         ' Integer division makes this true for even n. Even n put
                                         ' PL into the first and third slots, and odd n into the
                                         ' second and fourth.
-                                        If n \ 2 * 2 = n Then
+                                        If (n \ 2) * 2 = n Then
                                             xpl1 = PL(l1, m, p, 1)
                                             xpl2 = zero_d
                                             xpl3 = PL(l1, m, p, 2)
@@ -285,7 +285,7 @@ Partial Class Texturex_Fortran
                                 For n = 0 To l1
                                     gg = -gg
                                     p = n + 1
-                                    If n \ 2 * 2 = n Then
+                                    If (n \ 2) * 2 = n Then
                                         xpl1 = PL(l1, m, p, 1)
                                         xpl2 = zero_d
                                         xpl3 = PL(l1, m, p, 2)

@@ -305,7 +305,7 @@ Partial Class Texturex_Fortran
                                 m = mi + 1
                                 ' Integer division makes this an even test on mi. Even orders feed
                                 ' the cos parts and odd orders the sin parts.
-                                If mi \ 2 * 2 = mi Then
+                                If (mi \ 2) * 2 = mi Then
                                     coswt = PL(l, i, m, 1)
                                     coswtp = zero_d
                                     lim = PL(l, i, m, 2)
@@ -506,9 +506,9 @@ Partial Class Texturex_Fortran
                                 ' adds exactly one term.
                                 If mi >= 0 AndAlso m >= 0 Then
                                     ' This parity test also works for negative sums, because \
-                                    ' truncates toward zero: -3 \ 2 * 2 = -2, which is not -3, so
+                                    ' truncates toward zero: (-3 \ 2) * 2 = -2, which is not -3, so
                                     ' -3 counts as odd.
-                                    If (m + mi * MulZ) \ 2 * 2 = m + mi * MulZ Then
+                                    If ((m + mi * MulZ) \ 2) * 2 = m + mi * MulZ Then
                                         coswt = PL(l, i4m, mp, 1)
                                         coswtp = zero_d
                                     Else
@@ -527,7 +527,7 @@ Partial Class Texturex_Fortran
                                 End If
 
                                 If mi < 0 AndAlso m >= 0 Then
-                                    If (m + mi * MulZ) \ 2 * 2 = m + mi * MulZ Then
+                                    If ((m + mi * MulZ) \ 2) * 2 = m + mi * MulZ Then
                                         ' The mixed-sign cases read PL(..., 2) times (-1)^(l + m +
                                         ' mi*MulZ). For l = 4, m = 1, mi = -1 and MulZ = 2 the
                                         ' exponent is 3, so the factor is -1.
@@ -548,7 +548,7 @@ Partial Class Texturex_Fortran
                                 End If
 
                                 If mi >= 0 AndAlso m < 0 Then
-                                    If (m + mi * MulZ) \ 2 * 2 = m + mi * MulZ Then
+                                    If ((m + mi * MulZ) \ 2) * 2 = m + mi * MulZ Then
                                         coswt = PL(l, i4m, mp, 2) * (-1.0) ^ (l + m + (mi * MulZ))
                                         coswtp = zero_d
                                     Else
@@ -565,7 +565,7 @@ Partial Class Texturex_Fortran
                                 End If
 
                                 If mi < 0 AndAlso m < 0 Then
-                                    If (m + mi * MulZ) \ 2 * 2 = m + mi * MulZ Then
+                                    If ((m + mi * MulZ) \ 2) * 2 = m + mi * MulZ Then
                                         coswt = PL(l, i4m, mp, 1)
                                         coswtp = zero_d
                                     Else

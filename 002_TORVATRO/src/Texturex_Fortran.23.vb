@@ -113,7 +113,7 @@ Partial Class Texturex_Fortran
                     j = (nth - 1) * MulZ
                     ' When j is odd, the coefficient C + i·CI is multiplied by i: the real part
                     ' takes -CI and the imaginary part takes C.
-                    If j \ 2 * 2 = j Then
+                    If (j \ 2) * 2 = j Then
                         VC = VC + Coef_C(L1, nth, N1) * XK(l2, nth, JFP)
                         VS = VS + Coef_CI(L1, nth, N1) * XK(l2, nth, JFP)
                     Else

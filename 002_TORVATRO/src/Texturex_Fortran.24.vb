@@ -381,12 +381,12 @@ Partial Class Texturex_Fortran
                         taycont = 0.0
                         base = 1.0
                         ' Tests for an odd z. For z = 0 to 5 the base sign runs +, +, −, −, +, +.
-                        If z \ 2 * 2 < z Then
+                        If (z \ 2) * 2 < z Then
                             smkl = -coef
                             taycont = csk
-                            If (z - 1) \ 4 * 4 < (z - 1) Then base = -1.0
+                            If ((z - 1) \ 4) * 4 < (z - 1) Then base = -1.0
                         Else
-                            If z \ 4 * 4 < z Then base = -1.0
+                            If (z \ 4) * 4 < z Then base = -1.0
                         End If
 
                         tayquad = X_Qlmn(l, z, 0) * X_Qlmn(l, 0, 0) * tq * base / 2.0
@@ -464,12 +464,12 @@ Partial Class Texturex_Fortran
                         If z <= 0 Then smkl = coef / Math.Sqrt(2.0)
                         taycont = 0.0
                         base = 1.0
-                        If z \ 2 * 2 < z Then
+                        If (z \ 2) * 2 < z Then
                             smkl = -coef
                             taycont = csk
-                            If (z - 1) \ 4 * 4 < (z - 1) Then base = -1.0
+                            If ((z - 1) \ 4) * 4 < (z - 1) Then base = -1.0
                         Else
-                            If z \ 4 * 4 < z Then base = -1.0
+                            If (z \ 4) * 4 < z Then base = -1.0
                         End If
                         tayquad = X_Qlmn(l, z, 0) * X_Qlmn(l, 0, 0) * tq * base / 2.0
                         For ii As Integer = 2 To l Step 2

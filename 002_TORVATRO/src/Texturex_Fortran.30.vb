@@ -450,7 +450,7 @@ Partial Friend Class Texturex_Fortran
                             GR1 = two_d
                         End If
 
-                        If M2 \ 2 * 2 = M2 Then
+                        If (M2 \ 2) * 2 = M2 Then
                             '   Cas du coef m2 Pair
                             T1 = PL(l, m, L2, 1)
                             T2 = zero_d
@@ -500,7 +500,7 @@ Partial Friend Class Texturex_Fortran
 
                 For L2 = 1 To l + 1
                     For m = 1 To Nom_terme_indentique
-                        If L2 \ 2 * 2 = L2 Then Coef_C(l, m, L2) = zero_d
+                        If (L2 \ 2) * 2 = L2 Then Coef_C(l, m, L2) = zero_d
                         Coef_CI(l, m, L2) = zero_d
                     Next
                 Next
@@ -652,7 +652,7 @@ Partial Friend Class Texturex_Fortran
                         Else
                             GR1 = two_d
                         End If
-                        If m2 \ 2 * 2 = m2 Then
+                        If (m2 \ 2) * 2 = m2 Then
                             t1 = PL(l, m, L2, 1)
                             T2 = zero_d
                             T3 = PL(l, m, L2, 2)
@@ -693,7 +693,7 @@ Partial Friend Class Texturex_Fortran
                 Nom_terme_indentiques = Int(l / MulZ) + 1
                 For L2 = 1 To l + 1
                     For m = 1 To Nom_terme_indentiques
-                        If L2 \ 2 * 2 = L2 Then Coef_C(l, m, L2) = zero_d
+                        If (L2 \ 2) * 2 = L2 Then Coef_C(l, m, L2) = zero_d
                         Coef_CI(l, m, L2) = zero_d
                     Next
                 Next

@@ -432,7 +432,7 @@ Partial Public Class VPSC_Fortran
                         ' Wraps kn to (m + i) Mod ngrains + 1, in 1..ngrains. With ngrains = 10, m
                         ' = 9 and i = 3, kn = 12 becomes 3. With 15 or fewer grains the neighbours
                         ' include grain m itself, and below 14 they repeat.
-                        kn = kn - kn \ ngrains * ngrains + 1
+                        kn = kn - (kn \ ngrains) * ngrains + 1
                         For l = 1 To 5
                             p2 = p2 + gp_cls(k, l, i) * dsgm(l, kn)
                         Next l
