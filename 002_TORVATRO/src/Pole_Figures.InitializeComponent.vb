@@ -676,7 +676,6 @@ Partial Public Class Pole_Figures
         Me.Controls.Add(Me.Label40)
         Me.Controls.Add(Me.Panel8)
         Me.Controls.Add(Me.CB_Show_Wulf)
-        Me.Tab_Control_PF.TabPages.Add(Me.Orientation_Factor)
         Me.Controls.Add(Me.Panel_Kearns)
         Me.Controls.Add(Me.Lb_Kearns_ND)
         Me.Controls.Add(Me.Btn_Kearns)
@@ -713,6 +712,7 @@ Partial Public Class Pole_Figures
         Me.Controls.Add(Me.Label14)
         Me.Controls.Add(Me.RBtn_Stereo)
         Me.Tab_Control_PF.TabPages.Add(Me.Advanced_Plotting)
+        Me.Tab_Control_PF.TabPages.Add(Me.Orientation_Factor)
         Me.Controls.Add(Me.TB_Isoline_Level_5)
         Me.Controls.Add(Me.NUD_nblevel)
         Me.Controls.Add(Me.TB_Isoline_Level_1)
@@ -822,6 +822,1086 @@ Partial Public Class Pole_Figures
         Me.Add_All_to_Several.Text = "Several Images"
         Me.Save_As_Measured_PF.Text = "Save as Measured Pole Figures"
         Me.ExportToPowerpointToolStripMenuItem.Text = "Export to Powerpoint"
+        ' Parents, places, sizes and texts of the options controls as in the sibling window IPF
+        ' (IPF.designer.vb; TextBoxN/ButtonN there are TB_Isoline_Level_N/Btn_Isoline_Color_N here);
+        ' the children of IPF's Panel23-25, which this form has not, sit at the same places in the panel above.
+        Me.Panel4.Controls.Add(Me.Panel3)
+        Me.Panel3.BackColor = System.Drawing.Color.FromArgb(CType(CType(68, Byte), Integer), CType(CType(76, Byte), Integer), CType(CType(84, Byte), Integer))
+        Me.Panel3.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel3.Location = New System.Drawing.Point(0, 741)
+        Me.Panel3.Size = New System.Drawing.Size(1, 1)
+        Me.Panel17.Controls.Add(Me.Panel20)
+        Me.Panel20.Location = New System.Drawing.Point(7, 694)
+        Me.Panel20.Size = New System.Drawing.Size(312, 10)
+        Me.Plotting.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Plotting.Location = New System.Drawing.Point(4, 22)
+        Me.Plotting.Padding = New System.Windows.Forms.Padding(3)
+        Me.Plotting.Size = New System.Drawing.Size(317, 722)
+        Me.Plotting.Text = "Plotting Parameters"
+        Me.Advanced_Plotting.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Advanced_Plotting.Location = New System.Drawing.Point(4, 22)
+        Me.Advanced_Plotting.Padding = New System.Windows.Forms.Padding(3)
+        Me.Advanced_Plotting.Size = New System.Drawing.Size(317, 722)
+        Me.Advanced_Plotting.Text = "Other Plotting Options"
+        Me.Plotting.Controls.Add(Me.FlowLayoutPanel2)
+        Me.FlowLayoutPanel2.Location = New System.Drawing.Point(1, 2)
+        Me.FlowLayoutPanel2.Size = New System.Drawing.Size(313, 671)
+        Me.FlowLayoutPanel2.Controls.Add(Me.Panel22)
+        Me.Panel22.Location = New System.Drawing.Point(3, 3)
+        Me.Panel22.Size = New System.Drawing.Size(308, 31)
+        Me.FlowLayoutPanel2.Controls.Add(Me.Panel_Pole_Fig)
+        Me.Panel_Pole_Fig.BackColor = System.Drawing.Color.FromArgb(CType(CType(43, Byte), Integer), CType(CType(51, Byte), Integer), CType(CType(59, Byte), Integer))
+        Me.Panel_Pole_Fig.Location = New System.Drawing.Point(3, 40)
+        Me.Panel_Pole_Fig.Size = New System.Drawing.Size(308, 174)
+        Me.FlowLayoutPanel2.Controls.Add(Me.Panel_PlotOptions_ODF)
+        Me.Panel_PlotOptions_ODF.BackColor = System.Drawing.Color.FromArgb(CType(CType(43, Byte), Integer), CType(CType(51, Byte), Integer), CType(CType(59, Byte), Integer))
+        Me.Panel_PlotOptions_ODF.Location = New System.Drawing.Point(3, 220)
+        Me.Panel_PlotOptions_ODF.Size = New System.Drawing.Size(308, 416)
+        Me.FlowLayoutPanel2.Controls.Add(Me.Panel_PlotOptions_DirProj)
+        Me.Panel_PlotOptions_DirProj.BackColor = System.Drawing.Color.FromArgb(CType(CType(43, Byte), Integer), CType(CType(51, Byte), Integer), CType(CType(59, Byte), Integer))
+        Me.Panel_PlotOptions_DirProj.Location = New System.Drawing.Point(3, 642)
+        Me.Panel_PlotOptions_DirProj.Size = New System.Drawing.Size(308, 88)
+        Me.Panel22.Controls.Add(Me.RB_ODF)
+        Me.RB_ODF.AutoSize = True
+        Me.RB_ODF.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RB_ODF.ForeColor = System.Drawing.Color.GreenYellow
+        Me.RB_ODF.Location = New System.Drawing.Point(2, 6)
+        Me.RB_ODF.Size = New System.Drawing.Size(178, 19)
+        Me.RB_ODF.Text = "Orientation Density Function"
+        Me.Panel22.Controls.Add(Me.RB_DirProj)
+        Me.RB_DirProj.AutoSize = True
+        Me.RB_DirProj.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RB_DirProj.ForeColor = System.Drawing.Color.GreenYellow
+        Me.RB_DirProj.Location = New System.Drawing.Point(183, 6)
+        Me.RB_DirProj.Size = New System.Drawing.Size(121, 19)
+        Me.RB_DirProj.Text = "Direct Projections"
+        Me.Panel_Pole_Fig.Controls.Add(Me.btn_Calculate)
+        Me.btn_Calculate.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_Calculate.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_Calculate.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btn_Calculate.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
+        Me.btn_Calculate.FlatAppearance.BorderSize = 0
+        Me.btn_Calculate.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_Calculate.Location = New System.Drawing.Point(284, 19)
+        Me.btn_Calculate.Size = New System.Drawing.Size(24, 155)
+        Me.Panel_Pole_Fig.Controls.Add(Me.Label29)
+        Me.Label29.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Italic, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label29.ForeColor = System.Drawing.Color.Honeydew
+        Me.Label29.Location = New System.Drawing.Point(155, 21)
+        Me.Label29.Size = New System.Drawing.Size(128, 32)
+        Me.Label29.Text = "If you change the pole figures" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "you need to recalculate"
+        Me.Label29.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Panel_Pole_Fig.Controls.Add(Me.NUDNbPole)
+        Me.NUDNbPole.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUDNbPole.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUDNbPole.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUDNbPole.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUDNbPole.Location = New System.Drawing.Point(120, 28)
+        Me.NUDNbPole.Size = New System.Drawing.Size(34, 20)
+        Me.NUDNbPole.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_Pole_Fig.Controls.Add(Me.Label8)
+        Me.Label8.AutoSize = True
+        Me.Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label8.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label8.Location = New System.Drawing.Point(1, 100)
+        Me.Label8.Size = New System.Drawing.Size(17, 15)
+        Me.Label8.Text = "k:"
+        Me.Panel_Pole_Fig.Controls.Add(Me.Label9)
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label9.Location = New System.Drawing.Point(1, 123)
+        Me.Label9.Size = New System.Drawing.Size(17, 15)
+        Me.Label9.Text = "l:"
+        Me.Panel_Pole_Fig.Controls.Add(Me.Panel7)
+        Me.Panel7.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Panel7.ForeColor = System.Drawing.Color.FromArgb(CType(CType(24, Byte), Integer), CType(CType(53, Byte), Integer), CType(CType(64, Byte), Integer))
+        Me.Panel7.Location = New System.Drawing.Point(18, 56)
+        Me.Panel7.Size = New System.Drawing.Size(262, 111)
+        Me.Panel_Pole_Fig.Controls.Add(Me.Label6)
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label6.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label6.Location = New System.Drawing.Point(5, 29)
+        Me.Label6.Size = New System.Drawing.Size(113, 15)
+        Me.Label6.Text = "# Pole Figures:"
+        Me.Panel_Pole_Fig.Controls.Add(Me.Label7)
+        Me.Label7.AutoSize = True
+        Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label7.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label7.Location = New System.Drawing.Point(1, 78)
+        Me.Label7.Size = New System.Drawing.Size(18, 15)
+        Me.Label7.Text = "h:"
+        Me.Panel_Pole_Fig.Controls.Add(Me.Label32)
+        Me.Label32.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Label32.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label32.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Label32.Font = New System.Drawing.Font("Candara", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label32.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Label32.Location = New System.Drawing.Point(0, 0)
+        Me.Label32.Size = New System.Drawing.Size(308, 19)
+        Me.Label32.Text = "Select Pole Figures"
+        Me.Label32.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Panel7.Controls.Add(Me.DataGridView_PoleFig)
+        Me.DataGridView_PoleFig.AllowUserToDeleteRows = False
+        Me.DataGridView_PoleFig.AllowUserToResizeColumns = False
+        Me.DataGridView_PoleFig.AllowUserToResizeRows = False
+        Me.DataGridView_PoleFig.BackgroundColor = System.Drawing.Color.FromArgb(CType(CType(43, Byte), Integer), CType(CType(51, Byte), Integer), CType(CType(59, Byte), Integer))
+        Me.DataGridView_PoleFig.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.DataGridView_PoleFig.CellBorderStyle = System.Windows.Forms.DataGridViewCellBorderStyle.Raised
+        Me.DataGridView_PoleFig.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.None
+        Me.DataGridView_PoleFig.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.DataGridView_PoleFig.EnableHeadersVisualStyles = False
+        Me.DataGridView_PoleFig.GridColor = System.Drawing.Color.White
+        Me.DataGridView_PoleFig.Location = New System.Drawing.Point(3, 4)
+        Me.DataGridView_PoleFig.RowHeadersVisible = False
+        Me.DataGridView_PoleFig.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.DataGridView_PoleFig.Size = New System.Drawing.Size(252, 101)
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label40)
+        Me.Label40.AutoSize = True
+        Me.Label40.BackColor = System.Drawing.Color.Transparent
+        Me.Label40.Font = New System.Drawing.Font("Candara", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label40.ForeColor = System.Drawing.Color.GhostWhite
+        Me.Label40.Location = New System.Drawing.Point(9, 95)
+        Me.Label40.Size = New System.Drawing.Size(89, 15)
+        Me.Label40.Text = "Plotting Range"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label39)
+        Me.Label39.AutoSize = True
+        Me.Label39.BackColor = System.Drawing.Color.Transparent
+        Me.Label39.Font = New System.Drawing.Font("Candara", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label39.ForeColor = System.Drawing.Color.GhostWhite
+        Me.Label39.Location = New System.Drawing.Point(9, 229)
+        Me.Label39.Size = New System.Drawing.Size(94, 15)
+        Me.Label39.Text = "Isolines Options"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label42)
+        Me.Label42.AutoSize = True
+        Me.Label42.BackColor = System.Drawing.Color.Transparent
+        Me.Label42.Font = New System.Drawing.Font("Candara", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label42.ForeColor = System.Drawing.Color.GhostWhite
+        Me.Label42.Location = New System.Drawing.Point(9, 20)
+        Me.Label42.Size = New System.Drawing.Size(107, 15)
+        Me.Label42.Text = "Coloring and Style"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.btn_redraw_1)
+        Me.btn_redraw_1.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_1.BackgroundImage = My.Resources.Resources.pencil2_ghostwhite2
+        Me.btn_redraw_1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_redraw_1.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btn_redraw_1.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_1.FlatAppearance.BorderSize = 0
+        Me.btn_redraw_1.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_redraw_1.Location = New System.Drawing.Point(284, 19)
+        Me.btn_redraw_1.Size = New System.Drawing.Size(24, 397)
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label45)
+        Me.Label45.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Label45.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label45.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Label45.Font = New System.Drawing.Font("Candara", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label45.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Label45.Location = New System.Drawing.Point(0, 0)
+        Me.Label45.Size = New System.Drawing.Size(308, 19)
+        Me.Label45.Text = "Plotting Options"
+        Me.Label45.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Panel80)
+        Me.Panel80.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel80.Location = New System.Drawing.Point(2, 29)
+        Me.Panel80.Size = New System.Drawing.Size(278, 64)
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Panel_levels)
+        Me.Panel_levels.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel_levels.Location = New System.Drawing.Point(2, 238)
+        Me.Panel_levels.Size = New System.Drawing.Size(278, 172)
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.CB_All_Same_Level)
+        Me.CB_All_Same_Level.AutoSize = True
+        Me.CB_All_Same_Level.BackColor = System.Drawing.Color.Transparent
+        Me.CB_All_Same_Level.Font = New System.Drawing.Font("Candara", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_All_Same_Level.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_All_Same_Level.Location = New System.Drawing.Point(11, 200)
+        Me.CB_All_Same_Level.Size = New System.Drawing.Size(252, 19)
+        Me.CB_All_Same_Level.Text = "Plot Pole figures with their own Min/Max"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Btn_Reset_Levels)
+        Me.Btn_Reset_Levels.BackColor = System.Drawing.Color.DodgerBlue
+        Me.Btn_Reset_Levels.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Btn_Reset_Levels.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Btn_Reset_Levels.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Btn_Reset_Levels.Location = New System.Drawing.Point(170, 170)
+        Me.Btn_Reset_Levels.Size = New System.Drawing.Size(103, 23)
+        Me.Btn_Reset_Levels.Text = "Reset levels"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.NUD_maxlevel)
+        Me.NUD_maxlevel.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_maxlevel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_maxlevel.DecimalPlaces = 2
+        Me.NUD_maxlevel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_maxlevel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_maxlevel.Location = New System.Drawing.Point(172, 114)
+        Me.NUD_maxlevel.Size = New System.Drawing.Size(74, 20)
+        Me.NUD_maxlevel.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Btn_ADPlevel)
+        Me.Btn_ADPlevel.BackColor = System.Drawing.Color.DodgerBlue
+        Me.Btn_ADPlevel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Btn_ADPlevel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Btn_ADPlevel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Btn_ADPlevel.Location = New System.Drawing.Point(170, 142)
+        Me.Btn_ADPlevel.Size = New System.Drawing.Size(103, 23)
+        Me.Btn_ADPlevel.Text = "Adapt levels"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.NUD_Increment)
+        Me.NUD_Increment.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_Increment.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_Increment.DecimalPlaces = 2
+        Me.NUD_Increment.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_Increment.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_Increment.Location = New System.Drawing.Point(81, 171)
+        Me.NUD_Increment.Size = New System.Drawing.Size(76, 20)
+        Me.NUD_Increment.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.NUD_minlevel)
+        Me.NUD_minlevel.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_minlevel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_minlevel.DecimalPlaces = 2
+        Me.NUD_minlevel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_minlevel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_minlevel.Location = New System.Drawing.Point(49, 114)
+        Me.NUD_minlevel.Size = New System.Drawing.Size(74, 20)
+        Me.NUD_minlevel.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label4)
+        Me.Label4.AutoSize = True
+        Me.Label4.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label4.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label4.Location = New System.Drawing.Point(11, 172)
+        Me.Label4.Size = New System.Drawing.Size(65, 15)
+        Me.Label4.Text = "Increment:"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label11)
+        Me.Label11.AutoSize = True
+        Me.Label11.BackColor = System.Drawing.Color.Transparent
+        Me.Label11.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label11.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label11.Location = New System.Drawing.Point(135, 115)
+        Me.Label11.Size = New System.Drawing.Size(34, 15)
+        Me.Label11.Text = "max:"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label12)
+        Me.Label12.AutoSize = True
+        Me.Label12.BackColor = System.Drawing.Color.Transparent
+        Me.Label12.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label12.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label12.Location = New System.Drawing.Point(15, 115)
+        Me.Label12.Size = New System.Drawing.Size(31, 15)
+        Me.Label12.Text = "min:"
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.CB_evol_Textures)
+        Me.CB_evol_Textures.BackColor = System.Drawing.Color.DodgerBlue
+        Me.CB_evol_Textures.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.CB_evol_Textures.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_evol_Textures.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.CB_evol_Textures.Location = New System.Drawing.Point(81, 143)
+        Me.CB_evol_Textures.Size = New System.Drawing.Size(76, 21)
+        Me.Panel_PlotOptions_ODF.Controls.Add(Me.Label43)
+        Me.Label43.AutoSize = True
+        Me.Label43.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label43.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label43.Location = New System.Drawing.Point(15, 144)
+        Me.Label43.Size = New System.Drawing.Size(60, 15)
+        Me.Label43.Text = "Evolution:"
+        Me.Panel80.Controls.Add(Me.btn_colorbar_PoleFig)
+        Me.btn_colorbar_PoleFig.Location = New System.Drawing.Point(68, 36)
+        Me.btn_colorbar_PoleFig.Size = New System.Drawing.Size(203, 19)
+        Me.Panel80.Controls.Add(Me.CB_circle)
+        Me.CB_circle.AutoSize = True
+        Me.CB_circle.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_circle.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_circle.Location = New System.Drawing.Point(145, 12)
+        Me.CB_circle.Size = New System.Drawing.Size(63, 19)
+        Me.CB_circle.Text = "Circles"
+        Me.Panel80.Controls.Add(Me.CB_Isolines)
+        Me.CB_Isolines.AutoSize = True
+        Me.CB_Isolines.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_Isolines.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_Isolines.Location = New System.Drawing.Point(73, 12)
+        Me.CB_Isolines.Size = New System.Drawing.Size(68, 19)
+        Me.CB_Isolines.Text = "Isolines"
+        Me.Panel80.Controls.Add(Me.Label5)
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label5.Location = New System.Drawing.Point(8, 37)
+        Me.Label5.Size = New System.Drawing.Size(57, 15)
+        Me.Label5.Text = "Colorbar:"
+        Me.Panel80.Controls.Add(Me.CB_Filled)
+        Me.CB_Filled.AutoSize = True
+        Me.CB_Filled.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_Filled.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_Filled.Location = New System.Drawing.Point(13, 12)
+        Me.CB_Filled.Size = New System.Drawing.Size(56, 19)
+        Me.CB_Filled.Text = "Filled"
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_9)
+        Me.Btn_Isoline_Color_9.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_9.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_9.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_9.Location = New System.Drawing.Point(252, 40)
+        Me.Btn_Isoline_Color_9.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_7)
+        Me.Btn_Isoline_Color_7.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_7.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_7.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_7.Location = New System.Drawing.Point(156, 92)
+        Me.Btn_Isoline_Color_7.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_10)
+        Me.Btn_Isoline_Color_10.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_10.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_10.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_10.Location = New System.Drawing.Point(252, 66)
+        Me.Btn_Isoline_Color_10.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_11)
+        Me.Btn_Isoline_Color_11.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_11.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_11.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_11.Location = New System.Drawing.Point(252, 92)
+        Me.Btn_Isoline_Color_11.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_6)
+        Me.Btn_Isoline_Color_6.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_6.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_6.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_6.Location = New System.Drawing.Point(156, 66)
+        Me.Btn_Isoline_Color_6.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_12)
+        Me.Btn_Isoline_Color_12.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_12.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_12.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_12.Location = New System.Drawing.Point(252, 118)
+        Me.Btn_Isoline_Color_12.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_8)
+        Me.Btn_Isoline_Color_8.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_8.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_8.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_8.Location = New System.Drawing.Point(156, 118)
+        Me.Btn_Isoline_Color_8.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_5)
+        Me.TB_Isoline_Level_5.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_5.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_5.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_5.Location = New System.Drawing.Point(108, 40)
+        Me.TB_Isoline_Level_5.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_5.Text = "5"
+        Me.TB_Isoline_Level_5.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.btn_colorbar_PoleFig_Levels)
+        Me.btn_colorbar_PoleFig_Levels.Location = New System.Drawing.Point(67, 144)
+        Me.btn_colorbar_PoleFig_Levels.Size = New System.Drawing.Size(205, 19)
+        Me.Panel_levels.Controls.Add(Me.Label17)
+        Me.Label17.AutoSize = True
+        Me.Label17.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label17.Location = New System.Drawing.Point(2, 44)
+        Me.Label17.Size = New System.Drawing.Size(16, 13)
+        Me.Label17.Text = "1:"
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_1)
+        Me.Btn_Isoline_Color_1.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_1.FlatAppearance.BorderColor = System.Drawing.Color.White
+        Me.Btn_Isoline_Color_1.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_1.Location = New System.Drawing.Point(67, 40)
+        Me.Btn_Isoline_Color_1.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_12)
+        Me.TB_Isoline_Level_12.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_12.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_12.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_12.Location = New System.Drawing.Point(204, 118)
+        Me.TB_Isoline_Level_12.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_12.Text = "5"
+        Me.TB_Isoline_Level_12.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_1)
+        Me.TB_Isoline_Level_1.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_1.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_1.Location = New System.Drawing.Point(19, 40)
+        Me.TB_Isoline_Level_1.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_1.Text = "5"
+        Me.TB_Isoline_Level_1.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.Label18)
+        Me.Label18.AutoSize = True
+        Me.Label18.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label18.Location = New System.Drawing.Point(2, 70)
+        Me.Label18.Size = New System.Drawing.Size(16, 13)
+        Me.Label18.Text = "2:"
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_5)
+        Me.Btn_Isoline_Color_5.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_5.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_5.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_5.Location = New System.Drawing.Point(156, 40)
+        Me.Btn_Isoline_Color_5.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_2)
+        Me.Btn_Isoline_Color_2.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_2.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_2.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_2.Location = New System.Drawing.Point(67, 66)
+        Me.Btn_Isoline_Color_2.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Label25)
+        Me.Label25.AutoSize = True
+        Me.Label25.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label25.Location = New System.Drawing.Point(186, 44)
+        Me.Label25.Size = New System.Drawing.Size(16, 13)
+        Me.Label25.Text = "9:"
+        Me.Panel_levels.Controls.Add(Me.Label10)
+        Me.Label10.AutoSize = True
+        Me.Label10.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label10.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label10.Location = New System.Drawing.Point(8, 145)
+        Me.Label10.Size = New System.Drawing.Size(57, 15)
+        Me.Label10.Text = "Colorbar:"
+        Me.Panel_levels.Controls.Add(Me.NUD_LineThick)
+        Me.NUD_LineThick.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_LineThick.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_LineThick.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_LineThick.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_LineThick.Location = New System.Drawing.Point(224, 10)
+        Me.NUD_LineThick.Size = New System.Drawing.Size(48, 20)
+        Me.NUD_LineThick.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_4)
+        Me.Btn_Isoline_Color_4.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_4.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_4.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_4.Location = New System.Drawing.Point(67, 118)
+        Me.Btn_Isoline_Color_4.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Label44)
+        Me.Label44.AutoSize = True
+        Me.Label44.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label44.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label44.Location = New System.Drawing.Point(157, 12)
+        Me.Label44.Size = New System.Drawing.Size(65, 15)
+        Me.Label44.Text = "Thickness:"
+        Me.Panel_levels.Controls.Add(Me.Label26)
+        Me.Label26.AutoSize = True
+        Me.Label26.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label26.Location = New System.Drawing.Point(180, 70)
+        Me.Label26.Size = New System.Drawing.Size(22, 13)
+        Me.Label26.Text = "10:"
+        Me.Panel_levels.Controls.Add(Me.Btn_Isoline_Color_3)
+        Me.Btn_Isoline_Color_3.BackColor = System.Drawing.Color.Silver
+        Me.Btn_Isoline_Color_3.FlatAppearance.BorderSize = 0
+        Me.Btn_Isoline_Color_3.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Btn_Isoline_Color_3.Location = New System.Drawing.Point(67, 92)
+        Me.Btn_Isoline_Color_3.Size = New System.Drawing.Size(20, 20)
+        Me.Panel_levels.Controls.Add(Me.Label24)
+        Me.Label24.AutoSize = True
+        Me.Label24.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label24.Location = New System.Drawing.Point(91, 122)
+        Me.Label24.Size = New System.Drawing.Size(16, 13)
+        Me.Label24.Text = "8:"
+        Me.Panel_levels.Controls.Add(Me.Label19)
+        Me.Label19.AutoSize = True
+        Me.Label19.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label19.Location = New System.Drawing.Point(2, 96)
+        Me.Label19.Size = New System.Drawing.Size(16, 13)
+        Me.Label19.Text = "3:"
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_11)
+        Me.TB_Isoline_Level_11.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_11.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_11.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_11.Location = New System.Drawing.Point(204, 92)
+        Me.TB_Isoline_Level_11.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_11.Text = "5"
+        Me.TB_Isoline_Level_11.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.Label27)
+        Me.Label27.AutoSize = True
+        Me.Label27.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label27.Location = New System.Drawing.Point(180, 96)
+        Me.Label27.Size = New System.Drawing.Size(22, 13)
+        Me.Label27.Text = "11:"
+        Me.Panel_levels.Controls.Add(Me.Label23)
+        Me.Label23.AutoSize = True
+        Me.Label23.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label23.Location = New System.Drawing.Point(91, 96)
+        Me.Label23.Size = New System.Drawing.Size(16, 13)
+        Me.Label23.Text = "7:"
+        Me.Panel_levels.Controls.Add(Me.Label28)
+        Me.Label28.AutoSize = True
+        Me.Label28.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label28.Location = New System.Drawing.Point(180, 122)
+        Me.Label28.Size = New System.Drawing.Size(22, 13)
+        Me.Label28.Text = "12:"
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_10)
+        Me.TB_Isoline_Level_10.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_10.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_10.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_10.Location = New System.Drawing.Point(204, 66)
+        Me.TB_Isoline_Level_10.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_10.Text = "5"
+        Me.TB_Isoline_Level_10.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.NUD_nblevel)
+        Me.NUD_nblevel.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_nblevel.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_nblevel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_nblevel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_nblevel.Location = New System.Drawing.Point(110, 10)
+        Me.NUD_nblevel.Size = New System.Drawing.Size(44, 20)
+        Me.NUD_nblevel.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.Label21)
+        Me.Label21.AutoSize = True
+        Me.Label21.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label21.Location = New System.Drawing.Point(91, 44)
+        Me.Label21.Size = New System.Drawing.Size(16, 13)
+        Me.Label21.Text = "5:"
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_2)
+        Me.TB_Isoline_Level_2.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_2.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_2.Location = New System.Drawing.Point(19, 66)
+        Me.TB_Isoline_Level_2.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_2.Text = "5"
+        Me.TB_Isoline_Level_2.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_9)
+        Me.TB_Isoline_Level_9.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_9.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_9.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_9.Location = New System.Drawing.Point(204, 40)
+        Me.TB_Isoline_Level_9.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_9.Text = "5"
+        Me.TB_Isoline_Level_9.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.Label22)
+        Me.Label22.AutoSize = True
+        Me.Label22.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label22.Location = New System.Drawing.Point(91, 70)
+        Me.Label22.Size = New System.Drawing.Size(16, 13)
+        Me.Label22.Text = "6:"
+        Me.Panel_levels.Controls.Add(Me.Label16)
+        Me.Label16.AutoSize = True
+        Me.Label16.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label16.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label16.Location = New System.Drawing.Point(7, 12)
+        Me.Label16.Size = New System.Drawing.Size(102, 15)
+        Me.Label16.Text = "Number of levels:"
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_8)
+        Me.TB_Isoline_Level_8.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_8.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_8.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_8.Location = New System.Drawing.Point(108, 118)
+        Me.TB_Isoline_Level_8.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_8.Text = "5"
+        Me.TB_Isoline_Level_8.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.Label20)
+        Me.Label20.AutoSize = True
+        Me.Label20.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label20.Location = New System.Drawing.Point(2, 122)
+        Me.Label20.Size = New System.Drawing.Size(16, 13)
+        Me.Label20.Text = "4:"
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_7)
+        Me.TB_Isoline_Level_7.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_7.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_7.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_7.Location = New System.Drawing.Point(108, 92)
+        Me.TB_Isoline_Level_7.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_7.Text = "5"
+        Me.TB_Isoline_Level_7.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_3)
+        Me.TB_Isoline_Level_3.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_3.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_3.Location = New System.Drawing.Point(19, 92)
+        Me.TB_Isoline_Level_3.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_3.Text = "5"
+        Me.TB_Isoline_Level_3.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_6)
+        Me.TB_Isoline_Level_6.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_6.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_6.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_6.Location = New System.Drawing.Point(108, 66)
+        Me.TB_Isoline_Level_6.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_6.Text = "5"
+        Me.TB_Isoline_Level_6.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_levels.Controls.Add(Me.TB_Isoline_Level_4)
+        Me.TB_Isoline_Level_4.BackColor = System.Drawing.Color.DodgerBlue
+        Me.TB_Isoline_Level_4.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_Isoline_Level_4.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.TB_Isoline_Level_4.Location = New System.Drawing.Point(19, 118)
+        Me.TB_Isoline_Level_4.Size = New System.Drawing.Size(45, 20)
+        Me.TB_Isoline_Level_4.Text = "5"
+        Me.TB_Isoline_Level_4.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.btn_colorbar_PoleFig_Direct_Proj)
+        Me.btn_colorbar_PoleFig_Direct_Proj.Location = New System.Drawing.Point(184, 57)
+        Me.btn_colorbar_PoleFig_Direct_Proj.Size = New System.Drawing.Size(95, 19)
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.Lbl_colorbar_DirectProj)
+        Me.Lbl_colorbar_DirectProj.AutoSize = True
+        Me.Lbl_colorbar_DirectProj.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Lbl_colorbar_DirectProj.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Lbl_colorbar_DirectProj.Location = New System.Drawing.Point(122, 58)
+        Me.Lbl_colorbar_DirectProj.Size = New System.Drawing.Size(57, 15)
+        Me.Lbl_colorbar_DirectProj.Text = "Colorbar:"
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.btn_redraw_2)
+        Me.btn_redraw_2.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_2.BackgroundImage = My.Resources.Resources.pencil2_ghostwhite2
+        Me.btn_redraw_2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_redraw_2.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btn_redraw_2.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_2.FlatAppearance.BorderSize = 0
+        Me.btn_redraw_2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_redraw_2.Location = New System.Drawing.Point(284, 19)
+        Me.btn_redraw_2.Size = New System.Drawing.Size(24, 69)
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.CB_colorchannel)
+        Me.CB_colorchannel.BackColor = System.Drawing.Color.DodgerBlue
+        Me.CB_colorchannel.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.CB_colorchannel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_colorchannel.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.CB_colorchannel.Location = New System.Drawing.Point(185, 28)
+        Me.CB_colorchannel.Size = New System.Drawing.Size(93, 21)
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.NUD_DirtProj_StepSize)
+        Me.NUD_DirtProj_StepSize.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_DirtProj_StepSize.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_DirtProj_StepSize.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_DirtProj_StepSize.Location = New System.Drawing.Point(47, 55)
+        Me.NUD_DirtProj_StepSize.Size = New System.Drawing.Size(71, 20)
+        Me.NUD_DirtProj_StepSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.Label2)
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label2.Location = New System.Drawing.Point(127, 30)
+        Me.Label2.Size = New System.Drawing.Size(54, 15)
+        Me.Label2.Text = "Color by:"
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.Label30)
+        Me.Label30.AutoSize = True
+        Me.Label30.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label30.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label30.Location = New System.Drawing.Point(5, 56)
+        Me.Label30.Size = New System.Drawing.Size(38, 15)
+        Me.Label30.Text = "Step :"
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.NUD_directSize)
+        Me.NUD_directSize.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_directSize.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_directSize.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_directSize.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_directSize.Location = New System.Drawing.Point(76, 28)
+        Me.NUD_directSize.Size = New System.Drawing.Size(42, 20)
+        Me.NUD_directSize.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.Label33)
+        Me.Label33.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Label33.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label33.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Label33.Font = New System.Drawing.Font("Candara", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label33.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Label33.Location = New System.Drawing.Point(0, 0)
+        Me.Label33.Size = New System.Drawing.Size(308, 19)
+        Me.Label33.Text = "Plotting Options"
+        Me.Label33.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Panel_PlotOptions_DirProj.Controls.Add(Me.Label13)
+        Me.Label13.AutoSize = True
+        Me.Label13.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label13.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label13.Location = New System.Drawing.Point(5, 29)
+        Me.Label13.Size = New System.Drawing.Size(71, 15)
+        Me.Label13.Text = "Points Size:"
+        Me.Advanced_Plotting.Controls.Add(Me.Panel_Select_ORLI)
+        Me.Panel_Select_ORLI.BackColor = System.Drawing.Color.FromArgb(CType(CType(43, Byte), Integer), CType(CType(51, Byte), Integer), CType(CType(59, Byte), Integer))
+        Me.Panel_Select_ORLI.Location = New System.Drawing.Point(3, 298)
+        Me.Panel_Select_ORLI.Size = New System.Drawing.Size(309, 123)
+        Me.Advanced_Plotting.Controls.Add(Me.Panel13)
+        Me.Panel13.BackColor = System.Drawing.Color.FromArgb(CType(CType(43, Byte), Integer), CType(CType(51, Byte), Integer), CType(CType(59, Byte), Integer))
+        Me.Panel13.Location = New System.Drawing.Point(3, 189)
+        Me.Panel13.Size = New System.Drawing.Size(309, 103)
+        Me.Panel_Select_ORLI.Controls.Add(Me.CB_keep_scale)
+        Me.CB_keep_scale.AutoSize = True
+        Me.CB_keep_scale.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_keep_scale.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_keep_scale.Location = New System.Drawing.Point(5, 78)
+        Me.CB_keep_scale.Size = New System.Drawing.Size(90, 19)
+        Me.CB_keep_scale.Text = "Fixed Scale"
+        Me.Panel_Select_ORLI.Controls.Add(Me.btn_makemovie)
+        Me.btn_makemovie.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_makemovie.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_makemovie.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btn_makemovie.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
+        Me.btn_makemovie.FlatAppearance.BorderSize = 0
+        Me.btn_makemovie.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_makemovie.Location = New System.Drawing.Point(285, 19)
+        Me.btn_makemovie.Size = New System.Drawing.Size(24, 104)
+        Me.Panel_Select_ORLI.Controls.Add(Me.CB_make_movie)
+        Me.CB_make_movie.AutoSize = True
+        Me.CB_make_movie.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_make_movie.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_make_movie.Location = New System.Drawing.Point(154, 58)
+        Me.CB_make_movie.Size = New System.Drawing.Size(93, 19)
+        Me.CB_make_movie.Text = "Make Movie"
+        Me.Panel_Select_ORLI.Controls.Add(Me.CB_add_images_in_h5)
+        Me.CB_add_images_in_h5.AutoSize = True
+        Me.CB_add_images_in_h5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_add_images_in_h5.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_add_images_in_h5.Location = New System.Drawing.Point(5, 99)
+        Me.CB_add_images_in_h5.Size = New System.Drawing.Size(283, 19)
+        Me.CB_add_images_in_h5.Text = "Add Images in h5 to be opened in Movie Maker"
+        Me.Panel_Select_ORLI.Controls.Add(Me.btn_plot_list)
+        Me.btn_plot_list.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_plot_list.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_plot_list.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btn_plot_list.ForeColor = System.Drawing.Color.GhostWhite
+        Me.btn_plot_list.Location = New System.Drawing.Point(153, 27)
+        Me.btn_plot_list.Size = New System.Drawing.Size(97, 23)
+        Me.btn_plot_list.Text = "Preview List"
+        Me.Panel_Select_ORLI.Controls.Add(Me.NUD_Orientation_Set_Frames_per_sec)
+        Me.NUD_Orientation_Set_Frames_per_sec.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_Orientation_Set_Frames_per_sec.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_Orientation_Set_Frames_per_sec.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_Orientation_Set_Frames_per_sec.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_Orientation_Set_Frames_per_sec.Location = New System.Drawing.Point(85, 54)
+        Me.NUD_Orientation_Set_Frames_per_sec.Size = New System.Drawing.Size(50, 20)
+        Me.NUD_Orientation_Set_Frames_per_sec.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_Select_ORLI.Controls.Add(Me.Label54)
+        Me.Label54.AutoSize = True
+        Me.Label54.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label54.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label54.Location = New System.Drawing.Point(13, 55)
+        Me.Label54.Size = New System.Drawing.Size(67, 15)
+        Me.Label54.Text = "Frames / s:"
+        Me.Panel_Select_ORLI.Controls.Add(Me.Label49)
+        Me.Label49.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Label49.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label49.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Label49.Font = New System.Drawing.Font("Candara", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label49.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Label49.Location = New System.Drawing.Point(0, 0)
+        Me.Label49.Size = New System.Drawing.Size(309, 19)
+        Me.Label49.Text = "Movie / Select Orientation List"
+        Me.Label49.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Panel_Select_ORLI.Controls.Add(Me.NUD_Select_Orientation_Set)
+        Me.NUD_Select_Orientation_Set.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_Select_Orientation_Set.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_Select_Orientation_Set.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_Select_Orientation_Set.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_Select_Orientation_Set.Location = New System.Drawing.Point(85, 27)
+        Me.NUD_Select_Orientation_Set.Size = New System.Drawing.Size(50, 20)
+        Me.NUD_Select_Orientation_Set.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel_Select_ORLI.Controls.Add(Me.Label53)
+        Me.Label53.AutoSize = True
+        Me.Label53.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label53.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label53.Location = New System.Drawing.Point(4, 27)
+        Me.Label53.Size = New System.Drawing.Size(76, 15)
+        Me.Label53.Text = "Selected list:"
+        Me.Advanced_Plotting.Controls.Add(Me.Label14)
+        Me.Label14.AutoSize = True
+        Me.Label14.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label14.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label14.Location = New System.Drawing.Point(42, 128)
+        Me.Label14.Size = New System.Drawing.Size(96, 15)
+        Me.Label14.Text = "Azimuth step (°):"
+        Me.Advanced_Plotting.Controls.Add(Me.btn_redraw_4)
+        Me.btn_redraw_4.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_4.BackgroundImage = My.Resources.Resources.pencil2_ghostwhite2
+        Me.btn_redraw_4.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_redraw_4.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_4.FlatAppearance.BorderSize = 0
+        Me.btn_redraw_4.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_redraw_4.Location = New System.Drawing.Point(288, 93)
+        Me.btn_redraw_4.Size = New System.Drawing.Size(24, 92)
+        Me.Advanced_Plotting.Controls.Add(Me.NUD_inc)
+        Me.NUD_inc.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_inc.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_inc.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_inc.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_inc.Location = New System.Drawing.Point(140, 154)
+        Me.NUD_inc.Size = New System.Drawing.Size(45, 20)
+        Me.NUD_inc.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Advanced_Plotting.Controls.Add(Me.Label15)
+        Me.Label15.AutoSize = True
+        Me.Label15.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label15.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label15.Location = New System.Drawing.Point(30, 154)
+        Me.Label15.Size = New System.Drawing.Size(108, 15)
+        Me.Label15.Text = "Inclination step (°):"
+        Me.Advanced_Plotting.Controls.Add(Me.Label41)
+        Me.Label41.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Label41.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Label41.Font = New System.Drawing.Font("Candara", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label41.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Label41.Location = New System.Drawing.Point(4, 74)
+        Me.Label41.Size = New System.Drawing.Size(308, 19)
+        Me.Label41.Text = "Plotting Options"
+        Me.Label41.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Advanced_Plotting.Controls.Add(Me.NUD_azi)
+        Me.NUD_azi.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_azi.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_azi.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_azi.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_azi.Location = New System.Drawing.Point(140, 128)
+        Me.NUD_azi.Size = New System.Drawing.Size(45, 20)
+        Me.NUD_azi.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Advanced_Plotting.Controls.Add(Me.RBtn_Stereo)
+        Me.RBtn_Stereo.AutoSize = True
+        Me.RBtn_Stereo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RBtn_Stereo.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.RBtn_Stereo.Location = New System.Drawing.Point(16, 102)
+        Me.RBtn_Stereo.Size = New System.Drawing.Size(102, 19)
+        Me.RBtn_Stereo.Text = "Stereographic"
+        Me.Advanced_Plotting.Controls.Add(Me.RBtn_Equal_Area)
+        Me.RBtn_Equal_Area.AutoSize = True
+        Me.RBtn_Equal_Area.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RBtn_Equal_Area.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.RBtn_Equal_Area.Location = New System.Drawing.Point(125, 102)
+        Me.RBtn_Equal_Area.Size = New System.Drawing.Size(85, 19)
+        Me.RBtn_Equal_Area.Text = "Equal Area"
+        Me.Advanced_Plotting.Controls.Add(Me.NUD_Font_Size)
+        Me.NUD_Font_Size.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_Font_Size.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_Font_Size.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_Font_Size.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_Font_Size.Location = New System.Drawing.Point(84, 35)
+        Me.NUD_Font_Size.Size = New System.Drawing.Size(51, 20)
+        Me.NUD_Font_Size.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Advanced_Plotting.Controls.Add(Me.Label56)
+        Me.Label56.AutoSize = True
+        Me.Label56.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label56.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label56.Location = New System.Drawing.Point(17, 35)
+        Me.Label56.Size = New System.Drawing.Size(64, 15)
+        Me.Label56.Text = "Font Size :"
+        Me.Advanced_Plotting.Controls.Add(Me.btn_redraw_5)
+        Me.btn_redraw_5.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_5.BackgroundImage = My.Resources.Resources.pencil2_ghostwhite2
+        Me.btn_redraw_5.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_redraw_5.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_5.FlatAppearance.BorderSize = 0
+        Me.btn_redraw_5.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_redraw_5.Location = New System.Drawing.Point(288, 24)
+        Me.btn_redraw_5.Size = New System.Drawing.Size(24, 45)
+        Me.Advanced_Plotting.Controls.Add(Me.Label38)
+        Me.Label38.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Label38.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Label38.Font = New System.Drawing.Font("Candara", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label38.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Label38.Location = New System.Drawing.Point(4, 5)
+        Me.Label38.Size = New System.Drawing.Size(308, 19)
+        Me.Label38.Text = "Legend Options"
+        Me.Label38.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Panel13.Controls.Add(Me.CB_ShowCompo)
+        Me.CB_ShowCompo.AutoSize = True
+        Me.CB_ShowCompo.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_ShowCompo.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_ShowCompo.Location = New System.Drawing.Point(12, 26)
+        Me.CB_ShowCompo.Size = New System.Drawing.Size(120, 19)
+        Me.CB_ShowCompo.Text = "Plot Components"
+        Me.Panel13.Controls.Add(Me.btn_redraw_6)
+        Me.btn_redraw_6.BackColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_6.BackgroundImage = My.Resources.Resources.pencil2_ghostwhite2
+        Me.btn_redraw_6.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_redraw_6.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btn_redraw_6.FlatAppearance.BorderColor = System.Drawing.Color.DodgerBlue
+        Me.btn_redraw_6.FlatAppearance.BorderSize = 0
+        Me.btn_redraw_6.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_redraw_6.Location = New System.Drawing.Point(285, 19)
+        Me.btn_redraw_6.Size = New System.Drawing.Size(24, 84)
+        Me.Panel13.Controls.Add(Me.CB_ShowCompo_Only)
+        Me.CB_ShowCompo_Only.AutoSize = True
+        Me.CB_ShowCompo_Only.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_ShowCompo_Only.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.CB_ShowCompo_Only.Location = New System.Drawing.Point(12, 49)
+        Me.CB_ShowCompo_Only.Size = New System.Drawing.Size(123, 19)
+        Me.CB_ShowCompo_Only.Text = "Components Only"
+        Me.Panel13.Controls.Add(Me.RB_symbol)
+        Me.RB_symbol.AutoSize = True
+        Me.RB_symbol.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RB_symbol.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.RB_symbol.Location = New System.Drawing.Point(199, 72)
+        Me.RB_symbol.Size = New System.Drawing.Size(72, 19)
+        Me.RB_symbol.Text = "Symbols"
+        Me.Panel13.Controls.Add(Me.RB_letter)
+        Me.RB_letter.AutoSize = True
+        Me.RB_letter.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RB_letter.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.RB_letter.Location = New System.Drawing.Point(199, 49)
+        Me.RB_letter.Size = New System.Drawing.Size(65, 19)
+        Me.RB_letter.Text = "Names"
+        Me.Panel13.Controls.Add(Me.RB_Points)
+        Me.RB_Points.AutoSize = True
+        Me.RB_Points.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.RB_Points.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.RB_Points.Location = New System.Drawing.Point(199, 26)
+        Me.RB_Points.Size = New System.Drawing.Size(59, 19)
+        Me.RB_Points.Text = "Points"
+        Me.Panel13.Controls.Add(Me.NUD_compsize)
+        Me.NUD_compsize.BackColor = System.Drawing.Color.DodgerBlue
+        Me.NUD_compsize.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.NUD_compsize.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.NUD_compsize.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.NUD_compsize.Location = New System.Drawing.Point(121, 73)
+        Me.NUD_compsize.Size = New System.Drawing.Size(52, 20)
+        Me.NUD_compsize.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        Me.Panel13.Controls.Add(Me.Label1)
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.DodgerBlue
+        Me.Label1.Location = New System.Drawing.Point(11, 74)
+        Me.Label1.Size = New System.Drawing.Size(107, 15)
+        Me.Label1.Text = "Components Size:"
+        Me.Panel13.Controls.Add(Me.Label36)
+        Me.Label36.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.Label36.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label36.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Label36.Font = New System.Drawing.Font("Candara", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label36.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Label36.Location = New System.Drawing.Point(0, 0)
+        Me.Label36.Size = New System.Drawing.Size(309, 19)
+        Me.Label36.Text = "Components Plotting Options"
+        Me.Label36.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Panel11.Controls.Add(Me.Panel18)
+        Me.Panel18.Location = New System.Drawing.Point(0, 689)
+        Me.Panel18.Size = New System.Drawing.Size(323, 8)
+        Me.FlowLayoutPanel10.Controls.Add(Me.Btn_menu_Plotting)
+        Me.Btn_menu_Plotting.FlatAppearance.MouseOverBackColor = System.Drawing.Color.DodgerBlue
+        Me.Btn_menu_Plotting.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Btn_menu_Plotting.Font = New System.Drawing.Font("Segoe UI Semibold", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Btn_menu_Plotting.ForeColor = System.Drawing.Color.GreenYellow
+        Me.Btn_menu_Plotting.Location = New System.Drawing.Point(3, 3)
+        Me.Btn_menu_Plotting.Size = New System.Drawing.Size(155, 27)
+        Me.Btn_menu_Plotting.Text = "Plotting Paramaters"
+        Me.FlowLayoutPanel10.Controls.Add(Me.Btn_menu_Options)
+        Me.Btn_menu_Options.FlatAppearance.BorderSize = 0
+        Me.Btn_menu_Options.FlatAppearance.MouseOverBackColor = System.Drawing.Color.DodgerBlue
+        Me.Btn_menu_Options.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Btn_menu_Options.Font = New System.Drawing.Font("Segoe UI Semibold", 9.0!, System.Drawing.FontStyle.Bold)
+        Me.Btn_menu_Options.ForeColor = System.Drawing.Color.DimGray
+        Me.Btn_menu_Options.Location = New System.Drawing.Point(164, 3)
+        Me.Btn_menu_Options.Size = New System.Drawing.Size(155, 27)
+        Me.Btn_menu_Options.Text = "Other Plotting Options"
+        Me.FlowLayoutPanel10.BackColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
+        Me.FlowLayoutPanel10.ForeColor = System.Drawing.Color.DimGray
+        Me.FlowLayoutPanel10.Location = New System.Drawing.Point(2, 0)
+        Me.FlowLayoutPanel10.Size = New System.Drawing.Size(331, 40)
+        Me.Panel21.Location = New System.Drawing.Point(331, 696)
+        Me.Panel21.Size = New System.Drawing.Size(41, 22)
+        Me.Panel10.BackColor = System.Drawing.Color.FromArgb(CType(CType(68, Byte), Integer), CType(CType(76, Byte), Integer), CType(CType(84, Byte), Integer))
+        Me.Panel10.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel10.Location = New System.Drawing.Point(2, 740)
+        Me.Panel10.Size = New System.Drawing.Size(1264, 1)
+        Me.lbl_localval.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.lbl_localval.AutoSize = True
+        Me.lbl_localval.Font = New System.Drawing.Font("Candara", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbl_localval.ForeColor = System.Drawing.Color.Honeydew
+        Me.lbl_localval.Location = New System.Drawing.Point(335, 726)
+        Me.lbl_localval.Size = New System.Drawing.Size(67, 15)
+        Me.lbl_localval.Text = "lbl_localval"
+        Me.Panel17.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.Panel17.Location = New System.Drawing.Point(4, 29)
+        Me.Panel17.Size = New System.Drawing.Size(5, 816)
+        Me.Panel16.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.Panel16.Location = New System.Drawing.Point(323, 29)
+        Me.Panel16.Size = New System.Drawing.Size(10, 713)
+        Me.Tab_Control_PF.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.Tab_Control_PF.Location = New System.Drawing.Point(4, 32)
+        Me.Tab_Control_PF.Size = New System.Drawing.Size(325, 748)
+        Me.Panel11.BackColor = System.Drawing.Color.FromArgb(CType(CType(68, Byte), Integer), CType(CType(76, Byte), Integer), CType(CType(84, Byte), Integer))
+        Me.Panel11.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel11.Location = New System.Drawing.Point(1, 0)
+        Me.Panel11.Size = New System.Drawing.Size(1, 741)
+        Me.Panel6.BackColor = System.Drawing.Color.FromArgb(CType(CType(68, Byte), Integer), CType(CType(76, Byte), Integer), CType(CType(84, Byte), Integer))
+        Me.Panel6.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.Panel6.Location = New System.Drawing.Point(1, 741)
+        Me.Panel6.Size = New System.Drawing.Size(1265, 1)
+        Me.Panel5.BackColor = System.Drawing.Color.FromArgb(CType(CType(68, Byte), Integer), CType(CType(76, Byte), Integer), CType(CType(84, Byte), Integer))
+        Me.Panel5.Dock = System.Windows.Forms.DockStyle.Left
+        Me.Panel5.Location = New System.Drawing.Point(0, 0)
+        Me.Panel5.Size = New System.Drawing.Size(1, 742)
+        Me.Panel4.BackColor = System.Drawing.Color.FromArgb(CType(CType(68, Byte), Integer), CType(CType(76, Byte), Integer), CType(CType(84, Byte), Integer))
+        Me.Panel4.Dock = System.Windows.Forms.DockStyle.Right
+        Me.Panel4.Location = New System.Drawing.Point(1266, 0)
+        Me.Panel4.Size = New System.Drawing.Size(1, 742)
+
+        ' Controls the sibling windows lack, in order in the options pages: the Kearns factors page
+        ' with its menu button, the Wulff net (Panel8) and reference frame (Panel1) options, the
+        ' settings buttons (placed by PoleFigures_Load) under them, above the orientation-list panel.
+        Me.FlowLayoutPanel10.Height = 66
+        Me.Tab_Control_PF.SetBounds(4, 66, 325, 714)
+        Me.FlowLayoutPanel10.Controls.Add(Me.Btn_menu_Factor)
+        Me.Btn_menu_Factor.FlatAppearance.MouseOverBackColor = System.Drawing.Color.DodgerBlue
+        Me.Btn_menu_Factor.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.Btn_menu_Factor.Font = Me.Btn_menu_Options.Font
+        Me.Btn_menu_Factor.Size = Me.Btn_menu_Options.Size
+        Me.Btn_menu_Factor.Text = "Orientation Factors"
+        Me.Orientation_Factor.BackColor = Me.Plotting.BackColor
+        Me.Orientation_Factor.Controls.Add(Me.Panel_Kearns)
+        Me.Panel_Kearns.BackColor = Me.Panel_Pole_Fig.BackColor
+        Me.Panel_Kearns.SetBounds(4, 5, 308, 100)
+        Me.Panel_Kearns.Controls.AddRange(New Control() {Me.Btn_Kearns, Me.Label3, Me.Lb_Kearns_RD, Me.Lb_Kearns_TD, Me.Lb_Kearns_ND})
+        Me.Btn_Kearns.SetBounds(8, 8, 150, 27)
+        Me.Btn_Kearns.ForeColor = System.Drawing.Color.GhostWhite
+        Me.Btn_Kearns.Text = "Kearns Factors"
+        Me.Label3.Text = "RD:" & vbCrLf & "TD:" & vbCrLf & "ND:"
+        Me.Lb_Kearns_RD.Location = New System.Drawing.Point(45, 44)
+        Me.Lb_Kearns_TD.Location = New System.Drawing.Point(45, 59)
+        Me.Lb_Kearns_ND.Location = New System.Drawing.Point(45, 74)
+        Me.Label3.Location = New System.Drawing.Point(8, 44)
+        For Each lbl As Label In New Label() {Me.Label3, Me.Lb_Kearns_RD, Me.Lb_Kearns_TD, Me.Lb_Kearns_ND}
+            lbl.AutoSize = True
+            lbl.Font = Me.Label7.Font
+            lbl.ForeColor = System.Drawing.Color.DodgerBlue
+        Next
+        Me.Advanced_Plotting.Controls.AddRange(New Control() {Me.Panel8, Me.Panel1, Me.Btn_Save_Settings, Me.Btn_Read_Settings})
+        Me.Panel_Select_ORLI.Location = New System.Drawing.Point(3, 508)
+        Me.Btn_Save_Settings.Size = New System.Drawing.Size(104, 27)
+        Me.Btn_Read_Settings.Size = Me.Btn_Save_Settings.Size
+        Me.Btn_Save_Settings.Text = "Save Settings"
+        Me.Btn_Read_Settings.Text = "Read Settings"
+        Me.Btn_Save_Settings.ForeColor = System.Drawing.Color.GhostWhite
+        Me.Btn_Read_Settings.ForeColor = System.Drawing.Color.GhostWhite
+        Me.Panel8.BackColor = Me.Panel13.BackColor
+        Me.Panel8.SetBounds(3, 298, 309, 76)
+        Me.Panel8.Controls.AddRange(New Control() {Me.CB_Show_Wulf, Me.Label50, Me.NUD_taille_wulf, Me.Label51, Me.TB_Wulfax1, Me.TB_Wulfax2, Me.TB_Wulfax3, Me.TB_Wulfrot})
+        Me.CB_Show_Wulf.SetBounds(5, 5, 150, 20)
+        Me.CB_Show_Wulf.Text = "Wulff Net"
+        Me.Label50.SetBounds(160, 8, 70, 15)
+        Me.Label50.Text = "Thickness:"
+        Me.NUD_taille_wulf.SetBounds(235, 5, 45, 20)
+        Me.Label51.SetBounds(5, 42, 105, 15)
+        Me.Label51.Text = "Axis, rotation (°):"
+        Me.TB_Wulfax1.SetBounds(115, 40, 35, 20)
+        Me.TB_Wulfax2.SetBounds(155, 40, 35, 20)
+        Me.TB_Wulfax3.SetBounds(195, 40, 35, 20)
+        Me.TB_Wulfrot.SetBounds(240, 40, 40, 20)
+        Me.Panel1.BackColor = Me.Panel13.BackColor
+        Me.Panel1.SetBounds(3, 378, 309, 126)
+        Me.Panel1.Controls.AddRange(New Control() {Me.btn_redraw_7, Me.Label46, Me.Label47, Me.RB_normal_X, Me.RB_normal_Y, Me.RB_normal_Z, Me.btn_REP_1, Me.btn_REP_2, Me.btn_REP_3, Me.btn_REP_4, Me.lbl_1_1, Me.lbl_1_2, Me.lbl_2_1, Me.lbl_2_2, Me.lbl_3_1, Me.lbl_3_2, Me.lbl_4_1, Me.lbl_4_2, Me.Label52, Me.TB_lbl_X, Me.TB_lbl_Y, Me.CB_north, Me.CB_west})
+        Me.btn_redraw_7.BackColor = Me.btn_redraw_6.BackColor
+        Me.btn_redraw_7.BackgroundImage = Me.btn_redraw_6.BackgroundImage
+        Me.btn_redraw_7.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+        Me.btn_redraw_7.FlatStyle = System.Windows.Forms.FlatStyle.Flat
+        Me.btn_redraw_7.FlatAppearance.BorderSize = 0
+        Me.btn_redraw_7.Dock = System.Windows.Forms.DockStyle.Right
+        Me.btn_redraw_7.Width = 24
+        Me.Label46.BackColor = Me.Label36.BackColor
+        Me.Label46.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label46.Font = Me.Label36.Font
+        Me.Label46.ForeColor = Me.Label36.ForeColor
+        Me.Label46.Height = Me.Label36.Height
+        Me.Label46.Text = "Reference Frame"
+        Me.Label47.SetBounds(5, 24, 50, 15)
+        Me.Label47.Text = "Normal:"
+        Me.RB_normal_X.SetBounds(60, 22, 40, 20)
+        Me.RB_normal_Y.SetBounds(100, 22, 40, 20)
+        Me.RB_normal_Z.SetBounds(140, 22, 40, 20)
+        Me.RB_normal_X.Text = "X"
+        Me.RB_normal_Y.Text = "Y"
+        Me.RB_normal_Z.Text = "Z"
+        Dim frames As Button() = {Me.btn_REP_1, Me.btn_REP_2, Me.btn_REP_3, Me.btn_REP_4}
+        Dim axes As Label()() = {New Label() {Me.lbl_1_1, Me.lbl_1_2}, New Label() {Me.lbl_2_1, Me.lbl_2_2}, New Label() {Me.lbl_3_1, Me.lbl_3_2}, New Label() {Me.lbl_4_1, Me.lbl_4_2}}
+        For i As Integer = 0 To 3
+            frames(i).SetBounds(18 + 66 * i, 46, 36, 36)
+            frames(i).BackgroundImageLayout = System.Windows.Forms.ImageLayout.Zoom
+            axes(i)(0).SetBounds(18 + 66 * i, 84, 36, 13)
+            axes(i)(1).SetBounds(4 + 66 * i, 58, 14, 13)
+            axes(i)(0).TextAlign = ContentAlignment.MiddleCenter
+        Next
+        Me.btn_REP_1.BackgroundImage = My.Resources._1_B
+        Me.btn_REP_2.BackgroundImage = My.Resources._2_B
+        Me.btn_REP_3.BackgroundImage = My.Resources._3_B
+        Me.btn_REP_4.BackgroundImage = My.Resources._4_B
+        Me.Label52.SetBounds(5, 103, 70, 15)
+        Me.Label52.Text = "Axis labels:"
+        Me.TB_lbl_X.SetBounds(80, 100, 40, 20)
+        Me.TB_lbl_Y.SetBounds(125, 100, 40, 20)
+        Me.CB_north.SetBounds(175, 100, 55, 20)
+        Me.CB_west.SetBounds(230, 100, 50, 20)
+        Me.CB_north.Text = "North"
+        Me.CB_west.Text = "West"
+        For Each ctrl As Control In New Control() {Me.CB_Show_Wulf, Me.Label50, Me.Label51, Me.Label47, Me.RB_normal_X, Me.RB_normal_Y, Me.RB_normal_Z, Me.Label52, Me.CB_north, Me.CB_west}
+            ctrl.ForeColor = System.Drawing.Color.DodgerBlue
+        Next
+        ' Labels and a help button the code neither reads nor writes, whose text is not known.
+        For Each ctrl As Control In New Control() {Me.Label31, Me.Label34, Me.Label35, Me.Label37, Me.Label48, Me.Lbl_Panel_Isolines, Me.btn_videohelp}
+            ctrl.Visible = False
+        Next
+        ' In Mono's wider font the two choices of Panel22 overlap on one line: one under the other.
+        Me.Panel22.Height = 50
+        Me.RB_DirProj.Location = New System.Drawing.Point(2, 27)
         Me.Name = "Pole_Figures"
         Me.ResumeLayout(False)
     End Sub

@@ -121,6 +121,7 @@ Public Class PoleFigureIpfJobTests
         Dim facteurs As Single() = Nothing
         Dim fautes = Dans_La_Fenetre(194, 2.95F, 4.68F, 120, "btn_PolFig", "Pole_Figures",
             Sub(figures)
+                Controle(Of Button)(figures, "Btn_menu_Factor").PerformClick()
                 Controle(Of Button)(figures, "Btn_Kearns").PerformClick()
                 facteurs = {"Lb_Kearns_RD", "Lb_Kearns_TD", "Lb_Kearns_ND"}.Select(Function(n) Single.Parse(Controle(Of Label)(figures, n).Text, Globalization.CultureInfo.CurrentCulture)).ToArray()
             End Sub)
