@@ -128,6 +128,9 @@ Public Class PoleFigureIpfJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
         Assert.True(facteurs.All(Function(f) f > 0))
         Assert.InRange(facteurs.Sum(), 0.9F, 1.1F)
+        ' The c-axes lie near 295° azimuth, much closer to TD than to RD (RD = TD came from the
+        ' pole-figure synthesis' parity test reading N \ 2 * 2 as N \ 4).
+        Assert.InRange(facteurs(1) / facteurs(0), 3.0F, 5.0F)
     End Sub
 
     <Fact>
