@@ -137,7 +137,7 @@ Partial Public Class Grain_Detection
         'graph du spectre des tailles
         ReDim GrSize_cell(nbcell)
 
-        FileOpen(44, mypath & "\PixIncell2.Bin", OpenMode.Binary)  'ouverture du binaire
+        FileOpen(44, mypath & "\PixInCell2.Bin", OpenMode.Binary)  'ouverture du binaire
 
         Dim ingrain As Integer
         Dim nbpix_ingrain As Integer

@@ -39,7 +39,7 @@ Partial Public Class Grain_Detection
 
 
 
-        FileOpen(45, mypath & "\PixIncell2.Bin", OpenMode.Binary, OpenAccess.Default)
+        FileOpen(45, mypath & "\PixInCell2.Bin", OpenMode.Binary, OpenAccess.Default)
 
         Dim iphase As Single
         Dim ii1 As Integer

@@ -92,4 +92,35 @@ Public Class EbsdJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+    ' Jobs 36 and 43: grain detection finds the two grains of the map (its per-grain pixel counts
+    ' had shared a name with the pixel list), and the cell detection reads back the pixel lists it
+    ' wrote (PixInCell2.Bin, named alike by writer and reader on a case-sensitive disk).
+    <Fact>
+    Public Sub GrainsAndCellsAreDetectedOnTheMap()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim ctf = WriteCtf(IO.Path.Combine(dir, "grains.ctf"))
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "grains___")
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+            Run("Public_Functions", "read_space_groupe")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.mypath = dir
+            ' The map window's grain reference, which its saved options set when it loads.
+            Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+            Dim carte = CType(formes.GetType().GetProperty("EBSD_Interface").GetValue(formes), Windows.Forms.Form)
+            CType(carte.Controls.Find("CB_Reference_Grain_Int", True)(0), Windows.Forms.ComboBox).SelectedIndex = 0
+            Dim detection As New TORVATRO.Grain_Detection
+            detection.detectgr(False, False, False, False)
+            Assert.Equal(2, TORVATRO.ModulepublicDeclarations.nbgrain)
+            Assert.Equal(6, TORVATRO.ModulepublicDeclarations.NbPixInGrain(1))
+            detection.detectcell(False, False, False)
+            Assert.Equal(2, TORVATRO.ModulepublicDeclarations.nbcell)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
