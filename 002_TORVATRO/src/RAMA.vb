@@ -700,8 +700,8 @@ Public Class RAMA
 
 
             NbpixX = 1
-            ' NbpixY 0 and zero steps mark a single spectrum rather than a grid.
-            NbpixY = 0
+            ' One spectrum is a 1 x 1 map (Nbpix = NbpixX * NbpixY); zero steps mark it as no grid.
+            NbpixY = 1
             leminX = 0
             leminY = 0
             lemaxX = 1

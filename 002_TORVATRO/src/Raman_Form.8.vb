@@ -510,9 +510,9 @@ Partial Public Class Raman_Form
         For x = 0 To lo_RAMA.NbpixX - 1
             For y = 0 To lo_RAMA.NbpixY - 1
                 ' Color.FromArgb takes alpha, red, green, blue, so peak3 drives red, peak2 green
-                ' and peak1 blue. Each channel must be within 0..255. CInt rounds to the nearest
-                ' value, with halves going to the even number.
-                mcolor(x, y) = Color.FromArgb(255, CInt(peak3_255(x, y)), CInt(peak2_255(x, y)), CInt(peak1_255(x, y)))
+                ' and peak1 blue. Values left unscaled (a window of no width, e.g. one pixel)
+                ' are clamped to 0..255 like the scaled ones. CInt rounds halves to even.
+                mcolor(x, y) = Color.FromArgb(255, CInt(Min(Max(peak3_255(x, y), 0.0!), 255.0!)), CInt(Min(Max(peak2_255(x, y), 0.0!), 255.0!)), CInt(Min(Max(peak1_255(x, y), 0.0!), 255.0!)))
             Next
         Next
 
