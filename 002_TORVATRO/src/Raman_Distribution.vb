@@ -105,8 +105,7 @@ Public Class Raman_Distribution
         Dim nclass As Integer
         Dim integral As Integer
         Dim dindex As Integer = 0
-        ' VB array bounds are inclusive, so this allocates one extra row and column. The loops
-        ' below only read indices 0 to Nbpix - 1.
+        ' VB array bounds are inclusive, so this allocates one extra row and column (all zero).
         ReDim val(lo_RAMA.NbpixX, lo_RAMA.NbpixY)
 
         For Each mymap As MAP In listmap_raman
@@ -188,8 +187,9 @@ Public Class Raman_Distribution
         ' Allocated only after HistClas is final. Column 0 is the single phase.
         ReDim HistValNb(HistClas - 1, Nbclass - 1)
 
-        For jcol = 0 To lo_RAMA.NbpixX - 1
-            For jlig = 0 To lo_RAMA.NbpixY - 1
+        ' Raman maps hold their values at the drawn scale, so the whole array is read.
+        For jcol = 0 To val.GetLength(0) - 1
+            For jlig = 0 To val.GetLength(1) - 1
 
                 ' The inequalities are strict, so a value exactly equal to HistMin or HistMax is
                 ' not counted.
@@ -226,9 +226,9 @@ Public Class Raman_Distribution
         Dim tempdistrmoy As moy_ecartype = average2D(val)
         DistMoy = tempdistrmoy.moy
         DistStd = tempdistrmoy.ecartype
-        Dim valnorm(lo_RAMA.NbpixX, lo_RAMA.NbpixY) As Single
-        For jcol = 0 To lo_RAMA.NbpixX - 1
-            For jlig = 0 To lo_RAMA.NbpixY - 1
+        Dim valnorm(val.GetLength(0) - 1, val.GetLength(1) - 1) As Single
+        For jcol = 0 To val.GetLength(0) - 1
+            For jlig = 0 To val.GetLength(1) - 1
                 ' Each pixel is divided by the standard deviation of all data. distribmoy then
                 ' feeds the "I (Var/ave)norm" figure in the labels.
                 valnorm(jcol, jlig) = val(jcol, jlig) / DistStd
