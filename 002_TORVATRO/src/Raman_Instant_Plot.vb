@@ -366,6 +366,8 @@ Public Class Raman_Instant_Plot
                 ' and column.
                 For Each cartemap In listmap_raman
                     If cartemap.titre = membrane(iii) Then
+                        ' Map data are held at the drawn scale; grid pixel (x, y) is read at (x, y) times the ratio, as in Raman_Form.
+                        Dim r As Integer = CInt(cartemap.lesdonneesdelamap.GetLength(0) / lo_RAMA.NbpixX)
 
                         ' The sums are allocated per map, so each map starts from zero.
                         Dim average_couleurtotal(lo_RAMA.NbpixY - 1) As Single
@@ -382,14 +384,14 @@ Public Class Raman_Instant_Plot
 
 
                                     bix = bix + 1
-                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(ii, index)
-                                    valeurbix(bix) = cartemap.lesdonneesdelamap(ii, index)
+                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(ii * r, index * r)
+                                    valeurbix(bix) = cartemap.lesdonneesdelamap(ii * r, index * r)
 
 
                                 Else
                                     bix = bix + 1
-                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(ii, index)
-                                    valeurbix(bix) = cartemap.lesdonneesdelamap(ii, index)
+                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(ii * r, index * r)
+                                    valeurbix(bix) = cartemap.lesdonneesdelamap(ii * r, index * r)
 
 
                                 End If
@@ -555,6 +557,8 @@ Public Class Raman_Instant_Plot
                 End If
                 For Each cartemap In listmap_raman
                     If cartemap.titre = membrane(iii) Then
+                        ' Map data are held at the drawn scale; grid pixel (x, y) is read at (x, y) times the ratio, as in Raman_Form.
+                        Dim r As Integer = CInt(cartemap.lesdonneesdelamap.GetLength(0) / lo_RAMA.NbpixX)
 
                         ' Sums are per column here, with one entry per X position.
                         Dim average_couleurtotal(lo_RAMA.NbpixX - 1) As Single
@@ -566,14 +570,14 @@ Public Class Raman_Instant_Plot
 
 
                                     bix = bix + 1
-                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(index, ii)
-                                    valeurbix(bix) = cartemap.lesdonneesdelamap(index, ii)
+                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(index * r, ii * r)
+                                    valeurbix(bix) = cartemap.lesdonneesdelamap(index * r, ii * r)
 
 
                                 Else
                                     bix = bix + 1
-                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(index, ii)
-                                    valeurbix(bix) = cartemap.lesdonneesdelamap(index, ii)
+                                    average_couleurtotal(index) = average_couleurtotal(index) + cartemap.lesdonneesdelamap(index * r, ii * r)
+                                    valeurbix(bix) = cartemap.lesdonneesdelamap(index * r, ii * r)
 
 
                                 End If
