@@ -1,0 +1,104 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Raman jobs past the HORIBA import (RamanJobTests): a RRUFF spectrum opened as a one-pixel map,
+' and the statistics windows read a peak map, whose values the MAP keeps at the drawn scale.
+Public Class RamanMoreJobTests
+    Private Shared ReadOnly Any As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+
+    ' Saves the read dataset to .h5atex and opens it the way MAIN's file list does; returns the
+    ' Raman window, with the faults the window raised.
+    Private Shared Function Ouvre(lu As TORVATRO.RAMA, dir As String, fautes As List(Of String)) As TORVATRO.Raman_Form
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "spectre"
+        Dim hdf = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.TORVATRO_HDF5", True)
+        hdf.GetMethod("Save_un_dataset_h5").Invoke(Nothing, {lu, False})
+        Dim garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        TORVATRO.ModulepublicDeclarations.H5_data_set_to_be_open = "1_RAMA"
+        Using principal As New TORVATRO.MAIN
+            principal.open_un_dataset_dun_fichier_h5(Path.Combine(dir, "spectre.h5atex"))
+        End Using
+        RemoveHandler Application.ThreadException, garde
+        Return Application.OpenForms.OfType(Of TORVATRO.Raman_Form).Single()
+    End Function
+
+    Private Shared Function Dossier() As String
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        ' MAIN's start-up fills the family palette the window colours its buttons from.
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    ' RRUFF layout: "##" header lines, "shift, count" pairs, then "##END=".
+    <Fact>
+    Public Sub RruffSpectrumOpensInTheRamanWindow()
+        Dim dir = Dossier()
+        Dim f = Path.Combine(dir, "R050031.txt")
+        Dim lignes As New List(Of String) From {"##NAMES=Quartz", "##RRUFFID=R050031", "##LOCALITY=Brazil"}
+        For k = 0 To 99
+            Dim s = 150 + 10 * k
+            lignes.Add(s & ", " & CInt(10 + 500 * Math.Exp(-((s - 460) / 15) ^ 2) + 200 * Math.Exp(-((s - 800) / 15) ^ 2)))
+        Next
+        lignes.Add("##END=")
+        File.WriteAllLines(f, lignes)
+        Dim lu As New TORVATRO.RAMA
+        Assert.True(lu.Import_RRUFF_txt(f))
+        Assert.Equal(100, lu.Nb_schift)
+        Dim fautes As New List(Of String)
+        Dim fenetre = Ouvre(lu, dir, fautes)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.True(fenetre.Visible)
+        Assert.Equal(1, TORVATRO.ModulepublicDeclarations.lo_RAMA.NbpixX * TORVATRO.ModulepublicDeclarations.lo_RAMA.NbpixY)
+        fenetre.Close()
+        Directory.Delete(dir, True)
+    End Sub
+
+    ' A 4 x 3 map whose 700 cm-1 peak grows with x: its peak map's histogram spreads over the
+    ' classes, and the column means of the instant plot's integration grow with x.
+    <Fact>
+    Public Sub PeakMapStatisticsReadTheWholeMap()
+        Dim dir = Dossier()
+        Dim f = Path.Combine(dir, "map.txt")
+        Dim shifts = Enumerable.Range(0, 100).Select(Function(k) 400 + 10 * k).ToArray()
+        Dim lignes As New List(Of String) From {vbTab & vbTab & String.Join(vbTab, shifts)}
+        For y = 0 To 2
+            For x = 0 To 3
+                Dim h = 100 + 30 * x
+                lignes.Add(y & vbTab & x & vbTab & String.Join(vbTab, shifts.Select(Function(s) CInt(10 + h * Math.Exp(-((s - 700) / 20) ^ 2) + 60 * Math.Exp(-((s - 900) / 20) ^ 2)))))
+            Next
+        Next
+        File.WriteAllLines(f, lignes)
+        Dim lu As New TORVATRO.RAMA
+        Assert.True(lu.import_RAMAN_HORIBA_txt(f))
+        Dim fautes As New List(Of String)
+        Dim fenetre = Ouvre(lu, dir, fautes)
+        For Each bouton In {"Btn_Find_Peaks_Click", "Btn_Map_Max_Single_Peak_Click", "btn_distrib_Click", "Btn_instantplots_Click"}
+            fenetre.GetType().GetMethod(bouton, Any).Invoke(fenetre, {Nothing, EventArgs.Empty})
+        Next
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+
+        Dim distrib = Application.OpenForms.OfType(Of TORVATRO.Raman_Distribution).Single()
+        Dim classes = CType(distrib.GetType().GetField("HistValNb", Any).GetValue(distrib), Single(,))
+        Assert.True(Enumerable.Range(0, classes.GetLength(0)).Count(Function(k) classes(k, 0) > 0) >= 4)
+
+        Dim trace = Application.OpenForms.OfType(Of TORVATRO.Raman_Instant_Plot).Single()
+        Dim arbre = CType(trace.Controls.Find("TreeView_instant_plot", True)(0), TreeView)
+        For Each n As TreeNode In arbre.Nodes(0).Nodes
+            n.Checked = n.Text.StartsWith("Integral")
+        Next
+        ' Ticking integration flips Horizontal to Vertical: one row per map column.
+        CType(trace.Controls.Find("CB_Integration", True)(0), CheckBox).Checked = True
+        Dim grille = CType(trace.Controls.Find("DataGridView_instantplot", True)(0), DataGridView)
+        Dim moyennes = grille.Rows.Cast(Of DataGridViewRow).Select(Function(r) CSng(r.Cells(0).Value.ToString.Split(";"c)(0))).ToArray()
+        Assert.Equal(4, moyennes.Length)
+        Assert.True(moyennes(0) < moyennes(1) AndAlso moyennes(1) < moyennes(2) AndAlso moyennes(2) < moyennes(3), String.Join(" ", moyennes))
+        For Each fenetreOuverte In {CType(trace, Form), distrib, fenetre}
+            fenetreOuverte.Close()
+        Next
+        Directory.Delete(dir, True)
+    End Sub
+End Class
