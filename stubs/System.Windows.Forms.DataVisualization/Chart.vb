@@ -116,6 +116,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             BackColor = Color.White
             Printing = New PrintingManager(Me)
             Serializer = New ChartSerializer(Me)
+            Series.Areas = ChartAreas
             AddHandler _timer.Tick, Sub()
                                         Dim s As String = State()
                                         If s <> _state Then _state = s : Invalidate()

@@ -325,6 +325,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Class SeriesCollection
         Inherits ChartNamedElementCollection(Of Series)
+        Friend Areas As ChartAreaCollection
+
+        ' As in MS Chart, a series added without a chart area is put in the chart's first one.
+        Protected Overrides Sub InsertItem(index As Integer, item As Series)
+            If item.ChartArea = "" AndAlso Areas IsNot Nothing AndAlso Areas.Count > 0 Then item.ChartArea = Areas(0).Name
+            MyBase.InsertItem(index, item)
+        End Sub
+
         Public Overloads Function Add(name As String) As Series
             Dim s As New Series(name)
             Add(s)
