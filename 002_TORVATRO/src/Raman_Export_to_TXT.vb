@@ -308,9 +308,11 @@ Public Class Raman_Export_to_TXT
                         End If
                     Next
                 Else
-                    For Each amap In listmap
+                    For Each amap In listmap_raman
                         If amap.titre = item.Text Then
-                            astr &= sep & amap.lesdonneesdelamap(i, j).ToString
+                            ' Raman maps hold their values at the drawn scale; grid pixel (i, j) is read at the ratio, as in Raman_Form.
+                            Dim r As Integer = CInt(amap.lesdonneesdelamap.GetLength(0) / lo_RAMA.NbpixX)
+                            astr &= sep & amap.lesdonneesdelamap(i * r, j * r).ToString
                         End If
                     Next
                 End If

@@ -53,14 +53,19 @@ Public Class RamanMoreJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
         Assert.True(fenetre.Visible)
         Assert.Equal(1, TORVATRO.ModulepublicDeclarations.lo_RAMA.NbpixX * TORVATRO.ModulepublicDeclarations.lo_RAMA.NbpixY)
+        ' The profile chart goes to Excel (job 127) with each series found in its chart area.
+        Dim excel = Path.Combine(dir, "profil.xlsx")
+        GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Chart_to_Excel", True).GetMethod("ExportChartToExcel").Invoke(Nothing, {fenetre.Controls.Find("Chart1", True)(0), excel})
+        Assert.Contains("Profile Intensity - Y", File.ReadAllText(excel))
         fenetre.Close()
         Directory.Delete(dir, True)
     End Sub
 
     ' A 4 x 3 map whose 700 cm-1 peak grows with x: its peak map's histogram spreads over the
-    ' classes, and the column means of the instant plot's integration grow with x.
+    ' classes, the column means of the instant plot's integration grow with x, and the text
+    ' export gives pixel (1, 0) its column's value.
     <Fact>
-    Public Sub PeakMapStatisticsReadTheWholeMap()
+    Public Sub PeakMapStatisticsAndExportReadTheWholeMap()
         Dim dir = Dossier()
         Dim f = Path.Combine(dir, "map.txt")
         Dim shifts = Enumerable.Range(0, 100).Select(Function(k) 400 + 10 * k).ToArray()
@@ -96,7 +101,17 @@ Public Class RamanMoreJobTests
         Dim moyennes = grille.Rows.Cast(Of DataGridViewRow).Select(Function(r) CSng(r.Cells(0).Value.ToString.Split(";"c)(0))).ToArray()
         Assert.Equal(4, moyennes.Length)
         Assert.True(moyennes(0) < moyennes(1) AndAlso moyennes(1) < moyennes(2) AndAlso moyennes(2) < moyennes(3), String.Join(" ", moyennes))
-        For Each fenetreOuverte In {CType(trace, Form), distrib, fenetre}
+        ' "Export Several Maps Values" writes one value per grid pixel of the ticked map.
+        fenetre.GetType().GetMethod("btn_EXport_Several_Maps_Values_Click", Any).Invoke(fenetre, {Nothing, EventArgs.Empty})
+        Dim export = Application.OpenForms.OfType(Of TORVATRO.Raman_Export_to_TXT).Single()
+        For Each n As TreeNode In CType(export.Controls.Find("TreeView_Export_file", True)(0), TreeView).Nodes
+            n.Checked = n.Text.StartsWith("Integral")
+        Next
+        Dim apercu = export.Controls.Find("TB_preview", True)(0).Text.Split({vbCrLf}, StringSplitOptions.None)
+        Dim ligne = apercu(Array.IndexOf(apercu, "DATA BEGIN") + 2).Split(vbTab(0))
+        Assert.Equal({"1", "1", "0"}, ligne.Take(3))
+        Assert.InRange(CSng(ligne(3)), moyennes(1) - 10, moyennes(1) + 10)
+        For Each fenetreOuverte In {CType(trace, Form), distrib, export, fenetre}
             fenetreOuverte.Close()
         Next
         Directory.Delete(dir, True)
