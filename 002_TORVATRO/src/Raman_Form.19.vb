@@ -319,7 +319,8 @@ Partial Public Class Raman_Form
         lo_RAMA.test_les_routines()
     End Sub
 
-    Private Sub SaveFileDialog_Raman_FileOk(sender As Object, e As CancelEventArgs) Handles SaveFileDialog_Raman.FileOk
+    ' Not wired to SaveFileDialog_Raman, which now only serves the profile export ("Save as new" goes through Save_un_dataset_h5).
+    Private Sub SaveFileDialog_Raman_FileOk(sender As Object, e As CancelEventArgs)
         debut_PGB("Saving in progress", 0, 0)
         ' on rentre ici si on a choisi de sauvegarder dans un nouveau fichier 
         Dim Fichier_Sav As String
@@ -414,8 +415,6 @@ Partial Public Class Raman_Form
 
         debut_PGB("Saving in progress", 0, 0)
         ' on rentre ici si on a choisi de sauvegarder dans un nouveau fichier 
-        Dim Fichier_Sav As String
-        Fichier_Sav = Path.GetFullPath(SaveFileDialog_Raman.FileNames(0))
 
         Dim indice_courant As Integer
         'recupere l'Indice borne inf et sup= valeur utilisateur
@@ -472,8 +471,7 @@ Partial Public Class Raman_Form
                 Save_RAMA.image_video = PB_image_video.Image
             End If
 
-            ' Unlike the FileOk handler, this passes the result to Save_un_dataset_h5 instead of
-            ' writing Fichier_Sav.
+            ' Save_un_dataset_h5 asks for the file name itself.
             Save_un_dataset_h5(Save_RAMA, True)
             fin_PGB()
 
