@@ -1,6 +1,8 @@
-' The designer layout of this form is not in the sources: every control declared for it is created,
-' named after its field and put in the form (tab pages in the first tab control, tool-strip items in
-' the first tool strip, menu items in the first context menu, grid columns in the first grid).
+' The designer layout of this form is not in the sources: every control declared for it is created and
+' named after its field; the controls the code uses are laid out in rows in the panels and tab pages
+' they belong to, with the captions of the sibling windows (phases_test's phase details,
+' ECCI_Diffraction_Condition's plane thresholds). The fitting boxes copied from X2_D_Param, which
+' this form's code never reads, stay together in Panel81, hidden.
 Partial Public Class Phase_Plan_Param
     Inherits System.Windows.Forms.Form
 
@@ -433,216 +435,166 @@ Partial Public Class Phase_Plan_Param
         Me.RB_Style3 = New System.Windows.Forms.RadioButton()
         Me.RB_Style3.Name = "RB_Style3"
         Me.SuspendLayout()
-        Me.Controls.Add(Me.CB_same_phase_b)
-        Me.Controls.Add(Me.CB_same_phase_a)
-        Me.Controls.Add(Me.CB_same_phase_4)
-        Me.Controls.Add(Me.CB_same_phase_3)
-        Me.Controls.Add(Me.CB_same_phase_2)
-        Me.Controls.Add(Me.CB_same_phase_1)
-        Me.Controls.Add(Me.Label12)
-        Me.Controls.Add(Me.NUD_Param_Lambda)
-        Me.Controls.Add(Me.Lbl_Wave_Length)
-        Me.Controls.Add(Me.Panel_Simulation_Param)
-        Me.Controls.Add(Me.NUD_Cagliotti_V)
-        Me.Controls.Add(Me.NUD_FWHM)
-        Me.Controls.Add(Me.Label34)
-        Me.Controls.Add(Me.NUD_Form_Fact)
-        Me.Controls.Add(Me.NUD_Cagliotti_U)
-        Me.Controls.Add(Me.NUD_Phase_Miller_max)
-        Me.Controls.Add(Me.Label40)
-        Me.Controls.Add(Me.NUD_Struct_Fac_Threshold)
-        Me.Controls.Add(Me.Panel15)
-        Me.Controls.Add(Me.Label23)
-        Me.Controls.Add(Me.Label28)
-        Me.Controls.Add(Me.Label29)
-        Me.Controls.Add(Me.Label41)
-        Me.Controls.Add(Me.FlowLayoutPanel1)
-        Me.Controls.Add(Me.Label42)
-        Me.Controls.Add(Me.NumericUpDown1)
-        Me.Controls.Add(Me.NumericUpDown2)
-        Me.Controls.Add(Me.Label43)
-        Me.Controls.Add(Me.FlowLayoutPanel2)
-        Me.Controls.Add(Me.Label44)
-        Me.Controls.Add(Me.NumericUpDown5)
-        Me.Controls.Add(Me.NumericUpDown6)
-        Me.Controls.Add(Me.Label45)
-        Me.Controls.Add(Me.FlowLayoutPanel3)
-        Me.Controls.Add(Me.Label46)
-        Me.Controls.Add(Me.NumericUpDown7)
-        Me.Controls.Add(Me.NumericUpDown8)
-        Me.Controls.Add(Me.Label47)
-        Me.Controls.Add(Me.FlowLayoutPanel4)
-        Me.Controls.Add(Me.Label48)
-        Me.Controls.Add(Me.NumericUpDown9)
-        Me.Controls.Add(Me.NumericUpDown10)
-        Me.Controls.Add(Me.Label49)
-        Me.Controls.Add(Me.FlowLayoutPanel5)
-        Me.Controls.Add(Me.Label50)
-        Me.Controls.Add(Me.NumericUpDown11)
-        Me.Controls.Add(Me.NumericUpDown12)
-        Me.Controls.Add(Me.Label51)
-        Me.Controls.Add(Me.CheckBox1)
-        Me.Controls.Add(Me.CheckBox2)
-        Me.Controls.Add(Me.FlowLayoutPanel6)
-        Me.Controls.Add(Me.Label52)
-        Me.Controls.Add(Me.NumericUpDown13)
-        Me.Controls.Add(Me.NumericUpDown14)
-        Me.Controls.Add(Me.Label53)
-        Me.Controls.Add(Me.FlowLayoutPanel7)
-        Me.Controls.Add(Me.Label54)
-        Me.Controls.Add(Me.NumericUpDown15)
-        Me.Controls.Add(Me.NumericUpDown16)
-        Me.Controls.Add(Me.Label55)
-        Me.Controls.Add(Me.Label56)
-        Me.Controls.Add(Me.CheckBox3)
-        Me.Controls.Add(Me.FlowLayoutPanel8)
-        Me.Controls.Add(Me.Label57)
-        Me.Controls.Add(Me.NumericUpDown17)
-        Me.Controls.Add(Me.NumericUpDown18)
-        Me.Controls.Add(Me.Label58)
-        Me.Controls.Add(Me.FlowLayoutPanel9)
-        Me.Controls.Add(Me.Label59)
-        Me.Controls.Add(Me.NumericUpDown19)
-        Me.Controls.Add(Me.NumericUpDown20)
-        Me.Controls.Add(Me.Label60)
-        Me.Controls.Add(Me.FlowLayoutPanel10)
-        Me.Controls.Add(Me.Label61)
-        Me.Controls.Add(Me.NumericUpDown21)
-        Me.Controls.Add(Me.NumericUpDown22)
-        Me.Controls.Add(Me.Label62)
-        Me.Controls.Add(Me.Label63)
-        Me.Controls.Add(Me.Label64)
-        Me.Controls.Add(Me.Label31)
-        Me.Controls.Add(Me.Panel_Plane_List)
-        Me.Controls.Add(Me.DataGridView_Planes)
-        Me.Controls.Add(Me.btn_calcul_plans)
-        Me.DataGridView_Planes.Columns.Add(Me.DataGridViewTextBoxColumn1)
-        Me.DataGridView_Planes.Columns.Add(Me.DataGridViewTextBoxColumn2)
-        Me.DataGridView_Planes.Columns.Add(Me.DataGridViewTextBoxColumn3)
-        Me.DataGridView_Planes.Columns.Add(Me.DataGridViewTextBoxColumn4)
-        Me.Controls.Add(Me.CmB_Lambda)
-        Me.Controls.Add(Me.Chart_prof)
-        Me.Controls.Add(Me.Label27)
-        Me.Controls.Add(Me.btn_color_planes)
-        Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.Label6)
-        Me.Controls.Add(Me.Lbl_Lambda)
-        Me.ContextMenuStrip_Diffracto.Items.Add(Me.ExportValuesToolStripMenuItem)
-        Me.Controls.Add(Me.FlowLayoutPanel11)
-        Me.Controls.Add(Me.Btn_menu_Phases)
-        Me.Controls.Add(Me.Btn_menu_Options)
-        Me.Controls.Add(Me.Tab_Control_Diffraction)
+        Dim place = Sub(c As Control, parent As Control, x As Integer, y As Integer, w As Integer, h As Integer, txt As String)
+                        c.SetBounds(x, y, w, h)
+                        If txt IsNot Nothing Then c.Text = txt
+                        parent.Controls.Add(c)
+                    End Sub
+        Dim sombre As Color = Color.FromArgb(38, 46, 54)
+        Me.BackColor = sombre
+        Me.ForeColor = Color.DodgerBlue
+        Me.Font = New Font("Candara", 9.75!)
+        ' Window frame lines, as in the sibling windows.
+        For Each p In {Me.Panel3, Me.Panel4, Me.Panel5, Me.Panel6}
+            p.BackColor = Color.FromArgb(68, 76, 84)
+            p.Size = New Size(1, 1)
+            Me.Controls.Add(p)
+        Next
+        Me.Panel3.Dock = DockStyle.Bottom
+        Me.Panel4.Dock = DockStyle.Right
+        Me.Panel5.Dock = DockStyle.Left
+        Me.Panel6.Dock = DockStyle.Top
+        ' Label4 is the title bar the form is dragged by.
+        place(Me.Label4, Me, 4, 2, 540, 24, "Diffraction Profiles")
+        Me.Label4.Font = New Font("Segoe UI", 11.25!, FontStyle.Bold)
+        ' Side menu: its buttons switch the tabs (Btn_menu_Phases_Click).
+        place(Me.FlowLayoutPanel11, Me, 4, 30, 104, 680, Nothing)
+        Me.FlowLayoutPanel11.FlowDirection = FlowDirection.TopDown
+        place(Me.Btn_menu_Phases, Me.FlowLayoutPanel11, 0, 0, 98, 27, "Phases")
+        place(Me.Btn_menu_Options, Me.FlowLayoutPanel11, 0, 0, 98, 27, "Options")
+        For Each b In {Me.Btn_menu_Phases, Me.Btn_menu_Options}
+            b.FlatStyle = FlatStyle.Flat
+            b.ForeColor = Color.GhostWhite
+        Next
+        place(Me.Tab_Control_Diffraction, Me, 112, 30, 440, 680, Nothing)
         Me.Tab_Control_Diffraction.TabPages.Add(Me.Tab_Phases)
         Me.Tab_Control_Diffraction.TabPages.Add(Me.Tab_Options)
-        Me.Controls.Add(Me.Label7)
-        Me.Controls.Add(Me.PictureBox_torvatro)
-        Me.Controls.Add(Me.Panel68)
-        Me.Controls.Add(Me.lbl_phase_ga)
-        Me.Controls.Add(Me.lbl_phase_be)
-        Me.Controls.Add(Me.lbl_phase_al)
-        Me.Controls.Add(Me.lbl_phase_a)
-        Me.Controls.Add(Me.lbl_phase_b)
-        Me.Controls.Add(Me.lbl_phase_c)
-        Me.Controls.Add(Me.lbl_phase_name)
-        Me.Controls.Add(Me.lbl_GR_ponc2)
-        Me.Controls.Add(Me.lbl_GR_ponc1)
-        Me.Controls.Add(Me.lbl_motif)
-        Me.Controls.Add(Me.lbl_source)
-        Me.Controls.Add(Me.lbl_temperature)
-        Me.Controls.Add(Me.lbl_system)
-        Me.Controls.Add(Me.lbl_phase_spg)
-        Me.Controls.Add(Me.Label30)
-        Me.Controls.Add(Me.Label33)
-        Me.Controls.Add(Me.Label35)
-        Me.Controls.Add(Me.Label36)
-        Me.Controls.Add(Me.Label37)
-        Me.Controls.Add(Me.Label38)
-        Me.Controls.Add(Me.Label65)
-        Me.Controls.Add(Me.Label306)
-        Me.Controls.Add(Me.Label324)
-        Me.Controls.Add(Me.Label307)
-        Me.Controls.Add(Me.Label308)
-        Me.Controls.Add(Me.Label309)
-        Me.Controls.Add(Me.Label311)
-        Me.Controls.Add(Me.Label310)
-        Me.Controls.Add(Me.Panel16)
-        Me.Controls.Add(Me.CB_show_label)
-        Me.Controls.Add(Me.RB_Style2)
-        Me.Controls.Add(Me.Panel4)
-        Me.Controls.Add(Me.Panel3)
-        Me.Controls.Add(Me.Panel5)
-        Me.Controls.Add(Me.Panel6)
-        Me.Controls.Add(Me.lbl_0)
-        Me.Controls.Add(Me.NUD_Da_1)
-        Me.Controls.Add(Me.NUD_Dgamma_1)
-        Me.Controls.Add(Me.NUD_Dbeta_1)
-        Me.Controls.Add(Me.NUD_Dalpha_1)
-        Me.Controls.Add(Me.NUD_Dc_1)
-        Me.Controls.Add(Me.NUD_Db_1)
-        Me.Controls.Add(Me.NUD_Dgamma_2)
-        Me.Controls.Add(Me.NUD_Dbeta_2)
-        Me.Controls.Add(Me.NUD_Dalpha_2)
-        Me.Controls.Add(Me.NUD_Dc_2)
-        Me.Controls.Add(Me.NUD_Db_2)
-        Me.Controls.Add(Me.NUD_Da_2)
-        Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.NUD_Dgamma_3)
-        Me.Controls.Add(Me.NUD_Dbeta_3)
-        Me.Controls.Add(Me.NUD_Dalpha_3)
-        Me.Controls.Add(Me.NUD_Dc_3)
-        Me.Controls.Add(Me.NUD_Db_3)
-        Me.Controls.Add(Me.NUD_Da_3)
-        Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.NUD_Dgamma_4)
-        Me.Controls.Add(Me.NUD_Dbeta_4)
-        Me.Controls.Add(Me.NUD_Dalpha_4)
-        Me.Controls.Add(Me.NUD_Dc_4)
-        Me.Controls.Add(Me.NUD_Db_4)
-        Me.Controls.Add(Me.NUD_Da_4)
-        Me.Controls.Add(Me.Label4)
-        Me.Controls.Add(Me.Panel81)
-        Me.Controls.Add(Me.Label346)
-        Me.Controls.Add(Me.Label11)
-        Me.Controls.Add(Me.Label10)
-        Me.Controls.Add(Me.Label9)
-        Me.Controls.Add(Me.Panel_Plane_List_Param)
-        Me.Controls.Add(Me.Label5)
-        Me.Controls.Add(Me.Label17)
-        Me.Controls.Add(Me.Label16)
-        Me.Controls.Add(Me.Label15)
-        Me.Controls.Add(Me.Label19)
-        Me.Controls.Add(Me.Label18)
-        Me.Controls.Add(Me.Label14)
-        Me.Controls.Add(Me.NUD_Phase_D_hkl_Limit)
-        Me.Controls.Add(Me.Label21)
-        Me.Controls.Add(Me.Label20)
-        Me.Controls.Add(Me.Flow_prof_adv_ph_1)
-        Me.Controls.Add(Me.Flow_prof_adv_ph_4)
-        Me.Controls.Add(Me.Flow_prof_adv_ph_3)
-        Me.Controls.Add(Me.Flow_prof_adv_ph_2)
-        Me.Controls.Add(Me.NUD_D_SF_4)
-        Me.Controls.Add(Me.NUD_D_SF_3)
-        Me.Controls.Add(Me.NUD_D_SF_2)
-        Me.Controls.Add(Me.NUD_D_SF_1)
-        Me.Controls.Add(Me.Panel7)
-        Me.Controls.Add(Me.Panel12)
-        Me.Controls.Add(Me.Label25)
-        Me.Controls.Add(Me.Label26)
-        Me.Controls.Add(Me.Panel10)
-        Me.Controls.Add(Me.Panel9)
-        Me.Controls.Add(Me.Panel8)
-        Me.Controls.Add(Me.lbl_nbphase_adv)
-        Me.Controls.Add(Me.CB_all_the_same_phase)
-        Me.Controls.Add(Me.CB_same_phase_SF)
-        Me.Controls.Add(Me.CB_same_phase_gamma)
-        Me.Controls.Add(Me.CB_same_phase_beta)
-        Me.Controls.Add(Me.CB_same_phase_alpha)
-        Me.Controls.Add(Me.CB_same_phase_c)
-        Me.Controls.Add(Me.RB_style1)
-        Me.Controls.Add(Me.Panel_label_style)
-        Me.Controls.Add(Me.btn_load_phase)
-        Me.Controls.Add(Me.RB_Style3)
+        Me.Tab_Phases.BackColor = sombre
+        Me.Tab_Options.BackColor = sombre
+        ' Phase details, as phases_test shows them.
+        place(Me.Panel68, Me.Tab_Phases, 3, 3, 425, 190, Nothing)
+        Me.Panel68.BackColor = Color.FromArgb(43, 51, 59)
+        place(Me.Label324, Me.Panel68, 0, 0, 425, 20, "Phase Details")
+        Me.Label324.Font = New Font("Segoe UI", 11.25!, FontStyle.Bold)
+        place(Me.lbl_phase_name, Me.Panel68, 10, 24, 400, 20, Nothing)
+        Me.lbl_phase_name.ForeColor = Color.GhostWhite
+        Dim rangs = {({Me.Label311, Me.lbl_phase_a, Me.Label310, Me.lbl_phase_b, Me.Label309, Me.lbl_phase_c}),
+                     ({Me.Label308, Me.lbl_phase_al, Me.Label307, Me.lbl_phase_be, Me.Label306, Me.lbl_phase_ga}),
+                     ({Me.Label36, Me.lbl_temperature, Me.Label38, Me.lbl_system, Me.Label65, Me.lbl_phase_spg}),
+                     ({Me.Label37, Me.lbl_motif, Me.Label35, Me.lbl_GR_ponc1, Me.Label30, Me.lbl_GR_ponc2})}
+        Dim textes = {({"a:", "b:", "c:"}), ({"α:", "β:", "γ:"}), ({"Temp. [K]:", "System:", "Sp. Group:"}), ({"Motif:", "Pt Gr. 1:", "Pt Gr. 2:"})}
+        For r = 0 To 3
+            For k = 0 To 2
+                place(rangs(r)(2 * k), Me.Panel68, 10 + 140 * k, 50 + 24 * r, 70, 20, textes(r)(k))
+                place(rangs(r)(2 * k + 1), Me.Panel68, 80 + 140 * k, 50 + 24 * r, 68, 20, Nothing)
+                rangs(r)(2 * k + 1).ForeColor = Color.GhostWhite
+            Next
+        Next
+        place(Me.Label33, Me.Panel68, 10, 150, 70, 20, "Source:")
+        place(Me.lbl_source, Me.Panel68, 80, 150, 335, 36, Nothing)
+        Me.lbl_source.ForeColor = Color.GhostWhite
+        place(Me.btn_load_phase, Me.Tab_Phases, 3, 198, 140, 27, "Choose Phase")
+        ' Wave length and the limits of the plane list (Claque_dans_Phase).
+        place(Me.Panel_Plane_List_Param, Me.Tab_Phases, 3, 230, 425, 84, Nothing)
+        place(Me.Lbl_Wave_Length, Me.Panel_Plane_List_Param, 0, 5, 95, 20, "Lambda (nm):")
+        place(Me.CmB_Lambda, Me.Panel_Plane_List_Param, 95, 2, 110, 21, Nothing)
+        Me.CmB_Lambda.DropDownStyle = ComboBoxStyle.DropDownList
+        place(Me.NUD_Param_Lambda, Me.Panel_Plane_List_Param, 210, 2, 90, 21, Nothing)
+        Me.NUD_Param_Lambda.DecimalPlaces = 5
+        Me.NUD_Param_Lambda.Increment = 0.001D
+        Me.NUD_Param_Lambda.Maximum = 1000
+        place(Me.Lbl_Lambda, Me.Panel_Plane_List_Param, 305, 5, 120, 20, Nothing)
+        place(Me.Label40, Me.Panel_Plane_List_Param, 0, 32, 95, 20, "Max Indices:")
+        place(Me.NUD_Phase_Miller_max, Me.Panel_Plane_List_Param, 95, 30, 60, 21, Nothing)
+        Me.NUD_Phase_Miller_max.Minimum = 1
+        Me.NUD_Phase_Miller_max.Value = 3
+        place(Me.Label5, Me.Panel_Plane_List_Param, 165, 32, 135, 20, "dhkl threshold (nm):")
+        place(Me.NUD_Phase_D_hkl_Limit, Me.Panel_Plane_List_Param, 305, 30, 80, 21, Nothing)
+        Me.NUD_Phase_D_hkl_Limit.DecimalPlaces = 3
+        Me.NUD_Phase_D_hkl_Limit.Increment = 0.01D
+        place(Me.Label21, Me.Panel_Plane_List_Param, 0, 59, 160, 20, "Struct. Fact. threshold:")
+        place(Me.NUD_Struct_Fac_Threshold, Me.Panel_Plane_List_Param, 165, 57, 80, 21, Nothing)
+        Me.NUD_Struct_Fac_Threshold.DecimalPlaces = 3
+        Me.NUD_Struct_Fac_Threshold.Increment = 0.01D
+        Me.NUD_Struct_Fac_Threshold.Maximum = 0.99D
+        Me.NUD_Struct_Fac_Threshold.Value = 0.05D
+        place(Me.btn_calcul_plans, Me.Tab_Phases, 3, 318, 140, 27, "Calculate")
+        ' The planes of the phase: hkl, d, structure factor and 2theta (Update_Plans' four cells).
+        place(Me.Panel_Plane_List, Me.Tab_Phases, 3, 350, 425, 300, Nothing)
+        place(Me.Label31, Me.Panel_Plane_List, 0, 0, 425, 20, "Planes")
+        place(Me.DataGridView_Planes, Me.Panel_Plane_List, 0, 22, 425, 278, Nothing)
+        Me.DataGridView_Planes.Columns.AddRange(Me.DataGridViewTextBoxColumn1, Me.DataGridViewTextBoxColumn2, Me.DataGridViewTextBoxColumn3, Me.DataGridViewTextBoxColumn4)
+        Me.DataGridViewTextBoxColumn1.HeaderText = "hkl"
+        Me.DataGridViewTextBoxColumn2.HeaderText = "d (nm)"
+        Me.DataGridViewTextBoxColumn3.HeaderText = "Struct. Fact."
+        Me.DataGridViewTextBoxColumn4.HeaderText = "2θ (°)"
+        Me.DataGridView_Planes.AllowUserToAddRows = False
+        Me.DataGridView_Planes.ReadOnly = True
+        Me.DataGridView_Planes.RowHeadersVisible = False
+        Me.DataGridView_Planes.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+        Me.DataGridView_Planes.ForeColor = Color.Black
+        ' Peak shape of Calcul_Profile: FWHM + V tan(theta) + U tan²(theta), exponent m.
+        place(Me.Panel_Simulation_Param, Me.Tab_Options, 3, 3, 425, 84, Nothing)
+        place(Me.Label34, Me.Panel_Simulation_Param, 0, 5, 95, 20, "FWHM (°):")
+        place(Me.NUD_FWHM, Me.Panel_Simulation_Param, 95, 3, 80, 21, Nothing)
+        place(Me.Label3, Me.Panel_Simulation_Param, 200, 5, 120, 20, "Shape factor m:")
+        place(Me.NUD_Form_Fact, Me.Panel_Simulation_Param, 320, 3, 80, 21, Nothing)
+        place(Me.Label6, Me.Panel_Simulation_Param, 0, 32, 95, 20, "Cagliotti U:")
+        place(Me.NUD_Cagliotti_U, Me.Panel_Simulation_Param, 95, 30, 80, 21, Nothing)
+        place(Me.Label12, Me.Panel_Simulation_Param, 200, 32, 120, 20, "Cagliotti V:")
+        place(Me.NUD_Cagliotti_V, Me.Panel_Simulation_Param, 320, 30, 80, 21, Nothing)
+        For Each n In {Me.NUD_FWHM, Me.NUD_Form_Fact, Me.NUD_Cagliotti_U, Me.NUD_Cagliotti_V}
+            n.DecimalPlaces = 3
+            n.Increment = 0.01D
+            n.Minimum = -100
+        Next
+        ' The widths Claque_dans_les_NUD gives every family and the exponent the buttons set.
+        Me.NUD_FWHM.Value = 0.7D
+        Me.NUD_Form_Fact.Value = 2.1D
+        ' Plane labels on the profile and their colour.
+        place(Me.Panel16, Me.Tab_Options, 3, 92, 425, 84, Nothing)
+        place(Me.CB_show_label, Me.Panel16, 0, 3, 120, 22, "Show labels")
+        place(Me.Panel_label_style, Me.Panel16, 120, 0, 300, 28, Nothing)
+        Me.Panel_label_style.Enabled = False
+        place(Me.RB_style1, Me.Panel_label_style, 0, 3, 80, 22, "Style 1")
+        place(Me.RB_Style2, Me.Panel_label_style, 90, 3, 80, 22, "Style 2")
+        place(Me.RB_Style3, Me.Panel_label_style, 180, 3, 80, 22, "Style 3")
+        Me.RB_style1.Checked = True
+        place(Me.Label27, Me.Panel16, 0, 35, 95, 20, "Colour:")
+        place(Me.btn_color_planes, Me.Panel16, 95, 33, 60, 22, Nothing)
+        Me.btn_color_planes.FlatStyle = FlatStyle.Flat
+        Me.btn_color_planes.BackColor = Color.DodgerBlue
+        ' The simulated profile; its context menu exports the values.
+        place(Me.Chart_prof, Me, 556, 30, 620, 680, Nothing)
+        Me.Chart_prof.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+        Me.Chart_prof.BackColor = sombre
+        Me.Chart_prof.ChartAreas(0).BackColor = sombre
+        Me.Chart_prof.ContextMenuStrip = Me.ContextMenuStrip_Diffracto
+        Me.ContextMenuStrip_Diffracto.Items.Add(Me.ExportValuesToolStripMenuItem)
+        Me.ExportValuesToolStripMenuItem.Text = "Export Values"
+        Me.SaveFileDialogue.DefaultExt = "csv"
+        place(Me.Panel81, Me.Tab_Options, 3, 180, 425, 10, Nothing)
+        Me.Panel81.Visible = False
+        Me.Panel81.Controls.AddRange(New Control() {Me.Label1, Me.Label2, Me.Label7, Me.Label9, Me.Label10, Me.Label11, Me.Label14, Me.Label15, Me.Label16,
+            Me.Label17, Me.Label18, Me.Label19, Me.Label20, Me.Label25, Me.Label26, Me.Label346, Me.lbl_0, Me.lbl_nbphase_adv, Me.PictureBox_torvatro,
+            Me.Panel7, Me.Panel8, Me.Panel9, Me.Panel10, Me.Panel12, Me.Panel15, Me.Flow_prof_adv_ph_1, Me.Flow_prof_adv_ph_2, Me.Flow_prof_adv_ph_3, Me.Flow_prof_adv_ph_4,
+            Me.NUD_Da_1, Me.NUD_Db_1, Me.NUD_Dc_1, Me.NUD_Dalpha_1, Me.NUD_Dbeta_1, Me.NUD_Dgamma_1, Me.NUD_D_SF_1,
+            Me.NUD_Da_2, Me.NUD_Db_2, Me.NUD_Dc_2, Me.NUD_Dalpha_2, Me.NUD_Dbeta_2, Me.NUD_Dgamma_2, Me.NUD_D_SF_2,
+            Me.NUD_Da_3, Me.NUD_Db_3, Me.NUD_Dc_3, Me.NUD_Dalpha_3, Me.NUD_Dbeta_3, Me.NUD_Dgamma_3, Me.NUD_D_SF_3,
+            Me.NUD_Da_4, Me.NUD_Db_4, Me.NUD_Dc_4, Me.NUD_Dalpha_4, Me.NUD_Dbeta_4, Me.NUD_Dgamma_4, Me.NUD_D_SF_4,
+            Me.CB_all_the_same_phase, Me.CB_same_phase_a, Me.CB_same_phase_b, Me.CB_same_phase_c, Me.CB_same_phase_alpha, Me.CB_same_phase_beta,
+            Me.CB_same_phase_gamma, Me.CB_same_phase_SF, Me.CB_same_phase_1, Me.CB_same_phase_2, Me.CB_same_phase_3, Me.CB_same_phase_4})
+        Me.Panel15.Controls.AddRange(New Control() {Me.Label23, Me.Label28, Me.Label29, Me.Label41, Me.Label42, Me.Label43, Me.Label44, Me.Label45, Me.Label46,
+            Me.Label47, Me.Label48, Me.Label49, Me.Label50, Me.Label51, Me.Label52, Me.Label53, Me.Label54, Me.Label55, Me.Label56, Me.Label57, Me.Label58,
+            Me.Label59, Me.Label60, Me.Label61, Me.Label62, Me.Label63, Me.Label64, Me.CheckBox1, Me.CheckBox2, Me.CheckBox3,
+            Me.FlowLayoutPanel1, Me.FlowLayoutPanel2, Me.FlowLayoutPanel3, Me.FlowLayoutPanel4, Me.FlowLayoutPanel5, Me.FlowLayoutPanel6,
+            Me.FlowLayoutPanel7, Me.FlowLayoutPanel8, Me.FlowLayoutPanel9, Me.FlowLayoutPanel10,
+            Me.NumericUpDown1, Me.NumericUpDown2, Me.NumericUpDown5, Me.NumericUpDown6, Me.NumericUpDown7, Me.NumericUpDown8, Me.NumericUpDown9,
+            Me.NumericUpDown10, Me.NumericUpDown11, Me.NumericUpDown12, Me.NumericUpDown13, Me.NumericUpDown14, Me.NumericUpDown15,
+            Me.NumericUpDown16, Me.NumericUpDown17, Me.NumericUpDown18, Me.NumericUpDown19, Me.NumericUpDown20, Me.NumericUpDown21, Me.NumericUpDown22})
+        Me.ClientSize = New Size(1180, 716)
         Me.Name = "Phase_Plan_Param"
+        Me.Text = "Diffraction Profiles"
         Me.ResumeLayout(False)
     End Sub
 
