@@ -1,6 +1,7 @@
-' The designer layout of this form is not in the sources: every control declared for it is created,
-' named after its field and put in the form (tab pages in the first tab control, tool-strip items in
-' the first tool strip, menu items in the first context menu, grid columns in the first grid).
+' The designer layout of this form is not in the sources: every control declared for it is created and
+' named after its field, then placed as in its sibling window Components_XIPF, which holds the same
+' controls under the same names (Panel19 and Panel6 stand where Components_XIPF has Panel1 and
+' Panel_EBSD); the component lists hold the entries the selection code handles.
 Partial Public Class Components_EBSD
     Inherits System.Windows.Forms.Form
 
@@ -209,105 +210,172 @@ Partial Public Class Components_EBSD
         Me.NUD_rot_ECAE.Name = "NUD_rot_ECAE"
         Me.lbl_ECAE_rot = New System.Windows.Forms.Label()
         Me.lbl_ECAE_rot.Name = "lbl_ECAE_rot"
+        Me.CB_Components.Items.AddRange(New Object() {"Sheared fcc", "Sheared bcc", "Sheared hcp", "Rolled fcc", "Rolled bcc", "Rolled hcp", "ECAE fcc", "ECAE bcc", "ECAE hcp", "User Defined"})
+        Me.CB_Ideal.Items.AddRange(New Object() {"Cube", "Goss", "Brass", "Copper", "S1", "S2", "S3", "Taylor", "RotGoss", "RotBrass", "Alpha1", "Alpha2", "Alpha3",
+            "Gamma1", "Gamma2", "Zeta", "A1*", "A2*", "Abar", "A", "C", "Bbar", "B", "D1", "D2", "E1", "E2", "F", "J1", "J2", "T", "RH1", "RH2"})
         Me.SuspendLayout()
-        Me.Controls.Add(Me.Panel19)
-        Me.Controls.Add(Me.Label99)
-        Me.Controls.Add(Me.LinkLabel2)
-        Me.Controls.Add(Me.CB_GB_IDEAL)
-        Me.Controls.Add(Me.TB_ref)
-        Me.Controls.Add(Me.Label4)
-        Me.Controls.Add(Me.Label34)
-        Me.Controls.Add(Me.btn_createmapideal)
-        Me.Controls.Add(Me.Label50)
-        Me.Controls.Add(Me.btn_save)
-        Me.Controls.Add(Me.ComboBoxColoringBGideal)
-        Me.Controls.Add(Me.Label13)
-        Me.Controls.Add(Me.CB_SampleSymIdeal)
-        Me.Controls.Add(Me.Label5)
-        Me.Controls.Add(Me.CB_colorbartype)
-        Me.Controls.Add(Me.Labelmod)
-        Me.Controls.Add(Me.RotationAngle)
-        Me.Controls.Add(Me.Label11)
-        Me.Controls.Add(Me.Label14)
-        Me.Controls.Add(Me.Label10)
-        Me.Controls.Add(Me.Label51)
-        Me.Controls.Add(Me.Label9)
-        Me.Controls.Add(Me.lbl_compo_sample_sym)
-        Me.Controls.Add(Me.Btn_Compcolor)
-        Me.Controls.Add(Me.TBRotAx1)
-        Me.Controls.Add(Me.ListView_compo_ebsd)
-        Me.Controls.Add(Me.LinkLabel1)
-        Me.Controls.Add(Me.Btn_color)
-        Me.Controls.Add(Me.Btn_Modify)
-        Me.Controls.Add(Me.Btn_Rot)
-        Me.Controls.Add(Me.TBRotAx3)
-        Me.Controls.Add(Me.btn_remove)
-        Me.Controls.Add(Me.Label16)
-        Me.Controls.Add(Me.btn_Add)
-        Me.Controls.Add(Me.TBRotAx2)
-        Me.Controls.Add(Me.RB_single)
-        Me.Controls.Add(Me.NUD_Spread)
-        Me.Controls.Add(Me.TB_Mh)
-        Me.Controls.Add(Me.TB_Mu)
-        Me.Controls.Add(Me.RB_list)
-        Me.Controls.Add(Me.TB_P1)
-        Me.Controls.Add(Me.RB_Miller)
-        Me.Controls.Add(Me.Label18)
-        Me.Controls.Add(Me.RB_Euler)
-        Me.Controls.Add(Me.Label19)
-        Me.Controls.Add(Me.CB_Components)
-        Me.Controls.Add(Me.NUDPhase)
-        Me.Controls.Add(Me.CB_Ideal)
-        Me.Controls.Add(Me.lbl_eulmin)
-        Me.Controls.Add(Me.TB_NAME)
-        Me.Controls.Add(Me.Label21)
-        Me.Controls.Add(Me.TB_Mk)
-        Me.Controls.Add(Me.Label20)
-        Me.Controls.Add(Me.TB_Ml)
-        Me.Controls.Add(Me.TB_P2)
-        Me.Controls.Add(Me.TB_Mv)
-        Me.Controls.Add(Me.TB_P0)
-        Me.Controls.Add(Me.TB_Mw)
-        Me.Controls.Add(Me.DataGridView1)
-        Me.Controls.Add(Me.Chart1)
-        Me.Controls.Add(Me.Panel5)
-        Me.Controls.Add(Me.Panel4)
-        Me.Controls.Add(Me.Panel3)
-        Me.Controls.Add(Me.Panel_Export)
-        Me.Controls.Add(Me.Label137)
-        Me.Controls.Add(Me.Panel6)
-        Me.Controls.Add(Me.Label1)
-        Me.Controls.Add(Me.CB_partition_files)
-        Me.Controls.Add(Me.panel_euler)
-        Me.Controls.Add(Me.TB_P1max)
-        Me.Controls.Add(Me.Label6)
-        Me.Controls.Add(Me.Label2)
-        Me.Controls.Add(Me.TB_P2max)
-        Me.Controls.Add(Me.TB_P0max)
-        Me.Controls.Add(Me.Panel_miller_fibre)
-        Me.Controls.Add(Me.CB_fibre)
-        Me.Controls.Add(Me.Panel_euler_fibre)
-        Me.Controls.Add(Me.Panel_miller)
-        Me.Controls.Add(Me.RB_mil_fibre_direction)
-        Me.Controls.Add(Me.RB_mil_fibre_plane)
-        Me.Controls.Add(Me.Panel7)
-        Me.Controls.Add(Me.RB_perpendicular)
-        Me.Controls.Add(Me.RB_parallele)
-        Me.Controls.Add(Me.TB_hu_fibre)
-        Me.Controls.Add(Me.Lbl_miller_fibre_indices)
-        Me.Controls.Add(Me.TB_kv_fibre)
-        Me.Controls.Add(Me.TB_lw_fibre)
-        Me.Controls.Add(Me.Label17)
-        Me.Controls.Add(Me.Label15)
-        Me.Controls.Add(Me.Label12)
-        Me.Controls.Add(Me.TB_SA_X)
-        Me.Controls.Add(Me.Label7)
-        Me.Controls.Add(Me.TB_SA_Y)
-        Me.Controls.Add(Me.TB_SA_Z)
-        Me.Controls.Add(Me.lbl_hexa_conv)
-        Me.Controls.Add(Me.NUD_rot_ECAE)
-        Me.Controls.Add(Me.lbl_ECAE_rot)
+        Dim place = Sub(c As Control, parent As Control, x As Integer, y As Integer, w As Integer, h As Integer, txt As String)
+                        c.SetBounds(x, y, w, h)
+                        If txt IsNot Nothing Then c.Text = txt
+                        If TypeOf c Is Label OrElse TypeOf c Is CheckBox OrElse TypeOf c Is RadioButton Then c.AutoSize = True
+                        parent.Controls.Add(c)
+                    End Sub
+        Dim sombre As Color = Color.FromArgb(38, 46, 54)
+        Me.BackColor = sombre
+        Me.ForeColor = Color.DodgerBlue
+        For Each p In {Me.Panel3, Me.Panel4, Me.Panel5}
+            p.BackColor = Color.FromArgb(68, 76, 84)
+            p.Size = New Size(1, 1)
+            Me.Controls.Add(p)
+        Next
+        Me.Panel3.Dock = DockStyle.Bottom
+        Me.Panel4.Dock = DockStyle.Right
+        Me.Panel5.Dock = DockStyle.Left
+        ' Label4 is the title bar the form is dragged by.
+        place(Me.Label4, Me, 5, 5, 420, 28, "Texture Components")
+        Me.Label4.AutoSize = False
+        Me.Label4.Size = New Size(420, 28)
+        Me.Label4.Font = New Font("Segoe UI", 11.25!, FontStyle.Bold)
+        ' How a component is defined (Components_XIPF's Panel1).
+        place(Me.Panel19, Me, 5, 37, 420, 277, Nothing)
+        place(Me.Label16, Me.Panel19, 0, 0, 420, 19, "Select From")
+        Me.Label16.AutoSize = False
+        Me.Label16.Size = New Size(420, 22)
+        Me.Label16.Font = New Font("Segoe UI", 11.25!, FontStyle.Bold)
+        place(Me.RB_Euler, Me.Panel19, 11, 27, 90, 19, "From Euler")
+        place(Me.RB_Miller, Me.Panel19, 11, 54, 90, 19, "From Miller")
+        place(Me.RB_list, Me.Panel19, 106, 26, 80, 19, "From List:")
+        place(Me.RB_single, Me.Panel19, 106, 54, 80, 19, "Defined")
+        place(Me.CB_Components, Me.Panel19, 188, 27, 132, 21, Nothing)
+        place(Me.CB_Ideal, Me.Panel19, 188, 54, 132, 21, Nothing)
+        Me.CB_Components.Enabled = False
+        Me.CB_Ideal.Enabled = False
+        place(Me.lbl_ECAE_rot, Me.Panel19, 333, 29, 85, 17, "ECAE Rot (°):")
+        place(Me.NUD_rot_ECAE, Me.Panel19, 336, 53, 56, 20, Nothing)
+        Me.NUD_rot_ECAE.Minimum = -360
+        Me.NUD_rot_ECAE.Maximum = 360
+        Me.NUD_rot_ECAE.Value = 45
+        Me.lbl_ECAE_rot.Visible = False
+        Me.NUD_rot_ECAE.Visible = False
+        place(Me.CB_fibre, Me.Panel19, 11, 82, 60, 19, "Fibre")
+        place(Me.Label2, Me.Panel19, 18, 117, 45, 17, "Phase:")
+        place(Me.NUDPhase, Me.Panel19, 66, 115, 41, 20, Nothing)
+        Me.NUDPhase.Minimum = 1
+        place(Me.Label99, Me.Panel19, 19, 142, 45, 17, "Name:")
+        place(Me.TB_NAME, Me.Panel19, 66, 141, 41, 20, "ID")
+        place(Me.Label1, Me.Panel19, 24, 193, 42, 17, "Color:")
+        place(Me.Btn_color, Me.Panel19, 66, 195, 41, 13, Nothing)
+        Me.Btn_color.FlatStyle = FlatStyle.Flat
+        Me.Btn_color.BackColor = Color.Honeydew
+        place(Me.Label6, Me.Panel19, 2, 217, 64, 17, "Disor. (°):")
+        place(Me.NUD_Spread, Me.Panel19, 66, 215, 41, 20, Nothing)
+        Me.NUD_Spread.Minimum = 1
+        Me.NUD_Spread.Maximum = 20
+        Me.NUD_Spread.Value = 20
+        place(Me.lbl_compo_sample_sym, Me.Panel19, 131, 220, 138, 17, "Component Symmetry:")
+        place(Me.CB_SampleSymIdeal, Me.Panel19, 269, 218, 122, 21, Nothing)
+        place(Me.Label50, Me.Panel19, 8, 248, 121, 17, "Rotation Angle (°):")
+        place(Me.RotationAngle, Me.Panel19, 129, 247, 34, 20, "0")
+        place(Me.Label51, Me.Panel19, 167, 249, 140, 17, "Sample Rotation Axis:")
+        place(Me.TBRotAx1, Me.Panel19, 307, 248, 24, 20, "0")
+        place(Me.TBRotAx2, Me.Panel19, 337, 248, 24, 20, "0")
+        place(Me.TBRotAx3, Me.Panel19, 367, 248, 24, 20, "1")
+        For Each cb In {Me.CB_Components, Me.CB_Ideal, Me.CB_SampleSymIdeal, Me.ComboBoxColoringBGideal, Me.CB_colorbartype}
+            cb.DropDownStyle = ComboBoxStyle.DropDownList
+        Next
+        ' Euler angles, with the end angles of a fibre (Load moves the panels to their place).
+        place(Me.panel_euler, Me.Panel19, 116, 85, 243, 80, Nothing)
+        place(Me.Label19, Me.panel_euler, 52, 7, 170, 17, "   φ1             Φ              φ2")
+        place(Me.Label18, Me.panel_euler, 10, 27, 40, 17, "Start:")
+        place(Me.TB_P1, Me.panel_euler, 52, 25, 50, 20, "0")
+        place(Me.TB_P0, Me.panel_euler, 108, 25, 50, 20, "0")
+        place(Me.TB_P2, Me.panel_euler, 164, 25, 50, 20, "0")
+        place(Me.Panel_euler_fibre, Me.panel_euler, 5, 46, 221, 34, Nothing)
+        place(Me.Label17, Me.Panel_euler_fibre, 8, 5, 38, 17, "End:")
+        place(Me.TB_P1max, Me.Panel_euler_fibre, 47, 5, 50, 20, "0")
+        place(Me.TB_P0max, Me.Panel_euler_fibre, 103, 5, 50, 20, "0")
+        place(Me.TB_P2max, Me.Panel_euler_fibre, 159, 5, 50, 20, "0")
+        place(Me.lbl_eulmin, Me.panel_euler, 220, 27, 20, 17, Nothing)
+        ' Miller indices: (h k l) // z and [u v w] // x.
+        place(Me.Panel_miller, Me.Panel19, 116, 85, 243, 80, Nothing)
+        place(Me.Label21, Me.Panel_miller, 0, 25, 52, 17, "hkl //z")
+        place(Me.TB_Mh, Me.Panel_miller, 52, 23, 50, 20, "1")
+        place(Me.TB_Mk, Me.Panel_miller, 108, 23, 50, 20, "0")
+        place(Me.TB_Ml, Me.Panel_miller, 164, 23, 50, 20, "0")
+        place(Me.Label20, Me.Panel_miller, 0, 51, 52, 17, "uvw //x")
+        place(Me.TB_Mu, Me.Panel_miller, 52, 50, 50, 20, "1")
+        place(Me.TB_Mv, Me.Panel_miller, 108, 50, 50, 20, "1")
+        place(Me.TB_Mw, Me.Panel_miller, 164, 50, 50, 20, "1")
+        ' Miller fibre: a crystal direction or plane normal along a sample axis.
+        place(Me.Panel_miller_fibre, Me.Panel19, 121, 74, 274, 114, Nothing)
+        place(Me.RB_mil_fibre_direction, Me.Panel_miller_fibre, 7, 4, 80, 19, "Direction")
+        place(Me.RB_mil_fibre_plane, Me.Panel_miller_fibre, 90, 4, 110, 19, "Plane normal")
+        place(Me.Lbl_miller_fibre_indices, Me.Panel_miller_fibre, 30, 28, 55, 17, "u, v, w")
+        place(Me.TB_hu_fibre, Me.Panel_miller_fibre, 88, 26, 50, 20, "1")
+        place(Me.TB_kv_fibre, Me.Panel_miller_fibre, 144, 26, 50, 20, "1")
+        place(Me.TB_lw_fibre, Me.Panel_miller_fibre, 200, 26, 50, 20, "1")
+        place(Me.Label9, Me.Panel_miller_fibre, 7, 50, 170, 17, "Parallele to sample axis :")
+        place(Me.Panel7, Me.Panel_miller_fibre, 200, 97, 229, 23, Nothing)
+        place(Me.RB_parallele, Me.Panel7, 4, 0, 87, 19, "Parallele to")
+        place(Me.RB_perpendicular, Me.Panel7, 93, 0, 117, 19, "Perpendicular to")
+        Me.Panel7.Visible = False
+        place(Me.Label7, Me.Panel_miller_fibre, 35, 72, 50, 17, "x, y, z")
+        place(Me.TB_SA_X, Me.Panel_miller_fibre, 88, 71, 50, 20, "0")
+        place(Me.TB_SA_Y, Me.Panel_miller_fibre, 144, 71, 50, 20, "0")
+        place(Me.TB_SA_Z, Me.Panel_miller_fibre, 200, 71, 50, 20, "1")
+        place(Me.lbl_hexa_conv, Me.Panel_miller_fibre, 7, 95, 230, 15, "For hexagonal check the convention")
+        Me.RB_mil_fibre_direction.Checked = True
+        Me.RB_parallele.Checked = True
+        Me.RB_Euler.Checked = True
+        ' The components list and the buttons that act on it, each with its caption below.
+        place(Me.Panel_Export, Me, 5, 320, 420, 330, Nothing)
+        place(Me.Label137, Me.Panel_Export, 0, 0, 420, 19, "Orientations")
+        Me.Label137.AutoSize = False
+        Me.Label137.Size = New Size(420, 22)
+        Me.Label137.Font = New Font("Segoe UI", 11.25!, FontStyle.Bold)
+        place(Me.ListView_compo_ebsd, Me.Panel_Export, 3, 24, 414, 167, Nothing)
+        Me.ListView_compo_ebsd.CheckBoxes = True
+        Me.ListView_compo_ebsd.View = View.List
+        Me.ListView_compo_ebsd.MultiSelect = False
+        Me.ListView_compo_ebsd.HideSelection = False
+        Me.ListView_compo_ebsd.BackColor = Color.FromArgb(43, 51, 59)
+        Dim boutons = {Me.Btn_Compcolor, Me.Btn_Modify, Me.Btn_Rot, Me.btn_remove, Me.btn_Add, Me.btn_save, Me.btn_createmapideal}
+        Dim legendes = {Me.Label13, Me.Labelmod, Me.Label14, Me.Label12, Me.Label11, Me.Label10, Me.Label15}
+        Dim textes = {"Color", "Modify", "Rotate", "Remove", "Add", "Save", "Evaluate"}
+        For k = 0 To 6
+            place(boutons(k), Me.Panel_Export, 8 + 58 * k, 195, 55, 55, Nothing)
+            boutons(k).FlatStyle = FlatStyle.Flat
+            place(legendes(k), Me.Panel_Export, 8 + 58 * k, 253, 58, 17, textes(k))
+        Next
+        place(Me.LinkLabel1, Me.Panel_Export, 6, 272, 410, 32, Nothing)
+        Me.LinkLabel1.AutoSize = False
+        Me.LinkLabel1.Size = New Size(410, 32)
+        place(Me.LinkLabel2, Me.Panel_Export, 3, 307, 59, 13, Nothing)
+        place(Me.TB_ref, Me.Panel_Export, 45, 305, 370, 14, Nothing)
+        Me.LinkLabel1.Visible = False
+        Me.LinkLabel2.Visible = False
+        Me.TB_ref.Visible = False
+        ' Map options (Components_XIPF's Panel_EBSD).
+        place(Me.Panel6, Me, 5, 651, 420, 80, Nothing)
+        place(Me.Label34, Me.Panel6, 5, 28, 88, 17, "Bgd coloring:")
+        place(Me.ComboBoxColoringBGideal, Me.Panel6, 96, 26, 108, 21, Nothing)
+        place(Me.Label5, Me.Panel6, 222, 28, 62, 17, "Colorbar:")
+        place(Me.CB_colorbartype, Me.Panel6, 287, 26, 122, 21, Nothing)
+        place(Me.CB_partition_files, Me.Panel6, 11, 55, 270, 19, "Generate an TORVATRO file for each comp.")
+        place(Me.CB_GB_IDEAL, Me.Panel6, 11, 3, 200, 19, "Add Grain Boundaries")
+        ' Volume fractions: the bar chart and its table.
+        place(Me.Chart1, Me, 439, 5, 779, 609, Nothing)
+        Me.Chart1.ChartAreas.Add(New System.Windows.Forms.DataVisualization.Charting.ChartArea("ChartArea1"))
+        Me.Chart1.BackColor = sombre
+        Me.Chart1.ChartAreas(0).BackColor = sombre
+        Me.Chart1.Visible = False
+        place(Me.DataGridView1, Me, 435, 631, 777, 92, Nothing)
+        Me.DataGridView1.AllowUserToAddRows = False
+        Me.DataGridView1.ForeColor = Color.Black
+        Me.DataGridView1.BackgroundColor = sombre
+        Me.ClientSize = New Size(1224, 733)
         Me.Name = "Components_EBSD"
+        Me.Text = "Texture Components"
         Me.ResumeLayout(False)
     End Sub
 
