@@ -1,0 +1,126 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Job 95, the simulated diffraction profile of a phase (Phase_Plan_Param), and the ideal texture
+' components of an EBSD map (Components_EBSD), run through the windows' own controls. A timer answers
+' the save dialog and the program's messages, so these tests run with the other modal-window tests.
+<Collection("Fenetres modales")>
+Public Class PhaseProfileAndComponentsJobTests
+    Implements IDisposable
+
+    Private ReadOnly fautes As New List(Of String)
+    Private ReadOnly dossier As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+    Private ReadOnly minuterie As New Timer With {.Interval = 300}
+    Private ReadOnly garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
+    Private aSauver As String
+
+    Public Sub New()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+        Directory.CreateDirectory(dossier)
+        AddHandler Application.ThreadException, garde
+        AddHandler minuterie.Tick, AddressOf Repond
+        minuterie.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        minuterie.Stop()
+        RemoveHandler Application.ThreadException, garde
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        Directory.Delete(dossier, True)
+    End Sub
+
+    Private Shared Function Ctrl(Of T As Control)(f As Control, nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    ' A save dialog gets aSauver, the program's messages are answered OK.
+    Private Sub Repond(sender As Object, e As EventArgs)
+        Const champs = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "DialogForm" Then
+                Dim dlg = f.GetType().GetField("owner", champs).GetValue(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", champs).GetValue(dlg), ComboBox).Text = aSauver
+                CType(GetType(FileDialog).GetField("openSaveButton", champs).GetValue(dlg), Button).PerformClick()
+            ElseIf TypeOf f Is TORVATRO.MessageBox Then
+                Ctrl(Of Button)(f, "btn_OK").PerformClick()
+            End If
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ProfileOfTheDefaultPhaseWithCobaltIsComputedAndExported()
+        Dim fenetre As New TORVATRO.Phase_Plan_Param
+        fenetre.Show()
+        Application.DoEvents()
+        Ctrl(Of ComboBox)(fenetre, "CmB_Lambda").SelectedItem = "Co"
+        Dim calcul = Ctrl(Of Button)(fenetre, "btn_calcul_plans")
+        fenetre.ActiveControl = calcul
+        calcul.PerformClick()
+        Dim plans = Ctrl(Of DataGridView)(fenetre, "DataGridView_Planes")
+        ' Aluminium (Fm-3m, a = 0.40495 nm): (1 1 1) at 2theta = 2 asin(0.1792803 / (2 d111)).
+        Assert.Equal("(1 1 1)", plans.Rows(0).Cells(0).Value)
+        Assert.Equal("45.090", plans.Rows(0).Cells(3).Value)
+        aSauver = Path.Combine(dossier, "profil.csv")
+        Dim menu = CType(fenetre.GetType().GetProperty("ExportValuesToolStripMenuItem", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fenetre), ToolStripMenuItem)
+        menu.PerformClick()
+        Dim lignes = File.ReadAllLines(aSauver)
+        Assert.Equal("Wave length: ; 0.1792803", lignes(4))
+        ' The highest point of the exported profile is the (1 1 1) peak.
+        Dim profil = lignes.SkipWhile(Function(l) Not l.StartsWith("Theta-2Theta")).Skip(1).Select(Function(l) l.Split(";"c).Select(AddressOf Double.Parse).ToArray()).ToList()
+        Assert.InRange(profil.OrderByDescending(Function(p) p(1)).First()(0), 45.0, 45.2)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' A 40 x 30 iron map: 25 columns of cube orientation, 15 of Goss, saved as .h5atex.
+    Private Function Carte() As String
+        Dim lignes As New List(Of String) From {"Channel Text File", "Prj" & vbTab & "test.cpr", "Author" & vbTab & "[Unknown]", "JobMode" & vbTab & "Grid",
+            "XCells" & vbTab & "40", "YCells" & vbTab & "30", "XStep" & vbTab & "1", "YStep" & vbTab & "1", "AcqE1" & vbTab & "0", "AcqE2" & vbTab & "0", "AcqE3" & vbTab & "0",
+            "Euler angles refer to Sample Coordinate system (CS0)!" & vbTab & "Mag" & vbTab & "100" & vbTab & "KV" & vbTab & "20",
+            "Phases" & vbTab & "1", "2.866;2.866;2.866" & vbTab & "90;90;90" & vbTab & "Iron bcc" & vbTab & "11" & vbTab & "229",
+            "Phase" & vbTab & "X" & vbTab & "Y" & vbTab & "Bands" & vbTab & "Error" & vbTab & "Euler1" & vbTab & "Euler2" & vbTab & "Euler3" & vbTab & "MAD" & vbTab & "BC" & vbTab & "BS"}
+        For y = 0 To 29
+            For x = 0 To 39
+                lignes.Add(String.Join(vbTab, "1", x, y, "8", "0", If(x < 25, "0" & vbTab & "0" & vbTab & "0", "0" & vbTab & "45" & vbTab & "0"), "0.5", "150", "200"))
+            Next
+        Next
+        Dim ctf = Path.Combine(dossier, "grains.ctf")
+        File.WriteAllLines(ctf, lignes)
+        Dim import As New TORVATRO.EBSD_Imports
+        import.read_CTF_header(ctf, dossier, "grains___")
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dossier
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+        GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.TORVATRO_HDF5", True).GetMethod("Save_un_dataset_h5").Invoke(Nothing, {import.read_CTF_file_to_EBSD(ctf), False})
+        Return Path.Combine(dossier, "grains__.h5atex")
+    End Function
+
+    <Fact>
+    Public Sub GossAndCubeComponentsGiveTheirAreaFractions()
+        ' As MAIN's start-up does in the unlicensed edition: the mask the maps are drawn over.
+        Dim main = GetType(TORVATRO.MAIN)
+        main.GetMethod("faislemask", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Runtime.Serialization.FormatterServices.GetUninitializedObject(main), Nothing)
+        Call New TORVATRO.MAIN().OPEN_H5TORVATRO_FILE(Carte())
+        Application.DoEvents()
+        Dim fenetre As New TORVATRO.Components_EBSD
+        fenetre.Show()
+        Application.DoEvents()
+        ' Goss typed as Euler angles, cube picked from the defined components.
+        Ctrl(Of TextBox)(fenetre, "TB_NAME").Text = "Go"
+        Ctrl(Of TextBox)(fenetre, "TB_P0").Text = "45"
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Ctrl(Of RadioButton)(fenetre, "RB_single").Checked = True
+        Ctrl(Of ComboBox)(fenetre, "CB_Ideal").SelectedItem = "Cube"
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Ctrl(Of Button)(fenetre, "btn_createmapideal").PerformClick()
+        Dim table = Ctrl(Of DataGridView)(fenetre, "DataGridView1")
+        Assert.Equal("Go", table.Columns(0).HeaderText)
+        Assert.Equal(37.5F, CSng(table.Rows(0).Cells(0).Value), 3)
+        Assert.Equal(62.5F, CSng(table.Rows(0).Cells(1).Value), 3)
+        Assert.Equal("Components Map", TORVATRO.ModulepublicDeclarations.currentmap.titre)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+End Class
