@@ -1674,7 +1674,7 @@ Public Class RAMA
         Dim y_profile_Cor2() As Single = y_profile_Cor.Clone
         Dim min_array() As Single
         If taille > 0 Then
-            If taille \ 2 * 2 = taille Then
+            If (taille \ 2) * 2 = taille Then
                 ReDim min_array(taille)
             Else
                 ReDim min_array(taille - 1)
