@@ -105,6 +105,8 @@ Partial Public Class MAIN
         ' gives "5/3/2017".
         ModulepublicDeclarations.LADATE = lejour.ToString & "/" & lemois.ToString & "/" & lannee.ToString
         REGISTRATION_CHECK()
+        ' The unlicensed edition's mark is ready before any tool draws a map, with or without data.
+        If Not FULLVERSION Then faislemask()
         initcontrol()
         ' Index 0 is the program path, so a file passed on the command line is at index 1; any
         ' further arguments are ignored.
