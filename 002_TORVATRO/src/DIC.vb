@@ -333,9 +333,9 @@ Public Class DIC
 
         End If
     End Sub
+    ''' <summary>Grey levels of a BMP file, one per pixel, row after row.</summary>
     Function Lecture_Fichier_BMP_DIC(ByVal Nom As String) As Array
-
-
+        Return Array.ConvertAll(Img___Read_BMP(Nom).intens, Function(b) CSng(b))
     End Function
 
     Private Sub btn_data2_Click(sender As Object, e As EventArgs) Handles btn_data2.Click

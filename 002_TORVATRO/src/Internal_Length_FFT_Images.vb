@@ -1012,10 +1012,10 @@ Public Class Internal_Length_FFT_Images
                 temp_distance(1) = 0.5 / largeur
                 temp_distance_raw(1) = som(1)
 
-                ' Reciprocal distance is (X-1)/largeur/pixel_size. Example: largeur 256,
-                ' pixel_size 0.5, X = 2 gives 0.0078125 µm⁻¹. A pixel_size of 0 gives Infinity.
+                ' Reciprocal distance is X/largeur/pixel_size. Example: largeur 256,
+                ' pixel_size 0.5, X = 2 gives 0.015625 µm⁻¹. A pixel_size of 0 gives Infinity.
                 For X = 2 To largeur / 2 - 1
-                    temp_distance(X) = (X - 1) / largeur
+                    temp_distance(X) = X / largeur
                     temp_distance(X) = temp_distance(X) / (pixel_size)
                     temp_distance_raw(X) = som(X)
                 Next
@@ -1028,7 +1028,7 @@ Public Class Internal_Length_FFT_Images
                     temp_distance_raw(1) = som(1)
 
                     For X = 2 To largeur / 2 - 1
-                        temp_distance(X) = (X - 1) / largeur
+                        temp_distance(X) = X / largeur
                         temp_distance(X) = temp_distance(X) / (pixel_size)
                         temp_distance_raw(X) = som(X)
                     Next

@@ -1,0 +1,166 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Image tools of MAIN ▸ Tools (internal length by FFT, digital image correlation, flow lines,
+' movie maker), run from their windows' own buttons, the dialogs answered as a user does.
+Partial Public Class ImageToolsJobTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Programme As Assembly = GetType(TORVATRO.ModulepublicDeclarations).Assembly
+    Private ReadOnly vus As New List(Of String)
+    Private ReadOnly fautes As New List(Of String)
+    Private ReadOnly dossier As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+    Private ReadOnly minuterie As New Timer With {.Interval = 200}
+    Private ReadOnly garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
+    ' The name the next file dialog gets.
+    Private aChoisir As String
+
+    Public Sub New()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = New Drawing.Color(23) {}
+        Directory.CreateDirectory(dossier)
+        ' The unlicensed edition's mark over the maps, as MAIN builds it when data is loaded.
+        Dim main = Programme.GetType("TORVATRO.MAIN")
+        main.GetMethod("faislemask", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Runtime.Serialization.FormatterServices.GetUninitializedObject(main), Nothing)
+        AddHandler Application.ThreadException, garde
+        AddHandler minuterie.Tick, AddressOf Repond
+        minuterie.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        minuterie.Stop()
+        RemoveHandler Application.ThreadException, garde
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        Directory.Delete(dossier, True)
+    End Sub
+
+    ' The program's default instance of a form (My.Forms), as MAIN names them.
+    Private Shared Function Defaut(nom As String) As Form
+        Dim formes = Programme.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formes.GetType().GetProperty(nom).GetValue(formes), Form)
+    End Function
+
+    ' MAIN's button for the window: the window it shows.
+    Private Shared Function Ouvre(bouton As String, nom As String) As Form
+        Dim main = Defaut("MAIN")
+        main.GetType().GetMethod(bouton, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(main, {Nothing, EventArgs.Empty})
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = nom)
+    End Function
+
+    Private Shared Function Ctrl(Of T As Control)(f As Control, nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    Private Sub Clique(f As Form, nom As String)
+        Ctrl(Of Button)(f, nom).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ' Answers the modal dialogs: a file dialog gets aChoisir, the program's messages get OK,
+    ' Mono's message boxes are closed; each text is kept in vus.
+    Private Sub Repond(sender As Object, e As EventArgs)
+        Const champs = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "DialogForm" Then
+                Dim dlg = f.GetType().GetField("owner", champs).GetValue(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", champs).GetValue(dlg), ComboBox).Text = aChoisir
+                CType(GetType(FileDialog).GetField("openSaveButton", champs).GetValue(dlg), Button).PerformClick()
+            ElseIf TypeOf f Is TORVATRO.MessageBox Then
+                vus.Add(Ctrl(Of Label)(f, "Label_info").Text)
+                Ctrl(Of Button)(f, "btn_OK").PerformClick()
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
+                vus.Add(CStr(f.GetType().GetField("msgbox_text", champs).GetValue(f)))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    ' A grey 24-bit BMP whose level at (x, y) is niveau(x, y).
+    Private Function Image(nom As String, l As Integer, h As Integer, niveau As Func(Of Integer, Integer, Integer)) As String
+        Dim f = Path.Combine(dossier, nom)
+        Using b As New Drawing.Bitmap(l, h, Drawing.Imaging.PixelFormat.Format24bppRgb)
+            For x = 0 To l - 1
+                For y = 0 To h - 1
+                    Dim v = niveau(x, y)
+                    b.SetPixel(x, y, Drawing.Color.FromArgb(v, v, v))
+                Next
+            Next
+            b.Save(f, Drawing.Imaging.ImageFormat.Bmp)
+        End Using
+        Return f
+    End Function
+
+    Private Sub PasDeFaute()
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.False(vus.Any(Function(v) v.Contains("rror") OrElse v.Contains("could not")), String.Join(" | ", vus))
+    End Sub
+
+    ' Job 112: an image of period 16 px, 256 px wide, opened and computed: the rotationally
+    ' averaged spectrum peaks (beyond the lowest frequencies) at 1/16 px⁻¹.
+    <Fact>
+    Public Sub Longueur_interne_d_une_image_periodique()
+        Dim f = Ouvre("btn_Internal_length_FFT_Click", "Internal_Length_FFT_Images")
+        aChoisir = Image("periode16.bmp", 256, 256, Function(x, y) CInt(128 + 60 * Math.Cos(2 * Math.PI * x / 16) + 60 * Math.Cos(2 * Math.PI * y / 16)))
+        Ctrl(Of TextBox)(f, "TB_pixel_size").Text = "1"
+        Clique(f, "btn_open")
+        Clique(f, "btn_compute")
+        PasDeFaute()
+        Dim grille = Ctrl(Of DataGridView)(f, "DataGridView1")
+        Dim lignes = Enumerable.Range(0, grille.RowCount).Select(Function(i) {CDbl(grille.Rows(i).Cells(0).Value), CDbl(grille.Rows(i).Cells(1).Value)}).ToList()
+        Console.WriteLine(String.Join(" ", lignes.Take(40).Select(Function(p) p(0) & ":" & p(1))))
+        Dim pic = lignes.Skip(4).OrderByDescending(Function(p) p(1)).First()
+        Assert.InRange(1 / pic(0), 15.0, 17.0)
+    End Sub
+End Class
+Partial Public Class ImageToolsJobTests
+    ' DIC: a reference image and the same pattern shifted 3 px in x are loaded, the calculation
+    ' started: the images go to DIC_REF.bin / DIC_TGT.bin and dic.ctl lists one line per subset.
+    <Fact>
+    Public Sub Correlation_d_images_ecrit_ses_sous_domaines()
+        Dim f = Ouvre("Btn_DIC_Click", "DIC")
+        Dim motif As Func(Of Integer, Integer, Integer) = Function(x, y) CInt(128 + 50 * Math.Sin(x / 3.0) * Math.Cos(y / 5.0))
+        aChoisir = Image("ref.bmp", 120, 100, motif)
+        Clique(f, "btn_data1")
+        aChoisir = Image("tgt.bmp", 120, 100, Function(x, y) motif(x - 3, y))
+        Clique(f, "btn_data2")
+        Clique(f, "btn_run_DIC")
+        PasDeFaute()
+        Dim dossierProg = TORVATRO.ModulepublicDeclarations.mypath
+        Assert.Equal(120 * 100 * 4, New FileInfo(Path.Combine(dossierProg, "DIC_TGT.bin")).Length)
+        Dim ctl = File.ReadAllLines(Path.Combine(dossierProg, "dic.ctl"))
+        Console.WriteLine(String.Join(vbLf, ctl.Take(16)))
+        Dim nb = CInt(ctl(11).Split(" "c)(0))
+        Assert.True(nb > 0)
+        Assert.Equal(12 + nb, ctl.Length)
+    End Sub
+
+    ' Job 99: the rolling flow lines with the window's values, written to a .vel file for VPSC.
+    <Fact>
+    Public Sub Gradients_de_vitesse_du_laminage()
+        Dim f = Ouvre("btn_flowlines_Click", "Flowlines")
+        aChoisir = Path.Combine(dossier, "laminage.vel")
+        Clique(f, "btn_refresh")
+        PasDeFaute()
+        Dim vel = File.ReadAllLines(aChoisir)
+        Console.WriteLine(String.Join(vbLf, vel.Take(8)))
+    End Sub
+
+    ' Job 11: three images become an mp4 of three frames.
+    <Fact>
+    Public Sub Film_de_trois_images()
+        Dim f = Ouvre("btn_Movie_Click", "Video_Maker")
+        For k = 1 To 3
+            aChoisir = Image("im" & k & ".bmp", 64, 48, Function(x, y) (x * k) Mod 256)
+            Clique(f, "btn_add_images")
+        Next
+        aChoisir = Path.Combine(dossier, "film.mp4")
+        Clique(f, "btn_make_movie")
+        PasDeFaute()
+        Assert.Equal(3, Ctrl(Of ListBox)(f, "ListBox_images").Items.Count)
+        Assert.True(New FileInfo(aChoisir).Length > 0)
+    End Sub
+End Class
