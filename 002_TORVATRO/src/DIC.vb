@@ -306,7 +306,7 @@ Public Class DIC
             MyImageData1 = Nothing
             MyByteArray1 = Nothing
             ImagePtr1 = Nothing
-            Image1.Save(mypath & "\image_DIC_1.bmp", ImageFormat.Bmp)
+            Image1.Save(Path.Combine(mypath, "image_DIC_1.bmp"), ImageFormat.Bmp)
             AutosizeImageDICfromImage(Image1, PictureBox1, PictureBoxSizeMode.AutoSize)
 
 
@@ -386,7 +386,7 @@ Public Class DIC
             MyImageData1 = Nothing
             MyByteArray1 = Nothing
             ImagePtr1 = Nothing
-            Image1.Save(mypath & "\image_DIC_2.bmp", ImageFormat.Bmp)
+            Image1.Save(Path.Combine(mypath, "image_DIC_2.bmp"), ImageFormat.Bmp)
             AutosizeImageDICfromImage(Image1, PictureBox2, PictureBoxSizeMode.AutoSize)
 
             drawtrim()

@@ -111,7 +111,6 @@ Partial Public Class ImageToolsJobTests
         PasDeFaute()
         Dim grille = Ctrl(Of DataGridView)(f, "DataGridView1")
         Dim lignes = Enumerable.Range(0, grille.RowCount).Select(Function(i) {CDbl(grille.Rows(i).Cells(0).Value), CDbl(grille.Rows(i).Cells(1).Value)}).ToList()
-        Console.WriteLine(String.Join(" ", lignes.Take(40).Select(Function(p) p(0) & ":" & p(1))))
         Dim pic = lignes.Skip(4).OrderByDescending(Function(p) p(1)).First()
         Assert.InRange(1 / pic(0), 15.0, 17.0)
     End Sub
@@ -127,12 +126,12 @@ Partial Public Class ImageToolsJobTests
         Clique(f, "btn_data1")
         aChoisir = Image("tgt.bmp", 120, 100, Function(x, y) motif(x - 3, y))
         Clique(f, "btn_data2")
+        Ctrl(Of TabControl)(f, "TabControl1").SelectedIndex = 1
         Clique(f, "btn_run_DIC")
         PasDeFaute()
         Dim dossierProg = TORVATRO.ModulepublicDeclarations.mypath
         Assert.Equal(120 * 100 * 4, New FileInfo(Path.Combine(dossierProg, "DIC_TGT.bin")).Length)
         Dim ctl = File.ReadAllLines(Path.Combine(dossierProg, "dic.ctl"))
-        Console.WriteLine(String.Join(vbLf, ctl.Take(16)))
         Dim nb = CInt(ctl(11).Split(" "c)(0))
         Assert.True(nb > 0)
         Assert.Equal(12 + nb, ctl.Length)
@@ -145,8 +144,14 @@ Partial Public Class ImageToolsJobTests
         aChoisir = Path.Combine(dossier, "laminage.vel")
         Clique(f, "btn_refresh")
         PasDeFaute()
+        ' One line per increment; the flow keeps the volume (L11 + L22 + L33 = 0) and stretches
+        ' along the rolling direction at the entry.
         Dim vel = File.ReadAllLines(aChoisir)
-        Console.WriteLine(String.Join(vbLf, vel.Take(8)))
+        Dim nb = CInt(vel(2))
+        Assert.Equal(3 + nb, vel.Length)
+        Dim L = vel(3).Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(v) CDbl(v)).ToArray()
+        Assert.True(L(2) > 0)
+        Assert.Equal(0.0, L(2) + L(6) + L(10), 8)
     End Sub
 
     ' Job 11: three images become an mp4 of three frames.
@@ -154,7 +159,8 @@ Partial Public Class ImageToolsJobTests
     Public Sub Film_de_trois_images()
         Dim f = Ouvre("btn_Movie_Click", "Video_Maker")
         For k = 1 To 3
-            aChoisir = Image("im" & k & ".bmp", 64, 48, Function(x, y) (x * k) Mod 256)
+            Dim pas = k
+            aChoisir = Image("im" & k & ".bmp", 64, 48, Function(x, y) (x * pas) Mod 256)
             Clique(f, "btn_add_images")
         Next
         aChoisir = Path.Combine(dossier, "film.mp4")
