@@ -306,7 +306,7 @@ Public Class DIC
             MyImageData1 = Nothing
             MyByteArray1 = Nothing
             ImagePtr1 = Nothing
-            Image1.Save(mypath & "\image_DIC_1.bmp", ImageFormat.Bmp)
+            Image1.Save(Path.Combine(mypath, "image_DIC_1.bmp"), ImageFormat.Bmp)
             AutosizeImageDICfromImage(Image1, PictureBox1, PictureBoxSizeMode.AutoSize)
 
 
@@ -333,9 +333,9 @@ Public Class DIC
 
         End If
     End Sub
+    ''' <summary>Grey levels of a BMP file, one per pixel, row after row.</summary>
     Function Lecture_Fichier_BMP_DIC(ByVal Nom As String) As Array
-
-
+        Return Array.ConvertAll(Img___Read_BMP(Nom).intens, Function(b) CSng(b))
     End Function
 
     Private Sub btn_data2_Click(sender As Object, e As EventArgs) Handles btn_data2.Click
@@ -386,7 +386,7 @@ Public Class DIC
             MyImageData1 = Nothing
             MyByteArray1 = Nothing
             ImagePtr1 = Nothing
-            Image1.Save(mypath & "\image_DIC_2.bmp", ImageFormat.Bmp)
+            Image1.Save(Path.Combine(mypath, "image_DIC_2.bmp"), ImageFormat.Bmp)
             AutosizeImageDICfromImage(Image1, PictureBox2, PictureBoxSizeMode.AutoSize)
 
             drawtrim()
