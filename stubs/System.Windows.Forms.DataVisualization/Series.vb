@@ -226,6 +226,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Public Property XValue As Double
         Public Property YValues As Double() = {0.0}
+
+        ' The value a point stands for, as the program's text exports write it (one column a point).
+        Public Overrides Function ToString() As String
+            Return YValues(0).ToString()
+        End Function
     End Class
 
     Public Class DataPointCollection
