@@ -467,7 +467,7 @@ Public Class MERGE
             data_DataFileFullMERG2 = Path.GetFullPath(OpenFileDialog_merge.FileName)
             data_FileExtensionMERG2 = Mid(data_DataFileFullMERG2, Len(data_DataFileFullMERG2) - 2, 4)
             data_FileSansExtMERG2 = Path.GetFileNameWithoutExtension(OpenFileDialog_merge.FileName)
-            datafilefull_TORVATRO = data_DataFileFullMERG1
+            datafilefull_TORVATRO = data_DataFileFullMERG2
 
             readjtxmerg(2)
         End If
