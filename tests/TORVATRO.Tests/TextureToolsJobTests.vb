@@ -185,12 +185,15 @@ Public Class TextureToolsJobTests
                 CType(Controle("COMPARE", "CB_Export_D_ODF"), CheckBox).Checked = True
                 CType(Controle("COMPARE", "NUD_rang_pair_Compare"), NumericUpDown).Value = 8
                 CType(Controle("COMPARE", "NUD_rang_impair_Compare"), NumericUpDown).Value = 7
-                Using t = Repond(New Queue(Of String)({a, b}), dit)
+                Dim png = Path.Combine(dossier, "correlation.png")
+                Using t = Repond(New Queue(Of String)({a, b, png}), dit)
                     CType(Controle("COMPARE", "btn_data1"), Button).PerformClick()
                     CType(Controle("COMPARE", "btn_data2"), Button).PerformClick()
                     CType(Controle("COMPARE", "Btn_Compare_Exe"), Button).PerformClick()
+                    Application.OpenForms("COMPARE").GetType().GetMethod("ToolStrip_Compare_Save_Click", Tous).Invoke(Application.OpenForms("COMPARE"), {Nothing, EventArgs.Empty})
                     Application.DoEvents()
                 End Using
+                Assert.True(File.Exists(png))
                 Assert.DoesNotContain(dit, Function(s) s.Contains("error"))
                 ' A texture compared with itself differs by nothing and correlates fully.
                 Assert.Equal("Texture Difference Index: 0", Controle("COMPARE", "Label332").Text)
