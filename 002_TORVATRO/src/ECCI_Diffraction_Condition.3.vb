@@ -95,6 +95,11 @@ Partial Public Class ECCI_Diffraction_Condition
 
                 listpole.Add(temppole)
 
+                ' Bragg angle of this plane, subtracted from every tilt below.
+                dhkl = asy / Math.Sqrt((plan_h(ii) ^ 2 + plan_k(ii) ^ 2 + plan_l(ii) ^ 2))
+                lambda = 1.23 / Math.Sqrt(tension + tension * tension * 10 ^ -6)
+                bragg = Math.Asin(lambda / 2.0 / dhkl) * 180 / PI
+
                 For ikk = 0 To nb_steps - 1
 
                     ' Angles are centred on zero. With a step of 1 and 359 points, nb_steps / 2 is
@@ -103,8 +108,6 @@ Partial Public Class ECCI_Diffraction_Condition
 
                     angle(ikk) = (myangle) * 180 / PI
 
-                    ' bragg is assigned only after this loop, so the offset subtracted here is
-                    ' whatever bragg held when this series started.
                     tilt(ikk) = -(Math.Atan((-Math.Sin(tini) * plan_k(ii) * Math.Cos(myangle) * Math.Sin(phi2) * Math.Sin(phi1) -
                              Math.Sin(tini) * plan_h(ii) * Math.Cos(myangle) * Math.Sin(phi2) * Math.Cos(phi1) +
                              Math.Sin(tini) * plan_l(ii) * Math.Sin(myangle) * Math.Sin(phi2) * Math.Sin(phi) +
@@ -173,10 +176,6 @@ Partial Public Class ECCI_Diffraction_Condition
                     ' #VALX and #VALY are chart keywords replaced by the hovered point's X and Y.
                     Chart1.Series(com.ToString).ToolTip = "#VALX" & Chr(13) & Chr(10) & "#VALY" & Chr(13) & Chr(10) & "(" & dh.ToString & " " & dk.ToString & " " & dl.ToString & " " & gi.ToString & ")" & Chr(13) & Chr(10) & bragg.ToString
                 Else
-                    dhkl = asy / Math.Sqrt((plan_h(ii) ^ 2 + plan_k(ii) ^ 2 + plan_l(ii) ^ 2))
-                    lambda = 1.23 / Math.Sqrt(tension + tension * tension * 10 ^ -6)
-                    bragg = Math.Asin(lambda / 2.0 / dhkl) * 180 / PI
-
                     Chart1.Series(com.ToString).ToolTip = "#VALX" & Chr(13) & Chr(10) & "#VALY" & Chr(13) & Chr(10) & "(" & CInt(plan_h(ii)).ToString & " " & CInt(plan_k(ii)).ToString & " " & CInt(plan_l(ii)).ToString & ")" & Chr(13) & Chr(10) & bragg.ToString
                 End If
 

@@ -519,7 +519,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
                     ' The Bragg angle always uses the first phase, so les_phases must hold at
                     ' least one entry.
-                    bragg = BraggAngle(b.h, b.k, b.l, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
+                    bragg = BraggAngle(b.h_int, b.k_int, b.l_int, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
                     lbl_braggg.Text = Math.Round(bragg, 2).ToString & "°"
 
 

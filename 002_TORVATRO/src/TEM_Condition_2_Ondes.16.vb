@@ -193,7 +193,7 @@ Partial Public Class TEM_Condition_2_Ondes
                 planCourant = unplan
                 hoverOnBande = True
                 ' The Bragg angle always uses the first phase's lattice and crystal system.
-                bragg = BraggAngle(unplan.h, unplan.k, unplan.l, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
+                bragg = BraggAngle(unplan.h_int, unplan.k_int, unplan.l_int, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
                 lbl_braggg.Text = Math.Round(bragg, 2).ToString & "°"
             Else
                 ' The Refresh calls run only on the first miss after a hover, not on every mouse

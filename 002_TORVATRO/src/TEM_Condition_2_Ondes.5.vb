@@ -159,7 +159,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
                         ' This call takes all six lattice parameters and the crystal system. Its
                         ' result is the one displayed and replaces the value computed just above.
-                        bragg = BraggAngle(les_plans.Item(i).h, les_plans.Item(i).k, les_plans.Item(i).l, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
+                        bragg = BraggAngle(les_plans.Item(i).h_int, les_plans.Item(i).k_int, les_plans.Item(i).l_int, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
 
                         ' Shown with two decimals. The hover pass at the end may overwrite it for
                         ' the same move.
@@ -2344,7 +2344,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
                     ' The Bragg label follows the hovered plane and overwrites any value the
                     ' searches above wrote for this move.
-                    bragg = BraggAngle(lepl.h, lepl.k, lepl.l, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
+                    bragg = BraggAngle(lepl.h_int, lepl.k_int, lepl.l_int, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
 
                     lbl_braggg.Text = Math.Round(bragg, 2).ToString & "°"
 

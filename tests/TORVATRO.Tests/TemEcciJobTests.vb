@@ -1,0 +1,60 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports System.Windows.Forms.DataVisualization.Charting
+
+' Jobs 111 and 113 (MAIN ▸ Tools): the ECCI conditions and the TEM aligner with their default phases
+' (Fe alpha at 25 kV, CoCrV on the nominal 200 kV microscope), the conditions read under the mouse.
+Public Class TemEcciJobTests
+
+    Public Sub New()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+    End Sub
+
+    Private Shared Function Ctrl(Of T As Control)(f As Control, nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    Private Shared Sub Souris(c As Control, x As Single, y As Single)
+        GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {New MouseEventArgs(MouseButtons.None, 0, CInt(x), CInt(y), 0)})
+    End Sub
+
+    ' Only {1 1 0} is kept (Bragg angle 1.09° at 25 kV); each tilt curve is offset by its own plane's
+    ' Bragg angle, so a redraw gives the same curve.
+    <Fact>
+    Public Sub EcciConditionsOfFe110UnderTheMouse()
+        Dim fenetre As New TORVATRO.ECCI_Diffraction_Condition
+        fenetre.Show()
+        Application.DoEvents()
+        Dim arbre = Ctrl(Of TreeView)(fenetre, "TreeView_reflectors")
+        For Each n As TreeNode In arbre.Nodes
+            n.Checked = (n.Index = 0)
+        Next
+        Dim graphe = Ctrl(Of Chart)(fenetre, "Chart1")
+        Dim avant = graphe.Series(0).Points(100).YValues(0)
+        Ctrl(Of Button)(fenetre, "Calculer").PerformClick()
+        Dim p = graphe.Series(0).Points(100)
+        Assert.Equal(avant, p.YValues(0))
+        graphe.Refresh()
+        Souris(graphe, graphe.ChartAreas(0).AxisX.ValueToPixelPosition(p.XValue), graphe.ChartAreas(0).AxisY.ValueToPixelPosition(p.YValues(0)))
+        Assert.Equal({0, 1, 1}, Ctrl(Of Label)(fenetre, "lbl_g").Text.Trim("("c, ")"c).Split(" "c).Select(Function(v) Math.Abs(CInt(v))).OrderBy(Function(v) v).ToArray)
+        Assert.Equal("1.09°", Ctrl(Of Label)(fenetre, "lbl_braggg").Text)
+        fenetre.Close()
+    End Sub
+
+    ' (3 3 1) of CoCrV (a = 0.359 nm): d = a / √19, Bragg angle 0.87° at 200 kV, 18.43° of one tilt.
+    <Fact>
+    Public Sub TemTwoBeamConditionsOfCoCrV331UnderTheMouse()
+        Dim fenetre As New TORVATRO.TEM_Condition_2_Ondes
+        fenetre.Show()
+        Application.DoEvents()
+        Dim plans = CType(GetType(TORVATRO.TEM_Condition_2_Ondes).GetField("les_plans", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fenetre), List(Of TORVATRO.TEM_Condition_2_Ondes.un_plan))
+        Dim plan = plans.First(Function(q) q.h_int = 3 And q.k_int = 3 And q.l_int = 1)
+        Souris(Ctrl(Of PictureBox)(fenetre, "PB_FDP"), plan.PF_pt1.X, plan.PF_pt1.Y)
+        Assert.Equal("(3 3 1)", Ctrl(Of Label)(fenetre, "lbl_g").Text)
+        Assert.Equal("0.87°", Ctrl(Of Label)(fenetre, "lbl_braggg").Text)
+        Assert.Equal("18.43°", Ctrl(Of Label)(fenetre, "lbl_ALPHA_ONLY").Text)
+        fenetre.Close()
+    End Sub
+
+End Class
