@@ -17,6 +17,57 @@ Public Class EbsdImportsExportsJobTests
         Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & moduleName, True).GetMethod(method).Invoke(Nothing, args)
     End Function
 
+
+    Private Shared ReadOnly Tous As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+
+    Private Shared Function Tous_Controles(c As Windows.Forms.Control) As List(Of Windows.Forms.Control)
+        Dim l As New List(Of Windows.Forms.Control)
+        For Each k As Windows.Forms.Control In c.Controls
+            l.Add(k)
+            l.AddRange(Tous_Controles(k))
+        Next
+        Return l
+    End Function
+
+    ' Answers the save dialog with saveAs and closes the messages, on the tick after each is seen.
+    Private Shared Function Repond(saveAs As String) As Windows.Forms.Timer
+        Dim vus As New HashSet(Of Windows.Forms.Form)
+        Dim t As New Windows.Forms.Timer With {.Interval = 400}
+        AddHandler t.Tick,
+            Sub()
+                For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(x) x.Modal).ToArray()
+                    If vus.Add(f) Then Continue For
+                    Dim cs = Tous_Controles(f)
+                    Dim nom = cs.OfType(Of Windows.Forms.ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(Windows.Forms.ComboBox) AndAlso Not c.Text.Contains("(*"))
+                    Dim save = cs.OfType(Of Windows.Forms.Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
+                    If nom IsNot Nothing AndAlso save IsNot Nothing Then
+                        nom.Text = saveAs
+                        save.PerformClick()
+                    Else
+                        f.DialogResult = Windows.Forms.DialogResult.Yes
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Return t
+    End Function
+
+    Private Shared Function Carte() As Windows.Forms.Form
+        Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formes.GetType().GetProperty("EBSD_Interface").GetValue(formes), Windows.Forms.Form)
+    End Function
+
+    Private Shared Function ImportAng(dir As String) As TORVATRO.EBSD
+        Dim ang = WriteAng(IO.Path.Combine(dir, "grains.ang"))
+        TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+        Dim import As New TORVATRO.EBSD_Imports
+        import.read_ANG_header(ang, dir, "grains__")
+        Return import.read_ANG_file_to_EBSD(ang)
+    End Function
+
     ' A 4 x 3 EDAX map of iron: the first two columns one grain (10, 20, 30 degrees), the rest another.
     Private Shared Function WriteAng(path As String) As String
         Dim lines As New List(Of String) From {"# TEM_PIXperUM          1.000000", "# x-star                0.500000", "# WorkingDistance       15.000000", "#",
@@ -26,7 +77,7 @@ Public Class EbsdImportsExportsJobTests
         For y = 0 To 2
             For x = 0 To 3
                 Dim eul = If(x < 2, "0.17453 0.34907 0.52360", "2.09440 0.78540 1.04720")
-                lines.Add("  " & eul & "  " & x & ".00000  " & y & ".00000  150.0  0.900  0  1  0.500")
+                lines.Add("  " & eul & "  " & x & ".00000  " & y & ".00000  " & (100 + 10 * x) & ".0  0.900  0  1  0.500")
             Next
         Next
         File.WriteAllLines(path, lines)
@@ -39,13 +90,7 @@ Public Class EbsdImportsExportsJobTests
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Try
-            Dim ang = WriteAng(IO.Path.Combine(dir, "grains.ang"))
-            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
-            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
-            TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
-            Dim import As New TORVATRO.EBSD_Imports
-            import.read_ANG_header(ang, dir, "grains__")
-            Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_ANG_file_to_EBSD(ang), False)
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", ImportAng(dir), False)
             Run("Public_Functions", "read_space_groupe")
             Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
 
@@ -55,6 +100,39 @@ Public Class EbsdImportsExportsJobTests
             Assert.Equal(2.0944F, map.Phi1(3, 2), 4)
             Assert.Equal(0.34907F, map.Phi0(0, 1), 4)
             Assert.Equal("Iron", map.les_phases(0).Nom.Trim())
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Job 73: the map exported to .ctf from the Save/Exports tab reads back as the same map.
+    <Fact>
+    Public Sub MapExportedToCtfReadsBack()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", ImportAng(dir), False)
+            Run("Public_Functions", "read_space_groupe")
+            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            map.findminmax()
+            Dim f = Carte()
+            CType(f.Controls.Find("RB_export_to_ctf", True)(0), Windows.Forms.RadioButton).Checked = True
+            CType(f.Controls.Find("NUD_export_orli_phase", True)(0), Windows.Forms.NumericUpDown).Value = 1
+            Dim ctf = IO.Path.Combine(dir, "export.ctf")
+            Dim t = Repond(ctf)
+            f.GetType().GetMethod("btn_export_to_Click", Tous).Invoke(f, {Nothing, EventArgs.Empty})
+            t.Stop()
+
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "export__")
+            Dim back As TORVATRO.EBSD = import.read_CTF_file_to_EBSD(ctf)
+            Assert.Equal(4, back.NbpixX)
+            Assert.Equal(3, back.NbpixY)
+            Assert.Equal(1.0F, back.Phase(3, 2))
+            Assert.Equal(2.0944F, back.Phi1(3, 2), 3)
+            Assert.Equal(0.34907F, back.Phi0(0, 1), 3)
+            Assert.Equal("Iron", back.les_phases(0).Nom.Trim())
         Finally
             Directory.Delete(dir, True)
         End Try
