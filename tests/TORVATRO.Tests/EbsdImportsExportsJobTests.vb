@@ -137,4 +137,36 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' Job 57: Statistics > Distributions opens on the current map and tabulates its histogram.
+    <Fact>
+    Public Sub DistributionOfThePlottedMap()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", ImportAng(dir), False)
+            Run("Public_Functions", "read_space_groupe")
+            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            map.findminmax()
+            Dim bc As New TORVATRO.MAP With {.titre = "BC", .lesdonneesdelamap = map.BC}
+            TORVATRO.ModulepublicDeclarations.listmap.Clear()
+            TORVATRO.ModulepublicDeclarations.listmap.Add(bc)
+            TORVATRO.ModulepublicDeclarations.currentmap = bc
+            Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+            Dim d = CType(formes.GetType().GetProperty("Distrib").GetValue(formes), Windows.Forms.Form)
+            d.Show()
+            Dim grid = CType(d.Controls.Find("DataGridView1", True)(0), Windows.Forms.DataGridView)
+            ' Band contrasts 0, 85, 170 and 255 in nine classes from 0 to 255: the inner two classes
+            ' hold half the counted pixels each.
+            Assert.Equal(9, grid.RowCount)
+            Assert.Equal(85.0, CDbl(grid.Rows(3).Cells(0).Value), 3)
+            Assert.Equal(50.0, CDbl(grid.Rows(3).Cells(2).Value), 3)
+            Assert.Equal(50.0, CDbl(grid.Rows(5).Cells(2).Value), 3)
+            Assert.Equal(100.0, CDbl(grid.Rows(6).Cells(2).Value), 3)
+            d.Close()
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
