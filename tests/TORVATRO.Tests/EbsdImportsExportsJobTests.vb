@@ -29,7 +29,7 @@ Public Class EbsdImportsExportsJobTests
         Return l
     End Function
 
-    ' Answers the save dialog with saveAs and closes the messages, on the tick after each is seen.
+    ' Answers the save dialog (its name box holds the default name) with saveAs and closes the messages, on the tick after each is seen.
     Private Shared Function Repond(saveAs As String) As Windows.Forms.Timer
         Dim vus As New HashSet(Of Windows.Forms.Form)
         Dim t As New Windows.Forms.Timer With {.Interval = 400}
@@ -38,7 +38,7 @@ Public Class EbsdImportsExportsJobTests
                 For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(x) x.Modal).ToArray()
                     If vus.Add(f) Then Continue For
                     Dim cs = Tous_Controles(f)
-                    Dim nom = cs.OfType(Of Windows.Forms.ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(Windows.Forms.ComboBox) AndAlso Not c.Text.Contains("(*"))
+                    Dim nom = cs.OfType(Of Windows.Forms.ComboBox)().FirstOrDefault(Function(c) c.GetType() Is GetType(Windows.Forms.ComboBox) AndAlso c.Text.EndsWith(IO.Path.GetExtension(saveAs)))
                     Dim save = cs.OfType(Of Windows.Forms.Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Save")
                     If nom IsNot Nothing AndAlso save IsNot Nothing Then
                         nom.Text = saveAs
@@ -165,6 +165,39 @@ Public Class EbsdImportsExportsJobTests
             Assert.Equal(50.0, CDbl(grid.Rows(5).Cells(2).Value), 3)
             Assert.Equal(100.0, CDbl(grid.Rows(6).Cells(2).Value), 3)
             d.Close()
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Job 72: "Export Several Maps Values..." per grain writes one line per detected grain.
+    <Fact>
+    Public Sub MapValuesExportedPerGrain()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", ImportAng(dir), False)
+            Run("Public_Functions", "read_space_groupe")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.mypath = dir
+            TORVATRO.ModulepublicDeclarations.listmap.Clear()
+            CType(Carte().Controls.Find("CB_Reference_Grain_Int", True)(0), Windows.Forms.ComboBox).SelectedIndex = 0
+            Call New TORVATRO.Grain_Detection().detectgr(False, False, False, False)
+            Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+            Dim f = CType(formes.GetType().GetProperty("EBSD_export_maps").GetValue(formes), Windows.Forms.Form)
+            f.Show()
+            CType(f.Controls.Find("RB_On_grains", True)(0), Windows.Forms.RadioButton).Checked = True
+            Dim tree = CType(f.Controls.Find("TreeView_Export_file", True)(0), Windows.Forms.TreeView)
+            tree.Nodes.Cast(Of Windows.Forms.TreeNode).Single(Function(n) n.Text = "Number of Neighbors").Checked = True
+            tree.Nodes.Cast(Of Windows.Forms.TreeNode).Single(Function(n) n.Text = "Surfaces").Checked = True
+            Dim txt = IO.Path.Combine(dir, "grains.txt")
+            Dim t = Repond(txt)
+            f.GetType().GetMethod("btn_export_Click", Tous).Invoke(f, {Nothing, EventArgs.Empty})
+            t.Stop()
+            f.Close()
+            Dim lignes = File.ReadAllLines(txt)
+            ' Two grains of six 1 x 1 pixels, each the other's only neighbour.
+            Assert.Equal({"1" & vbTab & "1" & vbTab & "6", "2" & vbTab & "1" & vbTab & "6"}, lignes.SkipWhile(Function(l) l <> "DATA BEGIN").Skip(1).ToArray())
         Finally
             Directory.Delete(dir, True)
         End Try
