@@ -155,7 +155,7 @@ Partial Public Class EBSD_Imports
 
         Next
 
-        If Me.RB_button_X_first.Checked Then
+        If Me.RB_button_Y_first.Checked Then
             Dim ypix As Integer, xpix As Integer
             Dim celltext(nbpix - 1) As String
             Dim rang As Integer

@@ -202,4 +202,55 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' Job 20: a custom tab-separated .txt map, its columns, grid and phase typed in the import window.
+    ' Its pixels come X first, the window's default, which had been read as if Y came first.
+    <Fact>
+    Public Sub CustomTxtMapIsImportedFromTheColumnsChosen()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim txt = IO.Path.Combine(dir, "grains.txt")
+            Dim lines As New List(Of String) From {"Phase" & vbTab & "Euler1" & vbTab & "Euler2" & vbTab & "Euler3" & vbTab & "MAD" & vbTab & "BC" & vbTab & "BS"}
+            For y = 0 To 2
+                For x = 0 To 3
+                    lines.Add(String.Join(vbTab, "1", If(x < 2, "10" & vbTab & "20" & vbTab & "30", "120" & vbTab & "45" & vbTab & "60"), "0.5", 100 + 10 * x, "200"))
+                Next
+            Next
+            File.WriteAllLines(txt, lines)
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = txt
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_TXT_header(txt, dir, "grains__")
+            Dim tb = Function(nom As String) CType(import.Controls.Find(nom, True)(0), Windows.Forms.TextBox)
+            tb("TextBoxNbLineHeader").Text = "1"
+            import.GetType().GetMethod("TextBoxNbLineHeader_Leave", Tous).Invoke(import, {Nothing, EventArgs.Empty})
+            Dim sep = CType(import.Controls.Find("CB_separator", True)(0), Windows.Forms.ComboBox)
+            sep.SelectedItem = sep.Items(1)
+            Dim col = 0
+            For Each nud In {"NUDPhase", "NUDEuler1", "NUDEuler2", "NUDEuler3", "NUDMAD", "NUDBC", "NUDBS"}
+                col += 1
+                CType(import.Controls.Find(nud, True)(0), Windows.Forms.NumericUpDown).Value = col
+            Next
+            tb("TBoxNbX").Text = "4" : tb("TBoxNbY").Text = "3" : tb("TBoxStepX").Text = "1" : tb("TBoxStepY").Text = "1" : tb("TBoxNbPhase").Text = "1"
+            Dim phases = CType(import.Controls.Find("DGW_Phases", True)(0), Windows.Forms.DataGridView)
+            Dim cell = 0
+            For Each v In {"2.866", "2.866", "2.866", "90", "90", "90", "229", "Iron bcc"}
+                phases.Rows(cell).Cells(0).Value = v
+                cell += 1
+            Next
+            Dim map As TORVATRO.EBSD = import.read_TXT_file_to_EBSD(txt)
+
+            Assert.Equal(4, map.NbpixX)
+            Assert.Equal(3, map.NbpixY)
+            Assert.Equal(1.0F, map.Phase(3, 2))
+            Assert.Equal(CSng(120 * Math.PI / 180), map.Phi1(3, 2), 4)
+            Assert.Equal(CSng(20 * Math.PI / 180), map.Phi0(0, 1), 4)
+            Assert.Equal(130.0F, map.BC(3, 0))
+            Assert.Equal("Iron bcc", map.les_phases(0).Nom.Trim())
+            Assert.Equal(229, map.les_phases(0).Spatial_Grp)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
