@@ -29,7 +29,7 @@ Public Class EbsdImportsExportsJobTests
         Return l
     End Function
 
-    ' Answers the save dialog (its name box holds the default name) with saveAs and closes the messages, on the tick after each is seen.
+    ' Answers the save dialog (its name box holds the default name) with saveAs and answers the messages No, on the tick after each is seen.
     Private Shared Function Repond(saveAs As String) As Windows.Forms.Timer
         Dim vus As New HashSet(Of Windows.Forms.Form)
         Dim t As New Windows.Forms.Timer With {.Interval = 400}
@@ -44,7 +44,7 @@ Public Class EbsdImportsExportsJobTests
                         nom.Text = saveAs
                         save.PerformClick()
                     Else
-                        f.DialogResult = Windows.Forms.DialogResult.Yes
+                        f.DialogResult = Windows.Forms.DialogResult.No
                         f.Close()
                     End If
                 Next
@@ -249,6 +249,38 @@ Public Class EbsdImportsExportsJobTests
             Assert.Equal(130.0F, map.BC(3, 0))
             Assert.Equal("Iron bcc", map.les_phases(0).Nom.Trim())
             Assert.Equal(229, map.les_phases(0).Spatial_Grp)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Job 73: the pixel orientations of phase 1 saved as an h5atex orientation list.
+    <Fact>
+    Public Sub PixelOrientationsSavedAsOrientationList()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", ImportAng(dir), False)
+            Run("Public_Functions", "read_space_groupe")
+            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            map.findminmax()
+            Dim f = Carte()
+            CType(f.Controls.Find("RB_export_to_h5atex", True)(0), Windows.Forms.RadioButton).Checked = True
+            CType(f.Controls.Find("CB_export_orli_grain", True)(0), Windows.Forms.CheckBox).Checked = False
+            CType(f.Controls.Find("NUD_export_orli_phase", True)(0), Windows.Forms.NumericUpDown).Value = 1
+            Dim nbor = CType(f.Controls.Find("NUD_export_nbor", True)(0), Windows.Forms.NumericUpDown)
+            nbor.Maximum = map.nbpix
+            nbor.Value = map.nbpix
+            Dim orli = IO.Path.Combine(dir, "liste.h5atex")
+            Dim t = Repond(orli)
+            f.GetType().GetMethod("btn_export_to_Click", Tous).Invoke(f, {Nothing, EventArgs.Empty})
+            t.Stop()
+
+            Dim liste As TORVATRO.ORLI = Run("TORVATRO_HDF5", "read_torvatro_hdf5_ORLI", orli, "1_ORLI", False)
+            Assert.Equal(12, liste.nbpoint_orli)
+            Assert.Equal(0.17453F, liste.phi1(0), 4)
+            Assert.Equal(2.0944F, liste.phi1(11), 4)
         Finally
             Directory.Delete(dir, True)
         End Try
