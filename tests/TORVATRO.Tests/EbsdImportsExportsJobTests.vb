@@ -285,4 +285,45 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' Job 20: an Oxford Channel 5 map, its .cpr description and its 9-field binary .crc records.
+    <Fact>
+    Public Sub CprCrcMapIsReadIntoAnEbsdMap()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim cpr = IO.Path.Combine(dir, "grains.cpr")
+            File.WriteAllLines(cpr, {"[General]", "Version=5.0", "JobMode=RegularGrid", "[Job]", "NoOfPoints=12", "xCells=4", "yCells=3", "GridDistX=1", "GridDistY=1",
+                "Coverage=100", "Magnification=100", "kV=20", "TiltAngle=70", "TiltAxis=0", "[Acquisition Surface]", "Euler1=0", "Euler2=0", "Euler3=0",
+                "[Fields]", "Count=9", "Field1=3", "Field2=4", "Field3=5", "Field4=6", "Field5=7", "Field6=8", "Field7=10", "Field8=11", "Field9=12",
+                "[Phases]", "Count=1", "[Phase1]", "StructureName=Iron bcc", "a=2.866", "b=2.866", "c=2.866", "alpha=90", "beta=90", "gamma=90", "LaueGroup=11", "SpaceGroup=229"})
+            Using w As New BinaryWriter(File.Create(IO.Path.Combine(dir, "grains.crc")))
+                For y = 0 To 2
+                    For x = 0 To 3
+                        w.Write(CByte(1))
+                        For Each a In If(x < 2, {10, 20, 30}, {120, 45, 60})
+                            w.Write(CSng(a * Math.PI / 180))
+                        Next
+                        w.Write(0.5F) : w.Write(CByte(100 + 10 * x)) : w.Write(CByte(200)) : w.Write(CByte(0)) : w.Write(CByte(0)) : w.Write(0.0F)
+                    Next
+                Next
+            End Using
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = cpr
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CPR_header(cpr, dir, "grains__")
+            Dim map As TORVATRO.EBSD = import.read_CRC_file_to_EBSD(cpr)
+
+            Assert.Equal(4, map.NbpixX)
+            Assert.Equal(3, map.NbpixY)
+            Assert.Equal(1.0F, map.Phase(3, 2))
+            Assert.Equal(CSng(120 * Math.PI / 180), map.Phi1(3, 2), 4)
+            Assert.Equal(CSng(20 * Math.PI / 180), map.Phi0(0, 1), 4)
+            Assert.Equal(130.0F, map.BC(3, 0))
+            Assert.Equal("iron bcc", map.les_phases(0).Nom.Trim())
+            Assert.Equal(229, map.les_phases(0).Spatial_Grp)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
