@@ -84,15 +84,25 @@ Public Class EbsdImportsExportsJobTests
         Return path
     End Function
 
-    ' Job 20: an EDAX .ang map read by the import window, saved as .h5atex and opened again.
+    ' Job 20: an EDAX .ang map read by the import window, made a TORVATRO file and opened again.
     <Fact>
     Public Sub AngMapIsImportedSavedAndReopened()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
         Try
-            Run("TORVATRO_HDF5", "Save_un_dataset_h5", ImportAng(dir), False)
+            Dim ang = WriteAng(IO.Path.Combine(dir, "grains.ang"))
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_ANG_header(ang, dir, "grains__")
+            ' "Create TORVATRO file", saved where the user says.
+            Dim h5 = IO.Path.Combine(dir, "carte.h5atex")
+            Dim t = Repond(h5)
+            import.GetType().GetMethod("Btn_noisered_Click", Tous).Invoke(import, {Nothing, EventArgs.Empty})
+            t.Stop()
             Run("Public_Functions", "read_space_groupe")
-            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", h5, "1_EBSD")
 
             Assert.Equal(4, map.NbpixX)
             Assert.Equal(3, map.NbpixY)
