@@ -126,6 +126,7 @@ Public Class EbsdImportsExportsJobTests
             Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
             TORVATRO.ModulepublicDeclarations.lo_EBSD = map
             map.findminmax()
+            map.Magnification = 250
             Dim f = Carte()
             CType(f.Controls.Find("RB_export_to_ctf", True)(0), Windows.Forms.RadioButton).Checked = True
             CType(f.Controls.Find("NUD_export_orli_phase", True)(0), Windows.Forms.NumericUpDown).Value = 1
@@ -143,6 +144,8 @@ Public Class EbsdImportsExportsJobTests
             Assert.Equal(2.0944F, back.Phi1(3, 2), 3)
             Assert.Equal(0.34907F, back.Phi0(0, 1), 3)
             Assert.Equal("Iron", back.les_phases(0).Nom.Trim())
+            ' The acquisition line gives each key its value in the next field.
+            Assert.Equal(250.0F, back.Magnification)
         Finally
             Directory.Delete(dir, True)
         End Try
