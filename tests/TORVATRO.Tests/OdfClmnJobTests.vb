@@ -15,7 +15,7 @@ Public Class OdfClmnJobTests
     Private Shared ReadOnly Valeurs As String() = {"1.2", "0.4", "-0.2", "-0.8", "0.3", "0.1", "-0.1", "0.9", "-0.2", "0.15", "0.05", "-0.05"}
     Private Shared ReadOnly Coefficients As String = "cube texture sample" & vbLf & "    8    1    4    2   12    0" & vbLf & " 1.0" & vbLf & String.Join(vbLf, Valeurs) & vbLf
 
-    Private Shared Iterator Function Descendants(c As Control) As IEnumerable(Of Control)
+    Friend Shared Iterator Function Descendants(c As Control) As IEnumerable(Of Control)
         For Each k As Control In c.Controls
             Yield k
             For Each d In Descendants(k)
@@ -24,7 +24,7 @@ Public Class OdfClmnJobTests
         Next
     End Function
 
-    Private Shared Function Repond(fichiers As Queue(Of String), dit As List(Of String)) As Timer
+    Friend Shared Function Repond(fichiers As Queue(Of String), dit As List(Of String)) As Timer
         Dim vus As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 400}
         AddHandler t.Tick,

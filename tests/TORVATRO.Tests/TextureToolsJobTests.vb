@@ -4,45 +4,11 @@ Imports System.Windows.Forms
 
 ' Jobs 101, 105 and 106: an orientation list imported from a text file through MAIN's "Orientation
 ' List" button, and two orientation lists merged ("Textures Merging") and correlated ("Textures
-' Correlation"). A timer answers the modal dialogs as OdfClmnJobTests does.
+' Correlation"). OdfClmnJobTests' timer answers the modal dialogs.
 <Collection("Fenetres modales")>
 Public Class TextureToolsJobTests
 
     Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    Private Shared Iterator Function Descendants(c As Control) As IEnumerable(Of Control)
-        For Each k As Control In c.Controls
-            Yield k
-            For Each d In Descendants(k)
-                Yield d
-            Next
-        Next
-    End Function
-
-    Private Shared Function Repond(fichiers As Queue(Of String), dit As List(Of String)) As Timer
-        Dim vus As New HashSet(Of Form)
-        Dim t As New Timer With {.Interval = 400}
-        AddHandler t.Tick,
-            Sub()
-                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
-                    If vus.Add(f) Then Continue For
-                    Dim cs = Descendants(f).ToList()
-                    Dim nom = cs.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                    Dim ok = cs.OfType(Of Button)().FirstOrDefault(Function(b) {"Open", "Save"}.Contains(b.Text.Replace("&", "")))
-                    If nom IsNot Nothing AndAlso ok IsNot Nothing AndAlso fichiers.Count > 0 Then
-                        nom.Text = fichiers.Dequeue()
-                        ok.PerformClick()
-                    Else
-                        Dim textes = cs.Select(Function(c) c.Text).Concat(f.GetType().GetFields(Tous).Where(Function(x) x.FieldType Is GetType(String)).Select(Function(x) CStr(x.GetValue(f)))).Where(Function(s) Not String.IsNullOrEmpty(s)).ToList()
-                        dit.AddRange(textes)
-                        f.DialogResult = If(textes.Any(Function(s) s.Contains("do you want to open it")), DialogResult.Yes, DialogResult.No)
-                        f.Close()
-                    End If
-                Next
-            End Sub
-        t.Start()
-        Return t
-    End Function
 
     ' Writes ORLI data sets (as many as fois) of a cubic phase with the program's own writer.
     Private Shared Sub Ecrit_Orli(chemin As String, phi1 As Single(), volfrac As Single(), Optional origine As String = "test", Optional fois As Integer = 1)
@@ -94,7 +60,7 @@ Public Class TextureToolsJobTests
                                   "100" & vbTab & "45" & vbTab & "60" & vbTab & "2" & vbLf & "-90" & vbTab & "90" & vbTab & "5" & vbTab & "1" & vbLf)
                 Dim dit As New List(Of String)
                 Dim main As New TORVATRO.MAIN()
-                Using t = Repond(New Queue(Of String)({txt}), dit)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({txt}), dit)
                     main.GetType().GetMethod("Btn_Open_ORLI_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
                     Application.DoEvents()
                 End Using
@@ -105,7 +71,7 @@ Public Class TextureToolsJobTests
                 For Each c In {"NUDEuler1", "NUDEuler2", "NUDEuler3", "NUDMAD"}.Select(Function(n, i) (n, i))
                     CType(Controle("import_ORLI", c.n), NumericUpDown).Value = c.i + 1
                 Next
-                Using t = Repond(New Queue(Of String)({h5}), dit)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({h5}), dit)
                     CType(Controle("import_ORLI", "btn_run"), Button).PerformClick()
                     Application.DoEvents()
                 End Using
@@ -132,7 +98,7 @@ Public Class TextureToolsJobTests
                 Dim dit As New List(Of String)
                 Dim main As New TORVATRO.MAIN()
                 main.GetType().GetMethod("btn_tools_merge_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
-                Using t = Repond(New Queue(Of String)({a, b, c}), dit)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({a, b, c}), dit)
                     CType(Controle("MERGE", "btn_load_merge1"), Button).PerformClick()
                     CType(Controle("MERGE", "btn_load_merge2"), Button).PerformClick()
                     CType(Controle("MERGE", "NUD_MRG_Data2"), NumericUpDown).Value = 2
@@ -160,7 +126,7 @@ Public Class TextureToolsJobTests
                 Dim dit As New List(Of String)
                 Dim main As New TORVATRO.MAIN()
                 main.GetType().GetMethod("btn_tools_merge_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
-                Using t = Repond(New Queue(Of String)({a, b}), dit)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({a, b}), dit)
                     CType(Controle("MERGE", "btn_load_merge1"), Button).PerformClick()
                     CType(Controle("MERGE", "btn_load_merge2"), Button).PerformClick()
                     Application.DoEvents()
@@ -186,7 +152,7 @@ Public Class TextureToolsJobTests
                 CType(Controle("COMPARE", "NUD_rang_pair_Compare"), NumericUpDown).Value = 8
                 CType(Controle("COMPARE", "NUD_rang_impair_Compare"), NumericUpDown).Value = 7
                 Dim png = Path.Combine(dossier, "correlation.png")
-                Using t = Repond(New Queue(Of String)({a, b, png}), dit)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({a, b, png}), dit)
                     CType(Controle("COMPARE", "btn_data1"), Button).PerformClick()
                     CType(Controle("COMPARE", "btn_data2"), Button).PerformClick()
                     CType(Controle("COMPARE", "Btn_Compare_Exe"), Button).PerformClick()
