@@ -470,7 +470,7 @@ Partial Class PROF_Austenite
         Me.Nud_Distance_Detec_Sample.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Nud_Distance_Detec_Sample.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
         Me.Nud_Distance_Detec_Sample.Location = New System.Drawing.Point(103, 161)
-        Me.Nud_Distance_Detec_Sample.Maximum = New Decimal(New Integer() {90, 0, 0, 0})
+        Me.Nud_Distance_Detec_Sample.Maximum = New Decimal(New Integer() {6000, 0, 0, 0})
         Me.Nud_Distance_Detec_Sample.Name = "Nud_Distance_Detec_Sample"
         Me.Nud_Distance_Detec_Sample.Size = New System.Drawing.Size(67, 20)
         Me.Nud_Distance_Detec_Sample.TabIndex = 438
