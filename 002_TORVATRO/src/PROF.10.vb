@@ -131,45 +131,45 @@ Partial Public Class PROF
         Dim coma As String = CStr(Chr(44))
         Dim Mon_fichier_en_cours_JSON = New System.IO.StreamWriter(Nom_Fichier)
 
-        Mon_fichier_en_cours_JSON.WriteLine("{" & CStr(Chr(34)) + "Main header" + CStr(Chr(34)) + "{")
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "scan type" + CStr(Chr(34)) + CStr(type_scan) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "goniometer" + CStr(Chr(34)) + CStr(type_gonio) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "optics" + CStr(Chr(34)) + CStr(type_optics) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "detector" + CStr(Chr(34)) + CStr(type_detector) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Sample" + CStr(Chr(34)) + CStr(Chr(34)) + New String(Commentaires) + CStr(Chr(34)) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Date" + CStr(Chr(34)) + CStr(Chr(34)) + New String(Datte) + CStr(Chr(34)) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Time" + CStr(Chr(34)) + CStr(Chr(34)) + New String(Heure) + CStr(Chr(34)) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Sample" + CStr(Chr(34)) + CStr(Chr(34)) + New String(Echantillon) + CStr(Chr(34)) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda" + CStr(Chr(34)) + Long_Onde_Moy.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda_Ka1" + CStr(Chr(34)) + Long_Onde_Ka1.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda_Ka2" + CStr(Chr(34)) + Long_Onde_Ka2.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda_Kb" + CStr(Chr(34)) + Long_Onde_Kb.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Ka1_Ka2 ration" + CStr(Chr(34)) + Ratio_Long_Onde.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Units" + CStr(Chr(34)) + CStr(Chr(34)) + New String(Unite_Long_Onde) + CStr(Chr(34)) + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Voltage" + CStr(Chr(34)) + kV.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Current" + CStr(Chr(34)) + mA.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine("{" & CStr(Chr(34)) + "Main header" + CStr(Chr(34)) + ":{")
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "scan type" + CStr(Chr(34)) + ":" + CStr(type_scan) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "goniometer" + CStr(Chr(34)) + ":" + CStr(type_gonio) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "optics" + CStr(Chr(34)) + ":" + CStr(type_optics) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "detector" + CStr(Chr(34)) + ":" + CStr(type_detector) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Sample" + CStr(Chr(34)) + ":" + CStr(Chr(34)) + New String(Commentaires) + CStr(Chr(34)) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Date" + CStr(Chr(34)) + ":" + CStr(Chr(34)) + New String(Datte) + CStr(Chr(34)) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Time" + CStr(Chr(34)) + ":" + CStr(Chr(34)) + New String(Heure) + CStr(Chr(34)) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Sample" + CStr(Chr(34)) + ":" + CStr(Chr(34)) + New String(Echantillon) + CStr(Chr(34)) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda" + CStr(Chr(34)) + ":" + Long_Onde_Moy.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda_Ka1" + CStr(Chr(34)) + ":" + Long_Onde_Ka1.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda_Ka2" + CStr(Chr(34)) + ":" + Long_Onde_Ka2.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Lambda_Kb" + CStr(Chr(34)) + ":" + Long_Onde_Kb.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Ka1_Ka2 ration" + CStr(Chr(34)) + ":" + Ratio_Long_Onde.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Units" + CStr(Chr(34)) + ":" + CStr(Chr(34)) + New String(Unite_Long_Onde) + CStr(Chr(34)) + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Voltage" + CStr(Chr(34)) + ":" + kV.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Current" + CStr(Chr(34)) + ":" + mA.ToString + coma)
 
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Phases" + CStr(Chr(34)) + "[")
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Phases" + CStr(Chr(34)) + ":[")
 
         ' The loop stops one short so that only the last phase lacks a trailing comma. les_Phases
         ' must hold at least one phase, since the last one is read at Count − 1.
         For i = 1 To les_Phases.Count - 1
             Dim UnePhase As Structure_Phase = les_Phases(i - 1)
-            Mon_fichier_en_cours_JSON.WriteLine("{" + CStr(Chr(34)) + "a" + CStr(Chr(34)) + UnePhase.latt_a.ToString + coma + CStr(Chr(34)) + "b" + CStr(Chr(34)) + UnePhase.Latt_b.ToString + coma + CStr(Chr(34)) + "c" + CStr(Chr(34)) + ":" + UnePhase.latt_c.ToString + coma + CStr(Chr(34)) + "alpha" + CStr(Chr(34)) + UnePhase.latt_al.ToString + coma + CStr(Chr(34)) + "beta" + CStr(Chr(34)) + UnePhase.latt_be.ToString + coma + CStr(Chr(34)) + "gamma" + CStr(Chr(34)) + ":" + UnePhase.latt_ga.ToString + "}" + coma)
+            Mon_fichier_en_cours_JSON.WriteLine("{" + CStr(Chr(34)) + "a" + CStr(Chr(34)) + ":" + UnePhase.latt_a.ToString + coma + CStr(Chr(34)) + "b" + CStr(Chr(34)) + ":" + UnePhase.Latt_b.ToString + coma + CStr(Chr(34)) + "c" + CStr(Chr(34)) + ":" + UnePhase.latt_c.ToString + coma + CStr(Chr(34)) + "alpha" + CStr(Chr(34)) + ":" + UnePhase.latt_al.ToString + coma + CStr(Chr(34)) + "beta" + CStr(Chr(34)) + ":" + UnePhase.latt_be.ToString + coma + CStr(Chr(34)) + "gamma" + CStr(Chr(34)) + ":" + UnePhase.latt_ga.ToString + "}" + coma)
         Next
         i = les_Phases.Count
         Dim UnePhase1 As Structure_Phase = les_Phases(i - 1)
-        Mon_fichier_en_cours_JSON.WriteLine("{" + CStr(Chr(34)) + "a" + CStr(Chr(34)) + UnePhase1.latt_a.ToString + coma + CStr(Chr(34)) + "b" + CStr(Chr(34)) + UnePhase1.Latt_b.ToString + coma + CStr(Chr(34)) + "c" + CStr(Chr(34)) + ":" + UnePhase1.latt_c.ToString + coma + CStr(Chr(34)) + "alpha" + CStr(Chr(34)) + UnePhase1.latt_al.ToString + coma + CStr(Chr(34)) + "beta" + CStr(Chr(34)) + UnePhase1.latt_be.ToString + coma + CStr(Chr(34)) + "gamma" + CStr(Chr(34)) + ":" + UnePhase1.latt_ga.ToString + "}")
+        Mon_fichier_en_cours_JSON.WriteLine("{" + CStr(Chr(34)) + "a" + CStr(Chr(34)) + ":" + UnePhase1.latt_a.ToString + coma + CStr(Chr(34)) + "b" + CStr(Chr(34)) + ":" + UnePhase1.Latt_b.ToString + coma + CStr(Chr(34)) + "c" + CStr(Chr(34)) + ":" + UnePhase1.latt_c.ToString + coma + CStr(Chr(34)) + "alpha" + CStr(Chr(34)) + ":" + UnePhase1.latt_al.ToString + coma + CStr(Chr(34)) + "beta" + CStr(Chr(34)) + ":" + UnePhase1.latt_be.ToString + coma + CStr(Chr(34)) + "gamma" + CStr(Chr(34)) + ":" + UnePhase1.latt_ga.ToString + "}")
         Mon_fichier_en_cours_JSON.WriteLine("]" + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Radius" + CStr(Chr(34)) + Rayon_gonio.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio X" + CStr(Chr(34)) + X_gonio.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Y" + CStr(Chr(34)) + Y_gonio.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Z" + CStr(Chr(34)) + Z_gonio.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Osc. X" + CStr(Chr(34)) + Osc_X_gonio.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Osc. Y" + CStr(Chr(34)) + Osc_Y_gonio.ToString + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Osc. Z" + CStr(Chr(34)) + Osc_Z_gonio.ToString)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Radius" + CStr(Chr(34)) + ":" + Rayon_gonio.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio X" + CStr(Chr(34)) + ":" + X_gonio.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Y" + CStr(Chr(34)) + ":" + Y_gonio.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Z" + CStr(Chr(34)) + ":" + Z_gonio.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Osc. X" + CStr(Chr(34)) + ":" + Osc_X_gonio.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Osc. Y" + CStr(Chr(34)) + ":" + Osc_Y_gonio.ToString + coma)
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "Gonio Osc. Z" + CStr(Chr(34)) + ":" + Osc_Z_gonio.ToString)
         Mon_fichier_en_cours_JSON.WriteLine("}" + coma)
-        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "scans" + CStr(Chr(34)) + "[")
+        Mon_fichier_en_cours_JSON.WriteLine(CStr(Chr(34)) + "scans" + CStr(Chr(34)) + ":[")
 
         ' Dernier is True only for the last scan, and les_scans must not be empty.
         Dim Dernier As Boolean = False
@@ -179,7 +179,7 @@ Partial Public Class PROF
         Dernier = True
         i = les_scans.Count - 1
         les_scans(i).write_JSON(Mon_fichier_en_cours_JSON, Dernier)
-        Mon_fichier_en_cours_JSON.WriteLine("}")
+        Mon_fichier_en_cours_JSON.WriteLine("]}")
         Mon_fichier_en_cours_JSON.Close()
         Mon_fichier_en_cours_JSON.Dispose()
     End Sub

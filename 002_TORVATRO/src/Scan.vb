@@ -952,20 +952,20 @@ Public Class Scan
         FILE_JSON.WriteLine(Chr(34) & "optics" & Chr(34) & ":" & type_optics & sep)
         FILE_JSON.WriteLine(Chr(34) & "detector" & Chr(34) & ":" & type_detector & sep)
 
-        ' Concatenating a Char array with & turns it into a String of all its characters,
-        ' including any padding.
-        FILE_JSON.WriteLine(Chr(34) & "Sample" & Chr(34) & ":" & Chr(34) & Commentaires & Chr(34) & sep)
-        FILE_JSON.WriteLine(Chr(34) & "Date" & Chr(34) & ":" & Chr(34) & Datte & Chr(34) & sep)
-        FILE_JSON.WriteLine(Chr(34) & "Time" & Chr(34) & ":" & Chr(34) & Heure & Chr(34) & sep)
+        ' The Char arrays are written without their Chr(0) padding, which JSON does not allow
+        ' in a string.
+        FILE_JSON.WriteLine(Chr(34) & "Sample" & Chr(34) & ":" & Chr(34) & New String(Commentaires).Replace(Chr(0), "") & Chr(34) & sep)
+        FILE_JSON.WriteLine(Chr(34) & "Date" & Chr(34) & ":" & Chr(34) & New String(Datte).Replace(Chr(0), "") & Chr(34) & sep)
+        FILE_JSON.WriteLine(Chr(34) & "Time" & Chr(34) & ":" & Chr(34) & New String(Heure).Replace(Chr(0), "") & Chr(34) & sep)
 
-        FILE_JSON.WriteLine(Chr(34) & "Sample" & Chr(34) & ":" & Chr(34) & Echantillon & Chr(34) & sep)
+        FILE_JSON.WriteLine(Chr(34) & "Sample" & Chr(34) & ":" & Chr(34) & New String(Echantillon).Replace(Chr(0), "") & Chr(34) & sep)
         FILE_JSON.WriteLine(Chr(34) & "Lambda" & Chr(34) & ":" & Long_Onde_Moy.ToString & sep)
         FILE_JSON.WriteLine(Chr(34) & "Lambda_Ka1" & Chr(34) & ":" & Long_Onde_Ka1.ToString & sep)
         FILE_JSON.WriteLine(Chr(34) & "Lambda_Ka2" & Chr(34) & ":" & Long_Onde_Ka2.ToString & sep)
         FILE_JSON.WriteLine(Chr(34) & "Lambda_Kb" & Chr(34) & ":" & Long_Onde_Kb.ToString & sep)
         FILE_JSON.WriteLine(Chr(34) & "Ka1_Ka2 ration" & Chr(34) & ":" & Ratio_Long_Onde.ToString & sep)
 
-        FILE_JSON.WriteLine(Chr(34) & "Units" & Chr(34) & ":" & Chr(34) & Unite_Long_Onde & Chr(34) & sep)
+        FILE_JSON.WriteLine(Chr(34) & "Units" & Chr(34) & ":" & Chr(34) & New String(Unite_Long_Onde).Replace(Chr(0), "") & Chr(34) & sep)
 
         FILE_JSON.WriteLine(Chr(34) & "Voltage" & Chr(34) & ":" & kV.ToString & sep)
         FILE_JSON.WriteLine(Chr(34) & "Current" & Chr(34) & ":" & mA.ToString & sep)
@@ -1140,7 +1140,7 @@ Public Class Scan
         FILE_JSON.WriteLine("{" & Chr(34) & "X" & Chr(34) & ":" & Math.Round(Deux_theta(i), 3).ToString & "," & Chr(34) & "Y" & Chr(34) & ":" & X_intensTOUT(i).ToString & "}")
         FILE_JSON.WriteLine("]")
         If dernier_scan Then
-            FILE_JSON.WriteLine("}]")
+            FILE_JSON.WriteLine("}")
         Else
             FILE_JSON.WriteLine("}" & sep)
         End If
