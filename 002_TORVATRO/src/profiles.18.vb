@@ -503,8 +503,8 @@ piii88:
         Dim writeSum As StreamWriter
         ' An existing _SUM.txt is overwritten.
         writeSum = New StreamWriter(DirName_TORVATRO + "\" + FileSansExt + "_SUM.txt")
-        writeSum.WriteLine("Sum from profile " + NUD_MinVal.Value.ToString + " to " + NUD_MaxVal.Value.ToString)
-        writeSum.WriteLine("2theta(°)  /  Sum  /  Profile n°: " + NUD_prof_nbpeak.Value.ToString)
+        writeSum.WriteLine("Sum from profile 1 to " + lo_PROF.Nb_Scans.ToString)
+        writeSum.WriteLine("2theta(°)  /  Sum  /  Profile n°: " + NUD_profil.Value.ToString)
         ' The row count comes from lo_PROF.Nb_Donnees_lu, so the sum and the selected scan must
         ' each hold that many points.
         For i = 0 To lo_PROF.Nb_Donnees_lu - 1
