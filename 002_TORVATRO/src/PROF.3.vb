@@ -204,20 +204,8 @@ Partial Public Class PROF
             FileGet(Num_Fich, Unite_Long_Onde(i))
         Next
         Remplace_Ctl_ASCII(Unite_Long_Onde)
-        ' A unit containing "A" is treated as angstrom and converted to nanometres, for example
-        ' 1.5406 becomes 0.15406. The ratios have no unit, so they stay unscaled. The unit is
-        ' rewritten as "nm" padded with Chr(0), so later readers see nanometres.
-        If InStr(Unite_Long_Onde(0) & Unite_Long_Onde(1) & Unite_Long_Onde(2) & Unite_Long_Onde(3), "A") > 0 Then
-
-            Long_Onde_Moy /= 10
-            Long_Onde_Ka1 /= 10
-            Long_Onde_Ka2 /= 10
-            Long_Onde_Kb /= 10
-            Unite_Long_Onde(0) = "n"
-            Unite_Long_Onde(1) = "m"
-            Unite_Long_Onde(2) = Chr(0)
-            Unite_Long_Onde(3) = Chr(0)
-        End If
+        ' The wavelengths are kept in Å as the file gives them: every reader of Long_Onde_Moy
+        ' takes Å and divides by 10 itself, as for the .xrdml and text files.
         FileGet(Num_Fich, RES_marge_beta)
         Ratio_Long_Onde_Beta = RES_marge_beta
 
@@ -434,8 +422,7 @@ Partial Public Class PROF
                 .ROI_Indice_fin = .Nb_Donnees_lu
                 .Deux_theta_Offset = 0
 
-                ' Each scan gets the wavelengths after the unit conversion, so they are in
-                ' nanometres whenever the file used angstrom.
+                ' Each scan gets the wavelengths as read, in Å.
                 .Long_Onde_Moy = Long_Onde_Moy
                 .Long_Onde_Ka1 = Long_Onde_Ka1
                 .Long_Onde_Ka2 = Long_Onde_Ka2
