@@ -1,0 +1,207 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports System.Xml.Linq
+
+' Faults of the X-ray profile jobs, met from MAIN ▸ Import data ▸ X-Ray Diffraction Profiles with a
+' PANalytical .xrdml and a Bruker RAW1.01 file of five aluminium (422) scans at ψ = 0/20/30/40/50°
+' (Cu, goniometer radius 240 mm, peaks built with σ = −200 MPa, E = 70 GPa, ν = 0.33). A timer
+' answers the dialogs as a user does: the .h5atex name to the save dialog, OK to the program's
+' messages (their texts are kept), and closes Mono's message boxes.
+Public Class ProfilesFaultsTests
+    Implements IDisposable
+
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Private Shared ReadOnly Psis As Integer() = {0, 20, 30, 40, 50}
+    Private ReadOnly dossier As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+    Private ReadOnly fichiers As New Queue(Of String)
+    Private ReadOnly dit As New List(Of String)
+    Private ReadOnly fautes As New List(Of String)
+    Private ReadOnly garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
+    Private ReadOnly minuterie As New Timer With {.Interval = 200}
+
+    Public Sub New()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = New Drawing.Color(23) {}
+        Directory.CreateDirectory(dossier)
+        AddHandler Application.ThreadException, garde
+        AddHandler minuterie.Tick, AddressOf Repond
+        minuterie.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        minuterie.Dispose()
+        RemoveHandler Application.ThreadException, garde
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        Directory.Delete(dossier, True)
+    End Sub
+
+    Private Sub Repond(sender As Object, e As EventArgs)
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "DialogForm" Then
+                Dim dlg = f.GetType().GetField("owner", Tous).GetValue(f)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", Tous).GetValue(dlg), ComboBox).Text = fichiers.Dequeue()
+                CType(GetType(FileDialog).GetField("openSaveButton", Tous).GetValue(dlg), Button).PerformClick()
+            ElseIf TypeOf f Is TORVATRO.MessageBox Then
+                dit.Add(Ctrl(Of Label)(f, "Label_info").Text)
+                Ctrl(Of Button)(f, "btn_OK").PerformClick()
+            ElseIf f.GetType().Name = "MessageBoxForm" Then
+                dit.Add(CStr(f.GetType().GetField("msgbox_text", Tous).GetValue(f)))
+                f.Close()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function Defaut(nom As String) As Form
+        Dim formes = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", Tous Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formes.GetType().GetProperty(nom).GetValue(formes), Form)
+    End Function
+
+    Private Shared Function Ctrl(Of T As Control)(f As Control, nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    ' A click on a button or menu item of a window, also on its pages that are not shown.
+    Private Shared Sub Clique(f As Form, nom As String)
+        Dim cible = f.GetType().GetProperty(nom, Tous).GetValue(f)
+        Dim base As Type = If(TypeOf cible Is Control, GetType(Control), GetType(ToolStripItem))
+        base.GetMethod("OnClick", Tous).Invoke(cible, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ' Counts at 2θ of the aluminium (422) Kα1 / Kα2 doublet (FWHM 0.3°) at ψ, on 20 counts.
+    Private Shared Function Coups(deuxTheta As Double, psi As Integer) As Single
+        Dim d = 4.0495 / Math.Sqrt(24) * (1 - 1.33 / 70000 * 200 * Math.Sin(psi * Math.PI / 180) ^ 2 + 0.66 / 70000 * 200)
+        Return CSng(20 + {({1.540598, 1000.0}), ({1.544426, 500.0})}.Sum(Function(r) r(1) * Math.Exp(-Math.Log(2) * ((deuxTheta - 360 / Math.PI * Math.Asin(r(0) / 2 / d)) / 0.15) ^ 2)))
+    End Function
+
+    ' One .xrdml file of the five scans, 451 points from 133 to 142° (the reader's grid start +
+    ' n·span/451), ψ given as the scans' Psi axis.
+    Private Function Xrdml() As String
+        Dim x As XNamespace = "http://www.xrdml.com/XRDMeasurement/1.5"
+        Dim pos = Function(axe As String, v As Object) New XElement(x + "positions", New XAttribute("axis", axe), v)
+        Dim doc = New XElement(x + "xrdMeasurements",
+            New XElement(x + "sample", New XElement(x + "id", "AL422"), New XElement(x + "name", "aluminium")),
+            New XElement(x + "xrdMeasurement",
+                New XElement(x + "usedWavelength", New XElement(x + "kAlpha1", "1.540598"), New XElement(x + "kAlpha2", "1.544426"), New XElement(x + "kBeta", "1.39225"), New XElement(x + "ratioKAlpha2KAlpha1", "0.5")),
+                New XElement(x + "incidentBeamPath", New XElement(x + "radius", "240"), New XElement(x + "xRayTube", New XElement(x + "tension", "40"), New XElement(x + "current", "40"), New XElement(x + "anodeMaterial", "Cu"))),
+                New XElement(x + "diffractedBeamPath", New XElement(x + "radius", "240")),
+                Psis.Select(Function(p) New XElement(x + "scan", New XAttribute("status", "Completed"), New XElement(x + "dataPoints",
+                    pos("2Theta", {New XElement(x + "startPosition", "133"), New XElement(x + "endPosition", "142")}),
+                    pos("Omega", {New XElement(x + "startPosition", "66.5"), New XElement(x + "endPosition", "71")}),
+                    pos("Psi", New XElement(x + "commonPosition", p)),
+                    New XElement(x + "intensities", String.Join(" ", Enumerable.Range(0, 451).Select(Function(n) CInt(Coups(133 + n * 9 / 451, p))))))))))
+        Dim f = Path.Combine(dossier, "al.xrdml")
+        doc.Save(f)
+        Return f
+    End Function
+
+    ' The same five scans as a Bruker RAW1.01 file, field by field as PROF.readRAW and
+    ' PROF_Imports.readHeader_Raw read it: 451 points from 133° by 0.02°, scan type 201 (sin²ψ), the
+    ' wavelengths in Å.
+    Private Function Raw() As String
+        Dim f = Path.Combine(dossier, "al.raw")
+        Using w As New BinaryWriter(File.Create(f))
+            Dim zeros = Sub(n As Integer) w.Write(New Byte(n - 1) {})
+            w.Write("RAW1.01".ToCharArray()) : zeros(1)
+            w.Write(1) : w.Write(Psis.Length)
+            zeros(20 + 72 + 218 + 60 + 162)
+            w.Write(40) : w.Write(40) : w.Write(0) : w.Write(0) : w.Write(240.0F) : zeros(40)
+            w.Write("Cu".ToCharArray()) : zeros(6)
+            For Each v In {(1.540598 + 1.544426 * 0.5) / 1.5, 1.540598, 1.544426, 1.39225, 0.5}
+                w.Write(v)
+            Next
+            w.Write("A".ToCharArray()) : zeros(3 + 8 + 44)
+            For Each p In Psis
+                w.Write(0) : w.Write(451) : w.Write(66.5) : w.Write(133.0) : w.Write(CDbl(p)) : zeros(8 * 5 + 24 + 4 + 68)
+                w.Write(201) : zeros(4) : w.Write(0.02) : zeros(8) : w.Write(1.0F) : w.Write(0) : zeros(56) : w.Write(0) : zeros(44)
+                For n = 0 To 450
+                    w.Write(Coups(133 + 0.02 * n, p))
+                Next
+            Next
+        End Using
+        Return f
+    End Function
+
+    ' MAIN ▸ Import data ▸ X-Ray Diffraction Profiles ▸ the maker's button ▸ the file; the .h5atex
+    ' is saved next to it and MAIN opens it in PROFILES.
+    Private Function Importe(bouton As String, fichier As String) As Form
+        Dim main = Defaut("MAIN")
+        main.GetType().GetMethod("Btn_Open_PROF_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
+        Dim imp = Defaut("PROF_Imports")
+        Ctrl(Of Button)(imp, bouton).PerformClick()
+        Dim dlg = CType(imp.GetType().GetField("_OpenFileDialogPROF", Tous).GetValue(imp), OpenFileDialog)
+        dlg.FileName = fichier
+        fichiers.Enqueue(Path.ChangeExtension(fichier, "h5atex"))
+        GetType(FileDialog).GetMethod("OnFileOk", Tous).Invoke(dlg, {New System.ComponentModel.CancelEventArgs()})
+        Application.DoEvents()
+        Return Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "PROFILES")
+    End Function
+
+    ' A JSON object file read as XML by the framework's JSON reader, which takes only well-formed
+    ' JSON but stops at the end of the object: the file must end there too.
+    Private Shared Function Json(fichier As String) As XElement
+        Assert.EndsWith("}", File.ReadAllText(fichier).TrimEnd())
+        Using lu = Runtime.Serialization.Json.JsonReaderWriterFactory.CreateJsonReader(File.ReadAllBytes(fichier), Xml.XmlDictionaryReaderQuotas.Max)
+            Return XElement.Load(lu)
+        End Using
+    End Function
+
+    ' The member of a JSON object by its key (the reader names it by the key, or by an "item"
+    ' attribute when the key is no XML name).
+    Private Shared Function Cle(o As XElement, nom As String) As XElement
+        Return o.Elements().Single(Function(e) If(CStr(e.Attribute("item")), e.Name.LocalName) = nom)
+    End Function
+
+    ' Issue 17, 1: on the .xrdml scans (goniometer radius 240 mm) the austenite window opens and
+    ' goes on to its own check of the phases, where it ended the program before.
+    <Fact>
+    Public Sub AusteniteWindowOpensOnXrdmlScans()
+        Dim pr = Importe("btn_Pana", Xrdml())
+        Clique(pr, "btn_PROF_Austenite")
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.Contains("The lattice parameters found in the data do not match with ferrite or austenite.", dit)
+    End Sub
+
+    ' Issue 17, 2 and 3: "Export sum and current profile" on the .xrdml scans writes a _PROF.JSON
+    ' (header and five scans) and a _SUM.JSON (the summed scan) that a JSON reader takes, and a
+    ' _SUM.txt whose header names the summed profiles and the one in its third column.
+    <Fact>
+    Public Sub ExportsAreJsonAndTheSumNamesItsProfiles()
+        Dim pr = Importe("btn_Pana", Xrdml())
+        Ctrl(Of NumericUpDown)(pr, "NUD_profil").Value = 3
+        Clique(pr, "ExportSumAndCurrentProfileToFileToolStripMenuItem")
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Dim tout = Json(Directory.GetFiles(dossier, "*_PROF.JSON").Single())
+        Assert.Equal("240", Cle(Cle(tout, "Main header"), "Gonio Radius").Value)
+        Assert.Equal({"0", "20", "30", "40", "50"}, Cle(tout, "scans").Elements().Select(Function(sc) Cle(Cle(sc, "Scan header"), "Khi").Value))
+        Assert.All(Cle(tout, "scans").Elements(), Sub(sc) Assert.Equal(451, Cle(sc, "data").Elements().Count()))
+        Assert.Equal(451, Cle(Json(Directory.GetFiles(dossier, "*_SUM.JSON").Single()), "data").Elements().Count())
+        Assert.Equal({"Sum from profile 1 to 5", "2theta(°)  /  Sum  /  Profile n°: 3"}, File.ReadLines(Directory.GetFiles(dossier, "*_SUM.txt").Single()).Take(2))
+    End Sub
+
+    ' Issue 28: the (422) peaks of the RAW file, Gauss-fitted on every scan, give the lattice
+    ' parameter of aluminium (about 0.405 nm, as from .xrdml or text), not a tenth of it; the
+    ' sin²ψ slope, hence the stress, is that of σ = −200 MPa.
+    <Fact>
+    Public Sub RawScansGiveTheLatticeParameterInNanometres()
+        Dim pr = Importe("btn_BRUKER", Raw())
+        Ctrl(Of ComboBox)(pr, "CB_Math_Func_prof").SelectedItem = "Gauss"
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        For Each r In {({"Ph_0", 1D}), ({"h_0", 4D}), ({"k_0", 2D}), ({"l_0", 2D}), ({"pic_end_0", 138.8D}), ({"pic_sta_0", 136.2D}), ({"Interest_max", 142D}), ({"Interest_min", 133D})}
+            Ctrl(Of NumericUpDown)(pr, "NUD_" & r(0)).Value = CDec(r(1))
+        Next
+        Clique(pr, "btn_prof_fit")
+        Clique(pr, "Btn_PROF_Apply_To_All")
+        Clique(pr, "PB_play")
+        Clique(pr, "btn_PROF_Strain")
+        Dim lu = TORVATRO.ModulepublicDeclarations.lo_PROF
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.All(lu.les_scans, Sub(s) Assert.InRange(CDbl(s.Fit_param_a(0)), 0.404, 0.407))
+        Assert.InRange(lu.Les_Strains.Regress_Lin_a(0), -0.0040F, -0.0036F)
+        Assert.True(Defaut("PROF_Strain_Sin2").Visible)
+    End Sub
+
+End Class
