@@ -123,6 +123,8 @@ Partial Public Class import_patterns
             ' ************* On vérifie qu'un fichier de données du même nom n'existe pas déjà *************************
             ' *************************************************************************************************************
 
+            KIKU_fullpath = KIKU_File_Info.folder & KIKU_File_Info.filename_sans_ext & GV_EBSD.Ext_KIKU
+            CALI_fullpath = KIKU_File_Info.folder & KIKU_File_Info.filename_sans_ext & GV_EBSD.Ext_CALI
             If Directory___Check_if_File_Exist(KIKU_fullpath) = True Or Directory___Check_if_File_Exist(CALI_fullpath) = True Then
                 ' Both paths are tested whatever the Kiku_File and Cali_File flags are. Answering
                 ' No stops the import before any export folder is touched.

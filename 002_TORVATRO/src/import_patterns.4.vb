@@ -500,12 +500,15 @@ Partial Public Class import_patterns 'nommage impose pour le bon fonctionement d
             debut_PGB("Writing kiku.torvatro File", 0, 0)
 
             ' Closing number 55 first keeps FileOpen from failing when that number is still open
-            ' from an earlier run.
+            ' from an earlier run; number 66 is the pattern file MAIN.check_if_kiku leaves open, which
+            ' would lock the file being overwritten.
             FileClose(55)
+            FileClose(66)
             FileOpen(55, KIKU_fullpath, OpenMode.Binary)
             ' adresses counts the header bytes as they are written. Strings count as their
-            ' character count and Integers as 4 bytes. The two configuration strings are counted
-            ' as 6 bytes each, so the total matches only when they are six characters long.
+            ' character count and Integers as 4 bytes. The section code takes the 18 characters
+            ' readers take (the last four spell KIKU) and each configuration string the 6 they take,
+            ' so the maker's code is cut to six ("SELBEVEL__" gives "SELBEV").
             Dim adresses As Long = 0
             Dim texte As String = ""
 
@@ -514,14 +517,14 @@ Partial Public Class import_patterns 'nommage impose pour le bon fonctionement d
             FilePut(55, texte)
             adresses = adresses + 8 'ajouter 8 pour le passage à la ligne suivant
 
-            texte = "CODE_TORVATRO_DEB KIKU" 'on va écrire le texte suivant à la fin du fichier
+            texte = "CODE_TORVATRO_KIKU" 'on va écrire le texte suivant à la fin du fichier
             FilePut(55, texte)
             adresses = adresses + 18
 
             FilePut(55, lo_EBSD.lecodefichier)
             adresses = adresses + 4 'ajouter 4 pour les 4 octets du long lecodefichier
 
-            FilePut(55, lo_EBSD.Constructeur_cliches)
+            FilePut(55, lo_EBSD.Constructeur_cliches.Substring(0, 6))
             adresses = adresses + 6
 
             FilePut(55, lo_EBSD.Configuration_cliches)

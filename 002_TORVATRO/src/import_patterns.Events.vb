@@ -3,7 +3,8 @@ Partial Public Class import_patterns
 
     ''' <summary>
     ''' The window opens with no constructor chosen and the option panels hidden; the settings
-    ''' start from the controls as the designer leaves them, then the events are switched on.
+    ''' start from the controls as the designer leaves them and the map's size from the opened map,
+    ''' then the events are switched on.
     ''' </summary>
     Private Sub import_patterns_Load(sender As Object, e As EventArgs) Handles Me.Load
         EventsOn = False
@@ -11,6 +12,9 @@ Partial Public Class import_patterns
         ConstructorCode = ""
         FileType = ""
         SEM_Config = If(RB_Config_TKDonaxis.Checked, "TKDOA_", If(RB_Config_TKDoffaxis.Checked, "TKD___", "EBSD__"))
+        Map_NbPixX = lo_EBSD.NbpixX
+        Map_NbPixY = lo_EBSD.NbpixY
+        Map_Step = lo_EBSD.stepX
         SELBEVEL_Kiku_W = NUD_SELBEVEL_Kiku_W.Value
         SELBEVEL_Kiku_H = NUD_SELBEVEL_Kiku_H.Value
         SELBEVEL_Kiku_PixOct = If(CStr(CBox_SELBEVEL_Kiku_NbBits.SelectedItem) = "8", 1, 2)
