@@ -1,0 +1,177 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Job 52: Kikuchi patterns loaded from the map window's "Import Patterns" (import_patterns) into the
+' map's .kiku.torvatro file, and shown by "Show Patterns" (ShowKiku) through the pattern filters.
+<Collection("Fenetres modales")>
+Public Class KikuchiPatternsTests
+
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Sub Appelle(o As Object, nom As String)
+        o.GetType().GetMethod(nom, Tous).Invoke(o, {o, EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Controle(Of T As Control)(f As Form, nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    ' Answers the modal dialogs on the tick after each is seen: a file dialog with the next file, any
+    ' message with Yes.
+    Private Shared Function Repond_Oui(fichiers As Queue(Of String)) As Timer
+        Dim vus As New HashSet(Of Form)
+        Dim t As New Timer With {.Interval = 400}
+        AddHandler t.Tick,
+            Sub()
+                For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                    If vus.Add(f) Then Continue For
+                    Dim cs = OdfClmnJobTests.Descendants(f).ToList()
+                    Dim nom = cs.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                    Dim ok = cs.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Open")
+                    If nom IsNot Nothing AndAlso ok IsNot Nothing AndAlso fichiers.Count > 0 Then
+                        nom.Text = fichiers.Dequeue()
+                        ok.PerformClick()
+                    Else
+                        f.DialogResult = DialogResult.Yes
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ' A map of nx x ny points opened from dir/map.h5atex, as MAIN leaves it.
+    Private Shared Function Carte(nx As Integer, ny As Integer) As String
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+        TORVATRO.ModulepublicDeclarations.lo_EBSD = New TORVATRO.EBSD With {.NbpixX = nx, .NbpixY = ny, .nbpix = nx * ny, .stepX = 0.5, .stepY = 0.5, .lecodefichier = 1234}
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        Dim info = TORVATRO.MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(Path.Combine(dir, "map.h5atex"), 7)
+        TORVATRO.ModulepublicDeclarations.H5TORVATRO_File_Info = info
+        TORVATRO.ModulepublicDeclarations.TORVATRO_File_Info = info
+        TORVATRO.ModulepublicDeclarations.KIKU_File_Info = info
+        Return dir
+    End Function
+
+    ' An 8-bit grey BMP of w x h (w a multiple of 4), rows as given.
+    Private Shared Sub Bmp(chemin As String, w As Integer, h As Integer, pixels As Byte())
+        Using b As New BinaryWriter(File.Create(chemin))
+            b.Write(Text.Encoding.ASCII.GetBytes("BM")) : b.Write(1078 + w * h) : b.Write(0) : b.Write(1078)
+            For Each v In {40, w, h} : b.Write(v) : Next
+            b.Write(CShort(1)) : b.Write(CShort(8))
+            For Each v In {0, w * h, 2835, 2835, 256, 256} : b.Write(v) : Next
+            For i = 0 To 255 : b.Write(New Byte() {CByte(i), CByte(i), CByte(i), 0}) : Next
+            b.Write(pixels)
+        End Using
+    End Sub
+
+    ' SELBEVEL BMP patterns, one per point of a 4 x 3 map: the import writes map.kiku.torvatro, which
+    ' "Show Patterns" then finds, and a second import overwrites it while the program holds it open.
+    <Fact>
+    Public Sub BmpPatternsAreImportedIntoThePatternFileOfTheMap()
+        Dim dir = Carte(4, 3)
+        Dim t As Timer = Nothing
+        Try
+            Directory.CreateDirectory(Path.Combine(dir, "pats"))
+            For y = 0 To 2
+                For x = 0 To 3
+                    Bmp(Path.Combine(dir, "pats", "pat_" & y & "_" & x & ".BMP"), 40, 30, Enumerable.Repeat(CByte(10 + 10 * x + 20 * y), 1200).ToArray())
+                Next
+            Next
+            For passe = 1 To 2
+                Using f As New TORVATRO.import_patterns
+                    f.Show()
+                    Appelle(f, "Btn_SELBEVEL_Click")
+                    ' The dialog shows the map's size.
+                    Assert.Equal(4D, Controle(Of NumericUpDown)(f, "NUD_Map_NbPixX").Value)
+                    Assert.Equal(3D, Controle(Of NumericUpDown)(f, "NUD_Map_NbPixY").Value)
+                    t = Repond_Oui(New Queue(Of String)({Path.Combine(dir, "pats", "pat_0_0.BMP")}))
+                    Appelle(f, "Btn_import_Pattern_Click")
+                    t.Stop()
+                End Using
+                Assert.True(File.Exists(Path.Combine(dir, "map.kiku.torvatro")))
+                Using principal As New TORVATRO.MAIN
+                    principal.check_if_kiku_H5()
+                End Using
+                Assert.True(TORVATRO.ModulepublicDeclarations.flagkiku)
+                Dim carte = TORVATRO.ModulepublicDeclarations.lo_EBSD
+                Assert.Equal({40, 30, 12}, {carte.KIKU_largeur, carte.KIKU_hauteur, carte.KIKU_Number})
+                Assert.Equal(Enumerable.Range(1, 12).ToArray(), carte.KIKU_coormap)
+                ' The last point's pattern, read where the file says the patterns start.
+                Dim octets = File.ReadAllBytes(Path.Combine(dir, "map.kiku.torvatro"))
+                Assert.Equal(CByte(80), octets(CInt(carte.KIKU_Shift) + 11 * 1200))
+            Next
+        Finally
+            If t IsNot Nothing Then t.Stop()
+            FileClose(66)
+            TORVATRO.ModulepublicDeclarations.flagkiku = False
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' "Show Patterns" on a 2 x 1 map: the map window hands it the point under the mouse, and each
+    ' filter redraws that point's pattern.
+    <Fact>
+    Public Sub ShowPatternsDrawsThePointUnderTheMouseWithEachFilter()
+        Dim dir = Carte(2, 1)
+        Dim fautes As New List(Of String)
+        Dim garde As Threading.ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Dim vue As Form = Nothing
+        Try
+            ' Two 80 x 60 patterns over a slope: a vertical band (point 0), a horizontal one (point 1).
+            Dim cliches(2 * 4800 - 1) As Byte
+            For y = 0 To 59
+                For x = 0 To 79
+                    cliches(y * 80 + x) = CByte(40 + x + If(Math.Abs(x - 40) < 4, 100, 0))
+                    cliches(4800 + y * 80 + x) = CByte(40 + x + If(Math.Abs(y - 30) < 4, 100, 0))
+                Next
+            Next
+            Using w As New BinaryWriter(File.Create(Path.Combine(dir, "map.kiku.torvatro")))
+                w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & Space(14) & "KIKU"))
+                w.Write(0.0F)
+                w.Write(Text.Encoding.ASCII.GetBytes("SELBEVEBSD__"))
+                For Each v In {80, 60, 1, 2, 2, 1, 2} ' width, height, bytes per pixel, count, map of pattern numbers
+                    w.Write(v)
+                Next
+                w.Write(78L)
+                w.Write(cliches)
+            End Using
+            Using principal As New TORVATRO.MAIN
+                principal.check_if_kiku_H5()
+            End Using
+            ' xunit runs a shadow copy of the program, where Mono looks for the native library first.
+            Dim copie = Path.Combine(Path.GetDirectoryName(GetType(TORVATRO.MAIN).Assembly.Location), "libPattern_Correction_Quick.so")
+            If Not File.Exists(copie) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "libPattern_Correction_Quick.so"), copie)
+            Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+            vue = CType(formes.GetType().GetProperty("ShowKiku").GetValue(formes), Form)
+            vue.Show()
+            Dim image = Function() CType(Controle(Of PictureBox)(vue, "PB_ShowKiku").BackgroundImage, Drawing.Bitmap)
+            ' Grey level at a fraction of the pattern's width and height.
+            Dim gris = Function(fx As Double, fy As Double) CInt(image().GetPixel(CInt(fx * (image().Width - 1)), CInt(fy * (image().Height - 1))).R)
+            Dim montre As TORVATRO.ShowKiku = vue
+            Controle(Of RadioButton)(vue, "RB_RawPattern").PerformClick()
+            montre.ShowKiku_MAIN(1)
+            Assert.True(gris(0.2, 0.5) > gris(0.2, 0.25) + 50) ' the horizontal band of point 1
+            Dim brut = Enumerable.Range(0, 100).Select(Function(i) gris((i Mod 10) / 10 + 0.05, (i \ 10) / 10 + 0.05)).ToList()
+            Controle(Of RadioButton)(vue, "RB_FilteredPattern").PerformClick()
+            For Each filtre In {"Binning-based", "Gaussian blurr", "FFT Bandpass"}
+                Controle(Of ComboBox)(vue, "CbB_FilterType").SelectedItem = filtre
+                Dim filtree = Enumerable.Range(0, 100).Select(Function(i) gris((i Mod 10) / 10 + 0.05, (i \ 10) / 10 + 0.05)).ToList()
+                Assert.NotEqual(brut, filtree)
+                Assert.True(gris(0.2, 0.5) > gris(0.2, 0.25), filtre)
+            Next
+        Finally
+            RemoveHandler Application.ThreadException, garde
+            If vue IsNot Nothing Then vue.Close()
+            FileClose(66)
+            TORVATRO.ModulepublicDeclarations.flagkiku = False
+            Directory.Delete(dir, True)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+End Class
