@@ -17,10 +17,12 @@ Public Class EventsTests
         target.GetType().GetMethod("On" & evenement, Tous).Invoke(target, New Object() {EventArgs.Empty})
     End Sub
 
-    ' The pattern import window opens with no constructor chosen and its events on; the SELBEVEL
-    ' button then offers that constructor's pattern files (BMP first) with its options.
+    ' The pattern import window, opened on a map as the map window opens it, has no constructor
+    ' chosen and its events on; the SELBEVEL button then offers that constructor's pattern files
+    ' (BMP first) with its options.
     <Fact>
     Public Sub PatternImportLoadsThenTheSelbevelButtonOffersItsFileTypes()
+        TORVATRO.ModulepublicDeclarations.lo_EBSD = New TORVATRO.EBSD With {.NbpixX = 4, .NbpixY = 3, .stepX = 1}
         Dim form = CType(Activator.CreateInstance(Assembly.Load("TORVATRO").GetType("TORVATRO.import_patterns", True)), Form)
         Try
             Raise(form, "Load")
