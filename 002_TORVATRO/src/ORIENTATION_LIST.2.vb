@@ -123,10 +123,11 @@ Partial Public Class ORIENTATION_LIST
     End Sub
 
     ''' <summary>
-    ''' As in the binary writer, the caller's arrays are changed in place, and here they are also
-    ''' left in degrees after the call.
+    ''' The arrays are copied first, so the wrapping and the degree conversion below leave the
+    ''' caller's list as it was.
     ''' </summary>
     Sub write_text_orilist(phi1 As Array, phi0 As Array, phi2 As Array, volfrac As Array, nbpoint As Integer, ph_sym_a As Single, ph_sym_b As Single, ph_sym_c As Single, ph_sym_alpha As Single, ph_sym_beta As Single, ph_sym_gamma As Single, lefile As String)
+        phi1 = phi1.Clone : phi0 = phi0.Clone : phi2 = phi2.Clone : volfrac = volfrac.Clone
         Dim sw As New StreamWriter(New FileStream(lefile, FileMode.Create))
         sw.WriteLine("Torvatro-software Text File")
         sw.WriteLine(ph_sym_a.ToString & " - " & ph_sym_b.ToString & " - " & ph_sym_c.ToString & " | " & ph_sym_alpha.ToString & " - " & ph_sym_beta.ToString & " - " & ph_sym_gamma.ToString)
