@@ -293,7 +293,7 @@ Partial Public Class import_ORLI
 
                     Dim words() As String = sline.Split(Separator)
                     ' Every data row must split into exactly nbcol fields. At the first mismatch a
-                    ' message is shown, the file at DataFileFull is deleted, and reading stops.
+                    ' message is shown and reading stops; the input file is left as it is.
                     ' Points kept so far are still trimmed and handed on below.
                     ilen = words.Length : If ilen <> nbcol Then
                         Dim msg As String
@@ -310,7 +310,6 @@ Partial Public Class import_ORLI
 
                         End If
                         FileClose(55)
-                        My.Computer.FileSystem.DeleteFile(DataFileFull)
                         Exit For
                     End If
 

@@ -61,8 +61,7 @@ Partial Public Class import_ORLI
             If sline = "" Then GoTo ZSMT
             sline = Trim(sline)
             ' A line of only blanks is treated as a row-count mismatch. Either answer to the
-            ' dialog leads to the same path: DataFileFull is deleted, reading stops, and the
-            ' values already read are kept.
+            ' dialog leads to the same path: reading stops, and the values already read are kept.
             If sline = "" Then
                 'probleme
                 Dim mabox As New MessageBox("It seems that the number of rows does not corresponds to the number indicated in the header", False, False, "echec")
@@ -74,7 +73,6 @@ Partial Public Class import_ORLI
                 End If
 
                 FileClose(55)
-                My.Computer.FileSystem.DeleteFile(DataFileFull)
 
                 Exit For
             End If
@@ -357,7 +355,6 @@ ZSMT:
                 End If
 
                 FileClose(55)
-                My.Computer.FileSystem.DeleteFile(DataFileFull)
 
                 Exit For
             End If
