@@ -181,7 +181,7 @@ Partial Public Class Components_XIPF
                 Lo_xipf_trace.l_ODF = lo_CLMN
                 Lo_xipf_trace.Lo_Sample.la_Phase = lo_CLMN.la_phase
                 Lo_xipf_trace.Calcul_Composantes_VB(mypath, DirName_TORVATRO, lo_Components)
-            Case "XIPF"
+            Case "EXPF"
                 Lo_xipf_trace.Lo_Sample = lo_XIPF.Lo_Sample
                 Lo_xipf_trace.l_ODF = lo_XIPF.l_ODF
                 Lo_xipf_trace.Calcul_Composantes_VB(mypath, DirName_TORVATRO, lo_Components)

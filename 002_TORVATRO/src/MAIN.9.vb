@@ -177,9 +177,6 @@ Partial Public Class MAIN
             FileSansExt_CLMN = Path.GetFileNameWithoutExtension(OpenFileDialog_CLMN.FileName)
             Try
                 FileExtension_CLMN = StrConv(FileExtension_CLMN, VbStrConv.Lowercase)
-                ' This is the name reported to the user and reopened on Yes: "C:\data\s.clm" gives
-                ' "C:\data\s.codf.torvatro".
-                Dim saved_CLMN_File As String = DirName_CLMN + "\" + FileSansExt_CLMN + ".codf.torvatro"
 
                 Select Case FileExtension_CLMN
                     Case "txt"
@@ -221,16 +218,6 @@ Partial Public Class MAIN
                         Save_un_dataset_h5(CLMN, True)
 
                 End Select
-                Dim resultMSGF As DialogResult
-                Dim Messagetoshow2 As String = saved_CLMN_File + " file has been created in your working directory"
-                Dim MSGF5 As New MessageBox(Messagetoshow2, False, True, "succes")
-                resultMSGF = MSGF5.ShowDialog()
-                ' Only this dialog acts on its answer: Yes opens the converted file straight away.
-                If resultMSGF = DialogResult.Yes Then
-                    OPEN_TORVATRO_FILE(saved_CLMN_File, Nothing)
-                ElseIf resultMSGF = DialogResult.No Then
-                Else
-                End If
 
 
             Catch ex As Exception
