@@ -1,0 +1,162 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Issues 18, 25 and 26: an orientation list exported twice to text (job 102), an orientation-list
+' import whose column settings are wrong (job 101), texture components of X-ray pole figures
+' (job 80) and the ODF import from MAIN (job 103). OdfClmnJobTests' timer answers the dialogs.
+<Collection("Fenetres modales")>
+Public Class OrientationFaultsTests
+
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ' A KU Velvitec .pvh file of C(l,m,n) coefficients of a cubic phase, even l up to 8.
+    Private Const Pvh As String = "cube texture sample" & vbLf & "    8    1    4    2   12    0" & vbLf & " 1.0" & vbLf &
+        "1.2" & vbLf & "0.4" & vbLf & "-0.2" & vbLf & "-0.8" & vbLf & "0.3" & vbLf & "0.1" & vbLf & "-0.1" & vbLf & "0.9" & vbLf & "-0.2" & vbLf & "0.15" & vbLf & "0.05" & vbLf & "-0.05" & vbLf
+
+    Private Shared Sub Dans_Un_Dossier(job As Action(Of String))
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dossier)
+        ' The program's file dialogs open in the working directory.
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dossier
+        Dim fautes As New List(Of String)
+        Dim garde As Threading.ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Try
+            job(dossier)
+        Finally
+            RemoveHandler Application.ThreadException, garde
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            Directory.Delete(dossier, True)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' The program's default instance of a form (My.Forms), as MAIN and XRAY_PF name them.
+    Private Shared Function Defaut(nom As String) As Form
+        Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(formes.GetType().GetProperty(nom).GetValue(formes), Form)
+    End Function
+
+    Private Shared Function Controle(fenetre As String, nom As String) As Control
+        Return Application.OpenForms(fenetre).Controls.Find(nom, True).Single()
+    End Function
+
+    ' Issue 18: "Export TXT" used to convert the list in memory to degrees, so the second export
+    ' differed from the first and later pole figures were wrong.
+    <Fact>
+    Public Sub ExportingAnOrientationListTwiceWritesTheSameFileAndKeepsTheList()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim programme = GetType(TORVATRO.ModulepublicDeclarations).Assembly
+                Dim h5 = Path.Combine(dossier, "liste.h5atex")
+                Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .formule = "Fe", .temperature = "20", .Spatial_Grp = 229,
+                    .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
+                Dim liste As New TORVATRO.ORLI With {.nbpoint_orli = 3, .Origine = "test", .phi1 = {0.1F, 1, 2}, .phi0 = {0.5F, 0.7F, 0.2F},
+                    .phi2 = {0.3F, 0.4F, 1.2F}, .volfrac = {0.2F, 0.3F, 0.5F}, .C1 = {1, 1, 1}, .C2 = {0, 0, 0}, .C3 = {0, 0, 0}, .C4 = {0, 0, 0}, .C5 = {0, 0, 0}, .laphase = phase}
+                Dim fileId As Long = CLng(programme.GetType("TORVATRO.HDF5Compat", True).GetMethod("H5FCreateUTF8").Invoke(Nothing, {h5, 2UL, 0L, 0L}))
+                programme.GetType("TORVATRO.TORVATRO_HDF5", True).GetMethod("write_enetete_dans_H5atex").Invoke(Nothing, {fileId})
+                programme.GetType("TORVATRO.TORVATRO_HDF5", True).GetMethod("write_torvatro_hdf5_ORLI").Invoke(Nothing, {fileId, liste, -1})
+                programme.GetType("TORVATRO.h5_function_viewer", True).GetMethod("H5_CloseAllObjects").Invoke(Nothing, {fileId})
+                TORVATRO.ModulepublicDeclarations.H5_data_set_to_be_open = "1_ORLI"
+                Dim main As New TORVATRO.MAIN()
+                main.open_un_dataset_dun_fichier_h5(h5)
+                Application.DoEvents()
+                Dim exports As New List(Of String)
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+                    For i = 1 To 2
+                        CType(Controle("ORIENTATION_LIST", "Btn_Export_Txt"), Button).PerformClick()
+                        exports.Add(File.ReadAllText(Directory.GetFiles(dossier, "*.torvatro.txt").Single()))
+                    Next
+                End Using
+                Assert.Equal(exports(0), exports(1))
+                Assert.Equal({0.1F, 1, 2}, TORVATRO.ModulepublicDeclarations.lo_ORLI.phi1)
+            End Sub)
+    End Sub
+
+    ' Issue 25: a file whose lines don't split into the chosen columns gave its message and was then
+    ' deleted. Here the header count is left at 0, so the title line sets one column count and the
+    ' data another; importing it again with the right header works.
+    <Fact>
+    Public Sub AListWhoseColumnsAreNotDetectedIsKeptAndImportsOnceTheHeaderIsRight()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim txt = Path.Combine(dossier, "grains.txt"), h5 = Path.Combine(dossier, "grains.h5atex")
+                File.WriteAllText(txt, "Euler angles and weights" & vbLf & "phi1" & vbTab & "Phi" & vbTab & "phi2" & vbTab & "weight" & vbLf & "10" & vbTab & "20" & vbTab & "30" & vbTab & "1" & vbLf &
+                                  "100" & vbTab & "45" & vbTab & "60" & vbTab & "2" & vbLf & "-90" & vbTab & "90" & vbTab & "5" & vbTab & "1" & vbLf)
+                Dim dit As New List(Of String)
+                Dim main As New TORVATRO.MAIN()
+                For Each entete In {"0", "2"}
+                    ' This dialog names no folder of its own: it is started in the list's folder.
+                    Dim import = Defaut("import_ORLI")
+                    CType(import.GetType().GetProperty("OpenFileDialog_orli", Tous).GetValue(import), OpenFileDialog).InitialDirectory = dossier
+                    Using t = OdfClmnJobTests.Repond(New Queue(Of String)({txt}), dit)
+                        main.GetType().GetMethod("Btn_Open_ORLI_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
+                        Application.DoEvents()
+                    End Using
+                    Dim fenetre = Application.OpenForms("import_ORLI")
+                    Controle("import_ORLI", "TextBoxNbLineHeader").Text = entete
+                    fenetre.GetType().GetMethod("TextBoxNbLineHeader_Leave", Tous).Invoke(fenetre, {Nothing, EventArgs.Empty})
+                    For Each c In {"NUDEuler1", "NUDEuler2", "NUDEuler3", "NUDMAD"}.Select(Function(n, i) (n, i))
+                        CType(Controle("import_ORLI", c.n), NumericUpDown).Value = c.i + 1
+                    Next
+                    Using t = OdfClmnJobTests.Repond(New Queue(Of String)(If(entete = "2", {h5}, New String() {})), dit)
+                        CType(Controle("import_ORLI", "btn_run"), Button).PerformClick()
+                        Application.DoEvents()
+                    End Using
+                    Assert.True(File.Exists(txt))
+                Next
+                Assert.Contains("On line 1 : Columns can not be detected, please check the separator", dit)
+                Assert.Equal(3, TORVATRO.ModulepublicDeclarations.lo_ORLI.nbpoint_orli)
+            End Sub)
+    End Sub
+
+    ' Issue 26: X-ray pole figures open with TORVATRO_TYPE "EXPF" (MAIN.5.vb); once XRAY_PF has
+    ' computed their ODF, its components window used to evaluate nothing for them.
+    <Fact>
+    Public Sub ComponentsOfXrayPoleFiguresAreEvaluatedFromTheirOdf()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                File.WriteAllText(Path.Combine(dossier, "cube.pvh"), Pvh)
+                Dim lecteur As New TORVATRO.KU_Velvitec_File
+                lecteur.Read_pvh(Path.Combine(dossier, "cube.pvh"))
+                TORVATRO.ModulepublicDeclarations.TORVATRO_TYPE = "EXPF"
+                TORVATRO.ModulepublicDeclarations.lo_XIPF = New TORVATRO.XIPF
+                TORVATRO.ModulepublicDeclarations.lo_XIPF.l_ODF = lecteur.Convert_to_CLMN()
+                TORVATRO.ModulepublicDeclarations.lo_XIPF.Lo_Sample.la_Phase = TORVATRO.ModulepublicDeclarations.lo_XIPF.l_ODF.la_phase
+                Defaut("Components_XIPF").Show()
+                CType(Controle("Components_XIPF", "btn_Mode_ODF"), Button).PerformClick()
+                Controle("Components_XIPF", "TB_NAME").Text = "Cube"
+                CType(Controle("Components_XIPF", "NUD_Spread"), NumericUpDown).Value = 15
+                CType(Controle("Components_XIPF", "btn_Add"), Button).PerformClick()
+                CType(Controle("Components_XIPF", "btn_EXE"), Button).PerformClick()
+                Dim grille = CType(Controle("Components_XIPF", "DataGridView1"), DataGridView)
+                Assert.True(CSng(grille.Rows(1).Cells(0).Value) > 1, "volume fraction of the cube: " & Convert.ToString(grille.Rows(1).Cells(0).Value))
+            End Sub)
+    End Sub
+
+    ' Issue 26: the ODF import announced a never-written .codf.torvatro and, answered Yes, closed
+    ' the ODF_CLMN window it had just opened.
+    <Fact>
+    Public Sub AnImportedOdfNamesOnlyTheFileWrittenAndStaysOpen()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                File.WriteAllText(Path.Combine(dossier, "cube.pvh"), Pvh)
+                Dim dit As New List(Of String)
+                Dim main As New TORVATRO.MAIN()
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({Path.Combine(dossier, "cube.pvh"), Path.Combine(dossier, "cube.h5atex")}), dit)
+                    main.GetType().GetMethod("Btn_Open_CLMN_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
+                    Application.DoEvents()
+                End Using
+                Assert.DoesNotContain(dit, Function(s) s.Contains(".codf.torvatro"))
+                Assert.Empty(Directory.GetFiles(dossier, "*.codf.torvatro"))
+                Assert.Single(Application.OpenForms.Cast(Of Form), Function(f) f.Name = "ODF_CLMN")
+            End Sub)
+    End Sub
+
+End Class
