@@ -145,7 +145,7 @@ Partial Public Class Raman_Form
 
     Private Sub btn_mixing_map_Click(sender As Object, e As EventArgs) Handles btn_mixing_map.Click
         Dim lescouleurs(,) As Color, nommap As String
-        Dim Scale As Integer = Int(NuD_Scale.Value)
+        Dim Scale As Integer
 
         Dim datamap1(lo_RAMA.NbpixX - 1, lo_RAMA.NbpixY - 1) As Single
         Dim datamap2(lo_RAMA.NbpixX - 1, lo_RAMA.NbpixY - 1) As Single
@@ -156,10 +156,11 @@ Partial Public Class Raman_Form
             ' All three combo boxes need a selection. SelectedItem.ToString fails on Nothing, and
             ' this handler has no Try.
             If lamap.nommap = CB_mixing_map1.SelectedItem.ToString Then
-                ' The loop runs over the scaled grid, and integer division folds each Scale x
+                ' The loop runs over the map's own grid, and integer division folds each Scale x
                 ' Scale block onto one native pixel. With Scale 3, i = 0, 1, 2 all write to i2 =
-                ' 0, and the last one (i = 2) is the value kept. lesdonneesdelamap must hold at
-                ' least NbpixX*Scale by NbpixY*Scale values.
+                ' 0, and the last one (i = 2) is the value kept. Scale is the map's own: 1 for a
+                ' colour map (NbpixX x NbpixY values), the drawn scale for a peak map.
+                Scale = lamap.lesdonneesdelamap.GetLength(0) \ lo_RAMA.NbpixX
                 For i As Integer = 0 To (lo_RAMA.NbpixX * Scale) - 1
                     For j As Integer = 0 To (lo_RAMA.NbpixY * Scale) - 1
                         Dim i2 As Integer = CInt(i \ Scale)
@@ -174,6 +175,7 @@ Partial Public Class Raman_Form
 
         For Each lamap In listmap_raman
             If lamap.nommap = CB_mixing_map2.SelectedItem.ToString Then
+                Scale = lamap.lesdonneesdelamap.GetLength(0) \ lo_RAMA.NbpixX
                 For i As Integer = 0 To (lo_RAMA.NbpixX * Scale) - 1
                     For j As Integer = 0 To (lo_RAMA.NbpixY * Scale) - 1
                         Dim i2 As Integer = CInt(i \ Scale)
@@ -188,6 +190,7 @@ Partial Public Class Raman_Form
 
         For Each lamap In listmap_raman
             If lamap.nommap = CB_mixing_map3.SelectedItem.ToString Then
+                Scale = lamap.lesdonneesdelamap.GetLength(0) \ lo_RAMA.NbpixX
                 For i As Integer = 0 To (lo_RAMA.NbpixX * Scale) - 1
                     For j As Integer = 0 To (lo_RAMA.NbpixY * Scale) - 1
                         Dim i2 As Integer = CInt(i \ Scale)

@@ -45,8 +45,9 @@ Partial Public Class Raman_Form
                     For j As Integer = 0 To lo_RAMA.NbpixY * ratio_scale - 1
                         ' Copies column-major map data into a row-major flat array of row width
                         ' NbpixX*ratio_scale. With NbpixX = 50 and scale 2, pixel (i=3, j=1) lands
-                        ' at index 103.
-                        mapA(j * lo_RAMA.NbpixX * ratio_scale + i) = uneMap.lesdonneesdelamap(i, j)
+                        ' at index 103. The map is read at its own size (a colour map holds
+                        ' NbpixX x NbpixY values), each grid point taking the map pixel under it.
+                        mapA(j * lo_RAMA.NbpixX * ratio_scale + i) = uneMap.lesdonneesdelamap(i * uneMap.lesdonneesdelamap.GetLength(0) \ (lo_RAMA.NbpixX * ratio_scale), j * uneMap.lesdonneesdelamap.GetLength(1) \ (lo_RAMA.NbpixY * ratio_scale))
                     Next
                 Next
                 Exit For
@@ -58,7 +59,7 @@ Partial Public Class Raman_Form
             If unemap.nommap = Combo_map2.SelectedItem.ToString Then
                 For i As Integer = 0 To lo_RAMA.NbpixX * ratio_scale - 1
                     For j As Integer = 0 To lo_RAMA.NbpixY * ratio_scale - 1
-                        mapB(j * lo_RAMA.NbpixX * ratio_scale + i) = unemap.lesdonneesdelamap(i, j)
+                        mapB(j * lo_RAMA.NbpixX * ratio_scale + i) = unemap.lesdonneesdelamap(i * unemap.lesdonneesdelamap.GetLength(0) \ (lo_RAMA.NbpixX * ratio_scale), j * unemap.lesdonneesdelamap.GetLength(1) \ (lo_RAMA.NbpixY * ratio_scale))
                     Next
                 Next
                 Exit For
