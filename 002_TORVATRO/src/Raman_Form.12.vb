@@ -289,12 +289,16 @@ Partial Public Class Raman_Form
 
             If saveFileDialog.ShowDialog() = DialogResult.OK Then
                 Dim imageBitmaps As New List(Of Bitmap)() ' Declare and initialize the list of bitmaps
+                Dim carte_affichee As MAP = currentmap_raman
 
                 ' Populate imageBitmaps with actual bitmaps
                 For i As Integer = 0 To listmap_raman.Count - 1
                     currentmap_raman = listmap_raman(i) 'ATTENZIONE!! currentmap_raman si riferisce a listmap_raman invece che listmap !!
                     imageBitmaps.Add(savemapasclipboard2_raman(currentmap_raman, True, False, CB_Map_Only.Checked, False))
                 Next
+                ' The map shown before the export is current and on screen again.
+                currentmap_raman = carte_affichee
+                redraw_raman_map(currentmap_raman)
 
                 ExportBitmapsToPowerPoint(imageBitmaps, saveFileDialog.FileName)
 

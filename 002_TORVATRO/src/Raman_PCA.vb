@@ -59,7 +59,8 @@ Public Class Raman_PCA
     ''' for colorbar colors.
     ''' </summary>
     Private lescouleurs() As Color
-    Public clusters As KMeansClusterCollection
+    ' Shared: the clusters map's legend in Raman_Form reads it after this window is closed.
+    Public Shared clusters As KMeansClusterCollection
     ''' <summary>
     ''' 0-based cluster index per profile, set by find_clusters.
     ''' </summary>
