@@ -2041,8 +2041,8 @@ Public Class RAMA
                 Exit Sub
             Case 1 'Savitgol ordre 1
                 y_profile_Cor2 = y_profile_Cor.Clone
-                max1 = taille * (taille + 1) / 2
-                num12 = taille * taille * taille / 3 + taille * taille / 2 + taille / 6
+                max1 = taille * (taille - 1) / 2
+                num12 = taille * taille * taille / 3 - taille * taille / 2 + taille / 6
                 For k_temp = pas To Nb_schift - 1 - pas
                     current_index = -1
                     num1 = 0 : num2 = 0
