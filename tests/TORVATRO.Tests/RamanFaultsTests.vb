@@ -1,0 +1,143 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Issue 20 on the issue's HORIBA map (8 x 6 points, left half peaks at 465 and 206 cm-1, right
+' half at 1086 and 712, sloping background, a small fixed ripple) opened in Raman_Form as MAIN
+' opens it: the map calculator and the mixing map on the maps their lists offer, "Add all maps
+' to Powerpoint" after a PCA clustering, and the order-1 Savitzky-Golay smoothing.
+<Collection("Fenetres modales")>
+Public Class RamanFaultsTests
+    Private Shared ReadOnly Any As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance
+
+    Private Shared Function Ouvre(dir As String) As TORVATRO.Raman_Form
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
+        Dim shifts = Enumerable.Range(0, 400).Select(Function(k) 102 + 3 * k).ToArray()
+        Dim lignes As New List(Of String) From {vbTab & vbTab & String.Join(vbTab, shifts)}
+        For p = 0 To 47
+            Dim pics = If(p Mod 8 < 4, {465, 800, 206, 400}, {1086, 700, 712, 300})
+            lignes.Add(p \ 8 & vbTab & p Mod 8 & vbTab & String.Join(vbTab, shifts.Select(Function(s, k) CInt(50 + 0.05 * s + pics(1) * Math.Exp(-((s - pics(0)) / 8) ^ 2) + pics(3) * Math.Exp(-((s - pics(2)) / 8) ^ 2) + 3 * Math.Sin(p * 7 + k * 1.3)))))
+        Next
+        File.WriteAllLines(Path.Combine(dir, "map.txt"), lignes)
+        Dim lu As New TORVATRO.RAMA
+        Assert.True(lu.import_RAMAN_HORIBA_txt(Path.Combine(dir, "map.txt")))
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        ' The mixing map names its file from the first 8 characters of this name.
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "carte8x6"
+        GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.TORVATRO_HDF5", True).GetMethod("Save_un_dataset_h5").Invoke(Nothing, {lu, False})
+        TORVATRO.ModulepublicDeclarations.H5_data_set_to_be_open = "1_RAMA"
+        Using principal As New TORVATRO.MAIN
+            principal.open_un_dataset_dun_fichier_h5(Path.Combine(dir, "carte8x6.h5atex"))
+        End Using
+        Return Application.OpenForms.OfType(Of TORVATRO.Raman_Form).Single()
+    End Function
+
+    ' Opens the map in a fresh folder, runs the job and fails on any fault the windows raised.
+    Private Shared Sub Avec_La_Carte(job As Action(Of TORVATRO.Raman_Form, String))
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim fautes As New List(Of String)
+        Dim garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Try
+            job(Ouvre(dir), dir)
+        Finally
+            RemoveHandler Application.ThreadException, garde
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            Directory.Delete(dir, True)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    Private Shared Sub Clique(f As Form, gestionnaire As String)
+        f.GetType().GetMethod(gestionnaire, Any).Invoke(f, {Nothing, EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Controle(Of T As Control)(f As Form, nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    Private Shared Function Carte(nom As String) As TORVATRO.MAP
+        Return TORVATRO.ModulepublicDeclarations.listmap_raman.First(Function(m) m.nommap = nom)
+    End Function
+
+    ' The colour maps (Initial, Mixing) hold NbpixX x NbpixY values, the peak maps one per
+    ' drawn pixel: the calculator and the mixing map read each at its own size.
+    <Fact>
+    Public Sub MapCalculatorAndMixingTakeEveryMapTheirListsOffer()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Clique(fenetre, "Btn_Find_Peaks_Click")
+                Clique(fenetre, "Btn_Map_Max_Single_Peak_Click")
+                ' Map 1 keeps its default "Initial" (no values: zeros), so Initial + Peak 1 is Peak 1.
+                Assert.Equal("Initial___", Controle(Of ComboBox)(fenetre, "Combo_map1").SelectedItem.ToString)
+                Controle(Of ComboBox)(fenetre, "Combo_map2").SelectedItem = "Peak_____1"
+                Clique(fenetre, "Btn_Map_Max_Each_Profile_Click")
+                Dim calcul = TORVATRO.ModulepublicDeclarations.currentmap_raman
+                Assert.Equal("Initial___ + Peak_____1", calcul.titre)
+                Assert.Equal(Carte("Peak_____1").lesdonneesdelamap.Cast(Of Single), calcul.lesdonneesdelamap.Cast(Of Single))
+
+                For Each choix In {"1:Initial___", "2:Peak_____1", "3:Calcul___+"}
+                    Controle(Of ComboBox)(fenetre, "CB_mixing_map" & choix.Split(":"c)(0)).SelectedItem = choix.Split(":"c)(1)
+                Next
+                Clique(fenetre, "btn_mixing_map_Click")
+                Dim melange = TORVATRO.ModulepublicDeclarations.currentmap_raman
+                Assert.Equal("Mixing: Initial___ / Peak_____1 / Calcul___+", melange.titre)
+                ' Peak 1 (465 cm-1) lies in the left half only.
+                Assert.NotEqual(melange.lescouleurdelamap(0, 0), melange.lescouleurdelamap(7, 0))
+            End Sub)
+    End Sub
+
+    ' The clusters map's legend reads the PCA window's clusters, which once that window was
+    ' closed were gone: that map came back as Nothing and the export failed. Every map now
+    ' makes a slide, and the map shown before the export is current again.
+    <Fact>
+    Public Sub PowerPointExportWritesEveryMapAndKeepsTheShownOne()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Clique(fenetre, "Btn_Find_Peaks_Click")
+                Clique(fenetre, "Btn_Map_Max_Single_Peak_Click")
+                Clique(fenetre, "btn_PCA_Click")
+                Dim pca = Application.OpenForms.OfType(Of TORVATRO.Raman_PCA).Single()
+                For Each bouton In {"btn_analyse_Click", "btn_make_map_Click", "btn_redraw_maps_Click"}
+                    Clique(pca, bouton)
+                Next
+                pca.Close()
+                Dim cartes = TORVATRO.ModulepublicDeclarations.listmap_raman
+                Assert.Contains(cartes, Function(m) m.nommap = "Clusters__")
+                ' The user shows the first map, then exports.
+                Controle(Of ListView)(fenetre, "ListView1").Items(0).Selected = True
+                Assert.Same(cartes(0), TORVATRO.ModulepublicDeclarations.currentmap_raman)
+                Dim pptx = Path.Combine(dir, "cartes.pptx")
+                Dim dit As New List(Of String)
+                ' Mono's save dialog opens in its last folder, or in the desktop when that folder
+                ' is gone (an earlier test's), and cannot save while that one is missing either.
+                Dim bureau = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
+                Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", dir)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({pptx}), dit)
+                    Clique(fenetre, "AddMapToPresentationToolStripMenuItem_Click")
+                End Using
+                Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", bureau)
+                Assert.Equal(cartes.Count, File.ReadAllLines(pptx).Count(Function(l) l.StartsWith("[Slide")))
+                Assert.Same(cartes(0), TORVATRO.ModulepublicDeclarations.currentmap_raman)
+            End Sub)
+    End Sub
+
+    ' Order 1 over 9 points is a 9-point mean: the 465 cm-1 peak of pixel (0, 0) stays at 465.
+    <Fact>
+    Public Sub SavitzkyGolayOrderOneKeepsAPeakInPlace()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of RadioButton)(fenetre, "RdB_Smooth_Sav_Gol").Checked = True
+                Controle(Of NumericUpDown)(fenetre, "NUD_Smooth_Sav_Gol_Deg").Value = 1
+                Controle(Of NumericUpDown)(fenetre, "NUD_Smooth_Sav_Gol_Size").Value = 9
+                Clique(fenetre, "Btn_Prof_Plot_Treat_Click")
+                Dim rama = TORVATRO.ModulepublicDeclarations.lo_RAMA
+                Dim pres = Enumerable.Range(0, rama.Nb_schift).Where(Function(k) Math.Abs(rama.x_profile(k) - 465) < 40)
+                Assert.Equal(465.0F, rama.x_profile(pres.OrderByDescending(Function(k) rama.y_profile_Cor(k)).First()))
+            End Sub)
+    End Sub
+End Class
