@@ -196,7 +196,8 @@ Partial Public Class ODF_CLMN
     Public Sub Prepare_data_CLM()
         Select Case TORVATRO_TYPE
             Case "EBSD" ' on différencie le type de données chargées
-                EBSD_to_XIPF(Convert.ToInt32(EBSD_Interface.NUD_phase_tex_ebsd.Value))
+                ' As in Read_Param_CLMN, a selection of points (instant plot) is kept.
+                If lo_xipf_trace.Data_Selected_EBSD = False Then EBSD_to_XIPF(Convert.ToInt32(EBSD_Interface.NUD_phase_tex_ebsd.Value))
                 If lo_xipf_trace.Lo_Sample.la_Phase.SystemCrist = "Triclinic" Then
                     MsgBox("This crystal symmetry is not yet supported.")
                     ' Any non-triclinic phase re-enables the panel, so picking another phase
