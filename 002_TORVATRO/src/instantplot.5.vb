@@ -252,9 +252,13 @@ Partial Public Class instantplot
         End If
     End Sub
 
+    ''' <summary>
+    ''' The two clicks of a line, at the custom points. A click arrives with plain EventArgs
+    ''' (keyboard, or Mono's mouse), which PictureBox1_MouseDown takes as it is.
+    ''' </summary>
     Private Sub btn_plothisto_Click(sender As Object, e As EventArgs) Handles btn_plothisto.Click
-        EBSD_Interface.PictureBox1_MouseDown(sender, CType(e, MouseEventArgs))
-        EBSD_Interface.PictureBox1_MouseDown(sender, CType(e, MouseEventArgs))
+        EBSD_Interface.PictureBox1_MouseDown(sender, e)
+        EBSD_Interface.PictureBox1_MouseDown(sender, e)
     End Sub
 
 End Class
