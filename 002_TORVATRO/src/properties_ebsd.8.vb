@@ -269,7 +269,7 @@ Partial Public Class properties_ebsd
                 ' Multiplying SsRt(3, 3) by coeff3R undoes the division by coeff3R applied to that
                 ' block when SsR was filled. Bulk uses only the 1 to 3 block, which was divided by
                 ' coeff1R, and gets no such correction.
-                LA_PROP_SHEAR_R(iX, iY) = 15 / (4 * SsRt(0, 0) - 4 * SsRt(0, 1) + 3 * SsRt(3, 3) * coeff3R)
+                LA_PROP_SHEAR_R(iX, iY) = 5 / (4 * SsRt(0, 0) - 4 * SsRt(0, 1) + 3 * SsRt(3, 3) * coeff3R)
 
 
                 LA_PROP_BULK_H(iX, iY) = (LA_PROP_BULK_V(iX, iY) + LA_PROP_BULK_R(iX, iY)) / 2
@@ -472,33 +472,33 @@ Partial Public Class properties_ebsd
         lbl_ResR_02.Text = Math.Round(SSSS(1, 3), ndecimal).ToString
         lbl_ResR_12.Text = Math.Round(SSSS(2, 3), ndecimal).ToString
         lbl_ResR_22.Text = Math.Round(SSSS(3, 3), ndecimal).ToString
-        lbl_ResR_03.Text = Math.Round(SSSS(1, 4), ndecimal).ToString
-        lbl_ResR_04.Text = Math.Round(SSSS(1, 5), ndecimal).ToString
-        lbl_ResR_05.Text = Math.Round(SSSS(1, 6), ndecimal).ToString
-        lbl_ResR_13.Text = Math.Round(SSSS(2, 4), ndecimal).ToString
-        lbl_ResR_14.Text = Math.Round(SSSS(2, 5), ndecimal).ToString
-        lbl_ResR_15.Text = Math.Round(SSSS(2, 6), ndecimal).ToString
-        lbl_ResR_23.Text = Math.Round(SSSS(3, 4), ndecimal).ToString
-        lbl_ResR_24.Text = Math.Round(SSSS(3, 5), ndecimal).ToString
-        lbl_ResR_25.Text = Math.Round(SSSS(3, 6), ndecimal).ToString
-        lbl_ResR_30.Text = Math.Round(SSSS(4, 1), ndecimal).ToString
-        lbl_ResR_40.Text = Math.Round(SSSS(5, 1), ndecimal).ToString
-        lbl_ResR_50.Text = Math.Round(SSSS(6, 1), ndecimal).ToString
-        lbl_ResR_31.Text = Math.Round(SSSS(4, 2), ndecimal).ToString
-        lbl_ResR_41.Text = Math.Round(SSSS(5, 2), ndecimal).ToString
-        lbl_ResR_51.Text = Math.Round(SSSS(6, 2), ndecimal).ToString
-        lbl_ResR_32.Text = Math.Round(SSSS(4, 3), ndecimal).ToString
-        lbl_ResR_42.Text = Math.Round(SSSS(5, 3), ndecimal).ToString
-        lbl_ResR_52.Text = Math.Round(SSSS(6, 3), ndecimal).ToString
-        lbl_ResR_33.Text = Math.Round(SSSS(4, 4), ndecimal).ToString
-        lbl_ResR_43.Text = Math.Round(SSSS(5, 4), ndecimal).ToString
-        lbl_ResR_53.Text = Math.Round(SSSS(6, 4), ndecimal).ToString
-        lbl_ResR_34.Text = Math.Round(SSSS(4, 5), ndecimal).ToString
-        lbl_ResR_44.Text = Math.Round(SSSS(5, 5), ndecimal).ToString
-        lbl_ResR_54.Text = Math.Round(SSSS(6, 5), ndecimal).ToString
-        lbl_ResR_35.Text = Math.Round(SSSS(4, 6), ndecimal).ToString
-        lbl_ResR_45.Text = Math.Round(SSSS(5, 6), ndecimal).ToString
-        lbl_ResR_55.Text = Math.Round(SSSS(6, 6), ndecimal).ToString
+        lbl_ResR_03.Text = Math.Round(SSSS(1, 4) / coeff2R, ndecimal).ToString
+        lbl_ResR_04.Text = Math.Round(SSSS(1, 5) / coeff2R, ndecimal).ToString
+        lbl_ResR_05.Text = Math.Round(SSSS(1, 6) / coeff2R, ndecimal).ToString
+        lbl_ResR_13.Text = Math.Round(SSSS(2, 4) / coeff2R, ndecimal).ToString
+        lbl_ResR_14.Text = Math.Round(SSSS(2, 5) / coeff2R, ndecimal).ToString
+        lbl_ResR_15.Text = Math.Round(SSSS(2, 6) / coeff2R, ndecimal).ToString
+        lbl_ResR_23.Text = Math.Round(SSSS(3, 4) / coeff2R, ndecimal).ToString
+        lbl_ResR_24.Text = Math.Round(SSSS(3, 5) / coeff2R, ndecimal).ToString
+        lbl_ResR_25.Text = Math.Round(SSSS(3, 6) / coeff2R, ndecimal).ToString
+        lbl_ResR_30.Text = Math.Round(SSSS(4, 1) / coeff2R, ndecimal).ToString
+        lbl_ResR_40.Text = Math.Round(SSSS(5, 1) / coeff2R, ndecimal).ToString
+        lbl_ResR_50.Text = Math.Round(SSSS(6, 1) / coeff2R, ndecimal).ToString
+        lbl_ResR_31.Text = Math.Round(SSSS(4, 2) / coeff2R, ndecimal).ToString
+        lbl_ResR_41.Text = Math.Round(SSSS(5, 2) / coeff2R, ndecimal).ToString
+        lbl_ResR_51.Text = Math.Round(SSSS(6, 2) / coeff2R, ndecimal).ToString
+        lbl_ResR_32.Text = Math.Round(SSSS(4, 3) / coeff2R, ndecimal).ToString
+        lbl_ResR_42.Text = Math.Round(SSSS(5, 3) / coeff2R, ndecimal).ToString
+        lbl_ResR_52.Text = Math.Round(SSSS(6, 3) / coeff2R, ndecimal).ToString
+        lbl_ResR_33.Text = Math.Round(SSSS(4, 4) / coeff3R, ndecimal).ToString
+        lbl_ResR_43.Text = Math.Round(SSSS(5, 4) / coeff3R, ndecimal).ToString
+        lbl_ResR_53.Text = Math.Round(SSSS(6, 4) / coeff3R, ndecimal).ToString
+        lbl_ResR_34.Text = Math.Round(SSSS(4, 5) / coeff3R, ndecimal).ToString
+        lbl_ResR_44.Text = Math.Round(SSSS(5, 5) / coeff3R, ndecimal).ToString
+        lbl_ResR_54.Text = Math.Round(SSSS(6, 5) / coeff3R, ndecimal).ToString
+        lbl_ResR_35.Text = Math.Round(SSSS(4, 6) / coeff3R, ndecimal).ToString
+        lbl_ResR_45.Text = Math.Round(SSSS(5, 6) / coeff3R, ndecimal).ToString
+        lbl_ResR_55.Text = Math.Round(SSSS(6, 6) / coeff3R, ndecimal).ToString
 
 
         ' These entries come back from the label text, not from SSSS. CompliR is therefore the
