@@ -153,6 +153,7 @@ Partial Public Class EBSD_Interface
                     End Select
                 End With
         End Select
+        Lo_xipf_trace.Les_figure_pole.Remove(Nouvelle_Figure_Pole)
 
     End Sub
 
