@@ -66,6 +66,7 @@ Partial Public Class EBSD_Interface
         lo_EBSD.ttheta = Nothing
         GrSize = Nothing
         NbNbg = Nothing
+        lo_NANO = Nothing
 
         gnd12 = Nothing
         nbtriplegrain = Nothing

@@ -348,7 +348,7 @@ Partial Public Class EBSD_Interface
         End If
     End Sub
     Private Sub PictureBox1_SizeChanged(sender As Object, e As EventArgs) Handles PictureBox1.SizeChanged
-        If lo_NANO IsNot Nothing Then
+        If lo_NANO IsNot Nothing AndAlso PictureBox1.BackgroundImage IsNot Nothing Then
             layer_scale = 4 '1 à 4
             Dim echelle As Single
             ' Screen pixels per map pixel along the longer side, then per unit of stepX times

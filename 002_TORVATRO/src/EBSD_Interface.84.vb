@@ -274,16 +274,6 @@ Partial Public Class EBSD_Interface
                 NUD_pt4_X.Value = lo_NANO.pt_BD.X
                 NUD_pt4_Y.Value = lo_NANO.pt_BD.Y
 
-                ' by default we set the nano grid on the EBSD scan
-
-                NUD_pt1_X.Value = 52
-                NUD_pt1_Y.Value = 31
-                NUD_pt2_X.Value = 923
-                NUD_pt2_Y.Value = 45
-                NUD_pt3_X.Value = 71
-                NUD_pt3_Y.Value = 504
-                NUD_pt4_X.Value = 955
-                NUD_pt4_Y.Value = 490
 
                 populate_combo_list_quantities(Combo_nano_quantities, legende_txt)
                 ' Item 29 requires the legend to have at least 30 entries, otherwise this throws
