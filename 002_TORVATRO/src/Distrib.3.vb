@@ -489,10 +489,10 @@ Partial Class Distrib
                                     La_somme += lesdesocouples(i, j)
                                     La_somme_carre += lesdesocouples(i, j) * lesdesocouples(i, j)
                                 End If
-                                ' Lower bound strict, upper bound inclusive. A value that maps to
-                                ' index HistClas is then dropped by the k < HistClas test.
+                                ' Lower bound strict, upper bound inclusive. A value at HistMax goes
+                                ' into the last class.
                                 If lesdesocouples(i, j) > HistMin And lesdesocouples(i, j) <= HistMax Then
-                                    k = Int((lesdesocouples(i, j) - HistMin) / HistAmpl)
+                                    k = Math.Min(Int((lesdesocouples(i, j) - HistMin) / HistAmpl), HistClas - 1)
                                     If RB_NBfrac.Checked = True Then
                                         If k >= 0 And k < HistClas Then
                                             HistValNb(k, i) += 1
@@ -712,7 +712,7 @@ Partial Class Distrib
                             For j = 0 To nbneig(i) - 1
 
                                 If lesdesocouples(i, j) > HistMin And lesdesocouples(i, j) <= HistMax Then
-                                    k = Int((lesdesocouples(i, j) - HistMin) / HistAmpl)
+                                    k = Math.Min(Int((lesdesocouples(i, j) - HistMin) / HistAmpl), HistClas - 1)
                                     If RB_NBfrac.Checked = True Then
                                         If k >= 0 And k < HistClas Then
                                             HistValNb(k, i) += 1
@@ -882,7 +882,7 @@ Partial Class Distrib
                                 ' Lower bound strict, upper bound inclusive. Grains of phase 0 are
                                 ' skipped.
                                 If nbgrainARRAY(i) > HistMin And nbgrainARRAY(i) <= HistMax And GrPhase(i) <> 0 Then
-                                    j = Int((nbgrainARRAY(i) - HistMin) / HistAmpl)
+                                    j = Math.Min(Int((nbgrainARRAY(i) - HistMin) / HistAmpl), HistClas - 1)
                                     If RB_NBfrac.Checked = True Then
                                         If j >= 0 And j < HistClas Then
                                             HistValNb(j, GrPhase(i) - 1) += 1

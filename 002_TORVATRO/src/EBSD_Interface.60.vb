@@ -22,7 +22,7 @@ Partial Public Class EBSD_Interface
             Dim objetstream As StreamWriter
             objetstream = New StreamWriter(FiletowriteslicedparticuleList_Str)
             debut_PGB("Writing Txt file", 0, 0)
-            objetstream.WriteLine("Y [px]   X [px]   map value [" & currentmap.unite & "]")
+            objetstream.WriteLine("X [px]   Y [px]   map value [" & currentmap.unite & "]")
             Dim response As DialogResult
             ' Outer loop walks rows (Y) and inner loop columns (X); map values are indexed (x, y).
             For i = 0 To lo_EBSD.NbpixY - 1 Step +1
