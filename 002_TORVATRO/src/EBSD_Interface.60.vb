@@ -176,7 +176,7 @@ Partial Public Class EBSD_Interface
                 ListView_layers.Items(ii).ForeColor = Color.GreenYellow
                 ' A clone is added because a ListViewItem cannot belong to two ListViews at once.
                 Dim monItem As ListViewItem = ListView_layers.Items(ii).Clone()
-                ListView_layer_tobeplotted.Items.Add(monItem)
+                If Not ListView_layer_tobeplotted.Items.Cast(Of ListViewItem).Any(Function(x) x.Text = monItem.Text) Then ListView_layer_tobeplotted.Items.Add(monItem)
             End If
             ' Restores checks by name, so every layer sharing a saved name is checked again.
             For i = 0 To listelayerchecked.Length - 1

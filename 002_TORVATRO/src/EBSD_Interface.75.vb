@@ -270,7 +270,7 @@ Partial Public Class EBSD_Interface
                     NewItem = e.Item.Clone
 
                     'add the item
-                    ListView_layer_tobeplotted.Items.Add(NewItem)
+                    If Not ListView_layer_tobeplotted.Items.Cast(Of ListViewItem).Any(Function(x) x.Text = NewItem.Text) Then ListView_layer_tobeplotted.Items.Add(NewItem)
 
                 Else
                     ' Unchecking removes entries by matching Text, so every plotted copy with that
