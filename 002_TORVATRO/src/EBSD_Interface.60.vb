@@ -22,7 +22,7 @@ Partial Public Class EBSD_Interface
             Dim objetstream As StreamWriter
             objetstream = New StreamWriter(FiletowriteslicedparticuleList_Str)
             debut_PGB("Writing Txt file", 0, 0)
-            objetstream.WriteLine("Y [px]   X [px]   map value [" & currentmap.unite & "]")
+            objetstream.WriteLine("X [px]   Y [px]   map value [" & currentmap.unite & "]")
             Dim response As DialogResult
             ' Outer loop walks rows (Y) and inner loop columns (X); map values are indexed (x, y).
             For i = 0 To lo_EBSD.NbpixY - 1 Step +1
@@ -176,7 +176,7 @@ Partial Public Class EBSD_Interface
                 ListView_layers.Items(ii).ForeColor = Color.GreenYellow
                 ' A clone is added because a ListViewItem cannot belong to two ListViews at once.
                 Dim monItem As ListViewItem = ListView_layers.Items(ii).Clone()
-                ListView_layer_tobeplotted.Items.Add(monItem)
+                If Not ListView_layer_tobeplotted.Items.Cast(Of ListViewItem).Any(Function(x) x.Text = monItem.Text) Then ListView_layer_tobeplotted.Items.Add(monItem)
             End If
             ' Restores checks by name, so every layer sharing a saved name is checked again.
             For i = 0 To listelayerchecked.Length - 1
