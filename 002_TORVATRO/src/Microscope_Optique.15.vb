@@ -740,15 +740,16 @@ Partial Public Class Microscope_Optique
         Dim ecart As Single = 0
         Dim i%
         ' Reads tab(0) through tab(arraysize) inclusive, so tab needs at least arraysize + 1
-        ' elements. With arraysize 0 the mean is tab(0) and both variance and Ecartype are 0.
+        ' elements, and divides by that count, arraysize + 1. With arraysize 0 the mean is tab(0)
+        ' and both variance and Ecartype are 0.
         For i = 0 To arraysize
             moyenne = moyenne + tab(i)
         Next
-        If arraysize > 0 Then moyenne = moyenne / arraysize
+        If arraysize > 0 Then moyenne = moyenne / (arraysize + 1)
         For i = 0 To arraysize
             variance = variance + ((tab(i) - moyenne) ^ 2)
         Next
-        If arraysize > 0 Then variance = variance / arraysize
+        If arraysize > 0 Then variance = variance / (arraysize + 1)
         ecart = Math.Sqrt(variance)
         stats.Moyenne = moyenne
         stats.Variance = variance

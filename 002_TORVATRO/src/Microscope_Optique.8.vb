@@ -47,7 +47,7 @@ Partial Public Class Microscope_Optique
         image = limage
 
         ' image is the same object as limage, so the lock and unlock act on the caller's bitmap.
-        Dim objectsData As BitmapData = image.LockBits(New Rectangle(0, 0, image.Width, image.Height), ImageLockMode.ReadWrite, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+        Dim objectsData As BitmapData = image.LockBits(New Rectangle(0, 0, image.Width, image.Height), ImageLockMode.ReadWrite, image.PixelFormat)
 
         Dim loutput As New Bitmap(limage.Width, limage.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
         Dim objectsGraphics As Graphics = PictureBox1.CreateGraphics()

@@ -155,7 +155,7 @@ Partial Public Class Microscope_Optique
         instantplot.Dispose()
         Cursor = Cursors.Default
     End Sub
-    Private Sub CB_Microscope_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub CB_Microscope_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CB_Microscope.SelectedIndexChanged
         Dim Pb_Pos As Integer = 0
         Try
             lo_OPTI.Microscope.Nom = liste_microscope(CB_Microscope.SelectedIndex).Nom
@@ -358,13 +358,13 @@ Partial Public Class Microscope_Optique
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub Btn_Microscope_Apply_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_Microscope_Apply_Click(sender As Object, e As EventArgs) Handles Btn_Microscope_Apply.Click
         If lo_OPTI.Les_Images IsNot Nothing Then
             lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X = NUD_Microscope_Pix_Size_X.Value
             lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_Y = NUD_Microscope_Pix_Size_Y.Value
         End If
     End Sub
-    Private Sub ChkB_Microscope_Same_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkB_Microscope_Same_CheckedChanged(sender As Object, e As EventArgs) Handles ChkB_Microscope_Same.CheckedChanged
         If ChkB_Microscope_Same.Checked Then
             NUD_Microscope_Pix_Size_Y.Enabled = False
         Else
@@ -374,7 +374,7 @@ Partial Public Class Microscope_Optique
     ''' <summary>
     ''' With X and Y locked together, every change to X is copied into Y.
     ''' </summary>
-    Private Sub NUD_Microscope_Pix_Size_X_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub NUD_Microscope_Pix_Size_X_ValueChanged(sender As Object, e As EventArgs) Handles NUD_Microscope_Pix_Size_X.ValueChanged
         If ChkB_Microscope_Same.Checked Then
             NUD_Microscope_Pix_Size_Y.Value = NUD_Microscope_Pix_Size_X.Value
         End If

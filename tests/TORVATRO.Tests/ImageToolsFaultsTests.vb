@@ -1,0 +1,133 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' MAIN ▸ Tools ▸ Tools for Images (Microscope_Optique) with a micrograph loaded by its Import Image
+' button: hardness detection after a threshold, the planimetry mean, and the Sample tab's microscope
+' controls with the microscope INI the program ships. OdfClmnJobTests' timer answers the dialogs.
+<Collection("Fenetres modales")>
+Public Class ImageToolsFaultsTests
+
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Function Ctrl(Of T As Control)(f As Form, nom As String) As T
+        Return CType(f.Controls.Find(nom, True).Single(), T)
+    End Function
+
+    Private Shared Sub Clique(f As Form, nom As String)
+        Ctrl(Of Button)(f, nom).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Coche(f As Form, nom As String)
+        Ctrl(Of RadioButton)(f, nom).Checked = True
+    End Sub
+
+    ' Opens Tools for Images from MAIN, imports a grey BMP whose level at (x, y) is niveau(x, y), runs
+    ' job on the window and fails on any fault the windows raise.
+    Private Shared Sub Avec_Image(l As Integer, h As Integer, niveau As Func(Of Integer, Integer, Integer), job As Action(Of Form))
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Color.OrangeRed, 24).ToArray()
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dossier)
+        Dim image = Path.Combine(dossier, "micrographie.bmp")
+        Using b As New Bitmap(l, h, PixelFormat.Format24bppRgb)
+            For x = 0 To l - 1
+                For y = 0 To h - 1
+                    Dim v = niveau(x, y)
+                    b.SetPixel(x, y, Color.FromArgb(v, v, v))
+                Next
+            Next
+            b.Save(image, ImageFormat.Bmp)
+        End Using
+        Dim fautes As New List(Of String)
+        Dim garde As Threading.ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Try
+            Dim main As New TORVATRO.MAIN()
+            main.GetType().GetMethod("btn_Optical_Microscopy_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
+            Application.DoEvents()
+            Dim f = Application.OpenForms("Microscope_Optique")
+            ' Mono's file dialog starts in a Desktop folder that does not exist here: it is sent to
+            ' the folder first, then given the file.
+            Using t = OdfClmnJobTests.Repond(New Queue(Of String)({dossier, image}), New List(Of String))
+                Clique(f, "btn_load_maps")
+            End Using
+            job(f)
+        Finally
+            RemoveHandler Application.ThreadException, garde
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            Directory.Delete(dossier, True)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' Job 108: a dark diamond indent of 5101 px (diagonals of 101 px) is thresholded (Otsu, then
+    ' Invert, an 8 bpp indexed image) and Detect measures its diagonal at the image's pixel size.
+    <Fact>
+    Public Sub Hardness_indent_is_measured_on_the_thresholded_image()
+        Avec_Image(400, 300, Function(x, y) If(Math.Abs(x - 200) + Math.Abs(y - 150) <= 50, 30, 200),
+            Sub(f)
+                Clique(f, "Btn_menu_Treatement")
+                Coche(f, "RdB_Seuillage_Otsu") : Clique(f, "Btn_Apply_Seuillage")
+                Coche(f, "RdB_Math_Invert") : Clique(f, "Btn_Maths_Apply")
+                Assert.Equal(PixelFormat.Format8bppIndexed, CType(f.GetType().GetField("image_actuelle", Tous).GetValue(f), Bitmap).PixelFormat)
+                Clique(f, "Btn_Add_to_List")
+                Clique(f, "Btn_menu_Analysis")
+                Coche(f, "RdB_Vickers") : Clique(f, "Btn_Detect_Durete")
+                Dim pixel = TORVATRO.ModulepublicDeclarations.lo_OPTI.Les_Images(0).Objectif.Taille_Pixel_X
+                Assert.Equal(Math.Sqrt(2 * 5101) * pixel / 1000, CDbl(Ctrl(Of NumericUpDown)(f, "NUD_Lg_Durete_X").Value), 4)
+            End Sub)
+    End Sub
+
+    ' Six equal grains with dark boundaries: the planimetry's mean grain surface is the mean of the
+    ' six, so it lies between the smallest and the largest.
+    <Fact>
+    Public Sub Planimetry_mean_grain_surface_lies_between_the_smallest_and_largest()
+        Avec_Image(600, 400, Function(x, y) If(x Mod 200 < 2 OrElse x Mod 200 > 197 OrElse y Mod 200 < 2 OrElse y Mod 200 > 197, 20, 150 + 10 * (x \ 200 + 3 * (y \ 200))),
+            Sub(f)
+                Clique(f, "Btn_menu_Treatement")
+                Coche(f, "RdB_Seuillage_Otsu") : Clique(f, "Btn_Apply_Seuillage")
+                Clique(f, "Btn_Add_to_List")
+                Coche(f, "RdB_Morpho_Connect_Compo") : Clique(f, "Btn_Apply_Openning")
+                Clique(f, "Btn_menu_Analysis")
+                Coche(f, "RdB_Planimetry_image") : Clique(f, "Btn_Analyse_Image_Planimetrie")
+                Dim surface = Function(nom As String) Double.Parse(Ctrl(Of Label)(f, nom).Text.Split(" "c)(0), Globalization.CultureInfo.InvariantCulture)
+                Assert.Equal("6", Ctrl(Of Label)(f, "Lbl_Surface_Nb_Grains").Text)
+                Assert.InRange(surface("Lbl_Surface_Mean_Gr_Surf"), surface("Lbl_Surface_Min_Gr"), surface("Lbl_Surface_Max_Gr"))
+            End Sub)
+    End Sub
+
+    ' The Sample tab with the shipped INI: the default microscope starts on its first objective; each
+    ' objective button of the chosen microscope shows its objective's name and pixel size; "Same"
+    ' ties Y to X, and Apply gives the listed image the sizes shown.
+    <Fact>
+    Public Sub Microscope_and_objective_set_the_pixel_size_shown()
+        Avec_Image(64, 48, Function(x, y) 4 * x,
+            Sub(f)
+                Clique(f, "Btn_Add_to_List")
+                Clique(f, "Btn_menu_Sample")
+                Dim x = Ctrl(Of NumericUpDown)(f, "NUD_Microscope_Pix_Size_X"), y = Ctrl(Of NumericUpDown)(f, "NUD_Microscope_Pix_Size_Y")
+                Assert.Equal(5D, x.Value)
+                Ctrl(Of ComboBox)(f, "CB_Microscope").SelectedItem = "Reichert"
+                Dim vus As New List(Of String)
+                For Each b In {"X25", "X5", "X10", "X20", "X50", "X100"}.Select(Function(n) Ctrl(Of RadioButton)(f, "RdB_Objectif_" & n))
+                    b.Checked = True
+                    vus.Add(b.Text & "=" & x.Value.ToString(Globalization.CultureInfo.InvariantCulture))
+                Next
+                Assert.Equal("X2.5=5 X5=5 X10=2.4 X20=1.26 X50=0.51 X100=0.26", String.Join(" ", vus))
+                x.Value = 1.5D
+                Assert.Equal(1.5D, y.Value)
+                Ctrl(Of CheckBox)(f, "ChkB_Microscope_Same").Checked = False
+                Assert.True(y.Enabled)
+                y.Value = 0.7D
+                Clique(f, "Btn_Microscope_Apply")
+                Dim objectif = TORVATRO.ModulepublicDeclarations.lo_OPTI.Les_Images(0).Objectif
+                Assert.Equal({1.5F, 0.7F}, {objectif.Taille_Pixel_X, objectif.Taille_Pixel_Y})
+            End Sub)
+    End Sub
+End Class
