@@ -220,12 +220,12 @@ fin:
         End If
 
         res = ""
-        ' Of the next 18 characters only the last four (indices 14 to 17) are kept, and they must
+        ' Of the next 22 characters only the last four (indices 18 to 21) are kept, and they must
         ' spell the file type.
-        For i As Integer = 0 To 17
+        For i As Integer = 0 To 21
 
             FileGet(66, b)
-            If i > 13 Then
+            If i > 17 Then
                 res = res & b
             End If
         Next

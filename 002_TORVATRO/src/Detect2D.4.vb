@@ -449,11 +449,11 @@ Partial Public Class Detect2D
             End If
             '  6 : X-312/311/2D
             titre = ""
-            ' Reads the next 18 characters, and only the last four (i = 14 to 17) must read
+            ' Reads the next 22 characters, and only the last four (i = 18 to 21) must read
             ' "X_2D".
-            For i As Integer = 0 To 17
+            For i As Integer = 0 To 21
                 FileGet(M, lu)
-                If i > 13 Then titre = titre & lu
+                If i > 17 Then titre = titre & lu
             Next
             If titre <> "X_2D" Then
                 MsgBox("The file Is an TORVATRO file, but Not Xray 2D data.", Title:="A T E X - Info")

@@ -559,10 +559,10 @@ Partial Public Class Jalrotec
         While (texte <> "ENDOFFILE") And Not (EOF(66))
             ''on lit un ODF 
             texte = ""
-            ' Skips 14 characters and keeps the next 4, which are not used afterwards.
-            For i = 0 To (13 + 4)
+            ' Skips 18 characters and keeps the next 4, which are not used afterwards.
+            For i = 0 To (17 + 4)
                 FileGet(66, inp)
-                If i > 13 Then
+                If i > 17 Then
                     texte = texte + inp
                 End If
             Next i
@@ -570,14 +570,14 @@ Partial Public Class Jalrotec
             ' A new object on each pass, so only the last block reaches writesmt.
             lo_ORLI = New ORLI
             ' read_orli reads from file 66 as well. It must leave the position just before the
-            ' 27-character trailer read below.
+            ' 31-character trailer read below.
             lo_ORLI.read_orli(66)
 
             texte = ""
             'then 7 retour + texte de fin
-            For i = 0 To (17 + 9)
+            For i = 0 To (21 + 9)
                 FileGet(66, inp)
-                If i > 17 Then
+                If i > 21 Then
                     texte = texte + inp
                 End If
             Next i

@@ -69,15 +69,15 @@ Partial Public Class MAIN
                 GoTo fin_update
             End If
 
-            ' Each section is an 18-character header, then the section data, then a 27-character
+            ' Each section is a 22-character header, then the section data, then a 31-character
             ' trailer. The loop stops when the trailer ends in "ENDOFFILE" or the file runs out.
             Do While le_type <> "ENDOFFILE" And Not EOF(66)
                 le_type = ""
-                ' Characters 0 to 13 are skipped. Characters 14 to 17 form the 4-character tag,
+                ' Characters 0 to 17 are skipped. Characters 18 to 21 form the 4-character tag,
                 ' such as "EBSD" or "ORLI".
-                For conteur = 0 To 17
+                For conteur = 0 To 21
                     FileGet(66, typechar)
-                    If conteur > 13 Then le_type = le_type & typechar
+                    If conteur > 17 Then le_type = le_type & typechar
                 Next conteur
 
                 ' A non-null typeatex replaces every tag read from the file, so each section goes
@@ -464,11 +464,11 @@ Partial Public Class MAIN
                 End Select
 
 123:            le_type = ""
-                ' Trailer: characters 0 to 17 are skipped and the last 9 (18 to 26) are kept.
+                ' Trailer: characters 0 to 21 are skipped and the last 9 (22 to 30) are kept.
                 ' "ENDOFFILE" is exactly 9 characters long.
-                For icar As Integer = 0 To 26
+                For icar As Integer = 0 To 30
                     FileGet(66, typechar)
-                    If icar > 17 Then le_type = le_type & typechar
+                    If icar > 21 Then le_type = le_type & typechar
                 Next icar
 
             Loop

@@ -40,12 +40,12 @@ Partial Class MAIN
                 If ligne = "ATEXFILE" Then
 
                     ligne = ""
-                    ' Reads 18 more characters but keeps only the last four (j = 14 to 17), which
+                    ' Reads 22 more characters but keeps only the last four (j = 18 to 21), which
                     ' must spell "KIKU". Read_kiku2 then gets number 66 with the read position
                     ' just after that tag.
-                    For j = 0 To 17
+                    For j = 0 To 21
                         FileGet(66, rien)
-                        If j > 13 Then ligne = ligne + CStr(rien)
+                        If j > 17 Then ligne = ligne + CStr(rien)
                     Next
                     If ligne = "KIKU" Then
                         lo_EBSD.Read_kiku2(66, filename)
@@ -79,9 +79,9 @@ Partial Class MAIN
                     If ligne = "ATEXFILE" Then
 
                         ligne = ""
-                        For j = 0 To 17
+                        For j = 0 To 21
                             FileGet(66, rien)
-                            If j > 13 Then ligne = ligne + CStr(rien)
+                            If j > 17 Then ligne = ligne + CStr(rien)
                         Next
                         If ligne = "KIKU" Then
                             lo_EBSD.Read_kiku2(66, filename)

@@ -244,7 +244,7 @@ Public Class OPTI
         'quelques points de controle
 
         texte_ctrl = "CODE_TORVATRO_DEB OPTI"
-        ' read_bin_file reads exactly eighteen characters here, the length of this text.
+        ' read_bin_file reads exactly twenty-two characters here, the length of this text.
         FilePut(Num_Fich, texte_ctrl)
 
         ' The = test is true for both Nothing and an empty string, so either is replaced by
@@ -448,9 +448,9 @@ Public Class OPTI
 
         '-----on lit la suite pour vérifier si c'est un fichier image ----
         monstr = ""
-        ' The second marker is 18 characters long. Only a file that passes both checks reaches
+        ' The second marker is 22 characters long. Only a file that passes both checks reaches
         ' Read_bin.
-        For k = 0 To 17
+        For k = 0 To 21
             Dim monchar As Char
             FileGet(Num_Fich, monchar)
             monstr = monstr & monchar

@@ -133,7 +133,7 @@ Partial Public Class PROF
         If hh <> "ATEXFILE" Then MsgBox("It is not an TORVATRO file, wrong header code")
 
         hh = ""
-        For k = 0 To 17
+        For k = 0 To 21
             FileGet(Num_Fichier, tamp_char)
             hh = hh + tamp_char
         Next
@@ -241,7 +241,7 @@ Partial Public Class PROF
         Le_Fit.read_bin(Num_Fichier)
 
         hh = ""
-        For k = 0 To 17
+        For k = 0 To 21
             FileGet(Num_Fichier, tamp_char)
             hh = hh + tamp_char
         Next

@@ -215,7 +215,7 @@ Partial Public Class PROF
         End If
 
         chr3 = ""
-        For i = 0 To 17
+        For i = 0 To 21
             FileGet(Num_Data, bytedata)
             chr3 = chr3 & Chr(bytedata)
         Next
@@ -241,9 +241,9 @@ Partial Public Class PROF
             Using fsr As New FileStream(inputfich, FileMode.Open, FileAccess.Read)
                 Dim los_data(0 To fsr.Length - 1) As Byte
                 Tof = fsr.Length
-                ' The header checked above is 8 + 18 + 3 = 29 bytes ("ATEXFILE", "CODE_TORVATRO_DEB
+                ' The header checked above is 8 + 22 + 3 = 33 bytes ("ATEXFILE", "CODE_TORVATRO_DEB
                 ' PROF", then "DT2" or "RAW"). This offset must change if those tags change.
-                Dim offset As Integer = 29
+                Dim offset As Integer = 33
                 Dim intoffset As Integer
                 intoffset = fsr.Read(los_data, 0, offset)
                 Tof = Tof - offset

@@ -191,7 +191,7 @@ Partial Public Class Prof_Strain_Complet
                     FileSansExt_Strain = IO.Path.GetFileNameWithoutExtension(.FileName)
 
                     Btn_Load_Data_1.Text = FileSansExt_Strain
-                    ' The header is 8 characters "ATEXFILE", then 18 characters "CODE_TORVATRO_DEB
+                    ' The header is 8 characters "ATEXFILE", then 22 characters "CODE_TORVATRO_DEB
                     ' PROF", then a 3-character machine name. read_bin starts reading right after
                     ' them.
                     FileOpen(FileNumber, datafilefull_TORVATRO_Strain_1, OpenMode.Binary, OpenAccess.Default, OpenShare.Default)
@@ -206,7 +206,7 @@ Partial Public Class Prof_Strain_Complet
                     ' A mismatch here only warns, and reading goes on.
                     If (TORVATRO <> "ATEXFILE") Then MsgBox("The file is not an TORVATRO file", MsgBoxStyle.OkOnly, "A T E X - Info")
                     TORVATRO = ""
-                    For j = 0 To 17
+                    For j = 0 To 21
                         Call FileGet(FileNumber, code_TORVATRO)
                         TORVATRO = TORVATRO & code_TORVATRO
                     Next
@@ -295,7 +295,7 @@ Partial Public Class Prof_Strain_Complet
                 Next
                 If (TORVATRO <> "ATEXFILE") Then MsgBox("The file is not an TORVATRO file", MsgBoxStyle.OkOnly, "A T E X - Info")
                 TORVATRO = ""
-                For j = 0 To 17
+                For j = 0 To 21
                     Call FileGet(FileNumber, code_TORVATRO)
                     TORVATRO = TORVATRO & code_TORVATRO
                 Next
@@ -371,7 +371,7 @@ Partial Public Class Prof_Strain_Complet
                 Next
                 If (TORVATRO <> "ATEXFILE") Then MsgBox("The file is not an TORVATRO file", MsgBoxStyle.OkOnly, "A T E X - Info")
                 TORVATRO = ""
-                For j = 0 To 17
+                For j = 0 To 21
                     Call FileGet(FileNumber, code_TORVATRO)
                     TORVATRO = TORVATRO & code_TORVATRO
                 Next

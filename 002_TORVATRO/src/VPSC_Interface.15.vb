@@ -71,15 +71,15 @@ Partial Public Class VPSC_Interface
                     Dim texte As String
 
                     texte = ""
-                    ' Each pass reads one block: an 18-character header whose characters 14 to 17
-                    ' hold the 4-letter type tag, then the orientation list, then a 27-character
+                    ' Each pass reads one block: a 22-character header whose characters 18 to 21
+                    ' hold the 4-letter type tag, then the orientation list, then a 31-character
                     ' trailer. The loop stops when the trailer spells ENDOFFILE or the file runs
                     ' out.
                     While texte <> "ENDOFFILE" And (Not EOF(66))
                         texte = ""
-                        For indice As Integer = 0 To 17
+                        For indice As Integer = 0 To 21
                             FileGet(66, carlu)
-                            If indice > 13 Then
+                            If indice > 17 Then
                                 texte = texte & carlu
                             End If
                         Next indice
@@ -92,11 +92,11 @@ Partial Public Class VPSC_Interface
                         lo_ORLI.read_orli(66)
                         texte = ""
 
-                        ' Characters 18 to 26 of the trailer are the 9 characters compared with
+                        ' Characters 22 to 30 of the trailer are the 9 characters compared with
                         ' "ENDOFFILE" by the loop condition.
-                        For indice2 As Integer = 0 To 26
+                        For indice2 As Integer = 0 To 30
                             FileGet(66, carlu)
-                            If indice2 > 17 Then
+                            If indice2 > 21 Then
                                 texte = texte & carlu
                             End If
                         Next indice2

@@ -516,7 +516,7 @@ Partial Public Class import_patterns 'nommage impose pour le bon fonctionement d
 
             texte = "CODE_TORVATRO_DEB KIKU" 'on va écrire le texte suivant à la fin du fichier
             FilePut(55, texte)
-            adresses = adresses + 18
+            adresses = adresses + 22
 
             FilePut(55, lo_EBSD.lecodefichier)
             adresses = adresses + 4 'ajouter 4 pour les 4 octets du long lecodefichier
@@ -548,8 +548,8 @@ Partial Public Class import_patterns 'nommage impose pour le bon fonctionement d
             ' descriptor, so the table is exactly 4 bytes per map point.
             FilePut(55, lo_EBSD.KIKU_coormap, -1, False)
             adresses = adresses + 4 * (Map_NbPixX * Map_NbPixY)
-            ' The extra 8 bytes cover the Long address written next. For a 100x50 map: 62 fixed
-            ' bytes plus 20000 for the table plus 8 gives 20070, which is the number of bytes in
+            ' The extra 8 bytes cover the Long address written next. For a 100x50 map: 66 fixed
+            ' bytes plus 20000 for the table plus 8 gives 20074, which is the number of bytes in
             ' front of the first pattern.
             adresses = adresses + 8
 

@@ -369,7 +369,7 @@ T1:
                     ss = ""
 
                     ' The result file starts with a header that must be consumed in this order: 8
-                    ' characters, then 18, then 3. Only after these does read_bin start at the
+                    ' characters, then 22, then 3. Only after these does read_bin start at the
                     ' scan data.
                     For ioo = 0 To 7
                         FileGet(handle, tt)
@@ -377,10 +377,10 @@ T1:
                     Next
                     ss = ""
 
-                    For ioo = 0 To 17
+                    For ioo = 0 To 21
 
                         FileGet(handle, tt)
-                        If ioo > 13 Then
+                        If ioo > 17 Then
                             ss = ss + tt
                         End If
                     Next

@@ -54,7 +54,7 @@ Public Class H5File
         WriteData(Of String)("0_FILE HEADER/Destination Software", "TORVATRO-SOFTWARE")
         WriteData(Of String)("0_FILE HEADER/Creation Date", Date.Now.ToString)
         WriteData(Of String)("0_FILE HEADER/Software Version", "V5.00")
-        WriteData(Of String)("0_FILE HEADER/File Version", _H5Version)
+        WriteData(Of String)("0_FILE HEADER/File Format Version", _H5Version)
         WriteData(Of String)("0_FILE HEADER/Comments", "")
     End Sub
 

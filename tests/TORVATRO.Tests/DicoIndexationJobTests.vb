@@ -34,13 +34,13 @@ Public Class DicoIndexationJobTests
         Dim cliches(2 * 160 * 120 - 1) As Byte
         Dim ecrit = Sub()
                         Using w As New BinaryWriter(New FileStream(kiku, FileMode.Create, FileAccess.Write, FileShare.ReadWrite))
-                            w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & Space(14) & "KIKU"))
+                            w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & "CODE_TORVATRO_DEB KIKU"))
                             w.Write(0.0F) ' code 0: the patterns of any map
                             w.Write(Text.Encoding.ASCII.GetBytes("OXFORDEBSD__"))
                             For Each v In {160, 120, 1, 2, 2, 1, 2} ' width, height, bytes per pixel, count, map of pattern numbers
                                 w.Write(v)
                             Next
-                            w.Write(78L) ' where the first pattern starts
+                            w.Write(82L) ' where the first pattern starts
                             w.Write(cliches)
                         End Using
                     End Sub
