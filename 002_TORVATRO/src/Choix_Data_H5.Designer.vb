@@ -102,7 +102,7 @@ Partial Class Choix_Data_H5
         Me.lbl_File_Format_Version.AutoSize = True
         Me.lbl_File_Format_Version.Font = New Font("Segoe UI Semibold", 9.75F, FontStyle.Bold, GraphicsUnit.Point, CByte(0))
         Me.lbl_File_Format_Version.ForeColor = Color.GhostWhite
-        Me.lbl_File_Format_Version.Location = New Point(118, 98)
+        Me.lbl_File_Format_Version.Location = New Point(133, 121)
         Me.lbl_File_Format_Version.Name = "lbl_File_Format_Version"
         Me.lbl_File_Format_Version.Size = New Size(38, 17)
         Me.lbl_File_Format_Version.TabIndex = 1
@@ -113,7 +113,7 @@ Partial Class Choix_Data_H5
         Me.lbl_Software_Version.AutoSize = True
         Me.lbl_Software_Version.Font = New Font("Segoe UI Semibold", 9.75F, FontStyle.Bold, GraphicsUnit.Point, CByte(0))
         Me.lbl_Software_Version.ForeColor = Color.GhostWhite
-        Me.lbl_Software_Version.Location = New Point(133, 121)
+        Me.lbl_Software_Version.Location = New Point(118, 98)
         Me.lbl_Software_Version.Name = "lbl_Software_Version"
         Me.lbl_Software_Version.Size = New Size(31, 17)
         Me.lbl_Software_Version.TabIndex = 1

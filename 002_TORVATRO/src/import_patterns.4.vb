@@ -506,9 +506,9 @@ Partial Public Class import_patterns 'nommage impose pour le bon fonctionement d
             FileClose(66)
             FileOpen(55, KIKU_fullpath, OpenMode.Binary)
             ' adresses counts the header bytes as they are written. Strings count as their
-            ' character count and Integers as 4 bytes. The section code takes the 18 characters
-            ' readers take (the last four spell KIKU) and each configuration string the 6 they take,
-            ' so the maker's code is cut to six ("SELBEVEL__" gives "SELBEV").
+            ' character count and Integers as 4 bytes. The section code is read back whole (its last
+            ' four characters spell KIKU) and each configuration string as the 6 characters readers
+            ' take, so the maker's code is cut to six ("SELBEVEL__" gives "SELBEV").
             Dim adresses As Long = 0
             Dim texte As String = ""
 
@@ -517,7 +517,7 @@ Partial Public Class import_patterns 'nommage impose pour le bon fonctionement d
             FilePut(55, texte)
             adresses = adresses + 8 'ajouter 8 pour le passage à la ligne suivant
 
-            texte = "CODE_TORVATRO_KIKU" 'on va écrire le texte suivant à la fin du fichier
+            texte = "CODE_TORVATRO_DEB KIKU" 'on va écrire le texte suivant à la fin du fichier
             FilePut(55, texte)
             adresses = adresses + 22
 

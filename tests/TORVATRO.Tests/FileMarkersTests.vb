@@ -93,7 +93,10 @@ Public Class FileMarkersTests
                 Clique(main, "Btn_Open_TORVATRO_Click", New List(Of String), dossier, h5)
                 Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
                 Dim choix = CType(formes.GetType().GetProperty("Choix_Data_H5").GetValue(formes), Form)
-                Assert.Equal("V1.00", choix.Controls.Find("lbl_File_Format_Version", True).Single().Text)
+                Dim version = choix.Controls.Find("lbl_File_Format_Version", True).Single()
+                Assert.Equal("V1.00", version.Text)
+                ' It stands on the row of its caption.
+                Assert.Equal(version.Top, choix.Controls.Find("Label2", True).Single().Top)
             End Sub)
     End Sub
 End Class

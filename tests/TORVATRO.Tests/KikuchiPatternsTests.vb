@@ -132,13 +132,13 @@ Public Class KikuchiPatternsTests
                 Next
             Next
             Using w As New BinaryWriter(File.Create(Path.Combine(dir, "map.kiku.torvatro")))
-                w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & Space(14) & "KIKU"))
+                w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & "CODE_TORVATRO_DEB KIKU"))
                 w.Write(0.0F)
                 w.Write(Text.Encoding.ASCII.GetBytes("SELBEVEBSD__"))
                 For Each v In {80, 60, 1, 2, 2, 1, 2} ' width, height, bytes per pixel, count, map of pattern numbers
                     w.Write(v)
                 Next
-                w.Write(78L)
+                w.Write(82L)
                 w.Write(cliches)
             End Using
             Using principal As New TORVATRO.MAIN
