@@ -176,6 +176,7 @@ Partial Public Class COMPARE
                         lo_odf_compare_1 = New CLMN
                         datafilefull_TORVATRO = datafilefull_TORVATRO_compare
                         lo_odf_compare_1 = TORVATRO_HDF5.Read_un_dataset_h5(datafilefull_TORVATRO_compare, "CLMN")
+                        If lo_odf_compare_1 Is Nothing Then lecode_type_data_1 = "" : H5_choix_Isselectonly = False : Exit Sub
 
                         NUD_Phase_Compare.Enabled = False
                         With lo_odf_compare_1
@@ -242,6 +243,7 @@ Partial Public Class COMPARE
                         lo_odf_compare_2 = New CLMN
                         datafilefull_TORVATRO = datafilefull_TORVATRO_compare
                         lo_odf_compare_2 = TORVATRO_HDF5.Read_un_dataset_h5(datafilefull_TORVATRO_compare, "CLMN")
+                        If lo_odf_compare_2 Is Nothing Then lecode_type_data_2 = "" : H5_choix_Isselectonly = False : Exit Sub
 
                         NUD_Phase_Compare.Enabled = False
                         With lo_odf_compare_2

@@ -230,6 +230,7 @@ Partial Class COMPARE
         ChartArea5.BackColor = System.Drawing.Color.Transparent
         ChartArea5.Name = "ChartArea1"
         Me.Chart3_compare.ChartAreas.Add(ChartArea5)
+        Me.Chart3_compare.ContextMenuStrip = Me.ContextMenuStrip_Compare
         Me.Chart3_compare.Location = New System.Drawing.Point(284, 77)
         Me.Chart3_compare.Name = "Chart3_compare"
         Series5.ChartArea = "ChartArea1"

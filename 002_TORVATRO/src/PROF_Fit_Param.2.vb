@@ -231,7 +231,7 @@ Partial Public Class PROF_Fit_Param
             AA(1) = CSng(TB_AA2.Text)
             AA(2) = CSng(TB_AA3.Text)
             ' The angle is typed in degrees and AA_to_mat gets radians. The axis is passed as
-            ' typed.
+            ' typed and AA_to_mat makes it a unit vector.
             AA(3) = CSng(TB_AA4.Text) * PI / 180
             TB_AA1_R.Text = TB_AA1.Text
             TB_AA2_R.Text = TB_AA2.Text
@@ -302,10 +302,9 @@ Partial Public Class PROF_Fit_Param
         ' be told apart. phi2 is then fixed at 0 and the whole in-plane rotation is put in phi1
         ' from u.
         If Abs(sinPh) > 0.00001 Then
-            ph2 = CSng(Acos(k / sinPh))
-            ' Asin keeps phi1 within -90..90 and Acos keeps phi2 within 0..180, so orientations
-            ' outside those ranges are returned as other angle sets.
-            ph1 = CSng(Asin(w / sinPh))
+            ' sin and cos of each angle (times sin Phi) give phi1 and phi2 in 0..360.
+            ph2 = CSng(Atan2(-h, -k) + PI)
+            ph1 = CSng(Atan2(-w, v * h - u * k) + PI)
         Else
             ph2 = 0
             ph1 = CSng(Acos(u))

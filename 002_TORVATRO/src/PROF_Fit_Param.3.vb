@@ -49,16 +49,17 @@ Partial Public Class PROF_Fit_Param
         RF_To_Quat = Q
     End Function
     ''' <summary>
-    ''' AA holds (x, y, z, angle), with the angle in radians and the axis taken as unit length. For
+    ''' AA holds (x, y, z, angle), with the angle in radians; the axis is normalised to unit length. For
     ''' example, axis (0,0,1) at pi/2 gives mat(0,1) = -1 and mat(1,0) = 1.
     ''' </summary>
     Public Function AA_to_mat(ByVal AA() As Single) As Array
         Dim mat(2, 2) As Single
         Dim ct As Single = Math.Cos(AA(3))
         Dim st As Single = Math.Sin(AA(3))
-        Dim x As Single = AA(0)
-        Dim y As Single = AA(1)
-        Dim z As Single = AA(2)
+        Dim n As Single = Math.Sqrt(AA(0) * AA(0) + AA(1) * AA(1) + AA(2) * AA(2))
+        Dim x As Single = AA(0) / n
+        Dim y As Single = AA(1) / n
+        Dim z As Single = AA(2) / n
         mat(0, 0) = x * x + (1 - x * x) * ct
         mat(0, 1) = x * y * (1 - ct) - z * st
         mat(0, 2) = x * z * (1 - ct) + y * st

@@ -140,8 +140,8 @@ Partial Public Class PROF_Fit_Param
         ' Any field that CSng cannot parse ends the handler at that point. Boxes filled before the
         ' failure hold the new values, and later ones keep the old values.
         Try
-            ' a only multiplies the third Cartesian component, for both directions and planes. It
-            ' is 1 for cubic, c/a for hexagonal.
+            ' a only scales the third Cartesian component: directions are multiplied by it, plane
+            ' normals divided by it. It is 1 for cubic, c/a for hexagonal.
             Dim a As Single = CSng(tb_calc_ca.Text)
             'cubic=a cosa =1
             'hexa a = ca ca =c/a ratio c/a = alpha
@@ -178,12 +178,12 @@ Partial Public Class PROF_Fit_Param
                 ' Two layouts are offered: x along the first axis when rb_calc_ax is checked,
                 ' otherwise the swapped form. The third component is scaled by the ratio a. Only
                 ' the direction survives, since the result is normalised below.
-                du = 3 / 2 * (dx)
-                dv = ((((2 * dy) + dx) * Sqrt(3)) / 2)
+                du = dx - (dy / 2)
+                dv = ((dy) * Sqrt(3) / 2)
                 dw = (dz * a)
             Else
-                du = ((((2 * dx) + dy) * Sqrt(3)) / 2)
-                dv = 3 / 2 * (dy)
+                du = (((dx) * Sqrt(3) / 2))
+                dv = dy - (dx / 2)
                 dw = (dz * a)
             End If
             ' Normalising to unit length removes the overall scale, and the result is rounded to 3
@@ -194,9 +194,7 @@ Partial Public Class PROF_Fit_Param
             tb_calc_dz.Text = Math.Round(dw / longueur, 3).ToString
 
 
-            'cas des plans fini n'est pas tout à fait le bon calcul borne au millesime près
-            'Oh = BY -BX
-            'Ok = (BX/2 + BY/2) * Sqrt(3)        
+            'cas des plans : normale = h a1* + k a2* + l c* (base réciproque)
 
             dh = CSng(tb_calc_h.Text) 'BY -BX Oint = h * Ou
             dk = CSng(tb_calc_k.Text) 'BX+BY  Oint = k * Ov
@@ -211,17 +209,14 @@ Partial Public Class PROF_Fit_Param
             tb_calc_MK.Text = dy.ToString
             tb_calc_ML.Text = dz.ToString
 
-            'cas des plans 001 n'est pas tout à fait le bon calcul
-            'Oh = BY -BX
-            'Ok = (BX/2 + BY/2) * Sqrt(3)
             If rb_calc_ax.Checked = True Then ' direction ax1 [2110]
-                dh = dx - (dy / 2)
-                dk = ((dy) * Sqrt(3) / 2)
-                dl = (dz * a)
-            Else
                 dh = (((dx) * Sqrt(3) / 2))
-                dk = dy - (dx / 2)
-                dl = (dz * a)
+                dk = dy + (dx / 2)
+                dl = (dz / a)
+            Else
+                dh = dx + (dy / 2)
+                dk = ((dy) * Sqrt(3) / 2)
+                dl = (dz / a)
             End If
             longueur = Sqrt((dh * dh) + (dk * dk) + (dl * dl))
             tb_calc_px.Text = Math.Round(dh / longueur, 3).ToString

@@ -11,7 +11,7 @@ Public Class TextureToolsJobTests
     Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
     ' Writes ORLI data sets (as many as fois) of a cubic phase with the program's own writer.
-    Private Shared Sub Ecrit_Orli(chemin As String, phi1 As Single(), volfrac As Single(), Optional origine As String = "test", Optional fois As Integer = 1)
+    Friend Shared Sub Ecrit_Orli(chemin As String, phi1 As Single(), volfrac As Single(), Optional origine As String = "test", Optional fois As Integer = 1)
         Dim programme = GetType(TORVATRO.ModulepublicDeclarations).Assembly
         Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .formule = "Fe", .temperature = "20", .Spatial_Grp = 229,
             .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
@@ -27,11 +27,13 @@ Public Class TextureToolsJobTests
         programme.GetType("TORVATRO.h5_function_viewer", True).GetMethod("H5_CloseAllObjects").Invoke(Nothing, {fileId})
     End Sub
 
-    Private Shared Sub Dans_Un_Dossier(job As Action(Of String))
+    Friend Shared Sub Dans_Un_Dossier(job As Action(Of String))
         TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
         TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
         Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dossier)
+        ' The file dialogs start in the working folder, not in a folder an earlier test deleted.
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dossier
         Dim fautes As New List(Of String)
         Dim garde As Threading.ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
         AddHandler Application.ThreadException, garde
@@ -47,7 +49,7 @@ Public Class TextureToolsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    Private Shared Function Controle(fenetre As String, nom As String) As Control
+    Friend Shared Function Controle(fenetre As String, nom As String) As Control
         Return Application.OpenForms(fenetre).Controls.Find(nom, True).Single()
     End Function
 

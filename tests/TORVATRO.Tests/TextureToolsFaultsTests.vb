@@ -1,0 +1,102 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Jobs 105 and 107 from MAIN's Tools: the "Textures Correlation" window answering a file that lacks
+' the chosen data type and saving its chart from the chart's menu, and the Calculator's Miller,
+' axis-angle and Miller-Bravais conversions. TextureToolsJobTests writes the orientation lists and
+' OdfClmnJobTests' timer answers the dialogs.
+<Collection("Fenetres modales")>
+Public Class TextureToolsFaultsTests
+
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared Function Ouvre(bouton As String, fenetre As String) As Form
+        Dim main As New TORVATRO.MAIN()
+        main.GetType().GetMethod(bouton, Tous).Invoke(main, {Nothing, EventArgs.Empty})
+        Application.DoEvents()
+        Return Application.OpenForms(fenetre)
+    End Function
+
+    ' Types the boxes of the Calculator, clicks a Convert button and reads result boxes as numbers.
+    Private Shared Function Calcule(bouton As String, saisies As String, resultats As String) As Double()
+        Dim f = Ouvre("btn_tools_calculator_Click", "PROF_Fit_Param")
+        For Each s In saisies.Split(" "c)
+            f.Controls.Find(s.Split("="c)(0), True).Single().Text = s.Split("="c)(1)
+        Next
+        CType(f.Controls.Find(bouton, True).Single(), Button).PerformClick()
+        Dim r = resultats.Split(" "c).Select(Function(n) CDbl(f.Controls.Find(n, True).Single().Text)).ToArray()
+        f.Close()
+        Return r
+    End Function
+
+    ' The default type CLMN with a file holding only an orientation list: the reader's message,
+    ' and slot 1 stays empty, so loading slot 2 does not enable the correlation.
+    <Fact>
+    Public Sub CorrelationAnswersAMissingDataTypeWithItsMessageAlone()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Dim a = Path.Combine(dossier, "a.h5atex")
+                TextureToolsJobTests.Ecrit_Orli(a, {0.1F, 1, 2}, {1, 1, 1})
+                Dim dit As New List(Of String)
+                Ouvre("btn_tools_compare_Click", "COMPARE")
+                CType(TextureToolsJobTests.Controle("COMPARE", "Combo_dataset_type_2"), ComboBox).SelectedItem = "ORLI"
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({a, a}), dit)
+                    CType(TextureToolsJobTests.Controle("COMPARE", "btn_data1"), Button).PerformClick()
+                    CType(TextureToolsJobTests.Controle("COMPARE", "btn_data2"), Button).PerformClick()
+                    Application.DoEvents()
+                End Using
+                Assert.Contains("There is no CLMN dataset present in this project file", dit)
+                Assert.False(CType(TextureToolsJobTests.Controle("COMPARE", "Btn_Compare_Exe"), Button).Enabled)
+            End Sub)
+    End Sub
+
+    ' A right click on the correlation chart opens its menu; "Save graphic as image" writes the png.
+    <Fact>
+    Public Sub CorrelationChartIsSavedFromItsMenu()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Dim a = Path.Combine(dossier, "a.h5atex"), png = Path.Combine(dossier, "chart.png")
+                TextureToolsJobTests.Ecrit_Orli(a, {0.1F, 1, 2}, {1, 1, 1})
+                Dim dit As New List(Of String)
+                Ouvre("btn_tools_compare_Click", "COMPARE")
+                CType(TextureToolsJobTests.Controle("COMPARE", "Combo_dataset_type_1"), ComboBox).SelectedItem = "ORLI"
+                CType(TextureToolsJobTests.Controle("COMPARE", "Combo_dataset_type_2"), ComboBox).SelectedItem = "ORLI"
+                CType(TextureToolsJobTests.Controle("COMPARE", "NUD_rang_pair_Compare"), NumericUpDown).Value = 8
+                CType(TextureToolsJobTests.Controle("COMPARE", "NUD_rang_impair_Compare"), NumericUpDown).Value = 7
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({a, a, png}), dit)
+                    CType(TextureToolsJobTests.Controle("COMPARE", "btn_data1"), Button).PerformClick()
+                    CType(TextureToolsJobTests.Controle("COMPARE", "btn_data2"), Button).PerformClick()
+                    CType(TextureToolsJobTests.Controle("COMPARE", "Btn_Compare_Exe"), Button).PerformClick()
+                    TextureToolsJobTests.Controle("COMPARE", "Chart3_compare").ContextMenuStrip.Items("ToolStrip_Compare_Save").PerformClick()
+                    Application.DoEvents()
+                End Using
+                Assert.True(File.Exists(png))
+            End Sub)
+    End Sub
+
+    ' (2 -1 2)[2 2 -1] has phi1 outside -90..90 degrees.
+    <Fact>
+    Public Sub CalculatorGivesTheEulerAnglesOfMillerIndices()
+        Dim r = Calcule("btn_From_Miller", "TB_Mh=2 TB_Mk=-1 TB_Ml=2 TB_Mu=2 TB_Mv=2 TB_Mw=-1", "TB_P1_R TB_P0_R TB_P2_R")
+        Assert.Equal({206.57, 48.19, 116.57}, r)
+    End Sub
+
+    ' The axis (1,1,1) typed as it is, at 60 degrees: the quaternion of 60 degrees about <111>.
+    <Fact>
+    Public Sub CalculatorTurnsAboutTheTypedAxis()
+        Dim r = Calcule("btn_From_AA", "TB_AA1=1 TB_AA2=1 TB_AA3=1 TB_AA4=60", "TB_q1_R TB_q2_R TB_q3_R TB_q4_R")
+        Assert.Equal({0.866, 0.289, 0.289, 0.289}, r.Select(Function(q) Math.Abs(q)))
+    End Sub
+
+    ' With x // a1: [2 -1 -1 0] along x, [1 1 -2 0] 60 degrees from it; the plane (0 1 -1 0) has its
+    ' normal along y.
+    <Fact>
+    Public Sub CalculatorConvertsMillerBravaisIndicesToCartesian()
+        Dim r = Calcule("btn_millerbravais_to_cart", "tb_calc_u=2 tb_calc_v=-1 tb_calc_w=0 tb_calc_h=0 tb_calc_k=1 tb_calc_l=0", "tb_calc_dx tb_calc_dy tb_calc_px tb_calc_py")
+        Assert.Equal({1.0, 0, 0, 1}, r)
+        r = Calcule("btn_millerbravais_to_cart", "tb_calc_u=1 tb_calc_v=1 tb_calc_w=0", "tb_calc_dx tb_calc_dy")
+        Assert.Equal({0.5, 0.866}, r)
+    End Sub
+
+End Class
