@@ -329,7 +329,8 @@ Partial Public Class CSL_Detection
 
         Next
         ' Second pass. Each pixel adds at most two segments to the total, and each matched
-        ' boundary adds one to its type's count.
+        ' boundary adds one to its type's count. Each run counts from zero.
+        totalboundlentgh = 0
         For pix_x = 0 To lo_EBSD.NbpixX - 1
             For pix_y = 0 To lo_EBSD.NbpixY - 1
                 Dim ind As Integer = pix_y * lo_EBSD.NbpixX + pix_x

@@ -268,11 +268,16 @@ Partial Public Class Distrib
         If PGB Or I_Step_G = N_Step_G Or N_Step_G = 0 Then fin_PGB()
         sous_ebsd_obj.Project_label = lenom
         I_Step_G += 1
+        ' Without a dialog the file takes the caller's name, its ".ebsd.torvatro" ending dropped:
+        ' "scan_OR_KS.ebsd.torvatro" is written as scan_OR_KS.h5atex.
+        Dim nom_projet As String = FileSansExt
+        If Not msg Then FileSansExt = file_de_sortie.Substring(file_de_sortie.LastIndexOfAny({"\"c, "/"c}) + 1).Replace(".ebsd.torvatro", "")
         If flagkiku Then
             Save_un_dataset_h5(sous_ebsd_obj, msg)
         Else
             Save_un_dataset_h5(sous_ebsd_obj, msg)
         End If
+        If Not msg Then FileSansExt = nom_projet
 
         ' Subset mode and grain picking are reset once the file has been written.
         flagsub = False

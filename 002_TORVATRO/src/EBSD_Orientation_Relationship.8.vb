@@ -47,12 +47,12 @@ Partial Public Class EBSD_Orientation_Relationship
 
             debut_PGB("Making subset", 0, 0)
 
-            ' The scan stops one short in x and y because each match also marks the x+1 or y+1
-            ' neighbour; the last column and row are only ever marked as neighbours.
-            For x = 0 To lo_EBSD.NbpixX - 2
+            ' Each match also marks the x+1 or y+1 neighbour; the last column has no D boundary
+            ' and the last row no B boundary (id -1), so no neighbour outside the map is marked.
+            For x = 0 To lo_EBSD.NbpixX - 1
 
                 active_PGB(x, lo_EBSD.NbpixX, 0, 0)
-                For y = 0 To lo_EBSD.NbpixY - 2
+                For y = 0 To lo_EBSD.NbpixY - 1
                     Dim Nline As Integer
                     ' Row-major pixel index into the boundary tables, e.g. NbpixX = 100 and (x, y)
                     ' = (3, 2) gives 203.
@@ -82,10 +82,12 @@ Partial Public Class EBSD_Orientation_Relationship
                 Next
             Next
             fin_PGB_indet()
-            ' For example, base name "scan" and id "1" give "scan_OR_1.ebsd.torvatro" in the working
-            ' directory.
+            ' An O.R. that matched no boundary gives no subset.
+            If Xmax < 0 Then Continue For
+            ' For example, base name "scan" and id "1" give "scan_OR_1.ebsd.torvatro", written as
+            ' scan_OR_1.h5atex in the working directory.
             str_id = DirName_TORVATRO & "\" & FileSansExt.Substring(0, FileSansExt.Length) & "_OR_" & csl_id(n) & ".ebsd.torvatro"
-            Distrib.write_torvatro_subset(buff_matrix, Xmin, Xmax, Ymin, Ymax, str_id, lo_EBSD.KIKU_flag, False, True, "")
+            Distrib.write_torvatro_subset(buff_matrix, Xmin, Xmax + 1, Ymin, Ymax + 1, str_id, lo_EBSD.KIKU_flag, False, True, "")
 
         Next
         my_box = New MessageBox("Files have been created in your working directory",

@@ -1,0 +1,103 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.Serialization
+Imports System.Windows.Forms
+
+' Jobs 33 and 34 on a 16 x 10 map opened from MAIN in EBSD_Interface: a bcc matrix M holding a bcc
+' grain T twinned to it (60 degrees about <111>, in the top-left corner) and, on the bottom rows, a
+' bcc grain C (x 4 to 7) against an fcc grain E (x 8 to 11) in exact Kurdjumov-Sachs relation.
+<Collection("Fenetres modales")>
+Public Class EbsdBoundaryRelationsTests
+
+    Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Public Sub New()
+        Dim main = GetType(TORVATRO.MAIN)
+        main.GetMethod("faislemask", Tous).Invoke(FormatterServices.GetUninitializedObject(main), Nothing)
+    End Sub
+
+    Private Shared Function Hdf5(methode As String, ParamArray args() As Object) As Object
+        Return GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.TORVATRO_HDF5", True).GetMethod(methode).Invoke(Nothing, args)
+    End Function
+
+    ' Writes the map as an Oxford .ctf, imports it into ors_____.h5atex and opens that from MAIN.
+    Private Shared Function Carte(dossier As String) As Form
+        Dim lignes As New List(Of String) From {"Channel Text File", "Prj" & vbTab & "ors.cpr", "Author" & vbTab & "[Unknown]", "JobMode" & vbTab & "Grid",
+            "XCells" & vbTab & "16", "YCells" & vbTab & "10", "XStep" & vbTab & "1", "YStep" & vbTab & "1", "AcqE1" & vbTab & "0", "AcqE2" & vbTab & "0", "AcqE3" & vbTab & "0",
+            "Euler angles refer to Sample Coordinate system (CS0)!" & vbTab & "Mag" & vbTab & "100" & vbTab & "KV" & vbTab & "20", "Phases" & vbTab & "2",
+            "3.6;3.6;3.6" & vbTab & "90;90;90" & vbTab & "Iron fcc" & vbTab & "11" & vbTab & "225", "2.866;2.866;2.866" & vbTab & "90;90;90" & vbTab & "Iron bcc" & vbTab & "11" & vbTab & "229",
+            "Phase" & vbTab & "X" & vbTab & "Y" & vbTab & "Bands" & vbTab & "Error" & vbTab & "Euler1" & vbTab & "Euler2" & vbTab & "Euler3" & vbTab & "MAD" & vbTab & "BC" & vbTab & "BS"}
+        For y = 0 To 9
+            For x = 0 To 15
+                Dim grain = If(y >= 6 AndAlso x >= 8 AndAlso x <= 11, "1 0 0 0", If(y >= 6 AndAlso x >= 4 AndAlso x <= 7, "2 5.7685 48.1897 5.7685",
+                               If(x <= 2 AndAlso y <= 2, "2 345.4064 70.5420 60.6233", "2 37 52 71"))).Split(" "c)
+                lignes.Add(String.Join(vbTab, grain(0), x, y, "8", "0", grain(1), grain(2), grain(3), "0.5", "150", "200"))
+            Next
+        Next
+        Dim ctf = Path.Combine(dossier, "ors.ctf"), h5 = Path.Combine(dossier, "ors_____.h5atex")
+        File.WriteAllLines(ctf, lignes)
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dossier
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "ors_____"
+        Dim import As New TORVATRO.EBSD_Imports
+        import.read_CTF_header(ctf, dossier, "ors_____")
+        Hdf5("Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+        TORVATRO.ModulepublicDeclarations.H5_data_set_to_be_open = "1_EBSD"
+        Call New TORVATRO.MAIN().open_un_dataset_dun_fichier_h5(h5)
+        Application.DoEvents()
+        Return Application.OpenForms("EBSD_Interface")
+    End Function
+
+    ' The C.S.L. / O.R. tab, then its button.
+    Private Shared Function Fenetre(carte As Form, bouton As String, nom As String) As Form
+        CType(carte.Controls.Find("Btn_CSL_OR", True).Single(), Button).PerformClick()
+        CType(carte.Controls.Find(bouton, True).Single(), Button).PerformClick()
+        Application.DoEvents()
+        Return Application.OpenForms(nom)
+    End Function
+
+    ' K-S matches the 4 C|E segments of the 12 bcc/fcc ones, Bain none. Export writes one subset,
+    ' ors______OR_K-S.h5atex, of the 2 x 4 pixels on both sides of those segments; Bain gets none.
+    <Fact>
+    Public Sub ExportWritesOneSubsetPerMatchedRelationship()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Dim f = Fenetre(Carte(dossier), "btn_OR", "EBSD_Orientation_Relationship")
+                For Each relation In {"K.-S.: {111}g//{110}a - <1-10>g//<1-11>a", "Bain: {010}g//{010}a - <001>g//<101>a"}
+                    CType(f.Controls.Find("CB_CSL", True).Single(), ComboBox).SelectedItem = relation
+                    CType(f.Controls.Find("btn_Add", True).Single(), Button).PerformClick()
+                Next
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)(), dit)
+                    CType(f.Controls.Find("btn_createmapideal", True).Single(), Button).PerformClick()
+                    CType(f.Controls.Find("btn_subset_OR", True).Single(), Button).PerformClick()
+                    Application.DoEvents()
+                End Using
+                Assert.Equal(33.33, CDbl(CType(f.Controls.Find("DataGridView1", True).Single(), DataGridView).Rows(0).Cells(0).Value), 2)
+                Assert.Equal({"ors______OR_K-S.h5atex"}, Directory.GetFiles(dossier, "*_OR_*").Select(Function(n) Path.GetFileName(n)))
+                Dim sous As TORVATRO.EBSD = Hdf5("read_torvatro_hdf5_EBSD", Path.Combine(dossier, "ors______OR_K-S.h5atex"), "1_EBSD")
+                Assert.Equal({2, 4}, {sous.NbpixX, sous.NbpixY})
+                ' Column 0 is C (bcc, phase 2), column 1 is E (fcc, phase 1), on every row.
+                Assert.Equal({2.0F, 1, 2, 1}, {sous.Phase(0, 0), sous.Phase(1, 0), sous.Phase(0, 3), sous.Phase(1, 3)})
+            End Sub)
+    End Sub
+
+    ' The M|T twin is 6 of the 14 bcc boundary segments, on every "Do Map".
+    <Fact>
+    Public Sub CslPercentagesAreTheSameOnASecondRun()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Dim f = Fenetre(Carte(dossier), "Btn_CSL_Detect", "CSL_Detection")
+                CType(f.Controls.Find("NUDPhase", True).Single(), NumericUpDown).Value = 2
+                CType(f.Controls.Find("CB_CSL", True).Single(), ComboBox).SelectedItem = "3 - 60° / [111]"
+                CType(f.Controls.Find("RB_select_both", True).Single(), RadioButton).Checked = True
+                Dim grille = CType(f.Controls.Find("DataGridView1", True).Single(), DataGridView)
+                Dim parts As New List(Of Double)
+                For i = 1 To 2
+                    CType(f.Controls.Find("btn_createmapideal", True).Single(), Button).PerformClick()
+                    parts.Add(Math.Round(CDbl(grille.Rows(0).Cells(0).Value), 2))
+                Next
+                Assert.Equal({42.86, 42.86}, parts)
+            End Sub)
+    End Sub
+
+End Class
