@@ -141,7 +141,8 @@ Partial Public Class PROF_Fit_Param
         ' failure hold the new values, and later ones keep the old values.
         Try
             ' a only scales the third Cartesian component: directions are multiplied by it, plane
-            ' normals divided by it. It is 1 for cubic, c/a for hexagonal.
+            ' normals (scaled as their in-plane part by a*sqrt(3)/2) divided by it. It is 1 for
+            ' cubic, c/a for hexagonal.
             Dim a As Single = CSng(tb_calc_ca.Text)
             'cubic=a cosa =1
             'hexa a = ca ca =c/a ratio c/a = alpha
@@ -212,11 +213,11 @@ Partial Public Class PROF_Fit_Param
             If rb_calc_ax.Checked = True Then ' direction ax1 [2110]
                 dh = (((dx) * Sqrt(3) / 2))
                 dk = dy + (dx / 2)
-                dl = (dz / a)
+                dl = (dz * Sqrt(3) / (2 * a))
             Else
                 dh = dx + (dy / 2)
                 dk = ((dy) * Sqrt(3) / 2)
-                dl = (dz / a)
+                dl = (dz * Sqrt(3) / (2 * a))
             End If
             longueur = Sqrt((dh * dh) + (dk * dk) + (dl * dl))
             tb_calc_px.Text = Math.Round(dh / longueur, 3).ToString

@@ -95,8 +95,9 @@ Public Class TextureToolsFaultsTests
     Public Sub CalculatorConvertsMillerBravaisIndicesToCartesian()
         Dim r = Calcule("btn_millerbravais_to_cart", "tb_calc_u=2 tb_calc_v=-1 tb_calc_w=0 tb_calc_h=0 tb_calc_k=1 tb_calc_l=0", "tb_calc_dx tb_calc_dy tb_calc_px tb_calc_py")
         Assert.Equal({1.0, 0, 0, 1}, r)
-        r = Calcule("btn_millerbravais_to_cart", "tb_calc_u=1 tb_calc_v=1 tb_calc_w=0", "tb_calc_dx tb_calc_dy")
-        Assert.Equal({0.5, 0.866}, r)
+        ' (1 0 -1 1) with c/a = 1.624: its normal lies 61.9 degrees from c.
+        r = Calcule("btn_millerbravais_to_cart", "tb_calc_u=1 tb_calc_v=1 tb_calc_w=0 tb_calc_h=1 tb_calc_k=0 tb_calc_l=1 tb_calc_ca=1.624", "tb_calc_dx tb_calc_dy tb_calc_pz")
+        Assert.Equal({0.5, 0.866, 0.471}, r)
     End Sub
 
 End Class
