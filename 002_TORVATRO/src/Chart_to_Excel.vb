@@ -156,15 +156,15 @@ Module Chart_to_Excel
 
         ' Export series data
         Dim currentColumn As Integer = 1
-        Dim axisIndex As Integer = 0 ' Counter for corresponding axis titles
+        Dim axisIndex As Integer = 0 ' Counter of the kept series
         For Each lcSeries As LiveCharts.Wpf.Series In liveChart.Series
             If lcSeries.Values Is Nothing OrElse lcSeries.Values.Count < 3 Then Continue For
 
             ' Determine the axis titles from the corresponding axes.
             Dim xAxisTitle As String = If(liveChart.AxisX.Count > 0, liveChart.AxisX(0).Title, "X Axis")
-            ' The X title always comes from the first X axis. When AxisY is not empty, the n-th
-            ' kept series reads the n-th Y axis, so AxisY needs an entry for every kept series.
-            Dim yAxisTitle As String = If(liveChart.AxisY.Count > 0, liveChart.AxisY(axisIndex).Title, "Y Axis")
+            ' The X title always comes from the first X axis. When AxisY is not empty, each series
+            ' reads the Y axis it is drawn on (ScalesYAt), so series sharing one axis share its title.
+            Dim yAxisTitle As String = If(liveChart.AxisY.Count > 0, liveChart.AxisY(lcSeries.ScalesYAt).Title, "Y Axis")
 
             ' Add headers for data (columns A and B for this series)
             xlSheet.Cells(1, currentColumn).Value = xAxisTitle
@@ -197,7 +197,7 @@ Module Chart_to_Excel
             Next
 
             currentColumn += 2 ' Move to next pair of columns
-            axisIndex += 1      ' Increment axis index for any potential additional axis titles.
+            axisIndex += 1      ' Count the kept series.
         Next
 
         ' axisIndex equals the number of kept series here, so 0 means there is nothing to chart.
@@ -218,7 +218,7 @@ Module Chart_to_Excel
 
             ' Determine the axis titles for the current series.
             Dim xAxisTitle As String = If(liveChart.AxisX.Count > 0, liveChart.AxisX(0).Title, "X Axis")
-            Dim yAxisTitle As String = If(liveChart.AxisY.Count > 0, liveChart.AxisY(axisIndex).Title, "Y Axis")
+            Dim yAxisTitle As String = If(liveChart.AxisY.Count > 0, liveChart.AxisY(lcSeries.ScalesYAt).Title, "Y Axis")
 
             ' Add a new worksheet for the chart
             Dim chartSheet As Excel.Worksheet = xlWorkbook.Sheets.Add(After:=xlWorkbook.Sheets(xlWorkbook.Sheets.Count))

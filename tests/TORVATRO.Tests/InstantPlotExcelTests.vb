@@ -1,0 +1,40 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
+
+' Issue 33: EBSD_Interface ▸ Instant Plots, "All on the same axis" ticked, a line across the
+' boundary saved with "Save to Excel" through the Excel stand-in. The map, its Instant Plots
+' window and the line come from EbsdInstantPlotTests; the dialogs are answered by OdfClmnJobTests'
+' timer.
+<Collection("Fenetres modales")>
+Public Class InstantPlotExcelTests
+
+    ' Three quantities share the one Y axis (titled by the first): one data column pair and one
+    ' chart sheet per series, each titled by that axis.
+    <Fact>
+    Public Sub SameAxisLinePlotSavesOneColumnPairAndChartSheetPerSeries()
+        Using plot As New EbsdInstantPlotTests
+            Dim tous = BindingFlags.Instance Or BindingFlags.NonPublic
+            Dim appelle = Sub(nom As String, args() As Object) GetType(EbsdInstantPlotTests).GetMethod(nom, tous).Invoke(plot, args)
+            Dim instant = CType(GetType(EbsdInstantPlotTests).GetField("instant", tous).GetValue(plot), Form)
+            For Each q In {"Band Contrast", "Disorientation Point to Point", "Disorientation From Initial point"}
+                appelle("Coche", {q})
+            Next
+            CType(instant.Controls.Find("CB_same_axis", True)(0), CheckBox).Checked = True
+            appelle("Ligne", {0, 19, 5})
+            Dim titre = CType(instant.Controls.Find("CartesianChart_instantplot", True)(0), LiveCharts.WinForms.CartesianChart).AxisY.Single().Title
+
+            Dim xlsx = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+            Using t = OdfClmnJobTests.Repond(New Queue(Of String)({xlsx}), New List(Of String))
+                CType(instant.Controls.Find("btn_save_excel", True)(0), Button).PerformClick()
+            End Using
+            Dim lignes = File.ReadAllLines(xlsx)
+            File.Delete(xlsx)
+            Assert.Equal(String.Join(vbTab, Enumerable.Repeat("µm" & vbTab & titre, 3)), lignes(1))
+            Assert.Equal(3, lignes.Count(Function(l) l.StartsWith("[Chart_")))
+            Assert.Equal(3, lignes.Count(Function(l) l.StartsWith("Chart xlXYScatterLines """ & titre & """")))
+            Assert.Contains(" X 'Data'!E2:E21 Y 'Data'!F2:F21;", lignes.Last())
+        End Using
+    End Sub
+
+End Class
