@@ -619,7 +619,7 @@ Partial Public Class Dico_Indexation
         lbl_Woring_Distance.Text = lo_EBSD.WorkingDistance.ToString + " mm"
         lbl_Insertion_distance.Text = lo_EBSD.InsertionDistance.ToString + " mm"
         lbl_Pattern_Resolution.Text = (lo_EBSD.KIKU_largeur.ToString + " x " + lo_EBSD.KIKU_hauteur.ToString + " pixels")
-        lbl_Pattern_Depth.Text = (lo_EBSD.KIKU_pixoct * 4).ToString() + " bits"
+        lbl_Pattern_Depth.Text = (lo_EBSD.KIKU_pixoct * 8).ToString() + " bits"
 
         ' Reset so that an unlisted system leaves the label empty.
         text = ""

@@ -291,6 +291,8 @@ Partial Public Class EBSD
                     FileGet(lenumfile, yatil)
                     Constructeur_cliches &= yatil
                 Next
+                ' The file keeps six characters of the maker's code: SELBEVEL's is given back whole.
+                If Constructeur_cliches = "SELBEV" Then Constructeur_cliches = "SELBEVEL__"
                 Configuration_cliches = ""
                 For i = 0 To 5
                     FileGet(lenumfile, yatil)

@@ -123,7 +123,7 @@ Partial Public Class Indexation
         lbl_Woring_Distance.Text = lo_EBSD.WorkingDistance.ToString & " mm"
         lbl_Insertion_distance.Text = lo_EBSD.InsertionDistance.ToString & " mm"
         lbl_Pattern_Resolution.Text = lo_EBSD.KIKU_largeur.ToString & " x " & lo_EBSD.KIKU_hauteur.ToString & " pixels"
-        lbl_Pattern_Depth.Text = (lo_EBSD.KIKU_pixoct * 4).ToString & " bits"
+        lbl_Pattern_Depth.Text = (lo_EBSD.KIKU_pixoct * 8).ToString & " bits"
         chsub = ""
         Select Case lo_EBSD.Constructeur_cliches
             Case "SELBEVEL__"
