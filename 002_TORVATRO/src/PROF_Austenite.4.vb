@@ -135,7 +135,7 @@ Partial Public Class PROF_Austenite
         End If
 
         ' Fewer than two phases ends the calculation whatever the answer to the message.
-        If lo_PROF.les_Phases.Count < 2 Then
+        If lo_PROF.les_scans(0).Fit_nb_phase < 2 Then
             Dim msg As New MessageBox("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", False, False, "echec")
             Dim Reponse As DialogResult = msg.ShowDialog
             If Reponse = DialogResult.Yes Then

@@ -162,7 +162,7 @@ Public Class ProfilesFaultsTests
         Dim pr = Importe("btn_Pana", Xrdml())
         Clique(pr, "btn_PROF_Austenite")
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
-        Assert.Contains("The lattice parameters found in the data do not match with ferrite or austenite.", dit)
+        Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
     End Sub
 
     ' Issue 17, 2 and 3: "Export sum and current profile" on the .xrdml scans writes a _PROF.JSON
