@@ -227,7 +227,8 @@ Partial Public Class EBSD_Interface
         ListView1.LargeImageList = imageList_map
         ListView1.Sorting = SortOrder.Ascending
         ' listmap is reordered by name like the view; the thumbnails were already bound by index
-        ' above, so this does not change which image each item shows.
+        ' above, so this does not change which image each item shows, and a picked item is found
+        ' in listmap by its name, not by that index.
         listmap = listmap.OrderBy(Function(x) x.nommap).ToList()
         active_map_view()
         ' Open tool windows are refreshed only if their handle exists, so windows never shown are

@@ -305,7 +305,7 @@ Partial Public Class EBSD_Interface
                     factor = factor / lo_EBSD.stepX * layer_scale
 
                     NUD_nano_line_thick_grid.Value = Min(factor * lo_NANO.stepX / 6, 10)
-                    NUD_nano_point_size.Value = factor * lo_NANO.stepX / 3
+                    NUD_nano_point_size.Value = Min(factor * lo_NANO.stepX / 3, NUD_nano_point_size.Maximum)
 
                 End If
 

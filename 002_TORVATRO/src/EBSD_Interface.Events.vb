@@ -13,8 +13,9 @@ Partial Public Class EBSD_Interface
             item.ForeColor = Color.DodgerBlue
         Next
         e.Item.ForeColor = Color.GreenYellow
-        If e.Item.ImageIndex < 0 Or e.Item.ImageIndex >= listmap.Count Then Exit Sub
-        currentmap = listmap(e.Item.ImageIndex)
+        Dim index As Integer = listmap.FindIndex(Function(x) x.nommap = e.Item.Text)
+        If index < 0 Then Exit Sub
+        currentmap = listmap(index)
         lbl_title.Text = currentmap.titre
         redraw(currentmap)
     End Sub

@@ -930,7 +930,7 @@ Partial Public Class properties_ebsd
 
             EBSD_Interface.CreateMyListView()
 
-            currentmap = map_prop_E
+            currentmap = map_prop_Young
             EBSD_Interface.redraw(currentmap)
         End If
 

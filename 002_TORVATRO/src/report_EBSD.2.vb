@@ -20,7 +20,7 @@ Partial Public Class report_EBSD
             New KeyValuePair(Of CheckBox, MAP)(CB_rep_bound_part, map_BOUNDPAR), New KeyValuePair(Of CheckBox, MAP)(CB_rep_bound_cust, map_BOUNDCOL),
             New KeyValuePair(Of CheckBox, MAP)(CB_rep_bound_CSL, map_CSL), New KeyValuePair(Of CheckBox, MAP)(CB_rep_grain_detect, map_GRAIN),
             New KeyValuePair(Of CheckBox, MAP)(CB_rep_twin_detect, map_Twin), New KeyValuePair(Of CheckBox, MAP)(CB_rep_Grain_int, map_GRAV_D),
-            New KeyValuePair(Of CheckBox, MAP)(CB_rep_gnd_norm, map_KAM), New KeyValuePair(Of CheckBox, MAP)(CB_rep_prop_elas, map_prop_E),
+            New KeyValuePair(Of CheckBox, MAP)(CB_rep_gnd_norm, map_KAM), New KeyValuePair(Of CheckBox, MAP)(CB_rep_prop_elas, map_prop_Young),
             New KeyValuePair(Of CheckBox, MAP)(CB_rep_prop_th_exp, map_prop_TE), New KeyValuePair(Of CheckBox, MAP)(CB_rep_prop_ther_cond, map_prop_TC),
             New KeyValuePair(Of CheckBox, MAP)(CB_rep_prop_elec_res, map_prop_ER), New KeyValuePair(Of CheckBox, MAP)(CB_rep_prop_mech_loss, map_prop_ML)}
         Dim les_maps As List(Of MAP) = choix.Where(Function(c) c.Key.Checked And c.Value IsNot Nothing).Select(Function(c) c.Value).Distinct.ToList
