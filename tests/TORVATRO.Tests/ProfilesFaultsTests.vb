@@ -5,9 +5,10 @@ Imports System.Xml.Linq
 
 ' Faults of the X-ray profile jobs, met from MAIN ▸ Import data ▸ X-Ray Diffraction Profiles with a
 ' PANalytical .xrdml and a Bruker RAW1.01 file of five aluminium (422) scans at ψ = 0/20/30/40/50°
-' (Cu, goniometer radius 240 mm, peaks built with σ = −200 MPa, E = 70 GPa, ν = 0.33). A timer
-' answers the dialogs as a user does: the .h5atex name to the save dialog, OK to the program's
-' messages (their texts are kept), and closes Mono's message boxes.
+' (Cu, goniometer radius 240 mm, peaks built with σ = −200 MPa, E = 70 GPa, ν = 0.33), and a Cr-tube
+' steel .xrdml with ferrite and austenite peaks. A timer answers the dialogs as a user does: the
+' .h5atex name to the save dialog, OK to the program's messages (their texts are kept), and closes
+' Mono's message boxes.
 Public Class ProfilesFaultsTests
     Implements IDisposable
 
@@ -140,6 +141,30 @@ Public Class ProfilesFaultsTests
         Return Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "PROFILES")
     End Function
 
+    ' One .xrdml file (Cr tube, radius 240 mm) of two scans at ψ = 0 and 20°, 901 points from 120 to
+    ' 165°: ferrite (211) at 156.1° and austenite (220) at 128.7°, FWHM 0.8°, the austenite taking
+    ' 10 % then 30 % of the 1000 counts of height.
+    Private Function Acier() As String
+        Dim x As XNamespace = "http://www.xrdml.com/XRDMeasurement/1.5"
+        Dim pic = Function(t As Double, c As Double, h As Double) h * Math.Exp(-Math.Log(2) * ((t - c) / 0.4) ^ 2)
+        Dim coups = Function(n As Integer, part As Double) CInt(pic(120 + n * 45 / 901, 156.1, 1000 * (1 - part)) + pic(120 + n * 45 / 901, 128.7, 1000 * part))
+        Dim pos = Function(axe As String, v As Object) New XElement(x + "positions", New XAttribute("axis", axe), v)
+        Dim doc = New XElement(x + "xrdMeasurements",
+            New XElement(x + "sample", New XElement(x + "id", "ACIER"), New XElement(x + "name", "steel")),
+            New XElement(x + "xrdMeasurement",
+                New XElement(x + "usedWavelength", New XElement(x + "kAlpha1", "2.28970"), New XElement(x + "kAlpha2", "2.29361"), New XElement(x + "kBeta", "2.08487"), New XElement(x + "ratioKAlpha2KAlpha1", "0.5")),
+                New XElement(x + "incidentBeamPath", New XElement(x + "radius", "240"), New XElement(x + "xRayTube", New XElement(x + "tension", "30"), New XElement(x + "current", "10"), New XElement(x + "anodeMaterial", "Cr"))),
+                New XElement(x + "diffractedBeamPath", New XElement(x + "radius", "240")),
+                {(0, 0.1), (20, 0.3)}.Select(Function(s) New XElement(x + "scan", New XAttribute("status", "Completed"), New XElement(x + "dataPoints",
+                    pos("2Theta", {New XElement(x + "startPosition", "120"), New XElement(x + "endPosition", "165")}),
+                    pos("Omega", {New XElement(x + "startPosition", "60"), New XElement(x + "endPosition", "82.5")}),
+                    pos("Psi", New XElement(x + "commonPosition", s.Item1)),
+                    New XElement(x + "intensities", String.Join(" ", Enumerable.Range(0, 901).Select(Function(n) coups(n, s.Item2)))))))))
+        Dim f = Path.Combine(dossier, "acier.xrdml")
+        doc.Save(f)
+        Return f
+    End Function
+
     ' A JSON object file read as XML by the framework's JSON reader, which takes only well-formed
     ' JSON but stops at the end of the object: the file must end there too.
     Private Shared Function Json(fichier As String) As XElement
@@ -202,6 +227,41 @@ Public Class ProfilesFaultsTests
         Assert.All(lu.les_scans, Sub(s) Assert.InRange(CDbl(s.Fit_param_a(0)), 0.404, 0.407))
         Assert.InRange(lu.Les_Strains.Regress_Lin_a(0), -0.0040F, -0.0036F)
         Assert.True(Defaut("PROF_Strain_Sin2").Visible)
+    End Sub
+
+    ' Issue 34: the scans fitted with ferrite and austenite give the austenite share of each scan
+    ' (raw intensities); with the phase count then set to 1, the austenite window says two phases
+    ' are needed and the program goes on.
+    <Fact>
+    Public Sub OnePhaseFittedGivesTheTwoPhasesMessage()
+        Dim pr = Importe("btn_Pana", Acier())
+        Ctrl(Of NumericUpDown)(pr, "NUD_nbphase_prof").Value = 2
+        Ctrl(Of NumericUpDown)(pr, "NUD_a_1").Value = 0.2866D
+        Ctrl(Of NumericUpDown)(pr, "NUD_a_2").Value = 0.3593D
+        Ctrl(Of NumericUpDown)(pr, "NUD_prof_nbpeak").Value = 2
+        For Each r In {({"0", "2", "1", "1", "154.5", "157.5", "1"}), ({"1", "2", "2", "0", "127", "130.4", "2"})}
+            Ctrl(Of NumericUpDown)(pr, "NUD_Ph_" & r(0)).Value = CDec(r(6))
+            Ctrl(Of NumericUpDown)(pr, "NUD_h_" & r(0)).Value = CDec(r(1))
+            Ctrl(Of NumericUpDown)(pr, "NUD_k_" & r(0)).Value = CDec(r(2))
+            Ctrl(Of NumericUpDown)(pr, "NUD_l_" & r(0)).Value = CDec(r(3))
+            Ctrl(Of NumericUpDown)(pr, "NUD_pic_end_" & r(0)).Value = CDec(r(5))
+            Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_" & r(0)).Value = CDec(r(4))
+        Next
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_max").Value = 164
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_min").Value = 121
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        Ctrl(Of ComboBox)(pr, "CB_Math_Func_prof").SelectedItem = "Gauss"
+        Clique(pr, "btn_prof_fit")
+        Clique(pr, "Btn_PROF_Apply_To_All")
+        Clique(pr, "btn_PROF_Austenite")
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Dim grille = Ctrl(Of DataGridView)(Defaut("PROF_Austenite"), "DataGridView1")
+        Assert.Equal({"9.99", "30.00"}, {1, 2}.Select(Function(j) CStr(grille.Rows(j).Cells(1).Value)))
+        Defaut("PROF_Austenite").Close()
+        Ctrl(Of NumericUpDown)(pr, "NUD_nbphase_prof").Value = 1
+        Clique(pr, "btn_PROF_Austenite")
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
     End Sub
 
 End Class
