@@ -9,7 +9,7 @@ Public Class KikuchiPatternsTests
 
     Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    Private Shared Sub Appelle(o As Object, nom As String)
+    Friend Shared Sub Appelle(o As Object, nom As String)
         o.GetType().GetMethod(nom, Tous).Invoke(o, {o, EventArgs.Empty})
     End Sub
 
@@ -19,7 +19,7 @@ Public Class KikuchiPatternsTests
 
     ' Answers the modal dialogs on the tick after each is seen: a file dialog with the next file, any
     ' message with Yes.
-    Private Shared Function Repond_Oui(fichiers As Queue(Of String)) As Timer
+    Friend Shared Function Repond_Oui(fichiers As Queue(Of String)) As Timer
         Dim vus As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 400}
         AddHandler t.Tick,
@@ -43,7 +43,7 @@ Public Class KikuchiPatternsTests
     End Function
 
     ' A map of nx x ny points opened from dir/map.h5atex, as MAIN leaves it.
-    Private Shared Function Carte(nx As Integer, ny As Integer) As String
+    Friend Shared Function Carte(nx As Integer, ny As Integer) As String
         TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
         TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 24).ToArray()
         TORVATRO.ModulepublicDeclarations.lo_EBSD = New TORVATRO.EBSD With {.NbpixX = nx, .NbpixY = ny, .nbpix = nx * ny, .stepX = 0.5, .stepY = 0.5, .lecodefichier = 1234}
@@ -69,6 +69,16 @@ Public Class KikuchiPatternsTests
         End Using
     End Sub
 
+    ' One 40 x 30 BMP pattern per point of a 4 x 3 map, dir/pats/pat_<y>_<x>.BMP, each of one grey level.
+    Friend Shared Sub Cliches(dir As String)
+        Directory.CreateDirectory(Path.Combine(dir, "pats"))
+        For y = 0 To 2
+            For x = 0 To 3
+                Bmp(Path.Combine(dir, "pats", "pat_" & y & "_" & x & ".BMP"), 40, 30, Enumerable.Repeat(CByte(10 + 10 * x + 20 * y), 1200).ToArray())
+            Next
+        Next
+    End Sub
+
     ' SELBEVEL BMP patterns, one per point of a 4 x 3 map: the import writes map.kiku.torvatro, which
     ' "Show Patterns" then finds, and a second import overwrites it while the program holds it open.
     <Fact>
@@ -76,12 +86,7 @@ Public Class KikuchiPatternsTests
         Dim dir = Carte(4, 3)
         Dim t As Timer = Nothing
         Try
-            Directory.CreateDirectory(Path.Combine(dir, "pats"))
-            For y = 0 To 2
-                For x = 0 To 3
-                    Bmp(Path.Combine(dir, "pats", "pat_" & y & "_" & x & ".BMP"), 40, 30, Enumerable.Repeat(CByte(10 + 10 * x + 20 * y), 1200).ToArray())
-                Next
-            Next
+            Cliches(dir)
             For passe = 1 To 2
                 Using f As New TORVATRO.import_patterns
                     f.Show()
