@@ -14,7 +14,8 @@ Public Class EbsdInstantPlotTests
     Private ReadOnly dossier As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
     Private ReadOnly fautes As New List(Of String)
     Private ReadOnly garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
-    Private ReadOnly carte, instant As Form
+    Private ReadOnly carte As Form
+    Friend ReadOnly instant As Form
 
     ' A 20 x 10 iron map, step 0.5: columns 0-11 one grain (band contrast rising 100 + 5x), 12-19
     ' another (band contrast 200), imported, saved as .h5atex and opened from MAIN; then its
@@ -68,12 +69,12 @@ Public Class EbsdInstantPlotTests
         Return CType(f.Controls.Find(nom, True)(0), T)
     End Function
 
-    Private Sub Coche(texte As String)
+    Friend Sub Coche(texte As String)
         Ctrl(Of TreeView)(instant, "TreeView_instant_plot").Nodes.Cast(Of TreeNode).SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)).Single(Function(n) n.Text = texte).Checked = True
     End Sub
 
     ' Two left clicks on the map, at the centres of map pixels (x1, y) and (x2, y).
-    Private Sub Ligne(x1 As Integer, x2 As Integer, y As Integer)
+    Friend Sub Ligne(x1 As Integer, x2 As Integer, y As Integer)
         Dim image = Ctrl(Of PictureBox)(carte, "PictureBox1")
         Dim pas = image.BackgroundImage.Width / 20
         For Each x In {x1, x2}

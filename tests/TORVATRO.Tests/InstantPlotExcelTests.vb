@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 
 ' Issue 33: EBSD_Interface ▸ Instant Plots, "All on the same axis" ticked, a line across the
@@ -14,14 +13,12 @@ Public Class InstantPlotExcelTests
     <Fact>
     Public Sub SameAxisLinePlotSavesOneColumnPairAndChartSheetPerSeries()
         Using plot As New EbsdInstantPlotTests
-            Dim tous = BindingFlags.Instance Or BindingFlags.NonPublic
-            Dim appelle = Sub(nom As String, args() As Object) GetType(EbsdInstantPlotTests).GetMethod(nom, tous).Invoke(plot, args)
-            Dim instant = CType(GetType(EbsdInstantPlotTests).GetField("instant", tous).GetValue(plot), Form)
+            Dim instant = plot.instant
             For Each q In {"Band Contrast", "Disorientation Point to Point", "Disorientation From Initial point"}
-                appelle("Coche", {q})
+                plot.Coche(q)
             Next
             CType(instant.Controls.Find("CB_same_axis", True)(0), CheckBox).Checked = True
-            appelle("Ligne", {0, 19, 5})
+            plot.Ligne(0, 19, 5)
             Dim titre = CType(instant.Controls.Find("CartesianChart_instantplot", True)(0), LiveCharts.WinForms.CartesianChart).AxisY.Single().Title
 
             Dim xlsx = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
