@@ -325,6 +325,30 @@ Partial Public Class EBSD
         Return LoEbsd
     End Function
 
+    ''' <summary>
+    ''' Copies the header values that the import readers fill into the fields that the .h5atex
+    ''' writer writes, as Read_EBSD2 does before its map is saved.
+    ''' </summary>
+    Public Sub Entete_vers_RS()
+        RS_Or_Map.Euler1 = DataRotation_EUL1
+        RS_Or_Map.Euler2 = DataRotation_EUL2
+        RS_Or_Map.Euler3 = DataRotation_EUL3
+        RS_Detect.Euler1 = DetectorOrientationE1
+        RS_Detect.Euler2 = DetectorOrientationE2
+        RS_Detect.Euler3 = DetectorOrientationE3
+        RS_Sample.Tilt_Angle = TiltAngle + Stage_Position_Tilt
+        RS_Sample.Rot_Z = Scanning_Rotation_Angle + Stage_Position_Rot
+        RS_Sample.PosX = Stage_Position_X
+        RS_Sample.PosY = Stage_Position_Y
+        RS_Sample.PosZ = Stage_Position_Z
+        ' A TiltAxis of 0 means tilt about X. Any other value means tilt about Y.
+        RS_Sample.Tilt_Axis_X = If(TiltAxis = 0, 1, 0)
+        RS_Sample.Tilt_Axis_Y = If(TiltAxis = 0, 0, 1)
+        RS_Sample.Tilt_Axis_Z = 0
+        BeamVoltage = Tension
+        Detector_Insertion_Distance = InsertionDistance
+    End Sub
+
     Private Shared Function RemainingBytes(lenumfile As Integer) As Long
         ' LOF is the file length and Seek is the 1-based position of the next byte, so the +1
         ' counts that byte. For example, LOF 1000 and Seek 1 leaves 1000 bytes.

@@ -581,6 +581,7 @@ Partial Public Class EBSD_Imports
 
 
         ' on enregistre l'ebsd importé dans le fichier torvatro
+        l?.Entete_vers_RS()
         Save_un_dataset_h5(l, True)
 
         fin_PGB()

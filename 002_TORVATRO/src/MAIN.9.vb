@@ -56,12 +56,14 @@ Partial Public Class MAIN
                     Case "ina"
                         Dim h5_data As EBSD
                         h5_data = EBSD_Imports.Read_H5oina_to_EBSD(datafilefull_TORVATRO, DirName_TORVATRO, FileSansExt)
+                        h5_data?.Entete_vers_RS()
                         Save_un_dataset_h5(h5_data, True)
                         Exit Sub
 
                     Case "df5"
                         Dim h5_data As EBSD
                         h5_data = EBSD_Imports.Read_HDF5_to_EBSD(datafilefull_TORVATRO, DirName_TORVATRO, FileSansExt)
+                        h5_data?.Entete_vers_RS()
                         TORVATRO_HDF5.Save_un_dataset_h5(h5_data, True)
                         Exit Sub
 

@@ -339,4 +339,29 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' Issue 38: a .ctf imported from MAIN ("Create TORVATRO file", then opened) keeps its header's
+    ' KV, tilt angle and tilt axis in the .h5atex (they were saved as 0, 0 and the Y axis).
+    <Fact>
+    Public Sub CtfHeaderVoltageAndTiltReachTheImportedMap()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Dim ctf = IO.Path.Combine(dir, "fer.ctf")
+        File.WriteAllLines(ctf, ("Channel Text File|Prj x.cpr|Author x|JobMode Grid|XCells 4|YCells 3|XStep 1|YStep 1|AcqE1 0|AcqE2 0|AcqE3 0|" &
+            "CS0 Mag 1000 Coverage 100 Device 0 KV 20 TiltAngle 70 TiltAxis 0|Phases 1|2.866;2.866;2.866 90;90;90 Iron 11 229|Phase X Y Bands Error Euler1 Euler2 Euler3 MAD BC BS").Replace(" ", vbTab).Split("|"c).
+            Concat(Enumerable.Range(0, 12).Select(Function(i) String.Join(vbTab, 1, i Mod 4, i \ 4, 8, 0, 10, 20, 30, 0.5, 100, 200))))
+        Dim t = OdfClmnJobTests.Repond(New Queue(Of String)({ctf, IO.Path.Combine(dir, "fer.h5atex")}), New List(Of String))
+        Try
+            EbsdMapFaultsTests.Clique(New TORVATRO.MAIN(), "Btn_Open_EBSD_Click")
+            EbsdMapFaultsTests.Clique(Windows.Forms.Application.OpenForms("EBSD_Imports"), "Btn_noisered_Click")
+            Dim arbre = EbsdMapFaultsTests.Champ(Of Windows.Forms.TreeView)(EbsdMapFaultsTests.Carte(), "TreeView_data_info")
+            Assert.Contains("Tension: 20 KV", arbre.Nodes(1).Nodes.Cast(Of Windows.Forms.TreeNode).Select(Function(n) n.Text))
+            Assert.Equal({70.0F, 0.0F}, {TORVATRO.ModulepublicDeclarations.lo_EBSD.TiltAngle, TORVATRO.ModulepublicDeclarations.lo_EBSD.TiltAxis})
+        Finally
+            t.Stop()
+            For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+                f.Close()
+            Next
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class
