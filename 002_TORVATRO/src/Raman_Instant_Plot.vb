@@ -344,12 +344,12 @@ Public Class Raman_Instant_Plot
 
             CartesianChart_instantplot.AxisX.Add(arachneej)
             CartesianChart_instantplot.Visible = True
-            ' With a shared axis, an extra X axis titled with the first map's name is added.
+            ' With a shared axis, one Y axis titled with the first map's name is added.
             If CB_same_axis.Checked Then
                 Dim arachneej2 As New LiveCharts.Wpf.Axis With {.FontSize = 12, .Title = membrane(0)}
                 Dim defaultformatterj1 As Func(Of Double, String) = Function(value) value.ToString("0.00e0")
                 MyFormatter = defaultformatterj1
-                CartesianChart_instantplot.AxisX.Add(arachneej2)
+                CartesianChart_instantplot.AxisY.Add(arachneej2)
             End If
             Dim average_couleur1 As Single
             ' This replaces the designer's "#1"/"#2" columns with one column per map. There is one
@@ -545,7 +545,7 @@ Public Class Raman_Instant_Plot
                 Dim arachneej2 As New LiveCharts.Wpf.Axis With {.FontSize = 12, .Title = membrane(0)}
                 Dim defaultformatterj1 As Func(Of Double, String) = Function(value) value.ToString("0.00e0")
                 MyFormatter = defaultformatterj1
-                CartesianChart_instantplot.AxisX.Add(arachneej2)
+                CartesianChart_instantplot.AxisY.Add(arachneej2)
             End If
             Dim average_couleur1 As Single
             DataGridView_instantplot.ColumnCount = nbmap

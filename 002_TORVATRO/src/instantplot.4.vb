@@ -185,7 +185,7 @@ Partial Public Class instantplot
 
                 MyFormatter = Function(value) value.ToString("0.00e0")
 
-                CartesianChart_instantplot.AxisX.Add(second_y)
+                CartesianChart_instantplot.AxisY.Add(second_y)
             End If
 
 
@@ -462,7 +462,7 @@ Partial Public Class instantplot
 
                 MyFormatter = Function(value) value.ToString("0.00e0")
 
-                CartesianChart_instantplot.AxisX.Add(second_y)
+                CartesianChart_instantplot.AxisY.Add(second_y)
             End If
 
 

@@ -34,4 +34,29 @@ Public Class InstantPlotExcelTests
         End Using
     End Sub
 
+    ' Issue 39: Integration Mode (column means) with the common axis: one Y axis titled by the first
+    ' quantity, one X axis, and each saved Y column headed by that title.
+    <Fact>
+    Public Sub SameAxisIntegrationHasOneTitledYAxisAndSavesItsTitle()
+        Using plot As New EbsdInstantPlotTests
+            Dim instant = plot.instant
+            For Each q In {"Band Contrast", "Band Slope", "Misorientation Average Deviation"}
+                plot.Coche(q)
+            Next
+            CType(instant.Controls.Find("CB_same_axis", True)(0), CheckBox).Checked = True
+            CType(instant.Controls.Find("CB_Integration", True)(0), CheckBox).Checked = True
+            Dim graphe = CType(instant.Controls.Find("CartesianChart_instantplot", True)(0), LiveCharts.WinForms.CartesianChart)
+            Assert.Equal("Band Contrast", graphe.AxisY.Single().Title)
+            Assert.Single(graphe.AxisX)
+
+            Dim xlsx = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xlsx")
+            Using t = OdfClmnJobTests.Repond(New Queue(Of String)({xlsx}), New List(Of String))
+                CType(instant.Controls.Find("btn_save_excel", True)(0), Button).PerformClick()
+            End Using
+            Dim lignes = File.ReadAllLines(xlsx)
+            File.Delete(xlsx)
+            Assert.Equal(String.Join(vbTab, Enumerable.Repeat(graphe.AxisX(0).Title & vbTab & "Band Contrast", 3)), lignes(1))
+        End Using
+    End Sub
+
 End Class
