@@ -134,8 +134,9 @@ Partial Public Class PROF_Austenite
             End If
         End If
 
-        ' Fewer than two phases ends the calculation whatever the answer to the message.
-        If lo_PROF.les_scans(0).Fit_nb_phase < 2 Then
+        ' A scan with fewer than two phases (count or phase codes, the codes being set for the scan
+        ' shown only) ends the calculation whatever the answer to the message.
+        If lo_PROF.les_scans.Any(Function(s) s.Fit_nb_phase < 2 Or s.Code_Phase.Length < 2) Then
             Dim msg As New MessageBox("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", False, False, "echec")
             Dim Reponse As DialogResult = msg.ShowDialog
             If Reponse = DialogResult.Yes Then

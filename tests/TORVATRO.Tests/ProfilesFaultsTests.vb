@@ -264,4 +264,21 @@ Public Class ProfilesFaultsTests
         Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
     End Sub
 
+    ' Issue 40: the phases are set for the scan shown only; with scan 2 looked at while one phase
+    ' was set, then two phases (ferrite and austenite) set on scan 1, the austenite window says two
+    ' phases are needed and the program goes on.
+    <Fact>
+    Public Sub ScanLeftWithOnePhaseGivesTheTwoPhasesMessage()
+        Dim pr = Importe("btn_Pana", Acier())
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        Ctrl(Of NumericUpDown)(pr, "NUD_a_1").Value = 0.2866D
+        Ctrl(Of NumericUpDown)(pr, "NUD_profil").Value = 2
+        Ctrl(Of NumericUpDown)(pr, "NUD_profil").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_nbphase_prof").Value = 2
+        Ctrl(Of NumericUpDown)(pr, "NUD_a_2").Value = 0.3593D
+        Clique(pr, "btn_PROF_Austenite")
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
+    End Sub
+
 End Class
