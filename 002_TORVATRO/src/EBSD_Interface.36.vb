@@ -43,6 +43,8 @@ Partial Public Class EBSD_Interface
                 ' size actually applied, not the Single values above.
                 width1 = .Width
                 height1 = .Height
+                ' The on-screen layers stay out of the capture (drawn below at export size; redraw restores them).
+                .Image = Nothing
 
                 If _blank = False Then
                     AutosizeImage_EBSDmap_BKG(lamap.limage, pbox, PictureBoxSizeMode.Normal)

@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-' Issue 32 on a 40 x 30 iron map, four grains, 0.5 µm step, written and opened from MAIN by
+' Issues 32 and 41 on a 40 x 30 iron map, four grains, 0.5 µm step, written and opened from MAIN by
 ' EbsdMapFaultsTests' helpers, then the map window's own handlers.
 <Collection("Fenetres modales")>
 Public Class EbsdMapWindowTests
@@ -60,5 +60,25 @@ Public Class EbsdMapWindowTests
                 EbsdMapFaultsTests.Clique(f, "Button2_Click")
                 Assert.Contains(TORVATRO.ModulepublicDeclarations.listlayer, Function(l) l.nommap = "Nano Grid")
             End Sub)
+    End Sub
+
+    ' Save As Image (map only) draws the boundaries once, at the export size: no shrunken copy of
+    ' the on-screen layer picture (its cross at its middle) over the top left, and the window
+    ' keeps its layers after the save.
+    <Fact>
+    Public Sub SavedMapImageHasNoShrunkenLayerCopyAndWindowKeepsItsLayers()
+        EbsdMapFaultsTests.Sur_La_Carte(
+            Sub(dossier, fichiers, dit)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim pb = EbsdMapFaultsTests.Champ(Of PictureBox)(f, "PictureBox1")
+                Dim ecran = pb.Image.Size
+                EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_Map_Only").Checked = True
+                fichiers.Enqueue(IO.Path.Combine(dossier, "carte.png"))
+                EbsdMapFaultsTests.Clique(f, "SaveAsImageToolStripMenuItem_Click")
+                Using png As New Drawing.Bitmap(IO.Path.Combine(dossier, "carte.png"))
+                    Assert.NotEqual(Drawing.Color.Black.ToArgb(), png.GetPixel(ecran.Width \ 2, ecran.Height \ 4).ToArgb())
+                End Using
+                Assert.NotNull(pb.Image)
+            End Sub, 40, 30, 0.5)
     End Sub
 End Class
