@@ -287,7 +287,34 @@ Partial Public Class EBSD
             Next i
         End With
         If PGB Then active_PGB(90, 100, I_Step_G, N_Step_G)
-        lo_EBSD.Entete_vers_RS()
+        lo_EBSD.RS_Or_Map.Euler1 = lo_EBSD.DataRotation_EUL1
+        lo_EBSD.RS_Or_Map.Euler2 = lo_EBSD.DataRotation_EUL2
+        lo_EBSD.RS_Or_Map.Euler3 = lo_EBSD.DataRotation_EUL3
+        lo_EBSD.RS_Detect.Euler1 = lo_EBSD.DetectorOrientationE1
+        lo_EBSD.RS_Detect.Euler2 = lo_EBSD.DetectorOrientationE2
+        lo_EBSD.RS_Detect.Euler3 = lo_EBSD.DetectorOrientationE3
+        ' The effective sample tilt is the scan tilt plus the stage tilt. The rotation below is
+        ' built the same way.
+        lo_EBSD.RS_Sample.Tilt_Angle = lo_EBSD.TiltAngle + lo_EBSD.Stage_Position_Tilt
+        lo_EBSD.RS_Sample.Rot_Z = lo_EBSD.Scanning_Rotation_Angle + lo_EBSD.Stage_Position_Rot
+        lo_EBSD.RS_Sample.PosX = lo_EBSD.Stage_Position_X
+        lo_EBSD.RS_Sample.PosY = lo_EBSD.Stage_Position_Y
+        lo_EBSD.RS_Sample.PosZ = lo_EBSD.Stage_Position_Z
+
+        ' A TiltAxis of 0 means tilt about X. Any other value means tilt about Y.
+        If lo_EBSD.TiltAxis = 0 Then
+            lo_EBSD.RS_Sample.Tilt_Axis_X = 1
+            lo_EBSD.RS_Sample.Tilt_Axis_Y = 0
+            lo_EBSD.RS_Sample.Tilt_Axis_Z = 0
+        Else
+            lo_EBSD.RS_Sample.Tilt_Axis_X = 0
+            lo_EBSD.RS_Sample.Tilt_Axis_Y = 1
+            lo_EBSD.RS_Sample.Tilt_Axis_Z = 0
+        End If
+
+        lo_EBSD.BeamVoltage = lo_EBSD.Tension
+
+        lo_EBSD.Detector_Insertion_Distance = lo_EBSD.InsertionDistance
         lo_EBSD.Auto_Background_Correction = False
         ' Only an exact stored value of 1 turns a correction flag on.
         If lo_EBSD.Auto_Background_Correction_int = 1 Then lo_EBSD.Auto_Background_Correction = True
@@ -299,8 +326,8 @@ Partial Public Class EBSD
     End Function
 
     ''' <summary>
-    ''' Copies the header values that the readers fill into the fields that the .h5atex writer
-    ''' writes. The legacy loaders and the imports call it before their map is saved.
+    ''' Copies the header values that the import readers fill into the fields that the .h5atex
+    ''' writer writes, as Read_EBSD2 does before its map is saved.
     ''' </summary>
     Public Sub Entete_vers_RS()
         RS_Or_Map.Euler1 = DataRotation_EUL1
@@ -309,7 +336,6 @@ Partial Public Class EBSD
         RS_Detect.Euler1 = DetectorOrientationE1
         RS_Detect.Euler2 = DetectorOrientationE2
         RS_Detect.Euler3 = DetectorOrientationE3
-        ' The effective sample tilt is the scan tilt plus the stage tilt, and the rotation likewise.
         RS_Sample.Tilt_Angle = TiltAngle + Stage_Position_Tilt
         RS_Sample.Rot_Z = Scanning_Rotation_Angle + Stage_Position_Rot
         RS_Sample.PosX = Stage_Position_X

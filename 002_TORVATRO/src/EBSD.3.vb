@@ -66,7 +66,33 @@ Partial Public Class EBSD
         FileGet(lenumfile, Stage_Position_Y)
         FileGet(lenumfile, Stage_Position_Z)
 
-        lo_EBSD.Entete_vers_RS()
+        lo_EBSD.RS_Or_Map.Euler1 = lo_EBSD.DataRotation_EUL1
+        lo_EBSD.RS_Or_Map.Euler2 = lo_EBSD.DataRotation_EUL2
+        lo_EBSD.RS_Or_Map.Euler3 = lo_EBSD.DataRotation_EUL3
+
+        lo_EBSD.RS_Detect.Euler1 = lo_EBSD.DetectorOrientationE1
+        lo_EBSD.RS_Detect.Euler2 = lo_EBSD.DetectorOrientationE2
+        lo_EBSD.RS_Detect.Euler3 = lo_EBSD.DetectorOrientationE3
+
+        lo_EBSD.RS_Sample.Tilt_Angle = lo_EBSD.TiltAngle + lo_EBSD.Stage_Position_Tilt
+        lo_EBSD.RS_Sample.Rot_Z = lo_EBSD.Scanning_Rotation_Angle + lo_EBSD.Stage_Position_Rot
+        lo_EBSD.RS_Sample.PosX = lo_EBSD.Stage_Position_X
+        lo_EBSD.RS_Sample.PosY = lo_EBSD.Stage_Position_Y
+        lo_EBSD.RS_Sample.PosZ = lo_EBSD.Stage_Position_Z
+        If lo_EBSD.TiltAxis = 0 Then
+            lo_EBSD.RS_Sample.Tilt_Axis_X = 1
+            lo_EBSD.RS_Sample.Tilt_Axis_Y = 0
+            lo_EBSD.RS_Sample.Tilt_Axis_Z = 0
+        Else
+            lo_EBSD.RS_Sample.Tilt_Axis_X = 0
+            lo_EBSD.RS_Sample.Tilt_Axis_Y = 1
+            lo_EBSD.RS_Sample.Tilt_Axis_Z = 0
+
+        End If
+
+        lo_EBSD.BeamVoltage = lo_EBSD.Tension
+
+        lo_EBSD.Detector_Insertion_Distance = lo_EBSD.InsertionDistance
         lo_EBSD.Auto_Background_Correction = False
         If lo_EBSD.Auto_Background_Correction_int = 1 Then lo_EBSD.Auto_Background_Correction = True
         lo_EBSD.Drift_Correction = False
