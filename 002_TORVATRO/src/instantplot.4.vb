@@ -87,7 +87,7 @@ Partial Public Class instantplot
 
                 If nametrace(k) = "Phases" Then
                     For k2 = 0 To lo_EBSD.Nbphase - 1
-                        y_axis(k2).Title = "Phase " + (k2 + 1).ToString
+                        y_axis(k - lo_EBSD.Nbphase + 1 + k2).Title = "Phase " + (k2 + 1).ToString
                     Next
                 End If
 
@@ -248,9 +248,9 @@ Partial Public Class instantplot
                                 If count + 1 > 0 Then
                                     If m.titre = "Phases" Then
                                         For k2 = 0 To lo_EBSD.Nbphase - 1
-                                            ' Phase percentages are written to the first Nbphase
-                                            ' series, one per phase, at x = j.
-                                            sc_value(k2).Values.Add(New ObservablePoint(j, nbphase(k2 + 1) / (count + 1) * 100))
+                                            ' Phase percentages are written to the Nbphase series
+                                            ' that end at k, one per phase, at x = j.
+                                            sc_value(k - lo_EBSD.Nbphase + 1 + k2).Values.Add(New ObservablePoint(j, nbphase(k2 + 1) / (count + 1) * 100))
                                         Next
                                     Else
                                         sc_value(k).Values.Add(New ObservablePoint(j, moyenne(j) / (count + 1)))
@@ -265,7 +265,7 @@ Partial Public Class instantplot
                                             ' The distance along the profile is the row index
                                             ' times stepY. For example, stepY = 0.5 and j = 4
                                             ' gives 2 µm.
-                                            sc_value(k2).Values.Add(New ObservablePoint(j * lo_EBSD.stepY, nbphase(k2 + 1) / (count + 1) * 100))
+                                            sc_value(k - lo_EBSD.Nbphase + 1 + k2).Values.Add(New ObservablePoint(j * lo_EBSD.stepY, nbphase(k2 + 1) / (count + 1) * 100))
                                         Next
                                     Else
                                         sc_value(k).Values.Add(New ObservablePoint(j * lo_EBSD.stepY, moyenne(j) / (count + 1)))
@@ -283,7 +283,7 @@ Partial Public Class instantplot
                                     For k2 = 0 To lo_EBSD.Nbphase - 1
                                         ' Phase cells hold only the percentage rounded to 2
                                         ' decimals, with no deviation.
-                                        DataGridView_instantplot.Rows(j).Cells(k2).Value = Math.Round(nbphase(k2 + 1) / (count + 1) * 100, 2).ToString
+                                        DataGridView_instantplot.Rows(j).Cells(k - lo_EBSD.Nbphase + 1 + k2).Value = Math.Round(nbphase(k2 + 1) / (count + 1) * 100, 2).ToString
                                     Next
                                 Else
                                     ' Other maps show "mean; standard deviation" in one cell,
@@ -300,8 +300,8 @@ Partial Public Class instantplot
                             For k2 = 0 To lo_EBSD.Nbphase - 1
                                 ' Phase columns are renamed per phase with a % unit and made
                                 ' narrower than the mean/deviation columns.
-                                DataGridView_instantplot.Columns(k2 + 0).HeaderText = "Phase " + (k2 + 1).ToString + " (%)"
-                                DataGridView_instantplot.Columns(k2 + 0).Width = 80
+                                DataGridView_instantplot.Columns(k - lo_EBSD.Nbphase + 1 + k2).HeaderText = "Phase " + (k2 + 1).ToString + " (%)"
+                                DataGridView_instantplot.Columns(k - lo_EBSD.Nbphase + 1 + k2).Width = 80
                             Next
                         Else
                             DataGridView_instantplot.Columns(k + 0).HeaderText = nametrace(k) + "; Std. Dev."
@@ -370,7 +370,7 @@ Partial Public Class instantplot
 
                 If nametrace(k) = "Phases" Then
                     For k2 = 0 To lo_EBSD.Nbphase - 1
-                        y_axis(k2).Title = "Phase " + (k2 + 1).ToString
+                        y_axis(k - lo_EBSD.Nbphase + 1 + k2).Title = "Phase " + (k2 + 1).ToString
                     Next
                 End If
 
@@ -514,7 +514,7 @@ Partial Public Class instantplot
                                 If count + 1 > 0 Then
                                     If m.titre = "Phases" Then
                                         For k2 = 0 To lo_EBSD.Nbphase - 1
-                                            sc_value(k2).Values.Add(New ObservablePoint(i, nbphase(k2 + 1) / (count + 1) * 100))
+                                            sc_value(k - lo_EBSD.Nbphase + 1 + k2).Values.Add(New ObservablePoint(i, nbphase(k2 + 1) / (count + 1) * 100))
                                         Next
                                     Else
                                         sc_value(k).Values.Add(New ObservablePoint(i, moyenne(i) / (count + 1)))
@@ -527,7 +527,7 @@ Partial Public Class instantplot
                                     If m.titre = "Phases" Then
                                         For k2 = 0 To lo_EBSD.Nbphase - 1
                                             ' For example, stepX = 0.2 and i = 10 gives x = 2 µm.
-                                            sc_value(k2).Values.Add(New ObservablePoint(i * lo_EBSD.stepX, nbphase(k2 + 1) / (count + 1) * 100))
+                                            sc_value(k - lo_EBSD.Nbphase + 1 + k2).Values.Add(New ObservablePoint(i * lo_EBSD.stepX, nbphase(k2 + 1) / (count + 1) * 100))
                                         Next
                                     Else
                                         sc_value(k).Values.Add(New ObservablePoint(i * lo_EBSD.stepX, moyenne(i) / (count + 1)))
@@ -543,7 +543,7 @@ Partial Public Class instantplot
                             If count + 1 > 0 Then
                                 If m.titre = "Phases" Then
                                     For k2 = 0 To lo_EBSD.Nbphase - 1
-                                        DataGridView_instantplot.Rows(i).Cells(k2).Value = Math.Round(nbphase(k2 + 1) / (count + 1) * 100, 2).ToString
+                                        DataGridView_instantplot.Rows(i).Cells(k - lo_EBSD.Nbphase + 1 + k2).Value = Math.Round(nbphase(k2 + 1) / (count + 1) * 100, 2).ToString
                                     Next
                                 Else
                                     DataGridView_instantplot.Rows(i).Cells(k).Value = (moyenne(i) / (count + 1)).ToString + "; " + std_d.ToString
@@ -555,8 +555,8 @@ Partial Public Class instantplot
 
                         If m.titre = "Phases" Then
                             For k2 = 0 To lo_EBSD.Nbphase - 1
-                                DataGridView_instantplot.Columns(k2 + 0).HeaderText = "Phase " + (k2 + 1).ToString + " (%)"
-                                DataGridView_instantplot.Columns(k2 + 0).Width = 80
+                                DataGridView_instantplot.Columns(k - lo_EBSD.Nbphase + 1 + k2).HeaderText = "Phase " + (k2 + 1).ToString + " (%)"
+                                DataGridView_instantplot.Columns(k - lo_EBSD.Nbphase + 1 + k2).Width = 80
                             Next
                         Else
                             DataGridView_instantplot.Columns(k + 0).HeaderText = nametrace(k) + "; Std. Dev."

@@ -59,4 +59,22 @@ Public Class InstantPlotExcelTests
         End Using
     End Sub
 
+    ' Issue 45: Integration Mode with Phases ticked after Band Contrast (separate axes): the phase
+    ' curve, its column and its axis title take their own place, after Band Contrast's.
+    <Fact>
+    Public Sub PhasesAfterAnotherMapKeepsItsOwnCurveColumnAndAxis()
+        Using plot As New EbsdInstantPlotTests
+            Dim instant = plot.instant
+            plot.Coche("Band Contrast")
+            plot.Coche("Phases")
+            CType(instant.Controls.Find("CB_Integration", True)(0), CheckBox).Checked = True
+            Dim graphe = CType(instant.Controls.Find("CartesianChart_instantplot", True)(0), LiveCharts.WinForms.CartesianChart)
+            Assert.Equal({"Band Contrast", "Phase 1"}, graphe.AxisY.Select(Function(a) a.Title))
+            Assert.Equal(20, graphe.Series(0).Values.Count)
+            Assert.Equal(Enumerable.Repeat(100.0, 20), graphe.Series(1).Values.Cast(Of LiveCharts.Defaults.ObservablePoint).Select(Function(p) p.Y))
+            Dim grille = CType(instant.Controls.Find("DataGridView_instantplot", True)(0), DataGridView)
+            Assert.Equal({"Band Contrast; Std. Dev.", "Phase 1 (%)"}, grille.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
+        End Using
+    End Sub
+
 End Class
