@@ -269,16 +269,26 @@ Public Class BCFReader
     Public Sub GetEBSDData(FileName As String)
         _FileName = FileName
         _MapInfo = New MapInfo
+        _PhaseList.Clear()
+        SectionPieges = New Integer(0) {}
+        _SectionPiegesChecked = False
+        For Each Sec In SectionList
+            Sec.Offset = 0
+            Sec.Length = 0
+        Next
         Dim reader As New BinaryReader(New FileStream(FileName, FileMode.Open, FileAccess.Read))
-        GetSectionLength(reader)
-        FindIndex(reader)
-        CheckFileStructure(reader)
-        FillMapInfo(reader)
-        FindEBSDdata(reader)
-        GetSEMImage(reader)
-        GetEBSDData(reader)
-        GetPhases(reader)
-        reader.Close()
+        Try
+            GetSectionLength(reader)
+            FindIndex(reader)
+            CheckFileStructure(reader)
+            FillMapInfo(reader)
+            FindEBSDdata(reader)
+            GetSEMImage(reader)
+            GetEBSDData(reader)
+            GetPhases(reader)
+        Finally
+            reader.Close()
+        End Try
 
     End Sub
 
@@ -335,6 +345,7 @@ Public Class BCFReader
             Try
                 pos = CULng(IndStr.IndexOf(Sec.Name, 0))
             Catch ex As Exception
+                pos = 0
                 If Sec.Name <> "FrameData" Then
                     Throw New Exception("BCF file format error")
                 End If
@@ -363,7 +374,7 @@ Public Class BCFReader
             If reader.BaseStream.Position >= reader.BaseStream.Length Then
                 Throw New Exception("BCF file format error")
             End If
-            If length > SectionLength Then
+            If length > SectionLength - 32 Then
                 CurrentString = CurrentString & Encoding.GetEncoding(1252).GetString(reader.ReadBytes(CInt(SectionLength - 32)))
                 length = CULng(length - (SectionLength - 32))
                 cpt = CULng(cpt + 1)
@@ -575,7 +586,7 @@ Public Class BCFReader
 
     Public Sub GetSectionPieges()
         If _MapInfo.PatternsInFile Then
-            Dim reader As New BinaryReader(New FileStream(_FileName, FileMode.Open))
+            Dim reader As New BinaryReader(New FileStream(_FileName, FileMode.Open, FileAccess.Read))
             reader.BaseStream.Position = ((SectionList(5).Offset + 2) * SectionLength) + IndexStart - 8
             Dim cpt As Integer = 0
             Try
@@ -603,7 +614,7 @@ Public Class BCFReader
         If Not IsNothing(_MapInfo) Then
             If _MapInfo.PatternsInFile Then
 
-                Dim reader As New BinaryReader(New FileStream(_FileName, FileMode.Open))
+                Dim reader As New BinaryReader(New FileStream(_FileName, FileMode.Open, FileAccess.Read))
                 Dim writer As New BinaryWriter(New FileStream(FileName, FileMode.Append))
                 Dim length As Int64 = _MapInfo.PatternWidth * _MapInfo.PatternHeight * _MapInfo.NbBit \ 8
                 If SectionLength = length + 25 + 32 Then
@@ -672,7 +683,7 @@ Public Class BCFReader
             If _MapInfo.PatternsInFile Then
                 If _SectionPiegesChecked Then
 
-                    Dim reader As New BinaryReader(New FileStream(_FileName, FileMode.Open))
+                    Dim reader As New BinaryReader(New FileStream(_FileName, FileMode.Open, FileAccess.Read))
                     Dim length As Int64 = _MapInfo.PatternWidth * _MapInfo.PatternHeight * _MapInfo.NbBit \ 8
                     Dim data As Byte() = New Byte(length - 1) {}
                     Dim OffsetPosPiege As Integer = 0
@@ -805,7 +816,7 @@ Public Class BCFReader
             writer.WriteLine("AcqE1" + vbTab + "0")
             writer.WriteLine("AcqE2" + vbTab + "0")
             writer.WriteLine("AcqE3" + vbTab + "0")
-            writer.WriteLine("Euler angles refer to Sample Coordinate system (CS0)!" + vbTab + "Mag" + vbTab + "166.000000" + vbTab + "Coverage" + vbTab + "100" + vbTab + "Device" + vbTab + "0" + vbTab + "KV" + vbTab + "30.000000" + vbTab + "TiltAngle" + vbTab + "70" + vbTab + "TiltAxis" + vbTab + "0")
+            writer.WriteLine("Euler angles refer to Sample Coordinate system (CS0)!" + vbTab + "Mag" + vbTab + MapInformations.Mag.ToString("F6") + vbTab + "Coverage" + vbTab + "100" + vbTab + "Device" + vbTab + "0" + vbTab + "KV" + vbTab + MapInformations.EHT.ToString("F6") + vbTab + "TiltAngle" + vbTab + "70" + vbTab + "TiltAxis" + vbTab + "0")
             writer.WriteLine("Phases" & vbTab & PhaseList.Count)
             For Each Pha As BCFReader.Phase In PhaseList
                 writer.WriteLine(Pha.A & ";" & Pha.B & ";" & Pha.C & vbTab & Pha.Alpha & ";" & Pha.Beta & ";" & Pha.Gamma & vbTab & Pha.Name & vbTab & Pha.LaueClass & vbTab & Pha.SpaceGroup)
