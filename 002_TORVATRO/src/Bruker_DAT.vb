@@ -52,8 +52,9 @@ Public Class Bruker_DAT
     ''' </summary>
     Sub Read_text(Nom_Fichier As String)
         Const ini_num_fig As Integer = 0
+        Dim num_Fich As Integer = 0
         Try
-            Dim num_Fich As Integer = FreeFile()
+            num_Fich = FreeFile()
 
 
             ' Starts one below the first index so that the first "*Pol" line gives figure 0.
@@ -65,7 +66,7 @@ Public Class Bruker_DAT
                     FileOpen(num_Fich, Nom_Fichier, OpenMode.Input, OpenAccess.Read)
                     Exit While
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
             End While
@@ -106,7 +107,7 @@ L0:
                         Input(num_Fich, ttt)
 
 
-                        test_caract = Mid(ttt, 1, 4)
+                        test_caract = Mid(ttt, 1, 4).PadRight(4)
                         ' Anything that is not a ring header goes back to L0. A "*Pol" line opens
                         ' the next figure, and any other text falls through to Exit While and ends
                         ' the read.
@@ -128,7 +129,7 @@ L0:
                             bdf_sup(num_fig, num_cour) = Mid$(ttt, 51, nbe_fig_max)
 
                             ' Each line holds eight cells, so a ring of 72 cells takes 9 lines.
-                            ' Cells up to the last start index plus 7 are written, and that index
+                            ' Cells beyond the figure's cell count are not written, and that count
                             ' must stay within nbe_cases_max.
                             For num_ccase = 1 To Nbe_cases(num_fig) Step 8
                                 ttt = LineInput(num_Fich)
@@ -136,13 +137,13 @@ L0:
                                 ' CSng throws on a blank or non-numeric field, unlike Val above,
                                 ' so one short intensity line aborts the whole read.
                                 intensite(num_fig, num_cour, num_ccase) = CSng(Mid$(ttt, 1, 8))
-                                intensite(num_fig, num_cour, num_ccase + 1) = CSng(Mid$(ttt, 9, 8))
-                                intensite(num_fig, num_cour, num_ccase + 2) = CSng(Mid$(ttt, 17, 8))
-                                intensite(num_fig, num_cour, num_ccase + 3) = CSng(Mid$(ttt, 25, 8))
-                                intensite(num_fig, num_cour, num_ccase + 4) = CSng(Mid$(ttt, 33, 8))
-                                intensite(num_fig, num_cour, num_ccase + 5) = CSng(Mid$(ttt, 41, 8))
-                                intensite(num_fig, num_cour, num_ccase + 6) = CSng(Mid$(ttt, 49, 8))
-                                intensite(num_fig, num_cour, num_ccase + 7) = CSng(Mid$(ttt, 57, 8))
+                                If num_ccase + 1 <= Nbe_cases(num_fig) Then intensite(num_fig, num_cour, num_ccase + 1) = CSng(Mid$(ttt, 9, 8))
+                                If num_ccase + 2 <= Nbe_cases(num_fig) Then intensite(num_fig, num_cour, num_ccase + 2) = CSng(Mid$(ttt, 17, 8))
+                                If num_ccase + 3 <= Nbe_cases(num_fig) Then intensite(num_fig, num_cour, num_ccase + 3) = CSng(Mid$(ttt, 25, 8))
+                                If num_ccase + 4 <= Nbe_cases(num_fig) Then intensite(num_fig, num_cour, num_ccase + 4) = CSng(Mid$(ttt, 33, 8))
+                                If num_ccase + 5 <= Nbe_cases(num_fig) Then intensite(num_fig, num_cour, num_ccase + 5) = CSng(Mid$(ttt, 41, 8))
+                                If num_ccase + 6 <= Nbe_cases(num_fig) Then intensite(num_fig, num_cour, num_ccase + 6) = CSng(Mid$(ttt, 49, 8))
+                                If num_ccase + 7 <= Nbe_cases(num_fig) Then intensite(num_fig, num_cour, num_ccase + 7) = CSng(Mid$(ttt, 57, 8))
                             Next num_ccase
 
                             nbe_cour(num_fig) = num_cour
@@ -189,6 +190,7 @@ L0:
             Next
 
         Catch ex As Exception
+            If num_Fich <> 0 Then FileClose(num_Fich)
             MsgBox("The 'DAT'file could not be properly read, please check the format or contact the TORVATRO team", vbOKOnly + vbInformation, Title:="TORVATRO")
         End Try
 
