@@ -20,7 +20,7 @@ Public Class Bruker_PTX
     Dim pasphi(nbe_fig_max), pasKhi(nbe_fig_max), tet2bdf_inf(nbe_fig_max), tet2bdf_sup(nbe_fig_max) As Single
 
 
-    Dim intensite(nbe_fig_max, nbe_cour_max, nbe_cases_max) As Single
+    Dim intensite(nbe_fig_max, nbe_cour_max, nbe_cases_max + 7) As Single
     Dim bdf_inf2(nbe_fig_max, nbe_cour_max, nbe_cases_max) As Single
     Dim bdf_sup2(nbe_fig_max, nbe_cour_max, nbe_cases_max) As Single
 
@@ -54,7 +54,7 @@ Public Class Bruker_PTX
                     FileOpen(num_Fich, Nom_Fichier, OpenMode.Input, OpenAccess.Read)
                     Exit While
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
             End While
@@ -98,7 +98,7 @@ L0:
                         ' line.
                         Input(num_Fich, ttt)
 
-                        test_caract = Mid(ttt, 1, 4)
+                        test_caract = Mid(ttt, 1, 4).PadRight(4)
                         ' Anything that is not a ring header goes back to L0. A "*Pol" line opens
                         ' the next figure, and any other text falls through to Exit While and ends
                         ' the read.
@@ -118,7 +118,7 @@ L0:
                             bdf_sup(num_fig, num_cour) = 0
 
                             ' Each line holds eight cells, so 72 cells take 9 lines. Writes reach
-                            ' the last start index plus 7, which must stay within nbe_cases_max.
+                            ' the last start index plus 7, which intensite has room for.
                             For num_ccase = 1 To Nbe_cases(num_fig) Step 8
 
 
@@ -182,6 +182,7 @@ L0:
             Next
 
         Catch ex As Exception
+            FileClose(num_Fich)
             MsgBox("The 'PTX' file could not be properly read, please check the format or contact the TORVATRO team", vbOKOnly + vbInformation, Title:="TORVATRO")
         End Try
 
@@ -221,7 +222,7 @@ L0:
 
                     .hkl(0) = hkl(num_fig, 0).ToString
                     .hkl(1) = hkl(num_fig, 1).ToString
-                    .hkl(3) = hkl(num_fig, 3).ToString
+                    .hkl(3) = hkl(num_fig, 2).ToString
                     ' Fixed geometry, not taken from the file.
                     .tet = 24
                     .tet2 = 48
