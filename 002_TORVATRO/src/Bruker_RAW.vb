@@ -144,6 +144,7 @@ Public Class Bruker_RAW
                         FileOpen(fileNumber, Nom_Fichier(k), OpenMode.Binary, OpenAccess.Read)
                         Exit While
                     Catch ex As Exception
+                        Throw
                     End Try
                 End While
                 For j = 0 To 7
@@ -341,17 +342,17 @@ Public Class Bruker_RAW
                             ' of the row. Until Nb_Case_Case is set further down, it holds zero on
                             ' a new instance or the count left by an earlier read.
                             For j = 1 To Nb_Case_Case
-                                bdf_inf2(i_fig, N_cour_BdF + 1, j) = DTheta 'valeur inventée ne servira pas
+                                bdf_inf2(i_fig + 1, N_cour_BdF + 1, j) = DTheta 'valeur inventée ne servira pas
                                 tet2bdf_inf(i_fig) = DTheta
-                                bdf_inf2(i_fig, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
+                                bdf_inf2(i_fig + 1, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
                             Next
 
                         Else
                             FileGet(fileNumber, X_dummy)
                             For j = 1 To Nb_Case_Case
-                                bdf_sup2(i_fig, N_cour_BdF + 1, j) = DTheta
+                                bdf_sup2(i_fig + 1, N_cour_BdF + 1, j) = DTheta
                                 tet2bdf_sup(i_fig) = DTheta
-                                bdf_sup2(i_fig, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
+                                bdf_sup2(i_fig + 1, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
                             Next
                         End If
                     Else
@@ -376,7 +377,7 @@ Public Class Bruker_RAW
                             'Enregistrement de l'intensite et fermeture FIG !!!
                             '**************************************************
 
-                            nbe_cour(i_fig + 1) = num_cour
+                            nbe_cour(i_fig + 1) = num_cour + 1
                             Nbe_cases(i_fig + 1) = Nb_Donnees_lu
                             Nbe_donnees(i_fig + 1) = nbe_cour(i_fig + 1) * Nbe_cases(i_fig + 1)
 
@@ -464,7 +465,7 @@ Public Class Bruker_RAW
                 '
                 'ON SAUVEGARDE LES PARAMETRES POUR LE DERNIER FIGURE
                 '
-                nbe_cour(i_fig + 1) = num_cour
+                nbe_cour(i_fig + 1) = num_cour + 1
                 Nbe_cases(i_fig + 1) = Nb_Donnees_lu
                 Nbe_donnees(i_fig + 1) = nbe_cour(i_fig + 1) * Nbe_cases(i_fig + 1)
 
@@ -652,6 +653,7 @@ Problem_Lecture_RAW:
                         FileOpen(fileNumber, Nom_Fichier(k), OpenMode.Binary, OpenAccess.Read)
                         Exit While
                     Catch ex As Exception
+                        Throw
                     End Try
                 End While
                 For j = 0 To 7
@@ -820,18 +822,19 @@ Problem_Lecture_RAW:
                         If Nb_Donnees_lu = 1 And ICode_Scan <= 1 And num_cour >= 0 Then
                             ' Here lower and upper background are told apart by DTheta, while the
                             ' regular branch compares Theta_Lu.
+                            N_cour_BdF = num_cour
                             If DTheta < Dtheta_old Then
                                 FileGet(fileNumber, X_dummy)
 
                                 tet2bdf_inf(i_fig) = DTheta
                                 ' Only cell 1 of the row receives the background.
                                 ' Convert_Area_to_TORVATRO reads cell 1 for the whole ring.
-                                bdf_inf2(i_fig, N_cour_BdF + 1, 1) = X_dummy / Temps_PPas
+                                bdf_inf2(i_fig + 1, N_cour_BdF + 1, 1) = X_dummy / Temps_PPas
                             Else
                                 FileGet(fileNumber, X_dummy)
 
                                 tet2bdf_sup(i_fig) = DTheta
-                                bdf_sup2(i_fig, N_cour_BdF + 1, 1) = X_dummy / Temps_PPas
+                                bdf_sup2(i_fig + 1, N_cour_BdF + 1, 1) = X_dummy / Temps_PPas
                             End If
                         Else
 
@@ -851,7 +854,7 @@ Problem_Lecture_RAW:
                                 '**************************************************
                                 Nbe_cour_Area(i_fig + 1) = num_cour
 
-                                nbe_cour(i_fig + 1) = num_cour
+                                nbe_cour(i_fig + 1) = num_cour + 1
                                 Nbe_donnees(i_fig + 1) = nbe_cour(i_fig + 1) * Nbe_cases(i_fig + 1)
 
                                 pasKhi(i_fig + 1) = (Khi_RAW(2) - Khi_RAW(1))
@@ -884,6 +887,7 @@ Problem_Lecture_RAW:
                             '------------------------------------------------------------------------------
 
                             Nbe_cases_Area(i_fig + 1, num_cour + 1) = Nb_Donnees_lu
+                            Pas_Phi_Area(i_fig + 1, num_cour + 1) = Pas_De_Mesure
 
                             For j = 1 To Nb_Donnees_lu
                                 FileGet(fileNumber, intensite(i_fig + 1, num_cour + 1, j))
@@ -919,17 +923,17 @@ Problem_Lecture_RAW:
                             If Theta_Lu < Theta_Lu_old Then
                                 FileGet(fileNumber, X_dummy)
                                 For j = 1 To Nb_Case_Case
-                                    bdf_inf2(i_fig, N_cour_BdF + 1, j) = DTheta 'valeur inventée ne servira pas
+                                    bdf_inf2(i_fig + 1, N_cour_BdF + 1, j) = DTheta 'valeur inventée ne servira pas
                                     tet2bdf_inf(i_fig) = DTheta
-                                    bdf_inf2(i_fig, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
+                                    bdf_inf2(i_fig + 1, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
                                 Next
 
                             Else
                                 FileGet(fileNumber, X_dummy)
                                 For j = 1 To Nb_Case_Case
-                                    bdf_sup2(i_fig, N_cour_BdF + 1, j) = DTheta
+                                    bdf_sup2(i_fig + 1, N_cour_BdF + 1, j) = DTheta
                                     tet2bdf_sup(i_fig) = DTheta
-                                    bdf_sup2(i_fig, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
+                                    bdf_sup2(i_fig + 1, N_cour_BdF + 1, j) = X_dummy / Temps_PPas
                                 Next
                             End If
 
@@ -949,7 +953,7 @@ Problem_Lecture_RAW:
                                 'Enregistrement de l'intensite et fermeture FIG !!!
                                 '**************************************************
 
-                                nbe_cour(i_fig + 1) = num_cour
+                                nbe_cour(i_fig + 1) = num_cour + 1
                                 Nbe_cases(i_fig + 1) = Nb_Donnees_lu
                                 Nbe_donnees(i_fig + 1) = nbe_cour(i_fig + 1) * Nbe_cases(i_fig + 1)
 
@@ -1017,7 +1021,7 @@ Problem_Lecture_RAW:
                 '
                 'ON SAUVEGARDE LES PARAMETRES POUR LE DERNIER FIGURE
                 '
-                nbe_cour(i_fig + 1) = num_cour
+                nbe_cour(i_fig + 1) = num_cour + 1
 
                 Nbe_cases(i_fig + 1) = Nb_Donnees_lu
                 Nbe_donnees(i_fig + 1) = nbe_cour(i_fig + 1) * Nbe_cases(i_fig + 1)
@@ -1174,7 +1178,7 @@ Problem_Lecture_RAW:
                                 ' The khi step is the difference between the first points of rings
                                 ' 2 and 1, the same for every point.
                                 .dkhi_crm(iCount) = khi2(i_fig, 2, 1) - khi2(i_fig, 1, 1)
-                                .dphi_crm(iCount) = khi2(i_fig, 2, 1) - khi2(i_fig, 1, 1)
+                                .dphi_crm(iCount) = Pas_Phi_Area(i_fig, j)
                                 .Int_crm(iCount) = intensite(i_fig, j, i)
                                 ' Every point carries the tet2 value of its figure.
                                 .d2T_crm(iCount) = tet2(i_fig)
