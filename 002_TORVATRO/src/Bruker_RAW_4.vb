@@ -138,12 +138,13 @@ Public Class Bruker_RAW_4
         Try
             ' ouverture en mode binary du fichier RAW / read in binary
             While True
-                ' A failed open is swallowed and retried at once; the loop ends only when FileOpen
-                ' succeeds.
+                ' A failed open is rethrown and ends the read through the outer Catch; the loop
+                ' ends when FileOpen succeeds.
                 Try
                     FileOpen(Num_Fich, Nom_Fichier, OpenMode.Binary, OpenAccess.Read)
                     Exit While
                 Catch ex As Exception
+                    Throw
                 End Try
             End While
 
@@ -160,8 +161,8 @@ Public Class Bruker_RAW_4
             Dim N_Ext_Reco As Integer = 0
             ' The general extra records follow the file header. 61 is the number of bytes the
             ' header's read_bin consumes (8 + 4 + 24 + 4 + 4 + 4 + 4 + 4 + 4 + 1), so the loop
-            ' covers the Extra_Record_Size bytes after it. Only record types 5, 10 and 30 add
-            ' their Record_length to till_now. Every other type is read, or only reported, without
+            ' covers the Extra_Record_Size bytes after it. Every record type that is read adds
+            ' its Record_length to till_now. The message-only types are reported without
             ' advancing it, so the loop then ends only through those counts or at end of file. For
             ' the message-only codes nothing past the 4-byte type code is consumed.
             Do While Not EOF(Num_Fich) And till_now < 61 + lo_Header.Extra_Record_Size
@@ -185,9 +186,11 @@ Public Class Bruker_RAW_4
                     Case 40
                         Dim linfo As New V4_Extra_Rec_Detector
                         linfo.read_bin(Num_Fich)
+                        till_now += linfo.Record_length
                     Case 50
                         Dim linfo As New V4_Extra_Rec_DRIVE
                         linfo.read_bin(Num_Fich)
+                        till_now += linfo.Record_length
                     Case 55
                         MsgBox("not yet read : " & Icode_Record_Type.ToString)
                     Case 60
@@ -199,15 +202,19 @@ Public Class Bruker_RAW_4
                     Case 90
                         lo_V4_Extra_Rec_texture = New V4_Extra_Rec_texture
                         lo_V4_Extra_Rec_texture.read_bin(Num_Fich)
+                        till_now += lo_V4_Extra_Rec_texture.Record_length
                     Case 95
                         Dim linfo As New V4_Extra_Rec_STRESS_DESC
                         linfo.read_bin(Num_Fich)
+                        till_now += linfo.Record_length
                     Case 110
                         Dim linfo As New V4_Extra_Rec_PSD
                         linfo.read_bin(Num_Fich)
+                        till_now += linfo.Record_length
                     Case 141
                         Dim linfo As New V4_Extra_Rec_Humidity
                         linfo.read_bin(Num_Fich)
+                        till_now += linfo.Record_length
                     Case 120
                         MsgBox("not yet read : " & Icode_Record_Type.ToString)
                     Case 140
@@ -426,12 +433,12 @@ Public Class Bruker_RAW_4
 
 
                 Else
-                    ' Non-texture ranges test the DRIVE records of range 0, with this range's
-                    ' ZoneD as the count. On a 2Theta drive with code 2, the rest of the file is
+                    ' Non-texture ranges test their own DRIVE records, ZoneD of them. On a
+                    ' 2Theta drive with code 2, the rest of the file is
                     ' read as 8-byte pairs: a Single count followed by a 4-byte Integer that is
                     ' discarded.
                     For i_DRIVE As Integer = 1 To ZoneD
-                        If InStr(les_V4_Extra_Rec_DRIVE(0, i_DRIVE - 1).Drive_name, "2Theta") > 0 And les_V4_Extra_Rec_DRIVE(0, i_DRIVE - 1).Drive_Code = 2 Then
+                        If InStr(les_V4_Extra_Rec_DRIVE(Irange, i_DRIVE - 1).Drive_name, "2Theta") > 0 And les_V4_Extra_Rec_DRIVE(Irange, i_DRIVE - 1).Drive_Code = 2 Then
                             ' ======================================
                             '  data recovery (PSD fix data ?)
 
@@ -443,8 +450,8 @@ Public Class Bruker_RAW_4
                             ' point count, replacing the value from the range header.
                             Try
                                 While Not (EOF(Num_Fich))
+                                    FileGet(Num_Fich, data0(Compteur + 1))
                                     Compteur = Compteur + 1
-                                    FileGet(Num_Fich, data0(Compteur))
                                     FileGet(Num_Fich, Inb_donnees)
                                 End While
                             Catch ex As Exception
@@ -503,9 +510,9 @@ Public Class Bruker_RAW_4
                 ' find variable "texture_meas_ID"
                 Dim ltmp As String = ""
                 For Each info_Variable As V4_RAW_Variable_Info In liste_Header_Variable_Info
-                    ' And is applied before Or, on the InStr positions themselves. The Donnees of
+                    ' And is applied before Or, on whether each key is found. The Donnees of
                     ' the last record that passes is kept.
-                    If InStr(info_Variable.Donnees, "WIZARD_PLUGIN_TYPE") And InStr(info_Variable.Donnees, "TEXTURE") Or InStr(info_Variable.Donnees, "TEXTURE_MEAS_GUID") Or InStr(info_Variable.Donnees, "TEXTURE_MEAS_ID") Then
+                    If (InStr(info_Variable.Donnees, "WIZARD_PLUGIN_TYPE") > 0 And InStr(info_Variable.Donnees, "TEXTURE") > 0) Or InStr(info_Variable.Donnees, "TEXTURE_MEAS_GUID") > 0 Or InStr(info_Variable.Donnees, "TEXTURE_MEAS_ID") > 0 Then
                         ltmp = info_Variable.Donnees
                     End If
                 Next
@@ -741,7 +748,7 @@ Public Class Bruker_RAW_4
             ' Drive slots 0 to 9 are looked at. Each Standard range adds its start positions to
             ' the lists, so the lists hold one entry per range in file order, and the later
             ' indexing into listKhi and listPhi depends on that order.
-            If InStr(les_V4_Variable_Info(Irange, 0).info_type, "TEXTURE_METHODTYPE") > 0 And InStr(les_V4_Variable_Info(Irange, 0).Donnees, "Standard") Then
+            If les_V4_Variable_Info(Irange, 0) IsNot Nothing AndAlso (InStr(les_V4_Variable_Info(Irange, 0).info_type, "TEXTURE_METHODTYPE") > 0 And InStr(les_V4_Variable_Info(Irange, 0).Donnees, "Standard") > 0) Then
                 ' identify the PF columns
                 For icol As Integer = 0 To 9
                     If Not les_V4_Extra_Rec_DRIVE(Irange, icol) Is Nothing Then
@@ -885,7 +892,7 @@ Public Class Bruker_RAW_4
 
                                 For i_fig = 1 To lo_V4_Extra_Rec_texture.Nb_Reflections
                                     pasKhi(i_fig) = lo_V4_Extra_Rec_texture.Khi_Inc
-                                    pasphi(i_fig) = (lo_V4_Extra_Rec_texture.Phi_Stop - lo_V4_Extra_Rec_texture.Phi_Start) / lo_V4_Extra_Rec_texture.Nb_Phi
+                                    pasphi(i_fig) = (lo_V4_Extra_Rec_texture.Phi_Stop - lo_V4_Extra_Rec_texture.Phi_Start) / (lo_V4_Extra_Rec_texture.Nb_Phi - 1)
                                     nbe_cour(i_fig) = lo_V4_Extra_Rec_texture.Nb_Khi
                                     Nbe_cases(i_fig) = lo_V4_Extra_Rec_texture.Nb_Phi
                                 Next i_fig
@@ -922,10 +929,10 @@ Public Class Bruker_RAW_4
                                                 bdf_inf2(i_fig, k, l) = 0.0
                                                 bdf_sup2(i_fig, k, l) = 0.0
                                             Else
-                                                For i As Integer = nb_bdf - 1 To Me.les_Range_Header(monComteur).Nb_donnees - 1 - nb_bdf
+                                                For i As Integer = nb_bdf To Me.les_Range_Header(monComteur).Nb_donnees - 1 - nb_bdf
                                                     intensite(i_fig, k, l) += data_complete(monComteur, i)
                                                 Next i
-                                                intensite(i_fig, k, l) /= (Me.les_Range_Header(monComteur).Nb_donnees - 1 - 2 * nb_bdf)
+                                                intensite(i_fig, k, l) /= (Me.les_Range_Header(monComteur).Nb_donnees - 2 * nb_bdf)
 
                                                 ' Background on each side is the mean of the first
                                                 ' or last nb_bdf points: first points 10, 12, 11, 9
@@ -2043,7 +2050,7 @@ Public Class Bruker_RAW_4
             FileGet(Num_fich, Phi_Start)
             FileGet(Num_fich, Phi_Stop)
             FileGet(Num_fich, Nb_Phi)
-            Phi_Inc = (Phi_Start - Phi_Stop) / Nb_Phi
+            Phi_Inc = (Phi_Stop - Phi_Start) / Nb_Phi
             FileGet(Num_fich, Time_Step)
             FileGet(Num_fich, Khi_Start)
             FileGet(Num_fich, Khi_Stop)
