@@ -145,6 +145,7 @@ Public Class Bruker_RRW
                         FileOpen(Num_Fich, Nom_Fichier(ifich), OpenMode.Binary, OpenAccess.Read)
                         Exit While
                     Catch ex As Exception
+                        Throw
                     End Try
                 End While
                 For i = 0 To 7
@@ -159,7 +160,7 @@ Public Class Bruker_RRW
                         'we have the old version 'RAW H'
                         FileClose(Num_Fich)
                         read_RRW_H(Nom_Fichier(ifich))
-                        Exit Sub
+                        Continue For
                     End If
                 End If
                 FileGet(Num_Fich, IStatus_Fichier)
@@ -429,7 +430,7 @@ Public Class Bruker_RRW
                 Next
                 val = 53 : offset = 1
                 For i = 0 To totalsequence - 1
-                    Ipos_t = InStr(Ipos(i), Str_bytes, "Peak and background")
+                    Ipos_t = If(Ipos(i) = 0, 0, InStr(Ipos(i), Str_bytes, "Peak and background"))
                     If Ipos_t = 0 Then
                         MsgBox("Peak and background is missing for pole figure num. " & i.ToString())
                         tet2bdf_inf(sequence_num + i) = 20
@@ -1213,6 +1214,7 @@ Lnorm:
                     FileOpen(Num_Fich, Nom_Fichier, OpenMode.Binary, OpenAccess.Read)
                     Exit While
                 Catch ex As Exception
+                    Throw
                 End Try
             End While
             Dim croft As Integer : Dim i As Integer : Dim j As Integer
@@ -1277,15 +1279,10 @@ Lnorm:
                 For i = 0 To 23
                     FileGet(Num_Fich, car_seul)
                 Next
-                For cpt = 1 To Nb_Donnees_lu
-
-                    FileGet(Num_Fich, reel)
-
-                    intensite(i_fig + 1, num_cour + 1, cpt) = Math.Max(0.1, reel)
-                Next
                 If croft = 1 Then
                     Theta_Lu_old = Theta_Lu
                     Dtheta_old = DTheta
+                    num_cour = 0
                 End If
                 If Math.Abs(Theta_Lu_old - Theta_Lu) < 0.001 Then
                     num_cour += 1
@@ -1304,8 +1301,14 @@ Lnorm:
                     i_fig += 1
                     Theta_Lu_old = Theta_Lu
                     Dtheta_old = DTheta
-                    num_cour = 0
+                    num_cour = 1
                 End If
+                For cpt = 1 To Nb_Donnees_lu
+
+                    FileGet(Num_Fich, reel)
+
+                    intensite(i_fig + 1, num_cour, cpt) = Math.Max(0.1, reel)
+                Next
             End While
 
             FileClose(Num_Fich)
@@ -1341,10 +1344,10 @@ Lnorm:
                 For icour = 0 To NBpolefigure - 1
                     For num_cour = 1 To nbe_cour(icour)
                         For icase = 1 To Nb_Donnees_lu
-                            khi2(icour, num_cour + 1, icase) = Khi_RAW(num_cour)
-                            Phix2(icour, num_cour + 1, icase) = Pas_De_Mesure * (icase - 1)
-                            bdf_inf2(icour, num_cour + 1, icase) = 20
-                            bdf_sup2(icour, num_cour + 1, icase) = 40
+                            khi2(icour, num_cour, icase) = Khi_RAW(num_cour)
+                            Phix2(icour, num_cour, icase) = Pas_De_Mesure * (icase - 1)
+                            bdf_inf2(icour, num_cour, icase) = 20
+                            bdf_sup2(icour, num_cour, icase) = 40
                         Next
 
                     Next
