@@ -1027,7 +1027,7 @@ Public Class Bruker_TXT
         Try
             lo_XIPF.NBpolefigure = NBpolefigure
             With lo_XIPF.Lo_Sample
-                .Nom = Trim(commentaire(3))
+                .Nom = Trim(commentaire(1))
 
                 .Coef_Abs = 1.0
                 .Height = 1.0
@@ -1077,14 +1077,14 @@ Public Class Bruker_TXT
                     ReDim .Coef_Cor_reg(0 To nbe_cour(ik), 0 To Nbe_cases(ik) / sent)
                     For i1 = 1 To nbe_cour(ik)
                         ' With sent = 1, cell i goes to index i. With sent = 2, cells 1, 3, ...,
-                        ' 179 go to indices 0, 1, ..., 89, because i \ sent truncates.
+                        ' 179 go to indices 1, 2, ..., 90.
                         For i = 1 To Nbe_cases(ik) Step sent
-                            .khi_reg(i1, i \ sent) = khi2(ik, i1, i)
-                            .Phi_reg(i1, i \ sent) = Phix2(ik, i1, i)
-                            .intensite_reg(i1, i \ sent) = intensite(ik, i1, i)
-                            .bdf_inf_reg(i1, i \ sent) = bdf_inf2(ik, i1, i)
-                            .bdf_sup_reg(i1, i \ sent) = bdf_sup2(ik, i1, i)
-                            .Coef_Cor_reg(i1, i \ sent) = 1.0
+                            .khi_reg(i1, (i - 1) \ sent + 1) = khi2(ik, i1, i)
+                            .Phi_reg(i1, (i - 1) \ sent + 1) = Phix2(ik, i1, i)
+                            .intensite_reg(i1, (i - 1) \ sent + 1) = intensite(ik, i1, i)
+                            .bdf_inf_reg(i1, (i - 1) \ sent + 1) = bdf_inf2(ik, i1, i)
+                            .bdf_sup_reg(i1, (i - 1) \ sent + 1) = bdf_sup2(ik, i1, i)
+                            .Coef_Cor_reg(i1, (i - 1) \ sent + 1) = 1.0
                         Next
                     Next
                 End With
