@@ -215,9 +215,9 @@ Public Class CLMN
                 Next
             Next
         End If
-        ' Failures while reading the trailing origin and figure fields are caught and ignored,
-        ' so everything read above stays loaded. Errors raised before this point reach the
-        ' caller.
+        ' Failures while reading the trailing origin and figure fields are caught and the figure
+        ' count is set to 0, so everything read above stays loaded. Errors raised before this
+        ' point reach the caller.
         Try
             '*****Determination of the CLMN version
             Origine = "unknown"
@@ -275,7 +275,7 @@ Public Class CLMN
                 End If
             End If
         Catch ex1
-
+            Nb_Fig_Exp = 0
         End Try
     End Sub
 
@@ -354,9 +354,6 @@ Public Class CLMN
         Dim F1 As Single
         Dim kbeg As String()
 
-        ' Marks the object as grid-based so that write_bin stores Fdg_GRD.
-        lmaxi = -1001
-
         Try
             Fich = FreeFile()
             Do
@@ -375,6 +372,7 @@ Public Class CLMN
             'Reading the Bandes
             kbeg = LineInput(Fich).Split(New Char() {";"c, ControlChars.Tab, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
             If kbeg.Length < 2 Then
+                FileClose(Fich)
                 MsgBox("Error during reading *.GRD file")
                 Exit Sub
             End If
@@ -383,6 +381,7 @@ Public Class CLMN
             Phi1_Max_GRD = kbeg(1)
             kbeg = LineInput(Fich).Split(New Char() {";"c, ControlChars.Tab, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
             If kbeg.Length < 2 Then
+                FileClose(Fich)
                 MsgBox("Error during reading *.GRD file")
                 Exit Sub
             End If
@@ -391,6 +390,7 @@ Public Class CLMN
 
             kbeg = LineInput(Fich).Split(New Char() {";"c, ControlChars.Tab, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
             If kbeg.Length < 2 Then
+                FileClose(Fich)
                 MsgBox("Error during reading a *.GRD file", Microsoft.VisualBasic.MsgBoxStyle.Exclamation, "A T E X")
                 Exit Sub
             End If
@@ -408,6 +408,7 @@ Public Class CLMN
             'Reading the Phase
             kbeg = LineInput(Fich).Split(New Char() {";"c, ControlChars.Tab, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
             If kbeg.Length < 7 Then
+                FileClose(Fich)
                 MsgBox("Error during reading a *.GRD file, in the phase definition", Microsoft.VisualBasic.MsgBoxStyle.Exclamation, "A T E X")
                 Exit Sub
             End If
@@ -448,6 +449,9 @@ Public Class CLMN
                     Next
                 Next
             Next
+
+            ' Marks the object as grid-based so that write_bin stores Fdg_GRD.
+            lmaxi = -1001
 
         Catch ex As Exception
             FileClose(Fich)
@@ -709,6 +713,7 @@ finising:
 
             Fichier.Close()
         Catch ex_api As Exception
+            If Fichier IsNot Nothing Then Fichier.Close()
             MsgBox("The file could not be properly written, please check the format or contact the TORVATRO team", vbInformation, "TORVATRO")
 
         End Try
@@ -952,6 +957,7 @@ su:
 
 
         Catch ex_api As Exception
+            If fileh <> 0 Then FileClose(fileh)
             MsgBox("The file could not be properly written, please check the format or contact the TORVATRO team", vbInformation, "TORVATRO")
 
         End Try
@@ -988,11 +994,11 @@ su:
             symstring = "Lmax= " & lmaxpp.ToString("G")
             Fichier.WriteLine(symstring)
             'Ligne des entetes
-            symstring = "L even     n     m     Real    Imag"
+            symstring = "L even     m     n     Real    Imag"
             Fichier.WriteLine(symstring)
             ' Here itest is the step in n, not the real/imaginary flag of the pvh exports. A
             ' sample symmetry containing "ortho" steps n by 2 and drops the imaginary column.
-            If InStr(Sample_Symetry, "ortho") > 0 Then
+            If InStr(1, Sample_Symetry, "ortho", CompareMethod.Text) > 0 Then
                 itest = 2
             Else
                 itest = 1
@@ -1036,7 +1042,7 @@ su:
 
             ' The odd-l section appears only when lmaxi reaches 9.
             If lmaxi >= 9 Then
-                symstring = "L odd     n     m     Real    Imag"
+                symstring = "L odd     m     n     Real    Imag"
                 Fichier.WriteLine(symstring)
 
                 For l = 9 To lmaxi Step 2
@@ -1078,6 +1084,7 @@ su:
             End If
             Fichier.Close()
         Catch ex_api As Exception
+            If Fichier IsNot Nothing Then Fichier.Close()
             MsgBox("The file could not be properly written, please check the format or contact the TORVATRO team", vbInformation, "TORVATRO")
 
         End Try
