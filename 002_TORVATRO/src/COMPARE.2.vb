@@ -13,8 +13,8 @@ Partial Public Class COMPARE
 
         With Chart3_compare
             ' The chart stays hidden while it is recoloured for export, so the white version never
-            ' appears on screen. If SaveImage throws, the restore block below never runs and the
-            ' chart stays hidden with export colours.
+            ' appears on screen. The restore block below runs even if SaveImage throws, so the
+            ' chart is shown again with its screen colours.
             .Visible = False
 
             ' Sauve les parametres de taille et passe sur le fond blanc
@@ -23,6 +23,7 @@ Partial Public Class COMPARE
             ' Width and height are captured here and written back after export. Every property
             ' changed for the white background must also be reset in the restore block.
             Dim height1 As Integer = .Height
+            Try
             .BackColor = Color.White
             .ChartAreas(0).BackColor = Color.White
 
@@ -40,7 +41,7 @@ Partial Public Class COMPARE
             .ChartAreas(0).AxisX.MajorGrid.LineColor = Color.Gray
 
             ' Read the file name
-            Dim Fichier As New SaveFileDialog
+            Using Fichier As New SaveFileDialog
 
             If A = 0 Then   ' par le Menu DG
                 Fichier.Title = "Save your Image picture as...."
@@ -60,7 +61,9 @@ Partial Public Class COMPARE
             Else            ' par sauvegarde batch
                 .SaveImage(DirName_TORVATRO & "\Correlation_Chart.png", System.Drawing.Imaging.ImageFormat.Png)
             End If
+            End Using
 
+            Finally
             ' Retabli les parametres
             .Width = width1
             .Height = height1
@@ -79,6 +82,7 @@ Partial Public Class COMPARE
             .ChartAreas(0).AxisX.MajorGrid.LineColor = (Color.FromArgb(&HFFEFECCA))
 
             .Visible = True
+            End Try
         End With
 
     End Sub
@@ -113,6 +117,7 @@ Partial Public Class COMPARE
             .DrawToBitmap(F, New Rectangle(0, 0, .Width, .Height))
             ' Clipboard.SetImage needs an STA thread, which the Windows Forms UI thread provides.
             Clipboard.SetImage(F)
+            F.Dispose()
 
 
             ' Retabli les parametres
