@@ -9,6 +9,9 @@ Partial Public Class COMPARE
 
         'vérification de la concordance entre les données pour garantir la possibilité d'un calcul sur les deux données
         Verifie(lecode_type_data_1, lecode_type_data_2)
+        If lecode_type_data_1 = "CLMN" And lecode_type_data_2 = "CLMN" Then
+            If lo_odf_compare_1.lmaxpp <> lo_odf_compare_2.lmaxpp Or lo_odf_compare_1.lmaxi <> lo_odf_compare_2.lmaxi Then Exit Sub
+        End If
 
         'Calcul de la section euler phi1 pour les premières données
         Select Case lecode_type_data_1

@@ -21,6 +21,10 @@ Partial Public Class COMPARE
             ' The rank and symmetry checks below read lo_ODF_Sections_compare_1 and _2 after this
             ' call.
             calcul_ODF_Compare(lecode_type_data_1, lecode_type_data_2)
+            ' Two coefficient sets of different ranks have had Verifie's message; nothing is computed.
+            If lecode_type_data_1 = "CLMN" And lecode_type_data_2 = "CLMN" Then
+                If lo_odf_compare_1.lmaxpp <> lo_odf_compare_2.lmaxpp Or lo_odf_compare_1.lmaxi <> lo_odf_compare_2.lmaxi Then fin_PGB() : Exit Sub
+            End If
             Dim dialog As System.Windows.Forms.DialogResult
 
             ' Both sets must share lmaxpp because every per-rank array below is sized from set 1
