@@ -101,10 +101,10 @@ Partial Public Class CSL_Detection
                         OrientReseau(0) = theta1
                         OrientReseau(1) = theta2
                         OrientReseau(2) = theta3
-                        ' This leaves the whole type loop, not just this type, so types after the
-                        ' first one of another phase are not tried for this pixel.
+                        ' A type of another phase is skipped, and the loop goes on to the next
+                        ' type for this pixel.
                         If Not lo_EBSD.Phase(pix_x, pix_y) = csl_pha(cp) Then
-                            Exit For
+                            Continue For
                         End If
 
                         ' The number of symmetry operators is the row count of the phase's
@@ -149,9 +149,11 @@ Partial Public Class CSL_Detection
                                             ' The first match claims the boundary and sets the
                                             ' score to beat. AXIS scores by axis deviation, DISO
                                             ' by distance from the window centre, BOTH by their
-                                            ' product, and OR by their sum, all in radians. A
-                                            ' later match replaces it only if its axis deviation
-                                            ' is larger than the stored one and its score is below
+                                            ' product, and OR by their sum, all in radians. In
+                                            ' AXIS a later match replaces it if its axis deviation
+                                            ' is below the best so far. In the other modes a later
+                                            ' match replaces it only if its axis deviation is
+                                            ' larger than the stored one and its score is below
                                             ' that first score.
                                             Select Case str_detect
                                                 Case "AXIS"
@@ -161,8 +163,9 @@ Partial Public Class CSL_Detection
                                                         CSL_detect_D(ind).desodeso = deso_de_theta
                                                         CSL_detect_D(ind).id = cp
                                                         best_desoaxe_D = axe_field
-                                                    ElseIf CSL_detect_D(ind).desoaxe < axe_field Then
+                                                    Else
                                                         If axe_field < best_desoaxe_D Then
+                                                            best_desoaxe_D = axe_field
                                                             CSL_detect_D(ind).deso = lo_EBSD.ttheta(ind, 0)
                                                             CSL_detect_D(ind).desoaxe = axe_field
                                                             CSL_detect_D(ind).desodeso = deso_de_theta
@@ -251,14 +254,15 @@ Partial Public Class CSL_Detection
                                             Select Case str_detect
                                                 Case "AXIS"
                                                     If CSL_detect_G(ind).id = -1 Then
-                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                         CSL_detect_G(ind).desoaxe = axe_field
                                                         CSL_detect_G(ind).desodeso = deso_de_theta
                                                         CSL_detect_G(ind).id = cp
                                                         best_desoaxe_G = axe_field
-                                                    ElseIf CSL_detect_G(ind).desoaxe < axe_field Then
+                                                    Else
                                                         If axe_field < best_desoaxe_G Then
-                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                            best_desoaxe_G = axe_field
+                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                             CSL_detect_G(ind).desoaxe = axe_field
                                                             CSL_detect_G(ind).desodeso = deso_de_theta
                                                             CSL_detect_G(ind).id = cp
@@ -267,14 +271,14 @@ Partial Public Class CSL_Detection
 
                                                 Case "DISO"
                                                     If CSL_detect_G(ind).id = -1 Then
-                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                         CSL_detect_G(ind).desoaxe = axe_field
                                                         CSL_detect_G(ind).desodeso = deso_de_theta
                                                         CSL_detect_G(ind).id = cp
                                                         best_desodeso_G = deso_de_theta
                                                     ElseIf CSL_detect_G(ind).desoaxe < axe_field Then
                                                         If deso_de_theta < best_desodeso_G Then
-                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                             CSL_detect_G(ind).desodeso = deso_de_theta
                                                             CSL_detect_G(ind).desoaxe = axe_field
                                                             CSL_detect_G(ind).id = cp
@@ -283,14 +287,14 @@ Partial Public Class CSL_Detection
 
                                                 Case "BOTH"
                                                     If CSL_detect_G(ind).id = -1 Then
-                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                         CSL_detect_G(ind).desoaxe = axe_field
                                                         CSL_detect_G(ind).desodeso = deso_de_theta
                                                         CSL_detect_G(ind).id = cp
                                                         best_desodeso_G = deso_de_theta * axe_field
                                                     ElseIf CSL_detect_G(ind).desoaxe < axe_field Then
                                                         If deso_de_theta * axe_field < best_desodeso_G Then
-                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                             CSL_detect_G(ind).desodeso = deso_de_theta
                                                             CSL_detect_G(ind).desoaxe = axe_field
                                                             CSL_detect_G(ind).id = cp
@@ -298,14 +302,14 @@ Partial Public Class CSL_Detection
                                                     End If
                                                 Case "OR"
                                                     If CSL_detect_G(ind).id = -1 Then
-                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                        CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                         CSL_detect_G(ind).desoaxe = axe_field
                                                         CSL_detect_G(ind).desodeso = deso_de_theta
                                                         CSL_detect_G(ind).id = cp
                                                         best_desodeso_G = deso_de_theta + axe_field
                                                     ElseIf CSL_detect_G(ind).desoaxe < axe_field Then
                                                         If deso_de_theta + axe_field < best_desodeso_G Then
-                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 0)
+                                                            CSL_detect_G(ind).deso = lo_EBSD.ttheta(ind, 1)
                                                             CSL_detect_G(ind).desodeso = deso_de_theta
                                                             CSL_detect_G(ind).desoaxe = axe_field
                                                             CSL_detect_G(ind).id = cp
@@ -413,6 +417,10 @@ Partial Public Class CSL_Detection
         End If
         ' The old layer and its name are removed first, so the name appears only once, at the end
         ' of the list.
+        If listlayer.Contains(layer_TALLAZA_CSL) Then
+            layer_TALLAZA_CSL.legraphic.Dispose()
+            layer_TALLAZA_CSL.limage.Dispose()
+        End If
         listlayer.Remove(layer_TALLAZA_CSL)
         layer_TALLAZA_CSL = New LAYER
         layer_TALLAZA_CSL.nommap = "C.S.L."
@@ -465,9 +473,12 @@ Partial Public Class CSL_Detection
             Chart_CSL.ChartAreas(0).AxisY.MajorTickMark.LineColor = Color.FromArgb(255, 38, 46, 54)
             ' Lets the chart repaint with the export colours before DrawToBitmap captures it.
             Application.DoEvents()
-            Dim sfc As New Bitmap(Chart_CSL.Width, Chart_CSL.Height, PixelFormat.Format32bppArgb)
-            Chart_CSL.DrawToBitmap(sfc, New Rectangle(0, 0, Chart_CSL.Width, Chart_CSL.Height))
-            sfc.Save(file)
+            Try
+                Using sfc As New Bitmap(Chart_CSL.Width, Chart_CSL.Height, PixelFormat.Format32bppArgb)
+                    Chart_CSL.DrawToBitmap(sfc, New Rectangle(0, 0, Chart_CSL.Width, Chart_CSL.Height))
+                    sfc.Save(file)
+                End Using
+            Finally
             Chart_CSL.BackColor = Color.Transparent
             Chart_CSL.Series(0).LabelForeColor = Color.FromArgb(255, 210, 219, 239)
             Chart_CSL.ChartAreas(0).BackColor = Color.Transparent
@@ -480,6 +491,7 @@ Partial Public Class CSL_Detection
 
             Chart_CSL.ChartAreas(0).AxisX.MajorTickMark.LineColor = Color.FromArgb(255, 210, 219, 239)
             Chart_CSL.ChartAreas(0).AxisY.MajorTickMark.LineColor = Color.FromArgb(255, 210, 219, 239)
+            End Try
             ' Repaints the chart in its screen colours before the confirmation box appears.
             Application.DoEvents()
             Dim messbox As New MessageBox("The graphic has been saved", False, False, "info")
