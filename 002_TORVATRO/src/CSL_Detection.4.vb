@@ -694,7 +694,7 @@ Partial Public Class CSL_Detection
                         w1 = 1
                         w2 = -1
                         w3 = 0
-                    Case "25 - 63.9° / [1000]"
+                    Case "25 - 63.9° / [1-100]"
                         ang = 63.9
                         w1 = 1
                         w2 = 0

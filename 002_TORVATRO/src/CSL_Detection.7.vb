@@ -137,7 +137,7 @@ Partial Public Class CSL_Detection
             CB_CSL.Items.Add("21b - 73.4° / [12-6-61]")
             CB_CSL.Items.Add("23a - 34.3° / [2-1-10]")
             CB_CSL.Items.Add("23b - 77.4° / [1-100]")
-            CB_CSL.Items.Add("25 - 63.9° / [1000]")
+            CB_CSL.Items.Add("25 - 63.9° / [1-100]")
             CB_CSL.Items.Add("27 - 87.9° / [4-3-10]")
             CB_CSL.Items.Add("29 - 63.4° / [2-1-10]")
             CB_CSL.Items.Add("31a - 17.9° / [0001]")
