@@ -253,15 +253,24 @@ Public Class Choix_Data_H5
         ListView1.Items.Clear()
         ListView1.View = View.LargeIcon
         ' Cleared because init_val runs again after delete, renumber and import.
+        For k As Integer = FP_H5choix.Controls.Count - 1 To 0 Step -1
+            Dim oldCtrl As Control = FP_H5choix.Controls(k)
+            Dim oldFont As Font = oldCtrl.Font
+            Dim ownFont As Boolean = oldFont IsNot FP_H5choix.Font
+            Dim oldImg As Image = oldCtrl.BackgroundImage
+            oldCtrl.Dispose()
+            If ownFont Then oldFont.Dispose()
+            If oldImg IsNot Nothing Then oldImg.Dispose()
+        Next
         FP_H5choix.Controls.Clear()
         Dim ActualButtonselectedNumber As Integer = -1
 
-        ' The ListView image index is i - 1, so the first listed group takes image 0.
+        ' Each ListView item takes its image by the type-code key.
         For i As Integer = 1 To List_group.Count - 1 'on commence à 1 car on saute le processing
             Dim index As Integer = List_group(i).IndexOf("_")
             ' The type code is whatever follows the first "_". Example: "12_EBSD" gives "EBSD".
             Dim datatype As String = List_group(i).Substring(index + 1, List_group(i).Length - index - 1)
-            ListView1.Items.Add(List_group(i), i - 1)
+            ListView1.Items.Add(List_group(i), datatype)
 
             Select Case datatype
 
@@ -297,7 +306,7 @@ Public Class Choix_Data_H5
                     listimgs.Images.Add("TENS", My.Resources.tensiletesticon)
 
                 Case "VPSC"
-                    listimgs.Images.Add("TENS", My.Resources.vpsc2)
+                    listimgs.Images.Add("VPSC", My.Resources.vpsc2)
 
             End Select
 
@@ -742,7 +751,7 @@ Public Class Choix_Data_H5
             Dim file_id As Long = HDF5Compat.H5FOpenUTF8(H5TORVATRO_File_Info.fullpath, H5F.ACC_RDWR, H5P.DEFAULT)
             Dim List_group As New List(Of String)
             List_group = TORVATRO_HDF5.ListRootGroups(H5TORVATRO_File_Info.fullpath, False)
-            Dim file_to_import As Long = HDF5Compat.H5FOpenUTF8(OpenFileDialog1.FileName, H5F.ACC_RDWR, H5P.DEFAULT)
+            Dim file_to_import As Long = HDF5Compat.H5FOpenUTF8(OpenFileDialog1.FileName, H5F.ACC_RDONLY, H5P.DEFAULT)
 
             Dim List_group_TO_IMPORT As New List(Of String)
             List_group_TO_IMPORT = TORVATRO_HDF5.ListRootGroups(OpenFileDialog1.FileName, False)
