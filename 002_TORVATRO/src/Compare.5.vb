@@ -295,9 +295,9 @@ Partial Public Class COMPARE
                 Next
             Next
         End If
-        ' With fewer than two matching pixels only the message is shown, and the arrays keep their
+        ' With no matching pixel only the message is shown, and the arrays keep their
         ' nbpix length.
-        If Sxipf < 1 Then
+        If Sxipf < 0 Then
             MsgBox("No data to plot, please check the phase number.")
         Else
             ' Trims every array to Sxipf + 1 entries, which is the number of matching pixels.
