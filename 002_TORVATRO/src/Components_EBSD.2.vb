@@ -48,7 +48,7 @@ Partial Public Class Components_EBSD
     '----------------------------------------------------------
     Private Sub actualiseEuler()
         Dim mh, mk, ml, mu, mv, mw As Single
-        If Me.TB_P1.Text <> "" And Me.TB_P0.Text <> "" And Me.TB_P2.Text <> "" Then
+        If Me.TB_Mh.Text <> "" And Me.TB_Mk.Text <> "" And Me.TB_Ml.Text <> "" And Me.TB_Mu.Text <> "" And Me.TB_Mv.Text <> "" And Me.TB_Mw.Text <> "" Then
 
             ' CSng reads with the current culture and throws on text that is not a number, so all
             ' six Miller boxes must hold numbers.
@@ -82,10 +82,10 @@ Partial Public Class Components_EBSD
             '-----------------------------------------------------------
             '   calcul de phi1
             If Math.Abs(sintheta) > 0.00001 Then
-                ' Acos limits phi2 to 0..180 degrees and Asin limits phi1 to -90..90 degrees, so
-                ' angles outside those ranges never come back from this conversion.
-                phi2 = Math.Acos(mk1 / sintheta)
-                phi1 = Math.Asin(mw1 / sintheta)
+                ' Atan2 keeps the quadrant, so phi1 and phi2 come back between -180 and 180 degrees.
+                ' cos(phi1) sin(theta) is taken from the second column, the cross product of (h k l) and [u v w].
+                phi2 = Math.Atan2(mh1, mk1)
+                phi1 = Math.Atan2(mw1, (mk1 * mu1) - (mh1 * mv1))
             Else
                 phi2 = 0.0
                 phi1 = Math.Acos(mu1)
