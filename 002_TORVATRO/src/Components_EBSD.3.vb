@@ -23,10 +23,18 @@ Partial Public Class Components_EBSD
         Dim rot_euler As ModulepublicDeclarations.TripletEuler
 
 
-        rot_ang = RotationAngle.Text
-        rot_ax1 = TBRotAx1.Text
-        rot_ax2 = TBRotAx2.Text
-        rot_ax3 = TBRotAx3.Text
+        Try
+            rot_ang = RotationAngle.Text
+            rot_ax1 = TBRotAx1.Text
+            rot_ax2 = TBRotAx2.Text
+            rot_ax3 = TBRotAx3.Text
+        Catch ex As Exception
+            MsgBox("Check the rotation angle and axis please", MsgBoxStyle.Information, "A T E X - Info")
+            TBRotAx1.Enabled = True
+            TBRotAx2.Enabled = True
+            TBRotAx3.Enabled = True
+            Exit Sub
+        End Try
         ' A rotation angle whose magnitude is at most 1e-6 degrees leaves the component untouched.
         If Math.Abs(rot_ang) > 0.000001 Then
             ' A zero axis would make ht zero and divide by zero below. The boxes are re-enabled
@@ -116,6 +124,7 @@ Partial Public Class Components_EBSD
             ReDim Preserve PRM_comp_sample_sim(nbcomp - 1)
             ReDim Preserve PRM_comp_uvw_or_hkl(2, nbcomp - 1)
             ReDim Preserve PRM_comp_axe_XYZ(2, nbcomp - 1)
+            Try
             ' Called before the text boxes are read below, so whatever it writes into them is what
             ' gets stored.
             If RB_Euler.Checked = True Then
@@ -231,6 +240,26 @@ Partial Public Class Components_EBSD
 
 
             End If
+
+            Catch ex As Exception
+                nbcomp = nbcomp - 1
+                ReDim Preserve PRM_comp_color(nbcomp - 1)
+                ReDim Preserve PRM_comp_name(nbcomp - 1)
+                ReDim Preserve PRM_comp_uvw(2, nbcomp - 1)
+                ReDim Preserve PRM_comp_hkl(2, nbcomp - 1)
+                ReDim Preserve PRM_comp_eul(2, nbcomp - 1)
+                ReDim Preserve PRM_comp_fibre(nbcomp - 1)
+                ReDim Preserve PRM_comp_phase(nbcomp - 1)
+                ReDim Preserve prm_comp_check(nbcomp - 1)
+                ReDim Preserve PRM_comp_misor(nbcomp - 1)
+                ReDim Preserve PRM_comp_milfibre(nbcomp - 1)
+                ReDim Preserve PRM_comp_eulmax(2, nbcomp - 1)
+                ReDim Preserve PRM_comp_sample_sim(nbcomp - 1)
+                ReDim Preserve PRM_comp_uvw_or_hkl(2, nbcomp - 1)
+                ReDim Preserve PRM_comp_axe_XYZ(2, nbcomp - 1)
+                MsgBox("Check the component values please", MsgBoxStyle.Information, "A T E X - Info")
+                Exit Sub
+            End Try
 
             ListView_compo_ebsd.Items.Add(lastring)
             ' The new item is addressed as nbcomp - 1. This relies on the list holding exactly one
