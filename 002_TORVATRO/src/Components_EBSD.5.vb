@@ -5,7 +5,7 @@ Partial Public Class Components_EBSD
 
     Private Sub CB_Components_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Components.SelectedIndexChanged
 
-        Dim n As Integer
+        Dim n As Integer = nbcomp
         ' This is read once for every case, but only the ECAE sets use it, adding it to phi1 or to
         ' the phi1 bounds. With rotpole 45, A1 gets phi1 = 35.26 + 45 = 80.26.
         Dim rotpole As Single = CSng(NUD_rot_ECAE.Value)
@@ -974,6 +974,7 @@ Partial Public Class Components_EBSD
                     Else
                         Dim lecture_fichier As StreamReader
                         lecture_fichier = New StreamReader(src)
+                        Try
 
                         ' The first line of the file is skipped. The first space-separated field
                         ' of the second line is the number of components, and CInt throws if that
@@ -1007,6 +1008,9 @@ Partial Public Class Components_EBSD
                             ReDim Preserve PRM_comp_fibre(indic1)
                             ReDim Preserve PRM_comp_milfibre(indic1)
                             ReDim Preserve PRM_comp_sample_sim(indic1)
+                            ReDim Preserve PRM_comp_min(2, indic1)
+                            ReDim Preserve PRM_comp_max(2, indic1)
+                            ReDim Preserve PRM_comp_eulmax(2, indic1)
 
                             ' Unlike the built-in sets, colour, phase, spread, check state and
                             ' sample symmetry come from the file, not from the form's controls.
@@ -1027,10 +1031,18 @@ Partial Public Class Components_EBSD
                             PRM_comp_fibre(indic1) = compo.Fibre
                             PRM_comp_milfibre(indic1) = compo.Miller_Fibre
                             PRM_comp_sample_sim(indic1) = compo.Component_Sample_Symmetry
+                            PRM_comp_min(0, indic1) = compo.min(0)
+                            PRM_comp_min(1, indic1) = compo.min(1)
+                            PRM_comp_min(2, indic1) = compo.min(2)
+                            PRM_comp_max(0, indic1) = compo.max(0)
+                            PRM_comp_max(1, indic1) = compo.max(1)
+                            PRM_comp_max(2, indic1) = compo.max(2)
 
 
                         Next
-                        lecture_fichier.Close()
+                        Finally
+                            lecture_fichier.Close()
+                        End Try
                     End If
                 End If
 
