@@ -221,14 +221,14 @@ Partial Public Class Components_EBSD
             TB_NAME.Text = TB_NAME.Text.Substring(0, 2)
         End If
 
-        ' An empty label disables Add. A non-empty one re-enables it even if an angle or index box
-        ' failed its check.
+        ' An empty label disables Add. A non-empty one re-enables it only if every angle and index
+        ' box passes its check.
         If TB_NAME.Text = "" Then
             TB_NAME.BackColor = Color.OrangeRed
             btn_Add.Enabled = False
         Else
             TB_NAME.BackColor = Color.DodgerBlue
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         End If
 
 
@@ -263,9 +263,9 @@ Partial Public Class Components_EBSD
     End Sub
 
     Private Sub TB_Mh_TextChanged(sender As Object, e As EventArgs) Handles TB_Mh.TextChanged
-        ' The state of btn_Add reflects only the box that changed last, not all boxes together.
+        ' btn_Add is enabled only while every box, and the label, holds a valid value.
         If checkTB(TB_Mh.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -273,7 +273,7 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_Mk_TextChanged(sender As Object, e As EventArgs) Handles TB_Mk.TextChanged
         If checkTB(TB_Mk.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -281,7 +281,7 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_Ml_TextChanged(sender As Object, e As EventArgs) Handles TB_Ml.TextChanged
         If checkTB(TB_Ml.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -289,7 +289,7 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_Mu_TextChanged(sender As Object, e As EventArgs) Handles TB_Mu.TextChanged
         If checkTB(TB_Mu.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -297,7 +297,7 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_Mv_TextChanged(sender As Object, e As EventArgs) Handles TB_Mv.TextChanged
         If checkTB(TB_Mv.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -305,7 +305,7 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_Mw_TextChanged(sender As Object, e As EventArgs) Handles TB_Mw.TextChanged
         If checkTB(TB_Mw.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -313,7 +313,7 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_P1_TextChanged(sender As Object, e As EventArgs) Handles TB_P1.TextChanged
         If checkTB(TB_P1.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -321,7 +321,7 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_P0_TextChanged(sender As Object, e As EventArgs) Handles TB_P0.TextChanged
         If checkTB(TB_P0.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
@@ -329,11 +329,18 @@ Partial Public Class Components_EBSD
 
     Private Sub TB_P2_TextChanged(sender As Object, e As EventArgs) Handles TB_P2.TextChanged
         If checkTB(TB_P2.Text, -10000, 10000, sender) Then
-            btn_Add.Enabled = True
+            btn_Add.Enabled = allFieldsValid()
         Else
             btn_Add.Enabled = False
         End If
     End Sub
+
+    Private Function allFieldsValid() As Boolean
+        For Each tb As TextBox In {TB_Mh, TB_Mk, TB_Ml, TB_Mu, TB_Mv, TB_Mw, TB_P1, TB_P0, TB_P2}
+            If Not checkTB(tb.Text, -10000, 10000, tb) Then Return False
+        Next
+        Return TB_NAME.Text <> ""
+    End Function
 
     ''' <summary>
     ''' This body matches RB_Miller_CheckedChanged. The layout is rebuilt from the current radio and
