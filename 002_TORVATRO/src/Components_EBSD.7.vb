@@ -82,6 +82,7 @@ Partial Public Class Components_EBSD
 
 
         Dim my_saveFileDialog As New SaveFileDialog()
+        Try
 
         If flag = 0 Then
             my_saveFileDialog.Title = "Save your Image picture as...."
@@ -99,6 +100,7 @@ Partial Public Class Components_EBSD
             Chart1.SaveImage(DirName_TORVATRO & "\ChartComponents_Chart.png", ImageFormat.Png) ' workflow, no gui, the chart is saved to the workflow directory 
         End If
 
+        Finally
         ' 2. save chart back to black background  
         Chart1.BackColor = Color.Transparent
 
@@ -123,6 +125,7 @@ Partial Public Class Components_EBSD
         Chart1.Width = save_width
         Chart1.Height = save_height
         Chart1.Visible = True
+        End Try
     End Sub ' make PNG file
 
     Function checkTB(letext As String, borneinf As Single, bornesup As Single, leTB As TextBox) As Boolean
