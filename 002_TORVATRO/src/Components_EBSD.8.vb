@@ -256,8 +256,10 @@ Partial Public Class Components_EBSD
                                         End If
                                 End Select
                             Else
-                                liste0_comp(nb_comp0) = 999
-                                listeiphases_comp(nb_comp0) = 999
+                                If liste0_comp(nb_comp0) >= 999 Then
+                                    liste0_comp(nb_comp0) = 999
+                                    listeiphases_comp(nb_comp0) = 999
+                                End If
                             End If
                         End If
                         If PRM_comp_fibre(k) Then
@@ -389,8 +391,10 @@ Partial Public Class Components_EBSD
                                     Next
                                 Next
                             Else
-                                liste0_comp(nb_comp0) = 999
-                                listeiphases_comp(nb_comp0) = 999
+                                If liste0_comp(nb_comp0) >= 999 Then
+                                    liste0_comp(nb_comp0) = 999
+                                    listeiphases_comp(nb_comp0) = 999
+                                End If
                             End If
                         End If
 
@@ -443,8 +447,8 @@ Partial Public Class Components_EBSD
                             If lo_EBSD.Phase(ix, iy) = PRM_comp_phase(k) Then
                                 misor_min = 1000
                                 ' Take the minimum over the symmetry equivalents of the crystal
-                                ' vector. Math.Acos returns NaN outside [-1, 1], and a NaN never
-                                ' passes the comparisons, so such a candidate can never win.
+                                ' vector. The dot product is clamped to [-1, 1], since rounding
+                                ' can push it just past 1 and Math.Acos would then return NaN.
                                 For i As Integer = 0 To size_t - 1
                                     melip0 = melp0 * norm_mat_X(i) + melp1 * norm_mat_Y(i) + melp2 * norm_mat_Z(i)
                                     melip1 = melp0 * norm_sam_X(i) + melp1 * norm_sam_Y(i) + melp2 * norm_sam_Z(i)
@@ -456,10 +460,10 @@ Partial Public Class Components_EBSD
                                         ' This measures the deviation from 90 degrees. For
                                         ' example, a dot product of 0.5 is 60 degrees, which
                                         ' scores 30 degrees here and 60 in the parallel case.
-                                        deso_temp0 = Math.Abs(Math.Acos(melist0 * melm0 + melist1 * melm1 + melist2 * melm2) - Math.PI / 2)
+                                        deso_temp0 = Math.Abs(Math.Acos(Math.Max(-1.0F, Math.Min(1.0F, melist0 * melm0 + melist1 * melm1 + melist2 * melm2))) - Math.PI / 2)
                                     End If
                                     If RB_parallele.Checked Then
-                                        deso_temp0 = Math.Abs(Math.Acos(melist0 * melm0 + melist1 * melm1 + melist2 * melm2))
+                                        deso_temp0 = Math.Abs(Math.Acos(Math.Max(-1.0F, Math.Min(1.0F, melist0 * melm0 + melist1 * melm1 + melist2 * melm2))))
                                     End If
                                     If misor_min > deso_temp0 Then
                                         misor_min = deso_temp0
@@ -473,8 +477,10 @@ Partial Public Class Components_EBSD
                                     listeiphases_comp(nb_comp0) = k
                                 End If
                             Else
-                                liste0_comp(nb_comp0) = 999
-                                listeiphases_comp(nb_comp0) = 999
+                                If liste0_comp(nb_comp0) >= 999 Then
+                                    liste0_comp(nb_comp0) = 999
+                                    listeiphases_comp(nb_comp0) = 999
+                                End If
                             End If
                         End If
                     Next
