@@ -61,8 +61,8 @@ Partial Public Class Components_EBSD
             lbl_compo_sample_sym.Visible = False
             CB_SampleSymIdeal.Visible = False
         Else
-            lbl_compo_sample_sym.Visible = False
-            CB_SampleSymIdeal.Visible = False
+            lbl_compo_sample_sym.Visible = True
+            CB_SampleSymIdeal.Visible = True
         End If
 
     End Sub
