@@ -6,8 +6,8 @@ Partial Public Class Components_XIPF
     ''' <summary>
     ''' This event is raised on deselection as well as selection, so the fields are also filled from
     ''' the item losing selection. Any exception is swallowed and leaves the remaining fields as
-    ''' they were. Examples are an index past the end of lo_Components, or a phase or spread value
-    ''' outside the NumericUpDown range.
+    ''' they were. An example is an index past the end of lo_Components. Phase and spread values
+    ''' are shown limited to the NumericUpDown range.
     ''' </summary>
     Private Sub ListView1_ItemSelectionChanged(sender As Object,
         e As ListViewItemSelectionChangedEventArgs) Handles ListView1.ItemSelectionChanged
@@ -25,8 +25,8 @@ Partial Public Class Components_XIPF
                 Me.Btn_color.BackColor = c.Couleur
                 Me.TB_NAME.Text = c.Nom
                 Me.CB_Symbol.SelectedItem = c.Symbole
-                Me.NUDPhase.Value = c.Num_Phase
-                Me.NUD_Spread.Value = c.Spread
+                Me.NUDPhase.Value = InNudRange(Me.NUDPhase, CDec(c.Num_Phase))
+                Me.NUD_Spread.Value = InNudRange(Me.NUD_Spread, CDec(c.Spread))
                 ' TB_P1, TB_P0 and TB_P2 take indices 0, 1 and 2 in that order, here from min and
                 ' below from max.
                 Me.TB_P1.Text = c.min(0).ToString
@@ -44,8 +44,8 @@ Partial Public Class Components_XIPF
                 Me.Btn_color.BackColor = c.Couleur
                 Me.TB_NAME.Text = c.Nom
                 Me.CB_Symbol.SelectedItem = c.Symbole
-                Me.NUDPhase.Value = c.Num_Phase
-                Me.NUD_Spread.Value = c.Spread
+                Me.NUDPhase.Value = InNudRange(Me.NUDPhase, CDec(c.Num_Phase))
+                Me.NUD_Spread.Value = InNudRange(Me.NUD_Spread, CDec(c.Spread))
                 Me.TB_Mu.Text = c.uvw(0).ToString
                 Me.TB_Mv.Text = c.uvw(1).ToString
                 Me.TB_Mw.Text = c.uvw(2).ToString
@@ -64,8 +64,8 @@ Partial Public Class Components_XIPF
                 Me.Btn_color.BackColor = c.Couleur
                 Me.TB_NAME.Text = c.Nom
                 Me.CB_Symbol.SelectedItem = c.Symbole
-                Me.NUDPhase.Value = c.Num_Phase
-                Me.NUD_Spread.Value = c.Spread
+                Me.NUDPhase.Value = InNudRange(Me.NUDPhase, CDec(c.Num_Phase))
+                Me.NUD_Spread.Value = InNudRange(Me.NUD_Spread, CDec(c.Spread))
                 Me.TB_Mu.Text = c.uvw(0).ToString
                 Me.TB_Mv.Text = c.uvw(1).ToString
                 Me.TB_Mw.Text = c.uvw(2).ToString
@@ -84,6 +84,10 @@ Partial Public Class Components_XIPF
         Catch
         End Try
     End Sub
+
+    Private Function InNudRange(n As NumericUpDown, v As Decimal) As Decimal
+        Return Math.Min(n.Maximum, Math.Max(n.Minimum, v))
+    End Function
 
     Private Sub RB_list_CheckedChanged(sender As Object, e As EventArgs) Handles RB_list.CheckedChanged
         ' List mode enables the component combo and shows the ECAE rotation control; otherwise
@@ -349,6 +353,7 @@ Partial Public Class Components_XIPF
         Dim temp As New Bitmap(Chart1.Width, Chart1.Height)
         Chart1.DrawToBitmap(temp, New Rectangle(0, 0, Chart1.Width, Chart1.Height))
         Clipboard.SetImage(temp)
+        temp.Dispose()
         Me.Chart1.BackColor = Color.Transparent
         Me.Chart1.ChartAreas(0).BackColor = Color.Transparent
 
