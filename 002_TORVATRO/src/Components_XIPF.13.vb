@@ -444,12 +444,13 @@ suivant:
                                                 EulO_2 = CType(EULER1D(CSng(l * PI / 180), CSng(m * PI / 180), CSng(n * PI / 180)), Single())
                                             End If
 
-                                            If k = 0 Then
+                                            If k = 1 Then
                                                 EulO_2 = CType(EULER1D(CSng((360 - l) * PI / 180), CSng((90 - m) * PI / 180), CSng(n * PI / 180)), Single())
                                             End If
 
                                             Dim Y_in_a As Boolean = False
                                             deso = CSng(DesoFromMatandAXes2(EulO_1, EulO_2, varchive1, varchive2, varchive3, varchive4, varchive5, varchive6, varchive7, varchive8, varchive9, nombre_elements, Y_in_a).deso)
+                                            If minimum_deso_all_point > deso Then minimum_deso_all_point = deso
 
                                         Next
 
@@ -461,12 +462,13 @@ suivant:
                                                 EulO_2 = CType(EULER1D(CSng(l * PI / 180), CSng(m * PI / 180), CSng(n * PI / 180)), Single())
                                             End If
 
-                                            If k = 0 Then
+                                            If k = 1 Then
                                                 EulO_2 = CType(EULER1D(CSng((180 - l) * PI / 180), CSng((90 - m) * PI / 180), CSng(n * PI / 180)), Single())
                                             End If
 
                                             Dim Y_in_a As Boolean = False
                                             deso = CSng(DesoFromMatandAXes2(EulO_1, EulO_2, varchive1, varchive2, varchive3, varchive4, varchive5, varchive6, varchive7, varchive8, varchive9, nombre_elements, Y_in_a).deso)
+                                            If minimum_deso_all_point > deso Then minimum_deso_all_point = deso
 
 
                                         Next
@@ -479,13 +481,14 @@ suivant:
                                                 EulO_2 = CType(EULER1D(CSng(l * PI / 180), CSng(m * PI / 180), CSng(n * PI / 180)), Single())
                                             End If
 
-                                            If k = 0 Then
+                                            If k = 1 Then
                                                 EulO_2 = CType(EULER1D(CSng((180 + l) * PI / 180), CSng((m) * PI / 180), CSng(n * PI / 180)), Single())
                                             End If
 
 
                                             Dim Y_in_a As Boolean = False
                                             deso = CSng(DesoFromMatandAXes2(EulO_1, EulO_2, varchive1, varchive2, varchive3, varchive4, varchive5, varchive6, varchive7, varchive8, varchive9, nombre_elements, Y_in_a).deso)
+                                            If minimum_deso_all_point > deso Then minimum_deso_all_point = deso
 
 
                                         Next
@@ -513,6 +516,7 @@ suivant:
 
                                             Dim Y_in_a As Boolean = False
                                             deso = CSng(DesoFromMatandAXes2(EulO_1, EulO_2, varchive1, varchive2, varchive3, varchive4, varchive5, varchive6, varchive7, varchive8, varchive9, nombre_elements, Y_in_a).deso)
+                                            If minimum_deso_all_point > deso Then minimum_deso_all_point = deso
 
 
                                         Next
@@ -626,9 +630,9 @@ suivant:
                         ' dot product of 0.5 gives 60° in parallel mode and 30° otherwise; a dot
                         ' product of 0 gives deso = 0 in perpendicular mode.
                         If lo_Components(ind_comp).Miller_Fibre_para = True Then
-                            deso = CSng(Abs(Acos(dotcx * d + dotcy * e + dotcz * f)))
+                            deso = CSng(Abs(Acos(Max(-1.0F, Min(1.0F, dotcx * d + dotcy * e + dotcz * f)))))
                         Else
-                            deso = CSng(Abs(Acos(dotcx * d + dotcy * e + dotcz * f) - (PI / 2)))
+                            deso = CSng(Abs(Acos(Max(-1.0F, Min(1.0F, dotcx * d + dotcy * e + dotcz * f))) - (PI / 2)))
                         End If
                         If (min_deso_all_sym > deso) Then min_deso_all_sym = deso
 
