@@ -7,7 +7,7 @@ Partial Public Class Components_XIPF
 
     Sub actualiseEuler()
 
-        If TB_P1.Text = "" Or TB_P0.Text = "" Or TB_P2.Text = "" Then
+        If TB_Mh.Text = "" Or TB_Mk.Text = "" Or TB_Ml.Text = "" Or TB_Mu.Text = "" Or TB_Mv.Text = "" Or TB_Mw.Text = "" Then
             Exit Sub
         Else
         End If
@@ -31,9 +31,9 @@ Partial Public Class Components_XIPF
         ' When sin(P0) is near zero the normal lies along sample Z, and phi1 and phi2 cannot be
         ' separated, so phi2 is set to 0 and phi1 is taken from u alone.
         If Math.Abs(TanP1) > 0.00001 Then
-            ' Math.Min keeps rounding just above 1 from giving NaN. P2 comes out in [0, 180]
-            ' degrees and P1 in [-90, 90].
-            P2 = Acos(Math.Min(ml2k / TanP1, 1)) : P1 = Asin(Math.Min(Mw / TanP1, 1))
+            ' Atan2 keeps the quadrant of both angles, which come out in [-180, 180]
+            ' degrees.
+            P2 = Atan2(ml1h, ml2k) : P1 = Atan2(Mw, ml2k * Mu - ml1h * Mv)
         Else : P2 = 0 : P1 = Acos(Mu)
         End If
         TB_P1.Text = Round(P1 * 180 / Math.PI, 2).ToString
@@ -109,6 +109,7 @@ Partial Public Class Components_XIPF
             ' A zero axis cannot be normalised.
             If Rx = 0 And Ry = 0 And Rz = 0 Then
                 MsgBox("Check the rotation axis please", , "Warning")
+                TBRotAx1.Enabled = True : TBRotAx2.Enabled = True : TBRotAx3.Enabled = True
                 Exit Sub
             End If
             ' ROTW receives a unit axis, so any length of axis may be typed.
@@ -146,6 +147,7 @@ Partial Public Class Components_XIPF
             lo_Components(id).hkl(0) = CInt((Sin(P2) * Sin(P0)) * 100) : lo_Components(id).hkl(1) = CInt((Cos(P2) * Sin(P0)) * 100) : lo_Components(id).hkl(2) = CInt(Cos(P0) * 100)
             lo_Components(id).uvw(0) = CInt((Cos(P1) * Cos(P2) - Sin(P1) * Sin(P2) * Cos(P0)) * 100) : lo_Components(id).uvw(1) = CInt((-Cos(P1) * Sin(P2) - Sin(P1) * Cos(P2) * Cos(P0)) * 100) : lo_Components(id).uvw(2) = CInt((Sin(P1) * Sin(P0)) * 100)
         End If
+        TBRotAx1.Enabled = True : TBRotAx2.Enabled = True : TBRotAx3.Enabled = True
     End Sub
     Private Sub Check_Check()
         Try
