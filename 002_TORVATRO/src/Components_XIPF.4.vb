@@ -126,6 +126,7 @@ Partial Public Class Components_XIPF
             ' Sub, which keeps it in step with the ListView count.
             nbcomp += 1
 
+            Try
             If RB_Euler.Checked = True Then
                 actualiseMiller()
             ElseIf RB_Miller.Checked = True Then
@@ -147,11 +148,12 @@ Partial Public Class Components_XIPF
                 Catch ex As Exception
                 End Try
 
-                ' CSng throws on empty or non-numeric text, and nothing here catches it. Negative
-                ' start angles are raised to 0 before any comparison.
+                ' CSng throws on empty or non-numeric text. The counter is lowered again before the
+                ' exception goes on. Negative start angles are raised to 0 before any comparison.
                 If CSng(TB_P1.Text) < 0 Then TB_P1.Text = "0"
                 If CSng(TB_P0.Text) < 0 Then TB_P0.Text = "0"
                 If CSng(TB_P2.Text) < 0 Then TB_P2.Text = "0"
+                actualiseMiller()
 
 
                 'si les angles sont constant
@@ -285,6 +287,10 @@ Partial Public Class Components_XIPF
 
 
             End If
+            Catch ex As Exception
+                nbcomp -= 1
+                Throw
+            End Try
 
             ' Reached for single and Miller components, and for Euler fibres that passed every
             ' check.
