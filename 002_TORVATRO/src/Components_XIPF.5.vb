@@ -21,6 +21,12 @@ Partial Public Class Components_XIPF
             If Not (RB_Euler.Checked Or RB_Miller.Checked Or RB_single.Checked) Then
             Else
 
+                If CB_fibre.Checked And RB_Euler.Checked And Not (IsNumeric(TB_P1.Text) And IsNumeric(TB_P0.Text) And IsNumeric(TB_P2.Text) And IsNumeric(TB_P1max.Text) And IsNumeric(TB_P0max.Text) And IsNumeric(TB_P2max.Text)) Then
+                    message = "Euler angles have To be numeric values, please check the angles."
+                    Dim defaultmessagebox As New MessageBox(message, False, False, "info")
+                    defaultmessagebox.ShowDialog()
+                    Exit Sub
+                End If
 
                 ' The other representation is refreshed from the selected input mode before
                 ' anything is saved, because both the Miller and the Euler fields are stored
@@ -96,6 +102,7 @@ Partial Public Class Components_XIPF
                     If CSng(TB_P1.Text) < 0 Then TB_P1.Text = "0"
                     If CSng(TB_P0.Text) < 0 Then TB_P0.Text = "0"
                     If CSng(TB_P2.Text) < 0 Then TB_P2.Text = "0"
+                    actualiseMiller()
 
                     ' A fibre needs exactly one varying angle (min <> max). These pair checks run
                     ' before the min > max checks, so those checks are reached only when at most
