@@ -362,6 +362,7 @@ Partial Public Class Components_XIPF
                     ' instead of opening a reader.
                     If Not (Dir(chemin) = "") Then
                         Dim mon_fichier_components As New IO.StreamReader(chemin)
+                        Try
                         Dim Compose As Texture_Component
                         ' The first line is a title, shown in TB_ref, and it also picks the format
                         ' used to read the records.
@@ -390,12 +391,16 @@ Partial Public Class Components_XIPF
                             Compose.Read_text(mon_fichier_components, Type_of_Files)
                             lo_Components.Add(Compose)
                         Next
-                        mon_fichier_components.Close()
+                        Finally
+                            mon_fichier_components.Close()
+                            ' The count follows the entries actually appended, even if a record fails.
+                            nbcomp = lo_Components.Count
+                        End Try
                     Else
                         MsgBox("No components file available.")
-                        ' Sets the count to zero when the chosen file is not found; entries
-                        ' already in the list stay.
-                        nbcomp = 0
+                        ' Keeps the count at its previous value when the chosen file is not found;
+                        ' entries already in the list stay.
+                        nbcomp = num
                     End If
                 End If
         End Select
