@@ -1180,12 +1180,14 @@ Partial Public Class Components_XIPF
                     Dim fetemp As System.IO.StreamReader
 
                     Dim i As Integer
+                    Dim nfile As Integer
                     Dim fiche As String
                     FreeFile()
                     fiche = DirName_TORVATRO + "\components.dat"
                     fiche = OpenFileDialog_components_xray.FileName
                     If Dir(fiche) <> "" Then
                         fetemp = New IO.StreamReader(fiche)
+                        Try
                         ' The first line is a title shown in TB_ref. If "New type" appears
                         ' anywhere in it, the format passed to Read_text switches from "jalrotec"
                         ' to "newtype".
@@ -1200,21 +1202,23 @@ Partial Public Class Components_XIPF
                         ' token; for example, "9 comps" gives 9. The string is converted to
                         ' Integer implicitly, so a non-numeric token throws before any component
                         ' is read.
-                        nbcomp = fetemp.ReadLine().Split(" "c)(0)
-                        ' The file's count is added to kk, so file components are appended after
-                        ' the existing ones, the same way presets are.
-                        nbcomp = nbcomp + kk
+                        nfile = fetemp.ReadLine().Split(" "c)(0)
+                        ' The file's count is read from kk on, so file components are appended
+                        ' after the existing ones, the same way presets are.
                         ' Components are read one after another from the same reader. Their order
                         ' in the file becomes their order in lo_Components.
-                        For i = kk To nbcomp - 1
+                        For i = kk To kk + nfile - 1
                             newcomp = New Texture_Component
                             newcomp.Read_text(fetemp, type)
                             lo_Components.Add(newcomp)
+                            nbcomp = nbcomp + 1
                         Next
-                        fetemp.Close()
+                        Finally
+                            fetemp.Close()
+                        End Try
                     Else
                         MsgBox("No components file available.")
-                        nbcomp = 0
+                        nbcomp = lo_Components.Count
                     End If
                 End If
         End Select
