@@ -409,13 +409,15 @@ Partial Public Class Creator
 
 		DataGridView_prof.ColumnCount = 9
 
+		Dim ancien_nb As Integer = DataGridView_prof.RowCount
 		DataGridView_prof.RowCount = nud_nbphase_tricrystal.Value
 
 		For i = 0 To nud_nbphase_tricrystal.Value - 1
 			DataGridView_prof.Rows(i).HeaderCell.Value = "#" & (i + 1).ToString
 		Next
-		' Only the last row gets defaults, a cubic cell with a=b=c=1 and all angles 90°. If the
+		' Only a new last row gets defaults, a cubic cell with a=b=c=1 and all angles 90°. If the
 		' count rises by more than one at once, the rows in between stay blank.
+		If nud_nbphase_tricrystal.Value > ancien_nb Then
 		DataGridView_prof.Rows(nud_nbphase_tricrystal.Value - 1).Cells(0).Value = "1"
 		DataGridView_prof.Rows(nud_nbphase_tricrystal.Value - 1).Cells(1).Value = "1"
 		DataGridView_prof.Rows(nud_nbphase_tricrystal.Value - 1).Cells(2).Value = "1"
@@ -427,13 +429,16 @@ Partial Public Class Creator
 		DataGridView_prof.Rows(nud_nbphase_tricrystal.Value - 1).Cells(7).Value = "Ph. " & nud_nbphase_tricrystal.Value.ToString
 		DataGridView_prof.Rows(nud_nbphase_tricrystal.Value - 1).Cells(8) = column2.Clone
 		DataGridView_prof.Rows(nud_nbphase_tricrystal.Value - 1).Cells(8).Value = "Custom..."
+		End If
 
 		CtrlPhase()
 		DataGridView_prof.Visible = True
 
-		' Preserve keeps the existing phases; only the last slot gets a fresh Structure_Phase.
+		' Preserve keeps the existing phases; only a new last slot gets a fresh Structure_Phase.
 		ReDim Preserve les_phases_creator(nud_nbphase_tricrystal.Value - 1)
-		les_phases_creator(nud_nbphase_tricrystal.Value - 1) = New Structure_Phase
+		If nud_nbphase_tricrystal.Value > ancien_nb Then
+			les_phases_creator(nud_nbphase_tricrystal.Value - 1) = New Structure_Phase
+		End If
 	End Sub
 	Private Sub addphase()
 
