@@ -56,6 +56,7 @@ Partial Public Class Creator
                 monRectangle.X = (cx - 1) * monRectangle.Width
                 monRectangle.Y = (cy - 1) * monRectangle.Height
                 monGraphic.FillRectangle(monBrush, monRectangle)
+                monBrush.Dispose()
             Next
         Next
 
@@ -68,6 +69,7 @@ Partial Public Class Creator
             monRectangle.X = v1 * monRectangle.Width
             monRectangle.Y = v2 * monRectangle.Height
             monGraphic.FillRectangle(monBrush, monRectangle)
+            monBrush.Dispose()
         Next
         monGraphic.Flush()
         monGraphic.Dispose()
@@ -270,7 +272,7 @@ Partial Public Class Creator
                 For y = 0 To nbpixY - 1 ' scan y
                     ' Full map scan for every grain, so the cost is nbnodes_total * nbpixX *
                     ' nbpixY comparisons.
-                    If tabpixgrainID(x, y) = index Then
+                    If tabpixgrainID(x, y) = index + 1 Then
                         grsize_gen(index) = grsize_gen(index) + surfacepix
                         If tabphase(x, y) = 1 Then
                             grsize_gen_ph1(index) = grsize_gen_ph1(index) + surfacepix
@@ -290,16 +292,16 @@ Partial Public Class Creator
             ' 50 pixels with surfacepix 0.04 has A = 2 and d of about 1.596. The sum starts from
             ' whatever AverageGrainSize already holds; it is not reset in this method.
             ModulepublicDeclarations.AverageGrainSize = ModulepublicDeclarations.AverageGrainSize + grsize_gen(index)
-            If nbphase = 1 Then
+            If nbphase >= 1 Then
                 grsize_gen_ph1(index) = 2 * Math.Sqrt(grsize_gen_ph1(index) / area)
             End If
-            If nbphase = 1 Then
+            If nbphase >= 1 Then
                 GrSizePh1 = GrSizePh1 + grsize_gen_ph1(index)
             End If
-            If nbphase = 2 Then
+            If nbphase >= 2 Then
                 grsize_gen_ph2(index) = 2 * Math.Sqrt(grsize_gen_ph2(index) / area)
             End If
-            If nbphase = 2 Then
+            If nbphase >= 2 Then
                 GrSizePh2 = GrSizePh2 + grsize_gen_ph2(index)
             End If
             If nbphase = 3 Then
@@ -442,31 +444,31 @@ Partial Public Class Creator
                         Dim y_periodic As Single = 0
 
                         ' px[0] modified because of periodicity if needed
-                        If x2 < 0 Then
-                            ' Wraps by nbpixX - 1 rather than nbpixX: with nbpixX = 100, x2 = -1
-                            ' maps to 98 and x2 = 100 maps to 1. Only one shift is applied, so a +
+                        If CInt(x2) < 0 Then
+                            ' Wraps by nbpixX: with nbpixX = 100, x2 = -1
+                            ' maps to 99 and x2 = 100 maps to 0. Only one shift is applied, so a +
                             ' v must stay below about one map width or the index leaves the array.
-                            x2_periodic = x2_periodic + nbpixX - 1
-                            x_periodic = nbpixX - 1
+                            x2_periodic = x2_periodic + nbpixX
+                            x_periodic = nbpixX
                         End If
-                        If x2 > nbpixX - 1 Then
-                            x2_periodic = x2_periodic - (nbpixX - 1)
-                            x_periodic = -(nbpixX - 1)
+                        If CInt(x2) > nbpixX - 1 Then
+                            x2_periodic = x2_periodic - nbpixX
+                            x_periodic = -nbpixX
                         End If
                         ' py[0] modified because of periodicity if needed
-                        If y2 < 0 Then
-                            ' Rows wrap the same way, by nbpixY - 1.
-                            y2_periodic = y2_periodic + nbpixY - 1
-                            y_periodic = nbpixY - 1
+                        If CInt(y2) < 0 Then
+                            ' Rows wrap the same way, by nbpixY.
+                            y2_periodic = y2_periodic + nbpixY
+                            y_periodic = nbpixY
                         End If
-                        If y2 > nbpixY - 1 Then
-                            y2_periodic = y2_periodic - (nbpixY - 1)
-                            y_periodic = -(nbpixY - 1)
+                        If CInt(y2) > nbpixY - 1 Then
+                            y2_periodic = y2_periodic - nbpixY
+                            y_periodic = -nbpixY
                         End If
                         'now obove the if not needed since periodic is checked
 
                         If tabpixflag(x2_periodic, y2_periodic) = False Then
-                            angle = Math.Atan((y2_periodic + y_periodic - y) / (x2_periodic + x_periodic - x)) + inc
+                            angle = Math.Atan((y2_periodic - y_periodic - y) / (x2_periodic - x_periodic - x)) + inc
                             b2 = a * b / Math.Sqrt(a2 * Math.Cos(angle) * Math.Cos(angle) + c * Math.Sin(angle) * Math.Sin(angle))
                             ' x_periodic and y_periodic cancel the wrap, so this is the plain
                             ' distance from the seed to (x2, y2).
