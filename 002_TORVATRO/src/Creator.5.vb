@@ -8,7 +8,7 @@ Partial Public Class Creator
 
     Sub faitlhisto(ByRef treetext As String)
 
-        ' Any exception is swallowed, which leaves the chart as far as it got.
+        ' Any exception is reported to the user, and the chart is left as far as it got.
         Try
 
             lbl_moy.Visible = False
@@ -146,7 +146,7 @@ Partial Public Class Creator
                         If p = 3 Then Chart1.Series(p.ToString).Color = Color.DodgerBlue
                     Next
 
-                Case "phase", "Number of Neighbors"
+                Case "Phase", "Number of Neighbors"
 
                     If CB_minmax.Checked = False Then
                         NUD_Min.Value = HistMin
@@ -297,6 +297,7 @@ Partial Public Class Creator
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
