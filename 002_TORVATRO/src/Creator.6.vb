@@ -133,8 +133,10 @@ Partial Public Class Creator
 
                 g_1.TranslateTransform(xg, xd)
                 g_1.RotateTransform(360 - NUD_Incl_ph1.Value)
-                Dim p_1 = New Pen(New SolidBrush(Color.DodgerBlue), 3)
+                Dim p_1 = New Pen(Color.DodgerBlue, 3)
                 g_1.DrawEllipse(p_1, elli)
+                p_1.Dispose()
+                g_1.Dispose()
             End If
             If nbphase <= 3 Then
                 Dim g_2 As Graphics
@@ -167,8 +169,10 @@ Partial Public Class Creator
                 g_2.TranslateTransform(xg, xd)
                 g_2.RotateTransform(360 - NUD_Incl_ph2.Value)
 
-                Dim p_2 = New Pen(New SolidBrush(Color.DodgerBlue), 3)
+                Dim p_2 = New Pen(Color.DodgerBlue, 3)
                 g_2.DrawEllipse(p_2, elli_ph2)
+                p_2.Dispose()
+                g_2.Dispose()
             End If
 
             If nbphase <= 3 Then
@@ -203,8 +207,10 @@ Partial Public Class Creator
                 g_3.TranslateTransform(xg, xd)
                 g_3.RotateTransform(360 - NUD_Incl_ph3.Value)
 
-                Dim p_3 = New Pen(New SolidBrush(Color.DodgerBlue), 3)
+                Dim p_3 = New Pen(Color.DodgerBlue, 3)
                 g_3.DrawEllipse(p_3, elli_ph3)
+                p_3.Dispose()
+                g_3.Dispose()
             End If
         Catch ex As Exception
 
