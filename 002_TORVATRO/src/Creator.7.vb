@@ -273,10 +273,11 @@ Partial Public Class Creator
                             End If
                         End If
                     Else
-                        If Math.Abs(Math.Cos(eul(1)) + (Rnd() - 0.5) * (actual_phi2 - actual_phi0)) > (1.0 - Math.Pow(10, -8)) Then
+                        DOT = Math.Cos(eul(1)) + (Rnd() - 0.5) * (actual_phi2 - actual_phi0)
+                        If Math.Abs(DOT) > (1.0 - Math.Pow(10, -8)) Then
                             phi0_temp(k) = 0.0
                         Else
-                            phi0_temp(k) = Math.Acos(Math.Cos(eul(1)) + (Rnd() - 0.5) * (actual_phi2 - actual_phi0))
+                            phi0_temp(k) = Math.Acos(DOT)
                         End If
                     End If
                     If Single.IsNaN(phi0_temp(k)) = True Then phi0_temp(k) = 0.0
@@ -317,6 +318,7 @@ Partial Public Class Creator
         Next i1
 
         Enabled = False
+        Try
 
         Dim Fich_ASC1 As String
         Fich_ASC1 = data_DirNameGEN & "\" & data_FileSansExtGEN & ".orli.torvatro"
@@ -366,10 +368,12 @@ Partial Public Class Creator
 
         Save_un_dataset_h5(structure_ORLI, True)
 
+        Finally
         Enabled = True
         Focus()
         WindowState = FormWindowState.Normal
         Cursor = Cursors.Default
+        End Try
     End Sub
 
     Sub write_torvatro_orilist(ByVal phi1 As System.Array, ByVal phi0 As System.Array, ByVal phi2 As System.Array, ByVal volfrac As System.Array, ByVal nbpoint As Integer, ByVal ph_sym_a As Single, ByVal ph_sym_b As Single, ByVal ph_sym_c As Single, ByVal ph_sym_alpha As Single, ByVal ph_sym_beta As Single, ByVal ph_sym_gamma As Single, ByVal lefile As String)
