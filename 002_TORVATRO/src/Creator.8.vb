@@ -19,9 +19,9 @@ Partial Public Class Creator
     End Sub
 
     Private Sub TB_a_TextChanged(sender As Object, e As EventArgs) Handles TB_a.TextChanged
-        ' Accepted range is 0.0001 to 10000. The Generate button follows the check of the box just
-        ' edited.
-        If checkTB(TB_a.Text, 0.0001, 10000.0, TB_a) Then
+        ' Accepted range is 0.0001 to 10000. The Generate button is enabled only when all six
+        ' lattice boxes pass the check.
+        If checkTB(TB_a.Text, 0.0001, 10000.0, TB_a) AndAlso lattice_boxes_ok() Then
             Bt_Generate.Enabled = True
         Else
             Bt_Generate.Enabled = False
@@ -29,7 +29,7 @@ Partial Public Class Creator
     End Sub
 
     Private Sub TB_b_TextChanged(sender As Object, e As EventArgs) Handles TB_b.TextChanged
-        If checkTB(TB_b.Text, 0.0001, 10000.0, TB_b) Then
+        If checkTB(TB_b.Text, 0.0001, 10000.0, TB_b) AndAlso lattice_boxes_ok() Then
             Bt_Generate.Enabled = True
         Else
             Bt_Generate.Enabled = False
@@ -37,7 +37,7 @@ Partial Public Class Creator
     End Sub
 
     Private Sub TB_c_TextChanged(sender As Object, e As EventArgs) Handles TB_c.TextChanged
-        If checkTB(TB_c.Text, 0.0001, 10000.0, TB_c) Then
+        If checkTB(TB_c.Text, 0.0001, 10000.0, TB_c) AndAlso lattice_boxes_ok() Then
             Bt_Generate.Enabled = True
         Else
             Bt_Generate.Enabled = False
@@ -45,7 +45,7 @@ Partial Public Class Creator
     End Sub
 
     Private Sub TB_al_TextChanged(sender As Object, e As EventArgs) Handles TB_al.TextChanged
-        If checkTB(TB_al.Text, 0.0001, 10000.0, TB_al) Then
+        If checkTB(TB_al.Text, 0.0001, 10000.0, TB_al) AndAlso lattice_boxes_ok() Then
             Bt_Generate.Enabled = True
         Else
             Bt_Generate.Enabled = False
@@ -53,7 +53,7 @@ Partial Public Class Creator
     End Sub
 
     Private Sub TB_be_TextChanged(sender As Object, e As EventArgs) Handles TB_be.TextChanged
-        If checkTB(TB_be.Text, 0.0001, 10000.0, TB_be) Then
+        If checkTB(TB_be.Text, 0.0001, 10000.0, TB_be) AndAlso lattice_boxes_ok() Then
             Bt_Generate.Enabled = True
         Else
             Bt_Generate.Enabled = False
@@ -61,12 +61,18 @@ Partial Public Class Creator
     End Sub
 
     Private Sub TB_ga_TextChanged(sender As Object, e As EventArgs) Handles TB_ga.TextChanged
-        If checkTB(TB_ga.Text, 0.0001, 10000.0, TB_ga) Then
+        If checkTB(TB_ga.Text, 0.0001, 10000.0, TB_ga) AndAlso lattice_boxes_ok() Then
             Bt_Generate.Enabled = True
         Else
             Bt_Generate.Enabled = False
         End If
     End Sub
+
+    Private Function lattice_boxes_ok() As Boolean
+        Return checkTB(TB_a.Text, 0.0001, 10000.0, TB_a) AndAlso checkTB(TB_b.Text, 0.0001, 10000.0, TB_b) AndAlso
+            checkTB(TB_c.Text, 0.0001, 10000.0, TB_c) AndAlso checkTB(TB_al.Text, 0.0001, 10000.0, TB_al) AndAlso
+            checkTB(TB_be.Text, 0.0001, 10000.0, TB_be) AndAlso checkTB(TB_ga.Text, 0.0001, 10000.0, TB_ga)
+    End Function
 
     Private Sub CB_Structure_Generate_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CB_Structure_Generate.SelectedIndexChanged
 
