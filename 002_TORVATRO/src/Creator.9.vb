@@ -196,6 +196,7 @@ fin:
     ''' </summary>
     Private Sub readorli_lam(filename As String, laphase As String)
         FileOpen(66, filename, OpenMode.Binary)
+        Try
 
         Dim res As String = ""
         Dim b As Char
@@ -416,7 +417,9 @@ fin:
                 End If
             Next
         Catch
-            laphase = 1
+            Dim result As DialogResult
+            result = New MessageBox("There is not enough orientation in your .orli.torvatro file", False, False, "echec").ShowDialog()
+            GoTo fin
         End Try
 
 
@@ -443,7 +446,9 @@ fin:
         End If
 
 fin:
-        FileClose(66)
+        Finally
+            FileClose(66)
+        End Try
 
     End Sub
 
