@@ -12,6 +12,7 @@ Partial Public Class Crystal_Plasticity_EBSD
         ' Any existing sc_EBSD.ctl is overwritten, and the vpsc folder under mypath must already
         ' exist.
         Dim cible As New IO.StreamWriter(mypath & "\vpsc\sc_EBSD.ctl")
+        Try
 
         ' The file expects 1/m, not m, so a rate sensitivity of 0.05 is written as 20. CSng parses
         ' with the current culture, so the decimal separator follows the machine's regional
@@ -28,7 +29,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 Case Is = "Bronkhorst hardening"
                     cible.WriteLine("1                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
 
-                Case Is = "cell hardening"
+                Case Is = "Cell hardening"
                     cible.WriteLine("2                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
 
                 Case Else
@@ -199,8 +200,10 @@ Partial Public Class Crystal_Plasticity_EBSD
         Next
 
         ' Closing flushes the buffered lines to the file.
+        Finally
         cible.Close()
         cible.Dispose()
+        End Try
     End Sub
 
 End Class
