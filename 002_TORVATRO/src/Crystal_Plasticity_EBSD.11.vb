@@ -23,6 +23,7 @@ Partial Public Class Crystal_Plasticity_EBSD
         ' Any existing sc.ctl is overwritten. CSng and Single.ToString use the current culture, so
         ' under a comma-decimal culture the numbers are read and written with commas.
         writer = New System.IO.StreamWriter(mypath & "\vpsc\sc.ctl")
+        Try
         ' 1/m, strain rate senstivity, in VPSC same value for all slip families
         writer.WriteLine((1 / CSng(TB_SRS.Text)).ToString & "                             (RATE SENSITIVITY 1/m)")
         'strain sensitivity, in VPSC same value for all slip families
@@ -35,7 +36,7 @@ Partial Public Class Crystal_Plasticity_EBSD
             Select Case CB_HardeningTypes.Text
                 Case "Bronkhorst hardening"
                     writer.WriteLine("1" & "                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
-                Case "cell hardening"
+                Case "Cell hardening"
                     writer.WriteLine("2" & "                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
                 Case Else
                     writer.WriteLine("0" & "                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
@@ -284,6 +285,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                     facteur = Min(facteur, Abs(ee))
 
                 End If
+                If facteur = 0 Then facteur = aa
 
 
                 ' facteur2 is found from the second triple in the same way.
@@ -309,6 +311,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                     facteur2 = Min(Abs(ff), Abs(gg))
                     facteur2 = Min(facteur2, Abs(hh))
                 End If
+                If facteur2 = 0 Then facteur2 = bb
 
                 ' CInt rounds half to even. For example, (0.5774, 0.5774, -0.5774) divided by
                 ' 0.5774 gives "1 1 -1".
@@ -359,8 +362,10 @@ Partial Public Class Crystal_Plasticity_EBSD
             Next
         Next
         ' Close flushes the buffered text. Until it runs, the file on disk can be incomplete.
+        Finally
         writer.Close()
         writer.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
