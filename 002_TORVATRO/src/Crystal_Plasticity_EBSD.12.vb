@@ -192,6 +192,7 @@ Partial Public Class Crystal_Plasticity_EBSD
 
         Next
 
+        ReDim Preserve uvwsymequiv(indicetab)
         Return uvwsymequiv
     End Function
 
@@ -410,7 +411,7 @@ Partial Public Class Crystal_Plasticity_EBSD
     End Sub
 
     Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        If e.ColumnIndex = 1 Then
+        If e.ColumnIndex = 1 AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < DataGridView1.RowCount - 1 Then
             If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 DataGridView1.Rows(e.RowIndex).Cells(1).Style.BackColor = ColorDialog1.Color
                 DataGridView1.Rows(e.RowIndex).Cells(1).Style.SelectionBackColor = ColorDialog1.Color
@@ -451,6 +452,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 Dim SBuffer() As String
                 Dim fi As Color
                 fichier = New StreamReader(name_file)
+                Using fichier
                 SBuffer = fichier.ReadLine.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
 
 
@@ -467,6 +469,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 Next
 
                 fichier.Close()
+                End Using
             Catch ex As Exception
                 Dim message = "Something is wrong in your ini file"
                 ' Call the new instance of the Messagebox with required arguments
@@ -536,6 +539,7 @@ Partial Public Class Crystal_Plasticity_EBSD
             paraSC = colorbar_CP()
 
             paraSC.Save(SaveFileDialog_scalebar.FileName, Imaging.ImageFormat.Png)
+            paraSC.Dispose()
             Dim message = "The scalebar" & " has been saved"
             ' Call the new instance of the Messagebox with required arguments
             Dim mssg As New MessageBox(message, True, True, "succes")
@@ -588,10 +592,14 @@ Partial Public Class Crystal_Plasticity_EBSD
                 Grapher.FillRectangle(RectColor, scalebar_rect)
                 Grapher.DrawRectangle(Pens.Black, scalebar_rect)
                 Grapher.DrawString(s_Slip_System(i), myFont, Brushes.Black, .X + .Width + 10, .Y)
+                RectColor.Dispose()
             Next
 
         End With
 
+        Grapher.Dispose()
+        myFont.Dispose()
+        ColorText.Dispose()
         Return ScaleBar
     End Function
 
