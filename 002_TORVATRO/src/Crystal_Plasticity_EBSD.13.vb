@@ -236,6 +236,7 @@ Partial Public Class Crystal_Plasticity_EBSD
     Private Sub writeCTL_Energy()
         Dim C As StreamWriter
         C = New StreamWriter(mypath & "\vpsc\sc.ctl")
+        Try
         Dim srs As Single
         ' save the crystal plasticity paramters. Only implementation for VPSC model.
         srs = 1 / CSng(TB_SRS.Text)
@@ -250,7 +251,7 @@ Partial Public Class Crystal_Plasticity_EBSD
             Select Case CB_HardeningTypes.Text
                 Case "Bronkhorst hardening"
                     C.WriteLine("1                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
-                Case "cell hardening"
+                Case "Cell hardening"
                     C.WriteLine("2                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
                 Case Else
                     C.WriteLine("0                          type of hardening: 0: no hard., 1: Bronkhorst hard.  2: cell hardening")
@@ -450,6 +451,9 @@ Partial Public Class Crystal_Plasticity_EBSD
                     offset_hkl = Min(Abs(min_xy), Abs(min_xz))
                     offset_hkl = Min(offset_hkl, Abs(min_yz))
                 End If
+                If offset_hkl = 0 Then
+                    offset_hkl = Max(Max(Abs(hkl(0)), Abs(hkl(1))), Abs(hkl(2)))
+                End If
 
                 Dim min_xy_uvw As Single = Min(Abs(uvw(0)), Abs(uvw(1)))
                 Dim min_xz_uvw As Single = Min(Abs(uvw(0)), Abs(uvw(2)))
@@ -474,6 +478,9 @@ Partial Public Class Crystal_Plasticity_EBSD
                 Else
                     offset_uvw = Min(Abs(min_xy_uvw), Abs(min_xz_uvw))
                     offset_uvw = Min(offset_uvw, Abs(min_yz_uvw))
+                End If
+                If offset_uvw = 0 Then
+                    offset_uvw = Max(Max(Abs(uvw(0)), Abs(uvw(1))), Abs(uvw(2)))
                 End If
 
                 ' CInt rounds to the nearest integer, so components that are not exact multiples
@@ -530,8 +537,10 @@ Partial Public Class Crystal_Plasticity_EBSD
 
         Next
 
+        Finally
         C.Close()
         C.Dispose()
+        End Try
     End Sub
 
 End Class
