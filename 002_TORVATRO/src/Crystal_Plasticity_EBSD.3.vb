@@ -91,6 +91,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                     Try
                         ' If the open fails, the next FileGet throws and the outer Catch
                         ' re-enables the run button.
+                        FileClose(33)
                         FileOpen(33, mypath + "\vpsc\" + "Fichier_res.bin", OpenMode.Binary)
                     Catch ex As Exception
                     End Try
@@ -231,6 +232,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 End If
             End If
         Catch ex As Exception
+            FileClose(33)
             Me.Btn_Run_Simu.Enabled = True
         End Try
 
