@@ -195,7 +195,7 @@ Partial Public Class Crystal_Plasticity_EBSD
             I_Step_G += 1
             Call listmap.Remove(Map_CP_STRESS_VM)
             Map_CP_STRESS_VM = New MAP
-            Map_Settings_and_Plot(Map_CP_STRESS_VM, "Stress___VM", "S.I", le_colorbar_savecp, "POSNEG", CP_STRESS_00, les_min, les_max)
+            Map_Settings_and_Plot(Map_CP_STRESS_VM, "Stress___VM", "S.I", le_colorbar_savecp, "POSNEG", CP_STRESS_VM, les_min, les_max)
             currentmap = Map_CP_STRESS_VM
             EBSD_Interface.redraw(currentmap)
             Map_CP_STRESS_VM.titre = "Stress VM [" + Map_CP_STRESS_VM.unite + "]"
