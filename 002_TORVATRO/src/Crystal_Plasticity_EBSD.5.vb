@@ -37,6 +37,7 @@ Partial Public Class Crystal_Plasticity_EBSD
     Private Sub Trace_Energy_Map(ByVal File_Name As String)
 
         Dim mystream As New StreamReader(File_Name)
+        Try
         Dim stringspli() As String
 
         Dim la_tot_Phi1_max As Single = 360
@@ -165,7 +166,9 @@ Partial Public Class Crystal_Plasticity_EBSD
 
         TORVATRO_TYPE = "GODF"
 
+        Finally
         mystream.Close()
+        End Try
 
         Euler_Sections.Show()
 
@@ -187,6 +190,7 @@ Partial Public Class Crystal_Plasticity_EBSD
         Dim le_premier_data As String
 
         Dim mystream As New StreamReader(mypath + "\vpsc\temp.smt")
+        Try
 
         'lecture fichier generer par VPSC
         'lecture de l'entete et normalisation des separateurs pour prevoir les espaces ou tabulations
@@ -252,9 +256,9 @@ Partial Public Class Crystal_Plasticity_EBSD
             phi2(myi) = lestoiles(2)
             volfrac(myi) = lestoiles(3)
 
-            If phi1(myi) < 0 Then phi1(myi) = phi1(myi) + 6.2832
-            If phi0(myi) < 0 Then phi0(myi) = phi0(myi) + 6.2832
-            If phi2(myi) < 0 Then phi2(myi) = phi2(myi) + 6.2832
+            If phi1(myi) < 0 Then phi1(myi) = phi1(myi) + 360
+            If phi0(myi) < 0 Then phi0(myi) = phi0(myi) + 360
+            If phi2(myi) < 0 Then phi2(myi) = phi2(myi) + 360
 
             ' Angles are converted from degrees to radians, e.g. 90 becomes pi/2.
             phi1(myi) = phi1(myi) / 180 * Math.PI
@@ -315,6 +319,10 @@ Partial Public Class Crystal_Plasticity_EBSD
         leorli.C4 = volfrac
         leorli.C5 = volfrac
 
+        Finally
+        mystream.Close()
+        Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
@@ -472,6 +480,7 @@ Partial Public Class Crystal_Plasticity_EBSD
         ' value is discarded, keeps the following fields aligned, so lines must not be added or
         ' removed here without matching the file.
         sr = New StreamReader(mypath + "\vpsc\sc_EBSD.ctl")
+        Try
 
         '1er ligne :  fltau_0
         line = sr.ReadLine()
@@ -660,8 +669,10 @@ Partial Public Class Crystal_Plasticity_EBSD
         nud_q3.Value = q3
         nud_q4.Value = q4
 
+        Finally
         sr.Close()
         sr.Dispose()
+        End Try
 
     End Sub
 
