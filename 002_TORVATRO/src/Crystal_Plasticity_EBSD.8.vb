@@ -87,8 +87,10 @@ Partial Public Class Crystal_Plasticity_EBSD
             ' File number 55 is used for the whole read and is released at FileClose below.
             FileOpen(55, mypath & "\vpsc\Fichier_res.bin", OpenMode.Binary, OpenAccess.Default, OpenShare.Default, -1)
         Catch ex As Exception
-
+            FileClose(55)
+            Exit Sub
         End Try
+        Try
 
         ' a is the number of simulated points. Every per-point array below has length a, so a must
         ' be read before anything else.
@@ -440,6 +442,9 @@ Partial Public Class Crystal_Plasticity_EBSD
         Btn_Run_Simu.Enabled = True
         btn_scale_bar.Visible = True
 
+        Finally
+            FileClose(55)
+        End Try
 
     End Sub
 
