@@ -18,6 +18,7 @@ Partial Public Class Crystal_Plasticity_EBSD
         ' The file is created or overwritten in the vpsc folder under mypath, and that folder must
         ' already exist.
         SW = New StreamWriter(mypath & "\vpsc\" & "sc.ctl")
+        Try
 
 
         ' The box holds m and the file takes 1/m, so 0.02 is written as 50. An entry of 0 gives
@@ -185,8 +186,10 @@ Partial Public Class Crystal_Plasticity_EBSD
             Next i
             nb_tot_system = nb_tot_system + tab_nb_slip_fam(j)
         Next j
+        Finally
         SW.Close()
         SW.Dispose()
+        End Try
         '--------End-writing-of-the-file-SC.CTL---------------------------------------------------
 
     End Sub
