@@ -143,6 +143,23 @@ Partial Public Class Crystal_Plasticity_EBSD
                 Next
             Next
 
+            For Fam = 0 To Nb_Fam_T - 1
+                For Syst = 0 To Nb_SysT_Fam(Fam) - 1
+                    Index = Index + 1
+                    ReDim Slip_Systems(Index).hkl(2)
+                    ReDim Slip_Systems(Index).uvw(2)
+                    FileGet(Num_Fich, Slip_Systems(Index).Tau_S_Plus)
+                    FileGet(Num_Fich, Slip_Systems(Index).Tau_S_Moins)
+                    FileGet(Num_Fich, Slip_Systems(Index).Shear)
+                    FileGet(Num_Fich, Slip_Systems(Index).hkl(0))
+                    FileGet(Num_Fich, Slip_Systems(Index).hkl(1))
+                    FileGet(Num_Fich, Slip_Systems(Index).hkl(2))
+                    FileGet(Num_Fich, Slip_Systems(Index).uvw(0))
+                    FileGet(Num_Fich, Slip_Systems(Index).uvw(1))
+                    FileGet(Num_Fich, Slip_Systems(Index).uvw(2))
+                Next
+            Next
+
         End Sub
 
     End Class
