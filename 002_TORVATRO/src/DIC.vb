@@ -157,11 +157,16 @@ Public Class DIC
                 Dim color As Color = Color.OrangeRed
                 ' ROIsize is in image pixels and is scaled to display pixels. A 64 px subset at a
                 ' scale of 0.5 draws 32 px wide.
-                g.DrawRectangle(New Pen(color, 2), New Rectangle(x, y, ROIsize_X * ech, ROIsize_Y * ech))
+                Using roiPen As New Pen(color, 2)
+                    g.DrawRectangle(roiPen, New Rectangle(x, y, ROIsize_X * ech, ROIsize_Y * ech))
+                End Using
                 ' Alpha 32 keeps the fill translucent so the image stays visible under it.
                 color = System.Drawing.Color.FromArgb(32, color.R, color.G, color.B)
-                g.FillRectangle(New SolidBrush(color), New Rectangle(x, y, ROIsize_X * ech, ROIsize_Y * ech))
+                Using roiBrush As New SolidBrush(color)
+                    g.FillRectangle(roiBrush, New Rectangle(x, y, ROIsize_X * ech, ROIsize_Y * ech))
+                End Using
                 g.Flush()
+                g.Dispose()
 
 
             Catch ex As Exception
@@ -205,8 +210,11 @@ Public Class DIC
                 POS_ZOI.Width = NUD_trim_X2.Value
                 POS_ZOI.Height = NUD_trim_Y2.Value
 
-                g.DrawRectangle(New Pen(Brushes.DodgerBlue, siz), rect1)
-                g.FillRectangle(New SolidBrush(Color.FromArgb(64, Color.DodgerBlue.R, Color.DodgerBlue.G, Color.DodgerBlue.B)), rect1)
+                Using trimPen As New Pen(Brushes.DodgerBlue, siz), trimBrush As New SolidBrush(Color.FromArgb(64, Color.DodgerBlue.R, Color.DodgerBlue.G, Color.DodgerBlue.B))
+                    g.DrawRectangle(trimPen, rect1)
+                    g.FillRectangle(trimBrush, rect1)
+                End Using
+                g.Dispose()
             Catch ex As Exception
             End Try
 
@@ -223,11 +231,14 @@ Public Class DIC
                 Dim recttgt As New Rectangle
                 recttgt.X = x0 + PosXTGT
                 recttgt.Y = x0 + PosYTGT
-                recttgt.Width = (Math.Min(largeur_REF * ech_TGT - recttgt.X, (NUD_trim_X2.Value * ech_TGT + x0)))
-                recttgt.Height = (Math.Min(hauteur_REF * ech_TGT - recttgt.Y, (NUD_trim_Y2.Value * ech_TGT + x0)))
+                recttgt.Width = (Math.Min(largeur_TGT * ech_TGT - recttgt.X, (NUD_trim_X2.Value * ech_TGT + x0)))
+                recttgt.Height = (Math.Min(hauteur_TGT * ech_TGT - recttgt.Y, (NUD_trim_Y2.Value * ech_TGT + x0)))
 
-                g_2.DrawRectangle(New Pen(Brushes.DodgerBlue, siz), recttgt)
-                g_2.FillRectangle(New SolidBrush(Color.FromArgb(64, Color.DodgerBlue.R, Color.DodgerBlue.G, Color.DodgerBlue.B)), recttgt)
+                Using trimPen As New Pen(Brushes.DodgerBlue, siz), trimBrush As New SolidBrush(Color.FromArgb(64, Color.DodgerBlue.R, Color.DodgerBlue.G, Color.DodgerBlue.B))
+                    g_2.DrawRectangle(trimPen, recttgt)
+                    g_2.FillRectangle(trimBrush, recttgt)
+                End Using
+                g_2.Dispose()
             Catch ex As Exception
             End Try
         End If
@@ -271,8 +282,8 @@ Public Class DIC
             FilePut(66, I)
             FileClose(66)
             image_REF = Image.FromFile(datafilefull_TORVATRO_Image1)
-            largeur_REF = Image.FromFile(datafilefull_TORVATRO_Image1).Width
-            hauteur_REF = Image.FromFile(datafilefull_TORVATRO_Image1).Height
+            largeur_REF = image_REF.Width
+            hauteur_REF = image_REF.Height
 
             Dim Rectangle1 = New Rectangle(0, 0, largeur_REF, hauteur_REF)
             ' With 32bppArgb every pixel is 4 bytes and the stride is exactly width*4, so stepping
@@ -358,8 +369,8 @@ Public Class DIC
             FileClose(66)
 
             image_TGT = Image.FromFile(datafilefull_TORVATRO_Image2)
-            largeur_TGT = Image.FromFile(datafilefull_TORVATRO_Image2).Width
-            hauteur_TGT = Image.FromFile(datafilefull_TORVATRO_Image2).Height
+            largeur_TGT = image_TGT.Width
+            hauteur_TGT = image_TGT.Height
             Dim Rectangle1 = New Rectangle(0, 0, largeur_TGT, hauteur_TGT)
             Dim Image1 = New Bitmap(largeur_TGT, hauteur_TGT, PixelFormat.Format32bppArgb)
 
@@ -464,12 +475,12 @@ Public Class DIC
     Private Sub NUD_trim_X2_ValueChanged(sender As Object, e As EventArgs) Handles NUD_trim_X2.ValueChanged
         ' Keeps X1 + X2 within the image width. Setting Value here raises ValueChanged once more,
         ' and that second pass finds the value in range.
-        NUD_trim_X2.Value = Math.Min(NUD_trim_X2.Value, largeur_REF - NUD_trim_X1.Value)
+        NUD_trim_X2.Value = Math.Max(NUD_trim_X2.Minimum, Math.Min(NUD_trim_X2.Value, largeur_REF - NUD_trim_X1.Value))
         drawtrim()
     End Sub
 
     Private Sub NUD_trim_Y2_ValueChanged(sender As Object, e As EventArgs) Handles NUD_trim_Y2.ValueChanged
-        NUD_trim_Y2.Value = Math.Min(NUD_trim_Y2.Value, hauteur_REF - NUD_trim_Y1.Value)
+        NUD_trim_Y2.Value = Math.Max(NUD_trim_Y2.Minimum, Math.Min(NUD_trim_Y2.Value, hauteur_REF - NUD_trim_Y1.Value))
         drawtrim()
     End Sub
     Private Sub SplitContainer1_SplitterMoved(sender As Object, e As SplitterEventArgs) Handles SplitContainer1.SplitterMoved
@@ -746,6 +757,7 @@ Public Class DIC
                         FileOpen(55, datafilefull_TORVATRO_Image1, OpenMode.Binary, OpenAccess.Default, OpenShare.Default)
                         readresultats(DirName_TORVATRO_Image1 & "\" & FileSansExt & "_dic.torvatro")
                         trace_resultats()
+                        FileClose(55)
                     ElseIf ouinon = DialogResult.No Then
                     End If
 
