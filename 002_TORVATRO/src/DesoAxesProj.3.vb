@@ -13,6 +13,7 @@ Partial Public Class DesoAxesProj
     Private Sub lalegende()
         Try
             PictureBox13.Refresh()
+            If glegend IsNot Nothing Then glegend.Dispose()
             glegend = PictureBox13.CreateGraphics()
 
 
@@ -250,6 +251,11 @@ Partial Public Class DesoAxesProj
 
                 End If
             End If
+            graybrush.Dispose()
+            pengray.Dispose()
+            texteFont.Dispose()
+            whitebrush.Dispose()
+            texteFont2.Dispose()
         Catch ex As Exception
 
         End Try
@@ -478,7 +484,9 @@ Partial Public Class DesoAxesProj
             ' DrawToBitmap, so the new bitmap starts from the bare background colour and the
             ' previous plot is not copied into it.
             shapepil.Refresh()
+            Dim oldimage As Image = shapepil.Image
             shapepil.Image = Nothing
+            If oldimage IsNot Nothing Then oldimage.Dispose()
             imagesave = New Bitmap(shapepil.Width, shapepil.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             shapepil.DrawToBitmap(imagesave, New Rectangle(0, 0, shapepil.Width, shapepil.Height))
             ' Both Graphics objects target the same imagesave bitmap, so anything drawn through
