@@ -241,10 +241,9 @@ Partial Public Class DesoAxesProj
             For h = -maxindice To maxindice
                 For k = -maxindice To maxindice
                     For l = -maxindice To maxindice
-                        ' Exit For leaves only the l loop, so when h and k are both 0, every l
-                        ' from 0 up to maxindice is dropped, not just (0,0,0). Along that axis
-                        ' only (0,0,-maxindice) to (0,0,-1) are listed.
-                        If h = 0 And k = 0 And l = 0 Then Exit For
+                        ' Continue For skips only (0,0,0), so along that axis every triple from
+                        ' (0,0,-maxindice) to (0,0,maxindice) except the zero one is listed.
+                        If h = 0 And k = 0 And l = 0 Then Continue For
                         poshklout += +1
                         arrayh(poshklout) = h
                         arrayk(poshklout) = k
@@ -252,15 +251,15 @@ Partial Public Class DesoAxesProj
                     Next
                 Next
             Next
-            ' Trims each array to poshklout + 1 entries. For maxindice 5 that is 1325: 1331 minus
-            ' the six triples with h = k = 0 and l from 0 to 5.
+            ' Trims each array to poshklout + 1 entries. For maxindice 5 that is 1330: 1331 minus
+            ' the zero triple.
             ReDim Preserve arrayh(poshklout)
             ReDim Preserve arrayk(poshklout)
             ReDim Preserve arrayl(poshklout)
 
             ' Each pass projects and draws one listed triple. The label tests compare the
             ' unnormalised triple stored at index i.
-            For i = 0 To poshklout - 1
+            For i = 0 To poshklout
                 i_h = Int(i Mod lo_EBSD.NbpixX)
                 i_k = Int(i / lo_EBSD.NbpixX)
                 u = arrayh(i)
@@ -438,12 +437,14 @@ Partial Public Class DesoAxesProj
                         If flagsave = True Then
                             PixFontbold = New Font(Me.Font.FontFamily, Font_size, FontStyle.Bold)
                             Dim PixFontbold_love As New Font(Me.Font.FontFamily, Font_size, FontStyle.Regular)
+                            PixFontbold_love.Dispose()
                             pointbrush_prov = New SolidBrush(btn_color_label.BackColor)
                             pointbrush = New SolidBrush(btn_color_point.BackColor)
                             pen = New Pen(Color.GhostWhite, 1.0F)
                         Else
                             PixFontbold = New Font(Me.Font.FontFamily, Font_size, FontStyle.Bold)
                             Dim PixFontbold_love As New Font(Me.Font.FontFamily, Font_size, FontStyle.Regular)
+                            PixFontbold_love.Dispose()
                             pointbrush_prov = New SolidBrush(Color.GhostWhite)
                             pointbrush = New SolidBrush(Color.GhostWhite)
                             pen = New Pen(Color.FromArgb(255, 38, 46, 54), 1.0F)
@@ -457,7 +458,7 @@ Partial Public Class DesoAxesProj
                         ' joined with no signs or separators, so only the single-digit positive
                         ' triples listed below are ever labelled.
                         Dim taillerot As SizeF = graphic_wulf.MeasureString("555",
-                                                       New Font(Me.Font.FontFamily, Font_size, FontStyle.Bold))
+                                                       PixFontbold)
                         ' Only the listed triples get a label, grouped by placement. Triples with
                         ' h equal to k go left of the marker, raised a third of a label height.
                         ' Triples with k equal to l go right, at 1.5 marker widths. 0kl triples go
@@ -655,6 +656,10 @@ Partial Public Class DesoAxesProj
                                 New PointF(rect_pointold.X - taillerot.Width / 2,
                                           rect_pointold.Y - taillerot.Height))
                         End If
+                        PixFontbold.Dispose()
+                        pointbrush_prov.Dispose()
+                        pointbrush.Dispose()
+                        pen.Dispose()
                     End If
                 End If
             Next
