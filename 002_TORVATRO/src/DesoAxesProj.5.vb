@@ -102,7 +102,7 @@ Partial Public Class DesoAxesProj
                     For tro = -maxindice To maxindice 'première boucle d'indice, z
                         ' The zero vector has no direction and cannot be normalised, so it is
                         ' never stored.
-                        If trh = 0 And tri = 0 And tro = 0 Then Exit For
+                        If trh = 0 And tri = 0 And tro = 0 Then Continue For
                         compteur = compteur + 1  'pour la première fois on ajoute 1 => il devient égal 0
                         moyindx(compteur) = CType(trh, Integer) 'on remplit le vecteur moyindx d'indice x
                         moyindy(compteur) = CType(tri, Integer) 'idem indice y
@@ -115,7 +115,7 @@ Partial Public Class DesoAxesProj
             ReDim Preserve moyindx(compteur) 'contient tous les x correspondant aux orientations moyennes
             ReDim Preserve moyindy(compteur) 'contient tous les y correspondant aux orientations moyennes
             ReDim Preserve moyindz(compteur) 'contient tous les z correspondant aux orientations moyennes
-            For i = 0 To compteur - 1 Step 1 'on lance la fonction de résolution pour chaque vecteur 
+            For i = 0 To compteur Step 1 'on lance la fonction de résolution pour chaque vecteur 
                 ' moyindx and moyindy are taken as u and v of a four-index direction [u v t w]
                 ' with t = -(u + v), and moyindz as w. Summing u·a1 + v·a2 + t·a3 with a1 on x
                 ' gives x = 1.5u and y = (u + 2v)·√3/2, so [2 -1 -1 0] lands at (3, 0) on x. The c
@@ -283,7 +283,7 @@ Partial Public Class DesoAxesProj
                         ' Offsets use the size of "555" in bold, not the size of the actual label
                         ' text. Every label in a group therefore sits at the same offset from its
                         ' marker.
-                        Dim sizetaillelabel As SizeF = graphic_wulf.MeasureString("555", (New Font(Me.Font.FontFamily, font_size_converti, FontStyle.Bold)))
+                        Dim sizetaillelabel As SizeF = graphic_wulf.MeasureString("555", my_font_label_2)
                         ' Only the triples listed below get a label; all other markers stay
                         ' unlabelled. The text is the first two indices run together, a dot, then
                         ' the third, so (1, 2, 3) prints "12.3". Triples containing a 5 only occur
@@ -626,6 +626,11 @@ Partial Public Class DesoAxesProj
                                 Me.graphic_wulf.DrawString(moyindx(i).ToString + moyindy(i).ToString + "." + moyindz(i).ToString, my_font_label_2, Brush_Label, New PointF(rectangle_trou.X - sizetaillelabel.Width - rectangle_trou.Width, rectangle_trou.Y - sizetaillelabel.Height))
                             End If
                         End If
+                        my_font_label_2.Dispose()
+                        my_font_label_1.Dispose()
+                        Brush_Label.Dispose()
+                        Brush_point.Dispose()
+                        Pen_contour_point.Dispose()
 
                     End If
                 End If
