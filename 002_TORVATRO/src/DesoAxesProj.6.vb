@@ -82,9 +82,8 @@ Partial Public Class DesoAxesProj
                 n = CInt(Int(m / lo_EBSD.NbpixX))
 
 
-                ' i counts the iterations, so lttheta and AxeDeso rows are read in sampled order.
-                ' The Euler angles, wbv_dir, ttheta and the boundpar flags are indexed by CInt(m)
-                ' instead.
+                ' i counts the iterations. lttheta, AxeDeso, the Euler angles, wbv_dir, ttheta and
+                ' the boundpar flags are all indexed by CInt(m).
                 i += 1
                 Dim k As Integer
                 For k = 0 To 1
@@ -92,15 +91,15 @@ Partial Public Class DesoAxesProj
 
                     ' Keeps angles in the half-open range [min, max), with the degree limits
                     ' converted to radians first.
-                    If Not (lttheta(i, k) < (leminangle * Math.PI / 180) Or lttheta(i, k) >= (lemaxangle * Math.PI / 180)) Then
-                        x = AxeDesoX(i, k)
-                        y = AxeDesoY(i, k)
-                        z = AxeDesoZ(i, k)
+                    If Not (lttheta(CInt(m), k) < (leminangle * Math.PI / 180) Or lttheta(CInt(m), k) >= (lemaxangle * Math.PI / 180)) Then
+                        x = AxeDesoX(CInt(m), k)
+                        y = AxeDesoY(CInt(m), k)
+                        z = AxeDesoZ(CInt(m), k)
 
                         Dim normal As Single = Math.Sqrt(x * x + y * y + z * z)
-                        ' A zero-length axis leaves the k loop, so the second neighbour of this
-                        ' point is skipped as well.
-                        If normal = 0 Then Exit For
+                        ' A zero-length axis is skipped; the second neighbour of this point is
+                        ' still examined.
+                        If normal = 0 Then Continue For
                         x /= normal
                         y /= normal
                         z /= normal
@@ -215,6 +214,7 @@ Partial Public Class DesoAxesProj
                                 If (ComboBoxColoringProj.SelectedItem = "Current Map" And choixcouleurwbv = False) Then
                                     'Vérification pour le premier angle sélectionnné par l'utilisateur pour tracer les figures de pôles
                                     Dim ii As Integer
+                                    couleurplot = Color.FromArgb(0, 0, 0, 0)
                                     ' The first of the six ranges whose strict bounds contain the
                                     ' angle wins. Angles equal to a bound match none of them.
                                     For ii = 0 To 5
@@ -255,6 +255,7 @@ Partial Public Class DesoAxesProj
                         Else
                             gra.FillEllipse(solid, rect)
                         End If
+                        solid.Dispose()
                     End If
                 Next k
 
@@ -318,10 +319,10 @@ Partial Public Class DesoAxesProj
             grasave.DrawLine(crayon, CSng(rectaxes.X), CSng(rectaxes.Y + rectaxes.Height / 2), CSng(rectaxes.X + rectaxes.Width), CSng(rectaxes.Y + rectaxes.Height / 2))
             grasave.DrawLine(crayon, CSng(rectaxes.X + rectaxes.Width / 2), rectaxes.Y, CSng(rectaxes.X + rectaxes.Width / 2), rectaxes.Y + rectaxes.Height)
             ' Sample X and Y axis marks with labels are drawn only in the saved image.
-            grasave.DrawLine(crayon, rectaxes.X, CSng(rectaxes.Height * 7 / 8), rectaxes.X, CSng(rectaxes.Height))
-            grasave.DrawLine(crayon, rectaxes.X, CSng(rectaxes.Height), CSng(rectaxes.Width / 8), CSng(rectaxes.Height))
-            grasave.DrawString("Y", newfont, brushlabel2, New Point(CInt(rectaxes.X + 8), CInt(rectaxes.Height * 7 / 8)))
-            grasave.DrawString("X", newfont, brushlabel2, New Point(CInt(rectaxes.Width / 8), CInt(rectaxes.Height - 25)))
+            grasave.DrawLine(crayon, rectaxes.X, CSng(rectaxes.Y + rectaxes.Height * 7 / 8), rectaxes.X, CSng(rectaxes.Y + rectaxes.Height))
+            grasave.DrawLine(crayon, rectaxes.X, CSng(rectaxes.Y + rectaxes.Height), CSng(rectaxes.X + rectaxes.Width / 8), CSng(rectaxes.Y + rectaxes.Height))
+            grasave.DrawString("Y", newfont, brushlabel2, New Point(CInt(rectaxes.X + 8), CInt(rectaxes.Y + rectaxes.Height * 7 / 8)))
+            grasave.DrawString("X", newfont, brushlabel2, New Point(CInt(rectaxes.X + rectaxes.Width / 8), CInt(rectaxes.Y + rectaxes.Height - 25)))
         End If
 
         ' Restores the size doubled at the start.
@@ -338,6 +339,15 @@ Partial Public Class DesoAxesProj
 
         End If
         gra0.Dispose()
+        gra.Dispose()
+        grasave.Dispose()
+        grasave2.Dispose()
+        font.Dispose()
+        newfont.Dispose()
+        brushlabel.Dispose()
+        brushlabel2.Dispose()
+        crayon.Dispose()
+        crayon_phi_theta.Dispose()
 
     End Sub
 
