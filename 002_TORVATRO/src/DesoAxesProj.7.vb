@@ -4,7 +4,7 @@ Partial Public Class DesoAxesProj
     ''' <summary>
     ''' Plots the two misorientation axis points of each sampled boundary row into graphic_IPF.
     ''' Only points whose angle lies in [leminangle, lemaxangle] are drawn, inclusive at both
-    ''' ends. The legend and the standard triangle outline are drawn afterwards. lapicturebox
+    ''' ends. The legend and, when a phase is selected, the standard triangle outline are drawn afterwards. lapicturebox
     ''' supplies only the size.
     ''' </summary>
     Public Sub traceaxefdp(ByRef lapicturebox As Windows.Forms.PictureBox, ByVal leminangle As Single, ByVal lemaxangle As Single, ByVal scalefact As Integer)
@@ -202,14 +202,13 @@ Partial Public Class DesoAxesProj
 
             ' The step is the square root of the subsampling setting, so 4 gives a step of 2.
             ' A non-square value gives a fractional idx, which VB rounds when it is used as an
-            ' array index. count1 goes up by one per pass and is the row read from lttheta and
-            ' AxeDeso*. With a step above 1 it therefore falls behind idx, which addresses the
-            ' colour tables.
+            ' array index. count1 is idx rounded the same way and is the row read from lttheta
+            ' and AxeDeso*, so it matches the row that addresses the colour tables.
             For idx = 0 To lttheta.Length / 2 - 1 Step Math.Sqrt(NUD_oneover.Value)
 
                 indexx = Int(idx Mod lo_EBSD.NbpixX)
                 indexy = Int(idx / lo_EBSD.NbpixX)
-                count1 = count1 + 1
+                count1 = CInt(idx)
 
                 ' Each boundary row holds two points, in columns 0 and 1, and each is filtered
                 ' and drawn on its own.
@@ -227,9 +226,9 @@ Partial Public Class DesoAxesProj
 
                         xtx = Math.Sqrt((xx1 * xx1) + (yy1 * yy1) + (zz1 * zz1))
 
-                        ' A zero-length axis cannot be normalised. Exit For leaves the
-                        ' initialidx loop, so the second point of the same row is skipped too.
-                        If xtx = 0 Then Exit For
+                        ' A zero-length axis cannot be normalised. It is skipped; the second
+                        ' point of the same row is still examined.
+                        If xtx = 0 Then Continue For
 
                         xx1 = xx1 / xtx
                         yy1 = yy1 / xtx
@@ -398,10 +397,11 @@ Partial Public Class DesoAxesProj
                             Case "boundcustomcolor"
 
                                 If ComboBoxColoringProj.SelectedItem = "Current Map" And (flagcoloraxis = False) Then
+                                    theaxiscolor = Color.FromArgb(0, 0, 0, 0)
                                     For custonum As Integer = 0 To 5
                                         ' The bounds are open at both ends and the first
-                                        ' matching class wins. An angle in no class keeps the
-                                        ' previous colour.
+                                        ' matching class wins. An angle in no class is left
+                                        ' transparent.
                                         If lo_EBSD.ttheta(idx, 0) > colorboundminangle(custonum) And lo_EBSD.ttheta(idx, 0) < colorboundmaxangle(custonum) Then
                                             theaxiscolor = lacouleurbound(custonum)
                                             Exit For
@@ -427,14 +427,16 @@ Partial Public Class DesoAxesProj
                         iindex = Int(idx Mod lo_EBSD.NbpixX)
                         jindex = Int(idx / lo_EBSD.NbpixX)
 
-                        ' Whatever colour the branch above chose is replaced here. It becomes
+                        ' For a mode not handled by the branch above, the colour is set here. It becomes
                         ' the map pixel colour at (idx mod NbpixX, idx / NbpixX) when "Current
                         ' Map" is selected and a colour map exists, and the dialog colour
                         ' otherwise.
-                        If (ComboBoxColoringProj.SelectedItem = "Current Map") And (flagcoloraxis = False) Then
-                            theaxiscolor = currentmap.lescouleurdelamap(iindex, jindex)
-                        Else
-                            theaxiscolor = ColorDialog1.Color
+                        If aiguillageaxe <> "WBV" And aiguillageaxe <> "boundaries" And aiguillageaxe <> "boundpar" And aiguillageaxe <> "boundcustomcolor" And aiguillageaxe <> "instantplotPtoP" And aiguillageaxe <> "instantplotINIP" Then
+                            If (ComboBoxColoringProj.SelectedItem = "Current Map") And (flagcoloraxis = False) Then
+                                theaxiscolor = currentmap.lescouleurdelamap(iindex, jindex)
+                            Else
+                                theaxiscolor = ColorDialog1.Color
+                            End If
                         End If
 
                         shortlife = New SolidBrush(theaxiscolor)
@@ -447,6 +449,7 @@ Partial Public Class DesoAxesProj
                         rectanglezonefaitdir.Height = NUD_pointsize.Value
 
                         graphic_IPF.FillEllipse(shortlife, rectanglezonefaitdir)
+                        shortlife.Dispose()
                     End If
                 Next
             Next
@@ -477,6 +480,8 @@ Partial Public Class DesoAxesProj
         Else
             graphic_IPF.DrawString(chaine, fonttexte, shortlife3, New Point(i - nx, j - nx))
         End If
+
+        If donnedegphase = 0 Then Exit Sub
 
         ' Secteur angulaire et labels du triangle selon le groupe ponctuel
         groupponc = lo_EBSD.les_phases(PROJ_NUDPhase.Value - 1).Groupe_Ponc2
