@@ -108,9 +108,9 @@ Partial Public Class Detect2D
 
             affiche_data_premier_torvatro(Current_Pattern)
 
-            NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+            NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
             NUD_DeadPix_Y_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
-            NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+            NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
             NUD_DeadPix_Y_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
 
             ' With no stored mask, a circle is proposed with radius 0.55 of the detector width,
