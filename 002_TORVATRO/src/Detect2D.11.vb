@@ -175,10 +175,10 @@ Partial Public Class Detect2D
 
             ' Setting Maximum below the current Value pulls Value down to it, so the dead-pixel
             ' limits stay inside the detector.
-            NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+            NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
             NUD_DeadPix_Y_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
 
-            NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+            NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
             NUD_DeadPix_Y_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
 
             If Lo_X_2D.Les_Parametres.Masque_bord = 1 Then
@@ -213,15 +213,15 @@ Partial Public Class Detect2D
                 ' plus 5% or 95% across that row. Example: centre row 512, width 1024 gives
                 ' 524339.2 and 525260.8. A Single used as an index is rounded to the nearest
                 ' integer.
-                indice_inf = Lo_X_2D.le_Detecteur.Y_centre_mm_bin / Lo_X_2D.le_Detecteur.Pixel_Size_Y_mm_bin * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.05 * Lo_X_2D.le_Detecteur.NbpixX_bin
-                indice_sup = Lo_X_2D.le_Detecteur.Y_centre_mm_bin / Lo_X_2D.le_Detecteur.Pixel_Size_Y_mm_bin * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.95 * Lo_X_2D.le_Detecteur.NbpixX_bin
+                indice_inf = Int(Lo_X_2D.le_Detecteur.Y_centre_mm_bin / Lo_X_2D.le_Detecteur.Pixel_Size_Y_mm_bin) * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.05 * Lo_X_2D.le_Detecteur.NbpixX_bin
+                indice_sup = Int(Lo_X_2D.le_Detecteur.Y_centre_mm_bin / Lo_X_2D.le_Detecteur.Pixel_Size_Y_mm_bin) * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.95 * Lo_X_2D.le_Detecteur.NbpixX_bin
 
                 ' A centre beyond the last pixel falls back to fixed indices and moves the
                 ' detector centre to the middle of the image in mm.
                 If indice_inf > Lo_X_2D.le_Detecteur.NbpixX_bin * Lo_X_2D.le_Detecteur.NbpixY_bin - 1 Or
                 indice_sup > Lo_X_2D.le_Detecteur.NbpixX_bin * Lo_X_2D.le_Detecteur.NbpixY_bin - 1 Then
-                    indice_inf = 0.5 * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.05 * Lo_X_2D.le_Detecteur.NbpixX_bin
-                    indice_sup = 0.5 * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.95 * Lo_X_2D.le_Detecteur.NbpixX_bin
+                    indice_inf = Int(0.5 * Lo_X_2D.le_Detecteur.NbpixY_bin) * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.05 * Lo_X_2D.le_Detecteur.NbpixX_bin
+                    indice_sup = Int(0.5 * Lo_X_2D.le_Detecteur.NbpixY_bin) * Lo_X_2D.le_Detecteur.NbpixX_bin + 0.95 * Lo_X_2D.le_Detecteur.NbpixX_bin
                     Lo_X_2D.le_Detecteur.X_centre_mm_bin = 0.5 * Lo_X_2D.le_Detecteur.NbpixX_bin * Lo_X_2D.le_Detecteur.Pixel_Size_X_mm_bin
                     Lo_X_2D.le_Detecteur.Y_centre_mm_bin = 0.5 * Lo_X_2D.le_Detecteur.NbpixY_bin * Lo_X_2D.le_Detecteur.Pixel_Size_Y_mm_bin
                 End If
