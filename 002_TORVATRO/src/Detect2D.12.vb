@@ -188,10 +188,10 @@ Partial Public Class Detect2D
                     With Lo_X_2D.Le_Cliche_Courant
                         ' le zfro est a une valeur environ egal a 5% du max
 
-                        NUD_2theta_Inf.Value = Int(.Tab_2T(Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm _
+                        NUD_2theta_Inf.Value = Int(.Tab_2T(Int(Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm) _
                                                     * Lo_X_2D.le_Detecteur.NbpixX_bin + Lo_X_2D.le_Detecteur.NbpixX_bin * 0.05) * 10) / 10
 
-                        NUD_2theta_Sup.Value = Int(.Tab_2T(Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm * Lo_X_2D.le_Detecteur.NbpixX_bin _
+                        NUD_2theta_Sup.Value = Int(.Tab_2T(Int(Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm) * Lo_X_2D.le_Detecteur.NbpixX_bin _
                                                     + Lo_X_2D.le_Detecteur.NbpixX_bin * 0.95) * 10) / 10
                         NUD_Pas_2theta.Value = 0.1
                     End With
@@ -462,7 +462,7 @@ Partial Public Class Detect2D
                             ' Layer 2 has no intensity range of its own assigned in this method,
                             ' so its levels and colours depend on whatever Layer_minscale and
                             ' Layer_maxscale already hold.
-                            .Layer_Levels(i) = .minscale + (.Layer_maxscale - .Layer_minscale) * (i + 1) / .Layer_Nb_Niveaux
+                            .Layer_Levels(i) = .Layer_minscale + (.Layer_maxscale - .Layer_minscale) * (i + 1) / .Layer_Nb_Niveaux
                             .Layer_Couleurs(i) = Map_colorbar(.Layer_minscale, .Layer_maxscale, .Layer_Levels(i), col2, int2, colorbar_Detec2D_Layer2.progression_type)
                         Next
 
