@@ -130,8 +130,11 @@ Partial Public Class Detect2D
 
     Public Sub drawPF()
 
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
+        Dim oldImage As Image = PictureBox2.Image
         imageFile2 = New Bitmap(PictureBox2.Width, PictureBox2.Height, Imaging.PixelFormat.Format32bppArgb)
         PictureBox2.Image = imageFile2
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         ' Drawing goes to the bitmap the PictureBox now shows, so the previous image is replaced
         ' rather than drawn over.
         imageFile2 = PictureBox2.Image
@@ -197,7 +200,9 @@ Partial Public Class Detect2D
         PFColor = Color.GreenYellow
         PFScale *= 3
         ' The Symbol font shows the letters j and c as the Greek φ and χ.
+        Dim oldFont As Font = lbl_phikhi.Font
         lbl_phikhi.Font = New Font("Symbol", 12, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        If oldFont IsNot lbl_phikhi.Parent.Font Then oldFont.Dispose()
         lbl_phikhi.Text = "j = " + Math.Round(PhiF, 2).ToString + "° - c = " + Math.Round(ChiF, 2).ToString + "°"
         Dim PFBrush As New SolidBrush(PFColor)
         PFScale = 9
@@ -215,13 +220,18 @@ Partial Public Class Detect2D
         PFRect.Height = PFScale
         ' A 0 to 360 sweep fills the whole marker disc.
         myGraphics.FillPie(PFBrush, PFRect, 0.0, 360)
+        PFPen.Dispose()
+        PFBrush.Dispose()
 
     End Sub
 
     Private Sub drawPF_Somme()
 
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
+        Dim oldImage As Image = PictureBox2.Image
         imageFile2 = New Bitmap(PictureBox2.Width, PictureBox2.Height, Imaging.PixelFormat.Format32bppArgb)
         PictureBox2.Image = imageFile2
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         imageFile2 = PictureBox2.Image
         myGraphics = Graphics.FromImage(imageFile2)
         myGraphics.SmoothingMode = SmoothingMode.HighSpeed
@@ -269,7 +279,9 @@ Partial Public Class Detect2D
         PFColor = Color.GreenYellow
         PFScale *= 3
         ' Switches the label font back, because drawPF sets it to Symbol.
+        Dim oldFont As Font = lbl_phikhi.Font
         lbl_phikhi.Font = New Font("Microsoft Sans Serif", 9, FontStyle.Regular, GraphicsUnit.Point, CType(0, Byte))
+        If oldFont IsNot lbl_phikhi.Parent.Font Then oldFont.Dispose()
         lbl_phikhi.Text = " for all Phi/Khi"
         Dim PFBrush As New SolidBrush(PFColor)
         PFScale = 9
@@ -299,6 +311,8 @@ Partial Public Class Detect2D
             PFRect.Height = PFScale
             myGraphics.FillPie(PFBrush, PFRect, 0.0, 360)
         Next
+        PFPen.Dispose()
+        PFBrush.Dispose()
 
     End Sub
 
@@ -307,7 +321,7 @@ Partial Public Class Detect2D
     End Sub
 
     Private Sub Trouve_2theta()
-        ' Room for 101 reflections, indices 0 to 100. P holds the last used index and stays -1
+        ' Room for 101 reflections at first, indices 0 to 100, grown when more match. P holds the last used index and stays -1
         ' while none match.
         Dim Tab_2T(100) As Single
         Dim Tab_Index(100) As Integer
@@ -346,6 +360,11 @@ Partial Public Class Detect2D
                 ' left out.
                 If (ModulepublicDeclarations.Lo_X_2D.Les_Phases(i).plans(j).Largeur_bande < Valeur_max) And (ModulepublicDeclarations.Lo_X_2D.Les_Phases(i).plans(j).Largeur_bande > Valeur_min) Then
                     P += 1
+                    If P > UBound(Tab_2T) Then
+                        ReDim Preserve Tab_2T(P)
+                        ReDim Preserve Tab_Index(P)
+                        ReDim Preserve Tab_Phase(P)
+                    End If
                     Tab_2T(P) = Lo_X_2D.Les_Phases(i).plans(j).Largeur_bande
                     Tab_Index(P) = j
                     Tab_Phase(P) = i
@@ -384,6 +403,7 @@ Partial Public Class Detect2D
         ' skips the higher rows and fills rows k down to 0 with the k + 1 lowest 2θ values. Rows
         ' above k keep their earlier values. With P of 9 or more, the ten lowest fill every row
         ' and the rest are dropped.
+        If P = -1 Then Exit Sub
         If P <= 9 Then
             If P = 8 Then GoTo st0
             If P = 7 Then GoTo st1
