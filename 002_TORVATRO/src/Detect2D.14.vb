@@ -78,17 +78,17 @@ Partial Public Class Detect2D
                         zz = (Math.Cos(.latt_al * Math.PI / 180) * Math.Cos(.latt_ga * Math.PI / 180) - Math.Cos(.latt_be * Math.PI / 180)) / Math.Sin(.latt_al * Math.PI / 180) / Math.Sin(.latt_ga * Math.PI / 180)
                         xx = (Math.Cos(.latt_al * Math.PI / 180) * Math.Cos(.latt_be * Math.PI / 180) - Math.Cos(.latt_ga * Math.PI / 180)) / Math.Sin(.latt_al * Math.PI / 180) / Math.Sin(.latt_be * Math.PI / 180)
 
-                        c1 = 1 / .latt_a / Math.Sin(.latt_be * Math.PI / 180) / Math.Sin(xx)
-                        c2 = 1 / .Latt_b / Math.Sin(yy) / Math.Sin(.latt_ga * Math.PI / 180)
-                        c3 = 1 / .latt_c / Math.Sin(.latt_al * Math.PI / 180) / Math.Sin(zz)
+                        c1 = 1 / .latt_a / Math.Sin(.latt_be * Math.PI / 180) / Math.Sin(Math.Acos(xx))
+                        c2 = 1 / .Latt_b / Math.Sin(Math.Acos(yy)) / Math.Sin(.latt_ga * Math.PI / 180)
+                        c3 = 1 / .latt_c / Math.Sin(.latt_al * Math.PI / 180) / Math.Sin(Math.Acos(zz))
 
                         temp = Math.Pow(.plans(k).h * c1, 2)
                         temp = temp + Math.Pow(.plans(k).k * c2, 2)
                         temp = temp + Math.Pow(.plans(k).l * c3, 2)
                         'On ajoute 2hk ab +2kl bc + 2lh ca
-                        temp = temp + 2 * .plans(k).h * .plans(k).k * c1 * c2
-                        temp = temp + 2 * .plans(k).k * .plans(k).l * c2 * c3
-                        temp = temp + 2 * .plans(k).l * .plans(k).h * c3 * c1
+                        temp = temp + 2 * .plans(k).h * .plans(k).k * c1 * c2 * xx
+                        temp = temp + 2 * .plans(k).k * .plans(k).l * c2 * c3 * yy
+                        temp = temp + 2 * .plans(k).l * .plans(k).h * c3 * c1 * zz
                         .plans(k).d_hkl = Math.Sqrt(1 / temp)
                     Next k
             End Select
@@ -147,9 +147,12 @@ Partial Public Class Detect2D
         PictureBox_Image = New Bitmap(PictureBox1.Width, PictureBox1.Height, Imaging.PixelFormat.Format32bppArgb)
 
         'On copie l'image dans l'image de la picture box
+        If Lo_X_2D.Le_graphics IsNot Nothing Then Lo_X_2D.Le_graphics.Dispose()
         Lo_X_2D.Le_graphics = Graphics.FromImage(PictureBox_Image)
         Lo_X_2D.Plot_Graphics()
+        Dim Old_Image As Image = PictureBox1.Image
         PictureBox1.Image = PictureBox_Image
+        If Old_Image IsNot Nothing Then Old_Image.Dispose()
         ' Lets the new image paint before the slower gamma integration and chart building run.
         Application.DoEvents()
 
@@ -179,12 +182,21 @@ Partial Public Class Detect2D
         Call lecture_param()
 
         Lo_X_2D.Calcul_Angles()
+        If PictureBox1.Width < 1 Then
+            PictureBox1.Width = 468
+        End If
+        If PictureBox1.Height < 1 Then
+            PictureBox1.Height = 468
+        End If
         PictureBox_Image = New Bitmap(PictureBox1.Width, PictureBox1.Height, Imaging.PixelFormat.Format32bppArgb)
+        If Lo_X_2D.Le_graphics IsNot Nothing Then Lo_X_2D.Le_graphics.Dispose()
         Lo_X_2D.Le_graphics = Graphics.FromImage(PictureBox_Image)
 
         Lo_X_2D.Plot_Graphics()
         Application.DoEvents()
+        Dim Old_Image As Image = PictureBox1.Image
         PictureBox1.Image = PictureBox_Image
+        If Old_Image IsNot Nothing Then Old_Image.Dispose()
 
         Call fin_PGB()
 
