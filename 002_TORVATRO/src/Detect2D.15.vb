@@ -98,6 +98,7 @@ Partial Public Class Detect2D
         Dim point(), point_i As Integer
         lbl_font = New Font(Lo_X_2D.Ecriture_FontName, 2, FontStyle.Regular)
         Text_font = New Font(Lo_X_2D.Ecriture_FontName, Lo_X_2D.Ecriture_FontSize, FontStyle.Regular)
+        Try
 
         Dim Clic_pos_image As New PointF
         Clic_pos_image.X = xx
@@ -115,9 +116,9 @@ Partial Public Class Detect2D
 
         With instantgraph
 
-            ' The click counter cycles 1, 2, 0. If the second click returns early, nbclick stays
-            ' at 2. The next click then only wraps the counter to 0 and exits, so one more click
-            ' is needed to start a new path.
+            ' The click counter cycles 1, 2, 0. The second click sets it back to 0, also when it
+            ' returns early. If it is still 2, the next click only wraps the counter to 0 and
+            ' exits.
             nbclick = nbclick + 1
             If nbclick > 2 Then nbclick = 0
             Select Case nbclick
@@ -461,12 +462,13 @@ Partial Public Class Detect2D
                                     id_x = (CInt(XX_val) + Lo_X_2D.le_Detecteur.X_centre_mm_bin / Lo_X_2D.le_Detecteur.Pixel_Size_X_mm_bin) / divideByW
                                     id_y = (CInt(YY_val) + Lo_X_2D.le_Detecteur.Y_centre_mm_bin / Lo_X_2D.le_Detecteur.Pixel_Size_Y_mm_bin) / divideByH
 
-                                    ' If the point at this Gamma falls outside the image, x1 and
-                                    ' y1 keep their previous values, so the previous position is
-                                    ' sampled again.
+                                    ' If the point at this Gamma falls outside the image, the
+                                    ' step is skipped.
                                     If id_x > 0 AndAlso id_y > 0 AndAlso id_x < Lo_X_2D.Le_Cliche_Courant.Nb_Pixel_X_bin AndAlso id_y < Lo_X_2D.Le_Cliche_Courant.Nb_Pixel_Y_bin Then
                                         x1 = id_x
                                         y1 = id_y
+                                    Else
+                                        Continue For
                                     End If
                                 End If
 
@@ -476,8 +478,8 @@ Partial Public Class Detect2D
                                     x1 = ix1 / dx + step_line * limit1
                                     y1 = slope * x1 + Yc / dx
                                     ' Steps past the second click are sent to (0, 0). That
-                                    ' position fails the x2 > 0 test below, so int and the angles
-                                    ' keep the values from the previous step.
+                                    ' position fails the x2 > 0 test below, so the step is
+                                    ' skipped.
                                     If step_line < 0 Then
                                         If x1 < ix2 Then
                                             x1 = 0
@@ -506,13 +508,13 @@ Partial Public Class Detect2D
                         ' The labels 1, 2 and 3 mark the start, one third and two thirds of the
                         ' path. Example: with 40 points, they fall at steps 0, 13 and 26.
                         If limit1 = 0 Then
-                            g.DrawString("1", Text_font, New SolidBrush(Color.OrangeRed), New Point(x1 * dx - textSize.Width / 2, y1 * dx - textSize.Height / 2))
+                            g.DrawString("1", Text_font, Brushes.OrangeRed, New Point(x1 * dx - textSize.Width / 2, y1 * dx - textSize.Height / 2))
                         Else
                             If limit1 = CInt((n_pts_line - 1) / 3) Then
-                                g.DrawString("2", Text_font, New SolidBrush(Color.OrangeRed), New Point(x1 * dx - textSize.Width / 2, y1 * dx - textSize.Height / 2))
+                                g.DrawString("2", Text_font, Brushes.OrangeRed, New Point(x1 * dx - textSize.Width / 2, y1 * dx - textSize.Height / 2))
                             Else
                                 If limit1 = CInt((n_pts_line - 1) * 2 / 3) Then
-                                    g.DrawString("3", Text_font, New SolidBrush(Color.OrangeRed), New Point(x1 * dx - textSize.Width / 2, y1 * dx - textSize.Height / 2))
+                                    g.DrawString("3", Text_font, Brushes.OrangeRed, New Point(x1 * dx - textSize.Width / 2, y1 * dx - textSize.Height / 2))
                                 Else
                                     g.DrawString("o", lbl_font, Brushes.GhostWhite, New Point(x1 * dx - textSize.Width / 2, y1 * dx - textSize.Height / 2))
                                 End If
@@ -549,6 +551,8 @@ Partial Public Class Detect2D
                             End Select
                             pt_Gamma = Lo_X_2D.Le_Cliche_Courant.Controle_Gamma(point_i)
                             pt_2Theta = Lo_X_2D.Le_Cliche_Courant.Tab_2T(point_i)
+                        Else
+                            Continue For
                         End If
 
 
@@ -611,6 +615,7 @@ Partial Public Class Detect2D
                         If Int_min > int Then Int_min = int
                         i_sum = i_sum + int
                     Next limit1
+                    g.Dispose()
 
 
                     .DataGridView1.Columns(0).HeaderText = "2Theta"
@@ -634,12 +639,12 @@ Partial Public Class Detect2D
                     End Select
 
 
-                    ' This is reached with point_chart 0 only when the loop did not run.
-                    If point_chart = 0 Then Exit Sub
+                    ' This is reached with point_chart 0 when no step was sampled.
+                    If point_chart = 0 Then nbclick = 0 : Exit Sub
 
-                    ' Only point_chart - 1 rows are kept, and the statistics use the same count.
-                    ' The values of the last sampled point are left out of both.
-                    .DataGridView1.RowCount = point_chart - 1
+                    ' The table keeps point_chart rows, and the statistics use the same count
+                    ' (calcecartype takes the last index, point_chart - 1).
+                    .DataGridView1.RowCount = point_chart
 
                     ' The labels below present t.Moyenne and t.Ecartype as the average and the
                     ' standard deviation. The displayed average does not use pt_average.
@@ -662,8 +667,8 @@ Partial Public Class Detect2D
                     End Select
 
 
-                    .Chart1.ChartAreas(0).AxisX.Maximum = point_chart - 1
-                    .Chart1.ChartAreas(0).AxisX.Minimum = 1
+                    .Chart1.ChartAreas(0).AxisX.Maximum = point_chart
+                    .Chart1.ChartAreas(0).AxisX.Minimum = 0
 
                     ' The Y axis gets 10% headroom, so a maximum of 250 sets 275. A maximum at or
                     ' below 0.01 gets a fixed top of 1, so the axis starting at 0 still has a
@@ -684,7 +689,7 @@ Partial Public Class Detect2D
                     ' This aims at about 15 labels per axis. Example: 301 points give an X
                     ' interval of 20, and a maximum of 250 gives a Y interval of 16.67.
                     .Chart1.ChartAreas(0).AxisX.Interval = Math.Round((point_chart - 1) / 15, 0)
-                    .Chart1.ChartAreas(0).AxisY.Interval = Math.Round(Int_max / 15, 2)
+                    .Chart1.ChartAreas(0).AxisY.Interval = Math.Round(Math.Max(Int_max, 0) / 15, 2)
 
 
                     .lbl_Max.Visible = True
@@ -763,5 +768,9 @@ Partial Public Class Detect2D
 
         End With
 
+        Finally
+            lbl_font.Dispose()
+            Text_font.Dispose()
+        End Try
     End Sub
 End Class
