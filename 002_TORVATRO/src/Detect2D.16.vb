@@ -95,6 +95,8 @@ Partial Public Class Detect2D
                     .Chart1.Legends.Clear()
 
                     .Chart1.Series.Add(0)
+                    ecriture_fontNormal.Dispose()
+                    ecriture_font2.Dispose()
 
                 Case 2
 
@@ -249,11 +251,11 @@ Partial Public Class Detect2D
                         If l = 0 Then 'debut
                             'drawing each points of the profile with ref 1 2 3 .... n
 
-                            gr_gg.DrawString("1", ecriture_font2, New SolidBrush(Color.OrangeRed), New Point(x * w_gg - size_fpe.Width / 2, y * w_gg - size_fpe.Height / 2))
+                            gr_gg.DrawString("1", ecriture_font2, Brushes.OrangeRed, New Point(x * w_gg - size_fpe.Width / 2, y * w_gg - size_fpe.Height / 2))
                         ElseIf l = CInt((nb_points_gg - 1) / 3) Then
-                            gr_gg.DrawString("2", ecriture_font2, New SolidBrush(Color.OrangeRed), New Point(x * w_gg - size_fpe.Width / 2, y * w_gg - size_fpe.Height / 2))
+                            gr_gg.DrawString("2", ecriture_font2, Brushes.OrangeRed, New Point(x * w_gg - size_fpe.Width / 2, y * w_gg - size_fpe.Height / 2))
                         ElseIf l = CInt((nb_points_gg - 1) * 2 / 3) Then
-                            gr_gg.DrawString("3", ecriture_font2, New SolidBrush(Color.OrangeRed), New Point(x * w_gg - size_fpe.Width / 2, y * w_gg - size_fpe.Height / 2))
+                            gr_gg.DrawString("3", ecriture_font2, Brushes.OrangeRed, New Point(x * w_gg - size_fpe.Width / 2, y * w_gg - size_fpe.Height / 2))
                         Else
 
                             gr_gg.DrawString("o", ecriture_fontNormal, Brushes.GhostWhite, New Point(x * w_gg - size_fpe.Width / 2, y * w_gg - size_fpe.Height / 2))
@@ -277,6 +279,8 @@ Partial Public Class Detect2D
                             ' Example: Gamma_Inf -30, Gamma_Step 0.05 and row 200 give -20.
                             c0gamma = (Lo_X_2D.Les_Parametres.Gamma_Inf + y2 * Lo_X_2D.Les_Parametres.Gamma_Step)
                             vgamma = (Lo_X_2D.Les_Parametres.Dtheta_Inf + x2 * Lo_X_2D.Les_Parametres.Dtheta_Step)
+                        Else
+                            c02theta = -1.0
                         End If
 
                         ' Values at or below -0.9 are treated as outside the detector and plotted
@@ -337,6 +341,9 @@ Partial Public Class Detect2D
                         total += c02theta
 
                     Next l
+                    gr_gg.Dispose()
+                    ecriture_fontNormal.Dispose()
+                    ecriture_font2.Dispose()
                     .DataGridView1.Columns(0).HeaderText = "2Theta"
                     .DataGridView1.Columns(1).HeaderText = "Gamma"
                     .DataGridView1.Columns(2).HeaderText = "Int."
@@ -346,7 +353,7 @@ Partial Public Class Detect2D
                     End If
 
                     'displaying numerical_values of the profile within the maingrid
-                    .DataGridView1.RowCount = compteur_type_if_good - 1
+                    .DataGridView1.RowCount = compteur_type_if_good
                     'displaying points within the chart
 
 
@@ -356,8 +363,8 @@ Partial Public Class Detect2D
                     mygs = calcecartype(tabx, compteur_type_if_good - 1)
                     .Chart1.ChartAreas(0).AxisX.Title = "Points"
                     .Chart1.ChartAreas(0).AxisY.Title = "Intensity"
-                    .Chart1.ChartAreas(0).AxisX.Maximum = compteur_type_if_good - 1
-                    .Chart1.ChartAreas(0).AxisX.Minimum = 1
+                    .Chart1.ChartAreas(0).AxisX.Maximum = compteur_type_if_good
+                    .Chart1.ChartAreas(0).AxisX.Minimum = 0
                     If Int_max > 0.01 Then
                         ' This leaves 10% headroom above the peak. Example: a maximum of 250 gives
                         ' an axis top of 275.
@@ -377,7 +384,7 @@ Partial Public Class Detect2D
 
                     ' There are about 15 labelled ticks per axis. Math.Round rounds half to even.
                     .Chart1.ChartAreas(0).AxisX.Interval = Math.Round((compteur_type_if_good - 1) / 15, 0)
-                    .Chart1.ChartAreas(0).AxisY.Interval = Math.Round(Int_max / 15, 2)
+                    .Chart1.ChartAreas(0).AxisY.Interval = Math.Round(Math.Max(Int_max, 0) / 15, 2)
 
                     .lbl_Max.Visible = True
                     .lbl_min.Visible = True
@@ -438,6 +445,8 @@ Partial Public Class Detect2D
                 ' This is reached when a previous second click left through an early Exit Sub
                 ' before the reset. The click is ignored and the one after it starts anew.
                 Case 0
+                    ecriture_fontNormal.Dispose()
+                    ecriture_font2.Dispose()
                     Exit Sub
             End Select
             ' This styling runs after both the first and second clicks.
