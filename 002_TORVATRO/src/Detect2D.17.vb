@@ -64,13 +64,21 @@ Partial Public Class Detect2D
         ' gradient's end colours.
         Dim lescouleurs() As Color = myBrush.InterpolationColors.Colors
 
-        g.FillRectangle(New SolidBrush(lescouleurs(lescouleurs.Length - 1)), rect1)
+        Using brush_haut As New SolidBrush(lescouleurs(lescouleurs.Length - 1))
+            g.FillRectangle(brush_haut, rect1)
+        End Using
         g.DrawRectangle(Pens.Black, rect1)
         g.FillRectangle(myBrush, rect2)
         g.DrawRectangle(Pens.Black, rect2)
-        g.FillRectangle(New SolidBrush(lescouleurs(0)), rect3)
+        Using brush_bas As New SolidBrush(lescouleurs(0))
+            g.FillRectangle(brush_bas, rect3)
+        End Using
         g.DrawRectangle(Pens.Black, rect3)
+        g.Dispose()
+        myBrush.Dispose()
+        Dim ancienne_image As Image = Btn_Slider.BackgroundImage
         Btn_Slider.BackgroundImage = Le_bitmap
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
     End Sub
     ''' <summary>
     ''' One handler serves all six menu buttons and picks the tab by control Name. Renaming a button
