@@ -171,7 +171,8 @@ Partial Public Class Detect2D
         ' Each record is a type byte, a count byte, then that many little-endian values. &H0 and
         ' unknown codes are skipped one byte at a time, and the last byte of the array is never
         ' read as a type code. A truncated record reads past the end of the array and throws
-        ' IndexOutOfRangeException, and nothing in this function catches it.
+        ' IndexOutOfRangeException (ArgumentException from BitConverter for 4-byte values), and
+        ' nothing in this function catches it.
         While k < (tous_octets.Length - 1)
 
             FirstCode = tous_octets(k)
@@ -203,11 +204,11 @@ Partial Public Class Detect2D
                     k = k + 1
 
                     For i = 0 To nb_data - 2
-                        long_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                        long_number = BitConverter.ToInt32(tous_octets, k)
                         k = k + 4
                         chaine = chaine + long_number.ToString + sepname
                     Next
-                    long_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                    long_number = BitConverter.ToInt32(tous_octets, k)
                     k = k + 4
                     chaine = chaine + long_number.ToString
 
@@ -216,11 +217,11 @@ Partial Public Class Detect2D
                     k = k + 1
 
                     For i = 0 To nb_data - 2
-                        single_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                        single_number = BitConverter.ToSingle(tous_octets, k)
                         k = k + 4
                         chaine = chaine + single_number.ToString + sepname
                     Next
-                    single_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                    single_number = BitConverter.ToSingle(tous_octets, k)
                     k = k + 4
                     chaine = chaine + single_number.ToString
                 ' Each byte is mapped to a character through Chr. The field always ends with ",",
@@ -330,13 +331,13 @@ Partial Public Class Detect2D
                                     For l = 1 To StructureElement(i).Nb_Data - 1
 
 
-                                        long_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                                        long_number = BitConverter.ToInt32(tous_octets, k)
                                         k = k + 4
                                         chaine = chaine + long_number.ToString + sepdata
 
                                     Next
 
-                                    long_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                                    long_number = BitConverter.ToInt32(tous_octets, k)
 
                                     k = k + 4
                                     chaine = chaine + long_number.ToString
@@ -345,13 +346,13 @@ Partial Public Class Detect2D
 
                                     For l = 1 To StructureElement(i).Nb_Data - 1
 
-                                        single_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                                        single_number = BitConverter.ToSingle(tous_octets, k)
                                         k = k + 4
                                         chaine = chaine + single_number.ToString + sepdata
 
                                     Next
 
-                                    single_number = tous_octets(k) + tous_octets(k + 1) * 256 + tous_octets(k + 2) * 256 * 256 + tous_octets(k + 3) * 256 * 256 * 256
+                                    single_number = BitConverter.ToSingle(tous_octets, k)
                                     k = k + 4
                                     chaine = chaine + single_number.ToString
 
@@ -525,13 +526,11 @@ Partial Public Class Detect2D
         lon_tag = Len(code)
         pos = chaine.IndexOf(code) + 1
 
-        ' pos is 1-based, so a tag at the very start of chaine (pos = 1) is treated as absent and
-        ' also gives -9999.
-        If pos > 1 Then
+        ' pos is 1-based and is 0 when code is absent.
+        If pos > 0 Then
             lon_val = 0
             ' Only digits, '-' and '.' are taken, and scanning stops at the first other character.
-            ' If none follows the tag, Mid returns an empty string and CSng throws
-            ' InvalidCastException.
+            ' If none follows the tag, the result is -9999.
             For index = pos + lon_tag To lon_ligne
                 caractere = Microsoft.VisualBasic.Asc(Mid(chaine, index, 1))
                 If ((caractere > 47) And (caractere < 58)) Or caractere = 45 Or caractere = 46 Then
@@ -540,7 +539,11 @@ Partial Public Class Detect2D
                     Exit For
                 End If
             Next
-            Extract_Single_Tag = CSng(Mid(chaine, pos + lon_tag, lon_val))
+            If lon_val > 0 Then
+                Extract_Single_Tag = CSng(Mid(chaine, pos + lon_tag, lon_val))
+            Else
+                Extract_Single_Tag = -9999
+            End If
         Else
 
             Extract_Single_Tag = -9999
@@ -568,8 +571,8 @@ Partial Public Class Detect2D
         lon_tag = Len(code)
         pos = chaine.IndexOf(code) + 1
 
-        ' As in Extract_Single_Tag, a tag at position 1 counts as absent.
-        If pos > 1 Then
+        ' As in Extract_Single_Tag, pos is 0 when code is absent.
+        If pos > 0 Then
             lon_val = 0
             For index = pos + lon_tag To lon_ligne
                 caractere = Microsoft.VisualBasic.Asc(Mid(chaine, index, 1))
@@ -579,7 +582,11 @@ Partial Public Class Detect2D
                     Exit For
                 End If
             Next
-            Extract_Integer_Tag = CInt(CSng(Mid(chaine, pos + lon_tag, lon_val)))
+            If lon_val > 0 Then
+                Extract_Integer_Tag = CInt(CSng(Mid(chaine, pos + lon_tag, lon_val)))
+            Else
+                Extract_Integer_Tag = -9999
+            End If
         Else
 
             Extract_Integer_Tag = -9999
@@ -625,6 +632,7 @@ Partial Public Class Detect2D
         Try
 
             'clear out the picture box
+            Dim ancienne_image As Image = picBox.BackgroundImage
             picBox.BackgroundImage = Nothing
 
             'set the sizing mode for the picturebox
@@ -674,6 +682,9 @@ Partial Public Class Detect2D
 
             'dispose of the bitmap object
             lbtm.Dispose()
+
+            'dispose of the previous background
+            If ancienne_image IsNot Nothing AndAlso ancienne_image IsNot lbtm Then ancienne_image.Dispose()
 
 
         Catch ex As Exception
