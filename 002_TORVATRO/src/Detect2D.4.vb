@@ -53,11 +53,13 @@ Partial Public Class Detect2D
 
         Me.Cursor = Cursors.WaitCursor
         debut_PGB("Loading 2D data.", 0, 0)
-        ' flag_sort is set while loading and cleared at the end of a successful load.
+        ' flag_sort is set while loading and cleared when the load ends with the form still open.
         flag_sort = True
         If Lo_X_2D Is Nothing Then
             MsgBox("No data to work with.")
+            Me.Cursor = Cursors.Default
             fin_PGB()
+            flag_sort = False
             Exit Sub
         End If
 
@@ -164,8 +166,8 @@ Partial Public Class Detect2D
         Dim fullPath As String
         fullPath = System.IO.Path.GetFullPath(OpenFileDialog1.FileName)
         Lo_X_2D.Dirname = System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName)
-        ' Keeps only the last three characters, e.g. "C:\d\frame.mes" gives "mes".
-        Lo_X_2D.FileName_Ext = Mid(fullPath, Len(fullPath) - 2, 3)
+        ' Keeps the extension without its dot, e.g. "C:\d\frame.mes" gives "mes".
+        Lo_X_2D.FileName_Ext = System.IO.Path.GetExtension(fullPath).TrimStart("."c)
         Lo_X_2D.FileName_Sans_Ext = IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
         Init_Detec2D()
         Me.Cursor = Cursors.Default
@@ -351,7 +353,7 @@ Partial Public Class Detect2D
             y2 = (e.Location.Y - Lo_X_2D.ym) * divideByH
 
             ' Outside the grid the status text is left unchanged.
-            If x2 < 0 Or y2 < 0 Or (x2 > Le_xi_2D.nb_2th) Or (y2 > Le_xi_2D.nb_gam) Then
+            If x2 < 0 Or y2 < 0 Or (x2 >= Le_xi_2D.nb_2th) Or (y2 >= Le_xi_2D.nb_gam) Then
                 Exit Sub
             End If
             localval = Lo_X_2D.Les_Parametres.Gamma_Inf + y2 * Lo_X_2D.Les_Parametres.Gamma_Step
@@ -397,7 +399,7 @@ Partial Public Class Detect2D
     Private Sub PictureBox1_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox1.MouseDown
         If e.Button <> Windows.Forms.MouseButtons.Right Then
             ' Any button other than the right one sends the point to the instant graph.
-            If instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+            If instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated Then
                 Transfert_to_instantgraph(e.X, e.Y, 0)
             End If
         End If
@@ -430,11 +432,11 @@ Partial Public Class Detect2D
         ' FreeFile returns a file number not already in use, which is needed for FileOpen.
         Dim M As Integer = FreeFile()
         OpenFileDialog1.Filter = "(TORVATRO file) *.x_2d.torvatro|*.x_2d.torvatro"
-        OpenFileDialog1.ShowDialog()
         OpenFileDialog1.Multiselect = False
 
-        If SaveFileDialog_2D.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             FileOpen(M, OpenFileDialog1.FileName, OpenMode.Binary)
+            Try
             Dim titre As String = ""
             Dim lu As Char
             ' The header starts with the 8 characters "ATEXFILE".
@@ -470,7 +472,9 @@ Partial Public Class Detect2D
             Next
             ' Read_X_2D continues from the position just after the header.
             Lo_X_2D.Read_X_2D(M)
+            Finally
             FileClose(M)
+            End Try
         End If
 
     End Sub
