@@ -263,9 +263,9 @@ Partial Public Class Detect2D
 
     Private Sub Chart2_MouseMove(sender As Object, e As MouseEventArgs) Handles Chart2.MouseMove
         Dim hitTestResult As HitTestResult = Chart2.HitTest(e.X, e.Y)
-        ' PointIndex is -1 when no point is under the pointer. The test > 0 also leaves the first
-        ' point without a readout. The number shown is 1-based.
-        If hitTestResult.PointIndex > 0 Then
+        ' PointIndex is -1 when no point is under the pointer. The test >= 0 gives every point,
+        ' the first included, a readout. The number shown is 1-based.
+        If hitTestResult.PointIndex >= 0 Then
             Dim index As Integer
             Dim dp As DataPoint = Chart2.Series(0).Points(hitTestResult.PointIndex)
             index = hitTestResult.PointIndex + 1
