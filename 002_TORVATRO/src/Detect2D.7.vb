@@ -242,10 +242,11 @@ Partial Public Class Detect2D
                     End If
 
                     ' Face-centred cubic keeps only planes whose indices are all odd or all even:
-                    ' 111 (3), 200 (4), 220 (8), 311 (11), 222 (12), 400 (16), 331 (19), 422 (24).
+                    ' 111 (3), 200 (4), 220 (8), 311 (11), 222 (12), 400 (16), 331 (19), 420 (20),
+                    ' 422 (24).
                     If .ModeReseau = "F" Then
 
-                        .Nb_Plans = 8
+                        .Nb_Plans = 9
                         ReDim .plans(.Nb_Plans - 1)
 
                         .plans(0).h = 1
@@ -278,7 +279,11 @@ Partial Public Class Detect2D
 
                         .plans(7).h = 4
                         .plans(7).k = 2
-                        .plans(7).l = 2
+                        .plans(7).l = 0
+
+                        .plans(8).h = 4
+                        .plans(8).k = 2
+                        .plans(8).l = 2
 
                     End If
                 ' Hexagonal uses three-index hkl and does not look at ModeReseau. 001 is left out
