@@ -96,11 +96,11 @@ Partial Public Class Detect2D
             ToolStripStatusLabel1.Text = Lo_X_2D.Les_Cliches.Item(Current_Pattern).Nom_Fichier
             TBShowHeader.Text = Lo_X_2D.Le_Cliche_Courant.Image_description
             affiche_data_premier_torvatro(Current_Pattern)
-            ' Lowering Maximum also pulls the current Value down to it. The X limits stop one
-            ' pixel earlier than the Y limits.
-            NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+            ' Lowering Maximum also pulls the current Value down to it. The X and Y limits both
+            ' stop at the last pixel index.
+            NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
             NUD_DeadPix_Y_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
-            NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+            NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
             NUD_DeadPix_Y_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
             If Lo_X_2D.Les_Parametres.Masque_bord = 1 Then
                 CB_Mask.Checked = True
