@@ -117,6 +117,7 @@ Public Class Detect_Object
         SQpPen.Dispose()
         OTHpPen.Dispose()
         HTpPen.Dispose()
+        myGraphics.Dispose()
 
 
 
