@@ -260,6 +260,7 @@ Partial Public Class Dico_Indexation
                     Dim Band_width = largeur_bande_plan * (DD_pattern * PB_pattern_sim.Height)
                     Dim Pen_bande_epaisseur = New Pen(Color.FromArgb(alphaValue, les_plans(Phase_type)(I).couleur), Band_width)
                     g_pattern_sim.DrawLine(Pen_bande_epaisseur, line_start.X, line_start.Y, line_end.X, line_end.Y)
+                    Pen_bande_epaisseur.Dispose()
                 End If
 
                 If CB_Band.Checked Then
@@ -268,7 +269,9 @@ Partial Public Class Dico_Indexation
                 End If
                 label_pos.X = (line_start.X + line_end.X) / 2
                 label_pos.Y = (line_start.Y + line_end.Y) / 2
-                g_pattern_sim.DrawString(label, New Font("Arial", 12, FontStyle.Bold), New SolidBrush(les_plans(Phase_type)(I).couleur), label_pos)
+                Using label_font As New Font("Arial", 12, FontStyle.Bold), label_brush As New SolidBrush(les_plans(Phase_type)(I).couleur)
+                    g_pattern_sim.DrawString(label, label_font, label_brush, label_pos)
+                End Using
 
 
             End If
@@ -305,7 +308,7 @@ Partial Public Class Dico_Indexation
 
                 Dim slope2 = (le_plan2.pt2.Y - le_plan2.pt1.Y) / (le_plan2.pt2.X - le_plan2.pt1.X)
                 Dim y_intersect2 = le_plan2.pt1.Y - slope2 * le_plan2.pt1.X
-                If le_plan2.pt2.X - le_plan2.pt1.X = 0 Then Exit For
+                If le_plan2.pt2.X - le_plan2.pt1.X = 0 Then Continue For
                 Dim x_intersect, y_intersect3 As Single
 
                 ' Where y = slope*x + b meets the second line. Slopes 1 and -1 with intercepts 0
@@ -313,7 +316,8 @@ Partial Public Class Dico_Indexation
                 x_intersect = (y_intersect2 - y_intersect) / (slope - slope2)
                 y_intersect3 = slope * x_intersect + y_intersect
 
-                If (slope - slope2 = 0) Then Exit For
+                If J = I Then Exit For
+                If (slope - slope2 = 0) Then Continue For
                 ' Shows the latest crossing, in pattern pixels, in the form caption.
                 Me.Text = Math.Round(x_intersect / Rapport_X, 1).ToString & " - " & Math.Round(y_intersect3 / Rapport_X, 1).ToString
 
@@ -412,7 +416,12 @@ Partial Public Class Dico_Indexation
         Next
 
         ' The bitmap is assigned only after everything has been drawn.
+        g_pattern_sim.Dispose()
+        Pen_bande.Dispose()
+        Pen_bande_plan.Dispose()
+        Dim ancienne_image As Image = PB_pattern_sim.Image
         PB_pattern_sim.Image = Image_simulations
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
 
     End Sub
 #End Region
