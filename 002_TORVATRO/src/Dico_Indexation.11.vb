@@ -93,12 +93,12 @@ Partial Public Class Dico_Indexation
                     gb = 1.0F / bi / Sin(gamma_r) / Sin(distcbAB)
                     Gc = 1.0F / ci / Sin(alpha_r) / Sin(distcbBC)
                     For i = 0 To tous_nbplan_to_plot - 1
-                        ' These systems read plan_h/k/l, while Cubic and Hexagonal read
+                        ' These systems read plan_h/k/l, while Trigonal, Cubic and Hexagonal read
                         ' tous_plan_h/k/l. Whichever arrays are read must hold tous_nbplan_to_plot
                         ' entries.
-                        Girac_convention(i, 1) = CSng(plan_h(i) * ga)
-                        Girac_convention(i, 2) = CSng(plan_k(i) * gb)
-                        Girac_convention(i, 3) = CSng(plan_l(i) * Gc)
+                        Girac_convention(i, 1) = CSng(plan_h(i) * ga + plan_k(i) * gb * Cos(distcbCA) + plan_l(i) * Gc * Cos(distcbBC))
+                        Girac_convention(i, 2) = CSng(plan_k(i) * gb * Sin(distcbCA) + plan_l(i) * Gc * (Cos(distcbAB) - Cos(distcbBC) * Cos(distcbCA)) / Sin(distcbCA))
+                        Girac_convention(i, 3) = CSng(plan_l(i) * Gc * Sqrt(1 - Cos(distcbBC) ^ 2 - ((Cos(distcbAB) - Cos(distcbBC) * Cos(distcbCA)) / Sin(distcbCA)) ^ 2))
                     Next i
 
 
@@ -162,13 +162,13 @@ Partial Public Class Dico_Indexation
                     Sin(gamma_r) / Sin(gamma_r))
 
                     ga = 1.0F / ai / Sin(gamma_r) / Sin(distcbCA)
-                    For i = 1 To nbplan_to_plot
-                        Girac_convention(i, 1) = CSng(plan_h(i) / ai)
-                        Girac_convention(i, 2) = CSng(-plan_h(i) / ai / Tan(gamma_r) +
-                        plan_k(i) / bi / Sin(gamma_r))
-                        Girac_convention(i, 3) = CSng(ga * ((plan_h(i) + plan_k(i)) *
+                    For i = 0 To tous_nbplan_to_plot - 1
+                        Girac_convention(i, 1) = CSng(tous_plan_h(i) / ai)
+                        Girac_convention(i, 2) = CSng(-tous_plan_h(i) / ai / Tan(gamma_r) +
+                        tous_plan_k(i) / bi / Sin(gamma_r))
+                        Girac_convention(i, 3) = CSng(ga * ((tous_plan_h(i) + tous_plan_k(i)) *
                         Cos(distcbCA) +
-                        plan_l(i)))
+                        tous_plan_l(i)))
                     Next i
 
                     ' Rhombohedral volume abc*sqrt(1 - 3cos^2 g + 2cos^3 g), with the same angle
@@ -483,7 +483,12 @@ Partial Public Class Dico_Indexation
         drawgraphic1.DrawLine(pen_cs, CSng(Xcentre - (KIKU_largeurZoom * 0.025)), Ycentre, CSng(Xcentre + KIKU_largeurZoom * 0.025), Ycentre)
         drawgraphic1.DrawLine(pen_cs, Xcentre, CSng(Ycentre - (KIKU_hauteurZoom * 0.025)), Xcentre, CSng(Ycentre + KIKU_hauteurZoom * 0.025))
 
+        drawgraphic1.Dispose()
+        pen_geoma.Dispose()
+        pen_cs.Dispose()
+        Dim ancienne_image As Image = PB_pattern_sim.Image
         PB_pattern_sim.Image = drawbitmap
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
 
     End Sub
     ''' <summary>
@@ -637,6 +642,7 @@ Partial Public Class Dico_Indexation
         End Select
         lbl_EBSD_System.Text = text
 
+        text = ""
 
         Select Case lo_EBSD.Configuration_cliches
             Case "EBSD__"
