@@ -214,6 +214,7 @@ Partial Public Class Dico_Indexation
             Dim vect2(2) As Single
             tous_nbplan_to_plot = 0
             For ipl = 0 To nbplan_to_plot - 1
+                If plan_phase(ipl) <> i + 1 Then Continue For
 
                 For j = 0 To les_phases(i).LesMatSyms(0).Rows.Count - 1
                     vect(0) = plan_h(ipl)
