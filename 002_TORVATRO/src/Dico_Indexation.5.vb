@@ -37,11 +37,11 @@ Partial Class Dico_Indexation
         For i = 0 To NbPhases - 1
             If indice_max < les_phases(i).max_indices_reflecteurs Then indice_max = les_phases(i).max_indices_reflecteurs
         Next
-        ' This holds exactly the number of sign-expanded triples made at 122-147 for n =
-        ' indice_max. There are 4n^3 with three non-zero indices, 6n^2 with two, and 3n with one.
+        ' This holds at least the number of sign-expanded triples made at 122-147 for n =
+        ' indice_max, and at least the 43 rows of the P branch. There are 4n^3 with three non-zero indices, 6n^2 with two, and 3n with one.
         ' For n = 2: 32 + 24 + 6 = 62 entries, so indices 0 to 62 are enough.
-        ReDim indext(4 * indice_max ^ 3 + 6 * indice_max ^ 2 + 3 * indice_max, 3)
-        ReDim Ind_tri(4 * indice_max ^ 3 + 6 * indice_max ^ 2 + 3 * indice_max, 4)
+        ReDim indext(Max(4 * indice_max ^ 3 + 6 * indice_max ^ 2 + 3 * indice_max, 42), 3)
+        ReDim Ind_tri(Max(4 * indice_max ^ 3 + 6 * indice_max ^ 2 + 3 * indice_max, 42), 4)
         ' This covers the (n + 1)^3 - 1 non-zero triples with indices from 0 to n.
         ReDim ijk((indice_max + 1) ^ 3, 3)
         For i = 0 To NbPhases - 1
@@ -50,6 +50,8 @@ Partial Class Dico_Indexation
         ' First line: two leading fields, then 17 S_eff values. Each later line: name, atomic
         ' number, then 17 factors. Fields may be separated by commas, semicolons, spaces or tabs.
         Dim myStreamReader As System.IO.StreamReader = New System.IO.StreamReader(mypath + "\INI_FILE_TORVATRO_atom_scat.ini")
+        Dim jjj As Integer = 0
+        Try
 
         Mes_Lignes_Text = myStreamReader.ReadLine.Split(New Char() {","c, ";"c, " "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
         S_eff(0) = CSng(Mes_Lignes_Text(2))
@@ -70,7 +72,6 @@ Partial Class Dico_Indexation
         S_eff(15) = CSng(Mes_Lignes_Text(17))
         S_eff(16) = CSng(Mes_Lignes_Text(18))
 
-        Dim jjj As Integer = 0
         While (Not myStreamReader.EndOfStream)
             ' A line with fewer than 19 fields, a blank line included, makes the index access
             ' throw. NaAt holds at most 102 data lines.
@@ -96,7 +97,9 @@ Partial Class Dico_Indexation
             Val_fat(jjj, 16) = CSng(Mes_Lignes_Text(18))
             jjj = jjj + 1
         End While
-        myStreamReader.Close()
+        Finally
+            myStreamReader.Close()
+        End Try
         Dim NbTypeAtomes As Integer = jjj
 
         'Calcul des indices possible
@@ -257,7 +260,7 @@ Partial Class Dico_Indexation
                 Ini(icur, 0) = -Ini(icur - 3, 0) : Ini(icur, 1) = -Ini(icur - 3, 1) : Ini(icur, 2) = -Ini(icur - 3, 2) : Ini(icur, 3) = Ini(icur - 1, 3)
                 icur += 1
                 Ini(icur, 0) = -Ini(icur - 3, 0) : Ini(icur, 1) = -Ini(icur - 3, 1) : Ini(icur, 2) = -Ini(icur - 3, 2) : Ini(icur, 3) = Ini(icur - 1, 3)
-                ReDim ijk(imax - 1, 3)
+                ReDim ijk(Max(imax - 1, UBound(ijk, 1)), 3)
                 Dim NbVect As Integer = -1
                 icur = 0
                 For icur = 0 To imax - 1
@@ -459,8 +462,8 @@ Partial Class Dico_Indexation
                 Loop While (ii <= 16)
 
                 k2 = ii
-                If ii = 1 Then k2 = 2
-                If ii = 18 Then k2 = 17
+                If ii = 0 Then k2 = 1
+                If ii = 17 Then k2 = 16
                 Dim SommeFat As Single = 0
                 Dim SommeCos As Single = 0
                 Dim SommeSin As Single = 0
