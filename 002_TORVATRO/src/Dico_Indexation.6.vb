@@ -180,7 +180,7 @@ Partial Public Class Dico_Indexation
         debut_PGB("Indeaxtion full map", 0, 0)
         For i = NUD_X_min.Value To NUD_X_max.Value - 1
 
-            active_PGB(i - NUD_X_min.Value, nb_pix_x * nb_pix_y - 1, 0, 0)
+            active_PGB((i - NUD_X_min.Value) * nb_pix_y, nb_pix_x * nb_pix_y - 1, 0, 0)
 
             For j = NUD_Y_min.Value To NUD_Y_max.Value - 1
                 ' Row-major linear index. For example, NbpixX 100 with i 5 and j 2 gives 205.
@@ -200,7 +200,7 @@ Partial Public Class Dico_Indexation
         Next i
         fin_PGB()
         tt.Stop()
-        lbl_time_fullmap.Text = tt.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / tt.Elapsed.TotalSeconds, 2).ToString
+        lbl_time_fullmap.Text = tt.Elapsed.TotalSeconds & " secondes - " & Math.Round((NUD_X_max.Value - NUD_X_min.Value) * (NUD_Y_max.Value - NUD_Y_min.Value) / tt.Elapsed.TotalSeconds, 2).ToString
 
         Dim un_name As String = DirName_TORVATRO & "\" & FileSansExt & "_INDEXED.ebsd.torvatro"
         Dim mask(,) As Integer
@@ -218,7 +218,7 @@ Partial Public Class Dico_Indexation
 
     Private Sub Trace_Carto(ByVal Index_X As Integer, ByVal Index_Y As Integer, ByVal laphase As Single, ByVal fi1 As Single, ByVal fi0 As Single, ByVal fi2 As Single)
 
-        Dim grphix As Graphics = PB_Map2.CreateGraphics
+        Using grphix As Graphics = PB_Map2.CreateGraphics
         With grphix
             Dim test As RectangleF
             Dim couleur As Color
@@ -247,8 +247,11 @@ Partial Public Class Dico_Indexation
                 .X = .Width * Index_X
                 .Y = .Width * Index_Y
             End With
-            .FillRectangle(New SolidBrush(couleur), test)
+            Using brosse As New SolidBrush(couleur)
+                .FillRectangle(brosse, test)
+            End Using
         End With
+        End Using
     End Sub
     Private Sub actualise_la_phase()
 
