@@ -95,24 +95,24 @@ Partial Public Class Dico_Indexation
                 Mat.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
 
 
-                Mat.Rows.Add(-1 / 2, 0.8666666666666667, 0, -0.8666666666666667, -1 / 2, 0, 0, 0, 1)
-                Mat.Rows.Add(-1 / 2, -0.8666666666666667, 0, 0.8666666666666667, -1 / 2, 0, 0, 0, 1)
-                Mat.Rows.Add(1 / 2, 0.8666666666666667, 0, -0.8666666666666667, 1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(-1 / 2, isqr32, 0, -isqr32, -1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(-1 / 2, -isqr32, 0, isqr32, -1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(1 / 2, isqr32, 0, -isqr32, 1 / 2, 0, 0, 0, 1)
                 Mat.Rows.Add(-1, 0, 0, 0, -1, 0, 0, 0, 1)
-                Mat.Rows.Add(1 / 2, -0.8666666666666667, 0, 0.8666666666666667, 1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(1 / 2, -isqr32, 0, isqr32, 1 / 2, 0, 0, 0, 1)
 
             Case "Trigonal3m"
                 Mat.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                Mat.Rows.Add(-1 / 2, 0.8666666666666667, 0, -0.8666666666666667, -1 / 2, 0, 0, 0, 1)
-                Mat.Rows.Add(-1 / 2, -0.8666666666666667, 0, 0.8666666666666667, -1 / 2, 0, 0, 0, 1)
-                Mat.Rows.Add(-1 / 2, -0.8666666666666667, 0, -0.8666666666666667, 1 / 2, 0, 0, 0, -1)
+                Mat.Rows.Add(-1 / 2, isqr32, 0, -isqr32, -1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(-1 / 2, -isqr32, 0, isqr32, -1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(-1 / 2, -isqr32, 0, -isqr32, 1 / 2, 0, 0, 0, -1)
                 Mat.Rows.Add(1, 0, 0, 0, -1, 0, 0, 0, -1)
-                Mat.Rows.Add(-1 / 2, 0.8666666666666667, 0, 0.8666666666666667, 1 / 2, 0, 0, 0, -1)
+                Mat.Rows.Add(-1 / 2, isqr32, 0, isqr32, 1 / 2, 0, 0, 0, -1)
 
             Case "Trigonal3"
                 Mat.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                Mat.Rows.Add(-1 / 2, 0.8666666666666667, 0, -0.8666666666666667, -1 / 2, 0, 0, 0, 1)
-                Mat.Rows.Add(-1 / 2, -0.8666666666666667, 0, 0.8666666666666667, -1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(-1 / 2, isqr32, 0, -isqr32, -1 / 2, 0, 0, 0, 1)
+                Mat.Rows.Add(-1 / 2, -isqr32, 0, isqr32, -1 / 2, 0, 0, 0, 1)
 
             ' There are 8 rows: identity, three 2-folds about the axes, two 4-folds about z, and
             ' two 2-folds in the xy plane.
@@ -185,7 +185,7 @@ Partial Public Class Dico_Indexation
             ElseIf alpha = 90 And Not (beta = 120) And gamma = 90 Then
                 symout = "MONOCLINIC"
             ElseIf Not (alpha = beta) And Not (gamma = beta) And Not (gamma = alpha) Then
-                If Not (alpha = 90) And Not (beta = 90) And gamma = 90 Then
+                If Not (alpha = 90) And Not (beta = 90) Then
                     symout = "TRICLINIC"
                 End If
             End If
@@ -335,7 +335,10 @@ Partial Public Class Dico_Indexation
 
             Next
 
+            LaP.Dispose()
+            Dim oldImage As System.Drawing.Image = PB_pattern_sim.BackgroundImage
             PB_pattern_sim.BackgroundImage = Pattern
+            If oldImage IsNot Nothing Then oldImage.Dispose()
 
             ' The Graphics object is disposed only after the bitmap has been handed to the picture
             ' box. The bitmap itself stays alive as its background.
@@ -400,7 +403,7 @@ Partial Public Class Dico_Indexation
         Public_Functions.fin_PGB()
         chrono.Stop()
 
-        lbl_time_refine.Text = chrono.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / chrono.Elapsed.TotalSeconds, 2).ToString
+        lbl_time_refine.Text = chrono.Elapsed.TotalSeconds & " secondes - " & Math.Round(lo_EBSD.NbpixX * lo_EBSD.NbpixY / chrono.Elapsed.TotalSeconds, 2).ToString
 
         Dim Newfile As String = DirName_TORVATRO & "\" & FileSansExt & "_REFINE" & ".ebsd" & ".torvatro"
 
