@@ -289,13 +289,13 @@ Partial Public Class Dico_Indexation
                                     yrr = plan_b.pt1.Y - Rdxx * plan_b.pt1.X
 
 
-                                    ' Exit For leaves the whole inner loop, so a vertical or
-                                    ' parallel plan_b ends the pair search for this plan_a.
-                                    If plan_b.pt2.X - plan_b.pt1.X = 0 Then Exit For
+                                    ' Continue For skips only this pair, so a vertical or
+                                    ' parallel plan_b does not end the pair search for this plan_a.
+                                    If plan_b.pt2.X - plan_b.pt1.X = 0 Then Continue For
 
                                     ptR1.X = (yrr - bb) / (aa - Rdxx)
                                     ptR1.Y = aa * ptR1.X + bb
-                                    If aa - Rdxx = 0 Then Exit For
+                                    If aa - Rdxx = 0 Then Continue For
 
 
 
@@ -387,8 +387,8 @@ Partial Public Class Dico_Indexation
                         Dim une_zoni As une_zone
 
                         ' Keeps the three strongest zone axes. If fewer than three distinct axes
-                        ' fall inside the margin, this indexing throws.
-                        For i = 0 To 2
+                        ' fall inside the margin, only those found are kept.
+                        For i = 0 To Math.Min(2, liste_zone_axis_intens.Count - 1)
 
                             une_zoni.X = (liste_zone_axis_intens(i).pt.X)
                             une_zoni.Y = (liste_zone_axis_intens(i).pt.Y)
@@ -408,6 +408,7 @@ Partial Public Class Dico_Indexation
             fin_PGB()
             stp.Stop()
             lbl_time_dico.Text = stp.Elapsed.TotalSeconds & " secondes - " & Math.Round((500 / stp.Elapsed.TotalSeconds), 2).ToString
+            stp.Start()
 
         Next
 
@@ -477,13 +478,19 @@ Partial Public Class Dico_Indexation
 
             gr = PB_Map2.CreateGraphics
 
-            gr.DrawLine(New Pen(Brushes.OrangeRed, 3), New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio))
-            gr.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio))
-            gr.DrawLine(New Pen(Brushes.YellowGreen, 3), New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio))
-            gr.DrawLine(New Pen(Brushes.Yellow, 3), New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio))
+            Using gr
+                Using p_or As New Pen(Brushes.OrangeRed, 3), p_db As New Pen(Brushes.DodgerBlue, 3), p_yg As New Pen(Brushes.YellowGreen, 3), p_y As New Pen(Brushes.Yellow, 3), br_fill As New SolidBrush(Color.FromArgb(64, 38, 46, 54))
+                    gr.DrawLine(p_or, New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio))
+                    gr.DrawLine(p_db, New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio))
+                    gr.DrawLine(p_yg, New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio))
+                    gr.DrawLine(p_y, New Point(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio), New Point(System.Convert.ToSingle(NUD_X_max.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio))
 
-            gr.FillRectangle(New SolidBrush(Color.FromArgb(64, 38, 46, 54)), New Rectangle(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio, System.Convert.ToSingle(NUD_X_max.Value) * ratio - System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio - System.Convert.ToSingle(NUD_Y_min.Value) * ratio))
-            gr.Flush()
+                    gr.FillRectangle(br_fill, New Rectangle(System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_min.Value) * ratio, System.Convert.ToSingle(NUD_X_max.Value) * ratio - System.Convert.ToSingle(NUD_X_min.Value) * ratio, System.Convert.ToSingle(NUD_Y_max.Value) * ratio - System.Convert.ToSingle(NUD_Y_min.Value) * ratio))
+                    gr.Flush()
+                End Using
+            End Using
+            br_box.Dispose()
+            br_box_add.Dispose()
         Catch ex As Exception
 
         End Try
