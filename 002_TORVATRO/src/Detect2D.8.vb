@@ -113,7 +113,7 @@ Partial Public Class Detect2D
             ' width. For example, Y_centre 10 mm and pixel size 0.1 mm give row 100; with
             ' NbpixX_bin 1000 that is 100*1000 + 50 = 100050. The clamps below keep it inside
             ' Tab_2T.
-            ind_2T_Inf = Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm * Lo_X_2D.le_Detecteur.NbpixX_bin + Lo_X_2D.le_Detecteur.NbpixX_bin * 0.05
+            ind_2T_Inf = Int(Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm) * Lo_X_2D.le_Detecteur.NbpixX_bin + Lo_X_2D.le_Detecteur.NbpixX_bin * 0.05
             ind_2T_Inf = Max(ind_2T_Inf, 0)
             ind_2T_Inf = Min(ind_2T_Inf, Lo_X_2D.Le_Cliche_Courant.Tab_2T.Length - 1)
 
@@ -123,7 +123,7 @@ Partial Public Class Detect2D
             Dim ind_2T_Sup As Integer
 
             ' Same row as above, but 95% along it. With the numbers above that gives 100950.
-            ind_2T_Sup = Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm * Lo_X_2D.le_Detecteur.NbpixX_bin + Lo_X_2D.le_Detecteur.NbpixX_bin * 0.95
+            ind_2T_Sup = Int(Lo_X_2D.le_Detecteur.Y_centre_mm / Lo_X_2D.le_Detecteur.pixel_size_Y_mm) * Lo_X_2D.le_Detecteur.NbpixX_bin + Lo_X_2D.le_Detecteur.NbpixX_bin * 0.95
             ind_2T_Sup = Min(Lo_X_2D.Le_Cliche_Courant.Tab_2T.Length - 1, ind_2T_Sup)
             ind_2T_Sup = Max(ind_2T_Sup, 0)
 
@@ -148,9 +148,9 @@ Partial Public Class Detect2D
         Button1.BackColor = jetcolorbar(1, 1, 1)
 
 
-        NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+        NUD_DeadPix_X_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
         NUD_DeadPix_Y_Min_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
-        NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 2
+        NUD_DeadPix_X_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixX_CCD - 1
         NUD_DeadPix_Y_Max_0.Maximum = Lo_X_2D.le_Detecteur.NbpixY_CCD - 1
 
         If Lo_X_2D.Les_Parametres.Masque_bord = 1 Then CB_Mask.Checked = True Else CB_Mask.Checked = False
