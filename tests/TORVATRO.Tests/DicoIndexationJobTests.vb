@@ -98,4 +98,163 @@ Public Class DicoIndexationJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' ---- Issue 48 (Dico_Indexation.4, .5 and .8 mends): phases, reflector families and dictionary ----
+
+    ' The window as the test above opens it, on a 2 x 1 map with blank 160 x 120 patterns.
+    Private Shared Function OuvreDico(dir As String) As TORVATRO.Dico_Indexation
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 200).ToArray()
+        Dim carte As New TORVATRO.EBSD With {.NbpixX = 2, .NbpixY = 1, .nbpix = 2, .stepX = 1, .stepY = 1, .Tension = 20, .TiltAngle = 70, .Pattern_Width = 160, .Pattern_Height = 120}
+        carte.Phi1 = New Single(1, 0) {} : carte.Phi0 = New Single(1, 0) {} : carte.Phi2 = New Single(1, 0) {}
+        carte.DD = New Single(,) {{0.6}, {0.6}} : carte.PCX = New Single(,) {{0.5}, {0.5}} : carte.PCY = New Single(,) {{0.5}, {0.5}}
+        TORVATRO.ModulepublicDeclarations.lo_EBSD = carte
+        TORVATRO.ModulepublicDeclarations.map_BC = New TORVATRO.MAP With {.limage = New Drawing.Bitmap(2, 1)}
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        TORVATRO.ModulepublicDeclarations.H5TORVATRO_File_Info = TORVATRO.MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(Path.Combine(dir, "map.h5atex"), 7)
+        Using w As New BinaryWriter(New FileStream(Path.Combine(dir, "map.kiku.torvatro"), FileMode.Create, FileAccess.Write, FileShare.ReadWrite))
+            w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & "CODE_TORVATRO_DEB KIKU"))
+            w.Write(0.0F)
+            w.Write(Text.Encoding.ASCII.GetBytes("OXFORDEBSD__"))
+            For Each v In {160, 120, 1, 2, 2, 1, 2}
+                w.Write(v)
+            Next
+            w.Write(82L)
+            w.Write(New Byte(2 * 160 * 120 - 1) {})
+        End Using
+        Using principal As New TORVATRO.MAIN
+            principal.check_if_kiku_H5()
+            Appelle(principal, "lbl_version_licence_Click", principal, EventArgs.Empty)
+        End Using
+        Return Windows.Forms.Application.OpenForms.OfType(Of TORVATRO.Dico_Indexation).Single()
+    End Function
+
+    ' The phases go in as btn_add_phase_Click puts them: one grid column each, with the d_hkl and
+    ' F limits 0.9 and 0.05 and the given maximum index; the families and the tree are then made.
+    Private Shared Sub MetLesPhases(f As TORVATRO.Dico_Indexation, fichiers As String(), indices As Integer())
+        Dim lire = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml")
+        Dim phases(fichiers.Length - 1) As TORVATRO.Structure_Phase
+        Dim grille As Windows.Forms.DataGridView = Membre(f, "DGW_Indexation_Phases")
+        grille.ColumnCount = fichiers.Length : grille.RowCount = 12
+        For i = 0 To fichiers.Length - 1
+            phases(i) = lire.Invoke(Nothing, {TORVATRO.ModulepublicDeclarations.mypath & "\phases\" & fichiers(i), 3})
+            phases(i).Motif = TORVATRO.ModulepublicDeclarations.les_spaces_groupes(phases(i).Spatial_Grp - 1).Motif
+            grille.Rows(3).Cells(i).Value = 0.9 : grille.Rows(4).Cells(i).Value = 0.05 : grille.Rows(5).Cells(i).Value = indices(i)
+        Next
+        f.GetType().GetField("les_phases", Tous).SetValue(f, phases)
+        TORVATRO.Declaration_indexation.NbPhases = fichiers.Length
+        Appelle(f, "actualise_phase_famille")
+    End Sub
+
+    Private Shared Sub FermeDico(f As TORVATRO.Dico_Indexation, dir As String)
+        If f IsNot Nothing Then f.Close()
+        FileClose(66)
+        TORVATRO.ModulepublicDeclarations.flagkiku = False
+        Directory.Delete(dir, True)
+    End Sub
+
+    ' A primitive (hexagonal) phase lists 43 index rows whatever the maximum index; with maximum
+    ' index 1, or before a centred phase of maximum index 3, its families are still made.
+    <Theory>
+    <InlineData(1, 0)>
+    <InlineData(2, 3)>
+    Public Sub FamiliesOfAPrimitivePhaseAreMadeForAnyMaximumIndex(indiceTi As Integer, indiceFe As Integer)
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim f As TORVATRO.Dico_Indexation = Nothing
+        Try
+            f = OuvreDico(dir)
+            If indiceFe = 0 Then
+                MetLesPhases(f, {"TORVATRO_Ti_alpha.xml"}, {indiceTi})
+            Else
+                MetLesPhases(f, {"TORVATRO_Ti_alpha.xml", "TORVATRO_Fe_alpha.xml"}, {indiceTi, indiceFe})
+            End If
+            Dim reflecteurs As Windows.Forms.TreeView = Membre(f, "TreeView_reflectors")
+            For Each phase As Windows.Forms.TreeNode In reflecteurs.Nodes
+                Assert.True(phase.Nodes.Count > 0)
+            Next
+        Finally
+            FermeDico(f, dir)
+        End Try
+    End Sub
+
+    ' Planes checked under one phase are that phase's only: with none checked under the second
+    ' phase, the second phase has no reflector.
+    <Fact>
+    Public Sub EachPhaseGetsOnlyTheReflectorsCheckedUnderIt()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim f As TORVATRO.Dico_Indexation = Nothing
+        Try
+            f = OuvreDico(dir)
+            MetLesPhases(f, {"TORVATRO_Fe_alpha.xml", "TORVATRO_Fe_gamma.xml"}, {2, 2})
+            Dim reflecteurs As Windows.Forms.TreeView = Membre(f, "TreeView_reflectors")
+            For Each plan As Windows.Forms.TreeNode In reflecteurs.Nodes(1).Nodes
+                plan.Checked = False
+            Next
+            Appelle(f, "Tra_kikuchi")
+            Dim plans As Array = Membre(f, "les_plans")
+            Assert.NotEmpty(CType(plans.GetValue(0), IEnumerable).Cast(Of Object))
+            Assert.Empty(CType(plans.GetValue(1), IEnumerable).Cast(Of Object))
+        Finally
+            FermeDico(f, dir)
+        End Try
+    End Sub
+
+    ' With zone boxes of 40 pixels on a 160 x 120 pattern, few band crossings fall inside the
+    ' margin; the dictionary is still made and keeps the crossings found.
+    <Fact>
+    Public Sub DictionaryIsMadeWhenFewerThanThreeZoneAxesFallInsideTheMargin()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim f As TORVATRO.Dico_Indexation = Nothing
+        Try
+            f = OuvreDico(dir)
+            MetLesPhases(f, {"TORVATRO_Fe_alpha.xml"}, {2})
+            CType(Membre(f, "nud_step_phi"), Windows.Forms.NumericUpDown).Value = 10
+            CType(Membre(f, "nud_size_zones"), Windows.Forms.NumericUpDown).Value = 40
+            Appelle(f, "btn_simul_pattern_Click", f, EventArgs.Empty)
+            Dim dico As Array = CType(Membre(f, "le_dico"), Array).GetValue(0)
+            Dim nombres = dico.Cast(Of IEnumerable).Select(Function(c) c.Cast(Of Object).Count()).ToList()
+            Assert.Contains(nombres, Function(n) n < 3)
+            Assert.All(nombres, Sub(n) Assert.True(n <= 3))
+        Finally
+            FermeDico(f, dir)
+        End Try
+    End Sub
+
+    ' Indexing the whole 2 x 1 map (bounds as the window sets them: 0 to NbpixX, 0 to NbpixY) or
+    ' refining it indexes its 2 pixels; the rate shown after the time is pixels per second. The
+    ' save dialog that follows is cancelled.
+    <Theory>
+    <InlineData("btn_index_la_map_Click", "lbl_time_fullmap")>
+    <InlineData("btn_refine_Click", "lbl_time_refine")>
+    Public Sub IndexingTheMapShowsThePixelsIndexedPerSecond(bouton As String, etiquette As String)
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim f As TORVATRO.Dico_Indexation = Nothing
+        Dim t As New Windows.Forms.Timer With {.Interval = 400}
+        AddHandler t.Tick, Sub()
+                               For Each d In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(x) x.Modal).ToArray()
+                                   d.DialogResult = Windows.Forms.DialogResult.Cancel
+                                   d.Close()
+                               Next
+                           End Sub
+        Try
+            f = OuvreDico(dir)
+            MetLesPhases(f, {"TORVATRO_Fe_alpha.xml"}, {2})
+            CType(Membre(f, "nud_step_phi"), Windows.Forms.NumericUpDown).Value = 10
+            CType(Membre(f, "NUD_phi_refine"), Windows.Forms.NumericUpDown).Value = 10
+            Appelle(f, "btn_simul_pattern_Click", f, EventArgs.Empty)
+            t.Start()
+            Appelle(f, bouton, f, EventArgs.Empty)
+            t.Stop()
+            Dim texte = CType(Membre(f, etiquette), Windows.Forms.Label).Text.Split({" secondes - "}, StringSplitOptions.None)
+            Assert.Equal(2.0, CDbl(texte(0)) * CDbl(texte(1)), 0)
+        Finally
+            t.Stop()
+            FermeDico(f, dir)
+        End Try
+    End Sub
+    ' ---- end of issue 48 block ----
 End Class

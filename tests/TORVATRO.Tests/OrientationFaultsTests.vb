@@ -159,4 +159,99 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
+    ' Issue 48 (job 80, Components_XIPF): texture components typed in the window's own boxes.
+    Private Shared Sub Composantes_D_Une_Liste(phi1 As Single, phi0 As Single, phi2 As Single)
+        Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .SystemCrist = "Cubic", .Spatial_Grp = 229,
+            .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
+        Dim r = CSng(Math.PI / 180)
+        TORVATRO.ModulepublicDeclarations.TORVATRO_TYPE = "ORLI"
+        TORVATRO.ModulepublicDeclarations.lo_ORLI = New TORVATRO.ORLI With {.nbpoint_orli = 1, .phi1 = {phi1 * r}, .phi0 = {phi0 * r}, .phi2 = {phi2 * r},
+            .volfrac = {1}, .C1 = {1}, .C2 = {0}, .C3 = {0}, .C4 = {0}, .C5 = {0}, .laphase = phase}
+        Defaut("Components_XIPF").Show()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Angles(ParamArray boites() As String)
+        For i = 0 To boites.Length - 1 Step 2
+            Controle("Components_XIPF", boites(i)).Text = boites(i + 1)
+        Next
+    End Sub
+
+    ' Issue 48: the Euler angles of (-1 1 0)[1 1 0] came out as those of (1 1 0)[1 -1 0].
+    <Fact>
+    Public Sub MillerIndicesWithANegativeHGiveTheirOwnEulerAngles()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Composantes_D_Une_Liste(0, 0, 0)
+                CType(Controle("Components_XIPF", "RB_Miller"), RadioButton).Checked = True
+                Angles("TB_NAME", "M", "TB_Mh", "-1", "TB_Mk", "1", "TB_Ml", "0", "TB_Mu", "1", "TB_Mv", "1", "TB_Mw", "0")
+                CType(Controle("Components_XIPF", "btn_Add"), Button).PerformClick()
+                Assert.Equal({"0", "90", "-45"}, {"TB_P1", "TB_P0", "TB_P2"}.Select(Function(n) Controle("Components_XIPF", n).Text))
+            End Sub)
+    End Sub
+
+    ' Issue 48: a fibre typed with an empty or non-numeric angle left the component count one
+    ' ahead of the list, so the next fibre could not be added.
+    <Fact>
+    Public Sub AFibreIsAddedAfterAFibreWithAWrongAngleWasRefused()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Composantes_D_Une_Liste(0, 0, 0)
+                CType(Controle("Components_XIPF", "CB_fibre"), CheckBox).Checked = True
+                CType(Controle("Components_XIPF", "RB_Euler"), RadioButton).Checked = True
+                Dim ajoute = CType(Controle("Components_XIPF", "btn_Add"), Button)
+                Angles("TB_NAME", "F", "TB_P1", "0", "TB_P1max", "", "TB_P0", "20", "TB_P0max", "20", "TB_P2", "0", "TB_P2max", "0")
+                Assert.ThrowsAny(Of Exception)(Sub() ajoute.PerformClick())
+                Angles("TB_P1", "a", "TB_P1max", "90")
+                Assert.ThrowsAny(Of Exception)(Sub() ajoute.PerformClick())
+                Angles("TB_P1", "0")
+                ajoute.PerformClick()
+                Assert.Single(CType(Controle("Components_XIPF", "ListView1"), ListView).Items.Cast(Of ListViewItem))
+            End Sub)
+    End Sub
+
+    ' Issue 48: saving a fibre whose start angle is not a number stopped Modify with an exception.
+    <Fact>
+    Public Sub AFibreWithANonNumericAngleIsNotSavedAndTheUserIsTold()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Composantes_D_Une_Liste(0, 0, 0)
+                CType(Controle("Components_XIPF", "CB_fibre"), CheckBox).Checked = True
+                CType(Controle("Components_XIPF", "RB_Euler"), RadioButton).Checked = True
+                Angles("TB_NAME", "F", "TB_P1", "0", "TB_P1max", "90", "TB_P0", "20", "TB_P0max", "20", "TB_P2", "0", "TB_P2max", "0")
+                CType(Controle("Components_XIPF", "btn_Add"), Button).PerformClick()
+                Dim liste = CType(Controle("Components_XIPF", "ListView1"), ListView)
+                liste.FocusedItem = liste.Items(0)
+                Angles("TB_P1", "a")
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+                    CType(Controle("Components_XIPF", "Btn_Modify"), Button).PerformClick()
+                End Using
+                Assert.Contains("Euler angles have To be numeric values, please check the angles.", dit)
+            End Sub)
+    End Sub
+
+    ' Issue 48: with Monoclinic / X sample symmetry an Euler fibre was compared only with its
+    ' mirrored variant, so an orientation lying on the fibre itself was not counted.
+    <Fact>
+    Public Sub AnOrientationOnAMonoclinicFibreCountsForIt()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Composantes_D_Une_Liste(10, 20, 0)
+                CType(Controle("Components_XIPF", "CB_fibre"), CheckBox).Checked = True
+                CType(Controle("Components_XIPF", "RB_Euler"), RadioButton).Checked = True
+                Angles("TB_NAME", "F", "TB_P1", "0", "TB_P1max", "90", "TB_P0", "20", "TB_P0max", "20", "TB_P2", "0", "TB_P2max", "0")
+                CType(Controle("Components_XIPF", "CB_SampleSymIdeal"), ComboBox).SelectedItem = "Monoclinic / X"
+                CType(Controle("Components_XIPF", "NUD_Spread"), NumericUpDown).Value = 5
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+                    CType(Controle("Components_XIPF", "btn_Add"), Button).PerformClick()
+                    CType(Controle("Components_XIPF", "btn_EXE"), Button).PerformClick()
+                End Using
+                Assert.Empty(dit)
+                Dim grille = CType(Controle("Components_XIPF", "DataGridView1"), DataGridView)
+                Assert.Equal(100.0F, CSng(grille.Rows(0).Cells(0).Value), 3)
+            End Sub)
+    End Sub
+
 End Class
