@@ -326,22 +326,22 @@ Partial Public Class ECCI_Diffraction_Condition
                 SymTab.Rows.Add(-1, 0, 0, 0, 1, 0, 0, 0, -1)  '12i    
             Case "Trigonal6m"
                 SymTab.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                SymTab.Rows.Add(-0.5, 0.8666666666666667, 0, -0.8666666666666667, -0.5, 0, 0, 0, 1)
-                SymTab.Rows.Add(-0.5, -0.8666666666666667, 0, 0.8666666666666667, -0.5, 0, 0, 0, 1)
-                SymTab.Rows.Add(0.5, 0.8666666666666667, 0, -0.8666666666666667, 0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(-0.5, cc1, 0, -cc1, -0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(-0.5, -cc1, 0, cc1, -0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(0.5, cc1, 0, -cc1, 0.5, 0, 0, 0, 1)
                 SymTab.Rows.Add(-1, 0, 0, 0, -1, 0, 0, 0, 1)
-                SymTab.Rows.Add(0.5, -0.8666666666666667, 0, 0.8666666666666667, 0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(0.5, -cc1, 0, cc1, 0.5, 0, 0, 0, 1)
             Case "Trigonal3m"
                 SymTab.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                SymTab.Rows.Add(-0.5, 0.8666666666666667, 0, -0.8666666666666667, -0.5, 0, 0, 0, 1)
-                SymTab.Rows.Add(-0.5, -0.8666666666666667, 0, 0.8666666666666667, -0.5, 0, 0, 0, 1)
-                SymTab.Rows.Add(-0.5, -0.8666666666666667, 0, -0.8666666666666667, 0.5, 0, 0, 0, -1)
+                SymTab.Rows.Add(-0.5, cc1, 0, -cc1, -0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(-0.5, -cc1, 0, cc1, -0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(-0.5, -cc1, 0, -cc1, 0.5, 0, 0, 0, -1)
                 SymTab.Rows.Add(1, 0, 0, 0, -1, 0, 0, 0, -1)
-                SymTab.Rows.Add(-0.5, 0.8666666666666667, 0, 0.8666666666666667, 0.5, 0, 0, 0, -1)
+                SymTab.Rows.Add(-0.5, cc1, 0, cc1, 0.5, 0, 0, 0, -1)
             Case "Trigonal3"
                 SymTab.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                SymTab.Rows.Add(-0.5, 0.8666666666666667, 0, -0.8666666666666667, -0.5, 0, 0, 0, 1)
-                SymTab.Rows.Add(-0.5, -0.8666666666666667, 0, 0.8666666666666667, -0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(-0.5, cc1, 0, -cc1, -0.5, 0, 0, 0, 1)
+                SymTab.Rows.Add(-0.5, -cc1, 0, cc1, -0.5, 0, 0, 0, 1)
 
             Case "TETRAGONAL"
                 SymTab.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
@@ -391,7 +391,7 @@ Partial Public Class ECCI_Diffraction_Condition
             detectsym = "ORTHORHOMBIC"
         ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta <> 120 And gamma = 90) Then
             detectsym = "MONOCLINIC" 'I assume c parallel to screw axis       
-        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha <> beta And beta <> gamma And gamma <> alpha) AndAlso (alpha <> 90 And beta <> 90 And gamma = 90) Then
+        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha <> beta And beta <> gamma And gamma <> alpha) AndAlso (alpha <> 90 And beta <> 90) Then
             detectsym = "TRICLINIC"
         End If
     End Function

@@ -138,6 +138,7 @@ Partial Public Class Indexation
                 chsub = "NTNU"
         End Select
         lbl_EBSD_System.Text = chsub
+        chsub = ""
         Select Case lo_EBSD.Configuration_cliches
             Case "EBSD__"
                 chsub = "EBSD"

@@ -26,8 +26,8 @@ Partial Public Class Raman_Form
     Private Sub Chart1_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseMove
         Dim result As HitTestResult = Chart1.HitTest(e.X, e.Y)
 
-        ' PointIndex is -1 when no data point is under the cursor. This test also skips point 0.
-        If result.PointIndex > 0 Then
+        ' PointIndex is -1 when no data point is under the cursor. Point 0 gets a readout too.
+        If result.PointIndex >= 0 Then
             Dim datapoint As DataPoint = Chart1.Series("Profile Intensity").Points(result.PointIndex)
             ' This is the 1-based point number shown in the status bar.
             Dim nbp As Integer = result.PointIndex + 1

@@ -910,7 +910,7 @@ Public Class Structure_Phase
                 ' Face-centred list: every hkl has all indices odd or all even, for example 111,
                 ' 200 and 311.
                 If ModeReseau = "F" Then
-                    Nb_Plans = 8
+                    Nb_Plans = 9
                     ReDim plans(Nb_Plans - 1)
                     plans(0).h = 1
                     plans(0).k = 1
@@ -942,7 +942,11 @@ Public Class Structure_Phase
 
                     plans(7).h = 4
                     plans(7).k = 2
-                    plans(7).l = 2
+                    plans(7).l = 0
+
+                    plans(8).h = 4
+                    plans(8).k = 2
+                    plans(8).l = 2
 
                 End If
             Case "Hexagonal"

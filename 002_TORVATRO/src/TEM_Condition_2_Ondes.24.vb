@@ -72,22 +72,22 @@ Partial Public Class TEM_Condition_2_Ondes
                 symTable.Rows.Add(-1, 0, 0, 0, 1, 0, 0, 0, -1)
             Case "Trigonal6m"
                 symTable.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                symTable.Rows.Add(-0.5, 0.8666666666666667, 0, -0.8666666666666667, -0.5, 0, 0, 0, 1)
-                symTable.Rows.Add(-0.5, -0.8666666666666667, 0, 0.8666666666666667, -0.5, 0, 0, 0, 1)
-                symTable.Rows.Add(0.5, 0.8666666666666667, 0, -0.8666666666666667, 0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(-0.5, racine3sur2, 0, -racine3sur2, -0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(-0.5, -racine3sur2, 0, racine3sur2, -0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(0.5, racine3sur2, 0, -racine3sur2, 0.5, 0, 0, 0, 1)
                 symTable.Rows.Add(-1, 0, 0, 0, -1, 0, 0, 0, 1)
-                symTable.Rows.Add(0.5, -0.8666666666666667, 0, 0.8666666666666667, 0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(0.5, -racine3sur2, 0, racine3sur2, 0.5, 0, 0, 0, 1)
             Case "Trigonal3m"
                 symTable.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                symTable.Rows.Add(-0.5, 0.8666666666666667, 0, -0.8666666666666667, -0.5, 0, 0, 0, 1)
-                symTable.Rows.Add(-0.5, -0.8666666666666667, 0, 0.8666666666666667, -0.5, 0, 0, 0, 1)
-                symTable.Rows.Add(-0.5, -0.8666666666666667, 0, -0.8666666666666667, 0.5, 0, 0, 0, -1)
+                symTable.Rows.Add(-0.5, racine3sur2, 0, -racine3sur2, -0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(-0.5, -racine3sur2, 0, racine3sur2, -0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(-0.5, -racine3sur2, 0, -racine3sur2, 0.5, 0, 0, 0, -1)
                 symTable.Rows.Add(1, 0, 0, 0, -1, 0, 0, 0, -1)
-                symTable.Rows.Add(-0.5, 0.8666666666666667, 0, 0.8666666666666667, 0.5, 0, 0, 0, -1)
+                symTable.Rows.Add(-0.5, racine3sur2, 0, racine3sur2, 0.5, 0, 0, 0, -1)
             Case "Trigonal3"
                 symTable.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
-                symTable.Rows.Add(-0.5, 0.8666666666666667, 0, -0.8666666666666667, -0.5, 0, 0, 0, 1)
-                symTable.Rows.Add(-0.5, -0.8666666666666667, 0, 0.8666666666666667, -0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(-0.5, racine3sur2, 0, -racine3sur2, -0.5, 0, 0, 0, 1)
+                symTable.Rows.Add(-0.5, -racine3sur2, 0, racine3sur2, -0.5, 0, 0, 0, 1)
             Case "TETRAGONAL"
                 symTable.Rows.Add(1, 0, 0, 0, 1, 0, 0, 0, 1)
                 symTable.Rows.Add(-1, 0, 0, 0, 1, 0, 0, 0, -1)
@@ -132,7 +132,7 @@ Partial Public Class TEM_Condition_2_Ondes
             symetrie = "ORTHORHOMBIC"
         ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta <> 120 And gamma = 90) Then
             symetrie = "MONOCLINIC"
-        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha <> beta And gamma <> beta And gamma <> alpha) AndAlso (alpha <> 90 And beta <> 90 And gamma = 90) Then
+        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha <> beta And gamma <> beta And gamma <> alpha) AndAlso (alpha <> 90 And beta <> 90) Then
             symetrie = "TRICLINIC"
         End If
         Return symetrie

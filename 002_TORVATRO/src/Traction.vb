@@ -768,6 +768,7 @@ Public Class Traction
         ' l_image is ByRef and is replaced by the bitmap actually drawn.
         Call Create_Image_fromChart(Chart1, image, coef, False)
         Clipboard.SetImage(CType(image, Drawing.Image))
+        image.Dispose()
 
     End Sub
     Private Sub Save_Image_Click(sender As Object, e As EventArgs) Handles Save_Image.Click

@@ -1918,7 +1918,7 @@ Public Class X_2D_Fichier_TIFF
         z = Len(code)
         x = chaine.IndexOf(code) + 1
 
-        If x > 1 Then
+        If x > 0 Then
             member = 0
 
             For i = x + z To y
@@ -1931,7 +1931,11 @@ Public Class X_2D_Fichier_TIFF
                 End If
             Next i
 
-            Extract_Single_Tag = CSng(Mid(chaine, x + z, member))
+            If member > 0 Then
+                Extract_Single_Tag = CSng(Mid(chaine, x + z, member))
+            Else
+                Extract_Single_Tag = -9999
+            End If
 
 
         Else
@@ -1953,7 +1957,7 @@ Public Class X_2D_Fichier_TIFF
         z = Len(code)
         x = chaine.IndexOf(code) + 1
 
-        If x > 1 Then
+        If x > 0 Then
             member = 0
 
             For i = x + z To y
@@ -1966,7 +1970,11 @@ Public Class X_2D_Fichier_TIFF
                 End If
             Next i
 
-            Extract_Integer_Tag = CSng(Mid(chaine, x + z, member))
+            If member > 0 Then
+                Extract_Integer_Tag = CSng(Mid(chaine, x + z, member))
+            Else
+                Extract_Integer_Tag = -9999
+            End If
 
 
         Else
@@ -1988,7 +1996,7 @@ Public Class X_2D_Fichier_TIFF
         z = Len(code)
         x = chaine.IndexOf(code) + 1
 
-        If x > 1 Then
+        If x > 0 Then
             member = 0
 
             For i = x + z To y

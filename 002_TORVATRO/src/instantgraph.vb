@@ -365,6 +365,7 @@ Public Class instantgraph
         Dim bmp As New Bitmap(Chart1.Width, Chart1.Height)
         Chart1.DrawToBitmap(bmp, New Rectangle(0, 0, Chart1.Width, Chart1.Height))
         Clipboard.SetImage(bmp)
+        bmp.Dispose()
         Chart1.Width = w
         Chart1.Height = h
         Chart1.BackColor = Color.Transparent
