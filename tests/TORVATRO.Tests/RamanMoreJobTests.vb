@@ -116,4 +116,29 @@ Public Class RamanMoreJobTests
         Next
         Directory.Delete(dir, True)
     End Sub
+
+    ' --- issue 48, the same fault in Raman_Form.19.vb (readout of the first profile point) ---
+    ' The pointer on the first point of the spectrum shows its number in the status bar.
+    <Fact>
+    Public Sub FirstProfilePointGetsAReadout()
+        Dim dir = Dossier()
+        Dim f = Path.Combine(dir, "R050031.txt")
+        File.WriteAllLines(f, {"##NAMES=Quartz"}.Concat(Enumerable.Range(0, 100).Select(Function(k) (150 + 10 * k) & ", " & CInt(10 + 500 * Math.Exp(-((150 + 10 * k - 460) / 15) ^ 2)))).Concat({"##END="}))
+        Dim lu As New TORVATRO.RAMA
+        Assert.True(lu.Import_RRUFF_txt(f))
+        Dim fautes As New List(Of String)
+        Dim fenetre = Ouvre(lu, dir, fautes)
+        Dim graphe = CType(fenetre.Controls.Find("Chart1", True)(0), DataVisualization.Charting.Chart)
+        Dim premier = graphe.Series("Profile Intensity").Points(0)
+        graphe.HitTest(0, 0)
+        ' Just left of the first point, where no other point lies.
+        Dim x = CInt(graphe.ChartAreas(0).AxisX.ValueToPixelPosition(premier.XValue)) - 2
+        Dim y = CInt(graphe.ChartAreas(0).AxisY.ValueToPixelPosition(premier.YValues(0)))
+        GetType(Control).GetMethod("OnMouseMove", Any).Invoke(graphe, {New MouseEventArgs(MouseButtons.None, 0, x, y, 0)})
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.Equal("Prof. Point number: 1    ", CType(fenetre.GetType().GetProperty("ToolStripStatusLabel_Pixel", Any).GetValue(fenetre), ToolStripItem).Text)
+        fenetre.Close()
+        Directory.Delete(dir, True)
+    End Sub
+    ' --- end issue 48, Raman_Form.19 ---
 End Class
