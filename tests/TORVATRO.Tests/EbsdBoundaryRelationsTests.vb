@@ -100,4 +100,40 @@ Public Class EbsdBoundaryRelationsTests
             End Sub)
     End Sub
 
+    ' --- issue 48, CSL_Detection.6.vb: the type loop and the AXIS best match ---
+    ' Adds each relation for its phase, in order, with the axis tolerance given, runs "Do Map" in
+    ' AXIS mode and reads the length fractions (%) of the grid's first row.
+    Private Shared Function PartsCsl(dossier As String, tolerance As Integer, ParamArray types() As String) As Double()
+        Dim f = Fenetre(Carte(dossier), "Btn_CSL_Detect", "CSL_Detection")
+        CType(f.Controls.Find("NUD_AxeTolAng", True).Single(), NumericUpDown).Value = tolerance
+        For Each t In types
+            CType(f.Controls.Find("NUDPhase", True).Single(), NumericUpDown).Value = CInt(t.Split("|"c)(0))
+            CType(f.Controls.Find("CB_CSL", True).Single(), ComboBox).SelectedItem = t.Split("|"c)(1)
+        Next
+        CType(f.Controls.Find("RB_select_axis", True).Single(), RadioButton).Checked = True
+        CType(f.Controls.Find("btn_createmapideal", True).Single(), Button).PerformClick()
+        Dim grille = CType(f.Controls.Find("DataGridView1", True).Single(), DataGridView)
+        Return Enumerable.Range(0, types.Length).Select(Function(i) Math.Round(CDbl(grille.Rows(0).Cells(i).Value), 2)).ToArray()
+    End Function
+
+    ' A type of the fcc phase listed first does not hide the bcc phase's twin.
+    <Fact>
+    Public Sub CslTypeOfAnotherPhaseListedFirstLeavesTheTwinFound()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Assert.Equal({0, 42.86}, PartsCsl(dossier, 8, "1|5 - 36.86° / [100]", "2|3 - 60° / [111]"))
+            End Sub)
+    End Sub
+
+    ' With a 40 degree tolerance the twin (60 degrees about <111>) also fits Σ33c (59 degrees about
+    ' <110>, 35.3 degrees off); AXIS gives it to Σ3, whose axis is the nearer one.
+    <Fact>
+    Public Sub CslAxisModeGivesTheBoundaryToTheNearestAxis()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Assert.Equal({0, 42.86}, PartsCsl(dossier, 40, "2|33c - 59° / [110]", "2|3 - 60° / [111]"))
+            End Sub)
+    End Sub
+    ' --- end issue 48, CSL_Detection.6.vb ---
+
 End Class

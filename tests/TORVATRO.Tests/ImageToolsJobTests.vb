@@ -170,3 +170,21 @@ Partial Public Class ImageToolsJobTests
         Assert.True(New FileInfo(aChoisir).Length > 0)
     End Sub
 End Class
+
+' --- issue 48, DIC.vb: the trim window typed before an image is loaded ---
+Partial Public Class ImageToolsJobTests
+    ' With no image the width and height left beside X1 = 5 and Y1 = 5 are none: the window's
+    ' size boxes fall to 0 and no error is raised.
+    <Fact>
+    Public Sub Correlation_d_images_taille_du_cadre_avant_l_image()
+        Dim f = Ouvre("Btn_DIC_Click", "DIC")
+        Ctrl(Of NumericUpDown)(f, "NUD_trim_X1").Value = 5
+        Ctrl(Of NumericUpDown)(f, "NUD_trim_Y1").Value = 5
+        Ctrl(Of NumericUpDown)(f, "NUD_trim_X2").Value = 10
+        Ctrl(Of NumericUpDown)(f, "NUD_trim_Y2").Value = 10
+        Application.DoEvents()
+        PasDeFaute()
+        Assert.Equal({0D, 0D}, {Ctrl(Of NumericUpDown)(f, "NUD_trim_X2").Value, Ctrl(Of NumericUpDown)(f, "NUD_trim_Y2").Value})
+    End Sub
+End Class
+' --- end issue 48, DIC.vb ---

@@ -100,4 +100,45 @@ Public Class TextureToolsFaultsTests
         Assert.Equal({0.5, 0.866, 0.471}, r)
     End Sub
 
+    ' --- issue 48, COMPARE.3.vb: two coefficient sets of different ranks ---
+    ' The same coefficients saved twice, with odd ranks 7 and 5: the rank message alone, and no
+    ' correlation is computed or shown.
+    <Fact>
+    Public Sub CorrelationOfCoefficientSetsOfDifferentRanksStopsAtItsMessage()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Dim pvh = Path.Combine(dossier, "cube.pvh")
+                File.WriteAllText(pvh, "cube texture sample" & vbLf & "    8    1    4    2   12    0" & vbLf & " 1.0" & vbLf & "1.2" & vbLf & "0.4" & vbLf & "-0.2" & vbLf & "-0.8" & vbLf &
+                                  "0.3" & vbLf & "0.1" & vbLf & "-0.1" & vbLf & "0.9" & vbLf & "-0.2" & vbLf & "0.15" & vbLf & "0.05" & vbLf & "-0.05" & vbLf)
+                Dim programme = GetType(TORVATRO.ModulepublicDeclarations).Assembly
+                Dim hdf5 = programme.GetType("TORVATRO.TORVATRO_HDF5", True)
+                Dim fichiers As New Queue(Of String)
+                For Each impair In {7, 5}
+                    Dim lecteur As New TORVATRO.KU_Velvitec_File
+                    lecteur.Read_pvh(pvh)
+                    Dim odf = lecteur.Convert_to_CLMN()
+                    odf.lmaxi = impair
+                    Dim h5 = Path.Combine(dossier, "cube" & impair & ".h5atex")
+                    Dim fileId As Long = CLng(programme.GetType("TORVATRO.HDF5Compat", True).GetMethod("H5FCreateUTF8").Invoke(Nothing, {h5, 2UL, 0L, 0L}))
+                    hdf5.GetMethod("write_enetete_dans_H5atex").Invoke(Nothing, {fileId})
+                    hdf5.GetMethod("write_torvatro_hdf5_CLMN").Invoke(Nothing, {fileId, odf, -1})
+                    programme.GetType("TORVATRO.h5_function_viewer", True).GetMethod("H5_CloseAllObjects").Invoke(Nothing, {fileId})
+                    fichiers.Enqueue(h5)
+                Next
+                Dim dit As New List(Of String)
+                Ouvre("btn_tools_compare_Click", "COMPARE")
+                Dim indice = TextureToolsJobTests.Controle("COMPARE", "Label332").Text
+                Using t = OdfClmnJobTests.Repond(fichiers, dit)
+                    CType(TextureToolsJobTests.Controle("COMPARE", "btn_data1"), Button).PerformClick()
+                    CType(TextureToolsJobTests.Controle("COMPARE", "btn_data2"), Button).PerformClick()
+                    CType(TextureToolsJobTests.Controle("COMPARE", "Btn_Compare_Exe"), Button).PerformClick()
+                    Application.DoEvents()
+                End Using
+                Assert.Contains(dit, Function(s) s.Contains("ranks have to be equal"))
+                Assert.DoesNotContain(dit, Function(s) s.Contains("severe error"))
+                Assert.Equal(indice, TextureToolsJobTests.Controle("COMPARE", "Label332").Text)
+            End Sub)
+    End Sub
+    ' --- end issue 48, COMPARE.3.vb ---
+
 End Class
