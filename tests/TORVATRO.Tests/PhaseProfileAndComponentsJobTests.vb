@@ -123,4 +123,82 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
+    ' ---- Issue 48, mends of Components_EBSD.2, .5 and .8 (added cases) ----
+
+    ' The 40 x 30 map of Carte, opened as GossAndCubeComponentsGiveTheirAreaFractions does, with
+    ' columns 25 to 39 of a second phase (copper, cube orientation); the components window is shown.
+    Private Function FenetreSurDeuxPhases() As TORVATRO.Components_EBSD
+        Dim lignes As New List(Of String) From {"Channel Text File", "Prj" & vbTab & "test.cpr", "Author" & vbTab & "[Unknown]", "JobMode" & vbTab & "Grid",
+            "XCells" & vbTab & "40", "YCells" & vbTab & "30", "XStep" & vbTab & "1", "YStep" & vbTab & "1", "AcqE1" & vbTab & "0", "AcqE2" & vbTab & "0", "AcqE3" & vbTab & "0",
+            "Euler angles refer to Sample Coordinate system (CS0)!" & vbTab & "Mag" & vbTab & "100" & vbTab & "KV" & vbTab & "20",
+            "Phases" & vbTab & "2", "2.866;2.866;2.866" & vbTab & "90;90;90" & vbTab & "Iron bcc" & vbTab & "11" & vbTab & "229",
+            "3.615;3.615;3.615" & vbTab & "90;90;90" & vbTab & "Copper" & vbTab & "11" & vbTab & "225",
+            "Phase" & vbTab & "X" & vbTab & "Y" & vbTab & "Bands" & vbTab & "Error" & vbTab & "Euler1" & vbTab & "Euler2" & vbTab & "Euler3" & vbTab & "MAD" & vbTab & "BC" & vbTab & "BS"}
+        For y = 0 To 29
+            For x = 0 To 39
+                lignes.Add(String.Join(vbTab, If(x < 25, "1", "2"), x, y, "8", "0", If(x < 25, "0" & vbTab & "45" & vbTab & "0", "0" & vbTab & "0" & vbTab & "0"), "0.5", "150", "200"))
+            Next
+        Next
+        Dim ctf = Path.Combine(dossier, "deux.ctf")
+        File.WriteAllLines(ctf, lignes)
+        Dim import As New TORVATRO.EBSD_Imports
+        import.read_CTF_header(ctf, dossier, "deux___")
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dossier
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "deux__"
+        GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.TORVATRO_HDF5", True).GetMethod("Save_un_dataset_h5").Invoke(Nothing, {import.read_CTF_file_to_EBSD(ctf), False})
+        Dim main = GetType(TORVATRO.MAIN)
+        main.GetMethod("faislemask", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Runtime.Serialization.FormatterServices.GetUninitializedObject(main), Nothing)
+        Call New TORVATRO.MAIN().OPEN_H5TORVATRO_FILE(Path.Combine(dossier, "deux__.h5atex"))
+        Application.DoEvents()
+        Dim fenetre As New TORVATRO.Components_EBSD
+        fenetre.Show()
+        Application.DoEvents()
+        Return fenetre
+    End Function
+
+    <Fact>
+    Public Sub AComponentOfTheSecondPhaseListedLastLeavesTheFirstPhaseItsArea()
+        Dim fenetre = FenetreSurDeuxPhases()
+        Ctrl(Of TextBox)(fenetre, "TB_NAME").Text = "Go"
+        Ctrl(Of TextBox)(fenetre, "TB_P0").Text = "45"
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Ctrl(Of TextBox)(fenetre, "TB_NAME").Text = "Cu"
+        Ctrl(Of TextBox)(fenetre, "TB_P0").Text = "0"
+        Ctrl(Of NumericUpDown)(fenetre, "NUDPhase").Value = 2
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Ctrl(Of Button)(fenetre, "btn_createmapideal").PerformClick()
+        Dim table = Ctrl(Of DataGridView)(fenetre, "DataGridView1")
+        Assert.Equal(62.5F, CSng(table.Rows(0).Cells(0).Value), 3)
+        Assert.Equal(37.5F, CSng(table.Rows(0).Cells(1).Value), 3)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    <Fact>
+    Public Sub MillerIndicesWithPhi1Of180GiveTheirEulerAngles()
+        Dim fenetre = FenetreSurDeuxPhases()
+        ' (0 1 1)[-1 0 0] is phi1 = 180, PHI = 45, phi2 = 0.
+        Ctrl(Of RadioButton)(fenetre, "RB_Miller").Checked = True
+        For Each boite In {"TB_Mh:0", "TB_Mk:1", "TB_Ml:1", "TB_Mu:-1", "TB_Mv:0", "TB_Mw:0", "TB_NAME:G2"}
+            Ctrl(Of TextBox)(fenetre, boite.Split(":"c)(0)).Text = boite.Split(":"c)(1)
+        Next
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Assert.StartsWith("G2: [-1 0 0](0 1 1) (180, 45, 0) ", Ctrl(Of ListView)(fenetre, "ListView_compo_ebsd").Items(0).Text)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    <Fact>
+    Public Sub AUserFileWithAnEulerFibreListsItsAngleRanges()
+        Dim fenetre = FenetreSurDeuxPhases()
+        aSauver = Path.Combine(dossier, "fibre.dat")
+        File.WriteAllLines(aSauver, {"components", "1 components", "=====", "o", "Bf", "255 0 128 255", "1", "1", "5",
+            "10", "90", "0", "0", "1", "1", "1", "0", "0", "20", "90", "180", "10", "90", "0",
+            "True", "True", "False", "False", "False", "Triclinic"})
+        Ctrl(Of RadioButton)(fenetre, "RB_list").Checked = True
+        Ctrl(Of ComboBox)(fenetre, "CB_Components").SelectedItem = "User Defined"
+        Assert.Equal("Bf:  (10-20, 90-90, 0-180) 5 Ph. 1 Triclinic", Ctrl(Of ListView)(fenetre, "ListView_compo_ebsd").Items(0).Text)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' ---- end of issue 48 added cases ----
+
 End Class
