@@ -257,6 +257,7 @@ Public Class SELBEVEL_File
                         FileOpen(NF, Nom_Fichier, OpenMode.Input, OpenAccess.Read)
                         Exit Do
                     Catch ex As Exception
+                        Throw
                     End Try
                 Loop
                 '
@@ -289,7 +290,7 @@ Public Class SELBEVEL_File
                         num_cour = 0
                         Do
                             Input(NF, ttt)
-                            test_caract = Mid$(ttt, 1, 4)
+                            test_caract = Mid$(ttt, 1, 4).PadRight(4)
                             If (test_caract(0) <> "*") Or (test_caract(1) <> "K") Or (test_caract(2) <> "h") Or (test_caract(3) <> "i") Then
                                 Continue While
                             End If
@@ -376,6 +377,7 @@ Public Class SELBEVEL_File
                     FileOpen(NF, Nom_Fichier, OpenMode.Input, OpenAccess.Read)
                     Exit Do
                 Catch ex As Exception
+                    Throw
                 End Try
             Loop
             '
@@ -435,7 +437,7 @@ Public Class SELBEVEL_File
                     Do
                         'Reading the line header
                         Input(NF, ttt)
-                        test_caract = Mid$(ttt, 1, 4)
+                        test_caract = Mid$(ttt, 1, 4).PadRight(4)
                         If InStr(ttt, "*Khi") <= 0 Then Continue While
                         '
                         num_cour = num_cour + 1

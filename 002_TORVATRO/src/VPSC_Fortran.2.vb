@@ -81,6 +81,7 @@ Partial Public Class VPSC_Fortran
         VPSC_28 = New StreamWriter(mypath & "\vpsc\gamma_dot.dat")
         VPSC_30 = New StreamWriter(mypath & "\vpsc\stability.dat")
 
+        Try
         FileOpen(55, mypath & "\vpsc\Fichier_res.bin", OpenMode.Binary, OpenAccess.Write)
 
         Console.WriteLine("Visco-plastic self-consistent/Taylor model")
@@ -1974,7 +1975,9 @@ Partial Public Class VPSC_Fortran
         VPSC_23.Close()
         VPSC_27.Close()
         VPSC_28.Close()
+        Finally
         FileClose(55)
+        End Try
 
         Console.WriteLine("Job finished")
         Outputbox.AppendText("Job finished")

@@ -173,9 +173,9 @@ Partial Public Class VPSC_Interface
             vphi0(i) = trie(1)
             vphi2(i) = trie(2)
             volfrac(i) = trie(3)
-            If vphi1(i) < 0 Then vphi1(i) = vphi1(i) + 6.2832
-            If vphi0(i) < 0 Then vphi0(i) = vphi0(i) + 6.2832
-            If vphi2(i) < 0 Then vphi2(i) = vphi2(i) + 6.2832
+            If vphi1(i) < 0 Then vphi1(i) = vphi1(i) + 360
+            If vphi0(i) < 0 Then vphi0(i) = vphi0(i) + 360
+            If vphi2(i) < 0 Then vphi2(i) = vphi2(i) + 360
             ' Degrees to radians, e.g. 180 / 180 * PI = PI.
             vphi1(i) = (vphi1(i) / 180) * PI
             vphi0(i) = (vphi0(i) / 180) * PI

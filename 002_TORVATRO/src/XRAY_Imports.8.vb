@@ -70,7 +70,7 @@ Partial Public Class XRAY_Imports
                     FileOpen(FichierRaw, DataFileFullXray, OpenMode.Binary, OpenAccess.Read)
                     Exit While
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End While
 

@@ -15,13 +15,13 @@ Partial Public Class XRAY_Imports
         Try
             reponse = FreeFile()
 
-            ' Retries FileOpen with no limit and no delay until it succeeds.
+            ' A failed FileOpen is passed to the outer Catch, which reports it.
             Do While True
                 Try
                     FileOpen(reponse, DataFileFullXray, OpenMode.Input, OpenAccess.Read)
                     Exit Do
                 Catch ex As Exception
-
+                    Throw
                 End Try
             Loop
 
