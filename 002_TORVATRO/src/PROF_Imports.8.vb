@@ -382,6 +382,7 @@ Partial Public Class PROF_Imports
                     FileOpen(filenum, DataFileFullXray, OpenMode.Binary, OpenAccess.Read, OpenShare.Default)
                     Exit Do
                 Catch ex As Exception
+                    Throw
                 End Try
             Loop
 

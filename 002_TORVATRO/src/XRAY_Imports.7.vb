@@ -44,14 +44,13 @@ Partial Public Class XRAY_Imports
                 Dim Num_file As Integer
                 Num_file = FreeFile()
                 i = 0
-                ' Retries the open until it succeeds. Any exception from FileOpen is ignored and
-                ' the open is tried again.
+                ' A failed FileOpen is passed to the outer Catch, which reports it.
                 Do
                     Try
                         FileOpen(Num_file, DataFileFullXray, OpenMode.Input, OpenAccess.Read)
                         Exit Do
                     Catch ex As Exception
-
+                        Throw
                     End Try
                 Loop
                 Dim Id1, Id2 As String
