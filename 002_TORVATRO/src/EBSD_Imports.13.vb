@@ -590,8 +590,7 @@ Partial Public Class EBSD_Imports
     ''' <summary>
     ''' Reads the number that directly follows the first case-sensitive occurrence of code. Only
     ''' digits, '-' and '.' are taken. For chaine "Step=0.25;" and code "Step=", the result is 0.25.
-    ''' If code is absent, the result is -9999. If code is followed by no digit, the empty block
-    ''' makes CSng throw.
+    ''' If code is absent, or is followed by no digit, the result is -9999.
     ''' </summary>
     Private Function Extract_Single_Texte(ByRef chaine As String, ByRef code As String) As Single
         Const filler As String = " "
@@ -623,7 +622,11 @@ Partial Public Class EBSD_Imports
                 pos_code_fin += 1
             Next
             bloc = Mid(chaine, pos_code_deb + len_code, pos_code_fin)
-            Extract_Single_Texte = CSng(bloc)
+            If pos_code_fin > 0 Then
+                Extract_Single_Texte = CSng(bloc)
+            Else
+                Extract_Single_Texte = -9999
+            End If
         Else
             Extract_Single_Texte = -9999
         End If
@@ -664,7 +667,11 @@ Partial Public Class EBSD_Imports
                 pos_code_fin += 1
             Next
             bloc = Mid(chaine, pos_code_deb + len_code, pos_code_fin)
-            Extract_Integer_Texte = CSng(bloc)
+            If pos_code_fin > 0 Then
+                Extract_Integer_Texte = CSng(bloc)
+            Else
+                Extract_Integer_Texte = -9999
+            End If
         Else
             Extract_Integer_Texte = -9999
         End If

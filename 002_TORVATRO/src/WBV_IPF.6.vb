@@ -95,7 +95,7 @@ Partial Public Class WBV_IPF
             For gg = -maxindice To maxindice
                 For ff = -maxindice To maxindice
                     For hh = -maxindice To maxindice
-                        If gg = 0 And ff = 0 And hh = 0 Then Exit For
+                        If gg = 0 And ff = 0 And hh = 0 Then Continue For
                         cc = cc + 1
                         tabh(cc) = gg
                         tabg(cc) = ff
@@ -106,7 +106,7 @@ Partial Public Class WBV_IPF
             ' Trims the tables to the cc + 1 triples actually stored.
             ReDim Preserve tabh(cc), tabg(cc), tabf(cc)
 
-            For indice = 0 To cc - 1
+            For indice = 0 To cc
                 colonne = Int(indice Mod lo_EBSD.NbpixX)
                 ligne = Int(indice / lo_EBSD.NbpixX)
                 lambda = tabh(indice)

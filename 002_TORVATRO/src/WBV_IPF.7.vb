@@ -146,7 +146,7 @@ Partial Public Class WBV_IPF
                 For yp = -maxindice To maxindice
                     For zp = -maxindice To maxindice
 
-                        If xp = 0 And yp = 0 And zp = 0 Then Exit For
+                        If xp = 0 And yp = 0 And zp = 0 Then Continue For
 
                         ' compteur starts at -1 so the first stored triple lands at index 0. After
                         ' the loops it holds the index of the last stored triple, not the number
@@ -169,7 +169,7 @@ Partial Public Class WBV_IPF
             Dim X_novap, Y_novap, Z_novap, TWU, TVU, UCOS, VCOS, WSIN As Single
             ' Triples are drawn in generation order, starting from (-maxindice, -maxindice,
             ' -maxindice). A later dot at the same spot paints over an earlier one.
-            For i = 0 To compteur - 1
+            For i = 0 To compteur
                 'détermination du lingot cubique du plan {hkl} definit par ses indices de miller (H,K,L)
                 If EBSD_Interface.RB_x_in_a.Checked = True Then
                     ' Turns hexagonal indices into a Cartesian vector. With x along a, (1,0,0)

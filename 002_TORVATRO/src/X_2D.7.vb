@@ -232,16 +232,20 @@ Partial Public Class X_2D
         Long_s = Len(chaine)
         Long_code = Len(code)
         k = chaine.IndexOf(code) + 1
-        If k > 1 Then
+        If k > 0 Then
             longval = 0
             For i As Long = k + Long_code To Long_s
                 ch = Asc(Mid$(chaine, i, 1))
                 ' Only digits, '-' and '.' are read, so "5e-05" gives 5. If no such character
-                ' follows code, the conversion throws.
+                ' follows code, Val_Defaut is returned.
                 If Not ((ch > 47 And ch < 58) Or ch = 45 Or ch = 46) Then Exit For
                 longval = longval + 1
             Next i
-            Extract_Single_CBF_Header = CSng(Mid$(chaine, k + Long_code, longval))
+            If longval > 0 Then
+                Extract_Single_CBF_Header = CSng(Mid$(chaine, k + Long_code, longval))
+            Else
+                Extract_Single_CBF_Header = Val_Defaut
+            End If
         Else
             Extract_Single_CBF_Header = Val_Defaut
         End If
