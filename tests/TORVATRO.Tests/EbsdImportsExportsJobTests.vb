@@ -364,4 +364,36 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' ---- Issue 48, the same fault in EBSD_Imports.13.vb (Extract_Single_Texte / Extract_Integer_Texte) ----
+    ' The .cpr of CprCrcMapIsReadIntoAnEbsdMap with its coverage left empty ("Coverage="): the
+    ' header is still read, and the map with it.
+    <Fact>
+    Public Sub CprWithAnEmptyCoverageIsStillRead()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim cpr = IO.Path.Combine(dir, "grains.cpr")
+            File.WriteAllLines(cpr, {"[General]", "Version=5.0", "JobMode=RegularGrid", "[Job]", "NoOfPoints=12", "xCells=4", "yCells=3", "GridDistX=1", "GridDistY=1",
+                "Coverage=", "Magnification=100", "kV=20", "TiltAngle=70", "TiltAxis=0", "[Acquisition Surface]", "Euler1=0", "Euler2=0", "Euler3=0",
+                "[Fields]", "Count=9", "Field1=3", "Field2=4", "Field3=5", "Field4=6", "Field5=7", "Field6=8", "Field7=10", "Field8=11", "Field9=12",
+                "[Phases]", "Count=1", "[Phase1]", "StructureName=Iron bcc", "a=2.866", "b=2.866", "c=2.866", "alpha=90", "beta=90", "gamma=90", "LaueGroup=11", "SpaceGroup=229"})
+            Using w As New BinaryWriter(File.Create(IO.Path.Combine(dir, "grains.crc")))
+                For i = 0 To 11
+                    w.Write(CByte(1)) : w.Write(0.1F) : w.Write(0.2F) : w.Write(0.3F)
+                    w.Write(0.5F) : w.Write(CByte(100 + i)) : w.Write(CByte(200)) : w.Write(CByte(0)) : w.Write(CByte(0)) : w.Write(0.0F)
+                Next
+            End Using
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = cpr
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CPR_header(cpr, dir, "grains__")
+            Dim map As TORVATRO.EBSD = import.read_CRC_file_to_EBSD(cpr)
+            Assert.Equal(4, map.NbpixX)
+            Assert.Equal(111.0F, map.BC(3, 2))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+    ' ---- end of issue 48 block (EBSD_Imports.13.vb) ----
+
 End Class

@@ -201,4 +201,26 @@ Public Class PhaseProfileAndComponentsJobTests
 
     ' ---- end of issue 48 added cases ----
 
+    ' ---- Issue 48, the same fault in Components_EBSD.8.vb (Miller fibre angle) ----
+    ' The copper pixels of FenetreSurDeuxPhases have the cube orientation, so their [0 2 3]
+    ' direction lies on the sample axis [0 2 3]: a direction fibre [0 2 3] // [0 2 3] of copper
+    ' holds them all, 37.5 % of the map.
+    <Fact>
+    Public Sub ADirectionFibreHoldsThePixelsWhoseDirectionLiesOnItsAxis()
+        Dim fenetre = FenetreSurDeuxPhases()
+        Ctrl(Of CheckBox)(fenetre, "CB_fibre").Checked = True
+        Ctrl(Of RadioButton)(fenetre, "RB_Miller").Checked = True
+        Ctrl(Of RadioButton)(fenetre, "RB_mil_fibre_direction").Checked = True
+        Ctrl(Of RadioButton)(fenetre, "RB_parallele").Checked = True
+        Ctrl(Of NumericUpDown)(fenetre, "NUDPhase").Value = 2
+        For Each boite In {"TB_NAME:F", "TB_hu_fibre:0", "TB_kv_fibre:2", "TB_lw_fibre:3", "TB_SA_X:0", "TB_SA_Y:2", "TB_SA_Z:3"}
+            Ctrl(Of TextBox)(fenetre, boite.Split(":"c)(0)).Text = boite.Split(":"c)(1)
+        Next
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Ctrl(Of Button)(fenetre, "btn_createmapideal").PerformClick()
+        Assert.Equal(37.5F, CSng(Ctrl(Of DataGridView)(fenetre, "DataGridView1").Rows(0).Cells(0).Value), 3)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+    ' ---- end of issue 48 block (Components_EBSD.8.vb) ----
+
 End Class
