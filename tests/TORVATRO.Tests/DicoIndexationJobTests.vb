@@ -17,52 +17,13 @@ Public Class DicoIndexationJobTests
 
     <Fact>
     Public Sub PatternOfAMapPointIsIndexedWithTheDictionary()
-        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
-        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 200).ToArray()
-        ' A 2 x 1 map opened from dir/map.h5atex, with one 160 x 120 8-bit pattern per point in the
-        ' map.kiku.torvatro file next to it, laid out as Read_kiku2 reads it.
-        Dim carte As New TORVATRO.EBSD With {.NbpixX = 2, .NbpixY = 1, .nbpix = 2, .stepX = 1, .stepY = 1, .Tension = 20, .TiltAngle = 70, .Pattern_Width = 160, .Pattern_Height = 120}
-        carte.Phi1 = New Single(1, 0) {} : carte.Phi0 = New Single(1, 0) {} : carte.Phi2 = New Single(1, 0) {}
-        carte.DD = New Single(,) {{0.6}, {0.6}} : carte.PCX = New Single(,) {{0.5}, {0.5}} : carte.PCY = New Single(,) {{0.5}, {0.5}}
-        TORVATRO.ModulepublicDeclarations.lo_EBSD = carte
-        TORVATRO.ModulepublicDeclarations.map_BC = New TORVATRO.MAP With {.limage = New Drawing.Bitmap(2, 1)}
         Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(dir)
-        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
-        TORVATRO.ModulepublicDeclarations.H5TORVATRO_File_Info = TORVATRO.MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(Path.Combine(dir, "map.h5atex"), 7)
-        Dim kiku = Path.Combine(dir, "map.kiku.torvatro")
         Dim cliches(2 * 160 * 120 - 1) As Byte
-        Dim ecrit = Sub()
-                        Using w As New BinaryWriter(New FileStream(kiku, FileMode.Create, FileAccess.Write, FileShare.ReadWrite))
-                            w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & "CODE_TORVATRO_DEB KIKU"))
-                            w.Write(0.0F) ' code 0: the patterns of any map
-                            w.Write(Text.Encoding.ASCII.GetBytes("OXFORDEBSD__"))
-                            For Each v In {160, 120, 1, 2, 2, 1, 2} ' width, height, bytes per pixel, count, map of pattern numbers
-                                w.Write(v)
-                            Next
-                            w.Write(82L) ' where the first pattern starts
-                            w.Write(cliches)
-                        End Using
-                    End Sub
-        ecrit()
-        Using principal As New TORVATRO.MAIN
-            ' What Load does first; without the patterns it would wait on its message.
-            principal.check_if_kiku_H5()
-            Assert.True(TORVATRO.ModulepublicDeclarations.flagkiku)
-            Appelle(principal, "lbl_version_licence_Click", principal, EventArgs.Empty)
-        End Using
-        Dim f = Windows.Forms.Application.OpenForms.OfType(Of TORVATRO.Dico_Indexation).Single()
+        Dim f = OuvreDico(dir)
         Try
-            ' phases_test, the phase chooser, hosts WPF and cannot open under Mono: its phase goes in
-            ' as btn_add_phase_Click puts it, one grid column (rows 3-5: d_hkl, F limits, max index).
-            Dim phase As TORVATRO.Structure_Phase = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml").Invoke(Nothing, {TORVATRO.ModulepublicDeclarations.mypath & "\phases\TORVATRO_Fe_alpha.xml", 3})
-            phase.Motif = TORVATRO.ModulepublicDeclarations.les_spaces_groupes(phase.Spatial_Grp - 1).Motif
-            Dim grille As Windows.Forms.DataGridView = Membre(f, "DGW_Indexation_Phases")
-            grille.ColumnCount = 1 : grille.RowCount = 12
-            grille.Rows(3).Cells(0).Value = 0.9 : grille.Rows(4).Cells(0).Value = 0.05 : grille.Rows(5).Cells(0).Value = 2
-            f.GetType().GetField("les_phases", Tous).SetValue(f, New TORVATRO.Structure_Phase() {phase})
-            TORVATRO.Declaration_indexation.NbPhases = 1
-            Appelle(f, "actualise_phase_famille")
+            Assert.True(TORVATRO.ModulepublicDeclarations.flagkiku)
+            MetLesPhases(f, {"TORVATRO_Fe_alpha.xml"}, {2})
             Dim reflecteurs As Windows.Forms.TreeView = Membre(f, "TreeView_reflectors")
             Assert.True(reflecteurs.Nodes(0).Nodes.Cast(Of Windows.Forms.TreeNode).Any(Function(n) n.Checked))
 
@@ -82,7 +43,7 @@ Public Class DicoIndexationJobTests
                     Next
                 Next
             Next
-            ecrit()
+            EcritKiku(dir, cliches)
             Appelle(f, "btn_index_point_Click", f, EventArgs.Empty)
             Dim trouve = Function(nom As String) CInt(CDec(CType(Membre(f, nom), Windows.Forms.NumericUpDown).Value) / 10)
             ' The orientation found (or a symmetric one) puts its zone axes on the same squares.
@@ -92,16 +53,14 @@ Public Class DicoIndexationJobTests
             Dim sim As Drawing.Bitmap = CType(Membre(f, "PB_pattern_sim"), Windows.Forms.PictureBox).Image
             Assert.True(Enumerable.Range(0, sim.Width).Any(Function(x) sim.GetPixel(x, sim.Height \ 2).A > 0))
         Finally
-            f.Close()
-            FileClose(66)
-            TORVATRO.ModulepublicDeclarations.flagkiku = False
-            Directory.Delete(dir, True)
+            FermeDico(f, dir)
         End Try
     End Sub
 
     ' ---- Issue 48 (Dico_Indexation.4, .5 and .8 mends): phases, reflector families and dictionary ----
 
-    ' The window as the test above opens it, on a 2 x 1 map with blank 160 x 120 patterns.
+    ' A 2 x 1 map opened from dir/map.h5atex, with one 160 x 120 8-bit pattern per point in the
+    ' map.kiku.torvatro file next to it (blank at first), and the window opened on it from MAIN.
     Private Shared Function OuvreDico(dir As String) As TORVATRO.Dico_Indexation
         TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
         TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 200).ToArray()
@@ -112,25 +71,32 @@ Public Class DicoIndexationJobTests
         TORVATRO.ModulepublicDeclarations.map_BC = New TORVATRO.MAP With {.limage = New Drawing.Bitmap(2, 1)}
         TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
         TORVATRO.ModulepublicDeclarations.H5TORVATRO_File_Info = TORVATRO.MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(Path.Combine(dir, "map.h5atex"), 7)
-        Using w As New BinaryWriter(New FileStream(Path.Combine(dir, "map.kiku.torvatro"), FileMode.Create, FileAccess.Write, FileShare.ReadWrite))
-            w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & "CODE_TORVATRO_DEB KIKU"))
-            w.Write(0.0F)
-            w.Write(Text.Encoding.ASCII.GetBytes("OXFORDEBSD__"))
-            For Each v In {160, 120, 1, 2, 2, 1, 2}
-                w.Write(v)
-            Next
-            w.Write(82L)
-            w.Write(New Byte(2 * 160 * 120 - 1) {})
-        End Using
+        EcritKiku(dir, New Byte(2 * 160 * 120 - 1) {})
         Using principal As New TORVATRO.MAIN
+            ' What Load does first; without the patterns it would wait on its message.
             principal.check_if_kiku_H5()
             Appelle(principal, "lbl_version_licence_Click", principal, EventArgs.Empty)
         End Using
         Return Windows.Forms.Application.OpenForms.OfType(Of TORVATRO.Dico_Indexation).Single()
     End Function
 
-    ' The phases go in as btn_add_phase_Click puts them: one grid column each, with the d_hkl and
-    ' F limits 0.9 and 0.05 and the given maximum index; the families and the tree are then made.
+    ' The patterns file laid out as Read_kiku2 reads it.
+    Private Shared Sub EcritKiku(dir As String, cliches As Byte())
+        Using w As New BinaryWriter(New FileStream(Path.Combine(dir, "map.kiku.torvatro"), FileMode.Create, FileAccess.Write, FileShare.ReadWrite))
+            w.Write(Text.Encoding.ASCII.GetBytes("ATEXFILE" & "CODE_TORVATRO_DEB KIKU"))
+            w.Write(0.0F) ' code 0: the patterns of any map
+            w.Write(Text.Encoding.ASCII.GetBytes("OXFORDEBSD__"))
+            For Each v In {160, 120, 1, 2, 2, 1, 2} ' width, height, bytes per pixel, count, map of pattern numbers
+                w.Write(v)
+            Next
+            w.Write(82L) ' where the first pattern starts
+            w.Write(cliches)
+        End Using
+    End Sub
+
+    ' phases_test, the phase chooser, hosts WPF and cannot open under Mono: the phases go in as
+    ' btn_add_phase_Click puts them, one grid column each, with the d_hkl and F limits 0.9 and
+    ' 0.05 and the given maximum index; the families and the tree are then made.
     Private Shared Sub MetLesPhases(f As TORVATRO.Dico_Indexation, fichiers As String(), indices As Integer())
         Dim lire = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml")
         Dim phases(fichiers.Length - 1) As TORVATRO.Structure_Phase
