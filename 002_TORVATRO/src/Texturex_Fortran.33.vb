@@ -135,7 +135,7 @@ Partial Friend Class Texturex_Fortran
             For L = lmin To Lmax Step INCR
                 LEND = L / 2 - 1
                 LENH = 4
-                M = L / 4 + 1
+                M = L \ 4 + 1
                 For N = 1 To LENH Step 1 '1 To 4
                     Dummy_txt = "    L = " & L.ToString & "  mu = " & N.ToString
                     For IQ = 1 To M Step 1
@@ -302,34 +302,34 @@ Partial Friend Class Texturex_Fortran
                 IHKL(2) = IHKL(2) * cstar
 
             Case "Monoclinic"  ' * uy' is parallel to uy ; uz' is parallel to uz
-                UX0 = IHKL(1)
-                UY0 = IHKL(2)
-                UZ0 = IHKL(3)
-                IHKL(1) = UX0 / a
-                IHKL(2) = UY0 / b
-                IHKL(3) = UX0 / a / Math.Tan(beta) + UZ0 / c
+                UX0 = IHKL(0)
+                UY0 = IHKL(1)
+                UZ0 = IHKL(2)
+                IHKL(0) = UX0 / a
+                IHKL(1) = UY0 / b
+                IHKL(2) = UX0 / a / Math.Tan(beta) + UZ0 / c
             Case "Orthorhombic" 'crystal=orthorhombic & (sisposizione)$ <> "cab" ' * the direction     2      1.     3
                 ' * is in the same system (xx', yb, zc)
                 ' *     C'EST ACTUELLEMENT le CAS POUR LE Zinc ORTHORHOMBIQUE ( a > c > b)
 
-                IHKL(1) = IHKL(1) / a
-                IHKL(2) = IHKL(2) / b
-                IHKL(3) = IHKL(3) / c
+                IHKL(0) = IHKL(0) / a
+                IHKL(1) = IHKL(1) / b
+                IHKL(2) = IHKL(2) / c
             Case "Tetragonal" 'Crystal = Tetra & (sisposizione$ <> "cab") ' comme orthorhombique
                 ' * in general a and b are interchanged
-                IHKL(1) = IHKL(1) / a
-                IHKL(2) = IHKL(2) / b
-                IHKL(3) = IHKL(3) / c
+                IHKL(0) = IHKL(0) / a
+                IHKL(1) = IHKL(1) / b
+                IHKL(2) = IHKL(2) / c
             Case "Trigonal" 'crystal$="Trigonal" & (sisposizione$ <> "cab")
                 cosgamma = Math.Acos((Math.Cos(gamma) * Math.Cos(gamma) - Math.Cos(gamma)) /
                    Math.Sin(gamma) / Math.Sin(gamma))
                 astar = 1 / a / Math.Sin(gamma) / Math.Sin(cosgamma)
-                UX0 = IHKL(1)
-                UY0 = IHKL(2)
-                UZ0 = IHKL(3)
+                UX0 = IHKL(0)
+                UY0 = IHKL(1)
+                UZ0 = IHKL(2)
                 IHKL(0) = UX0 / a
                 IHKL(1) = -UX0 / a / Math.Tan(gamma) + UY0 / b / Math.Sin(gamma)
-                IHKL(2) = astar * ((IHKL(1) + UY0) * Math.Cos(cosgamma) + UZ0)
+                IHKL(2) = astar * ((UX0 + UY0) * Math.Cos(cosgamma) + UZ0)
 
 
             Case "Hexagonal"
@@ -371,11 +371,11 @@ Partial Friend Class Texturex_Fortran
         xfi = Math.Acos(g(2, 2))
 
         Dim sinfi = Math.Sin(xfi)
-        ' Near xfi = 0, sinfi is close to zero, so the division is avoided. xfi2 is fixed at 0 and
+        ' Near xfi = 0 or pi, sinfi is close to zero, so the division is avoided. xfi2 is fixed at 0 and
         ' the whole rotation goes into xfi1.
-        If (g(2, 2) > 0.99999) Then
+        If (Math.Abs(g(2, 2)) > 0.99999) Then
             xfi2 = 0.0
-            xfi1 = Math.Atan2(-g(0, 1), g(0, 0))
+            xfi1 = Math.Atan2(g(0, 1), g(0, 0))
         Else
             xfi1 = Math.Atan2(g(2, 0) / sinfi, -g(2, 1) / sinfi)
             xfi2 = Math.Atan2(g(0, 2) / sinfi, g(1, 2) / sinfi)
