@@ -1036,7 +1036,7 @@ Partial Friend Class Texturex_Fortran
                                 '
                             Case "F", "f"
                                 '
-                                IMP.WriteLine("          fibre Miller: " + Composante_Fract_Vol(I, IW).ToString() + ", " + Composante_Fract_Vol(I, IW).ToString() + ", " + Composante_Fract_Vol(I, IW).ToString() + ", " + Composante_Fract_Vol(I, 1).ToString() + ", " + Composante_Fract_Vol(I, 2).ToString() + ", " + Composante_Fract_Vol(I, 3).ToString() + ", " + Composante_Fract_Vol(I, 7).ToString())
+                                IMP.WriteLine("          fibre Miller: " + Composante_Fract_Vol(I, 4).ToString() + ", " + Composante_Fract_Vol(I, 5).ToString() + ", " + Composante_Fract_Vol(I, 6).ToString() + ", " + Composante_Fract_Vol(I, 1).ToString() + ", " + Composante_Fract_Vol(I, 2).ToString() + ", " + Composante_Fract_Vol(I, 3).ToString() + ", " + Composante_Fract_Vol(I, 7).ToString())
                                 '
                             Case "E", "e"
                                 '
