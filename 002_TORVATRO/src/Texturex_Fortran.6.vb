@@ -161,10 +161,9 @@ Partial Friend Class Texturex_Fortran
             lmin = 2
             MulZ = 2
 
-            nbsym(I0) = 4
+            nbsym(I0) = 8
 
-            ' Only the first 4 operators of asym4 and quat_ortho are copied, while xKc is set to
-            ' 8.
+            ' The first 8 operators of asym4 and quat_ortho are copied, matching xKc.
             xKc = 8
             If Phi1_limite < 0 And Phi_limite < 0 And Phi2_limite < 0 Then
                 Phi1_limite = Abs(Phi1_limite)
@@ -230,8 +229,10 @@ Partial Friend Class Texturex_Fortran
 
         'Symétrie Reduce
         If la_Phase.SystemCrist = "Triclinic" Then
-            ' TSym, Symm_Cristal and Angle_Deso_Max are not set for this system, so they keep
-            ' their previous values.
+            TSym = "TRIC"
+
+            Symm_Cristal = TSym
+            Angle_Deso_Max = CSng(180)
             lmin = 2
             MulZ = 1
 
