@@ -39,7 +39,7 @@ Friend Partial Class Texturex_Fortran
                         ' index up to Lmaxp + 1; for example, Lmaxp = 22 needs 23.
                         For m = 1 To l + 1 'because m starts with zero in Fortran
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                 End If
                                 ' Imaginary parts are cleared for every row and column, whatever
@@ -72,7 +72,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                 Else
                                     Coef_CI(l, n, m) = zero_d
@@ -88,7 +88,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                     ' MONZ clears the real and imaginary parts together.
                                     Coef_CI(l, n, m) = zero_d
@@ -132,7 +132,7 @@ Friend Partial Class Texturex_Fortran
                         mc = Int(l / MulZ) + 1
                         For m = 1 To l + 1
                             For n = 1 To mc
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                 End If
                                 Coef_CI(l, n, m) = zero_d
@@ -160,7 +160,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
 
 
                                     Coef_C(l, n, m) = zero_d
@@ -179,7 +179,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                     Coef_CI(l, n, m) = zero_d
                                 End If
@@ -223,7 +223,7 @@ Friend Partial Class Texturex_Fortran
                         mc = Int(l / MulZ) + 1
                         For m = 1 To l + 1
                             For n = 1 To mc
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                 End If
                                 Coef_CI(l, n, m) = zero_d
@@ -251,7 +251,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
 
 
                                     Coef_C(l, n, m) = zero_d
@@ -270,7 +270,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                     Coef_CI(l, n, m) = zero_d
                                 End If
@@ -301,7 +301,7 @@ Friend Partial Class Texturex_Fortran
                         mc = Int(l / MulZ) + 1
                         For m = 1 To l + 1
                             For n = 1 To mc
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                 End If
                                 Coef_CI(l, n, m) = zero_d
@@ -329,7 +329,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
 
 
                                     Coef_C(l, n, m) = zero_d
@@ -348,7 +348,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                     Coef_CI(l, n, m) = zero_d
                                 End If
@@ -387,7 +387,7 @@ Friend Partial Class Texturex_Fortran
                         mc = Int(l / MulZ) + 1
                         For m = 1 To l + 1
                             For n = 1 To mc
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                 End If
                                 Coef_CI(l, n, m) = zero_d
@@ -415,7 +415,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
 
 
                                     Coef_C(l, n, m) = zero_d
@@ -434,7 +434,7 @@ Friend Partial Class Texturex_Fortran
                     For l = lmin To Lmaxp Step 2
                         For m = 1 To l + 1
                             For n = 1 To MdL(l)
-                                If m / 2.0 * 2.0 = m Then
+                                If (m \ 2) * 2 = m Then
                                     Coef_C(l, n, m) = zero_d
                                     Coef_CI(l, n, m) = zero_d
                                 End If
