@@ -53,10 +53,10 @@ Partial Friend Class Texturex_Fortran
                         Fdp_Exp_GR(dp, couronne, Figure) = sum_angle
                         Fdp_Exp_GR(CInt(Nb_Case_Exp / 2 - dp + 1), couronne, Figure) = sum_angle
                     Next
-                    For dp = CInt(Nb_Case_Exp / 2) To CInt(3 * Nb_Case_Exp / 4)
-                        sum_angle = (Fdp_Exp_GR(dp, couronne, Figure) + Fdp_Exp_GR(CInt(Nb_Case_Exp - dp + Nb_Case_Exp / 2), couronne, Figure)) / 2.0
+                    For dp = CInt(Nb_Case_Exp / 2 + 1) To CInt(3 * Nb_Case_Exp / 4)
+                        sum_angle = (Fdp_Exp_GR(dp, couronne, Figure) + Fdp_Exp_GR(CInt(Nb_Case_Exp - dp + Nb_Case_Exp / 2 + 1), couronne, Figure)) / 2.0
                         Fdp_Exp_GR(dp, couronne, Figure) = sum_angle
-                        Fdp_Exp_GR(CInt(Nb_Case_Exp - dp + Nb_Case_Exp / 2), couronne, Figure) = sum_angle
+                        Fdp_Exp_GR(CInt(Nb_Case_Exp - dp + Nb_Case_Exp / 2 + 1), couronne, Figure) = sum_angle
                     Next
 
                 Next
@@ -252,7 +252,7 @@ Partial Friend Class Texturex_Fortran
                     Else
                         couronne = couronne + 1
                         Fdp_Exp(couronne, Figure) = tampon1FDP(dp, Figure)
-                        Azimuth_Exp(couronne, Figure) = Deux_pi - tampon1Azimuth(dp, Figure)
+                        Azimuth_Exp(couronne, Figure) = Deux_pi + Math.PI - tampon1Azimuth(dp, Figure)
                         Decli_Exp(couronne, Figure) = tampon1Decli(dp, Figure)
                         Pas_Decli_Exp(couronne, Figure) = tampon2Decli(dp, Figure)
                         Pas_Azimuth_Exp(couronne, Figure) = tampon2Azimuth(dp, Figure) / 2.0
