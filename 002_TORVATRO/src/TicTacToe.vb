@@ -211,6 +211,7 @@ Public Class TicTacToe
         End If
 
         If list_legalmoves.Count = 0 Then
+            best_move.Score = TIE
             For j = 0 To 2
                 For i = 0 To 2
                     If Board(j, i).owner = Nothing Then
@@ -616,7 +617,7 @@ Public Class TicTacToe
     ''' </summary>
     Private Sub actualisecase(ByVal lacasePB As PictureBox, ByVal numcase As Integer)
         Dim lacase As Board
-        If lacasePB.BackgroundImage Is Nothing Then
+        If lacasePB.BackgroundImage Is Nothing And Game_Ended = False Then
 
             If lacasePB.BackgroundImage Is Nothing Then
                 lacase.owner = Nothing
@@ -712,9 +713,8 @@ Public Class TicTacToe
                     Check_Board(False, False)
 
                 End If
-                ' Game_Ended only gates the computer's reply inside this click, so it is reset for
-                ' the next click. Turn goes back to the user's name for the next human move.
-                Game_Ended = False
+                ' Game_Ended stays set after a win or tie until nouvelle_partie clears it, so later
+                ' clicks are ignored. Turn goes back to the user's name for the next human move.
                 Turn = NomUTILISATEUR
             End If
 
@@ -724,11 +724,12 @@ Public Class TicTacToe
 
     ''' <summary>
     ''' Clears owners and pictures together, using the same (column, row) to Case_n layout.
-    ''' Label_victoire, Game_Ended and Turn are not touched.
+    ''' Game_Ended is cleared; Label_victoire and Turn are not touched.
     ''' </summary>
     Private Sub nouvelle_partie()
 
         label_Joueur.Visible = False
+        Game_Ended = False
 
         For j = 0 To 2
             For i = 0 To 2
