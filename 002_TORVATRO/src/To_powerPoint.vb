@@ -38,7 +38,7 @@ Module To_powerpoint
                 Dim scale As Single = Math.Min(ratioX, ratioY)
 
                 ' Resize image to fill the slide
-                img.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoTrue
+                img.LockAspectRatio = Microsoft.Office.Core.MsoTriState.msoFalse
                 img.Width *= scale
                 img.Height *= scale
 
