@@ -85,6 +85,8 @@ Module Trace_une_maille_en_3D
     ''' </summary>
     Dim PP(11) As Point3D
 
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
+
     ''' <summary>
     ''' Everything is rebuilt from fresh groups, so children from the previous phase do not pile up.
     ''' The order matters: init_tole sets X_tole before the axes and scale factors use it; titi
@@ -438,12 +440,11 @@ Module Trace_une_maille_en_3D
                         Exit For
                     End If
                 Next
-                ' When a site is not matched, the routine stops after the message. The rows for
-                ' this and every later atom type keep the zeros from the ReDim, and so do their
-                ' Atoms_Selected entries.
+                ' When a site is not matched, this atom type is skipped after the message. Its
+                ' row keeps the zeros from the ReDim, and later atom types are still processed.
                 If Nb_var < 0 Then
                     MsgBox("Wyckoff notation not found!")
-                    Exit Sub
+                    Continue For
                 End If
                 ' The table's multiplicity replaces the stored value. It sets how many operators
                 ' the loop below applies to each listed position.
@@ -776,9 +777,9 @@ Module Trace_une_maille_en_3D
                 Case "0.8333", "0.83333"
                     mm(i, 3) = 0.83333
                 Case "0+0.3333"
-                    mm(i, 3) = 0.8333
+                    mm(i, 3) = 0.3333
                 Case "0+0.6666"
-                    mm(i, 3) = 0.1666
+                    mm(i, 3) = 0.6666
                 Case "0.25+0.3333"
                     mm(i, 3) = 0.58333
                 Case "0.25+0.6666"
@@ -786,11 +787,11 @@ Module Trace_une_maille_en_3D
                 Case "0.5+0.3333"
                     mm(i, 3) = 0.8333
                 Case "0.5+0.6666"
-                    mm(i, 3) = 0.41666
+                    mm(i, 3) = 0.1666
                 Case "0.75+0.3333"
                     mm(i, 3) = 0.08333
                 Case "0.75+0.6666"
-                    mm(i, 3) = 0.1666
+                    mm(i, 3) = 0.41666
                 ' For an unknown token, the row stays all zero after the message, so that
                 ' coordinate of every result is 0.
                 Case Else
@@ -912,9 +913,15 @@ Module Trace_une_maille_en_3D
                 ' unblended. All spheres of the type share this one material object.
                 Dim G = System.Drawing.Graphics.FromImage(img)
                 G.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.HighQuality
-                G.FillRectangle(New System.Drawing.SolidBrush(couleur_fond_Materiau), 0, 0, 1, 1)
+                Dim pinceau = New System.Drawing.SolidBrush(couleur_fond_Materiau)
+                G.FillRectangle(pinceau, 0, 0, 1, 1)
+                pinceau.Dispose()
+                G.Dispose()
 
-                Dim MyImageSource = CreateBitmapSourceFromHBitmap(img.GetHbitmap(), IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+                Dim hBmp = img.GetHbitmap()
+                Dim MyImageSource = CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+                DeleteObject(hBmp)
+                img.Dispose()
                 ImgBsh0 = New System.Windows.Media.ImageBrush(MyImageSource)
                 SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
 
@@ -1102,8 +1109,14 @@ atome_suivant:
             Dim img = New System.Drawing.Bitmap(1, 1, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Dim G = System.Drawing.Graphics.FromImage(img)
             G.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.HighQuality
-            G.FillRectangle(New System.Drawing.SolidBrush(couleur_fond_Materiau), 0, 0, 1, 1)
-            Dim MyImageSource = CreateBitmapSourceFromHBitmap(img.GetHbitmap(), IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+            Dim pinceau = New System.Drawing.SolidBrush(couleur_fond_Materiau)
+            G.FillRectangle(pinceau, 0, 0, 1, 1)
+            pinceau.Dispose()
+            G.Dispose()
+            Dim hBmp = img.GetHbitmap()
+            Dim MyImageSource = CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+            DeleteObject(hBmp)
+            img.Dispose()
 
             ImgBsh0 = New System.Windows.Media.ImageBrush(MyImageSource)
 
