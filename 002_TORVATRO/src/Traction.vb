@@ -491,6 +491,7 @@ Public Class Traction
 
         Chart1.Titles(0).Visible = True
         Chart1.Titles(0).Text = TxB_Titre.Text
+        Dim fichier_CSV As System.IO.StreamWriter = Nothing
 
         Try
             myTask = New Task
@@ -537,7 +538,7 @@ Public Class Traction
             ' 0.5 s gives 5,000,000 ticks, which is two points per second.
             Dim Delta_temps_10000 As New TimeSpan(CLng(10000000 * Delta_temps))
 
-            Dim fichier_CSV As New System.IO.StreamWriter(Nom_Fichier)
+            fichier_CSV = New System.IO.StreamWriter(Nom_Fichier)
             Dim DDT As New System.DateTime
             DDT = DateTime.Now()
             fichier_CSV.WriteLine(DDT.ToString)
@@ -630,6 +631,8 @@ Public Class Traction
                 Case Windows.Forms.DialogResult.No
                     'No 
             End Select
+        Catch ex As FormatException
+            MsgBox(ex.Message)
         Finally
             myTask.Dispose()
             startButton.Enabled = True
@@ -639,6 +642,7 @@ Public Class Traction
             TxtB_Epaisseur.Enabled = True
             TxtB_Gamme_Force.Enabled = True
             TxtB_Gamme_Extenso.Enabled = True
+            If fichier_CSV IsNot Nothing Then fichier_CSV.Dispose()
             Btn_Relecture.Enabled = True
             Btn_Relecture.Visible = True
             Cbb_ChoixFichier.Enabled = True
@@ -658,11 +662,13 @@ Public Class Traction
 
 
     ''' <summary>
-    ''' Unlike the guarded handlers, this one also fires when code sets Checked, for example in
-    ''' enregistrement and Display_Data.
+    ''' Like the other guarded handlers, this one redraws only for user changes, not when code sets
+    ''' Checked, for example in enregistrement and Display_Data.
     ''' </summary>
     Private Sub ChkB_Lissage_CheckedChanged(sender As Object, e As EventArgs) Handles ChkB_Lissage.CheckedChanged
-        Retrace_Tout()
+        If Me.ActiveControl Is ChkB_Lissage Then
+            Retrace_Tout()
+        End If
     End Sub
 
     Private Sub Nud_Limite_Inf_ValueChanged(sender As Object, e As EventArgs) Handles Nud_Limite_Inf.ValueChanged
@@ -680,8 +686,8 @@ Public Class Traction
     End Sub
 
     ''' <summary>
-    ''' Retrace_Tout stores the chosen colour in curve.Color, which is what the drawing uses.
-    ''' Display_Data shows curve_Color.
+    ''' Retrace_Tout stores the chosen colour in curve.Color, which is what the drawing uses, and
+    ''' in curve_Color, which Display_Data shows.
     ''' </summary>
     Private Sub Button_Color_Click(sender As Object, e As EventArgs) Handles Button_Color.Click
         If Me.ActiveControl Is Button_Color Then
@@ -736,9 +742,8 @@ Public Class Traction
     End Sub
 
     ''' <summary>
-    ''' HitTest returns -1 off a point, and index 0 is excluded as well. Series(this_file_ind) is
-    ''' the selected file's series only when every file before it is checked, because unchecked
-    ''' files add no series.
+    ''' HitTest returns -1 off a point, and index 0 is excluded as well. The point is read from
+    ''' the series that the hit test found.
     ''' </summary>
     Private Sub Chart1_MouseMove(sender As Object, e As MouseEventArgs) Handles Chart1.MouseMove
         Dim pointIndex As Integer
@@ -747,7 +752,7 @@ Public Class Traction
             pointIndex = Chart1.HitTest(e.X, e.Y).PointIndex
             If pointIndex > 0 Then
                 Dim dp As System.Windows.Forms.DataVisualization.Charting.DataPoint
-                dp = Chart1.Series(this_file_ind).Points(pointIndex)
+                dp = Chart1.HitTest(e.X, e.Y).Series.Points(pointIndex)
                 If RdB_Conventionnelle.Checked Or RdB_Rationnelle.Checked Then
                     Lbl_Info.Text = "Point # " + (pointIndex + 1).ToString + "  Déformation : " + Math.Round(dp.XValue, 2).ToString + "%,  Contrainte : " + Math.Round(dp.YValues(0), 2).ToString + "MPa"
                 Else
@@ -862,6 +867,7 @@ Public Class Traction
             ' Both lists hold the same CheckBox instances, so the checked state is shared between
             ' the two orders. CompareTo is culture-sensitive.
             col_ChkB_alpha_ord.Sort(Function(x, y) x.Text.CompareTo(y.Text))
+            Cbb_ChoixTri.Items.Clear()
             Cbb_ChoixTri.Items.Add("ordre d'ouverture")
             Cbb_ChoixTri.Items.Add("ordre alphabétique")
             Cbb_ChoixTri.SelectedIndex = 0
@@ -904,6 +910,7 @@ Public Class Traction
             this_file.curve_Type = ComboBox_Type_courbe.SelectedIndex
             this_file.px_pt_width = NUD_Taille_Symbole.Value
             this_file.curve.Color = Button_Color.BackColor
+            this_file.curve_Color = Button_Color.BackColor
             this_file.a_Lisser = ChkB_Lissage.Checked
             this_file.points_Lissage = Convert.ToInt32(NuD_Points_Lissage.Value)
             If RdB_Conventionnelle.Checked Then
@@ -1006,9 +1013,9 @@ Public Class Traction
                     ReDim Preserve YY(0 To toto - 1)
                     ReDim Preserve YYY(0 To toto - 1)
                 Else
-                    ReDim XX(0 To CInt(Int(nbp / 2.0) - 1))
-                    ReDim YY(0 To CInt(Int(nbp / 2.0) - 1))
-                    ReDim YYY(0 To CInt(Int(nbp / 2.0) - 1))
+                    ReDim XX(0 To nbp)
+                    ReDim YY(0 To nbp)
+                    ReDim YYY(0 To nbp)
                     Dim toto As Long
                     Dim i_Displayed As Long
                     Dim i_Data As Long
@@ -1345,8 +1352,9 @@ Public Class Traction
         If Fichier.path = "" Then Exit Sub
         AffichageGraphique = False
         If System.IO.File.Exists(Fichier.path) Then
+            Dim cr As StreamReader = Nothing
             Try
-                Dim cr As New StreamReader(Fichier.path)
+                cr = New StreamReader(Fichier.path)
                 Dim texte As String
                 Dim stab() As String
                 Dim Nb_Pts_vides As Long ' nombre de lignes lues après l'en-tête
@@ -1354,7 +1362,7 @@ Public Class Traction
                 Date_Heure = cr.ReadLine
                 texte = cr.ReadLine
                 texte = cr.ReadLine
-                If InStr(texte, ",") > 0 Then texte = Replace(texte, ",", ".")
+                If Spce <> "," AndAlso InStr(texte, ",") > 0 Then texte = Replace(texte, ",", ".")
                 ' Spce is one character, and only its first character is used as the split
                 ' separator.
                 stab = texte.Split(Spce)
@@ -1390,7 +1398,7 @@ Public Class Traction
                 While Not cr.EndOfStream
                     Nb_Pts_vides = Nb_Pts_vides + 1
                     texte = cr.ReadLine
-                    If InStr(texte, ",") > 0 Then texte = Replace(texte, ",", ".")
+                    If Spce <> "," AndAlso InStr(texte, ",") > 0 Then texte = Replace(texte, ",", ".")
                     stab = texte.Split(Spce)
                     If stab.Length() >= 3 Then
                         kk = kk + 1
@@ -1442,6 +1450,8 @@ Public Class Traction
                         'No 
                 End Select
 
+            Finally
+                If cr IsNot Nothing Then cr.Close()
             End Try
         Else
             Dim msg As String = "L'accès au fichier de données est impossible."
@@ -1505,11 +1515,11 @@ Public Class Traction
         ' ArgumentOutOfRangeException. For example, nb_Pts_Lu 1199 allows a start up to 1197 and
         ' an end up to 1198.
         Nud_Limite_Inf.Minimum = 1
-        Nud_Limite_Inf.Maximum = fichier.nb_Pts_Lu - 2
+        Nud_Limite_Inf.Maximum = Math.Max(1, fichier.nb_Pts_Lu - 2)
         Nud_Limite_Inf.Value = fichier.limit_Inf
         Nud_Limite_Sup.Minimum = 1
-        Nud_Limite_Sup.Maximum = fichier.nb_Pts_Lu - 1
-        Nud_Limite_Sup.Value = fichier.limit_Sup
+        Nud_Limite_Sup.Maximum = Math.Max(1, fichier.nb_Pts_Lu - 1)
+        Nud_Limite_Sup.Value = Math.Min(fichier.limit_Sup, Nud_Limite_Sup.Maximum)
         ComboBox_Type_courbe.SelectedIndex = fichier.curve_Type
         NUD_Taille_Symbole.Value = Convert.ToDecimal(fichier.px_pt_width)
         ChkB_Lissage.Checked = fichier.a_Lisser
@@ -1732,8 +1742,10 @@ Public Class Traction
                     Case Windows.Forms.DialogResult.No
                         'No 
                 End Select
-                cr.Close()
-                cr.Dispose()
+                If cr IsNot Nothing Then
+                    cr.Close()
+                    cr.Dispose()
+                End If
                 GoTo Valeurs_Defaut
             End Try
         Else
