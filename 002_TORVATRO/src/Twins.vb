@@ -35,8 +35,8 @@ Public Class Twins
             Dim A1P, A2P As Single
             ' Turns the index triplet into Cartesian components for a hexagonal cell, scaling the
             ' third by c/a. RB_x_in_a chooses between the two axis conventions below.
-            A1P = 2 * Ax1Twinb + Ax2Twinb
-            A2P = 2 * Ax2Twinb + Ax1Twinb
+            A1P = Ax1Twinb
+            A2P = Ax2Twinb
             Dim A3P As Single = Ax3Twinb
             If EBSD_Interface.RB_x_in_a.Checked = True Then
                 Ax1Twinb = 3 / 2 * A1P
@@ -305,8 +305,8 @@ Public Class Twins
                             ' slot of list_pix, or ie has reached the count of all indexed pixels,
                             ' so the group covers the whole indexed map.
                             If (ind = 0 And inew <> 1) Or (ie = lo_EBSD.nbpix - nbpixnonindex - 1 And inew <> 1) Then
-                                a = Int(list_pix(1) Mod lo_EBSD.NbpixX)
-                                b = Int(list_pix(1) / lo_EBSD.NbpixX)
+                                a = x
+                                b = y
                                 GrPhaseTwins(indgr) = lo_EBSD.Phase(a, b)
 
                                 'on evite ici les elements a 0 issues des boucles
@@ -628,8 +628,8 @@ label:          nbgrainTwins = indgr 'pour visualiser le nombre de grain a la vo
                             End If
 
                             If (ind = 0 And inew <> 1) Or (ie = lo_EBSD.nbpix - nbpixnonindex - 1 And inew <> 1) Then
-                                a = Int(list_pix(1) Mod lo_EBSD.NbpixX)
-                                b = Int(list_pix(1) / lo_EBSD.NbpixX)
+                                a = x
+                                b = y
                                 If lo_EBSD.Phase(a, b) = 0 Then diso_ok = 0
                                 GrPhaseTwins(indgr) = lo_EBSD.Phase(a, b)
 
