@@ -227,9 +227,11 @@ Partial Public Class Une_Euler_Section
                         Case 0 'section Phi (polaire Phi1 , Phi2)
                             ' This leaves the whole sub on the first copy of the first
                             ' orientation, so a Phi section draws no points at all.
+                            FillBrush.Dispose()
                             Exit Sub '   rien d'implmente ici
                     End Select
                 Next
+                FillBrush.Dispose()
             Next
 
         End If
@@ -308,6 +310,7 @@ Partial Public Class Une_Euler_Section
         ' Mini starts where Maxi's measured width ends, on the same row.
         x = x + Mesures_Eux_Max.Width
         Le_graphics.DrawString(Mini, Echelle_Label, Ecriture_Brush, New Drawing.Point(Math.Round(x), Math.Round(y)))
+        Echelle_Label.Dispose()
 
         y = y + Ecriture_Font.Height
         y = y + Ecriture_Font.Height
@@ -443,6 +446,7 @@ Partial Public Class Une_Euler_Section
             MonBrush = New LinearGradientBrush(Tranche_Colorbar, Color.White, Color.Black, LinearGradientMode.Vertical)
             MonBrush.InterpolationColors = Color_Point
             Le_graphics.FillRectangle(MonBrush, Tranche_Colorbar)
+            MonBrush.Dispose()
             Le_graphics.DrawRectangle(Crayon_Dessin, Tranche_Colorbar)
 
             ' Label precision follows magnitude: 3.456 gives "3.46", 45.67 gives "45.7", and 123.4
@@ -558,6 +562,8 @@ Partial Public Class Une_Euler_Section
                 Le_graphics.DrawString(Str, police, Ecriture_Brush, New Drawing.Point(Math.Round(X_Coord + Tranche_Colorbar.Width + police.Height / 3), Math.Round(Y_Coord - police.Height / 2)))
 
             Next
+            police.Dispose()
+            Stylo_Contour1.Dispose()
         End If
 
     End Sub
