@@ -10,11 +10,15 @@ Partial Public Class Une_Euler_Section
 
                 Dim Reperpen As New Pen(Repere_Pen.Brush, Epaisseur_traits)
 
+                Dim Old_Font As Font = Ecriture_Font
                 Ecriture_Font = New Font(Ecriture_FontName, Ecriture_FontSize, FontStyle.Regular)
+                If Old_Font IsNot Nothing Then Old_Font.Dispose()
                 ' Ecriture_Symbol_Font must already be set before the first call, because its Name
                 ' is reused and only the size changes. A Nothing font throws, and the catch shows
                 ' the error box.
+                Old_Font = Ecriture_Symbol_Font
                 Ecriture_Symbol_Font = New Font(Ecriture_Symbol_Font.Name, Ecriture_FontSize, FontStyle.Regular)
+                Old_Font.Dispose()
 
 
                 ' The width and height of "90°" set the margins for the angle labels. The result
@@ -178,6 +182,7 @@ Partial Public Class Une_Euler_Section
                                 MyBrush = New Drawing2D.LinearGradientBrush(Color_Rect, Color.White, Color.Black, Drawing2D.LinearGradientMode.Vertical)
                                 MyBrush.InterpolationColors = Couleur_Rectangle
                                 Le_graphics.FillRectangle(MyBrush, Color_Rect)
+                                MyBrush.Dispose()
                             Case "sector"
                                 Dim nbseg As Integer
                                 Dim _rectangle As New System.Drawing.Rectangle
@@ -192,6 +197,7 @@ Partial Public Class Une_Euler_Section
                                     _rectangle.Y = Color_Rect.Y + i2 * _rectangle.Height
                                     Dim MyBrush2 As System.Drawing.SolidBrush = New SolidBrush(Col(i2))
                                     Le_graphics.FillRectangle(MyBrush2, _rectangle)
+                                    MyBrush2.Dispose()
                                 Next
                         End Select
                         Le_graphics.DrawRectangle(Reperpen, Color_Rect)
@@ -210,7 +216,9 @@ Partial Public Class Une_Euler_Section
                             ' Alpha is forced to 255 so the tick stays opaque whatever alpha
                             ' Couleurs holds. Couleurs needs at least Nb_Niveaux entries.
                             Solid_Brush.Color = Color.FromArgb(255, Couleurs(i).R, Couleurs(i).G, Couleurs(i).B)
-                            Le_graphics.DrawLine(New Pen(Solid_Brush), New Point(Color_Rect.X, Y_Brush), New Point(Color_Rect.X + ypas, Y_Brush))
+                            Using Tick_Pen As New Pen(Solid_Brush)
+                                Le_graphics.DrawLine(Tick_Pen, New Point(Color_Rect.X, Y_Brush), New Point(Color_Rect.X + ypas, Y_Brush))
+                            End Using
                         Next
                     Case 2
                         ypas = CInt(Int(rayon * Ang2_Limit * 0.95 / (Nb_Niveaux + 2)))
@@ -219,6 +227,7 @@ Partial Public Class Une_Euler_Section
                         ' size 10, ypas 20, label height 16 gives min(10, 11.25) = 10. If ypas is
                         ' small enough for the size to round to 0, the Font constructor throws.
                         Dummy_size = Le_graphics.MeasureString(Trim(Math.Round(Levels(Nb_Niveaux - 1), 1).ToString), Dummy_Font)
+                        Dummy_Font.Dispose()
                         Dummy_Font = New Font(Ecriture_FontName, CInt(Math.Min(Ecriture_FontSize, Ecriture_FontSize * ypas * 0.9 / Dummy_size.Height)), Ecriture_Font.Style)
 
                         i = i + ypas
@@ -235,6 +244,7 @@ Partial Public Class Une_Euler_Section
                                 MyBrush = New Drawing2D.LinearGradientBrush(Color_Rect, Color.White, Color.Black, Drawing2D.LinearGradientMode.Vertical)
                                 MyBrush.InterpolationColors = Couleur_Rectangle
                                 Le_graphics.FillRectangle(MyBrush, Color_Rect)
+                                MyBrush.Dispose()
                             Case "sector"
 
                                 Dim nbseg As Integer
@@ -247,6 +257,7 @@ Partial Public Class Une_Euler_Section
                                     _rectangle.Y = Color_Rect.Y + i2 * _rectangle.Height
                                     Dim MyBrush2 As System.Drawing.SolidBrush = New SolidBrush(Col(i2))
                                     Le_graphics.FillRectangle(MyBrush2, _rectangle)
+                                    MyBrush2.Dispose()
                                 Next
 
                         End Select
@@ -262,6 +273,7 @@ Partial Public Class Une_Euler_Section
 
                         ' i is still 0 here, so this measures the lowest level's label.
                         Dummy_size = Le_graphics.MeasureString(Trim(Math.Round(Levels(i), 1).ToString), Dummy_Font)
+                        Dummy_Font.Dispose()
                         Dummy_Font = New Font(Ecriture_FontName, CInt(Math.Min(Ecriture_FontSize, Ecriture_FontSize * ypas * 0.9 / Dummy_size.Height)), Ecriture_Font.Style)
 
                         i = 0
@@ -283,6 +295,7 @@ Partial Public Class Une_Euler_Section
                         ypas = CInt(Int(rayon * Ang2_Limit * 0.95 / (Nb_Niveaux + 2)))
 
                         Dummy_size = Le_graphics.MeasureString(Trim(Math.Round(Levels(Nb_Niveaux - 1), 1).ToString), Dummy_Font)
+                        Dummy_Font.Dispose()
                         Dummy_Font = New Font(Ecriture_FontName, CInt(Math.Min(Ecriture_FontSize, Ecriture_FontSize * ypas * 0.9 / Dummy_size.Height)), Ecriture_Font.Style)
 
                         i = i + ypas
@@ -307,6 +320,9 @@ Partial Public Class Une_Euler_Section
                                 ' Exit Sub leaves the whole method here, so for this channel only
                                 ' Fdg_Max and Fdg_Min are set, and the bar, min/max text and
                                 ' sample name are not drawn, and Affiche_Message stays as it was.
+                                Dummy_Font.Dispose()
+                                Solid_Brush.Dispose()
+                                Reperpen.Dispose()
                                 Exit Sub
                             Case "Phi1"
                                 ' Euler extremes are stored in radians and shown in degrees.
@@ -347,6 +363,7 @@ Partial Public Class Une_Euler_Section
                                 MyBrush = New Drawing2D.LinearGradientBrush(Color_Rect, Color.White, Color.Black, Drawing2D.LinearGradientMode.Vertical)
                                 MyBrush.InterpolationColors = Couleur_Rectangle
                                 Le_graphics.FillRectangle(MyBrush, Color_Rect)
+                                MyBrush.Dispose()
                             Case "sector"
 
                                 Dim nbseg As Integer
@@ -359,6 +376,7 @@ Partial Public Class Une_Euler_Section
                                     _rectangle.Y = Color_Rect.Y + i2 * _rectangle.Height
                                     Dim MyBrush2 As System.Drawing.SolidBrush = New SolidBrush(Col(i2))
                                     Le_graphics.FillRectangle(MyBrush2, _rectangle)
+                                    MyBrush2.Dispose()
                                 Next
                         End Select
 
@@ -391,6 +409,7 @@ Partial Public Class Une_Euler_Section
 
                 End Select
 
+                Dummy_Font.Dispose()
                 Dummy_Font = New Font(Ecriture_FontName, Ecriture_FontSize * 1, Ecriture_Font.Style)
 
 
@@ -415,6 +434,7 @@ Partial Public Class Une_Euler_Section
 
                 ' Shrinks the min/max font so one line fits in 90% of a step, never above
                 ' Ecriture_FontSize.
+                Dummy_Font.Dispose()
                 Dummy_Font = New Font(Ecriture_FontName, CInt(Math.Min(Ecriture_FontSize, Ecriture_FontSize * ypas * 0.9 / Dummy_size.Height)), Ecriture_Font.Style)
                 Dummy_size = Le_graphics.MeasureString(a_text, Dummy_Font)
 
@@ -442,10 +462,11 @@ Partial Public Class Une_Euler_Section
                 Dim EchantillonFont As New Font(Ecriture_FontName, Echantillonfontsize, Ecriture_Font.Style)
 
                 Dummy_size = Le_graphics.MeasureString(FileSansExt.Substring(0, FileSansExt.Length), EchantillonFont)
-                ' Drops the sample name font by one point until the name fits the plot width.
-                ' Reaching size 0 makes the Font constructor throw.
-                Do While Dummy_size.Width > rayon * Ang1_Limit
+                ' Drops the sample name font by one point until the name fits the plot width or
+                ' the size reaches Ecriture_FontSize, the lower bound of the clamp below.
+                Do While Dummy_size.Width > rayon * Ang1_Limit And Echantillonfontsize > Ecriture_FontSize
                     Echantillonfontsize -= 1
+                    EchantillonFont.Dispose()
                     EchantillonFont = New Font(Ecriture_FontName, Echantillonfontsize, Ecriture_Font.Style)
 
                     Dummy_size = Le_graphics.MeasureString(FileSansExt.Substring(0, FileSansExt.Length), EchantillonFont)
@@ -454,10 +475,15 @@ Partial Public Class Une_Euler_Section
                 ' Clamps the size to between Ecriture_FontSize and twice that, so a long name is
                 ' still drawn at Ecriture_FontSize even if it is wider than the plot.
                 Echantillonfontsize = Math.Max(Math.Min(Echantillonfontsize, 2 * Ecriture_FontSize), Ecriture_FontSize)
+                EchantillonFont.Dispose()
                 EchantillonFont = New Font(Ecriture_FontName, Echantillonfontsize, Ecriture_Font.Style)
 
                 ' ----------on écrit le nom de l'échantillon-------------
                 Le_graphics.DrawString(FileSansExt.Substring(0, FileSansExt.Length), EchantillonFont, Ecriture_Brush, New Point(xm + ypas, CInt(Le_graphics.VisibleClipBounds.Height - Dummy_size.Height)))
+                EchantillonFont.Dispose()
+                Dummy_Font.Dispose()
+                Solid_Brush.Dispose()
+                Reperpen.Dispose()
 
                 ' The flag is cleared after one call so later redraws do not repeat the message.
                 If Affiche_Message = True Then
