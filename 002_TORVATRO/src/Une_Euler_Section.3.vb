@@ -315,6 +315,7 @@ Partial Public Class Une_Euler_Section
             Le_graphics.DrawLine(Repere_Pen2, New Point(rect.X, rect.Y + rect.Height / 2), New Point(rect.X + rect.Width, rect.Y + rect.Height / 2))
             Le_graphics.DrawLine(Repere_Pen2, New Point(rect.X + rect.Width / 2, rect.Y), New Point(rect.X + rect.Width / 2, rect.Y + rect.Height))
         End If
+        Repere_Pen2.Dispose()
 
     End Sub
     ''' <summary>
@@ -416,6 +417,8 @@ Partial Public Class Une_Euler_Section
             ' screen.
             MsgBox(" Error during plotting Ref. Syst.")
             Exit Sub
+        Finally
+            Repere_Pen2.Dispose()
         End Try
 
     End Sub
@@ -485,17 +488,17 @@ Partial Public Class Une_Euler_Section
                     Dim X1, y1, X2, y2, x1p, y1p, x2p, y2p As Single
                     ' Steps one pixel at a time along the horizontal axis and draws the curve for
                     ' x and for pi/2 - x, since cos(pi/2 - x) equals sin x.
-                    For j As Integer = 0 To rect.Height - 1
-                        X1 = Math.Cos(T2 * j / rect.Height)
-                        y1 = Math.Cos(Math.PI / 2 - T2 * j / rect.Height)
+                    For j As Integer = 0 To rect.Width - 1
+                        X1 = Math.Cos(T1 * j / rect.Width)
+                        y1 = Math.Cos(Math.PI / 2 - T1 * j / rect.Width)
                         X2 = Math.Acos(X1 / Math.Sqrt(1 + X1 * X1))
                         y2 = Math.Acos(y1 / Math.Sqrt(1 + y1 * y1))
-                        x1p = Math.Cos(T2 * (j + 1) / rect.Height)
-                        y1p = Math.Cos(Math.PI / 2 - T2 * (j + 1) / rect.Height)
+                        x1p = Math.Cos(T1 * (j + 1) / rect.Width)
+                        y1p = Math.Cos(Math.PI / 2 - T1 * (j + 1) / rect.Width)
                         x2p = Math.Acos(x1p / Math.Sqrt(1 + x1p * x1p))
                         y2p = Math.Acos(y1p / Math.Sqrt(1 + y1p * y1p))
-                        Le_graphics.DrawLine(Pens.OrangeRed, New Point(rect.X + j, rect.Y + rect.Width * y2 / T1), New Point(rect.X + j + 1, rect.Y + rect.Width * y2p / T1))
-                        Le_graphics.DrawLine(Pens.OrangeRed, New Point(rect.X + j, rect.Y + rect.Width * X2 / T1), New Point(rect.X + j + 1, rect.Y + rect.Width * x2p / T1))
+                        Le_graphics.DrawLine(Pens.OrangeRed, New Point(rect.X + j, rect.Y + rect.Height * y2 / T2), New Point(rect.X + j + 1, rect.Y + rect.Height * y2p / T2))
+                        Le_graphics.DrawLine(Pens.OrangeRed, New Point(rect.X + j, rect.Y + rect.Height * X2 / T2), New Point(rect.X + j + 1, rect.Y + rect.Height * x2p / T2))
                     Next
                 Case 2
                     Try
@@ -601,11 +604,13 @@ Partial Public Class Une_Euler_Section
                 ' The first and last entries of Levels bound the colour scale, so Nb_Niveaux must
                 ' be at least 1.
                 coul1 = Map_colorbar(Levels(0), Levels(Nb_Niveaux - 1), File_smoothed(KCol, KLin), Colors_Array, Intervals_Array, colorbar_ODF.progression_type)
-                Le_graphics.FillRectangle(New SolidBrush(coul1), Rect)
+                Brush.Color = coul1
+                Le_graphics.FillRectangle(Brush, Rect)
 
             Next
 
         Next
+        Brush.Dispose()
 
     End Sub
     ''' <summary>
@@ -657,6 +662,7 @@ Partial Public Class Une_Euler_Section
         Rect.Width = Pas_Ang1 * Rayon / Inc_Pix
         Rect.Height = Pas_Ang2 * Rayon / Inc_Pix
         Dim X_Rect, Y_Rect As Single
+        Dim Brush_Fill As New SolidBrush(Color.Black)
         ' The last row and column of lac are smoothed but not drawn, so the fill spans nx1 *
         ' Pas_Ang1 * Rayon pixels.
         For I = 0 To nx1 * Inc_Pix - 1
@@ -666,11 +672,13 @@ Partial Public Class Une_Euler_Section
                 Rect.X = X_Rect
                 Rect.Y = Y_Rect
                 coull = jetcolorbar(Levels(0), Levels(Nb_Niveaux - 1), lac(I, J))
-                Le_graphics.FillRectangle(New SolidBrush(coull), Rect)
+                Brush_Fill.Color = coull
+                Le_graphics.FillRectangle(Brush_Fill, Rect)
 
             Next
 
         Next
+        Brush_Fill.Dispose()
 
     End Sub
 End Class
