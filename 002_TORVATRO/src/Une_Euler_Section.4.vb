@@ -26,7 +26,7 @@ Partial Public Class Une_Euler_Section
         Next i
         For i = 0 To nbphi1 * interpolation_factor - interpolation_factor
             For j = 0 To nbphi2 * interpolation_factor - interpolation_factor
-                triplets_interp(i, j) = triplet(i \ interpolation_factor + interpolation_factor / 2, j \ interpolation_factor + interpolation_factor / 2)
+                triplets_interp(i, j) = triplet((i + interpolation_factor \ 2) \ interpolation_factor, (j + interpolation_factor \ 2) \ interpolation_factor)
             Next j
         Next i
 
@@ -52,7 +52,9 @@ Partial Public Class Une_Euler_Section
                 ' The colour scale runs from the first to the last contour level. Levels needs at
                 ' least Nb_Niveaux entries, and Nb_Niveaux must be at least 1.
                 couleur = jetcolorbar(Levels(0), Levels(Nb_Niveaux - 1), triplets_interp(i, j))
-                Le_graphics.FillRectangle(New SolidBrush(couleur), RectPdrFfond)
+                Using pinceaucell As New SolidBrush(couleur)
+                    Le_graphics.FillRectangle(pinceaucell, RectPdrFfond)
+                End Using
             Next j
         Next i
 
@@ -237,8 +239,10 @@ Partial Public Class Une_Euler_Section
                         ' degrees.
                         Trace_Composante_Euler(phi1, Phi, phi2, cp, fscomp, symbol_size, name_size, pinceaucomp)
                     End If
+                    pinceaucomp.Dispose()
                 End If
             Next
+            fscomp.Dispose()
         End If
     End Sub
     ''' <summary>
@@ -293,7 +297,7 @@ Partial Public Class Une_Euler_Section
                                 If Math.Abs(phi2) <= 0.001 And Math.Abs(phi1) <= 0.001 Then Nb_Syms = Nb_Syms + 1 : Posx(Nb_Syms) = phi1 + Ang1_Limit : Posy(Nb_Syms) = Phi : angim(Nb_Syms) = phi2 + Ang2_Limit
                             End If
                             If Composante.Component_Sample_Symmetry = "Monoclinic / Z" Then
-                                Nb_Syms = Nb_Syms + 1 : Posx(Nb_Syms) = 180 + phi1 : Posy(Nb_Syms) = Phi : angim(Nb_Syms) = phi2
+                                Nb_Syms = Nb_Syms + 1 : Posx(Nb_Syms) = (180 + phi1) Mod 360 : Posy(Nb_Syms) = Phi : angim(Nb_Syms) = phi2
                             End If
                             ' cas symétrie parallélèpipedique droit ZXZ 
                             If Composante.Component_Sample_Symmetry = "Orthorhombic" Then
@@ -326,7 +330,9 @@ Partial Public Class Une_Euler_Section
                         pointa.X = Int(xi - Composante.Spread * rayon / 250) : pointa.Y = Int(yi - Composante.Spread * rayon / 250) : pointa.Height = Composante.Spread * 2 * rayon / 250 : pointa.Width = Composante.Spread * 2 * rayon / 250
                         ' Alpha 64 of 255 leaves the map underneath visible through the spread
                         ' circle.
-                        Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B)), pointa)
+                        Using pinceauspread As New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B))
+                            Le_graphics.FillEllipse(pinceauspread, pointa)
+                        End Using
                     End If
                 Next i
 
@@ -371,7 +377,9 @@ Partial Public Class Une_Euler_Section
                         pointa.X = Int(xi - Composantes_Taille / 2) : pointa.Y = Int(yi - Composantes_Taille / 2) : pointa.Width = Composantes_Taille : pointa.Height = Composantes_Taille
                         Le_graphics.FillEllipse(brushcomp, pointa)
                         pointa.X = Int(xi - Composante.Spread * rayon / 250) : pointa.Y = Int(yi - Composante.Spread * rayon / 250) : pointa.Height = Composante.Spread * 2 * rayon / 250 : pointa.Width = Composante.Spread * 2 * rayon / 250
-                        Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B)), pointa)
+                        Using pinceauspread As New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B))
+                            Le_graphics.FillEllipse(pinceauspread, pointa)
+                        End Using
                     End If
                 Next i
 
@@ -391,7 +399,7 @@ Partial Public Class Une_Euler_Section
                             If Ang1_Limit = 360 And Ang2_Limit = 90 Then
                                 If Math.Abs(phi1) <= 0.001 Then Nb_Syms = Nb_Syms + 1 : Posx(Nb_Syms) = phi1 + Ang1_Limit : Posy(Nb_Syms) = Phi : angim(Nb_Syms) = phi2
                                 If Math.Abs(Phi) <= 0.001 Then Nb_Syms = Nb_Syms + 1 : Posx(Nb_Syms) = phi1 : Posy(Nb_Syms) = Phi + Ang2_Limit : angim(Nb_Syms) = phi2
-                                If Math.Abs(phi1) <= 0.001 And Math.Abs(Phi) <= 0.001 Then Nb_Syms = Nb_Syms + 1 : Posx(Nb_Syms) = (phi1 + Ang1_Limit) Mod 360 : Posy(Nb_Syms) = Phi + Ang2_Limit : angim(Nb_Syms) = phi2
+                                If Math.Abs(phi1) <= 0.001 And Math.Abs(Phi) <= 0.001 Then Nb_Syms = Nb_Syms + 1 : Posx(Nb_Syms) = phi1 + Ang1_Limit : Posy(Nb_Syms) = Phi + Ang2_Limit : angim(Nb_Syms) = phi2
                             End If
                             ' The monoclinic X and Y images change Phi to 90 - Phi. They are added
                             ' only in this section, where Phi is a plotted axis rather than the
@@ -426,7 +434,9 @@ Partial Public Class Une_Euler_Section
                         pointa.X = Int(xi - Composantes_Taille / 2) : pointa.Y = Int(yi - Composantes_Taille / 2) : pointa.Width = Composantes_Taille : pointa.Height = Composantes_Taille
                         Le_graphics.FillEllipse(brushcomp, pointa)
                         pointa.X = Int(xi - Composante.Spread * rayon / 250) : pointa.Y = Int(yi - Composante.Spread * rayon / 250) : pointa.Height = Composante.Spread * 2 * rayon / 250 : pointa.Width = Composante.Spread * 2 * rayon / 250
-                        Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B)), pointa)
+                        Using pinceauspread As New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B))
+                            Le_graphics.FillEllipse(pinceauspread, pointa)
+                        End Using
                     End If
                 Next i
         End Select
