@@ -53,6 +53,7 @@ Partial Public Class Une_Euler_Section
                 Le_graphics.FillEllipse(brush, projectionRect)
             Next j
         Next ii
+        brush.Dispose()
     End Sub
 
     Private Sub Trace_Projection_Directe()
@@ -318,6 +319,7 @@ Partial Public Class Une_Euler_Section
                         End If
                 End Select
             Next i
+            brush1.Dispose()
 
         Next ii
     End Sub
@@ -391,6 +393,7 @@ Partial Public Class Une_Euler_Section
         X0 = X0 + le_clutch_size.Width
 
         Le_graphics.DrawString(lab_min, ftt, Ecriture_Brush, New Point(CInt(X0), CInt(Y0)))
+        ftt.Dispose()
 
         Y0 = Y0 + Ecriture_Font.Height
         Y0 = Y0 + Ecriture_Font.Height
