@@ -58,6 +58,7 @@ Partial Public Class Une_Euler_Section
                                 mybrush = New LinearGradientBrush(RectDessin, Color.White, Color.Black, LinearGradientMode.Horizontal)
                                 mybrush.InterpolationColors = cb
                                 Le_graphics.FillRectangle(mybrush, RectDessin)
+                                mybrush.Dispose()
 
 
                             Case "sector"
@@ -69,7 +70,8 @@ Partial Public Class Une_Euler_Section
                                 RectColor.Y = RectDessin.Y
                                 For i = 0 To Nb_Discrete_Color - 1
                                     RectColor.X = RectDessin.X + i * RectColor.Width
-                                    Le_graphics.FillRectangle(New SolidBrush(toto.couleurs(i)), RectColor)
+                                    mybrush2.Color = toto.couleurs(i)
+                                    Le_graphics.FillRectangle(mybrush2, RectColor)
                                 Next
 
                         End Select
@@ -118,6 +120,7 @@ Partial Public Class Une_Euler_Section
                                 mybrush = New LinearGradientBrush(RectDessin, Color.White, Color.Black, LinearGradientMode.Horizontal)
                                 mybrush.InterpolationColors = cb
                                 Le_graphics.FillRectangle(mybrush, RectDessin)
+                                mybrush.Dispose()
 
                             Case "sector"
                                 Dim Nb_Discrete_Color As Integer = toto.couleurs.Count
@@ -126,7 +129,8 @@ Partial Public Class Une_Euler_Section
                                 RectColor.Y = RectDessin.Y
                                 For i = 0 To Nb_Discrete_Color - 1
                                     RectColor.X = RectDessin.X + i * RectColor.Width
-                                    Le_graphics.FillRectangle(New SolidBrush(toto.couleurs(i)), RectColor)
+                                    mybrush2.Color = toto.couleurs(i)
+                                    Le_graphics.FillRectangle(mybrush2, RectColor)
                                 Next
 
                         End Select
@@ -157,7 +161,7 @@ Partial Public Class Une_Euler_Section
                     p1 = Fdg_Max
                     p2 = Fdg_Min
                     ' For "Current Map" the method leaves before drawing any bar or labels.
-                    If Color_Channel = "Current Map" Then Exit Sub
+                    If Color_Channel = "Current Map" Then tmp_font.Dispose() : mybrush2.Dispose() : Exit Sub
 
                     sz = Le_graphics.MeasureString(Trim((Math.Round(p2, 2)).ToString), tmp_font)
                     Le_graphics.DrawString(Trim((Math.Round(p2, 2)).ToString), tmp_font, Ecriture_Brush, New Point(j - sz.Width / 2, ym + rayon * Ang2_Limit + 5))
@@ -176,6 +180,7 @@ Partial Public Class Une_Euler_Section
                                 mybrush = New LinearGradientBrush(RectDessin, Color.White, Color.Black, LinearGradientMode.Horizontal)
                                 mybrush.InterpolationColors = cb
                                 Le_graphics.FillRectangle(mybrush, RectDessin)
+                                mybrush.Dispose()
 
 
                             Case "sector"
@@ -185,7 +190,8 @@ Partial Public Class Une_Euler_Section
                                 RectColor.Y = RectDessin.Y
                                 For i = 0 To Nb_Discrete_Color - 1
                                     RectColor.X = RectDessin.X + i * RectColor.Width
-                                    Le_graphics.FillRectangle(New SolidBrush(toto.couleurs(i)), RectColor)
+                                    mybrush2.Color = toto.couleurs(i)
+                                    Le_graphics.FillRectangle(mybrush2, RectColor)
                                 Next
 
                         End Select
@@ -194,6 +200,8 @@ Partial Public Class Une_Euler_Section
 
 
             End Select
+            tmp_font.Dispose()
+            mybrush2.Dispose()
 
         Catch ex As Exception
             MsgBox(" Error during plotting the colorbar")
@@ -251,7 +259,7 @@ Partial Public Class Une_Euler_Section
                 ' An arrow is kept when its norm is at least lim_Rho times the largest norm. For
                 ' example, grad_seuil_plot = 10 keeps norms of 0.9 × largest and above. The i > 1
                 ' and j > 1 tests also drop the first computed row and column.
-                If Not (Math.Sqrt(phi_point_X(i, j) ^ 2 + phi_point_Y(i, j) ^ 2) < lim_Rho * Rhomin) And i > 1 And j > 1 Then   ' 1% top
+                If Rhomin > 0 And Not (Math.Sqrt(phi_point_X(i, j) ^ 2 + phi_point_Y(i, j) ^ 2) < lim_Rho * Rhomin) And i > 1 And j > 1 Then   ' 1% top
                     'position x,y à la base de la flèche
                     Pt_a_Calculer.X = (i - 1) * Pas_Ang1 * rayon + xm
                     Pt_a_Calculer.Y = (j - 1) * Pas_Ang2 * rayon + ym
@@ -315,7 +323,7 @@ Partial Public Class Une_Euler_Section
         For i = 1 To nb1 - 1
             For j = 1 To nb2 - 1
 
-                If Not (Math.Sqrt(phi_point_X(i, j) ^ 2 + phi_point_Y(i, j) ^ 2) < lim_Rho * Rhomin) And i > 1 And j > 1 Then   ' 1% top
+                If Rhomin > 0 And Not (Math.Sqrt(phi_point_X(i, j) ^ 2 + phi_point_Y(i, j) ^ 2) < lim_Rho * Rhomin) And i > 1 And j > 1 Then   ' 1% top
                     'position x,y à la base de la flèche
                     Pt_a_Calculer.X = (i - 1) * Pas_Ang1 * rayon + xm
                     Pt_a_Calculer.Y = (j - 1) * Pas_Ang2 * rayon + ym
@@ -364,14 +372,20 @@ Partial Public Class Une_Euler_Section
             AQuickPen.Color = lescouleurs(i)
             legraphics.DrawLine(AQuickPen, Start_point, APoint)
         Next
+        aCap.Dispose()
+        AQuickPen.Dispose()
 
     End Sub
     Private Sub Quel_Rayon()
 
         ' The fonts are rebuilt at the current size before measuring, so the margins follow
         ' Ecriture_FontSize.
+        Dim Old_Font As Font = Ecriture_Font
         Ecriture_Font = New Font(Ecriture_FontName, Ecriture_FontSize, FontStyle.Regular)
+        If Old_Font IsNot Nothing Then Old_Font.Dispose()
+        Old_Font = Ecriture_Symbol_Font
         Ecriture_Symbol_Font = New Font(Ecriture_Symbol_Font.Name, Ecriture_FontSize, FontStyle.Regular)
+        Old_Font.Dispose()
 
         Label_Size = Le_graphics.MeasureString("90°", Ecriture_Font)
 
@@ -393,9 +407,10 @@ Partial Public Class Une_Euler_Section
     End Sub
 
     Private Function MatToEul_local(a As Single(,)) As TripletEuler
-        ' Rounding can push the cosine just above 1, and Acos would then return NaN. Only the
-        ' upper bound is clamped.
+        ' Rounding can push the cosine just outside [-1, 1], and Acos would then return NaN. Both
+        ' bounds are clamped.
         If (a(2, 2) > 1) Then a(2, 2) = 1
+        If (a(2, 2) < -1) Then a(2, 2) = -1
         Dim fi As Single = Math.Acos(a(2, 2))
         Dim sinfi As Single = Math.Sin(fi)
         Dim fi1, fi2 As Single
