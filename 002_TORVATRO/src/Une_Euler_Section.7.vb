@@ -39,8 +39,12 @@ Partial Public Class Une_Euler_Section
 
             ' Fonts are rebuilt from the current name and size on every call. Ecriture_Symbol_Font
             ' must already exist, because its Name is read here.
+            Dim Old_Font As System.Drawing.Font = Ecriture_Font
             Ecriture_Font = New System.Drawing.Font(Ecriture_FontName, Ecriture_FontSize, System.Drawing.FontStyle.Regular)
+            If Old_Font IsNot Nothing Then Old_Font.Dispose()
+            Old_Font = Ecriture_Symbol_Font
             Ecriture_Symbol_Font = New System.Drawing.Font(Ecriture_Symbol_Font.Name, Ecriture_FontSize, System.Drawing.FontStyle.Regular)
+            Old_Font.Dispose()
             Dim Ecriture_Font_Symbol2 = New System.Drawing.Font(Ecriture_Symbol_Font.Name, Ecriture_FontSize + 2, System.Drawing.FontStyle.Regular)
             '------------dimension de la police de caracteres--------------
             Dim Ecriture_Font2 = New System.Drawing.Font(Ecriture_Font.Name, Ecriture_FontSize + 2, System.Drawing.FontStyle.Regular)
@@ -291,7 +295,7 @@ Partial Public Class Une_Euler_Section
                 Case 2
                     Le_graphics.DrawString("0°", Ecriture_Font, Ecriture_Brush, New PointF(xm - rayon - label09.Width - 2, ym - Label_Size.Height))
 
-                    Le_graphics.DrawString("j1", Ecriture_Symbol_Font, Ecriture_Brush, New PointF(xm - rayon * Math.Cos(20 * rad) - Label_Symbol_Size2.Width - 2, ym - rayon * Math.Sin(20 * rad) - Label_Angle12.Height / 4 - 2))
+                    Le_graphics.DrawString("j1", Ecriture_Symbol_Font, Ecriture_Brush, New PointF(xm - rayon * Math.Cos(20 * rad) - Label_Symbol_Size2.Width - 2, ym - rayon * Math.Sin(20 * rad) - Label_Symbol_Size2.Height / 4 - 2))
 
                     Select Case Ang1_Limit
                         Case Is <= 90
@@ -553,6 +557,7 @@ Partial Public Class Une_Euler_Section
                 lgb.InterpolationColors = colorblend
 
                 Le_graphics.FillRectangle(lgb, Rect2)
+                lgb.Dispose()
                 Le_graphics.DrawRectangle(Repere_Pen1, Rect2)
 
                 Dim s_max, s_min As String
@@ -737,7 +742,7 @@ Partial Public Class Une_Euler_Section
             Dim labelmax = Le_graphics.MeasureString(strSym_max, Ecriture_Font)
 
 
-            nb_deg = Int(rayon * Ang2_Limit * 0.95 / (Nb_Niveaux + 2))
+            nb_deg = Int(rayon * Ang2_Limit * rad * 0.95 / (Nb_Niveaux + 2))
             ' The summary font is never larger than Ecriture_FontSize.
             Ecriture_Font3 = New System.Drawing.Font(Ecriture_FontName, CInt(Math.Min(Ecriture_FontSize, Ecriture_FontSize * nb_deg * 0.9 / labelmax.Height)), Ecriture_Font.Style)
             labelmax = Le_graphics.MeasureString(strSym_max, Ecriture_Font3)
@@ -745,8 +750,8 @@ Partial Public Class Une_Euler_Section
             Rect2.Y = CInt(ym + rayon * Ang2_Limit + 5)    '----boite valeurs colorées
             Rect2.Width = CInt(rayon / 5)
             Rect2.Height = CInt(rayon * 4 / 3)
-            Value1_Width = xm + rayon * Ang1_Limit / 2
-            Value1_Height = ym + nb_deg + 3
+            Value1_Width = xm - rayon
+            Value1_Height = ym - rayon + nb_deg + 3
 
             Le_graphics.DrawString(strSym_max, Ecriture_Font3, Ecriture_Brush, New Point(CInt(Value1_Width), CInt(Value1_Height)))
             Value1_Height = Value1_Height + nb_deg + 3
