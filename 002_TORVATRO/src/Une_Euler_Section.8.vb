@@ -381,7 +381,7 @@ Partial Public Class Une_Euler_Section
         'trace du cadre d'une section cylindrique 
 
         Dim Repere_Rec As Rectangle
-        Dim Pe_Rep As New Pen(Repere_Pen.Brush, Epaisseur_traits)
+        Using Pe_Rep As New Pen(Repere_Pen.Brush, Epaisseur_traits)
         Dim rayon_label As Single
 
         Repere_Rec.X = CInt(xm - rayon)
@@ -461,6 +461,7 @@ Partial Public Class Une_Euler_Section
             Next
 
         End If
+        End Using
 
     End Sub
 
@@ -479,6 +480,7 @@ Partial Public Class Une_Euler_Section
 
             texte = ""
             Pe_Rep = New Pen(Repere_Pen.Brush, Epaisseur_traits)
+            Try
             f0 = New Font(Ecriture_Symbol_Font.Name, Ecriture_FontSize + 2, FontStyle.Regular)
 
             '----TRACE DES ANGLES CARACTERISTIQUES----'
@@ -538,7 +540,7 @@ Partial Public Class Une_Euler_Section
                     'ticks pour angle 1 
                     Le_graphics.DrawString("0°", Ecriture_Font, Ecriture_Brush, New PointF(xm - rayon - l3.Width - 2, ym - Label_Size.Height))
                     Le_graphics.DrawString("j1", Ecriture_Symbol_Font, Ecriture_Brush, _
-                        New PointF(xm - rayon * Math.Cos(20 * rad) - l2.Width - 2, ym - rayon * Math.Sin(20 * rad) - l1.Height / 4 - 2))
+                        New PointF(xm - rayon * Math.Cos(20 * rad) - l2.Width - 2, ym - rayon * Math.Sin(20 * rad) - l2.Height / 4 - 2))
                     Select Case Ang1_Limit
                         Case Is <= 90
                             Le_graphics.DrawString(Ang1_Limit.ToString + "°", Ecriture_Font, Ecriture_Brush, _
@@ -589,17 +591,24 @@ Partial Public Class Une_Euler_Section
             Le_graphics.DrawArc(Pe_Rep, carré_Rec, 190, 10 - angle_clip * 0.8)
 
             y_clip = rayon / 500
-            Dim FLeche As New Drawing2D.GraphicsPath
+            Using FLeche As New Drawing2D.GraphicsPath
             FLeche.AddLine(0, 3 * y_clip, 0 + 3 * y_clip, 0 - 5 * y_clip)
             FLeche.AddLine(0, 3 * y_clip, 0 - 3 * y_clip, 0 - 5 * y_clip)
             FLeche.AddLine(0 - 3 * y_clip, 0 - 5 * y_clip, 0 + 3 * y_clip, 0 - 5 * y_clip)
             ' The cap is set only after the first arc, so only the second arc gets the arrowhead.
             ' Its size follows rayon through y_clip.
-            Pe_Rep.CustomEndCap = New Drawing2D.CustomLineCap(FLeche, Nothing)
+            Using Cap_Fleche As New Drawing2D.CustomLineCap(FLeche, Nothing)
+            Pe_Rep.CustomEndCap = Cap_Fleche
 
             ' The second arc starts just past the label and ends with the arrowhead, pointing
             ' toward increasing angle 1.
             Le_graphics.DrawArc(Pe_Rep, carré_Rec, 200 + angle_clip * 0.2, 10)
+            End Using
+            End Using
+            Finally
+                Pe_Rep.Dispose()
+                If f0 IsNot Nothing Then f0.Dispose()
+            End Try
             Exit Sub
 
 
