@@ -35,6 +35,7 @@ Partial Public Class Une_Euler_Section
         Dim TailleSym As SizeF
         Dim TailleSymDuNom As SizeF
         Dim brush_composante As SolidBrush
+        Dim brush_spread As SolidBrush
 
         ' Only checked components are drawn, in list order, so later components paint over earlier
         ' ones.
@@ -48,6 +49,7 @@ Partial Public Class Une_Euler_Section
                 ' One brush is made per component from its colour and is shared by the symbol, the
                 ' name and the dot.
                 brush_composante = New SolidBrush(LaComposante.Couleur)
+                brush_spread = New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B))
                 If LaComposante.Fibre Then
                     ' Composantes_Taille 20 gives 5, and any value below 12 gives the floor of 3.
                     taille = Math.Max(Composantes_Taille / 4, 3)
@@ -87,12 +89,14 @@ Partial Public Class Une_Euler_Section
                                     i0 = 0
                                 End If
                                 euler1 = LaComposante.min(0) + i0
+                                i1 = -1
                                 For k2 As Single = Int(LaComposante.min(1)) To Int(LaComposante.max(1)) Step LaboucleX
                                     i1 = i1 + LaboucleX
                                     If Int(LaComposante.min(1)) = Int(LaComposante.max(1)) Then
                                         i1 = 0
                                     End If
                                     euler2 = LaComposante.min(1) + i1
+                                    i2 = -1
                                     For k3 As Single = Int(LaComposante.min(2)) To Int(LaComposante.max(2)) Step LaboucleX
                                         i2 = i2 + LaboucleX
                                         If Int(LaComposante.min(2)) = Int(LaComposante.max(2)) Then
@@ -158,7 +162,7 @@ Partial Public Class Une_Euler_Section
                                                     ' An alpha of 64 out of 255 lets about a quarter of
                                                     ' the component colour through, so the disks
                                                     ' underneath stay visible.
-                                                    Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                    Le_graphics.FillEllipse(brush_spread, LePoint)
                                                 End If
                                             End If
                                         End If
@@ -172,12 +176,14 @@ Partial Public Class Une_Euler_Section
                                     i0 = 0
                                 End If
                                 euler1 = LaComposante.min(0) + i0
+                                i1 = -1
                                 For k2 As Single = Int(LaComposante.min(1)) To Int(LaComposante.max(1)) Step LaboucleX
                                     i1 = i1 + LaboucleX
                                     If Int(LaComposante.min(1)) = Int(LaComposante.max(1)) Then
                                         i1 = 0
                                     End If
                                     euler2 = LaComposante.min(1) + i1
+                                    i2 = -1
                                     For k3 As Single = Int(LaComposante.min(2)) To Int(LaComposante.max(2)) Step LaboucleX
                                         i2 = i2 + LaboucleX
                                         If Int(LaComposante.min(2)) = Int(LaComposante.max(2)) Then
@@ -222,7 +228,7 @@ Partial Public Class Une_Euler_Section
                                                     LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                     LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                     LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                    Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                    Le_graphics.FillEllipse(brush_spread, LePoint)
                                                 End If
                                             End If
                                         End If
@@ -312,7 +318,7 @@ Partial Public Class Une_Euler_Section
                                                 LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                 LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                 LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                Le_graphics.FillEllipse(brush_spread, LePoint)
                                             End If
                                             ' On place juste un petit disque
 
@@ -329,6 +335,8 @@ Partial Public Class Une_Euler_Section
                                                 If Affiche_Composantes_Points = True Then
                                                     LePoint.X = Int(x - Composantes_Taille / 2)
                                                     LePoint.Y = Int(y - Composantes_Taille / 2)
+                                                    LePoint.Width = Composantes_Taille
+                                                    LePoint.Height = Composantes_Taille
                                                     Le_graphics.FillEllipse(brush_composante, LePoint)
                                                 End If
                                                 If Affiche_Composantes_Spread = True Then
@@ -341,35 +349,42 @@ Partial Public Class Une_Euler_Section
                                                     LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                     LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                     LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                    Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                    Le_graphics.FillEllipse(brush_spread, LePoint)
                                                 End If
                                                 euler3 = 0
                                             End If
-                                            If Affiche_Composantes_Symbol = True Then
-                                                Le_graphics.DrawString(LaComposante.Symbole, LeRoi, brush_composante, x - TailleSym.Width / 2, y - TailleSym.Height / 2)
-                                            End If
-                                            If Affiche_Composantes_Nom = True Then
-                                                Le_graphics.DrawString(LaComposante.Nom, LeRoi, brush_composante, x - TailleSymDuNom.Width, y - TailleSymDuNom.Height)
-                                            End If
-                                            If Affiche_Composantes_Points = True Then
-                                                LePoint.X = Int(x - Composantes_Taille / 2)
-                                                LePoint.Y = Int(y - Composantes_Taille / 2)
-                                                Le_graphics.FillEllipse(brush_composante, LePoint)
-                                            End If
+                                            If Math.Abs(euler2) <= 0.001 Then
+                                                euler2 = euler2 + Ang2_Limit
+                                                x = xm + rayon * euler3
+                                                y = ym + rayon * euler2
+                                                If Affiche_Composantes_Symbol = True Then
+                                                    Le_graphics.DrawString(LaComposante.Symbole, LeRoi, brush_composante, x - TailleSym.Width / 2, y - TailleSym.Height / 2)
+                                                End If
+                                                If Affiche_Composantes_Nom = True Then
+                                                    Le_graphics.DrawString(LaComposante.Nom, LeRoi, brush_composante, x - TailleSymDuNom.Width, y - TailleSymDuNom.Height)
+                                                End If
+                                                If Affiche_Composantes_Points = True Then
+                                                    LePoint.X = Int(x - Composantes_Taille / 2)
+                                                    LePoint.Y = Int(y - Composantes_Taille / 2)
+                                                    LePoint.Width = Composantes_Taille
+                                                    LePoint.Height = Composantes_Taille
+                                                    Le_graphics.FillEllipse(brush_composante, LePoint)
+                                                End If
 
-                                            If Affiche_Composantes_Spread = True Then
-                                                LePoint.X = Int(x - Composantes_Taille / 2)
-                                                LePoint.Y = Int(y - Composantes_Taille / 2)
-                                                LePoint.Width = Composantes_Taille
-                                                LePoint.Height = Composantes_Taille
-                                                Le_graphics.FillEllipse(brush_composante, LePoint)
-                                                LePoint.X = Int(x - LaComposante.Spread * rayon / 250)
-                                                LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
-                                                LePoint.Height = LaComposante.Spread * 2 * rayon / 250
-                                                LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                If Affiche_Composantes_Spread = True Then
+                                                    LePoint.X = Int(x - Composantes_Taille / 2)
+                                                    LePoint.Y = Int(y - Composantes_Taille / 2)
+                                                    LePoint.Width = Composantes_Taille
+                                                    LePoint.Height = Composantes_Taille
+                                                    Le_graphics.FillEllipse(brush_composante, LePoint)
+                                                    LePoint.X = Int(x - LaComposante.Spread * rayon / 250)
+                                                    LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
+                                                    LePoint.Height = LaComposante.Spread * 2 * rayon / 250
+                                                    LePoint.Width = LaComposante.Spread * 2 * rayon / 250
+                                                    Le_graphics.FillEllipse(brush_spread, LePoint)
+                                                End If
+                                                euler2 = 0
                                             End If
-                                            euler2 = 0
                                         End If
                                         ' An equivalent with both angles near zero is repeated at
                                         ' the opposite corner, (Ang1_Limit, Ang2_Limit). Both
@@ -388,6 +403,8 @@ Partial Public Class Une_Euler_Section
                                             If Affiche_Composantes_Points = True Then
                                                 LePoint.X = Int(x - Composantes_Taille / 2)
                                                 LePoint.Y = Int(y - Composantes_Taille / 2)
+                                                LePoint.Width = Composantes_Taille
+                                                LePoint.Height = Composantes_Taille
                                                 Le_graphics.FillEllipse(brush_composante, LePoint)
                                             End If
                                             If Affiche_Composantes_Spread = True Then
@@ -400,7 +417,7 @@ Partial Public Class Une_Euler_Section
                                                 LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                 LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                 LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                Le_graphics.FillEllipse(brush_spread, LePoint)
                                             End If
                                             ' on place juste un petit disque
                                             euler3 = 0
@@ -443,7 +460,7 @@ Partial Public Class Une_Euler_Section
                                                 LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                 LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                 LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                Le_graphics.FillEllipse(brush_spread, LePoint)
                                             End If
                                             ' On place juste un petit disque
 
@@ -460,6 +477,8 @@ Partial Public Class Une_Euler_Section
                                                 If Affiche_Composantes_Points = True Then
                                                     LePoint.X = Int(x - Composantes_Taille / 2)
                                                     LePoint.Y = Int(y - Composantes_Taille / 2)
+                                                    LePoint.Width = Composantes_Taille
+                                                    LePoint.Height = Composantes_Taille
                                                     Le_graphics.FillEllipse(brush_composante, LePoint)
                                                 End If
 
@@ -473,7 +492,7 @@ Partial Public Class Une_Euler_Section
                                                     LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                     LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                     LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                    Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                    Le_graphics.FillEllipse(brush_spread, LePoint)
                                                 End If
                                                 euler1 = 0
                                             End If
@@ -493,6 +512,8 @@ Partial Public Class Une_Euler_Section
                                                 If Affiche_Composantes_Points = True Then
                                                     LePoint.X = Int(x - Composantes_Taille / 2)
                                                     LePoint.Y = Int(y - Composantes_Taille / 2)
+                                                    LePoint.Width = Composantes_Taille
+                                                    LePoint.Height = Composantes_Taille
                                                     Le_graphics.FillEllipse(brush_composante, LePoint)
                                                 End If
                                                 If Affiche_Composantes_Spread = True Then
@@ -505,7 +526,7 @@ Partial Public Class Une_Euler_Section
                                                     LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                     LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                     LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                    Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                    Le_graphics.FillEllipse(brush_spread, LePoint)
                                                 End If
                                                 euler2 = 0
 
@@ -516,8 +537,8 @@ Partial Public Class Une_Euler_Section
                                             If Math.Abs(euler1) <= 0.001 And Math.Abs(euler2) <= 0.001 Then
                                                 euler1 = euler1 + Ang1_Limit
                                                 euler2 = euler2 + Ang2_Limit
-                                                x = rayon * euler1
-                                                y = rayon * euler2
+                                                x = xm + rayon * euler1
+                                                y = ym + rayon * euler2
                                                 If Affiche_Composantes_Symbol = True Then
                                                     Le_graphics.DrawString(LaComposante.Symbole, LeRoi, brush_composante, x - TailleSym.Width / 2, y - TailleSym.Height / 2)
                                                 End If
@@ -527,6 +548,8 @@ Partial Public Class Une_Euler_Section
                                                 If Affiche_Composantes_Points = True Then
                                                     LePoint.X = Int(x - Composantes_Taille / 2)
                                                     LePoint.Y = Int(y - Composantes_Taille / 2)
+                                                    LePoint.Width = Composantes_Taille
+                                                    LePoint.Height = Composantes_Taille
                                                     Le_graphics.FillEllipse(brush_composante, LePoint)
                                                 End If
                                                 If Affiche_Composantes_Spread = True Then
@@ -539,7 +562,7 @@ Partial Public Class Une_Euler_Section
                                                     LePoint.Y = Int(y - LaComposante.Spread * rayon / 250)
                                                     LePoint.Height = LaComposante.Spread * 2 * rayon / 250
                                                     LePoint.Width = LaComposante.Spread * 2 * rayon / 250
-                                                    Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brush_composante.Color.R, brush_composante.Color.G, brush_composante.Color.B)), LePoint)
+                                                    Le_graphics.FillEllipse(brush_spread, LePoint)
                                                 End If
                                                 ' on place juste un petit disque
                                                 euler1 = 0
@@ -559,8 +582,11 @@ Partial Public Class Une_Euler_Section
                 End If
 
 
+                brush_spread.Dispose()
+                brush_composante.Dispose()
             End If
         Next
+        LeRoi.Dispose()
 
     End Sub
 End Class
