@@ -180,8 +180,8 @@ Partial Public Class Une_Euler_Section
             Next i2_1
         Next i1_1
         Pas_Angle = Pas_Ang1
-        Couleurs = Get_Colorbars_Structure(300, 100, colorbar_ODF.name, colorbar_ODF.Reverse, colorbar_ODF.custom_color1, colorbar_ODF.custom_color2, colorbar_InvPole_Levels.mono_color, colorbar_InvPole_Levels.progression_type).couleurs
-        Valeurs = Get_Colorbars_Structure(300, 100, colorbar_ODF.name, colorbar_ODF.Reverse, colorbar_ODF.custom_color1, colorbar_ODF.custom_color2, colorbar_InvPole_Levels.mono_color, colorbar_InvPole_Levels.progression_type).intervals
+        Couleurs = Get_Colorbars_Structure(300, 100, colorbar_ODF.name, colorbar_ODF.Reverse, colorbar_ODF.custom_color1, colorbar_ODF.custom_color2, colorbar_ODF.mono_color, colorbar_ODF.progression_type).couleurs
+        Valeurs = Get_Colorbars_Structure(300, 100, colorbar_ODF.name, colorbar_ODF.Reverse, colorbar_ODF.custom_color1, colorbar_ODF.custom_color2, colorbar_ODF.mono_color, colorbar_ODF.progression_type).intervals
 
         ' Rings are painted from the outermost radius inward. Each FillPie covers a whole wedge
         ' from the centre, so a smaller pie drawn later overwrites the inner part and leaves only
@@ -211,7 +211,7 @@ Partial Public Class Une_Euler_Section
     ''' </summary>
     Private Sub Cyl_Trace_Composantes()
         Dim MatC(2, 2), BoatC(2, 2) As Single
-        Dim UserBrush As SolidBrush
+        Dim UserBrush As SolidBrush = Nothing
         Dim Composante As Texture_Component
         Dim r1 As Rectangle
         Dim CompX, CompY, CompZ As Single
@@ -231,6 +231,7 @@ Partial Public Class Une_Euler_Section
 
                         SymboleSizeF = Le_graphics.MeasureString(Composante.Symbole, FScomp)
                         NameSizeF = Le_graphics.MeasureString(Composante.Nom, FScomp)
+                        If UserBrush IsNot Nothing Then UserBrush.Dispose()
                         UserBrush = New SolidBrush(Composante.Couleur)
                         If Composante.Fibre Then
                             ' Here OmC is only the marker size for r1; further down it is reused
@@ -331,6 +332,8 @@ Partial Public Class Une_Euler_Section
                                     Case 0
                                         ' Exit Sub rather than Continue For, so type 0 stops
                                         ' drawing for all remaining components.
+                                        UserBrush.Dispose()
+                                        FScomp.Dispose()
                                         Exit Sub
                                     Case 1
                                         For TFiC1 = Int(Composante.min(0)) To Int(Composante.max(0)) Step nbcompt1
@@ -341,10 +344,12 @@ Partial Public Class Une_Euler_Section
                                             ' forced to 0 so that only min is drawn.
                                             If Int(Composante.min(0)) = Int(Composante.max(0)) Then nbkhi = 0
                                             CompX = Composante.min(0) + nbkhi
+                                            nbtot = -1
                                             For TFiC = Int(Composante.min(1)) To Int(Composante.max(1)) Step nbcompt1
                                                 nbtot = nbtot + nbcompt1
                                                 If Int(Composante.min(1)) = Int(Composante.max(1)) Then nbtot = 0
                                                 CompY = Composante.min(1) + nbtot
+                                                nbphi2 = -1
                                                 For TFiC2 = Int(Composante.min(2)) To Int(Composante.max(2)) Step nbcompt1
                                                     nbphi2 = nbphi2 + nbcompt1
                                                     If Int(Composante.min(2)) = Int(Composante.max(2)) Then nbphi2 = 0
@@ -358,10 +363,12 @@ Partial Public Class Une_Euler_Section
                                             nbkhi = nbkhi + nbcompt1
                                             If Int(Composante.min(0)) = Int(Composante.max(0)) Then nbkhi = 0
                                             CompX = Composante.min(0) + nbkhi
+                                            nbtot = -1
                                             For TFiC = Int(Composante.min(1)) To Int(Composante.max(1)) Step nbcompt1
                                                 nbtot = nbtot + nbcompt1
                                                 If Int(Composante.min(1)) = Int(Composante.max(1)) Then nbtot = 0
                                                 CompY = Composante.min(1) + nbtot
+                                                nbphi2 = -1
                                                 For TFiC2 = Int(Composante.min(2)) To Int(Composante.max(2)) Step nbcompt1
                                                     nbphi2 = nbphi2 + nbcompt1
                                                     If Int(Composante.min(2)) = Int(Composante.max(2)) Then nbphi2 = 0
@@ -381,6 +388,8 @@ Partial Public Class Une_Euler_Section
                         End If
                     End If
                 Next
+                If UserBrush IsNot Nothing Then UserBrush.Dispose()
+                FScomp.Dispose()
             End If
         End If
     End Sub
@@ -481,7 +490,9 @@ Partial Public Class Une_Euler_Section
                         Ra.Y = Int(Yecran - Composante.Spread * rayon / 250)
                         Ra.Height = Composante.Spread * 2 * rayon / 250
                         Ra.Width = Composante.Spread * 2 * rayon / 250
-                        Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B)), Ra)
+                        Using spreadBrush As New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B))
+                            Le_graphics.FillEllipse(spreadBrush, Ra)
+                        End Using
                     End If
                 Next
             Case 2
@@ -584,7 +595,9 @@ Partial Public Class Une_Euler_Section
                         Ra.Y = Int(Yecran - Composante.Spread * rayon / 250)
                         Ra.Height = Composante.Spread * 2 * rayon / 250
                         Ra.Width = Composante.Spread * 2 * rayon / 250
-                        Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B)), Ra)
+                        Using spreadBrush As New SolidBrush(Color.FromArgb(64, brushcomp.Color.R, brushcomp.Color.G, brushcomp.Color.B))
+                            Le_graphics.FillEllipse(spreadBrush, Ra)
+                        End Using
                     End If
                 Next
         End Select
