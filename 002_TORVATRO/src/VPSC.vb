@@ -224,7 +224,7 @@ Partial Public Class VPSC
                         End If
                         Exit Sub
                     End If
-                    .Nb_total_Slip_Sys = Nb_Sys
+                    .Nb_total_Slip_Sys = 0
 
                     For i = 0 To .Total_Number_Families - 1
                         .Lo_Slip_System(i).Hardening_Q1 = Q1
@@ -451,7 +451,7 @@ Partial Public Class VPSC
                         End If
                     Else
 
-                        ReDim .Lo_Slip_System(.Number_Slip_Families - 1)
+                        If .Lo_Slip_System Is Nothing OrElse .Lo_Slip_System.Length < .Number_Slip_Families Then ReDim Preserve .Lo_Slip_System(.Number_Slip_Families - 1)
                         .Nb_total_Slip_Sys = 0
                         For i = 0 To .Number_Slip_Families - 1
                             FilePut(Num_Fichier, .Lo_Slip_System(i).Slip_System_Nr)
@@ -463,8 +463,8 @@ Partial Public Class VPSC
                             FilePut(Num_Fichier, .Lo_Slip_System(i).Total_Number)
                             FilePut(Num_Fichier, .Lo_Slip_System(i).Shear_Stress_Plus)
                             FilePut(Num_Fichier, .Lo_Slip_System(i).Shear_Stress_Minus)
-                            ReDim .Lo_Slip_System(i).Systems_hkluvw(.Lo_Slip_System(i).Total_Number)
-                            For J = 0 To .Lo_Slip_System(i).Slip_System_Nr
+                            ReDim Preserve .Lo_Slip_System(i).Systems_hkluvw(.Lo_Slip_System(i).Slip_System_Nr - 1)
+                            For J = 0 To .Lo_Slip_System(i).Slip_System_Nr - 1
                                 With .Lo_Slip_System(i).Systems_hkluvw(J)
 
                                     FilePut(Num_Fichier, .h)
@@ -555,6 +555,7 @@ Partial Public Class VPSC
         With laorli
             Dim i_orli As Integer = Num_Orli - 1
             .nbpoint_orli = Lo_Resultats_Simu(i_orli).Nb_Orientations
+            If Lo_Resultats_Simu(i_orli).Omega_3 Is Nothing Then .nbpoint_orli = 0
             ReDim .phi1(.nbpoint_orli - 1)
             ReDim .phi0(.nbpoint_orli - 1)
             ReDim .phi2(.nbpoint_orli - 1)
