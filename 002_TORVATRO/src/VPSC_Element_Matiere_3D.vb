@@ -494,9 +494,9 @@ Module VPSC_Element_Matiere_3D
                 Case "0.8333", "0.83333"
                     Mat_sym(i, 3) = 0.83333
                 Case "0+0.3333"
-                    Mat_sym(i, 3) = 0.8333
+                    Mat_sym(i, 3) = 0.3333
                 Case "0+0.6666"
-                    Mat_sym(i, 3) = 0.1666
+                    Mat_sym(i, 3) = 0.6666
                 Case "0.25+0.3333"
                     Mat_sym(i, 3) = 0.58333
                 Case "0.25+0.6666"
@@ -504,11 +504,11 @@ Module VPSC_Element_Matiere_3D
                 Case "0.5+0.3333"
                     Mat_sym(i, 3) = 0.8333
                 Case "0.5+0.6666"
-                    Mat_sym(i, 3) = 0.41666
+                    Mat_sym(i, 3) = 0.1666
                 Case "0.75+0.3333"
                     Mat_sym(i, 3) = 0.08333
                 Case "0.75+0.6666"
-                    Mat_sym(i, 3) = 0.1666
+                    Mat_sym(i, 3) = 0.41666
                 ' An unknown term only shows a message. Its row stays all zero and the matrix is
                 ' still returned.
                 Case Else
@@ -573,20 +573,18 @@ Module VPSC_Element_Matiere_3D
         B0 = C0
         C0 = temp
 
-        ' The angle swap is stored back into la_phase_courante_pour_simu3D itself. Every call
-        ' therefore exchanges latt_be and latt_ga again, and a second call on the same phase puts
-        ' them back. Anything that reads these two angles after this sub sees them exchanged.
-        temp = la_phase_courante_pour_simu3D.latt_be
-        la_phase_courante_pour_simu3D.latt_be = la_phase_courante_pour_simu3D.latt_ga
-        la_phase_courante_pour_simu3D.latt_ga = temp
+        ' The angle swap is kept in local copies, so la_phase_courante_pour_simu3D keeps its own
+        ' latt_be and latt_ga, and every call draws the same cell.
+        Dim swap_be As Single = la_phase_courante_pour_simu3D.latt_ga
+        Dim swap_ga As Single = la_phase_courante_pour_simu3D.latt_be
 
         Dim cos_alpa As Single = Cos(la_phase_courante_pour_simu3D.latt_al * PI / 180)
-        Dim cos_beta As Single = Cos(la_phase_courante_pour_simu3D.latt_be * PI / 180)
-        Dim cos_gama As Single = Cos(la_phase_courante_pour_simu3D.latt_ga * PI / 180)
+        Dim cos_beta As Single = Cos(swap_be * PI / 180)
+        Dim cos_gama As Single = Cos(swap_ga * PI / 180)
 
         Dim sin_alpa As Single = Sin(la_phase_courante_pour_simu3D.latt_al * PI / 180)
-        Dim sin_beta As Single = Sin(la_phase_courante_pour_simu3D.latt_be * PI / 180)
-        Dim sin_gama As Single = Sin(la_phase_courante_pour_simu3D.latt_ga * PI / 180)
+        Dim sin_beta As Single = Sin(swap_be * PI / 180)
+        Dim sin_gama As Single = Sin(swap_ga * PI / 180)
 
         Dim leSommet_x, leSommet_y, leSommet_z As Single
         Dim leSommet2_x, leSommet2_y, leSommet2_z As Single
