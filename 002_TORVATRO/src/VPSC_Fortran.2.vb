@@ -66,6 +66,7 @@ Partial Public Class VPSC_Fortran
         '    index for grain numbers as read in the texture file
         '    indices for slip systems: 1 to nsyst
         '**************************************************************************
+        Try
         VPSC_12 = New StreamReader(mypath & "\vpsc\texin.dat")
         VPSC_29 = New StreamReader(mypath & "\vpsc\velgrad.dat")
         VPSC_13 = New StreamWriter(mypath & "\vpsc\texout.dat")
@@ -810,7 +811,7 @@ Partial Public Class VPSC_Fortran
         End If
         If (ith = 2) Then
             For iii = 1 To nstep_VPSC
-                etomega = etomega + Sqrt(2.0 / 3.0 * (velg(iii, 0, 0) + velg(iii, 1, 1) + velg(iii, 2, 2) + 2.0 * (1.0 / 2.0 * (velg(iii, 0, 1) + velg(iii, 1, 0)) + 1.0 / 2.0 * (velg(iii, 0, 2) + velg(iii, 2, 0)) + 1.0 / 2.0 * (velg(iii, 1, 2) + velg(iii, 2, 1)))))
+                etomega = etomega + Sqrt(2.0 / 3.0 * (velg(iii, 1, 1) + velg(iii, 2, 2) + velg(iii, 3, 3) + 2.0 * (1.0 / 2.0 * (velg(iii, 1, 2) + velg(iii, 2, 1)) + 1.0 / 2.0 * (velg(iii, 1, 3) + velg(iii, 3, 1)) + 1.0 / 2.0 * (velg(iii, 2, 3) + velg(iii, 3, 2)))))
             Next iii
         End If
         '**********************************************************************
@@ -1011,11 +1012,11 @@ Partial Public Class VPSC_Fortran
                         ' control tolerance.
                         prec = prec2
                     Loop While (rstar > 0.01 And lp < itmustar)
-                    ' Stop suspends execution when mu has not reached 1% error after itmustar
+                    ' A message is reported when mu has not reached 1% error after itmustar
                     ' passes.
                     If (rstar > 0.01) Then
                         Console.WriteLine("No convergence for mu!")
-                        Stop
+                        Outputbox.AppendText("No convergence for mu!" & vbCrLf)
                     End If
                 End If
 
@@ -1488,9 +1489,9 @@ Partial Public Class VPSC_Fortran
                         ' not the current ones. CLng rounds first, then \ truncates. For
                         ' example, 47.6 degrees with a step of 5 gives 48 \ 5 = 9. Grains that
                         ' fall in the same cell overwrite each other.
-                        ipol = CLng(phi1_temp(igr)) \ xl
-                        jpol = CLng(phi0_temp(igr)) \ xl
-                        kpol = CLng(phi2_temp(igr)) \ xl
+                        ipol = (CLng(phi1_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi1_min.Value)) \ xl
+                        jpol = (CLng(phi0_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi0_min.Value)) \ xl
+                        kpol = (CLng(phi2_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi2_min.Value)) \ xl
                         Bungephi1 = CSng(phi1_temp(igr) * Math.PI / 180.0)
                         Bungephi = CSng(phi0_temp(igr) * Math.PI / 180.0)
                         Bungephi2 = CSng(phi2_temp(igr) * Math.PI / 180.0)
@@ -1514,9 +1515,9 @@ Partial Public Class VPSC_Fortran
                 If (VPSC_Interface.CB_stability.Checked = True) Then
 
                     For igr = 1 To ngrain
-                        ipol = CLng(phi1_temp(igr)) \ xl
-                        jpol = CLng(phi0_temp(igr)) \ xl
-                        kpol = CLng(phi2_temp(igr)) \ xl
+                        ipol = (CLng(phi1_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi1_min.Value)) \ xl
+                        jpol = (CLng(phi0_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi0_min.Value)) \ xl
+                        kpol = (CLng(phi2_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi2_min.Value)) \ xl
                         Bungephi1 = CSng(phi1_temp(igr) * Math.PI / 180.0)
                         Bungephi = CSng(phi0_temp(igr) * Math.PI / 180.0)
                         Bungephi2 = CSng(phi2_temp(igr) * Math.PI / 180.0)
@@ -1548,9 +1549,9 @@ Partial Public Class VPSC_Fortran
 
                     Next igr
                     For igr = 1 To ngrain
-                        ipol = CLng(phi1_temp(igr)) \ xl
-                        jpol = CLng(phi0_temp(igr)) \ xl
-                        kpol = CLng(phi2_temp(igr)) \ xl
+                        ipol = (CLng(phi1_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi1_min.Value)) \ xl
+                        jpol = (CLng(phi0_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi0_min.Value)) \ xl
+                        kpol = (CLng(phi2_temp(igr)) - CLng(VPSC_Interface.NUD_Stab_phi2_min.Value)) \ xl
                         ' A cell on the lower grid edge has no backward neighbour. It takes
                         ' the next cell's rate value, not a difference.
                         If (ipol = 0) Then lo_VPSC.dphi1p_dphi1(ipol, jpol, kpol) = lo_VPSC.phi1point(ipol + 1, jpol, kpol)
@@ -1981,6 +1982,26 @@ Partial Public Class VPSC_Fortran
 
         Console.WriteLine("Job finished")
         Outputbox.AppendText("Job finished")
+
+        Finally
+            If VPSC_12 IsNot Nothing Then VPSC_12.Close()
+            If VPSC_29 IsNot Nothing Then VPSC_29.Close()
+            If VPSC_13 IsNot Nothing Then VPSC_13.Close()
+            If VPSC_17 IsNot Nothing Then VPSC_17.Close()
+            If VPSC_18 IsNot Nothing Then VPSC_18.Close()
+            If VPSC_11 IsNot Nothing Then VPSC_11.Close()
+            If VPSC_21 IsNot Nothing Then VPSC_21.Close()
+            If VPSC_23 IsNot Nothing Then VPSC_23.Close()
+            If VPSC_24 IsNot Nothing Then VPSC_24.Close()
+            If VPSC_25 IsNot Nothing Then VPSC_25.Close()
+            If VPSC_26 IsNot Nothing Then VPSC_26.Close()
+            If VPSC_27 IsNot Nothing Then VPSC_27.Close()
+            If VPSC_28 IsNot Nothing Then VPSC_28.Close()
+            If VPSC_30 IsNot Nothing Then VPSC_30.Close()
+            If VPSC_19 IsNot Nothing Then VPSC_19.Close()
+            If VPSC_20 IsNot Nothing Then VPSC_20.Close()
+            If xmfile IsNot Nothing Then xmfile.Close()
+        End Try
 
     End Sub
 
