@@ -67,13 +67,13 @@ Partial Public Class VPSC_Fortran
                                     ssp(1, ig) = co(1, jl) * schca(ig, m1)    'picks out each possible linearly independent set
                                     ssp(2, ig) = co(2, jl) * schca(ig, m2)
                                     ssp(3, ig) = co(3, jl) * schca(ig, m3)
-                                    ssp(4, ig) = co(4, jl) * schca(ig, m4)
+                                    ssp(4, ig) = co(4, jl) * schca(ig, m5)
                                     ssp(5, ig) = co(5, jl) * schca(ig, n5)
                                 Next ig
                                 ssy(1) = tau_local(m1, 1)
                                 ssy(2) = tau_local(m2, 1)
                                 ssy(3) = tau_local(m3, 1)
-                                ssy(4) = tau_local(m4, 1)
+                                ssy(4) = tau_local(m5, 1)
                                 ssy(5) = tau_local(n5, 1)
                                 n6 = 5
                                 ep = 0.000000001
@@ -212,13 +212,13 @@ Partial Public Class VPSC_Fortran
                                     ssp(1, ig) = co(1, jl) * schca(ig, m1)    'picks out each possible linearly independent set
                                     ssp(2, ig) = co(2, jl) * schca(ig, m2)
                                     ssp(3, ig) = co(3, jl) * schca(ig, m3)
-                                    ssp(4, ig) = co(4, jl) * schca(ig, m4)
+                                    ssp(4, ig) = co(4, jl) * schca(ig, m5)
                                     ssp(5, ig) = co(5, jl) * schca(ig, n5)
                                 Next ig
                                 ssy(1) = tau_local(m1, 1)
                                 ssy(2) = tau_local(m2, 1)
                                 ssy(3) = tau_local(m3, 1)
-                                ssy(4) = tau_local(m4, 1)
+                                ssy(4) = tau_local(m5, 1)
                                 ssy(5) = tau_local(n5, 1)
                                 n6 = 5
                                 ep = 0.000000001
@@ -382,6 +382,7 @@ Partial Public Class VPSC_Fortran
                             scg10(p, o, ior) = scg10(p, o, ior) + sc
                         Next om
                     Next lo
+                    gp_cls(p, o, ior) = scg10(p, o, ior)
                 Next o
             Next p
         Next ior
