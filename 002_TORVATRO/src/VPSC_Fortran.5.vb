@@ -615,6 +615,7 @@ Partial Public Class VPSC_Fortran
         End If
         If xl < -2.0 Then
             i1 = 1
+            i2 = 1
             rx = 0.0
         End If
         If yl > 2.0 Then
@@ -623,6 +624,7 @@ Partial Public Class VPSC_Fortran
         End If
         If yl < -2.0 Then
             j1 = 1
+            j2 = 1
             ry = 0.0
         End If
 
