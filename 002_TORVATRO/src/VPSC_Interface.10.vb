@@ -60,9 +60,9 @@ Partial Public Class VPSC_Interface
         ' inner-loop passes when every range is a whole multiple of the step. Example: phi1 0 to
         ' 90, phi0 0 to 90, phi2 0 to 0, step 15 gives 7 x 7 x 1 = 49 points. The step must be
         ' nonzero because each range is divided by it.
-        lo_ORLI.nbpoint_orli = CInt((((NUD_Stab_phi1_max.Value - NUD_Stab_phi1_min.Value) / step_deg) + 1) * _
-                                    (((NUD_Stab_phi0_max.Value - NUD_Stab_phi0_min.Value) / step_deg) + 1) * _
-                                    (((NUD_Stab_phi2_max.Value - NUD_Stab_phi2_min.Value) / step_deg) + 1))
+        lo_ORLI.nbpoint_orli = CInt((Math.Floor((NUD_Stab_phi1_max.Value - NUD_Stab_phi1_min.Value) / step_deg) + 1) * _
+                                    (Math.Floor((NUD_Stab_phi0_max.Value - NUD_Stab_phi0_min.Value) / step_deg) + 1) * _
+                                    (Math.Floor((NUD_Stab_phi2_max.Value - NUD_Stab_phi2_min.Value) / step_deg) + 1))
 
         ReDim lo_ORLI.phi1(lo_ORLI.nbpoint_orli)
         ReDim lo_ORLI.phi0(lo_ORLI.nbpoint_orli)
@@ -339,6 +339,8 @@ Partial Public Class VPSC_Interface
             Catch ex As Exception
                 ' Closes the file if any step of creating, opening or writing fails.
                 Call H5_CloseAllObjects(fichierinfoid)
+                Dim MyMessageBox As New MessageBox("The results could not be saved: " & ex.Message, False, False, "info")
+                MyMessageBox.ShowDialog()
             End Try
         End If
     End Sub
