@@ -10,7 +10,7 @@ Partial Public Class VPSC_Interface
     ''' </summary>
     Private Sub writeCTL()
         ' WRITE VPSC CONTROL FILE
-        Dim CONTROLFILEWRITER As System.IO.StreamWriter = New System.IO.StreamWriter(mypath + "\vpsc\sc.ctl")
+        Using CONTROLFILEWRITER As System.IO.StreamWriter = New System.IO.StreamWriter(mypath + "\vpsc\sc.ctl")
 
         ' The file takes 1/m, not m. For example, 0.2 writes 5. The text box handler passes the
         ' range 0.05 to 1, which gives values of about 1 to 20.
@@ -263,6 +263,9 @@ Partial Public Class VPSC_Interface
                                                            Me.DataGridView1.Rows(mss).Cells(10).Value.ToString)
 
                     Case "Orthorombic"
+                        CONTROLFILEWRITER.WriteLine(Me.DataGridView1.Rows(mss).Cells(3).Value.ToString + " " + Me.DataGridView1.Rows(mss).Cells(4).Value.ToString + " " +
+                                                           Me.DataGridView1.Rows(mss).Cells(5).Value.ToString + " " + Me.DataGridView1.Rows(mss).Cells(8).Value.ToString + " " +
+                                                           Me.DataGridView1.Rows(mss).Cells(9).Value.ToString + " " + Me.DataGridView1.Rows(mss).Cells(10).Value.ToString)
 
                 End Select
 
@@ -274,6 +277,7 @@ Partial Public Class VPSC_Interface
 
         CONTROLFILEWRITER.Close()
         CONTROLFILEWRITER.Dispose()
+        End Using
 
     End Sub
 
@@ -463,11 +467,6 @@ Partial Public Class VPSC_Interface
 
     Private Sub btn_velgrad_Click(sender As Object, e As EventArgs) Handles btn_velgrad.Click
 
-        Modulepublicfunction.deletefichier(mypath + "\vpsc\velgrad.dat")
-        Modulepublicfunction.deletefichier(mypath + "\vpsc\velgrad.dat")
-        Modulepublicfunction.deletefichier(mypath + "\vpsc\velgrad.dat")
-        Modulepublicfunction.deletefichier(mypath + "\vpsc\velgrad.dat")
-
         OpenFileDialog_velgrad.Filter = "Velocity Gradient files (*.vel)|*.vel"
         OpenFileDialog_velgrad.FileName = "*.vel"
 
@@ -477,7 +476,7 @@ Partial Public Class VPSC_Interface
             ' strain path line points to.
             My.Computer.FileSystem.CopyFile(OpenFileDialog_velgrad.FileName, mypath + "\vpsc\velgrad.dat", True)
 
-            Dim FILEREADER As System.IO.StreamReader = New System.IO.StreamReader(mypath + "\vpsc\velgrad.dat")
+            Using FILEREADER As System.IO.StreamReader = New System.IO.StreamReader(mypath + "\vpsc\velgrad.dat")
             Dim line As String
             ' Two header lines are skipped, and the first token of the third line is the increment
             ' count. A file with fewer than three lines leaves line as Nothing, so Split throws.
@@ -500,6 +499,7 @@ Partial Public Class VPSC_Interface
             NUD_nbincrem.Enabled = False
 
             FILEREADER.Close()
+            End Using
 
             RB_UseVelGrad.Checked = True
             lbl_velgrad_file.Text = "File: " + System.IO.Path.GetFileName(OpenFileDialog_velgrad.FileName)
