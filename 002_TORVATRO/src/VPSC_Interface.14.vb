@@ -111,9 +111,9 @@ Partial Public Class VPSC_Interface
                 TB_Mk.Text = "-1"
                 TB_Ml.Text = "0"
 
-                TB_Mu.Text = "1"
+                TB_Mu.Text = "0"
                 TB_Mv.Text = "0"
-                TB_Mw.Text = "0"
+                TB_Mw.Text = "1"
 
             Case "(110)<111>"
                 TB_Mh.Text = "1"
