@@ -11,12 +11,13 @@ Partial Public Class VPSC_Interface
         OpenFileDialog_texinput.Filter = "*.smt, *.orli.torvatro, *.h5atex|*.smt;*.orli.torvatro;*.h5atex"
 
         If OpenFileDialog_texinput.ShowDialog() = DialogResult.OK Then
+            flaginputtexture = False
             dirname_texin = Path.GetDirectoryName(OpenFileDialog_texinput.FileName)
             datafilefull_texin = Path.GetFullPath(OpenFileDialog_texinput.FileName)
             FileExtension_texin = Mid(datafilefull_texin, Len(datafilefull_texin) - 2, 4)
 
             FileSansExt = Path.GetFileNameWithoutExtension(OpenFileDialog_texinput.FileName)
-            FileExtension_texin = GetFileExtension(datafilefull_texin)
+            FileExtension_texin = Path.GetExtension(datafilefull_texin)
 
             Label_file_input.Text = FileSansExt & FileExtension_texin
 
@@ -65,10 +66,6 @@ Partial Public Class VPSC_Interface
                         flaginputtexture = False
                         GoTo sortie3
                     End If
-
-                Case "orli.torvatro"
-                    Dim carlu As Char
-                    Dim texte As String
 
                     texte = ""
                     ' Each pass reads one block: a 22-character header whose characters 18 to 21
@@ -188,18 +185,17 @@ sortie3:
                                 lo_VPSC = read_torvatro_hdf5_VPSC(datafilefull_texin, H5_data_set_to_be_open, False)
                                 Try
                                     lo_ORLI = New ORLI
-                                    ' If conversion throws, the error is ignored. lo_ORLI keeps
-                                    ' the new ORLI created just above, and that is what gets
-                                    ' written to texin.dat.
+                                    ' If conversion throws, nothing is written to texin.dat and
+                                    ' the input is flagged as not valid.
                                     lo_ORLI = lo_VPSC.Convert_to_ORLI(lo_VPSC.Nb_Orli)
+                                    flaginputtexture = True
+                                    deletefichier(mypath & "\vpsc\texin.dat")
+                                    writesmt(mypath & "\vpsc\texin.dat")
                                 Catch ex As Exception
-
+                                    flaginputtexture = False
                                 End Try
 
                                 H5_CloseAllObjects(fileId)
-                                flaginputtexture = True
-                                deletefichier(mypath & "\vpsc\texin.dat")
-                                writesmt(mypath & "\vpsc\texin.dat")
                             Case Else
                                 MsgBox("please slect either an ORLI or a VPSC dataset in your H5file")
                                 Dim txtMsg = "Please select either an ORLI or a VPSC dataset in your H5file"
@@ -218,19 +214,21 @@ sortie3:
             ' The output folder defaults to the folder of the input texture until one is chosen
             ' with the folder button.
             lbl_outputdir.Text = dirname_texin
-            lbl_nbgrain.Text = lo_ORLI.nbpoint_orli.ToString & " Orientations"
-            lbl_nbgrain.Visible = True
-            ' phi1plot holds exactly nbpoint_orli values, copied from lo_ORLI.phi1 for the initial
-            ' texture drawing.
-            ReDim phi1plot(0 To lo_ORLI.nbpoint_orli - 1)
+            If flaginputtexture Then
+                lbl_nbgrain.Text = lo_ORLI.nbpoint_orli.ToString & " Orientations"
+                lbl_nbgrain.Visible = True
+                ' phi1plot holds exactly nbpoint_orli values, copied from lo_ORLI.phi1 for the initial
+                ' texture drawing.
+                ReDim phi1plot(0 To lo_ORLI.nbpoint_orli - 1)
 
-            For i As Integer = 0 To lo_ORLI.nbpoint_orli - 1
-                phi1plot(i) = lo_ORLI.phi1(i)
-            Next i
+                For i As Integer = 0 To lo_ORLI.nbpoint_orli - 1
+                    phi1plot(i) = lo_ORLI.phi1(i)
+                Next i
 
-            draw_texture_init()
+                draw_texture_init()
 
-            Panel_texture_ini.Visible = True
+                Panel_texture_ini.Visible = True
+            End If
         End If
 
 
