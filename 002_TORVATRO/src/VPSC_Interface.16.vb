@@ -103,16 +103,16 @@ Partial Public Class VPSC_Interface
                         End If
                     End If
                     If RB_stab_rate_of_change.Checked = True Then
-                        ' The x1000 factor is written back into lo_VPSC.rate_of_change itself.
-                        ' After this runs, the array holds the scaled value and not the original.
-                        lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha)) = lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha)) * 1000.0
-                        L_Energy.fgt(Int(phi1 / dalpha) + 1, Int(phi0 / dalpha) + 1, Int(phi2 / dalpha) + 1) = lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha))
-                        L_Energy.rateofchange(Int(phi1 / dalpha) + 1, Int(phi0 / dalpha) + 1, Int(phi2 / dalpha) + 1) = lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha))
-                        If lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha)) > max_fgt Then
-                            max_fgt = lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha))
+                        ' The x1000 factor is applied to a local copy.
+                        ' lo_VPSC.rate_of_change keeps the original value.
+                        Dim roc_scaled As Single = lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha)) * 1000.0
+                        L_Energy.fgt(Int(phi1 / dalpha) + 1, Int(phi0 / dalpha) + 1, Int(phi2 / dalpha) + 1) = roc_scaled
+                        L_Energy.rateofchange(Int(phi1 / dalpha) + 1, Int(phi0 / dalpha) + 1, Int(phi2 / dalpha) + 1) = roc_scaled
+                        If roc_scaled > max_fgt Then
+                            max_fgt = roc_scaled
                         End If
-                        If lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha)) < min_fgt Then
-                            min_fgt = lo_VPSC.rate_of_change(CLng(phi1) \ CLng(dalpha), CLng(phi0) \ CLng(dalpha), CLng(phi2) \ CLng(dalpha))
+                        If roc_scaled < min_fgt Then
+                            min_fgt = roc_scaled
                         End If
 
                     End If
