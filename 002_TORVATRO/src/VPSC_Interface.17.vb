@@ -19,6 +19,7 @@ Partial Public Class VPSC_Interface
         Dim str_line As String
 
         FICCTL = New StreamWriter(mypath & "\vpsc\sc.ctl")
+        Try
         ' The box holds m and the file wants 1/m; for example 0.05 is written as 20. A value of 0
         ' gives Infinity, because Single division does not throw.
         Dim RC As Single = 1 / CSng(TB_SRS.Text)
@@ -46,6 +47,8 @@ Partial Public Class VPSC_Interface
 
         If RB_constantSP.Checked Then
             FICCTL.WriteLine("1                             ! 1: constant strain path given here below, 2: varying strain path from input file velgrad.dat")
+        Else
+            FICCTL.WriteLine("2                             ! 1: constant strain path given here below, 2: varying strain path from input file velgrad.dat")
         End If
 
         FICCTL.WriteLine(TB_EqvM.Text & "                             ! strain increment in the maximum velgrad component for constant strain path")
@@ -197,6 +200,7 @@ Partial Public Class VPSC_Interface
                                          (-CSng(DataGridView1.Rows(j).Cells(3).Value) - CSng(DataGridView1.Rows(j).Cells(4).Value)).ToString & " " & DataGridView1.Rows(j).Cells(5).Value.ToString & " " &
                                          DataGridView1.Rows(j).Cells(8).Value.ToString & " " & DataGridView1.Rows(j).Cells(9).Value.ToString & " " & (-CSng(DataGridView1.Rows(j).Cells(8).Value) - CSng(DataGridView1.Rows(j).Cells(9).Value)).ToString & " " & DataGridView1.Rows(j).Cells(10).Value.ToString)
                     Case "Orthorombic"
+                        FICCTL.WriteLine(DataGridView1.Rows(j).Cells(3).Value.ToString & " " & DataGridView1.Rows(j).Cells(4).Value.ToString & " " & DataGridView1.Rows(j).Cells(5).Value.ToString & " " & DataGridView1.Rows(j).Cells(8).Value.ToString & " " & DataGridView1.Rows(j).Cells(9).Value.ToString & " " & DataGridView1.Rows(j).Cells(10).Value.ToString)
 
                 End Select
             Next
@@ -204,8 +208,10 @@ Partial Public Class VPSC_Interface
             index = index + (tab_nb_slip_fam(i))
 
         Next
+        Finally
         FICCTL.Close()
         FICCTL.Dispose()
+        End Try
         FICCTL.Close()
         FICCTL.Dispose()
     End Sub
