@@ -60,8 +60,8 @@ Partial Public Class VPSC_Interface
         Dim id1(6) As Integer
         Dim level(6) As Integer
         Dim lev(6) As Integer
-        Dim id() As Integer = {"u", "e", "r", "t", "s", "t"}
-        Dim idl() As Integer = {"", "", "", "", "", ""}
+        Dim id() As String = {"u", "e", "r", "t", "s", "t"}
+        Dim idl() As String = {"", "", "", "", "", ""}
     End Sub
 
     Private Sub uerset(ByVal level As Integer, ByVal levold As Integer)
@@ -74,7 +74,7 @@ Partial Public Class VPSC_Interface
     ''' column-major and 1-based, so aa is read at indices 1 to n*n. The work array b has 101 slots,
     ''' which limits n to 10. l(k) and m(k) receive the row and column of the k-th pivot.
     ''' </summary>
-    Private Sub minv(ByVal aa() As Single, ByVal n As Integer, ByVal da As Single, ByVal l() As Integer, ByVal m() As Integer)
+    Private Sub minv(ByVal aa() As Single, ByVal n As Integer, ByRef da As Single, ByVal l() As Integer, ByVal m() As Integer)
         ' **********************************************************************
         '   to invert a matrix
         '   parameters:  aa = matrix to invert (input); replaced giving
@@ -162,12 +162,13 @@ Partial Public Class VPSC_Interface
             ' pivot nul : b n'est pas inversible, on sort
             If (pivot = 0) Then
                 d = 0
+                da = d
                 Exit Sub
             End If
 
             ' division de la colonne par moins pivot
             For i = 1 To n
-                If (i - k = 0) Then
+                If (i - k <> 0) Then
                     ik = kk + i
                     b(ik) = b(ik) / (-pivot)
                 End If
@@ -224,12 +225,11 @@ Partial Public Class VPSC_Interface
                     b(jk) = -b(ki)
                     b(ki) = t
                 Next
-                Exit Do
             End If
             j = m(k)
             If (j - k) > 0 Then
                 ki = k - n
-                For j = 1 To n
+                For i = 1 To n
                     ki = ki + n
                     t = b(ki)
                     ji = ki - k + j
@@ -255,9 +255,9 @@ Partial Public Class VPSC_Interface
     ''' stress angle of 210 degrees.
     ''' </summary>
     Friend Shared Sub pcys(ByRef istep As Integer, ByRef nsteps As Integer, ByRef ipcys As Integer, ByRef dbar() As Double, ByRef sav() As Double, ByRef iopt As Integer, ByRef lank As Integer, ByRef nor As Integer)
-        Dim sigmam, thetam As Single
+        Static sigmam, thetam As Single
         Dim NX As Integer = 9999
-        Dim d(3, 3) As Double
+        Static d(3, 3) As Double
         Dim c(3, 3) As Double
         Dim dd(3, 3) As Double
         Dim tcsit(NX, 3, 3) As Double
@@ -348,7 +348,7 @@ Partial Public Class VPSC_Interface
             rr = d(2, 2) / d(3, 3)
             Console.WriteLine("{0} {1} {2} {3} {4} {5} {6}", r22, r33, t22, t33, theta, sigma, rr)
 
-            If (Abs(sigma - 210.0) < 1.0) OrElse (lank < 60) Then
+            If (Abs(sigma - 210.0) < 1.0) OrElse (lank >= 60) Then
                 GoTo 30
             End If
 
@@ -497,6 +497,11 @@ Partial Public Class VPSC_Interface
         Dim i1, i2, i3, i4, i5 As Integer
         Dim iv, ii1, ie9, isy, isp, ixz As Integer
         Dim su, ep, eps As Double
+        Dim ie8 As Integer
+        Dim ssv(25) As Single
+        Dim det As Single
+        Dim ll(5) As Integer
+        Dim mm(5) As Integer
 
         ' ssa holds sign patterns for five systems. Column 1 is all +1, columns 2-6 have a single
         ' -1, and columns 7-16 have two -1 entries, one column for each of the 10 position pairs.
@@ -540,9 +545,13 @@ Partial Public Class VPSC_Interface
 
         ' id1..id4 stop each index early enough to leave room for the indices after it.
         For i1 = 1 To id1
+            ik2 = i1 + 1
             For i2 = ik2 To id2
+                ik3 = i2 + 1
                 For i3 = ik3 To id3
+                    ik4 = i3 + 1
                     For i4 = ik4 To id4
+                        ik5 = i4 + 1
                         For i5 = ik5 To nsyst
 
                             For iv = 1 To ij
@@ -565,7 +574,19 @@ Partial Public Class VPSC_Interface
 
                                 idv = 1
                                 For ie9 = 1 To 5
-                                    sig(ie9) = tau2(ie9)
+                                    For ie8 = 1 To 5
+                                        ssv(5 * (ie8 - 1) + ie9) = ssi(ie9, ie8)
+                                    Next
+                                Next
+                                Call minv(ssv, 5, det, ll, mm)
+                                If (det = 0) Then
+                                    GoTo 1023
+                                End If
+                                For ie9 = 1 To 5
+                                    sig(ie9) = 0.0
+                                    For ie8 = 1 To 5
+                                        sig(ie9) = sig(ie9) + ssv(5 * (ie8 - 1) + ie9) * tau2(ie8)
+                                    Next
                                 Next
 
                                 ' The stress is rejected if any system's resolved shear exceeds
@@ -674,7 +695,7 @@ Partial Public Class VPSC_Interface
                     g(i) = 0
                 End If
                 If (Abs(g(i)) < sncr) Then
-                    Exit For
+                    Continue For
                 End If
                 test = 0
                 GoTo 10
@@ -733,13 +754,13 @@ Partial Public Class VPSC_Interface
                     deltax(i) = np(i)
                 Next
                 For i = 1 To 5
-                    np(i) = rr(i, 1) * deltax(1) + rr(i, 2) * deltax(2) + rr(i, 3) * deltax(3) + rr(1, 4) * deltax(4) + rr(i, 5) * deltax(5)
+                    np(i) = rr(i, 1) * deltax(1) + rr(i, 2) * deltax(2) + rr(i, 3) * deltax(3) + rr(i, 4) * deltax(4) + rr(i, 5) * deltax(5)
                     np(i) = np(i) - x(i) + eij(i) - sig(i)
                 Next
                 For j3 = 1 To 5
                     For i = 1 To 5
                         prdd(i, j3) = rr(i, 1) * fx(1, j3) + rr(i, 2) * fx(2, j3) + rr(i, 3) * fx(3, j3) + rr(i, 4) * fx(4, j3) + rr(i, 5) * fx(5, j3)
-                        prdd(i, j3) = prdd(i, j3) + i / j3 * (j3 / i)
+                        prdd(i, j3) = prdd(i, j3) + (i \ j3) * (j3 \ i)
                     Next
                 Next
             End If
@@ -769,6 +790,7 @@ Partial Public Class VPSC_Interface
                 pscd = pscd / 5.0
             End If
 
+            e = 0.0
             For i = 1 To m
                 e = e + Abs(deltax(i))
                 x(i) = X2(i) + pscd * deltax(i)
