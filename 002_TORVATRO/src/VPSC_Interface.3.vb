@@ -91,6 +91,11 @@ Partial Public Class VPSC_Interface
             End If
 
         Catch ex As Exception
+            If Not outputtextbox.InvokeRequired Then
+                Btn_Run_Simu.Enabled = True
+                Dim MyMessageBox As New MessageBox("The results could not be read: " & ex.Message, False, False, "info")
+                MyMessageBox.ShowDialog()
+            End If
         End Try
     End Sub
 
