@@ -23,6 +23,7 @@ Partial Public Class VPSC_Interface
         Dim canaldata() As String
         Dim retval As Integer = -1
 
+        Try
         While continuer
 
             ligne = reader.ReadLine()
@@ -79,7 +80,9 @@ Partial Public Class VPSC_Interface
             End If
 
         End While
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         Dim fontel_page As Font = New Font("arial", 8)
 
@@ -131,21 +134,26 @@ Partial Public Class VPSC_Interface
         Dim lank_90 As Single
         Dim R_normal As Single
         Dim R_planar As Single
-        lank_0 = LANK_LANK(0)
-        ' This assumes the angles are evenly spaced from 0 to 90 with an odd count, so the middle
-        ' index is 45°. Example: 0,15,...,90 gives retval 6, and Int(6/2) = 3 is 45°.
-        lank_45 = LANK_LANK(Int(retval / 2))
-        lank_90 = LANK_LANK(retval)
-        ' Normal R = (r0 + 2·r45 + r90)/4 and planar R = (r0 − 2·r45 + r90)/2. Example: r0=1.2,
-        ' r45=0.9, r90=1.5 gives 4.5/4 = 1.125 and 0.9/2 = 0.45.
-        R_normal = (lank_0 + 2 * lank_45 + lank_90) / 4
-        R_planar = (lank_0 - 2 * lank_45 + lank_90) / 2
-        Me.lbl_Normal_R_value.Text = R_normal.ToString
-        Me.lbl_Planar_R_value.Text = R_planar.ToString
+        If retval >= 0 Then
+            lank_0 = LANK_LANK(0)
+            ' This assumes the angles are evenly spaced from 0 to 90 with an odd count, so the middle
+            ' index is 45°. Example: 0,15,...,90 gives retval 6, and Int(6/2) = 3 is 45°.
+            lank_45 = LANK_LANK(Int(retval / 2))
+            lank_90 = LANK_LANK(retval)
+            ' Normal R = (r0 + 2·r45 + r90)/4 and planar R = (r0 − 2·r45 + r90)/2. Example: r0=1.2,
+            ' r45=0.9, r90=1.5 gives 4.5/4 = 1.125 and 0.9/2 = 0.45.
+            R_normal = (lank_0 + 2 * lank_45 + lank_90) / 4
+            R_planar = (lank_0 - 2 * lank_45 + lank_90) / 2
+            Me.lbl_Normal_R_value.Text = R_normal.ToString
+            Me.lbl_Planar_R_value.Text = R_planar.ToString
+        Else
+            Me.lbl_Normal_R_value.Text = " - "
+            Me.lbl_Planar_R_value.Text = " - "
+        End If
         Me.lbl_Normal_R.Text = "Normal R-value:"
         Me.lbl_Planar_R.Text = "Planar R-value:"
         Me.lbl_Normal_R.ForeColor = Color.DodgerBlue
-        Me.lbl_Planar_R_value.ForeColor = Color.GreenYellow
+        Me.lbl_Normal_R_value.ForeColor = Color.GreenYellow
         Me.lbl_Planar_R.ForeColor = Color.DodgerBlue
         Me.lbl_Planar_R_value.ForeColor = Color.GreenYellow
         Me.lbl_Normal_R_value.Visible = True
@@ -278,7 +286,14 @@ Partial Public Class VPSC_Interface
 
 
 
+        ep_graph.Dispose()
+        FGrad.Dispose()
+        myPen_Fleche.Dispose()
+        myFont.Dispose()
+        myBrush.Dispose()
+        Dim ancienneImage As Image = PB_lankford_eprouvette.Image
         PB_lankford_eprouvette.Image = myBitmap
+        If ancienneImage IsNot Nothing Then ancienneImage.Dispose()
 
 
     End Sub
@@ -321,7 +336,7 @@ Partial Public Class VPSC_Interface
         Me.lbl_Normal_R.Text = "Normal R-value:"
         Me.lbl_Planar_R.Text = "Planar R-value:"
         Me.lbl_Normal_R.ForeColor = Color.DodgerBlue
-        Me.lbl_Planar_R_value.ForeColor = Color.GreenYellow
+        Me.lbl_Normal_R_value.ForeColor = Color.GreenYellow
         Me.lbl_Planar_R.ForeColor = Color.DodgerBlue
         Me.lbl_Planar_R_value.ForeColor = Color.GreenYellow
         Me.lbl_Normal_R_value.Visible = True
@@ -352,21 +367,21 @@ Partial Public Class VPSC_Interface
         LANK_LANK(alpha) = le_lank
         Me.Chart_Lankford.Series(0).Points.DataBindXY(LANK_ALPHA, LANK_LANK)
 
-        ' Only points before the current one are scanned. On the first call both loops are
-        ' skipped, so maxdiv stays 0 and mindiv stays 9999.
-        For i = 0 To alpha - 1
+        ' Points up to and including the current one are scanned. On the first call only the
+        ' current point is scanned.
+        For i = 0 To alpha
             If maxdiv < LANK_LANK(i) Then
                 maxdiv = LANK_LANK(i)
             End If
         Next
         mindiv = 9999
-        For i = 0 To alpha - 1
+        For i = 0 To alpha
             If mindiv > LANK_LANK(i) Then
                 mindiv = LANK_LANK(i)
             End If
         Next
 
-        ' The axis is rescaled only once an earlier point with a positive value exists. Otherwise
+        ' The axis is rescaled only once a scanned point with a positive value exists. Otherwise
         ' the previous Maximum is kept.
         If mindiv < 1000 And maxdiv > 0 Then
             Me.Chart_Lankford.ChartAreas(0).AxisY.Minimum = 0
