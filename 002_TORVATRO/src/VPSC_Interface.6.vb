@@ -75,7 +75,9 @@ ByVal oneover As Integer)
         Next
 
 
-        g.DrawEllipse(New Pen(Color.GhostWhite, 2), cerclerec)
+        Using rimPen As New Pen(Color.GhostWhite, 2)
+            g.DrawEllipse(rimPen, cerclerec)
+        End Using
         g.DrawLine(mypen, New PointF(xcle1, ycle2), New PointF(xcle3, ycle2))
         g.DrawLine(mypen, New PointF(xcle2, ycle3), New PointF(xcle2, ycle1))
 
@@ -196,7 +198,7 @@ ByVal oneover As Integer)
                         philetest = Phi_test0
                     End If
 
-                    If equalarea = True Then
+                    If Not equalarea Then
                         ' A polar angle of 0 lands on the centre and pi/2 gives radiuscle *
                         ' tan(pi/4) = radiuscle, on the rim. An azimuth of 0 plots above the
                         ' centre because screen y grows downward.
@@ -212,9 +214,10 @@ ByVal oneover As Integer)
                     Dim couleurperso2 As New SolidBrush(Color.FromArgb(255, 73, 81, 89))
                     If Not (IsNumeric(xpos)) Or (Single.IsInfinity(xpos) Or Single.IsNaN(xpos)) Then
                         AA = AA
+                    Else
+                        cerclerec = New Rectangle With {.X = Math.Abs(Int(xpos - width / 2)), .Y = Math.Abs(Int(ypos - width / 2)), .Width = radius, .Height = radius}
+                        g.FillEllipse(couleurperso2, cerclerec)
                     End If
-                    cerclerec = New Rectangle With {.X = Math.Abs(Int(xpos - width / 2)), .Y = Math.Abs(Int(ypos - width / 2)), .Width = radius, .Height = radius}
-                    g.FillEllipse(couleurperso2, cerclerec)
 
                     ' maybe DONE and PLOTTED ??, miror those in the opposite side
                     If Math.Round(Math.Abs(Phi_test1 - Math.PI / 2), 2) < 0.01 Then
@@ -237,7 +240,7 @@ ByVal oneover As Integer)
                             philetest = Phi_test0
                         End If
 
-                        If equalarea = True Then
+                        If Not equalarea Then
                             xpos = -radiuscle * Math.Tan(Phi_test1 / 2) * Math.Sin(philetest) + xcle2
                             ypos = -radiuscle * Math.Tan(Phi_test1 / 2) * Math.Cos(philetest) + ycle2
                         Else
@@ -250,6 +253,7 @@ ByVal oneover As Integer)
                         g.FillEllipse(couleurperso2, cerclerec)
 
                     End If
+                    couleurperso2.Dispose()
                 Next
             Next
         End If
@@ -313,7 +317,7 @@ ByVal oneover As Integer)
                     philetest = Phi_test0
                 End If
 
-                If equalarea = True Then
+                If Not equalarea Then
                     xpos = -radiuscle * Math.Tan(Phi_test1 / 2) * Math.Sin(philetest) + xcle2
                     ypos = -radiuscle * Math.Tan(Phi_test1 / 2) * Math.Cos(philetest) + ycle2
                 Else
@@ -353,7 +357,7 @@ ByVal oneover As Integer)
                         philetest = Phi_test0
                     End If
 
-                    If equalarea = True Then
+                    If Not equalarea Then
                         xpos = -radiuscle * Math.Tan(Phi_test1 / 2) * Math.Sin(philetest) + xcle2
                         ypos = -radiuscle * Math.Tan(Phi_test1 / 2) * Math.Cos(philetest) + ycle2
                     Else
@@ -366,12 +370,16 @@ ByVal oneover As Integer)
 
                 End If
 
+                couleurperso.Dispose()
             Next
 
         Next
 
-
+        g.Dispose()
+        mypen.Dispose()
+        Dim oldImage = laPB.Image
         laPB.Image = bmp
+        If oldImage IsNot Nothing AndAlso oldImage IsNot PB_ini1.Image AndAlso oldImage IsNot PB_ini2.Image Then oldImage.Dispose()
 
         ' Pumps pending window messages so the picture box repaints before the next step is
         ' computed.
