@@ -41,9 +41,9 @@ Partial Public Class VPSC_Interface
             Chart_strain_stress.Series(4).Points.DataBindXY(vonmisesstrain, ST31)
             Chart_strain_stress.Series(5).Points.DataBindXY(vonmisesstrain, ST23)
             Chart_strain_stress.ChartAreas(0).AxisX.Minimum = 0
-            ' The axis ends at the largest strain rounded to two decimals, with five ticks. For
+            ' The axis ends at the largest strain rounded up to two decimals, with five ticks. For
             ' example, a maximum of 0.347 gives a maximum of 0.35 and an interval of 0.07.
-            Chart_strain_stress.ChartAreas(0).AxisX.Maximum = Math.Round(Public_Functions.Maxifromarray1D(vonmisesstrain), 2)
+            Chart_strain_stress.ChartAreas(0).AxisX.Maximum = Math.Ceiling(Public_Functions.Maxifromarray1D(vonmisesstrain) * 100) / 100
             Chart_strain_stress.ChartAreas(0).AxisX.Interval = Math.Round((Chart_strain_stress.ChartAreas(0).AxisX.Maximum - Chart_strain_stress.ChartAreas(0).AxisX.Minimum) / 5, 2)
 
 
@@ -75,7 +75,7 @@ Partial Public Class VPSC_Interface
             Next
 
             Chart_activite.ChartAreas(0).AxisX.Minimum = 0
-            Chart_activite.ChartAreas(0).AxisX.Maximum = Math.Round(Public_Functions.Maxifromarray1D(vonmisesstrain), 2)
+            Chart_activite.ChartAreas(0).AxisX.Maximum = Math.Ceiling(Public_Functions.Maxifromarray1D(vonmisesstrain) * 100) / 100
             Chart_activite.ChartAreas(0).AxisX.Interval = Math.Round((Chart_activite.ChartAreas(0).AxisX.Maximum - Chart_activite.ChartAreas(0).AxisX.Minimum) / 5, 2)
 
             ' The Y range is fixed at 0 to 100 whatever the data holds.
@@ -126,7 +126,7 @@ Partial Public Class VPSC_Interface
 
             Chart_Taylor_PlasPower.ChartAreas(0).AxisX.Minimum = 0
 
-            Chart_Taylor_PlasPower.ChartAreas(0).AxisX.Maximum = Math.Round(Public_Functions.Maxifromarray1D(vonmisesstrain), 2)
+            Chart_Taylor_PlasPower.ChartAreas(0).AxisX.Maximum = Math.Ceiling(Public_Functions.Maxifromarray1D(vonmisesstrain) * 100) / 100
             Chart_Taylor_PlasPower.ChartAreas(0).AxisX.Interval = Math.Round((Chart_Taylor_PlasPower.ChartAreas(0).AxisX.Maximum - Chart_Taylor_PlasPower.ChartAreas(0).AxisX.Minimum) / 5, 2)
 
 
@@ -142,7 +142,7 @@ Partial Public Class VPSC_Interface
 
             Chart_Velocity_Gradient.ChartAreas(0).AxisX.Minimum = 0
 
-            Chart_Velocity_Gradient.ChartAreas(0).AxisX.Maximum = Math.Round(Public_Functions.Maxifromarray1D(vonmisesstrain), 2)
+            Chart_Velocity_Gradient.ChartAreas(0).AxisX.Maximum = Math.Ceiling(Public_Functions.Maxifromarray1D(vonmisesstrain) * 100) / 100
             Chart_Velocity_Gradient.ChartAreas(0).AxisX.Interval = Math.Round((Chart_Velocity_Gradient.ChartAreas(0).AxisX.Maximum - Chart_Velocity_Gradient.ChartAreas(0).AxisX.Minimum) / 5, 2)
 
             ' ladef keeps the running sum of the symmetric part of the velocity gradient times
@@ -198,8 +198,13 @@ Partial Public Class VPSC_Interface
             Dim bit4 = New Bitmap(ElementHost1.Width, ElementHost1.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Dim g1 As Graphics
             g1 = Graphics.FromImage(bit4)
-            g1.FillRectangle(New SolidBrush(Color.FromArgb(255, 38, 46, 54)), 0, 0, ElementHost1.Width, ElementHost1.Height)
+            Using fondo As New SolidBrush(Color.FromArgb(255, 38, 46, 54))
+                g1.FillRectangle(fondo, 0, 0, ElementHost1.Width, ElementHost1.Height)
+            End Using
             g1.DrawImage(bitmap1, New Point(0, 0))
+            g1.Dispose()
+            bitmap1.Dispose()
+            memoryStream.Dispose()
             lo_VPSC.ImageList_Mater_Element.Add(bit4)
 
 
