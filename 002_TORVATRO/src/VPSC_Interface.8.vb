@@ -104,10 +104,10 @@ Partial Public Class VPSC_Interface
         Me.Chart_Yieldstress.ChartAreas(0).AxisY.Minimum = Math.Round(Math.Min(st_y_min_dev_plane, st_y_min_stratin_dir) * 1.1, 1)
         Me.Chart_Yieldstress.ChartAreas(0).AxisY.Maximum = Math.Round(Math.Max(st_y_max_dev_plane, st_y_max_stratin_dir) * 1.1, 1)
 
-        ' The tick interval is one tenth of the scaled minimum minus the scaled maximum, rounded
+        ' The tick interval is one tenth of the scaled maximum minus the scaled minimum, rounded
         ' to one decimal.
-        Me.Chart_Yieldstress.ChartAreas(0).AxisX.Interval = Math.Round(((Math.Min(st_x_min_dev_plane, st_x_min_stratin_dir) * 1.1) - (Math.Max(st_x_max_dev_plane, st_x_max_stratin_dir) * 1.1)) / 10, 1)
-        Me.Chart_Yieldstress.ChartAreas(0).AxisY.Interval = Math.Round(((Math.Min(st_y_min_dev_plane, st_y_min_stratin_dir) * 1.1) - (Math.Max(st_y_max_dev_plane, st_y_max_stratin_dir) * 1.1)) / 10, 1)
+        Me.Chart_Yieldstress.ChartAreas(0).AxisX.Interval = Math.Round(((Math.Max(st_x_max_dev_plane, st_x_max_stratin_dir) * 1.1) - (Math.Min(st_x_min_dev_plane, st_x_min_stratin_dir) * 1.1)) / 10, 1)
+        Me.Chart_Yieldstress.ChartAreas(0).AxisY.Interval = Math.Round(((Math.Max(st_y_max_dev_plane, st_y_max_stratin_dir) * 1.1) - (Math.Min(st_y_min_dev_plane, st_y_min_stratin_dir) * 1.1)) / 10, 1)
 
         DataGridView_Yieldstress.Rows(alpha).Cells(0).Value = YIELD_STRESS_IN_STRAIN_DIR_X(alpha)
         DataGridView_Yieldstress.Rows(alpha).Cells(1).Value = YIELD_STRESS_IN_STRAIN_DIR_Y(alpha)
@@ -229,9 +229,9 @@ Partial Public Class VPSC_Interface
         Dim tab_result_DGM(,,) As Single
         Dim tab_activ_tot_fam(,) As Single
 
-        Dim xt As New IO.StreamReader(mypath & "\vpsc" & "\gamma_dot.dat")
         ' The array sizes depend on the orientation list, so nothing is read without it.
         If lo_ORLI Is Nothing Then Exit Sub
+        Using xt As New IO.StreamReader(mypath & "\vpsc" & "\gamma_dot.dat")
         ' The increment count comes from the form and must not exceed the blocks in the file. Past
         ' the end, ReadLine returns Nothing and Split throws.
         nb_incremts = NUD_nbincrem.Value
@@ -250,6 +250,7 @@ Partial Public Class VPSC_Interface
                 Next
             Next
         Next
+        End Using
         ''Actualisation de l'activite: calcul de l'activite par incremt pour chaque famille
         nbtot_fam = tab_nb_slip_fam.Length
         ReDim tab_activ_tot_fam(nb_incremts - 1, nbtot_fam - 1)
@@ -294,6 +295,7 @@ Partial Public Class VPSC_Interface
         ' it stays -1 and the arrays keep their earlier contents.
         Dim nb_points As Integer = -1
 
+        Try
         Do While on_continue = True
             stress_str = fich_stress.ReadLine
             ' End of file also stops the loop, because in VB Nothing compares equal to an empty
@@ -321,7 +323,9 @@ Partial Public Class VPSC_Interface
 
         Loop
 
-        fich_stress.Close()
+        Finally
+            fich_stress.Close()
+        End Try
 
         Dim fnt As New Drawing.Font("arial", 8)
 
@@ -365,8 +369,8 @@ Partial Public Class VPSC_Interface
         Me.Chart_Lankford.ChartAreas(0).AxisY.Minimum = Math.Round(Math.Min(st_y_min_dev_plane, st_y_min_stratin_dir) * 1.1, 1)
         Me.Chart_Lankford.ChartAreas(0).AxisY.Maximum = Math.Round(Math.Max(st_y_max_dev_plane, st_y_max_stratin_dir) * 1.1, 1)
 
-        Me.Chart_Lankford.ChartAreas(0).AxisX.Interval = Math.Round(((Math.Min(st_x_min_dev_plane, st_x_min_stratin_dir) * 1.1) - (Math.Max(st_x_max_dev_plane, st_x_max_stratin_dir) * 1.1)) / 10, 1)
-        Me.Chart_Lankford.ChartAreas(0).AxisY.Interval = Math.Round(((Math.Min(st_y_min_dev_plane, st_y_min_stratin_dir) * 1.1) - (Math.Max(st_y_max_dev_plane, st_y_max_stratin_dir) * 1.1)) / 10, 1)
+        Me.Chart_Lankford.ChartAreas(0).AxisX.Interval = Math.Round(((Math.Max(st_x_max_dev_plane, st_x_max_stratin_dir) * 1.1) - (Math.Min(st_x_min_dev_plane, st_x_min_stratin_dir) * 1.1)) / 10, 1)
+        Me.Chart_Lankford.ChartAreas(0).AxisY.Interval = Math.Round(((Math.Max(st_y_max_dev_plane, st_y_max_stratin_dir) * 1.1) - (Math.Min(st_y_min_dev_plane, st_y_min_stratin_dir) * 1.1)) / 10, 1)
 
         ' The R-value labels do not apply to yield-surface results and stay hidden.
         Me.lbl_Normal_R_value.Visible = False
