@@ -246,6 +246,7 @@ Partial Public Class WBV_IPF
                         Else
                             newimage.FillEllipse(brushes, lerectproj)
                         End If
+                        brushes.Dispose()
                     End If
                 End If
 
@@ -315,10 +316,10 @@ Partial Public Class WBV_IPF
 
             ' Only in save mode are the X and Y direction marks and their labels drawn.
             g.DrawLine(monpen, lerectproj.X, lerectproj.Height * 7 \ 8, lerectproj.X, lerectproj.Height)
-            g.DrawLine(monpen, lerectproj.X, lerectproj.Height, lerectproj.Width \ 8, lerectproj.Height)
+            g.DrawLine(monpen, lerectproj.X, lerectproj.Height, lerectproj.X + lerectproj.Width \ 8, lerectproj.Height)
 
             g.DrawString("Y", MyFontblanc, brushnoir, New Point(lerectproj.X + 8, lerectproj.Height * 7 / 8))
-            g.DrawString("X", MyFontblanc, brushnoir, New Point(lerectproj.Width / 8, lerectproj.Height - 25))
+            g.DrawString("X", MyFontblanc, brushnoir, New Point(lerectproj.X + lerectproj.Width / 8, lerectproj.Height - 25))
 
         End If
 
@@ -335,6 +336,13 @@ Partial Public Class WBV_IPF
         End If
 
         g.Dispose()
+        newimage.Dispose()
+        MyFont.Dispose()
+        MyFontblanc.Dispose()
+        brushblanc.Dispose()
+        brushnoir.Dispose()
+        monpen.Dispose()
+        monpen2.Dispose()
 
     End Sub
 
