@@ -88,7 +88,7 @@ Partial Public Class WBV_IPF
         Dim coeffy As Single
         Dim theta, rcubic As Single
 
-        ' A phase of 0 plots no points, but the outline below still reads phase Value - 1.
+        ' A phase of 0 plots no points and no outline.
         If Phtemp <> 0 Then
 
             x = 0.0
@@ -354,6 +354,7 @@ Partial Public Class WBV_IPF
 
                         graphic_IPF.FillEllipse(Point_color, AreaPoint)
                         graphic_IPF.FillEllipse(Point_color, AreaPoint)
+                        Point_color.Dispose()
 
                     End If
                 Else
@@ -366,7 +367,8 @@ Partial Public Class WBV_IPF
 
         End If 'Fin si Ph<>0
 
-        If flagwrite = True Then Ecrivuuu.Close()
+        If flagwrite = True And Ecrivuuu IsNot Nothing Then Ecrivuuu.Close()
+        If Convert.ToInt32(PROJ_NUDPhase.Value) = 0 Then Exit Sub
 
         Dim ech_string As String = Math.Round(leminangle, 1).ToString & "° - " & Math.Round(lemaxangle, 1).ToString & "°"
 
