@@ -34,12 +34,15 @@ Partial Public Class WBV_IPF
         NUD_font_size.Value = Math.Min(NUD_font_size.Maximum, NUD_font_size.Value * 2)
         ' flagsave is True only for this one redraw, made at the doubled sizes.
         flagsave = True
-        vazytrace()
-        flagsave = False
+        Try
+            vazytrace()
+        Finally
+            flagsave = False
 
-        ' Restoring the original values raises ValueChanged redraws again, at the normal sizes.
-        NUD_pointsize.Value = val
-        NUD_font_size.Value = labelsize
+            ' Restoring the original values raises ValueChanged redraws again, at the normal sizes.
+            NUD_pointsize.Value = val
+            NUD_font_size.Value = labelsize
+        End Try
 
 
         vazytrace()
@@ -235,8 +238,11 @@ Partial Public Class WBV_IPF
             flagwrite = True
 
             name_write_txt = SaveFileDialog_WBV.FileName
-            vazytrace()
-            flagwrite = False
+            Try
+                vazytrace()
+            Finally
+                flagwrite = False
+            End Try
         End If
     End Sub
 
