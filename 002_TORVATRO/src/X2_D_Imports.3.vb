@@ -5,6 +5,8 @@ Partial Public Class X2_D_Imports
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             DirName_TIF_Folder = FolderBrowserDialog1.SelectedPath
             lbl_pfloaded.Text = DirName_TIF_Folder
+        Else
+            Exit Sub
         End If
 
         Dim List_Of_tiff As New List(Of String)
@@ -39,9 +41,9 @@ Partial Public Class X2_D_Imports
                 Exit Sub
             End If
         End If
-        ' Cuts the last four characters of the first file name, so "scan_001.tif" gives
+        ' Cuts the extension from the first file name, so "scan_001.tif" gives
         ' "scan_001.MES"; that first file names every output.
-        Dim Un_nom_de_mes As String = Mid(List_Of_tiff(0), 1, Len(List_Of_tiff(0)) - 4) & ".MES"
+        Dim Un_nom_de_mes As String = Mid(List_Of_tiff(0), 1, List_Of_tiff(0).LastIndexOf(".")) & ".MES"
         debut_PGB("Reading and converting data", 0, 0)
         Lo_X_2D = New X_2D()
         Lo_X_2D.Dirname = DirName_TIF_Folder
@@ -113,6 +115,7 @@ Partial Public Class X2_D_Imports
         ' The binary file keeps the full TIFF name: "scan_001.tif" gives "scan_001.tif.x_2d.torvatro".
         Un_nom_de_mes = DirName_TIF_Folder & "\" & List_Of_tiff(0) & ".x_2d.torvatro"
         Dim Num_Fichier As Integer = FreeFile()
+        System.IO.File.Delete(Un_nom_de_mes)
         FileOpen(Num_Fichier, Un_nom_de_mes, OpenMode.Binary)
         Lo_X_2D.Write_X_2D(Num_Fichier)
         FileClose(Num_Fichier)
