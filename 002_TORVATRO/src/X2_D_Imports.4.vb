@@ -23,8 +23,8 @@ Partial Public Class X2_D_Imports
             If Me.OpenFileDialogXRAY.FileName = String.Empty Then Exit Sub
 
             ' This tests the dialog's Multiselect setting, not how many files were picked. The
-            ' S_2D arrays are filled only when it is on, and the single-file fields only when it
-            ' is off.
+            ' S_2D arrays are filled only when it is on. The single-file fields are always filled,
+            ' from the first selected file when it is on.
             If Me.OpenFileDialogXRAY.Multiselect Then
                 Dim idFich As Integer
                 filenb = Me.OpenFileDialogXRAY.FileNames.Length
@@ -40,15 +40,19 @@ Partial Public Class X2_D_Imports
                     DataFileFullXrayS_2D(idFich) = System.IO.Path.GetFullPath(Me.OpenFileDialogXRAY.FileNames(idFich))
                     ' The last three characters are taken as the extension, so "scan.gfrm" gives
                     ' "frm" and "scan.xrdml" gives "dml". The Case labels below match on these
-                    ' three-letter tails. No lower-casing is done in this branch, so "CBF" stays
-                    ' upper case.
-                    FileExtensionXrayS_2D(idFich) = Mid(DataFileFullXrayS_2D(idFich), Len(DataFileFullXrayS_2D(idFich)) - 2, 3)
+                    ' three-letter tails. The extension is lower-cased in this branch too, so "CBF"
+                    ' gives "cbf".
+                    FileExtensionXrayS_2D(idFich) = Mid(DataFileFullXrayS_2D(idFich), Len(DataFileFullXrayS_2D(idFich)) - 2, 3).ToLower
                     FileSansExtXrayS_2D(idFich) = System.IO.Path.GetFileNameWithoutExtension(Me.OpenFileDialogXRAY.FileNames(idFich))
                     ' After the loop, ext holds the last file's extension, so that file decides
                     ' which Case runs for the whole selection.
                     ext = FileExtensionXrayS_2D(idFich)
                     If filenb > 20 Then active_PGB(idFich + 1, filenb, 0, 0)
                 Next idFich
+                DirNameXray_2D = DirNameXrayS_2D(0)
+                DataFileFullXray_2D = DataFileFullXrayS_2D(0)
+                FileExtensionXray_2D = FileExtensionXrayS_2D(0)
+                FileSansExtXray_2D = FileSansExtXrayS_2D(0)
             Else
                 DirNameXray_2D = System.IO.Path.GetDirectoryName(Me.OpenFileDialogXRAY.FileName)
                 DataFileFullXray_2D = System.IO.Path.GetFullPath(Me.OpenFileDialogXRAY.FileName)
@@ -186,6 +190,7 @@ Partial Public Class X2_D_Imports
                         Dim idFichier As Integer = FreeFile()
                         ' FreeFile gives a file number not in use, and the binary file is closed
                         ' right after Write_X_2D.
+                        System.IO.File.Delete(fichier_mes)
                         FileOpen(idFichier, fichier_mes, OpenMode.Binary)
                         Lo_X_2D.Write_X_2D(idFichier)
                         FileClose(idFichier)
@@ -200,6 +205,7 @@ Partial Public Class X2_D_Imports
 
                         Me.Close()
                         Me.Dispose()
+                        Exit Sub
                     End If
                     Dim messagee_write As String = "All the data sets are converted to *.TIF files, now opening the *.MES file : " & fichier_mes
                     Dim rep_yn As DialogResult
@@ -224,15 +230,15 @@ Partial Public Class X2_D_Imports
                     Me.Close()
                     Me.Dispose()
 
-                Case "csv", "asts"
+                Case "csv", "asts", "sts"
                     If letype = "PULSTEC" Then
                         ' No file is read for this type, and the form stays open after the
                         ' message.
                         MsgBox("This version of TORVATRO is not able to read the data files from PulseTec")
                     End If
 
-                ' All three spellings are listed because the multi-file branch leaves the
-                ' extension's case as typed.
+                ' All three spellings are listed; both branches lower-case the extension, so
+                ' "cbf" is the one reached.
                 Case "cbf", "CBF", "Cbf"
 
                     Lo_X_2D = New X_2D
@@ -255,6 +261,7 @@ Partial Public Class X2_D_Imports
 
                         fichier_mes = Mid(DataFileFullXrayS_2D(0), 1, Len(DataFileFullXrayS_2D(0)) - 4) & ".x_2d.torvatro"
                         Dim idFichier As Integer = FreeFile()
+                        System.IO.File.Delete(fichier_mes)
                         FileOpen(idFichier, fichier_mes, OpenMode.Binary)
                         Lo_X_2D.Write_X_2D(idFichier)
                         FileClose(idFichier)
@@ -267,6 +274,7 @@ Partial Public Class X2_D_Imports
                         Detect2D.WindowState = FormWindowState.Normal
                         Me.Close()
                         Me.Dispose()
+                        Exit Sub
                     End If
                     Dim messagee_write As String = "All the data sets are converted to *.TIF files, now opening the *.MES file : " & fichier_mes
                     Dim rep_yn As DialogResult
@@ -333,6 +341,7 @@ Partial Public Class X2_D_Imports
                             fichier_mes = Mid(DataFileFullXray_2D, 1, Len(DataFileFullXray_2D) - 5) & ".x_2d.torvatro"
 
                             Dim idFichier As Integer = FreeFile()
+                            System.IO.File.Delete(fichier_mes)
                             FileOpen(idFichier, fichier_mes, OpenMode.Binary)
                             Lo_X_2D.Write_X_2D(idFichier)
                             FileClose(idFichier)
@@ -405,6 +414,7 @@ Partial Public Class X2_D_Imports
 
                             fichier_mes = Lo_X_2D.Dirname & "\" & Lo_X_2D.FileName_Sans_Ext & ".x_2d.torvatro"
                             Dim idFichier As Integer = FreeFile()
+                            System.IO.File.Delete(fichier_mes)
                             FileOpen(idFichier, fichier_mes, OpenMode.Binary)
                             Lo_X_2D.Write_X_2D(idFichier)
                             FileClose(idFichier)
@@ -421,9 +431,10 @@ Partial Public Class X2_D_Imports
                             fichier_mes = Lo_X_2D.Dirname & "/" & fichier_courant2 & ".MES"
                             Lo_X_2D.Extended_MES = False
                             Lo_X_2D.Write_MES(fichier_mes)
-                            fichier_mes = Mid(DataFileFullXray_2D, 1, Len(DataFileFullXray_2D) - 5) & ".x_2d.torvatro"
+                            fichier_mes = Mid(DataFileFullXray_2D, 1, Len(DataFileFullXray_2D) - 6) & ".x_2d.torvatro"
 
                             Dim idFichier As Integer = FreeFile()
+                            System.IO.File.Delete(fichier_mes)
                             FileOpen(idFichier, fichier_mes, OpenMode.Binary)
                             Lo_X_2D.Write_X_2D(idFichier)
                             FileClose(idFichier)
