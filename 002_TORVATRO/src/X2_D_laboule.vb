@@ -79,6 +79,10 @@ Public Class X2_D_laboule
     Private PlanmeshGeometry3D_0 As New MeshGeometry3D
     Private PlanSectionGeometryModel3D_0 As New GeometryModel3D
 
+    <DllImport("gdi32.dll")>
+    Private Shared Function DeleteObject(hObject As IntPtr) As Boolean
+    End Function
+
     Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs)
         ' Stores the cursor's offset from the form's corner, so MouseMove can keep that offset
         ' while dragging the window.
@@ -293,6 +297,7 @@ Public Class X2_D_laboule
         Dim my_Img_Src As System.Windows.Media.ImageSource
         Try
             Dim myFc_temp As System.Drawing.Bitmap = System.Drawing.Image.FromFile(mypath + "\labouleimage.png")
+            myFc_temp.Dispose()
 
             ImgBsh0 = New ImageBrush(my_Img_Src)
 
@@ -309,10 +314,10 @@ Public Class X2_D_laboule
 
     End Sub
     Public Sub Change_la_boule()
-        Dim tmp As ModelVisual3D = CType(UserControl11.Content, ModelVisual3D)
+        Dim tmp As ModelVisual3D = CType(CType(UserControl11.Content, Viewport3D).Children(0), ModelVisual3D)
         If Not tmp.Content Is Nothing Then
             Dim transform As Transform3DGroup = TryCast(tmp.Content.Transform, Transform3DGroup)
-            transform.Children.Clear()
+            If transform IsNot Nothing Then transform.Children.Clear()
         End If
     End Sub
     Private Sub btn_3D_printer_Click(sender As Object, e As EventArgs) Handles btn_3D_printer.Click
@@ -463,6 +468,8 @@ Public Class X2_D_laboule
             enc.Save(memoriystr)
             Dim image As Bitmap = New Bitmap(memoriystr)
             videoWriter.WriteVideoFrame(image)
+            image.Dispose()
+            memoriystr.Dispose()
 
         Next i
         fin_PGB()
@@ -597,7 +604,11 @@ Public Class X2_D_laboule
         Lo_X_2D.Le_graphics = System.Drawing.Graphics.FromImage(fabrigue)
         Lo_X_2D.Plot_Graphics()
         Dim LImage As System.Windows.Media.ImageSource
-        LImage = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(fabrigue.GetHbitmap, IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions)
+        Dim hBmp As IntPtr = fabrigue.GetHbitmap
+        LImage = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions)
+        DeleteObject(hBmp)
+        Lo_X_2D.Le_graphics.Dispose()
+        fabrigue.Dispose()
         ImgBsh0 = New ImageBrush(LImage)
 
         RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
@@ -997,6 +1008,7 @@ Public Class X2_D_laboule
         TRIG_writer.Close()
 
         fin_PGB()
+        Init_boule()
 
         Dim MensageDone = New MessageBox("The 3Dprinter.stl file has been created in your data directory.", False, True, "info")
         Dim receipe6 As DialogResult = MensageDone.ShowDialog()
