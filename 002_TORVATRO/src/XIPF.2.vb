@@ -24,6 +24,7 @@ Partial Public Class XIPF
 
         debut_PGB("Pole figure correction in progress", 0, 0)
 
+        Dim PF_old As New List(Of Pole_Figure)(Les_figure_pole)
         ' Runs backwards so that RemoveAt does not shift entries not yet visited.
         For h = Les_figure_pole.Count To 1 Step -1
             If Les_figure_pole(h - 1).PF_Type = "COR" Or Les_figure_pole(h - 1).PF_Type = "CNO" Then Les_figure_pole.RemoveAt(h - 1)
@@ -133,9 +134,9 @@ Partial Public Class XIPF
                 ' In symmetric geometry, where tet is half of tet2, aDef is exactly 1, because cot
                 ' θ·sin 2θ − cos 2θ = 2cos²θ − (2cos²θ − 1).
                 aDef = 1 / Math.Tan(thetaR) * Math.Sin(theta2R) - Math.Cos(theta2R)
-                ' If Fentes_Largeur / Collimateur_Hauteur is below aDef, the square root is NaN.
+                ' If Fentes_Largeur / Collimateur_Largeur is below aDef, the square root is NaN.
                 ' Every khiR > khiLim test is then false and all rings get coefficient 1.
-                khiLim = Math.Atan(Math.Sqrt((Iti.Fentes_Largeur / Iti.Collimateur_Hauteur) ^ 2 - aDef ^ 2) * Math.Sin(thetaR) / Math.Sin(theta2R / 2) / 2 / Math.Cos(theta2R / 2))
+                khiLim = Math.Atan(Math.Sqrt((Iti.Fentes_Largeur / Iti.Collimateur_Largeur) ^ 2 - aDef ^ 2) * Math.Sin(thetaR) / Math.Sin(theta2R / 2) / 2 / Math.Cos(theta2R / 2))
 
                 ' Defocalisation 1 computes coefficients here. Values 2 and 3 reuse coefficients
                 ' already stored on the figure.
@@ -274,11 +275,13 @@ Partial Public Class XIPF
                                 Dim info As String = "No background values to estimate the diffracting volume variations."
                                 Dim Oui As Boolean = False
                                 Dim Non As Boolean = False
-                                ' Every answer leaves the method here. By then the earlier COR,
-                                ' CNO and REC figures are already removed, no corrected figure is
-                                ' added, and fin_PGB is not reached.
+                                ' Every answer leaves the method here. The earlier COR, CNO and
+                                ' REC figures are put back, no corrected figure is added, and the
+                                ' progress bar is closed.
                                 Dim msg As New MessageBox(info, Oui, Non, "info")
                                 Dim result As DialogResult = msg.ShowDialog()
+                                Les_figure_pole.Clear() : Les_figure_pole.AddRange(PF_old)
+                                fin_PGB()
 
                                 If result = DialogResult.Yes Then
                                     Exit Sub
@@ -368,6 +371,8 @@ Partial Public Class XIPF
                             Dim Non As Boolean = False
                             Dim msg As New MessageBox(info, Oui, Non, "info")
                             Dim result As DialogResult = msg.ShowDialog()
+                            Les_figure_pole.Clear() : Les_figure_pole.AddRange(PF_old)
+                            fin_PGB()
 
                             If result = DialogResult.Yes Then
                                 Exit Sub
@@ -487,7 +492,7 @@ Partial Public Class XIPF
 
 
                                     phiL = (IdL - 1) * posielG
-                                    phiPL = (IdPL - 1) * posielG
+                                    phiPL = IdL * posielG
 
                                     ' Linear interpolation between the two neighbouring cells.
                                     ' With PasPhi = 5 and a rotation of 2, cell 2 has phG = 3 and
@@ -524,7 +529,7 @@ Partial Public Class XIPF
                         If Iti.Regular_Grid = True Then
                             For Ih = 1 To Iti.Nbe_Cour
                                 For Id = 1 To CInt(Iti.Nbe_Cases / 2)
-                                    Ints = (PF_cor(j).intensite_reg(Ih, Id) + PF_cor(j).intensite_reg(Ih, Iti.Nbe_Cases - Id)) / 2
+                                    Ints = (PF_cor(j).intensite_reg(Ih, Id) + PF_cor(j).intensite_reg(Ih, Iti.Nbe_Cases - Id + 1)) / 2
                                     PF_cor(j).intensite_reg(Ih, Id) = Ints
 
                                     PF_cor(j).intensite_reg(Ih, Iti.Nbe_Cases - Id + 1) = Ints
@@ -685,7 +690,7 @@ Partial Public Class XIPF
                                 For Id = 1 To CInt(Iti.Nbe_Cases / 4)
                                     ' Averages four cells and writes the mean back to four
                                     ' positions, one per mirror image of the orthorhombic pattern.
-                                    Ints = (PF_cor(j).intensite_reg(Ih, Id) + PF_cor(j).intensite_reg(Ih, Iti.Nbe_Cases - Id) + PF_cor(j).intensite_reg(Ih, Iti.Nbe_Cases / 2 - Id + 1) + PF_cor(j).intensite_reg(Ih, Id + Iti.Nbe_Cases / 2)) / 4
+                                    Ints = (PF_cor(j).intensite_reg(Ih, Id) + PF_cor(j).intensite_reg(Ih, Iti.Nbe_Cases - Id + 1) + PF_cor(j).intensite_reg(Ih, Iti.Nbe_Cases / 2 - Id + 1) + PF_cor(j).intensite_reg(Ih, Id + Iti.Nbe_Cases / 2)) / 4
 
                                     PF_cor(j).intensite_reg(Ih, Id) = Ints
 
