@@ -14,6 +14,7 @@ Partial Public Class VPSC_Interface
         Dim LyMax As Single
         Dim LzMax As Single
         Dim M As New System.IO.StreamReader(File_Name)
+        Try
         LxMax = 360
         LyMax = 90
         LzMax = 90
@@ -117,6 +118,9 @@ Partial Public Class VPSC_Interface
         M.Close()
         Euler_Sections.Show()
         Exit Sub
+        Finally
+            M.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -128,6 +132,7 @@ Partial Public Class VPSC_Interface
         Cursor = Cursors.WaitCursor
         Dim lire1 As String
         Dim lire2 As New System.IO.StreamReader(mypath & "\vpsc\temp.smt")
+        Try
         Dim lire3 As String
         Dim lire7 As String
         For lii As Integer = 1 To 3
@@ -196,6 +201,9 @@ Partial Public Class VPSC_Interface
         init = RB_Init_Texture_random.Checked
         init = RB_Init_Texture_singleOR.Checked
         init = RB_Init_Texture_Laod.Checked
+        Finally
+            lire2.Close()
+        End Try
     End Sub
 
     Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs)

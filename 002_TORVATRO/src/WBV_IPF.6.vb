@@ -250,7 +250,7 @@ Partial Public Class WBV_IPF
 
                         ' Size of a three-digit bold label at the chosen font size, used to place
                         ' labels beside the dot.
-                        fontsizeXX = graphic_wulf.MeasureString("555", New Font(Me.Font.FontFamily, fonttaille, FontStyle.Bold))
+                        fontsizeXX = graphic_wulf.MeasureString("555", myFont)
                         ' A label is the three indices written together, with no sign or
                         ' separator. Only the positive triples listed get one; every other
                         ' direction is a bare dot. [h h l] labels go left of the dot, [h l l] to
@@ -373,11 +373,20 @@ Partial Public Class WBV_IPF
                             End If
 
                         End If
+                        myFont.Dispose()
+                        myFontRegular.Dispose()
+                        labelbrush.Dispose()
+                        pointbrush.Dispose()
+                        pen_edge.Dispose()
                     End If
                 End If
             Next
 
         End If
+        chosenfont.Dispose()
+        brushGhostWhite.Dispose()
+        brushBlack.Dispose()
+        fonttaille2.Dispose()
     End Sub
 
 End Class

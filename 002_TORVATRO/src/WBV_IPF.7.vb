@@ -351,12 +351,14 @@ Partial Public Class WBV_IPF
                         backgroundlabelbrush = New SolidBrush(btn_color_label.BackColor)
                         backgroundpointbrush = New SolidBrush(btn_color_point.BackColor)
                         pointborder = New Pen(Color.GhostWhite, 1)
+                        drawFontlabel2.Dispose()
                     Else
                         drawFontlabel = New Font(Me.Font.FontFamily, fontsize, FontStyle.Bold)
                         Dim drawFontlabel2 As New Font(Me.Font.FontFamily, fontsize, FontStyle.Regular)
                         backgroundlabelbrush = New SolidBrush(Color.GhostWhite)
                         backgroundpointbrush = New SolidBrush(Color.GhostWhite)
                         pointborder = New Pen(Color.FromArgb(255, 38, 46, 54), 1)
+                        drawFontlabel2.Dispose()
                     End If
 
                     graphic_wulf.FillEllipse(backgroundpointbrush, pointrect)
@@ -364,7 +366,7 @@ Partial Public Class WBV_IPF
                     Dim sizenumberlabel As SizeF
                     ' Label offsets use the size of "555" in bold, not each label's own text.
                     ' Every label is therefore shifted by the same amount whatever its length.
-                    sizenumberlabel = graphic_wulf.MeasureString("555", New Font(Me.Font.FontFamily, fontsize, FontStyle.Bold))
+                    sizenumberlabel = graphic_wulf.MeasureString("555", drawFontlabel)
                     ' A dot is drawn for every triple that passes the sector check. Labels are
                     ' added only for the exact triples listed below, all with non-negative
                     ' indices, so dots from triples with a negative index never get a label.
@@ -679,6 +681,10 @@ Partial Public Class WBV_IPF
                             graphic_wulf.DrawString(indx(i).ToString & indy(i).ToString & "." & indz(i).ToString, drawFontlabel, backgroundlabelbrush, New PointF(pointrect.X - sizenumberlabel.Width - pointrect.Width, pointrect.Y - sizenumberlabel.Height))
                         End If
                     End If
+                    drawFontlabel.Dispose()
+                    backgroundlabelbrush.Dispose()
+                    backgroundpointbrush.Dispose()
+                    pointborder.Dispose()
                 End If
             Next
 
