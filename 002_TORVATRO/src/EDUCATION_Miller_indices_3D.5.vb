@@ -241,11 +241,11 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 End If
             Next i
 
-            ' The arrays have already been reallocated at this point. Atoms after this one keep
-            ' zero coordinates.
+            ' The arrays have already been reallocated at this point. This atom keeps zero
+            ' coordinates, and later atoms are still processed.
             If ind_pos_wyck < 0 Then
                 MsgBox("Wyckoff notation not found!")
-                Exit Sub
+                Continue For
             End If
 
 

@@ -329,9 +329,9 @@ Partial Public Module EDUCATION_Miller_indices_3D
                     AAA(i, 3) = 0.83333
 
                 Case "0+0.3333"
-                    AAA(i, 3) = 0.8333
+                    AAA(i, 3) = 0.3333
                 Case "0+0.6666"
-                    AAA(i, 3) = 0.1666
+                    AAA(i, 3) = 0.6666
 
                 Case "0.25+0.3333"
                     AAA(i, 3) = 0.58333
@@ -340,11 +340,11 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 Case "0.5+0.3333"
                     AAA(i, 3) = 0.8333
                 Case "0.5+0.6666"
-                    AAA(i, 3) = 0.41666
+                    AAA(i, 3) = 0.1666
                 Case "0.75+0.3333"
                     AAA(i, 3) = 0.08333
                 Case "0.75+0.6666"
-                    AAA(i, 3) = 0.1666
+                    AAA(i, 3) = 0.41666
 
                 ' An unknown term only shows a message; its row stays all zero and parsing goes on
                 ' with the next coordinate.

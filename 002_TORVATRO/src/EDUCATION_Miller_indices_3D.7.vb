@@ -13,6 +13,8 @@ Public Module EDUCATION_Miller_indices_3D
     Dim Atom_Coord_Z(,) As Single
     Dim Atoms_Selected() As Integer
 
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
+
     ''' <summary>
     ''' Places every atom of a triclinic cell as a sphere in atomes and repeats atoms lying on the
     ''' low faces, edges or corner at the opposite side of the cell. Nothing is built when
@@ -128,10 +130,16 @@ Public Module EDUCATION_Miller_indices_3D
 
                 graphic2 = Graphics.FromImage(CBH2)
                 graphic2.PixelOffsetMode = PixelOffsetMode.HighQuality
-                graphic2.FillRectangle(New SolidBrush(Transparence_atome), 0, 0, 1, 1)
+                Dim pinceau As New SolidBrush(Transparence_atome)
+                graphic2.FillRectangle(pinceau, 0, 0, 1, 1)
+                pinceau.Dispose()
+                graphic2.Dispose()
 
                 Dim ImageSo As System.Windows.Media.ImageSource
-                ImageSo = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(CBH2.GetHbitmap(), IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+                Dim hBmp = CBH2.GetHbitmap()
+                ImageSo = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+                DeleteObject(hBmp)
+                CBH2.Dispose()
 
                 ImgBsh0 = New System.Windows.Media.ImageBrush(ImageSo)
                 System.Windows.Media.RenderOptions.SetBitmapScalingMode(ImgBsh0, System.Windows.Media.BitmapScalingMode.NearestNeighbor)

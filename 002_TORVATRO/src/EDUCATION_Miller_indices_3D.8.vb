@@ -82,12 +82,18 @@ Partial Public Module EDUCATION_Miller_indices_3D
             Dim image_atom As New Bitmap(1, 1, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Dim gatom As Graphics = Graphics.FromImage(image_atom)
             gatom.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.HighQuality
-            gatom.FillRectangle(New SolidBrush(cc), 0, 0, 1, 1)
+            Dim pinceau As New SolidBrush(cc)
+            gatom.FillRectangle(pinceau, 0, 0, 1, 1)
+            pinceau.Dispose()
+            gatom.Dispose()
 
             Dim source_atom As ImageSource
             ' Int32Rect.Empty takes the whole 1x1 bitmap as the source.
-            source_atom = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(image_atom.GetHbitmap, IntPtr.Zero, Int32Rect.Empty,
+            Dim hBmp = image_atom.GetHbitmap
+            source_atom = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, Int32Rect.Empty,
                                                            BitmapSizeOptions.FromEmptyOptions())
+            DeleteObject(hBmp)
+            image_atom.Dispose()
             ImgBsh0 = New ImageBrush(source_atom)
 
             ' NearestNeighbor with Stretch.Fill spreads the single pixel unfiltered over the whole

@@ -2150,12 +2150,11 @@ Public Class Grain_Reconstruction
 
         If lo_EBSD.LesSyms(0) = "Hexagonal" Then
             ' Only phase 0's symmetry name and c/a ratio decide this conversion, whatever the
-            ' pixel phases are. Axe1w = 2u + v and Axe2w = 2v + u, so the direction [2 -1 -1 0]
-            ' gives 3 and 0.
+            ' pixel phases are.
             Dim Axe1w, Axe2w, Axe3w As Single
             'conversion des indices de Miller-Bravais
-            Axe1w = 2 * Axex + Axey
-            Axe2w = 2 * Axey + Axex
+            Axe1w = Axex
+            Axe2w = Axey
             Axe3w = Axez
             ' The two branches differ only in which Cartesian axis takes the 1.5 factor. The c/a
             ' ratio scales the third component, and common factors cancel in the normalisation

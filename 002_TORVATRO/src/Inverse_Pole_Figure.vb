@@ -1334,6 +1334,7 @@ Public Class Inverse_Pole_Figure
                             ' The first Euler angle is shifted by 90° here. The single-orientation
                             ' branch below uses the stored angles as they are.
                             theta1 = (une_composante.min(0) + Previous_angle) * Math.PI / 180 + Math.PI / 2
+                            Previous_phi = -1
                             For azi_rot_miller = Int(une_composante.min(1)) To Int(une_composante.max(1)) Step Counter_plot_fibre
 
 
@@ -1342,6 +1343,7 @@ Public Class Inverse_Pole_Figure
                                 phi1 = (une_composante.min(1) + Previous_phi) * Math.PI / 180
 
 
+                                Previous_services = -1
                                 For azi_rot_cube = Int(une_composante.min(2)) To Int(une_composante.max(2)) Step Counter_plot_fibre
                                     Previous_services += Counter_plot_fibre
                                     If Not rot_cube Then Previous_services = 0

@@ -175,11 +175,11 @@ Partial Public Class Lattice3D
                     Exit For
                 End If
             Next
-            ' Stops at the first unmatched atom. Rows for that atom and all later atoms keep zero
-            ' coordinates.
+            ' An unmatched atom is skipped after the message. Its row keeps zero coordinates, and
+            ' later atoms are still processed.
             If i_wyck < 0 Then
                 MsgBox("Wyckoff notation not found!")
-                Exit Sub
+                Continue For
             Else
                 la_phase_courante.wyckoff_multi(i) = Le_Wyck(la_phase_courante.Spatial_Grp - 1).Multi(i_wyck) 'so we left the good wyckoff multi even if the affect programm reorder it...
             End If

@@ -19,15 +19,13 @@ Partial Public Class Lattice3D
 
 
         ' Swaps b with c and beta with gamma before building the vectors. The angle swap is
-        ' written back to la_phase_courante, so the stored beta and gamma stay exchanged after
-        ' return, and a second call exchanges them again.
+        ' kept in swap_be and swap_ga, so la_phase_courante keeps its own beta and gamma.
         Dim temp As Single
         temp = B0
         B0 = C0
         C0 = temp
-        temp = la_phase_courante.latt_be
-        la_phase_courante.latt_be = la_phase_courante.latt_ga
-        la_phase_courante.latt_ga = temp
+        Dim swap_be As Single = la_phase_courante.latt_ga
+        Dim swap_ga As Single = la_phase_courante.latt_be
 
 
         Dim cp As Single
@@ -39,11 +37,11 @@ Partial Public Class Lattice3D
         ' Angles are in degrees. After the swap, cp, cp1 and cp2 are the cosines of alpha, beta
         ' and gamma, and sp, sp1 and sp2 are their sines.
         cp = Math.Cos(la_phase_courante.latt_al * Math.PI / 180)
-        cp1 = Math.Cos(la_phase_courante.latt_be * Math.PI / 180)
-        cp2 = Math.Cos(la_phase_courante.latt_ga * Math.PI / 180)
+        cp1 = Math.Cos(swap_be * Math.PI / 180)
+        cp2 = Math.Cos(swap_ga * Math.PI / 180)
         sp = Math.Sin(la_phase_courante.latt_al * Math.PI / 180)
-        sp1 = Math.Sin(la_phase_courante.latt_be * Math.PI / 180)
-        sp2 = Math.Sin(la_phase_courante.latt_ga * Math.PI / 180)
+        sp1 = Math.Sin(swap_be * Math.PI / 180)
+        sp2 = Math.Sin(swap_ga * Math.PI / 180)
 
         Dim alat_a As Single
         Dim blat_a As Single

@@ -9,6 +9,7 @@ Imports System.Drawing.Imaging
 Imports System.Windows.Interop
 
 Public Class Map3D
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
     Private newpoint As System.Drawing.Point = New System.Drawing.Point
     Private leX As Integer
     Private leY As Integer
@@ -477,6 +478,8 @@ Public Class Map3D
             encoder.Save(stream)
             Dim framejpg As New Bitmap(stream)
             videoWriter.WriteVideoFrame(framejpg)
+            framejpg.Dispose()
+            stream.Dispose()
         Next
         fin_PGB()
         videoWriter.Close()
@@ -668,9 +671,11 @@ Public Class Map3D
             bmp = Bitmap.FromFile(mypath + "\tempimage1")
         End Try
 
-        leimage_1 = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(bmp.GetHbitmap, IntPtr.Zero,
+        Dim hBmp As IntPtr = bmp.GetHbitmap
+        leimage_1 = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero,
         System.Windows.Int32Rect.Empty,
         System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions)
+        DeleteObject(hBmp)
         bmp.Dispose()
 
         ImgBsh0 = New ImageBrush(leimage_1)

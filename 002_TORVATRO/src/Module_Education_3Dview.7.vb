@@ -23,24 +23,23 @@ Partial Module Module_Education_3Dview
         Dim Cet As Single
 
         ' B0/C0 and the phase's beta and gamma are swapped together, so each length keeps its
-        ' angle to the a edge. q then lies in the xy-plane and r rises out of it. The swap is
-        ' written into la_phase_courante itself, so a second call swaps the angles back.
+        ' angle to the a edge. q then lies in the xy-plane and r rises out of it. The angle swap
+        ' is kept in local copies, so la_phase_courante keeps its own beta and gamma.
         Bet = B0
         Cet = C0
         B0 = Cet
         C0 = Bet
-        Dim tempangle As Single = la_phase_courante.latt_be
-        la_phase_courante.latt_be = la_phase_courante.latt_ga
-        la_phase_courante.latt_ga = tempangle
+        Dim swap_be As Single = la_phase_courante.latt_ga
+        Dim swap_ga As Single = la_phase_courante.latt_be
 
 
         Dim c11, c22, c33, c12, c13, c23 As Single
         c11 = Cos(la_phase_courante.latt_al * Math.PI / 180.0)
-        c22 = Cos(la_phase_courante.latt_be * Math.PI / 180.0)
-        c33 = Cos(la_phase_courante.latt_ga * Math.PI / 180.0)
+        c22 = Cos(swap_be * Math.PI / 180.0)
+        c33 = Cos(swap_ga * Math.PI / 180.0)
         c12 = Sin(la_phase_courante.latt_al * Math.PI / 180.0)
-        c13 = Sin(la_phase_courante.latt_be * Math.PI / 180.0)
-        c23 = Sin(la_phase_courante.latt_ga * Math.PI / 180.0)
+        c13 = Sin(swap_be * Math.PI / 180.0)
+        c23 = Sin(swap_ga * Math.PI / 180.0)
 
 
         'http://croco.cines.fr/panoply-doc/docs/groups/group1.1.html

@@ -263,11 +263,11 @@ Partial Module Module_Education_3Dview
                     End If
                 Next
 
-                ' On a miss the routine stops. Atoms already processed keep their positions, while
-                ' this atom and later ones keep the zeros left by the ReDim.
+                ' On a miss this atom is skipped and keeps the zeros left by the ReDim, while later
+                ' atoms are still processed.
                 If num_he_WY < 0 Then
                     MsgBox("Wyckoff notation not found!")
-                    Exit Sub
+                    Continue For
                 End If
 
                 .wyckoff_multi(i) = [Le_Wyck](.Spatial_Grp - 1).Multi(num_he_WY)

@@ -1665,6 +1665,7 @@ c85:
 
         ' a is ByVal, but arrays are references, so this clamp writes into the caller's matrix.
         If a(2, 2) > 1 Then a(2, 2) = 1
+        If a(2, 2) < -1 Then a(2, 2) = -1
         fi = CSng(Math.Acos(a(2, 2)))
         st = CSng(Math.Sin(fi))
         ' When cos(fi) is within 1e-7 of +/-1, sin(fi) is about 0 and the divisions below would

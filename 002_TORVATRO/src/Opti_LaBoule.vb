@@ -6,6 +6,7 @@ Imports System.Windows.Media.Media3D
 Imports Accord.Video.FFMPEG
 
 Public Class OPTI_LaBoule
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
     Dim newpoint As New Point
     Dim leX, leY As Integer
     Dim newsize As New Size
@@ -261,6 +262,7 @@ Public Class OPTI_LaBoule
         Try
 
             bmps0 = System.Drawing.Image.FromFile(mypath & "\labouleimage.png")
+            bmps0.Dispose()
             ImgBsh0 = New ImageBrush(brushes0)
             Windows.Media.RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
 
@@ -483,6 +485,8 @@ Public Class OPTI_LaBoule
             pngEncoder.Save(ms)
             myBitmap = New System.Drawing.Bitmap(ms)
             VideoOutFile.WriteVideoFrame(myBitmap)
+            myBitmap.Dispose()
+            ms.Dispose()
         Next
         fin_PGB()
 
@@ -586,7 +590,10 @@ Public Class OPTI_LaBoule
         bmp = New System.Drawing.Bitmap(CInt(taille.Width), CInt(taille.Height), System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         Dim converter As New Accord.Imaging.Converters.ArrayToImage(nb_pix_X, nb_pix_Y)
         converter.Convert(FPFP, bmp)
-        source = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(bmp.GetHbitmap(), IntPtr.Zero, System.Windows.Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        Dim hBmp As IntPtr = bmp.GetHbitmap
+        source = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, System.Windows.Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        DeleteObject(hBmp)
+        bmp.Dispose()
 
         ImgBsh0 = New ImageBrush(source)
         Windows.Media.RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
@@ -892,6 +899,7 @@ Public Class OPTI_LaBoule
 
         bw.Close()
         fin_PGB()
+        Init_boule()
 
         Dim msg As String = "The 3Dprinter.stl file has been created in your data directory."
         Dim ll As New MessageBox(msg, False, True, "info")

@@ -10,6 +10,7 @@ Imports System.Windows.Media.Imaging
 ''' </summary>
 Public Class Optical_Microscopy_3Dview
     Inherits System.Windows.Forms.Form
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
 
 
     Private myRotateTransform3D As RotateTransform3D
@@ -293,6 +294,7 @@ Public Class Optical_Microscopy_3Dview
 
 
             Dim lebitmap As Bitmap = Bitmap.FromFile(mypath & "\labouleimage.png")
+            lebitmap.Dispose()
 
             ImgBsh0 = New ImageBrush(imgbetter)
             RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
@@ -517,7 +519,9 @@ Public Class Optical_Microscopy_3Dview
 
         ' The surface texture is the current image of Optical_Microscopy_Interface, converted from
         ' a GDI bitmap. It is set only as BackMaterial.
-        Dim imgbetter As ImageSource = Interop.Imaging.CreateBitmapSourceFromHBitmap(Optical_Microscopy_Interface.les_images(Optical_Microscopy_Interface.num_current_image).IMAGE_L_Image.GetHbitmap(), IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        Dim hBmp As IntPtr = Optical_Microscopy_Interface.les_images(Optical_Microscopy_Interface.num_current_image).IMAGE_L_Image.GetHbitmap
+        Dim imgbetter As ImageSource = Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        DeleteObject(hBmp)
         ImgBsh0 = New ImageBrush(imgbetter)
         RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
         ImgBsh0.Stretch = Stretch.Fill
@@ -963,6 +967,7 @@ Public Class Optical_Microscopy_3Dview
         bw.Close()
 
         fin_PGB()
+        Init_boule()
 
 
     End Sub
@@ -1148,6 +1153,8 @@ Public Class Optical_Microscopy_3Dview
                     Dim bmpfinal As New Bitmap(stream4)
 
                     videoWriter.WriteVideoFrame(bmpfinal)
+                    bmpfinal.Dispose()
+                    stream4.Dispose()
 
                 Next
 

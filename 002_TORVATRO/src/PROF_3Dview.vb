@@ -6,6 +6,7 @@ Imports System.Windows.Media.Media3D
 ''' before that.
 ''' </summary>
 Public Class PROF_3Dview
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
 
     Dim newpoint As New Point
     Dim leX As Integer
@@ -471,6 +472,8 @@ Public Class PROF_3Dview
             Dim MOUV3D As New System.Drawing.Bitmap(ms)
 
             VFW.WriteVideoFrame(MOUV3D)
+            MOUV3D.Dispose()
+            ms.Dispose()
 
         Next
 
@@ -625,7 +628,10 @@ Public Class PROF_3Dview
         ' profiles_3Dview.png must exist under mypath. Image.FromFile throws otherwise, and
         ' nothing in this method catches it, so Redraw stops here after the mesh has been built.
         Dim pr1 As System.Drawing.Bitmap = CType(System.Drawing.Image.FromFile(mypath & "\profiles_3Dview.png"), System.Drawing.Bitmap)
-        Dim PNG As System.Windows.Media.ImageSource = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(pr1.GetHbitmap(), IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+        Dim hBmp As IntPtr = pr1.GetHbitmap
+        Dim PNG As System.Windows.Media.ImageSource = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+        DeleteObject(hBmp)
+        pr1.Dispose()
         ImgBsh0 = New System.Windows.Media.ImageBrush(PNG)
         RenderOptions.SetBitmapScalingMode(ImgBsh0, System.Windows.Media.BitmapScalingMode.NearestNeighbor)
         ImgBsh0.Stretch = Windows.Media.Stretch.Fill
@@ -997,6 +1003,7 @@ Public Class PROF_3Dview
 
         binWriter.Close()
         fin_PGB()
+        Init_boule()
         Dim myval As String = "The 3Dprinter.stl file has been created in your data directory."
         Dim myres As DialogResult
         Dim myMessBox As New MessageBox(myval, False, True, "info")

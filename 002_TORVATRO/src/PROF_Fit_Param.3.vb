@@ -78,6 +78,9 @@ Partial Public Class PROF_Fit_Param
         If a(2, 2) > 1 Then
             a(2, 2) = 1
         End If
+        If a(2, 2) < -1 Then
+            a(2, 2) = -1
+        End If
         Dim teta, S1, S2 As Single
         teta = Math.Acos(a(2, 2))
         Dim s As Single = Math.Sin(teta)

@@ -304,9 +304,9 @@ Partial Module Phases_IO
                 Case "0.83333"
                     sym(i, 3) = 0.83333
                 Case "0+0.3333"
-                    sym(i, 3) = 0.8333
+                    sym(i, 3) = 1 / 3
                 Case "0+0.6666"
-                    sym(i, 3) = 0.1666
+                    sym(i, 3) = 2 / 3
                 Case "0.25+0.3333"
                     sym(i, 3) = 0.58333
                 Case "0.25+0.6666"
@@ -314,12 +314,12 @@ Partial Module Phases_IO
                 Case "0.5+0.3333"
                     sym(i, 3) = 0.8333
                 Case "0.5+0.6666"
-                    sym(i, 3) = 0.41666
+                    sym(i, 3) = 0.1666
                 ' 0.75 + 1/3 = 1.0833, wrapped to 0.08333.
                 Case "0.75+0.3333"
                     sym(i, 3) = 0.08333
                 Case "0.75+0.6666"
-                    sym(i, 3) = 0.1666
+                    sym(i, 3) = 0.41666
                 ' An unmatched component only shows a message. Its row keeps whatever earlier
                 ' cases did not set, which is all zero, and the matrix is still returned, so the
                 ' caller receives a zero row for that coordinate.

@@ -2081,10 +2081,12 @@ Public Class Pole_Figure
                             ' φ1 gets the display rotation and the +90° plotting offset used for
                             ' all components.
                             Dim O2 As Single = (cb.min(0) + inc_min0 + Me.Affiche_Rotation) * PI / 180 + PI / 2       ' O1 = orientation reelle La 0 est decale de 90° pour la tracé
+                            inc_min1 = -1
                             For O3 = Int(cb.min(1)) To Int(cb.max(1)) Step incr1                   ' L'orientation rotation
                                 inc_min1 = inc_min1 + incr1
                                 If inc_max1 = False Then inc_min1 = 0
                                 Dim O4 As Single = (cb.min(1) + inc_min1) * PI / 180       ' O2 = orientation reelle
+                                inc_min2 = -1
                                 For O5 = Int(cb.min(2)) To Int(cb.max(2)) Step incr1               ' L'orientation d'ouverture de la fibre
                                     inc_min2 = inc_min2 + incr1
                                     If inc_max2 = False Then inc_min2 = 0

@@ -6,6 +6,7 @@ Imports TORVATRO.ModulepublicDeclarations
 Imports Accord.Video.FFMPEG
 
 Public Class Raman_3D
+    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
 
 #Region "flee controller"
     Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs)
@@ -258,6 +259,7 @@ Public Class Raman_3D
             Dim imgs As System.Windows.Media.ImageSource
             imgs = Nothing
             imga = System.Drawing.Image.FromFile(mypath & "\labouleimage.png")
+            imga.Dispose()
             ImgBsh0 = New System.Windows.Media.ImageBrush(imgs)
             System.Windows.Media.RenderOptions.SetBitmapScalingMode(ImgBsh0, System.Windows.Media.BitmapScalingMode.NearestNeighbor)
             ImgBsh0.Stretch = System.Windows.Media.Stretch.Fill
@@ -442,6 +444,8 @@ Public Class Raman_3D
             ' that takes a stream as its parameter.
             Dim ImageSource As New System.Drawing.Bitmap(stream)
             vidfilewriter.WriteVideoFrame(ImageSource)
+            ImageSource.Dispose()
+            stream.Dispose()
         Next
 
         fin_PGB()
@@ -565,7 +569,10 @@ Public Class Raman_3D
                 bitmap2 = New System.Drawing.Bitmap(fileimage)
             End Using
         End Try
-        Dim bitmapSource = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(bitmap2.GetHbitmap(), IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+        Dim hBmp As IntPtr = bitmap2.GetHbitmap
+        Dim bitmapSource = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+        DeleteObject(hBmp)
+        bitmap2.Dispose()
         ImgBsh0 = New System.Windows.Media.ImageBrush(bitmapSource)
 
         System.Windows.Media.RenderOptions.SetBitmapScalingMode(ImgBsh0, System.Windows.Media.BitmapScalingMode.NearestNeighbor)

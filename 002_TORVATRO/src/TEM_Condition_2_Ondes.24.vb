@@ -179,6 +179,9 @@ Partial Public Class TEM_Condition_2_Ondes
         If matrice(2, 2) > 1 Then
             matrice(2, 2) = 1
         End If
+        If matrice(2, 2) < -1 Then
+            matrice(2, 2) = -1
+        End If
         Dim fi As Single = CSng(Math.Acos(matrice(2, 2)))
         Dim sinFi As Single = CSng(Math.Sin(fi))
         Dim fi2 As Single

@@ -13,10 +13,14 @@ Partial Public Class Une_Euler_Section
         Dim minsize As Single
         Dim GraphicsBounds As RectangleF = Le_graphics.VisibleClipBounds
 
+        Dim Old_Font As Font = Ecriture_Font
         Ecriture_Font = New Font(Ecriture_FontName, Ecriture_FontSize, FontStyle.Regular)
+        If Old_Font IsNot Nothing Then Old_Font.Dispose()
         ' Ecriture_Symbol_Font must already be set before this call, since its name is reused
         ' here.
+        Old_Font = Ecriture_Symbol_Font
         Ecriture_Symbol_Font = New Font(Ecriture_Symbol_Font.Name, Ecriture_FontSize, FontStyle.Regular)
+        Old_Font.Dispose()
         ' The size of "90°" plus 2 units is the label room kept on every layout below.
         Label_Size = Le_graphics.MeasureString("90°", Ecriture_Font)
 

@@ -245,6 +245,7 @@ Public Class laboule
         Try
             Dim Gbim As System.Drawing.Image = System.Drawing.Image.FromFile(mypath + "\labouleimage.png")
             Dim Gb As System.Drawing.Bitmap = Gbim
+            Gbim.Dispose()
             ImgBsh0 = New ImageBrush(src)
             RenderOptions.SetBitmapScalingMode(ImgBsh0, BitmapScalingMode.NearestNeighbor)
             ImgBsh0.Stretch = Stretch.Fill
@@ -398,6 +399,8 @@ Public Class laboule
             ' Récupérer l'image depuis la mémoire et l'enregistrer dans la vidéo
             Dim frameImage As New System.Drawing.Bitmap(stream)
             mVideoWriter.WriteVideoFrame(frameImage)
+            frameImage.Dispose()
+            stream.Dispose()
 
         Next
 

@@ -23,18 +23,16 @@ Partial Module Module_Education_3Dview
         B0 = C0
         C0 = tempor
 
-        ' This writes to la_phase_courante itself, so each call swaps beta and gamma there again.
-        ' Two calls restore the first order.
-        tempor = la_phase_courante.latt_be
-        la_phase_courante.latt_be = la_phase_courante.latt_ga
-        la_phase_courante.latt_ga = tempor
+        ' The angle swap is kept in local copies, so la_phase_courante keeps its own beta and gamma.
+        Dim swap_be As Single = la_phase_courante.latt_ga
+        Dim swap_ga As Single = la_phase_courante.latt_be
 
         Dim cosAL As Single = CType(Math.Cos(la_phase_courante.latt_al * Math.PI / 180), Single)
-        Dim cosBE As Single = CType(Math.Cos(la_phase_courante.latt_be * Math.PI / 180), Single)
-        Dim cosGA As Single = CType(Math.Cos(la_phase_courante.latt_ga * Math.PI / 180), Single)
+        Dim cosBE As Single = CType(Math.Cos(swap_be * Math.PI / 180), Single)
+        Dim cosGA As Single = CType(Math.Cos(swap_ga * Math.PI / 180), Single)
         Dim sinAL As Single = CType(Math.Sin(la_phase_courante.latt_al * Math.PI / 180), Single)
-        Dim sinBE As Single = CType(Math.Sin(la_phase_courante.latt_be * Math.PI / 180), Single)
-        Dim sinGA As Single = CType(Math.Sin(la_phase_courante.latt_ga * Math.PI / 180), Single)
+        Dim sinBE As Single = CType(Math.Sin(swap_be * Math.PI / 180), Single)
+        Dim sinGA As Single = CType(Math.Sin(swap_ga * Math.PI / 180), Single)
         'a1 = a(1,0,0)
         'a2 = b(cos(gamma),sin(gamma),0)
         'a3 = c(cos(beta),(cos(alpha)-cos(beta)cos(gamma))/sin(gamma),sqrt(sin²(gamma)-cos²(alpha)-cos²(beta)+2cos(alpha)cos(beta)cos(gamma))/sin(gamma))
