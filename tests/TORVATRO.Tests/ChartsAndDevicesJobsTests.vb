@@ -157,6 +157,77 @@ Public Class ChartsAndDevicesJobsTests
     End Sub
 
     <Fact>
+    Public Sub TractionStartWithAnEmptyLengthBoxSaysSoAndGivesTheBoxesBack()
+        Dim avant = Directory.GetFiles(".", "data_*.csv")
+        Dim dit As New List(Of String)
+        Using t = Repond(Nothing, dit)
+            Dim f As New TORVATRO.Traction
+            f.Show()
+            Membre(f, "TxtB_Longueur").Text = ""
+            Appelle(f, "startButton_Click_1", Nothing, EventArgs.Empty)
+            Assert.True(Membre(f, "TxtB_Longueur").Enabled)
+            f.Close()
+        End Using
+        For Each fichier In Directory.GetFiles(".", "data_*.csv").Except(avant)
+            File.Delete(fichier)
+        Next
+
+        Assert.Contains(dit, Function(s) s IsNot Nothing AndAlso s.Contains("format"))
+    End Sub
+
+    ' A recording as Traction writes it (7 header lines, then time, displacement and force
+    ' voltages), replayed with the Relecture button in a folder holding the given ini lines.
+    Private Shared Function Rejoue(s As String, n As Integer, ini As String()) As TORVATRO.Traction
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dossier)
+        If ini IsNot Nothing Then File.WriteAllLines(Path.Combine(dossier, "INI_FILE_TORVATRO_Traction.ini"), ini)
+        Dim lignes As New List(Of String) From {"01/01/2026 10:00:00", " Longueur ini" & s & " Largeur ini" & s & " Epaisseur ini", "100" & s & "10" & s & "1",
+            " Gamme Deplacement" & s & " Gamme Force", "50" & s & "10500", " Temps(ms) " & s & "V(deplacement)" & s & " V(Force)", " 0 " & s & "-5" & s & "-5"}
+        For i = 0 To n - 1
+            lignes.Add((i * 20).ToString & s & (i Mod 5).ToString & s & (i Mod 7).ToString)
+        Next
+        Dim csv = Path.Combine(dossier, "essai.csv")
+        File.WriteAllLines(csv, lignes)
+        Dim courant = Environment.CurrentDirectory
+        Dim f As New TORVATRO.Traction
+        Try
+            Environment.CurrentDirectory = dossier
+            Using t = OdfClmnJobTests.Repond(New Queue(Of String)({csv}), New List(Of String))
+                f.Show()
+                Appelle(f, "Btn_Relecture_Click", Nothing, EventArgs.Empty)
+            End Using
+        Finally
+            Environment.CurrentDirectory = courant
+        End Try
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub TractionReplaysARecordingOfMoreThan5000Lines()
+        Dim f = Rejoue(vbTab, 6000, Nothing)
+        Dim chart = CType(Membre(f, "Chart1"), DataVisualization.Charting.Chart)
+        Assert.Equal(1, chart.Series.Count)
+        Assert.Equal(4999, chart.Series(0).Points.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TractionReplaysACommaSeparatedRecordingWhenTheIniSaysVirgule()
+        Dim f = Rejoue(",", 100, {"USB-6008", "Dev1/ai0:1", "-5", "5", "20", "1000", "0.5", "Virgule", "-5", "-5"})
+        Dim chart = CType(Membre(f, "Chart1"), DataVisualization.Charting.Chart)
+        Assert.Equal(1, chart.Series.Count)
+        Assert.Equal(98, chart.Series(0).Points.Count)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TractionReplaysARecordingWithTooFewPointsAndSaysSo()
+        Dim f = Rejoue(vbTab, 3, Nothing)
+        Assert.Contains("Trop peu de points", CStr(Membre(f, "Lbl_Info").Text))
+        f.Close()
+    End Sub
+
+    <Fact>
     Public Sub OrangeCameraOnWithoutCameraSaysNoneIsConnected()
         Dim dit As New List(Of String)
         Using t = Repond(Nothing, dit)

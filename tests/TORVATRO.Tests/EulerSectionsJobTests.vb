@@ -101,4 +101,76 @@ Public Class EulerSectionsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
+    ' Issue 50: reference frame drawing.
+    ' A sample name wider than the zoomed-out reference tile at any size is drawn at the writing
+    ' size; the shrinking font must not reach size 0, whose Font fails into the plotting error box.
+    <Fact>
+    Public Sub LongSampleNameDrawsTheZoomedOutReferenceFrameWithoutError()
+        Dim dit As New List(Of String)
+        Dim path = Ouvre_Liste(229)
+        Dim nom = TORVATRO.ModulepublicDeclarations.FileSansExt
+        Try
+            TORVATRO.ModulepublicDeclarations.FileSansExt = String.Concat(Enumerable.Repeat("ferrite_rolled_", 16))
+            Using t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+                CType(Fenetre("ORIENTATION_LIST").Controls.Find("btn_Sections", True).Single(), Button).PerformClick()
+                Application.DoEvents()
+                Dim outils = CType(Fenetre("Euler_Sections").Controls.Find("ToolStrip2", True).Single(), ToolStrip)
+                For k = 1 To 5
+                    outils.Items("ToolStripButton_ODF_Zoom_moins").PerformClick()
+                    Application.DoEvents()
+                Next
+            End Using
+        Finally
+            TORVATRO.ModulepublicDeclarations.FileSansExt = nom
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            IO.File.Delete(path)
+        End Try
+        Assert.DoesNotContain(dit, Function(s) s.Contains("Error during plotting"))
+    End Sub
+
+    ' Issue 50: the gradient of a uniform section has no largest norm; its arrows came out NaN
+    ' long and the drawing stopped on the integer conversion, keeping the old pictures.
+    <Fact>
+    Public Sub GradientOfAUniformSectionIsDrawn()
+        Dim fautes As New List(Of String)
+        Dim garde As ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Dim path = Ouvre_Liste(229)
+        Try
+            CType(Fenetre("ORIENTATION_LIST").Controls.Find("btn_Sections", True).Single(), Button).PerformClick()
+            Application.DoEvents()
+            Dim sections = Fenetre("Euler_Sections")
+            Dim premiere = CType(sections.Controls.Find("Pict_ODF_1", True).Single(), PictureBox)
+            Dim avant = premiere.Image
+            For Each section In TORVATRO.ModulepublicDeclarations.lo_ODF_Sections.Les_Sections
+                For i = 0 To section.F_de_G.GetUpperBound(0)
+                    For j = 0 To section.F_de_G.GetUpperBound(1)
+                        section.F_de_G(i, j) = 1
+                    Next
+                Next
+            Next
+            CType(sections.Controls.Find("CB_show_gradient", True).Single(), CheckBox).Checked = True
+            CType(sections.Controls.Find("ToolStrip2", True).Single(), ToolStrip).Items("ToolStrip_Compo").PerformClick()
+            Assert.NotSame(avant, premiere.Image)
+        Finally
+            RemoveHandler Application.ThreadException, garde
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            IO.File.Delete(path)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' Issue 50: a Phi of 180° whose cosine rounds just below -1 gave NaN Euler angles.
+    <Fact>
+    Public Sub EulerAnglesOfAPhiOf180WithRoundingAreDefined()
+        Dim conversion = GetType(TORVATRO.Une_Euler_Section).GetMethod("MatToEul_local", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim matrice As Single(,) = {{1, 0, 0}, {0, -1, 0}, {0, 0, -1.0000001F}}
+        Dim angles = CType(conversion.Invoke(New TORVATRO.Une_Euler_Section(), {matrice}), TORVATRO.TripletEuler)
+        Assert.Equal(Math.PI, angles.fi, 5)
+    End Sub
+
 End Class

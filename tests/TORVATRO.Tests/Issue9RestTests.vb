@@ -59,6 +59,32 @@ Public Class Issue9RestTests
         Assert.Equal(0.0, a(1, 2), 10)
     End Sub
 
+    ' A strongly flattened grain (log strain -3, past the -2 edge of the table) takes the table's
+    ' first row.
+    <Fact>
+    Public Sub Interp_StrainBelowTableTakesFirstRow()
+        Dim vpsc = Activator.CreateInstance(Programme("VPSC_Fortran"), True)
+        CType(Lit(vpsc, "f"), Double(,,))(1, 1, 21) = 5.0
+        Dim v(6) As Double
+
+        Appelle(vpsc, "interp", -3.0, 0.0, v, 0)
+
+        Assert.Equal(5.0, v(1), 10)
+    End Sub
+
+    ' The neighbour matrices computed by voisin reach gp_cls, which cluster reads: with no
+    ' rotation the (3, 3) entry is 1/sqr2 * 6/240 * sqr2 = 0.025.
+    <Fact>
+    Public Sub Voisin_FillsTheClusterMatrices()
+        Dim vpsc = Activator.CreateInstance(Programme("VPSC_Fortran"), True)
+        Pose(vpsc, "VPSC_26", New StreamReader(New MemoryStream(Text.Encoding.ASCII.GetBytes(String.Concat(Enumerable.Repeat("0 0" & vbLf, 14))))))
+
+        Appelle(vpsc, "vecten")
+        Appelle(vpsc, "voisin")
+
+        Assert.Equal(0.025, CType(Lit(vpsc, "gp_cls"), Double(,,))(3, 3, 1), 10)
+    End Sub
+
     ' A Bruker XML map: the element's Base64 gives one Single a pixel.
     <Fact>
     Public Sub BrukerXmlMap_ReadAsSingles()
@@ -175,6 +201,75 @@ Public Class Issue9RestTests
                 Assert.Equal(odf(l, 1, n), c(l, 1, n), 8)
                 Assert.Equal(odf_i(l, 1, n), ci(l, 1, n), 8)
             Next
+        Next
+    End Sub
+
+    ' A cubic ODF with orthotropic sample symmetry keeps the real coefficients of even sample
+    ' order (slots 1, 3, 5 for orders 0, 2, 4) and loses the others and every imaginary part.
+    <Fact>
+    Public Sub CubicOrthotropicSymmetrisation_KeepsTheEvenSampleOrders()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Pose(tf, "la_Phase", New TORVATRO.Structure_Phase With {.SYM = "O"})
+        Pose(tf, "TSymE", "ORTH") : Pose(tf, "lmin", 4) : Pose(tf, "Lmaxp", 4)
+        Dim c = CType(Lit(tf, "Coef_C"), Double(,,)), ci = CType(Lit(tf, "Coef_CI"), Double(,,))
+        For m = 1 To 5
+            c(4, 1, m) = 1 : ci(4, 1, m) = 1
+        Next
+
+        Appelle(tf, "Symmetrise_CLMN_Convolution")
+
+        Assert.Equal(New Double() {1, 0, 1, 0, 1}, Enumerable.Range(1, 5).Select(Function(m) c(4, 1, m)))
+        Assert.Equal(New Double(4) {}, Enumerable.Range(1, 5).Select(Function(m) ci(4, 1, m)))
+    End Sub
+
+    ' Mirroring a 72-cell ring about Y pairs cell 37 (182.5 degrees) with cell 72 (357.5 degrees).
+    <Fact>
+    Public Sub GridMirroredAboutY_PairsTheCellsOfTheSecondHalf()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Pose(tf, "TSymE", "MONY") : Pose(tf, "Nb_Figure_Exp", 1) : Pose(tf, "Nb_Couronne_Exp", 1) : Pose(tf, "Nb_Case_Exp", 72)
+        Dim grille(72, 1, 1) As Double
+        grille(37, 1, 1) = 1
+        Pose(tf, "Fdp_Exp_GR", grille)
+
+        Appelle(tf, "Symmetrise_FDP_GR")
+
+        Assert.Equal(0.5, grille(37, 1, 1))
+        Assert.Equal(0.5, grille(72, 1, 1))
+        Assert.Equal(0.0, grille(71, 1, 1))
+    End Sub
+
+    ' Mirroring a measured point at 200 degrees about Y gives a copy at 340 degrees.
+    <Fact>
+    Public Sub PointMirroredAboutY_LandsAtTheYMirrorAzimuth()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Pose(tf, "TSymE", "MONY") : Pose(tf, "Nb_Figure_Exp", 1)
+        CType(Lit(tf, "Nb_data_Exp"), Integer())(1) = 1
+        Dim azim(1, 1) As Double
+        azim(1, 1) = 200 * Math.PI / 180
+        Pose(tf, "Azimuth_Exp", azim)
+        For Each t In {"Fdp_Exp", "Decli_Exp", "Pas_Decli_Exp", "Pas_Azimuth_Exp"}
+            Pose(tf, t, New Double(1, 1) {})
+        Next
+
+        Appelle(tf, "Symmetrise_FDP_Irreg")
+
+        Assert.Equal(340, CType(Lit(tf, "Azimuth_Exp"), Double(,))(2, 1) * 180 / Math.PI, 6)
+    End Sub
+
+    ' Euler angles read back from the orientation matrix of a turn about the sample normal, and of
+    ' one with Phi = 180 degrees, are those of the matrix (Bunge, as EULER_DP builds it).
+    <Fact>
+    Public Sub EulerAnglesOfMatricesWithPhiAtItsEnds_AreThoseOfTheMatrix()
+        Dim tf = Activator.CreateInstance(Programme("Texturex_Fortran"), True)
+        Dim deg = Math.PI / 180
+        ' phi1, Phi, phi2 of the matrix, then the phi1 read back with phi2 = 0.
+        For Each cas In {({30.0, 0.0, 0.0, 30.0}), ({40.0, 180.0, 10.0, 30.0})}
+            Dim g = Programme("Missing_Functions").GetMethod("EULER_DP").Invoke(Nothing, New Object() {cas(0) * deg, cas(1) * deg, cas(2) * deg})
+            Dim args As Object() = {g, 0.0, 0.0, 0.0}
+            tf.GetType().GetMethod("MatToEuler_rad", Tout).Invoke(tf, args)
+            Assert.Equal(cas(3), CDbl(args(1)) / deg, 6)
+            Assert.Equal(cas(1), CDbl(args(2)) / deg, 6)
+            Assert.Equal(0.0, CDbl(args(3)) / deg, 6)
         Next
     End Sub
 

@@ -21,4 +21,14 @@ Public Class PhaseFilesTests
         Assert.True(p.les_familles_de_plans(1).fact_structure_pour_1VOLT > 1.0F)
     End Sub
 
+    ' Wyckoff operator terms in thirds: 0+1/3 is 1/3, 0.5+2/3 wraps to 1/6, 0.75+2/3 wraps to 5/12.
+    <Fact>
+    Public Sub WyckoffThirdsGiveTheirTranslations()
+        Dim decortique = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("Decortique_sym")
+        Dim m = CType(decortique.Invoke(Nothing, New Object() {"(0+0.3333,0.5+0.6666,0.75+0.6666)"}), Single(,))
+        Assert.Equal(1 / 3, m(0, 3), 3)
+        Assert.Equal(1 / 6, m(1, 3), 3)
+        Assert.Equal(5 / 12, m(2, 3), 3)
+    End Sub
+
 End Class
