@@ -13,8 +13,6 @@ Public Module EDUCATION_Miller_indices_3D
     Dim Atom_Coord_Z(,) As Single
     Dim Atoms_Selected() As Integer
 
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
-
     ''' <summary>
     ''' Places every atom of a triclinic cell as a sphere in atomes and repeats atoms lying on the
     ''' low faces, edges or corner at the opposite side of the cell. Nothing is built when

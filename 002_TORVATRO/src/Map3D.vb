@@ -9,7 +9,6 @@ Imports System.Drawing.Imaging
 Imports System.Windows.Interop
 
 Public Class Map3D
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
     Private newpoint As System.Drawing.Point = New System.Drawing.Point
     Private leX As Integer
     Private leY As Integer

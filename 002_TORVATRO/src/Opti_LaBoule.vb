@@ -6,7 +6,6 @@ Imports System.Windows.Media.Media3D
 Imports Accord.Video.FFMPEG
 
 Public Class OPTI_LaBoule
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
     Dim newpoint As New Point
     Dim leX, leY As Integer
     Dim newsize As New Size

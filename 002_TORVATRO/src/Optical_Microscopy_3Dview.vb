@@ -10,7 +10,6 @@ Imports System.Windows.Media.Imaging
 ''' </summary>
 Public Class Optical_Microscopy_3Dview
     Inherits System.Windows.Forms.Form
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
 
 
     Private myRotateTransform3D As RotateTransform3D

@@ -6,7 +6,6 @@ Imports System.Windows.Media.Media3D
 ''' before that.
 ''' </summary>
 Public Class PROF_3Dview
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
 
     Dim newpoint As New Point
     Dim leX As Integer

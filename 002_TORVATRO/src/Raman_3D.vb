@@ -6,7 +6,6 @@ Imports TORVATRO.ModulepublicDeclarations
 Imports Accord.Video.FFMPEG
 
 Public Class Raman_3D
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
 
 #Region "flee controller"
     Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs)

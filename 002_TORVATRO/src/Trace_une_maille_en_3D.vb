@@ -85,7 +85,7 @@ Module Trace_une_maille_en_3D
     ''' </summary>
     Dim PP(11) As Point3D
 
-    Private Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
+    Friend Declare Function DeleteObject Lib "gdi32" (ByVal hObject As IntPtr) As Boolean
 
     ''' <summary>
     ''' Everything is rebuilt from fresh groups, so children from the previous phase do not pile up.

@@ -79,10 +79,6 @@ Public Class X2_D_laboule
     Private PlanmeshGeometry3D_0 As New MeshGeometry3D
     Private PlanSectionGeometryModel3D_0 As New GeometryModel3D
 
-    <DllImport("gdi32.dll")>
-    Private Shared Function DeleteObject(hObject As IntPtr) As Boolean
-    End Function
-
     Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs)
         ' Stores the cursor's offset from the form's corner, so MouseMove can keep that offset
         ' while dragging the window.
