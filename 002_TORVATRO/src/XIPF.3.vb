@@ -44,6 +44,7 @@ Partial Public Class XIPF
             With PF
                 toutv = 0
                 For k = 1 To .nbpo_crm
+                    If pp(k) >= 1 Then Continue For
                     nbps = 1
                     Inttmp = .Int_crm(k)
                     For m = k + 1 To .nbpo_crm
@@ -201,8 +202,8 @@ Partial Public Class XIPF
         Else
             'la premiere et la derniere donnee sont fakes elles doivent servir a la correction mais pas tre corriges
             For ip = 1 To Les_figure_pole(i_fig).nbpo_crm - 1
-                If ik Mod 50 = 0 Then
-                    active_PGB(ii, Les_figure_pole(i_fig).Nbe_Cour, 0, 0)
+                If ip Mod 50 = 0 Then
+                    active_PGB(ip, Les_figure_pole(i_fig).nbpo_crm, 0, 0)
                 End If
                 khi = Les_figure_pole(i_fig).khi_crm(ip) * rad
                 th = collh / Sin(Les_figure_pole(i_fig).tet * rad) / Cos(khi)
@@ -351,9 +352,10 @@ Partial Public Class XIPF
                 Next
             Next
         Else
+            kkmax = 100000
             For ip = 1 To Les_figure_pole(i_fig).nbpo_crm
-                If ik Mod 50 = 0 Then
-                    active_PGB(ii, Les_figure_pole(i_fig).Nbe_Cour, 0, 0)
+                If ip Mod 50 = 0 Then
+                    active_PGB(ip, Les_figure_pole(i_fig).nbpo_crm, 0, 0)
                 End If
                 'on fait avancer le centre du col pour une position khi donne
                 khi = Les_figure_pole(i_fig).khi_crm(ip) * rad
@@ -458,16 +460,18 @@ Partial Public Class XIPF
                 ' reads.
                 Dim Fs As FileStream = New FileStream(Nom_Repertoire_EXE + "\PROGRESS.TMP", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 Dim str As StreamReader = New StreamReader(Fs)
+                Try
+                    Application.DoEvents()
+                    b1 = a1
+                    a1 = str.ReadLine()
 
-                Application.DoEvents()
-                b1 = a1
-                a1 = str.ReadLine()
-
-                If CDbl(a1) <= 100 And b1 <> a1 Then
-                    active_PGB(a1, 100, 0, 0)
-                End If
-                str.Close()
-                Fs.Close()
+                    If Val(a1) <= 100 And b1 <> a1 Then
+                        active_PGB(Val(a1), 100, 0, 0)
+                    End If
+                Finally
+                    str.Close()
+                    Fs.Close()
+                End Try
             End If
             ' 101 is the end marker. Val returns 0 for text that is not a number, so such content
             ' keeps the loop waiting.
