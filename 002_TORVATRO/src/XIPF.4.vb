@@ -281,6 +281,7 @@ Partial Public Class XIPF
 
         Catch ex As Exception
             FileClose(Ioch)
+            MsgBox(" An error occured during reading a temporary data file. Please contact the TORVATRO team", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Title:="A T E X")
         End Try
         FileClose(Ioch)
 
@@ -392,6 +393,7 @@ Partial Public Class XIPF
             Exit While
         End While
 
+        Try
         With l_ODF
             Input(Ioch, .Texture_Index)
             Input(Ioch, .lmaxpp)
@@ -441,6 +443,10 @@ Partial Public Class XIPF
             Input(Ioch, .Fdeg_Max)
             Input(Ioch, .Fdeg_Min)
         End With
+        Catch ex As Exception
+            FileClose(Ioch)
+            Throw
+        End Try
 
         FileClose(Ioch)
 
@@ -540,12 +546,15 @@ Partial Public Class XIPF
 
         Public_Functions.fin_PGB()
         Dim Nume_FPole As Integer = 0
-        ' Engine results are indexed by each figure's position in the whole list.
+        ' Engine results are indexed by each "REC" figure's position among the "REC" figures.
         For Each Fig_Pole In Les_figure_pole
+            If Fig_Pole.PF_Type <> "REC" Then Continue For
             Nume_FPole = Nume_FPole + 1
             ' With a 5° step this gives 18 rings over 90° and 72 cells over 360°.
             Fig_Pole.Nbe_Cour = 90.0F / CSng(Param_Fortran_Drx.Pas_Decli_deg)
             Fig_Pole.Nbe_Cases = 360.0F / CSng(Param_Fortran_Drx.Pas_Azimuth_deg)
+            Fig_Pole.PasKhi = CSng(Param_Fortran_Drx.Pas_Decli_deg)
+            Fig_Pole.PasPhi = CSng(Param_Fortran_Drx.Pas_Azimuth_deg)
             Fig_Pole.Intens_Max = Param_Fortran_Drx.FDPMAX(Nume_FPole)
             Fig_Pole.Intens_Min = Param_Fortran_Drx.FDPMIN(Nume_FPole)
             Fig_Pole.khi_reg = New Single(Fig_Pole.Nbe_Cour, Fig_Pole.Nbe_Cases) {}
