@@ -31,6 +31,7 @@ Partial Public Class XIPF
             Les_figure_pole(La_fig - 1).Get_Status_Info(Coord_Marque.X, Coord_Marque.Y, chi, theta, phi)
             ' All three outputs negative marks a click outside the figure.
             If chi < 0 And theta < 0 And phi < 0 Then
+                the_pen.Dispose()
                 Exit Sub
             End If
             La_section.X = Coord_Marque.X - 5
@@ -38,6 +39,7 @@ Partial Public Class XIPF
             La_section.Width = 10
             La_section.Height = 10
             Les_figure_pole(La_fig - 1).Le_graphics.DrawEllipse(the_pen, La_section)
+            the_pen.Dispose()
             ph3_prem = Les_figure_pole(La_fig - 1).hkl(0)
             pk3_prem = Les_figure_pole(La_fig - 1).hkl(1)
             pl3_prem = Les_figure_pole(La_fig - 1).hkl(3)
@@ -109,6 +111,7 @@ Partial Public Class XIPF
         La_section.Height = 10
         ' The circle is drawn even when the click falls outside the figure.
         Les_figure_pole(La_fig - 1).Le_graphics.DrawEllipse(the_pen, La_section)
+        the_pen.Dispose()
         Les_figure_pole(La_fig - 1).Get_Status_Info(Coord_Marque.X, Coord_Marque.Y, chi, theta, phi)
         If chi < 0 And theta < 0 And phi < 0 Then
             With Les_figure_pole(La_fig - 1).message
@@ -188,6 +191,7 @@ Partial Public Class XIPF
         Dim MiM(2, 2) As Single
 
         Dim the_pen As New System.Drawing.Pen(Brushes.Fuchsia)
+        the_pen.Dispose()
 
         Dim theta As Single
         Dim omega As Single
@@ -218,15 +222,24 @@ Partial Public Class XIPF
 
         ' Rotation that carries the first pole's crystal normal onto the first clicked direction:
         ' the angle comes from the dot product and the axis from the cross product.
-        theta = Math.Acos(r1_prem_loc * r1_prem + r2_prem_loc * r2_prem + r3_prem_loc * r3_prem)
+        theta = Math.Acos(Math.Max(-1.0, Math.Min(1.0, r1_prem_loc * r1_prem + r2_prem_loc * r2_prem + r3_prem_loc * r3_prem)))
         l_axe_x = (r2_prem_loc * r3_prem - r3_prem_loc * r2_prem)
         l_axe_y = (r3_prem_loc * r1_prem - r1_prem_loc * r3_prem)
         l_axe_z = (r1_prem_loc * r2_prem - r2_prem_loc * r1_prem)
 
 
-        ' When the two vectors are parallel the cross product is zero, and this division gives NaN
-        ' axis components.
+        ' When the two vectors are parallel the cross product is zero, so an axis perpendicular to
+        ' the first pole's crystal normal is used instead.
         Dim norme As Single = CSng(Math.Sqrt(l_axe_x * l_axe_x + l_axe_y * l_axe_y + l_axe_z * l_axe_z))
+        If norme = 0 Then
+            If r1_prem_loc = 0 And r2_prem_loc = 0 Then
+                l_axe_x = 1
+            Else
+                l_axe_x = -r2_prem_loc
+                l_axe_y = r1_prem_loc
+            End If
+            norme = CSng(Math.Sqrt(l_axe_x * l_axe_x + l_axe_y * l_axe_y + l_axe_z * l_axe_z))
+        End If
         l_axe_x = l_axe_x / norme
         l_axe_y = l_axe_y / norme
         l_axe_z = l_axe_z / norme
