@@ -112,6 +112,7 @@ Partial Public Class XIPF
 
         Nfig = 0
         For Each P_F As Pole_Figure In Les_figure_pole
+            If P_F.PF_Type <> "REC" Then Continue For
             Nfig = Nfig + 1
 
             ' Cell counts come from the steps. A 5° declination step gives 18 rings over 0..90°,
@@ -119,6 +120,8 @@ Partial Public Class XIPF
             ' exactly.
             P_F.Nbe_Cour = 90.0F / TexturexF.Pas_Decli_deg
             P_F.Nbe_Cases = 360.0F / TexturexF.Pas_Azimuth_deg
+            P_F.PasKhi = TexturexF.Pas_Decli_deg
+            P_F.PasPhi = TexturexF.Pas_Azimuth_deg
 
             ' FDPMAX, FDPMIN and vfpp are indexed by the running figure number Nfig, starting at
             ' 1.
@@ -294,6 +297,8 @@ Partial Public Class XIPF
             ' 72 grid with cell centres offset by half a step.
             P_F.Nbe_Cour = 90.0F / TexturexF.Pas_Decli_deg
             P_F.Nbe_Cases = 360.0F / TexturexF.Pas_Azimuth_deg
+            P_F.PasKhi = TexturexF.Pas_Decli_deg
+            P_F.PasPhi = TexturexF.Pas_Azimuth_deg
 
             P_F.Intens_Max = TexturexF.FDPMAX(Nfig)
             P_F.Intens_Min = TexturexF.FDPMIN(Nfig)
