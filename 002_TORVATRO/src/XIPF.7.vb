@@ -434,6 +434,8 @@ Partial Public Class XIPF
             ' gives 13 rings from 12.857.
             figure_pla.Nbe_Cour = CInt(90.0F / Texture.Pas_Decli_deg)
             figure_pla.Nbe_Cases = CInt(360.0F / Texture.Pas_Azimuth_deg)
+            figure_pla.PasKhi = Texture.Pas_Decli_deg
+            figure_pla.PasPhi = Texture.Pas_Azimuth_deg
 
             figure_pla.Intens_Max = Texture.FDPMAX(Ir)
             figure_pla.Intens_Min = Texture.FDPMIN(Ir)
@@ -452,8 +454,8 @@ Partial Public Class XIPF
             For ic = 1 To figure_pla.Nbe_Cour
                 For jc = 1 To figure_pla.Nbe_Cases
 
-                    ' These centres use each figure's own PasKhi and PasPhi, while the grid size
-                    ' above comes from the steps shared by all figures.
+                    ' These centres use the figure's PasKhi and PasPhi, set above to the steps
+                    ' shared by all figures, like the grid size.
                     figure_pla.khi_reg(ic, jc) = figure_pla.PasKhi / 2.0F + (ic - 1) * figure_pla.PasKhi
                     figure_pla.Phi_reg(ic, jc) = figure_pla.PasPhi / 2.0F + (jc - 1) * figure_pla.PasPhi
 
