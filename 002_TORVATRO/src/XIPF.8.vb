@@ -102,6 +102,7 @@ Partial Public Class XIPF
 
             If Nfv_Composante = 0 And Nfv_Fibre = 0 Then
                 MsgBox("No components to plot, please try again", MsgBoxStyle.Information, "A T E X ")
+                Exit Sub
             Else
                 .Nb_Fract_Vol_Composante = Nfv_Composante
                 .Nb_Fract_Vol_fibre = Nfv_Fibre
