@@ -207,37 +207,37 @@ Partial Public Class XIPF
                             .hkl_Exp(3, k1) = la_FDP.hkl(3)
                             .Khi_max_Lu(k1) = la_FDP.Max_Khi
                             For i1 = 0 To la_FDP.nbpo_crm - 1
-                                .Azimuth_Exp(i1, k1) = la_FDP.phi_crm(i1) * rad
-                                .Decli_Exp(i1, k1) = la_FDP.khi_crm(i1) * rad
+                                .Azimuth_Exp(i1 + 1, k1) = la_FDP.phi_crm(i1) * rad
+                                .Decli_Exp(i1 + 1, k1) = la_FDP.khi_crm(i1) * rad
 
                                 ' When several trace flags are set, each later test overwrites the
                                 ' value, so the last set flag in this order (background last)
                                 ' decides the stored value.
                                 If (la_FDP.Trace_Intens) = True Then
-                                    .Fdp_Exp(i1, k1) = la_FDP.Int_crm(i1)
+                                    .Fdp_Exp(i1 + 1, k1) = la_FDP.Int_crm(i1)
 
                                 End If
                                 If (la_FDP.Trace_d2T) = True Then
-                                    .Fdp_Exp(i1, k1) = la_FDP.d2T_crm(i1)
+                                    .Fdp_Exp(i1 + 1, k1) = la_FDP.d2T_crm(i1)
                                 End If
                                 If (la_FDP.Trace_FWHM) = True Then
-                                    .Fdp_Exp(i1, k1) = la_FDP.FWHM_crm(i1)
+                                    .Fdp_Exp(i1 + 1, k1) = la_FDP.FWHM_crm(i1)
                                 End If
                                 If (la_FDP.Trace_FormFact) = True Then
-                                    .Fdp_Exp(i1, k1) = la_FDP.FormFact_crm(i1)
+                                    .Fdp_Exp(i1 + 1, k1) = la_FDP.FormFact_crm(i1)
                                 End If
                                 If (la_FDP.Trace_Dyss) = True Then
-                                    .Fdp_Exp(i1, k1) = la_FDP.Dyss_crm(i1)
+                                    .Fdp_Exp(i1 + 1, k1) = la_FDP.Dyss_crm(i1)
                                 End If
                                 If (la_FDP.Trace_WRP) = True Then
-                                    .Fdp_Exp(i1, k1) = la_FDP.WRP_crm(i1)
+                                    .Fdp_Exp(i1 + 1, k1) = la_FDP.WRP_crm(i1)
                                 End If
                                 If (la_FDP.Trace_BKG) = True Then
-                                    .Fdp_Exp(i1, k1) = la_FDP.BkG_crm(i1)
+                                    .Fdp_Exp(i1 + 1, k1) = la_FDP.BkG_crm(i1)
                                 End If
 
-                                .Pas_Azimuth_Exp(i1, k1) = la_FDP.dphi_crm(i1) * rad
-                                .Pas_Decli_Exp(i1, k1) = la_FDP.dkhi_crm(i1) * rad
+                                .Pas_Azimuth_Exp(i1 + 1, k1) = la_FDP.dphi_crm(i1) * rad
+                                .Pas_Decli_Exp(i1 + 1, k1) = la_FDP.dkhi_crm(i1) * rad
 
 
                             Next
@@ -358,7 +358,7 @@ Partial Public Class XIPF
 
                     .Nb_data_Rec(i1) = nnn
                     If .Decli_Maxi(i1) < 90.0 - pas Then
-                        nnn = .Nb_data_Rec(i1) - 1
+                        nnn = .Nb_data_Rec(i1)
                         ' Ring count for the outer rim from the highest measured declination up to
                         ' 90°, in steps of the mean spacing. Example: Decli_Maxi = 70° and pas =
                         ' 5° give 4 rings of 72 points.
@@ -367,8 +367,8 @@ Partial Public Class XIPF
                             Dim max_phi As Double = 360.0 / pas
                             For i3 = 1 To max_phi
                                 nnn = nnn + 1
-                                .Decli_Rec(nnn, i1) = .Decli_Maxi(i1) * rad + i2 * pas
-                                .Azimuth_Rec(nnn, i1) = ((i3 - 1.0) + 0.5) * pas
+                                .Decli_Rec(nnn, i1) = (.Decli_Maxi(i1) + i2 * pas) * rad
+                                .Azimuth_Rec(nnn, i1) = ((i3 - 1.0) + 0.5) * pas * rad
                                 .Pas_Azimuth_Rec(nnn, i1) = .Pas_Azimuth_Exp(1, i1)
                                 .Pas_Decli_Rec(nnn, i1) = .Pas_Decli_Exp(1, i1)
                             Next
