@@ -303,6 +303,11 @@ Partial Public Class XIPF
                     message = "The merge function failed, the measurement grids are different."
                     GoTo Exit_on_error
 
+                ElseIf lo_XIPF_2.Les_figure_pole(il - 1).Nbe_Cour < lo_XIPF_1.Les_figure_pole(il - 1).Nbe_Cour Or
+                        lo_XIPF_2.Les_figure_pole(il - 1).Nbe_Cases < lo_XIPF_1.Les_figure_pole(il - 1).Nbe_Cases Then
+                    message = "The merge function failed, the measurement grids are different."
+                    GoTo Exit_on_error
+
                 End If
 
             Next il
@@ -357,8 +362,8 @@ Partial Public Class XIPF
                 For il_PF As Integer = 0 To NBpolefigure - 1
                     ' Grid indices start at 1 and run to Nbe_Cour for Chi and Nbe_Cases for Phi.
                     ' The bounds come from the figures taken from the first set. The second set's
-                    ' figures are indexed with the same counts, since only the steps were
-                    ' compared.
+                    ' figures are indexed with the same counts, since their counts were checked
+                    ' to be at least as large.
                     For il_CH As Integer = 1 To Les_figure_pole(il_PF).Nbe_Cour
                         For il_PH As Integer = 1 To Les_figure_pole(il_PF).Nbe_Cases
 
