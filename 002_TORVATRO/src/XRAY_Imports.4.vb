@@ -58,7 +58,7 @@ Partial Public Class XRAY_Imports
                         '----recuperation du namefile
                         DataFileFullXrayS(I) = Path.GetFullPath(OpenFileDialogXRAY.FileNames(I))
                         '----recuperation de l extension
-                        FileExtensionXrayS(I) = Mid(DataFileFullXray, Len(DataFileFullXray) - 2, 3)
+                        FileExtensionXrayS(I) = Mid(DataFileFullXrayS(I), Len(DataFileFullXrayS(I)) - 2, 3)
                         '----recuperation du nom sans extension ni path
                         FileSansExtXrayS(I) = Path.GetFileNameWithoutExtension(OpenFileDialogXRAY.FileNames(I))
                     Next I
@@ -75,7 +75,7 @@ Partial Public Class XRAY_Imports
                     '----recuperation du namefile
                     DataFileFullXrayS(I) = Path.GetFullPath(OpenFileDialogXRAY.FileNames(I))
                     '----recuperation de l extension
-                    FileExtensionXrayS(I) = Mid(DataFileFullXray, Len(DataFileFullXray) - 2, 3)
+                    FileExtensionXrayS(I) = Mid(DataFileFullXrayS(I), Len(DataFileFullXrayS(I)) - 2, 3)
                     '----recuperation du nom sans extension ni path
                     FileSansExtXrayS(I) = Path.GetFileNameWithoutExtension(OpenFileDialogXRAY.FileNames(I))
                 Next I
@@ -99,7 +99,11 @@ Partial Public Class XRAY_Imports
 
             ' LLB ----------------------------------------------------------------------------------------
             Case "pol", "POL" 'binary file llb (saclay France)
-                read_Neutron_POL()
+                If DataFileFullXray.EndsWith("gpol", StringComparison.OrdinalIgnoreCase) Then
+                    readSiemens_GPOL()
+                Else
+                    read_Neutron_POL()
+                End If
             Case "llb" 'binary file llb (saclay France) ---------------------------------------------------
                 read_Neutron_LLB()
 
