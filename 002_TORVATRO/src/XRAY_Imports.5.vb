@@ -311,9 +311,9 @@ Partial Public Class XRAY_Imports
 
 REPOXray:
 
-        'try open the TORVATRO file, otherwise go back
+        'try open the TORVATRO file, otherwise stop
         Try : FileOpen(66, DirNameXray & "\" & FileSansExtXray & ".jtx", OpenMode.Binary)
-        Catch : GoTo REPOXray
+        Catch : MsgBox("The " & FileSansExtXray & ".jtx file could not be opened.", MsgBoxStyle.Information, "TORVATRO") : Exit Sub
         End Try
 
 
