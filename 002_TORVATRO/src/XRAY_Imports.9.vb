@@ -16,8 +16,7 @@ Partial Public Class XRAY_Imports
     ''' </summary>
     Private Sub Try_readPF_txt()
         Dim i_pf, num_ligne As Long
-        ' Khi_Max and Phi_Max are declared outside the file loop and never reset, so their maxima
-        ' carry over from earlier files.
+        ' Khi_Max and Phi_Max are declared outside the file loop and are reset for each file.
         Dim Khi_Max, Phi_Max As Single
         Dim Khi_Min, Phi_Min, Phi_Max_limit, Khi_90_limit As Single
         Dim Onglet_ID As Integer, Temp As Single
@@ -106,7 +105,7 @@ Partial Public Class XRAY_Imports
                 Dim Zone_txt = ""
 
                 ' Only the first 500 lines are scanned for headers and shown in the preview.
-                For num_ligne = 0 To Min(499, Nb_ligne(i_pf))
+                For num_ligne = 0 To Min(499, Nb_ligne(i_pf) - 1)
                     sline = Trim(Data_file(num_ligne))
                     words = sline.Split(New Char() {";", Chr(9), Chr(32), ":", "/", ","})
                     ' A blank line trims to "" and its first word is not numeric, so blank lines
@@ -169,13 +168,12 @@ Partial Public Class XRAY_Imports
                     sline = Trim(Data_file(Nb_Header(i_pf) + num_ligne))
                     words = sline.Split(New Char() {Separateur(i_pf)}, StringSplitOptions.RemoveEmptyEntries)
                     ND(num_ligne) = words.Length
-                    ' Dropping the last character and recounting means a one-character final field
-                    ' is not counted: "10;20;5;0" gives 4 fields, then "10;20;5;" gives 3, so ND
-                    ' becomes 3. An empty line here makes Mid throw, which lands in the per-file
-                    ' Catch.
+                    ' Dropping the last character and recounting lowers ND only when that character
+                    ' is not numeric, so "10;20;5;0" keeps 4 fields. An empty line here makes Mid
+                    ' throw, which lands in the per-file Catch.
                     sline = Mid(sline, 1, Len(sline) - 1)
                     words = sline.Split(New Char() {Separateur(i_pf)}, StringSplitOptions.RemoveEmptyEntries)
-                    If ND(num_ligne) - words.Length > 0 Then
+                    If ND(num_ligne) - words.Length > 0 And Not IsNumeric(Strings.Right(Trim(Data_file(Nb_Header(i_pf) + num_ligne)), 1)) Then
                         ND(num_ligne) = words.Length
                     End If
                 Next
@@ -213,7 +211,9 @@ Partial Public Class XRAY_Imports
                     Int_crm(NBpolefigure, num_ligne) = words(2)
                 Next
 
-                For num_ligne = 0 To nbpo_crm(NBpolefigure) - 1
+                Khi_Max = 0
+                Phi_Max = 0
+                For num_ligne = Nb_Header(i_pf) To Nb_ligne(i_pf) - 1
                     If khi_crm(NBpolefigure, num_ligne) > Khi_Max Then Khi_Max = khi_crm(NBpolefigure, num_ligne)
                     If phi_crm(NBpolefigure, num_ligne) > Phi_Max Then Phi_Max = phi_crm(NBpolefigure, num_ligne)
                 Next
@@ -231,16 +231,16 @@ Partial Public Class XRAY_Imports
                 End If
                 Khi_Min = 10000
                 Phi_Min = 10000
-                For num_ligne = 0 To nbpo_crm(NBpolefigure) - 1
+                For num_ligne = Nb_Header(i_pf) To Nb_ligne(i_pf) - 1
                     If khi_crm(NBpolefigure, num_ligne) < Khi_Min Then Khi_Min = khi_crm(NBpolefigure, num_ligne)
-                    If phi_crm(NBpolefigure, num_ligne) > Phi_Min Then Phi_Min = phi_crm(NBpolefigure, num_ligne)
+                    If phi_crm(NBpolefigure, num_ligne) < Phi_Min Then Phi_Min = phi_crm(NBpolefigure, num_ligne)
                 Next
 
                 ' An inclination column cannot go much past 90, so a first column above the 95
                 ' limit is taken as azimuth and columns 1 and 2 are swapped, along with their step
                 ' sizes.
                 If Khi_Max > Khi_90_limit Then
-                    For num_ligne = 0 To nbpo_crm(NBpolefigure) - 1
+                    For num_ligne = Nb_Header(i_pf) To Nb_ligne(i_pf) - 1
                         Temp = khi_crm(NBpolefigure, num_ligne)
                         khi_crm(NBpolefigure, num_ligne) = phi_crm(NBpolefigure, num_ligne)
                         phi_crm(NBpolefigure, num_ligne) = Temp
@@ -284,8 +284,8 @@ Partial Public Class XRAY_Imports
         Next
 
         For i_pf = 1 To filenb - 1
-            ' Only a header count that drops from one file to the next triggers the message.
-            If Nb_Header(i_pf) - Nb_Header(i_pf + 1) > 0 Then
+            ' Any header count that differs from one file to the next triggers the message.
+            If Nb_Header(i_pf) - Nb_Header(i_pf + 1) <> 0 Then
                 MsgBox(" The header is different from file to file, the import routine takes care of this.")
             End If
         Next
@@ -409,8 +409,8 @@ Partial Public Class XRAY_Imports
                 If Khi_max > 95 Then
                     If NBpolefigure = 1 Then
                         JTEX_Information.avec_retour = True
+                        JTEX_Information.text = "The first colomn is supposed to contain the inclination angle, it seems that here it contains the azimuth angle, the first and second olomns are interchanged."
                         Information.ShowDialog()
-                        Information.Rafraichi_Information("The first colomn is supposed to contain the inclination angle, it seems that here it contains the azimuth angle, the first and second olomns are interchanged.")
                     End If
                     Dim Temp As Single
                     For i = 0 To nbpo_crm(NBpolefigure) - 1
@@ -459,6 +459,8 @@ Partial Public Class XRAY_Imports
                 btn_load_corr_file.Enabled = True
             Catch ex As Exception
                 MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
+            Finally
+                fi.Close()
             End Try
 
         Next
