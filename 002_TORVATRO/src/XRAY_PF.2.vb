@@ -228,11 +228,11 @@ Partial Public Class XRAY_PF
                         NUD_maxlevel.Value = Max(NUD_maxlevel.Value, .Intens_Max / .Norme)
                         NUD_minlevel.Value = Max(NUD_minlevel.Value, .Intens_Min / .Norme)
                     Else
-                        ' Max only widens the range: the maximum level only rises, and so does the
-                        ' minimum level. An intensity above a control's Maximum throws and ends
-                        ' this Try, which skips the settings that follow.
+                        ' The range only widens: the maximum level only rises, and the minimum
+                        ' level only drops, down to the control's Minimum. An intensity above a
+                        ' control's Maximum throws and ends this Try, which skips the settings that follow.
                         NUD_maxlevel.Value = Max(NUD_maxlevel.Value, .Intens_Max)
-                        NUD_minlevel.Value = Max(NUD_minlevel.Value, .Intens_Min)
+                        NUD_minlevel.Value = Max(Min(NUD_minlevel.Value, .Intens_Min), NUD_minlevel.Minimum)
                     End If
 
                     CB_evol.SelectedItem = CB_evol.Items(0)
@@ -308,6 +308,7 @@ Partial Public Class XRAY_PF
                     Panel53.Visible = True
 
                 Catch ex As Exception
+                    MsgBox("Pb d'init")
                 End Try
             End If
         End With
