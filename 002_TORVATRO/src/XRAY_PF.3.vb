@@ -228,17 +228,19 @@ Partial Public Class XRAY_PF
                     laPF.Couleurs(CInt(i)) = Map_colorbar(CSng(NUD_minlevel.Value), CSng(NUD_maxlevel.Value), laPF.Levels(CInt(i)), lescouleurs, lesintervalles, colorbar_PoleFig_Levels.progression_type)
                 Next
             Else
+                ' Grid figures keep a raw range and are drawn divided by Norme, so their range is
+                ' divided by Norme here. Point figures use the range as set above, where only
+                ' intensity is already divided by Norme. Recalculated figures use it without Norme.
+                Dim laNorme As Single = If(laPF.Regular_Grid, laPF.Norme, 1)
                 If CB_evol.SelectedItem Is Nothing Then
                     Exit Sub
                 Else
-                    ' The figure's own range is divided by Norme here, like Intens_Max and
-                    ' Intens_Min for intensity. Recalculated figures use the range without Norme.
-                    laPF.Levels = actualiselevel(CInt(NUD_nblevel.Value), laPF.Intens_Max / laPF.Norme, laPF.Intens_Min / laPF.Norme, 1, CB_evol.SelectedItem.ToString)
+                    laPF.Levels = actualiselevel(CInt(NUD_nblevel.Value), laPF.Intens_Max / laNorme, laPF.Intens_Min / laNorme, 1, CB_evol.SelectedItem.ToString)
                 End If
                 Dim lescouleurs As Color() = (Get_Colorbars_Structure(300, 100, colorbar_PoleFig_Levels.name, colorbar_PoleFig_Levels.Reverse, colorbar_PoleFig_Levels.custom_color1, colorbar_PoleFig_Levels.custom_color2, colorbar_PoleFig_Levels.mono_color, colorbar_PoleFig_Levels.progression_type)).couleurs
                 Dim lesintervalles As Single() = (Get_Colorbars_Structure(300, 100, colorbar_PoleFig_Levels.name, colorbar_PoleFig_Levels.Reverse, colorbar_PoleFig_Levels.custom_color1, colorbar_PoleFig_Levels.custom_color2, colorbar_PoleFig_Levels.mono_color, colorbar_PoleFig_Levels.progression_type)).intervals
                 For i = 0 To NUD_nblevel.Value - 1
-                    laPF.Couleurs(CInt(i)) = Map_colorbar(laPF.Intens_Min / laPF.Norme, laPF.Intens_Max / laPF.Norme, laPF.Levels(CInt(i)), lescouleurs, lesintervalles, colorbar_PoleFig_Levels.progression_type)
+                    laPF.Couleurs(CInt(i)) = Map_colorbar(laPF.Intens_Min / laNorme, laPF.Intens_Max / laNorme, laPF.Levels(CInt(i)), lescouleurs, lesintervalles, colorbar_PoleFig_Levels.progression_type)
                 Next
             End If
         Else
@@ -436,7 +438,7 @@ Partial Public Class XRAY_PF
                                 If liy > laPF.Nbe_Cases Then liy = 1
 
                                 par1 = (lix - 1.0!) * pasx
-                                par2 = (liy - 1.0!) * pasx
+                                par2 = par1 + pasx
 
                                 ' Linear interpolation between the two neighbouring cells. Example
                                 ' with PasPhi = 5, TestePhi = -2.3 and ish = 1: VAL1 = 2.3, lix =
@@ -457,15 +459,15 @@ Partial Public Class XRAY_PF
                             ' away, with its mirror about the end of the turn, and with its mirror
                             ' about the middle of the turn. The angle with the smallest difference
                             ' is taken as the sample rotation.
-                            somme = (modeleXI(is5, ish) - modeleXI(is5, ish + laPF.Nbe_Cases / 2)) ^ 2
+                            somme += (modeleXI(is5, ish) - modeleXI(is5, ish + laPF.Nbe_Cases / 2)) ^ 2
                             somme += (modeleXI(is5, ish) - modeleXI(is5, laPF.Nbe_Cases - ish + 1)) ^ 2
                             somme += (modeleXI(is5, ish) - modeleXI(is5, laPF.Nbe_Cases / 2 - ish + 1)) ^ 2
                         Next
+                        moindrecarre += somme
                     Next
-                    moindrecarre += somme
+                    sommetotale += moindrecarre
                 End If
             Next
-            sommetotale += moindrecarre
             If sommetotale < moindrecarreMin Then
                 moindrecarreMin = sommetotale
                 AngleMin = TestePhi
