@@ -254,7 +254,7 @@ Partial Public Class XRAY_PF
         If lo_XIPF.l_ODF.Nb_Iteration <= 1 Then _min = -1
         ' This comes after the equality check, so it only catches values that differ by less than
         ' 1e-6 without being exactly equal.
-        If Math.Abs(_max - _min) < 0.000001 Then _min = 0
+        If Math.Abs(_max - _min) < 0.000001 Then _max = _min + 1
         Chart2.ChartAreas(0).AxisX2.Maximum = Math.Round(Fmax, 1)
         Chart2.ChartAreas(0).AxisX2.Minimum = Math.Round(Fmin, 1)
         ' The axis runs from 10% below the lowest sum up to 0. For example, a lowest sum of -2.0
