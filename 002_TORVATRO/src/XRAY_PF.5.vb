@@ -23,6 +23,9 @@ Partial Public Class XRAY_PF
     ''' <remarks></remarks>
     Private Sub transfert_to_instantgraph(xx As Single, yy As Single, num_fig As Integer)
 
+        Dim g2 As Graphics = Nothing
+        Dim Police1 As System.Drawing.Font = Nothing
+        Dim Police2 As System.Drawing.Font = Nothing
         Try
 
 
@@ -80,8 +83,8 @@ Partial Public Class XRAY_PF
             punkt.X = xx
             punkt.Y = yy
 
-            Dim Police1 As New System.Drawing.Font(lo_XIPF.Les_figure_pole(num_fig).Ecriture_FontName, 3, FontStyle.Regular)
-            Dim Police2 As New System.Drawing.Font(lo_XIPF.Les_figure_pole(num_fig).Ecriture_FontName, 8, FontStyle.Regular)
+            Police1 = New System.Drawing.Font(lo_XIPF.Les_figure_pole(num_fig).Ecriture_FontName, 3, FontStyle.Regular)
+            Police2 = New System.Drawing.Font(lo_XIPF.Les_figure_pole(num_fig).Ecriture_FontName, 8, FontStyle.Regular)
 
             'translation en coordonnee du repère de la figure inverse 
             xm = lo_XIPF.Les_figure_pole(num_fig).xm
@@ -198,7 +201,7 @@ Partial Public Class XRAY_PF
                         ' Refresh repaints the figure and erases the previous profile's marks.
                         ' Marks drawn through CreateGraphics are not kept and disappear on the
                         ' next repaint.
-                        Dim g2 As Graphics = FlowPanel_XIPF.Controls(num_fig).CreateGraphics()
+                        g2 = FlowPanel_XIPF.Controls(num_fig).CreateGraphics()
                         FlowPanel_XIPF.Controls(num_fig).Refresh()
 
 
@@ -392,12 +395,12 @@ Partial Public Class XRAY_PF
                             If (i) = 0 Then
 
 
-                                g2.DrawString("1", Police2, New SolidBrush(Color.OrangeRed), New Point(x_j * precisionx - disaster.Width / 2, y_j * precisionx - disaster.Height / 2))
+                                g2.DrawString("1", Police2, Brushes.OrangeRed, New Point(x_j * precisionx - disaster.Width / 2, y_j * precisionx - disaster.Height / 2))
 
                             ElseIf (i) = CInt((nb_points - 1) / 3) Then
-                                g2.DrawString("2", Police2, New SolidBrush(Color.OrangeRed), New Point(x_j * precisionx - disaster.Width / 2, y_j * precisionx - disaster.Height / 2))
+                                g2.DrawString("2", Police2, Brushes.OrangeRed, New Point(x_j * precisionx - disaster.Width / 2, y_j * precisionx - disaster.Height / 2))
                             ElseIf (i) = CInt((nb_points - 1) * 2 / 3) Then
-                                g2.DrawString("3", Police2, New SolidBrush(Color.OrangeRed), New Point(x_j * precisionx - disaster.Width / 2, y_j * precisionx - disaster.Height / 2))
+                                g2.DrawString("3", Police2, Brushes.OrangeRed, New Point(x_j * precisionx - disaster.Width / 2, y_j * precisionx - disaster.Height / 2))
 
                             Else
                                 g2.DrawString("o", Police1, Brushes.GhostWhite, New Point(x_j * precisionx - disaster.Width / 2, y_j * precisionx - disaster.Height / 2))
@@ -521,7 +524,7 @@ Partial Public Class XRAY_PF
 
 
                         If num_segment = 0 Then Exit Sub
-                        instantgraph.DataGridView1.RowCount = num_segment - 1
+                        instantgraph.DataGridView1.RowCount = num_segment
 
                         Dim vc As statis
 
@@ -641,6 +644,11 @@ Partial Public Class XRAY_PF
             End With
 
         Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            If g2 IsNot Nothing Then g2.Dispose()
+            If Police1 IsNot Nothing Then Police1.Dispose()
+            If Police2 IsNot Nothing Then Police2.Dispose()
         End Try
 
 
