@@ -20,7 +20,7 @@ Partial Public Class XRAY_PF
     ''' </summary>
     Private Sub transfert_to_instantgraph_mouse_move(xx As Single, yy As Single, num_fig As Integer)
 
-        Dim lepaint As Graphics
+        Dim lepaint As Graphics = Nothing
         Dim le_rayon, le_centrex, le_centrey As Single
 
         Dim taille As New Rectangle
@@ -87,6 +87,8 @@ Partial Public Class XRAY_PF
 
 
         Catch excep As Exception
+        Finally
+            If lepaint IsNot Nothing Then lepaint.Dispose()
         End Try
 
     End Sub
@@ -353,8 +355,9 @@ Partial Public Class XRAY_PF
 
 #Region "Auxilliaires"
     ''' <summary>
-    ''' Reads tab(0) through tab(arraysize) inclusive, so tab needs arraysize + 1 elements. Sums are
-    ''' divided by arraysize. An arraysize of zero gives a non-finite Single result, not an
+    ''' Reads tab(0) through tab(arraysize) inclusive, so tab needs arraysize + 1 elements. The sum
+    ''' for the mean is divided by arraysize + 1, and the squared deviations by arraysize. An
+    ''' arraysize of zero gives a non-finite Single result, not an
     ''' exception.
     ''' </summary>
     Private Function calcecartype(tab() As Single, arraysize As Integer) As statis
@@ -365,7 +368,7 @@ Partial Public Class XRAY_PF
         For i = 0 To arraysize
             moy = moy + tab(i)
         Next
-        moy = moy / arraysize
+        moy = moy / (arraysize + 1)
         For i = 0 To arraysize
             var = var + (tab(i) - moy) ^ 2
         Next
@@ -678,8 +681,14 @@ Partial Public Class XRAY_PF
 
     Private Sub NUD_Cor_Fentes_Validated(sender As Object, e As EventArgs) Handles NUD_Cor_Fentes.ValueChanged, NUD_Cor_Fentes.Validated
         Dim lindex = CmB_Pole_figure_selection.SelectedIndex
-
-        Read_Corr_Param_PF(lindex)
+        Dim i As Integer
+        If CB_Xray_Cor_Apply_toAll.Checked Then
+            For i = 0 To CmB_Pole_figure_selection.Items.Count - 1
+                Read_Corr_Param_PF(i)
+            Next
+        Else
+            Read_Corr_Param_PF(lindex)
+        End If
     End Sub
 
     Private Sub NUD_Cor_Collimateur_Validated(sender As Object, e As EventArgs) Handles NUD_Cor_Collimateur.ValueChanged, NUD_Cor_Collimateur.Validated
