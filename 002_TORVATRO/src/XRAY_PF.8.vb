@@ -551,6 +551,7 @@ Partial Public Class XRAY_PF
         ' 1, so 1 is subtracted to index the list.
         Dim bmp As Bitmap = Plot_PF_Papier(lo_XIPF.Les_figure_pole(La_Figure_Marque - 1), True)
         Clipboard.SetImage(bmp)
+        bmp.Dispose()
     End Sub
 
     Private Sub ToolStrip_btn_save_all_Click(sender As Object, e As EventArgs) Handles ToolStrip_btn_save_all.Click
@@ -612,6 +613,7 @@ Partial Public Class XRAY_PF
                     ' la_taille_FdP_Print, which was used to size the sheet. The two must match,
                     ' or tiles overlap or fall outside it.
                     gr_AllPFs.DrawImage(la_bmp, New Rectangle((j - 1) * la_bmp.Width, 0, la_bmp.Width, la_bmp.Height))
+                    la_bmp.Dispose()
                 End If
                 If la_pf.PF_Type = "COR" Then
                     j_cor += 1
@@ -622,6 +624,7 @@ Partial Public Class XRAY_PF
                     ' in Les_figure_pole.
                     If j <> 0 Then decal_hauteur = 1
                     gr_AllPFs.DrawImage(la_bmp, New Rectangle((j_cor - 1) * la_bmp.Width, la_bmp.Height * decal_hauteur, la_bmp.Width, la_bmp.Height))
+                    la_bmp.Dispose()
                 End If
                 If la_pf.PF_Type = "REC" Then
                     j_rec += 1
@@ -633,11 +636,14 @@ Partial Public Class XRAY_PF
                     If j <> 0 Then decal_hauteur = 1
                     If j_cor <> 0 Then decal_hauteur += 1
                     gr_AllPFs.DrawImage(la_bmp, New Rectangle((j_rec - 1) * la_bmp.Width, la_bmp.Height * decal_hauteur, la_bmp.Width, la_bmp.Height))
+                    la_bmp.Dispose()
                 End If
 
             Next
 
             Bmp.Save(SaveFileDialog_Images.FileName, Imaging.ImageFormat.Png)
+            gr_AllPFs.Dispose()
+            Bmp.Dispose()
 
         End If
 
