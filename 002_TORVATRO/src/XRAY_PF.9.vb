@@ -3,13 +3,12 @@ Partial Public Class XRAY_PF
 
     ''' <summary>
     ''' Each pole figure in lo_XIPF is saved to its own PNG, named from the path chosen in the
-    ''' dialog. FileSansExt must have at least 8 characters, or Substring throws before the dialog
-    ''' opens.
+    ''' dialog. The suggested name uses at most the first 8 characters of FileSansExt.
     ''' </summary>
     Private Sub ToolStrip_Save_All_Images_Click(sender As Object, e As EventArgs) Handles ToolStrip_Save_All_Images.Click 'Doit sauvegarder les images de chaque plot
         SaveFileDialog_Images.Filter = "Png files (*.png)|*.png"
         SaveFileDialog_Images.InitialDirectory = DirName_TORVATRO
-        SaveFileDialog_Images.FileName = FileSansExt.Substring(0, 8) + "_PFhkl.png"
+        SaveFileDialog_Images.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + "_PFhkl.png"
         Dim old_image As System.Drawing.Bitmap
         Dim old_image_name As String
         If SaveFileDialog_Images.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -18,8 +17,13 @@ Partial Public Class XRAY_PF
                 old_image = Plot_PF_Papier(pf, False)
                 ' This cuts the last 10 characters, which is the length of the suggested
                 ' "_PFhkl.png". For "ABCDEFGH_PFhkl.png" it leaves "ABCDEFGH". If the user typed
-                ' another name, 10 characters are still cut.
-                old_image_name = Mid(SaveFileDialog_Images.FileName, 1, Len(SaveFileDialog_Images.FileName) - 10)
+                ' another name, only its extension is removed.
+                old_image_name = SaveFileDialog_Images.FileName
+                If old_image_name.EndsWith("_PFhkl.png", StringComparison.OrdinalIgnoreCase) Then
+                    old_image_name = Mid(SaveFileDialog_Images.FileName, 1, Len(SaveFileDialog_Images.FileName) - 10)
+                Else
+                    old_image_name = old_image_name.Substring(0, old_image_name.Length - IO.Path.GetExtension(old_image_name).Length)
+                End If
                 ' The name uses hkl elements 0, 1 and 3. For example "ABCDEFGH" with type "EXP"
                 ' and hkl 1,1,1 gives "ABCDEFGH_PF_EXP_111.png".
                 old_image_name = old_image_name + "_PF_" + pf.PF_Type + "_" + pf.hkl(0).ToString + pf.hkl(1).ToString + pf.hkl(3).ToString + ".png"
@@ -40,9 +44,9 @@ Partial Public Class XRAY_PF
         Dim afile As IO.StreamWriter
         SaveFileDialog_Images.Filter = "text files (*.txt)|*.txt"
         SaveFileDialog_Images.InitialDirectory = DirName_TORVATRO
-        ' The suggested name is the first 8 characters of FileSansExt, then "_PF", then hkl
+        ' The suggested name is at most the first 8 characters of FileSansExt, then "_PF", then hkl
         ' elements 0, 1 and 3 of the selected figure.
-        SaveFileDialog_Images.FileName = FileSansExt.Substring(0, 8) + "_PF" + lo_XIPF.Les_figure_pole(La_Figure_Marque - 1).hkl(0).ToString + lo_XIPF.Les_figure_pole(La_Figure_Marque - 1).hkl(1).ToString + lo_XIPF.Les_figure_pole(La_Figure_Marque - 1).hkl(3).ToString + ".txt"
+        SaveFileDialog_Images.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + "_PF" + lo_XIPF.Les_figure_pole(La_Figure_Marque - 1).hkl(0).ToString + lo_XIPF.Les_figure_pole(La_Figure_Marque - 1).hkl(1).ToString + lo_XIPF.Les_figure_pole(La_Figure_Marque - 1).hkl(3).ToString + ".txt"
         If SaveFileDialog_Images.ShowDialog = Windows.Forms.DialogResult.OK Then
             afile = New System.IO.StreamWriter(SaveFileDialog_Images.FileName)
             afile.WriteLine("Phi; Khi; Intensity")
