@@ -25,7 +25,7 @@ Partial Public Class XRAY_PF
 
         ' Only EXP, ENO and MXP figures share the row width. Worked value: a panel 1025 wide with
         ' 4 figures at zoom 1 gives 250.
-        xmax_Screen = Int((xmax_Screen - 25) / nbe_fig_hor * Xray_Zoom_Factor)
+        xmax_Screen = Int((xmax_Screen - 25) / Math.Max(nbe_fig_hor, 1) * Xray_Zoom_Factor)
 
         ' Height is 0.8 of the width minus 15, so a width of 250 gives a height of 185.
         TmpSize = New Size(xmax_Screen, CInt(xmax_Screen * 0.8 - 15))
@@ -48,6 +48,9 @@ Partial Public Class XRAY_PF
 
             ' The figure draws into this bitmap, so its Graphics must be set before plot_Graphics
             ' runs.
+            If lo_XIPF.Les_figure_pole(ind_fig_graph).Le_graphics IsNot Nothing Then
+                lo_XIPF.Les_figure_pole(ind_fig_graph).Le_graphics.Dispose()
+            End If
             lo_XIPF.Les_figure_pole(ind_fig_graph).Le_graphics = Graphics.FromImage(pic_local)
 
             lo_XIPF.Les_figure_pole(ind_fig_graph).La_ODF.lmaxpp = lo_XIPF.l_ODF.lmaxpp
