@@ -72,8 +72,8 @@ Partial Public Class X_2D
 
                     ' Int rounds toward minus infinity, so -0.4 gives -1 and is rejected by q >= 0
                     ' rather than being folded into column 0.
-                    q = Int(distance_gamma + centre_x)
-                    p = Int(y + centre_y)
+                    If Math.Abs(distance_gamma + centre_x) < 65000 Then q = Int(distance_gamma + centre_x) Else q = -100
+                    If Math.Abs(y + centre_y) < 65000 Then p = Int(y + centre_y) Else p = -100
                     ' The image is stored row by row with nb_X_bin pixels per row. Example:
                     ' nb_X_bin = 1000, q = 10, p = 3 gives k = 3010.
                     k = q + p * nb_X_bin
@@ -141,8 +141,8 @@ Partial Public Class X_2D
                     distance_gamma = distance * (Cos_theta * tan_teta_i * Sin_Gamma(i) - Sin_theta) / (Cos_theta + Sin_theta * tan_teta_i * Sin_Gamma(i))
                     y = ((distance_gamma * Sin_theta) - distance * Cos_theta) * tan_teta_i * Cos_Gamma(i)
 
-                    q = Int(distance_gamma + centre_x)
-                    p = Int(y + centre_y)
+                    If Math.Abs(distance_gamma + centre_x) < 65000 Then q = Int(distance_gamma + centre_x) Else q = -100
+                    If Math.Abs(y + centre_y) < 65000 Then p = Int(y + centre_y) Else p = -100
                     k = q + p * nb_X_bin
 
                     If q >= 0 AndAlso p >= 0 AndAlso q < nb_X_bin AndAlso p < nb_Y_bin AndAlso .Intensite(k) >= limite_intens Then
@@ -213,8 +213,8 @@ Partial Public Class X_2D
                     x = distance_gamma + centre_x
                     y = y + centre_y
 
-                    q = Int(x)
-                    p = Int(y)
+                    If Math.Abs(x) < 65000 Then q = Int(x) Else q = -100
+                    If Math.Abs(y) < 65000 Then p = Int(y) Else p = -100
                     x2 = q + 1
                     y2 = p + 1
                     ij = q + p * nb_X_bin
@@ -226,7 +226,7 @@ Partial Public Class X_2D
                         ' dx and dy are the fractional position inside the pixel, each in 0..1.
                         dx = x - q
                         dy = y - p
-                        X_to_plot(j) = X_to_plot(j) + .Intensite(ij) * dx * dy + .Intensite(ij + 1) * (x2 - x) * dy + .Intensite(ij + nb_X_bin) * dx * (y2 - y) + .Intensite(ij + 1 + nb_X_bin) * (x2 - x) * (y2 - y)
+                        X_to_plot(j) = X_to_plot(j) + .Intensite(ij) * (x2 - x) * (y2 - y) + .Intensite(ij + 1) * dx * (y2 - y) + .Intensite(ij + nb_X_bin) * (x2 - x) * dy + .Intensite(ij + 1 + nb_X_bin) * dx * dy
                         nb_valeur(j) += 1
                     End If
                 Next
@@ -347,8 +347,8 @@ Partial Public Class X_2D
                     x = x + centre_x
                     y = y + centre_y
 
-                    If Math.Abs(x) < 65000 Then q = Int(x)
-                    If Math.Abs(y) < 65000 Then p = Int(y)
+                    If Math.Abs(x) < 65000 Then q = Int(x) Else q = -100
+                    If Math.Abs(y) < 65000 Then p = Int(y) Else p = -100
 
                     x2 = q + 1
                     y2 = p + 1
@@ -360,7 +360,7 @@ Partial Public Class X_2D
                         dx = x - q
                         dy = y - p
 
-                        X_to_plot(j) = X_to_plot(j) + .Intensite(ij) * dx * dy + .Intensite(ij + 1) * (x2 - x) * dy + .Intensite(ij + nb_X_bin) * dx * (y2 - y) + .Intensite(ij + 1 + nb_X_bin) * (x2 - x) * (y2 - y)
+                        X_to_plot(j) = X_to_plot(j) + .Intensite(ij) * (x2 - x) * (y2 - y) + .Intensite(ij + 1) * dx * (y2 - y) + .Intensite(ij + nb_X_bin) * (x2 - x) * dy + .Intensite(ij + 1 + nb_X_bin) * dx * dy
                         ' interpoler les mesures
                         nb_valeur(j) += 1
                     End If
@@ -381,6 +381,15 @@ Partial Public Class X_2D
 
     End Sub
 
+
+    Private Function Azi_Proche(ByVal azi As Single, ByRef phi_ref As Single, ByVal nb_valeur As Single) As Single
+        ' The first accepted azimuth is the reference; later ones are moved by 360 to lie
+        ' within 180 degrees of it, so a window across 0/360 averages on one side.
+        If nb_valeur = 0 Then phi_ref = azi
+        If azi - phi_ref > 180 Then Return azi - 360
+        If azi - phi_ref < -180 Then Return azi + 360
+        Return azi
+    End Function
 
     Private Sub Integration_Gamma_CRM_cc(ByRef min_2theta As Single, ByRef max_2theta As Single, ByRef Pas_2theta As Single, ByRef Gamma_min As Single, ByRef Gamma_max As Single, ByRef Gamma_step As Single, ByRef compteur As Integer, ByRef la_valeur As Single, ByRef le_BDF As Single, ByRef le_Khi As Single, ByRef le_Phi As Single)
         'on intègre par rapport à gamma
@@ -407,6 +416,7 @@ Partial Public Class X_2D
         Dim intens As Double = 0
         Dim bruit_fd As Double = 0
         Dim nb_valeur As Single
+        Dim phi_ref As Single
 
         With Le_Cliche_Courant
 
@@ -453,10 +463,10 @@ Partial Public Class X_2D
                         dx2 = x2 - x
                         dy = y - p
                         dy2 = y2 - y
-                        intens = intens + .Intensite(ij) * dx * dy + .Intensite(ij + 1) * dx2 * dy + .Intensite(ij + nb_X_bin) * dx * dy2 + .Intensite(ij + 1 + nb_X_bin) * dx2 * dy2
+                        intens = intens + .Intensite(ij) * dx2 * dy2 + .Intensite(ij + 1) * dx * dy2 + .Intensite(ij + nb_X_bin) * dx2 * dy + .Intensite(ij + 1 + nb_X_bin) * dx * dy
                         ' Bruit_Fond is read with the same pixel indices as Intensite, so it must
                         ' hold at least nb_X_bin * nb_Y_bin values.
-                        bruit_fd = bruit_fd + Bruit_Fond(ij) * dx * dy + Bruit_Fond(ij + 1) * dx2 * dy + Bruit_Fond(ij + nb_X_bin) * dx * dy2 + Bruit_Fond(ij + 1 + nb_X_bin) * dx2 * dy2
+                        bruit_fd = bruit_fd + Bruit_Fond(ij) * dx2 * dy2 + Bruit_Fond(ij + 1) * dx * dy2 + Bruit_Fond(ij + nb_X_bin) * dx2 * dy + Bruit_Fond(ij + 1 + nb_X_bin) * dx * dy
 
                         ' Controle Decli et Controle Azi sont fonctions de q et p qui sont calculés pour chaque cliche 
                         ' et stockés dans les variables Controle_Azi(i) et  Controle_Decli(i)
@@ -474,15 +484,15 @@ Partial Public Class X_2D
                             ' The four weights always sum to 1, since dx + dx2 = 1 and dy + dy2 =
                             ' 1. The shifted azimuths therefore blend into one angle on the same
                             ' scale before the 90 is removed.
-                            Dim azi As Single = azi1 * dx * dy + azi2 * dx2 * dy + azi3 * dx * dy2 + azi4 * dx2 * dy2 - 90
+                            Dim azi As Single = azi1 * dx2 * dy2 + azi2 * dx * dy2 + azi3 * dx2 * dy + azi4 * dx * dy - 90
                             ' A blend below 90 ends up negative after the shift back, so it is
                             ' wrapped into 0..360.
                             If azi < 0 Then azi += 360
-                            le_Phi += azi
+                            le_Phi += Azi_Proche(azi, phi_ref, nb_valeur)
                         Else
-                            le_Phi = le_Phi + .Controle_Azi(ij) * dx * dy + .Controle_Azi(ij + 1) * dx2 * dy + .Controle_Azi(ij + nb_X_bin) * dx * dy2 + .Controle_Azi(ij + 1 + nb_X_bin) * dx2 * dy2
+                            le_Phi += Azi_Proche(.Controle_Azi(ij) * dx2 * dy2 + .Controle_Azi(ij + 1) * dx * dy2 + .Controle_Azi(ij + nb_X_bin) * dx2 * dy + .Controle_Azi(ij + 1 + nb_X_bin) * dx * dy, phi_ref, nb_valeur)
                         End If
-                        le_Khi = le_Khi + .Controle_Decli(ij) * dx * dy + .Controle_Decli(ij + 1) * dx2 * dy + .Controle_Decli(ij + nb_X_bin) * dx * dy2 + .Controle_Decli(ij + 1 + nb_X_bin) * dx2 * dy2
+                        le_Khi = le_Khi + .Controle_Decli(ij) * dx2 * dy2 + .Controle_Decli(ij + 1) * dx * dy2 + .Controle_Decli(ij + nb_X_bin) * dx2 * dy + .Controle_Decli(ij + 1 + nb_X_bin) * dx * dy
 
                         nb_valeur += 1
                     End If
@@ -500,6 +510,8 @@ Partial Public Class X_2D
             intens /= nb_valeur
             bruit_fd /= nb_valeur
             le_Phi /= nb_valeur
+            If le_Phi < 0 Then le_Phi += 360
+            If le_Phi >= 360 Then le_Phi -= 360
             le_Khi /= nb_valeur
         Else
             intens = 0.001
