@@ -193,10 +193,10 @@ Partial Public Class X_2D
                     .laMethode = 0
                     .ROI_deb = Les_Parametres.Dtheta_Inf
                     .ROI_fin = Les_Parametres.Dtheta_Sup
-                    ' ROI indices are absolute 2θ divided by the step, not offsets from
-                    ' Dtheta_Inf: Dtheta_Inf = 20 with step 0.02 gives 1000.
-                    .ROI_Indice_debut = Int(Les_Parametres.Dtheta_Inf / Les_Parametres.Dtheta_Step)
-                    .ROI_Indice_fin = Int(Les_Parametres.Dtheta_Sup / Les_Parametres.Dtheta_Step)
+                    ' ROI indices count the samples from 1, as in the other readers, so the
+                    ' region is the whole Dtheta_Inf to Dtheta_Sup profile.
+                    .ROI_Indice_debut = 1
+                    .ROI_Indice_fin = .Nb_Donnees_lu
                     ' Fit_nb_phase comes from Nb_Phases, not from Les_Phases.Count.
                     ' Les_Phases(i) is indexed up to Nb_Phases - 1, so Nb_Phases must not
                     ' exceed the list's length.
@@ -217,7 +217,7 @@ Partial Public Class X_2D
                             .fit_delta_param_gamma(i) = 1
                             .Fit_fact_form(i) = 1.5
                             .fit_delta_fact_form(i) = 0.002
-                            .Code_Phase(i) = .detectCode(.Fit_param_a(i), .Fit_param_a(i), .Fit_param_a(i), .Fit_param_alpha(i), .Fit_param_beta(i), .Fit_param_gamma(i))
+                            .Code_Phase(i) = .detectCode(.Fit_param_a(i), .Fit_param_b(i), .Fit_param_c(i), .Fit_param_alpha(i), .Fit_param_beta(i), .Fit_param_gamma(i))
                             .Fit_nb_planParPhase(i) = Les_Parametres.FDP_picPhase(i)
                             npic = -1
                             ' Only planes whose FDP_index_phase equals i + 1 are taken,
@@ -231,9 +231,9 @@ Partial Public Class X_2D
                                     .Fit_hkl(i, npic, 0) = Les_Parametres.FDP_Xh(iplan)
                                     .Fit_hkl(i, npic, 1) = Les_Parametres.FDP_Xk(iplan)
                                     .Fit_hkl(i, npic, 3) = Les_Parametres.FDP_Xl(iplan)
-                                    ' A peak window of 44 to 56 at step 0.02 has its centre at
-                                    ' index 2500, rounded on assignment.
-                                    Dim ipasp As Integer = (.Fit_peak_deb(i, npic) + .Fit_peak_fin(i, npic)) / 2 / .Pas2theta ' index of the peak position
+                                    ' A peak window of 44 to 56 at step 0.02 from 20 has its centre at
+                                    ' index 1500, rounded on assignment.
+                                    Dim ipasp As Integer = ((.Fit_peak_deb(i, npic) + .Fit_peak_fin(i, npic)) / 2 - .Deux_theta_Ini) / .Pas2theta ' index of the peak position
                                     ipasp = Math.Max(0, ipasp)                          ' assurer positif ou nul, si inférieur à 0, on met 0 à la place
                                     ipasp = Math.Min(ipasp, .Nb_Donnees_lu - 1)                     ' si supérieur à nb_canal... alors ipasp = .nb_canal
                                     .Fit_intens(i, npic) = X_to_plot(ipasp) ' hauteur initiale
@@ -381,8 +381,8 @@ Partial Public Class X_2D
             .laMethode = 0
             .ROI_deb = Les_Parametres.Dtheta_Inf
             .ROI_fin = Les_Parametres.Dtheta_Sup
-            .ROI_Indice_debut = Int(Les_Parametres.Dtheta_Inf / Les_Parametres.Dtheta_Step)
-            .ROI_Indice_fin = Int(Les_Parametres.Dtheta_Sup / Les_Parametres.Dtheta_Step)
+            .ROI_Indice_debut = 1
+            .ROI_Indice_fin = .Nb_Donnees_lu
             .Fit_nb_phase = Nb_Phases
             If .Fit_nb_phase > 0 Then
                 For i = 0 To .Fit_nb_phase - 1
@@ -410,7 +410,7 @@ Partial Public Class X_2D
                             .Fit_hkl(i, npic, 0) = Les_Parametres.FDP_Xh(j)
                             .Fit_hkl(i, npic, 1) = Les_Parametres.FDP_Xk(j)
                             .Fit_hkl(i, npic, 3) = Les_Parametres.FDP_Xl(j)
-                            Dim ipasp As Integer = (.Fit_peak_deb(i, npic) + .Fit_peak_fin(i, npic)) / 2 / .Pas2theta ' index of the peak position
+                            Dim ipasp As Integer = ((.Fit_peak_deb(i, npic) + .Fit_peak_fin(i, npic)) / 2 - .Deux_theta_Ini) / .Pas2theta ' index of the peak position
                             ipasp = Math.Max(0, ipasp)                          ' assurer positif ou nul, si inférieur à 0, on met 0 à la place
                             ipasp = Math.Min(ipasp, .Nb_Donnees_lu - 1)                     ' si supérieur à nb_canal... alors ipasp = .nb_canal
                             .Fit_intens(i, npic) = X_to_plot(ipasp) ' hauteur initiale
@@ -511,8 +511,8 @@ Partial Public Class X_2D
             .laMethode = 0
             .ROI_deb = Les_Parametres.Dtheta_Inf
             .ROI_fin = Les_Parametres.Dtheta_Sup
-            .ROI_Indice_debut = Int(Les_Parametres.Dtheta_Inf / Les_Parametres.Dtheta_Step)
-            .ROI_Indice_fin = Int(Les_Parametres.Dtheta_Sup / Les_Parametres.Dtheta_Step)
+            .ROI_Indice_debut = 1
+            .ROI_Indice_fin = .Nb_Donnees_lu
             .Fit_nb_phase = Nb_Phases
             If .Fit_nb_phase > 0 Then
                 For i = 0 To .Fit_nb_phase - 1
@@ -540,7 +540,7 @@ Partial Public Class X_2D
                             .Fit_hkl(i, npic, 0) = Les_Parametres.FDP_Xh(j)
                             .Fit_hkl(i, npic, 1) = Les_Parametres.FDP_Xk(j)
                             .Fit_hkl(i, npic, 3) = Les_Parametres.FDP_Xl(j)
-                            Dim ipasp As Integer = (.Fit_peak_deb(i, npic) + .Fit_peak_fin(i, npic)) / 2 / .Pas2theta ' index of the peak position
+                            Dim ipasp As Integer = ((.Fit_peak_deb(i, npic) + .Fit_peak_fin(i, npic)) / 2 - .Deux_theta_Ini) / .Pas2theta ' index of the peak position
                             ipasp = Math.Max(0, ipasp)                          ' assurer positif ou nul, si inférieur à 0, on met 0 à la place
                             ipasp = Math.Min(ipasp, .Nb_Donnees_lu - 1)                     ' si supérieur à nb_canal... alors ipasp = .nb_canal
                             .Fit_intens(i, npic) = X_to_plot(ipasp) ' hauteur initiale
