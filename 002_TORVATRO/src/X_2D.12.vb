@@ -82,7 +82,8 @@ Partial Public Class X_2D
                 If Les_Parametres.FDP_index_phase(np) = iph + 1 Then
                     ip += 1
                     ' nbpo_crm starts at -1 and is raised before each store, so the first point
-                    ' lands in index 0. It always holds the index of the last point stored.
+                    ' lands in index 0. While frames are read it holds the index of the last
+                    ' point stored.
                     lXIPF.Les_figure_pole(ip).nbpo_crm = -1
                 End If
             Next
@@ -192,18 +193,20 @@ Partial Public Class X_2D
                     ip += 1
                     With lXIPF.Les_figure_pole(ip)
                         ' Trims each array from its 1,000,000-slot capacity. The derived arrays
-                        ' below are created at the same length.
-                        ReDim Preserve .khi_crm(.nbpo_crm - 1)
-                        ReDim Preserve .phi_crm(.nbpo_crm - 1)
-                        ReDim Preserve .Int_crm(.nbpo_crm - 1)
-                        ReDim Preserve .BkG_crm(.nbpo_crm - 1)
-                        ReDim Preserve .FWHM_crm(.nbpo_crm - 1)
-                        ReDim .dphi_crm(.nbpo_crm - 1)
-                        ReDim .dkhi_crm(.nbpo_crm - 1)
-                        ReDim .d2T_crm(.nbpo_crm - 1)
-                        ReDim .FormFact_crm(.nbpo_crm - 1)
-                        ReDim .Dyss_crm(.nbpo_crm - 1)
-                        ReDim .WRP_crm(.nbpo_crm - 1)
+                        ' below are created at the same length. nbpo_crm then becomes the point
+                        ' count, as Pole_Figure saves and reads it.
+                        ReDim Preserve .khi_crm(.nbpo_crm)
+                        ReDim Preserve .phi_crm(.nbpo_crm)
+                        ReDim Preserve .Int_crm(.nbpo_crm)
+                        ReDim Preserve .BkG_crm(.nbpo_crm)
+                        ReDim Preserve .FWHM_crm(.nbpo_crm)
+                        ReDim .dphi_crm(.nbpo_crm)
+                        ReDim .dkhi_crm(.nbpo_crm)
+                        ReDim .d2T_crm(.nbpo_crm)
+                        ReDim .FormFact_crm(.nbpo_crm)
+                        ReDim .Dyss_crm(.nbpo_crm)
+                        ReDim .WRP_crm(.nbpo_crm)
+                        .nbpo_crm += 1
                         .tet2 = (Les_Parametres.Dtheta_Inf + Les_Parametres.Dtheta_Inf) / 2
                     End With
                 End If
@@ -211,7 +214,7 @@ Partial Public Class X_2D
             ip = -1
             For np = 0 To Les_Parametres.FDP_Nb - 1
                 ' One text file per diffraction peak, with one "phi khi intensity" line per point.
-                Dim titi As New StreamWriter(DirName_2D + "\toto_" + np.ToString + ".txt")
+                Dim titi As New StreamWriter(DirName_2D + "\toto_" + np.ToString + ".txt", iph > 0)
                 If Les_Parametres.FDP_index_phase(np) = iph + 1 Then
                     ip += 1
                     With lXIPF.Les_figure_pole(ip)
@@ -333,6 +336,7 @@ Partial Public Class X_2D
         Pas = 0.1
         debut_PGB("Extracting pole figures from patterns in progress", 0, 0)
         For iph As Integer = 0 To Nb_Phases - 1
+            Array.Clear(Nb_Acq, 0, Nb_Acq.Length)
             pathNew = Full_FileSansExt_2D + "_" + iph.ToString + ".xipf.torvatro"
             Dim lXIPF As New XIPF
             With lXIPF
@@ -459,14 +463,14 @@ Partial Public Class X_2D
                             If Import_FWHM >= 2 Then
                                 ' Nb_Acq's bounds of 15, 90 and 360 cap ip at 15, Incl at 90 and
                                 ' Azim at 360. Incl and Azim must also lie within the .Nbe_Cour
-                                ' and .Nbe_Cases bounds of intensite_reg, or indexing throws. CInt
-                                ' rounds to nearest, so khi 5.4 with PasKhi 2 gives 2.7, which
-                                ' becomes row 3.
-                                Dim Incl As Integer = CInt(Import_Khi / lXIPF.Les_figure_pole(ip).PasKhi)
+                                ' and .Nbe_Cases bounds of intensite_reg, or indexing throws. The
+                                ' cell is the floor plus one, so khi 5.4 with PasKhi 2 gives 2.7,
+                                ' which becomes row 3.
+                                Dim Incl As Integer = Min(CInt(Floor(Import_Khi / lXIPF.Les_figure_pole(ip).PasKhi)) + 1, lXIPF.Les_figure_pole(ip).Nbe_Cour)
                                 ' Negative phi is wrapped into 0 to 360 here, so Azim is never
                                 ' negative.
                                 If Import_Phi < 0 Then Import_Phi = Import_Phi + 360
-                                Dim Azim As Integer = CInt(Import_Phi / lXIPF.Les_figure_pole(ip).PasPhi)
+                                Dim Azim As Integer = Min(CInt(Floor(Import_Phi / lXIPF.Les_figure_pole(ip).PasPhi)) + 1, lXIPF.Les_figure_pole(ip).Nbe_Cases)
 
                                 lXIPF.Les_figure_pole(ip).intensite_reg(Incl, Azim) += Import_Int
                                 Nb_Acq(ip, Incl, Azim) += 1
