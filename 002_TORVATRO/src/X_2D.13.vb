@@ -38,6 +38,7 @@ Partial Public Class X_2D
             With Le_Cliche_Courant
 
                 Dim maCarto As New Bitmap(.Nb_Pixel_X_bin, .Nb_Pixel_Y_bin)
+                If Color_Channel <> 6 AndAlso Color_Channel >= 1 AndAlso Color_Channel <= 7 Then maCarto.Dispose()
 
                 Select Case Color_Channel
                     Case 1
@@ -109,6 +110,7 @@ Partial Public Class X_2D
         If Layer_Plot_Carto = True Then
             With Le_Cliche_Courant
                 Dim maCarto As New Bitmap(.Nb_Pixel_X_bin, .Nb_Pixel_Y_bin)
+                If Layer_Color_Channel <> 6 AndAlso Layer_Color_Channel >= 1 AndAlso Layer_Color_Channel <= 7 Then maCarto.Dispose()
 
                 Select Case Layer_Color_Channel
                     Case 1
@@ -482,7 +484,7 @@ Partial Public Class X_2D
                         End If
                     End If
 
-                    If valY_point1 > -100 And valY_point2 > -100 Then
+                    If valY_point1 > -100 And valY_point2 > -100 And Not Single.IsNaN(valX_point1) Then
                         save_val_Y = valY_point1
                         save_val_X = valX_point1
                         save_val_Y2 = valY_point2
@@ -574,7 +576,7 @@ Partial Public Class X_2D
                         End If
 
                     End If
-                    If valY_point1 > -100 And valY_point2 > -100 Then
+                    If valY_point1 > -100 And valY_point2 > -100 And Not Single.IsNaN(valX_point1) Then
                         save_val_Y = valY_point1
                         save_val_X = valX_point1
                         save_val_Y2 = valY_point2
