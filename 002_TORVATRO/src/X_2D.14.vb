@@ -45,7 +45,8 @@ Partial Public Class X_2D
         ' nothing.
         Nb = CInt((Les_Parametres.Gamma_sup - Les_Parametres.Gamma_Inf) / Nb_points)
 
-        If Nb < 1 Then Exit Sub
+        If Nb < 1 Then mycrayon.Dispose() : Exit Sub
+        If Nb < 2 Then Nb = 2
 
         Gamma_inf_rd = (Les_Parametres.Gamma_Inf) * rad
         Gamma_sup_rd = (Les_Parametres.Gamma_Sup) * rad
@@ -131,6 +132,7 @@ Partial Public Class X_2D
         Me.Le_graphics.DrawLine(mycrayon, Tableau_Point(iii), Tableau_Point_cos_dtheta_sup(kkk))
 
         Dim Tableau_Polygon(3) As Drawing.PointF
+        mycrayon.Dispose()
 
     End Sub
     ''' <summary>
@@ -211,13 +213,15 @@ Partial Public Class X_2D
         Dim Theta_2_iplus1 As Integer = CInt(Me.Le_Cliche_Courant.Nb_Pixel_X_bin - 1 + Int(le_Detecteur.Y_centre_mm_bin / le_Detecteur.Pixel_Size_Y_mm_bin) * Me.Le_Cliche_Courant.Nb_Pixel_X_bin)
         Theta_2_iplus1 = Math.Max(Theta_2_iplus1, 0)
         Theta_2_iplus1 = Math.Min(Theta_2_iplus1, Me.Le_Cliche_Courant.Tab_2T.Length - 1)
+        Dim Theta_2_i As Integer = CInt(0 + Int(le_Detecteur.Y_centre_mm_bin / le_Detecteur.Pixel_Size_Y_mm_bin) * Me.Le_Cliche_Courant.Nb_Pixel_X_bin)
+        Theta_2_i = Math.Min(Math.Max(Theta_2_i, 0), Me.Le_Cliche_Courant.Tab_2T.Length - 1)
         ' Angle step per division, from the first to the last pixel of that row. For 20 to 80 over
         ' 10 divisions it is 6.
-        Dim Ecart_theta As Single = (Me.Le_Cliche_Courant.Tab_2T(Theta_2_iplus1) - Me.Le_Cliche_Courant.Tab_2T(CInt(0 + Int(le_Detecteur.Y_centre_mm_bin / le_Detecteur.Pixel_Size_Y_mm_bin) * Me.Le_Cliche_Courant.Nb_Pixel_X_bin))) / Nb_divisions_2theta
+        Dim Ecart_theta As Single = (Me.Le_Cliche_Courant.Tab_2T(Theta_2_iplus1) - Me.Le_Cliche_Courant.Tab_2T(Theta_2_i)) / Nb_divisions_2theta
         For iloop = 0 To Nb_divisions_2theta - 1
             ' Ticks sit at the middle of each division, so 20 to 80 in steps of 6 gives 23, 29 ...
             ' 77 and never the row ends.
-            theta = Me.Le_Cliche_Courant.Tab_2T(CInt(0 + Int(le_Detecteur.Y_centre_mm_bin / le_Detecteur.Pixel_Size_Y_mm_bin) * Me.Le_Cliche_Courant.Nb_Pixel_X_bin)) + (0.5 + iloop) * Ecart_theta
+            theta = Me.Le_Cliche_Courant.Tab_2T(Theta_2_i) + (0.5 + iloop) * Ecart_theta
             ' This is the same projection as the zone arcs with sin Gamma fixed at 1, which puts
             ' each tick on the horizontal through the centre.
             dx = (distance * (cos2theta * Math.Tan(theta * PI / 180.0#) * 1 - sin2theta) / (cos2theta + sin2theta * Math.Tan(theta * PI / 180.0#) * 1) / Echelle_d) + le_Detecteur.X_centre_mm_bin / le_Detecteur.Pixel_Size_X_mm_bin / Echelle_d
@@ -230,6 +234,9 @@ Partial Public Class X_2D
             ' either side.
             Me.Le_graphics.DrawString(string_courant, mypolice, myencre, New Point(CInt((dx - longueurstring.Width / 2)), Ycentre_pix + 10))
         Next
+        mypolice.Dispose()
+        myencre.Dispose()
+        mycrayon.Dispose()
 
     End Sub
     ''' <summary>
@@ -395,12 +402,20 @@ Partial Public Class X_2D
                     End If
 
                     Dim index_95_percent, Largeur_trace_milieu As Integer
-                    ' This is the middle of the upper-limit arc, and the same index is read from
-                    ' the lower-limit array. The horizontal gap between the two curves there sets
+                    ' The gap between the two limit arcs at the middle Gamma of the range sets
                     ' the band width: curves at 100 and 140 give a 40-unit pen.
                     index_95_percent = CInt(iii / 2.0)
 
-                    Largeur_trace_milieu = CInt(Tableau_Point_tan_theta_f(index_95_percent).X - Tableau_Point(index_95_percent).X)
+                    gamma_m_rd = (Gamma_i + Gamma_f) / 2.0F
+                    Cos_gamma_m = Math.Cos(gamma_m_rd)
+                    Sin_Gamma_m = Math.Sin(gamma_m_rd)
+                    dX = distance * (Cos_2theta * tan_theta_i * Sin_Gamma_m - Sin_2theta) / (Cos_2theta + Sin_2theta * tan_theta_i * Sin_Gamma_m)
+                    dY = (-distance * Cos_2theta + dX * Sin_2theta) * tan_theta_i * Cos_gamma_m
+                    X_min = dX / Echelle_d
+                    Y_min = dY / Echelle_v
+                    dX = distance * (Cos_2theta * tan_theta_f * Sin_Gamma_m - Sin_2theta) / (Cos_2theta + Sin_2theta * tan_theta_f * Sin_Gamma_m)
+                    dY = (-distance * Cos_2theta + dX * Sin_2theta) * tan_theta_f * Cos_gamma_m
+                    Largeur_trace_milieu = CInt(Math.Sqrt((dX / Echelle_d - X_min) ^ 2 + (dY / Echelle_v - Y_min) ^ 2))
 
                     ' Alpha 48 of 255 is about 19 percent opacity, so the image shows through the
                     ' band.
@@ -427,6 +442,8 @@ Partial Public Class X_2D
                         ReDim Preserve Tableau_Point_tan_theta_m(iii)
                         Me.Le_graphics.DrawCurve(myPen_alpha, Tableau_Point_tan_theta_m)
                     End If
+                    myPen.Dispose()
+                    myPen_alpha.Dispose()
 prochain_iloop:
 
                 Next
