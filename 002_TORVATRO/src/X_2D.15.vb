@@ -36,6 +36,10 @@ Partial Public Class X_2D
         ratio_m = Les_Parametres.Binning
         ' With a near-zero maxscale nothing is drawn and the grid is left unchanged.
         If Math.Abs(maxscale) < 1.0E-06 Then
+            Font1.Dispose()
+            textBrush.Dispose()
+            Font1B.Dispose()
+            linepen.Dispose()
             Exit Sub
         End If
         costheta = Math.Cos(Le_Cliche_Courant.Gonio_Deux_Theta * rad)
@@ -254,7 +258,7 @@ Partial Public Class X_2D
                 Le_graphics.DrawLine(linepen, New Point(sd2, sd1), New Point(sd2, sd4))
                 ' textsize here holds the last measured 2theta label, and gamma ticks are spaced
                 ' about 2.5 label heights apart.
-                nb_div_theta = .nb_gam / (textsize.Height * 2.5)
+                nb_div_theta = .nb_gam / width / (textsize.Height * 2.5)
                 valeurg = (Les_Parametres.Gamma_Sup - Les_Parametres.Gamma_Inf) / nb_div_theta
 
                 For numbDivs = 0 To nb_div_theta - 1
@@ -273,6 +277,7 @@ Partial Public Class X_2D
             If Plot_Limites_FDP Then
                 With Les_Parametres
                     For i As Integer = 0 To .FDP_Nb - 1
+                        linepen.Dispose()
                         linepen = New Pen(.FDP_couleurdroites(i), Lo_X_2D.Epaisseur_traits)
                         pos1 = .FDP_thetai(i)
                         pos2 = .FDP_Gamma_inf(i)
@@ -290,6 +295,7 @@ Partial Public Class X_2D
                         numbDivs = pos5 - pos4
                         ' A pen as wide as the band, drawn along its centre line, fills the band
                         ' from thetai to thetaf. Alpha 48 keeps the image visible beneath it.
+                        linepen.Dispose()
                         linepen = New Pen(Color.FromArgb(48, CInt(.FDP_couleurdroites(i).R), CInt(.FDP_couleurdroites(i).G), CInt(.FDP_couleurdroites(i).B)), numbDivs)
                         pos4 = ((.FDP_thetaf(i) + .FDP_thetai(i)) / 2 - Lo_X_2D.Les_Parametres.Dtheta_Inf) / Lo_X_2D.Les_Parametres.Dtheta_Step / ratio + offsetX
                         Le_graphics.DrawLine(linepen, New Point(pos4, reslt), New Point(pos4, kk))
@@ -303,6 +309,11 @@ Partial Public Class X_2D
             If Not (FULLVERSION) Then
                 Trace_le_fond()
             End If
+
+            Font1.Dispose()
+            textBrush.Dispose()
+            Font1B.Dispose()
+            linepen.Dispose()
 
 
 
