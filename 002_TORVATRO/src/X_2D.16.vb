@@ -125,7 +125,7 @@ Partial Public Class X_2D
             ' Counts the pixels of one detector line whose 2θ lies strictly inside the window, to
             ' estimate how many degrees one pixel spans.
             For i = 0 To Nb_Pixel_X_bin - 1
-                val = .Tab_2T(i + Nb_Pixel_X_bin * Lo_X_2D.le_Detecteur.X_centre_mm_bin / le_Detecteur.Pixel_Size_X_mm_bin)
+                val = .Tab_2T(i + Nb_Pixel_X_bin * Int(Lo_X_2D.le_Detecteur.Y_centre_mm_bin / le_Detecteur.Pixel_Size_Y_mm_bin))
                 If val > Lo_X_2D.Les_Parametres.Dtheta_Inf And val < Lo_X_2D.Les_Parametres.Dtheta_Sup Then Nb_th += 1
             Next i
             dthetaX = (Lo_X_2D.Les_Parametres.Dtheta_Sup - Lo_X_2D.Les_Parametres.Dtheta_Inf) / Nb_th
@@ -463,14 +463,17 @@ Partial Public Class X_2D
 
                         ' A line as wide as the window, drawn at its centre with alpha 48 of 255,
                         ' shades the window between its two limit lines.
-                        dplot = CInt((ix2 - ix1) / facteur_bin)
+                        dplot = CInt(ix2 - ix1)
+                        dPen.Dispose()
                         dPen = New Pen(Color.FromArgb(48, .FDP_couleurdroites(j).R, .FDP_couleurdroites(j).G, .FDP_couleurdroites(j).B), dplot)
                         ix = ((.FDP_thetaf(j) + .FDP_thetai(j)) / 2 - Lo_X_2D.Les_Parametres.Dtheta_Inf) / Lo_X_2D.Les_Parametres.Dtheta_Step / REDUC_X + xmin
                         Le_graphics.DrawLine(dPen,
                                              New Point(ix, iy1),
                                              New Point(ix, iy2))
+                        FDPPen.Dispose()
 
                     Next
+                    dPen.Dispose()
 
                 End With
             End If
@@ -549,10 +552,10 @@ Partial Public Class X_2D
         le_chart.Series(0).Points.DataBindXY(x_1D_to_plot, y_1D_to_plot)
 
         ' Spans under 10° get limits on multiples of 2 and five ticks: 23.4 to 28.1 gives an axis
-        ' from 22 to 29 with ticks every 0.9. Wider spans use multiples of 5 and a tick every 5°.
+        ' from 22 to 30 with ticks every 0.9. Wider spans use multiples of 5 and a tick every 5°.
         If (Th_Sup - Th_Inf) < 10 Then
             le_chart.ChartAreas(0).AxisX.Minimum = Math.Round(Int(Th_Inf / 2) * 2, 2)
-            le_chart.ChartAreas(0).AxisX.Maximum = Math.Round(Int(Th_Sup / 2) * 2 + 1, 2)
+            le_chart.ChartAreas(0).AxisX.Maximum = Math.Round(Int(Th_Sup / 2 + 1) * 2, 2)
             le_chart.ChartAreas(0).AxisX.LabelStyle.Format = "#.00"
             le_chart.ChartAreas(0).AxisX.Interval = Math.Round((Th_Sup - Th_Inf) / 5, 1)
         Else
