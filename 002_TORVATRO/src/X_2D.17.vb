@@ -19,10 +19,10 @@ Partial Public Class X_2D
             End If
             Dim nb_interv As Integer
 
-            ' Min and Max run over every entry of Intensite, marker values included, so they fix
-            ' the histogram range before any masking test.
-            Dim Val_min_interv As Single = .Intensite.AsParallel.Min()
-            Dim Val_max_interv As Single = .Intensite.AsParallel.Max()
+            ' Min and Max run over the unmasked entries of Intensite only, so marker values do not
+            ' set the histogram range.
+            Dim Val_min_interv As Single = .Intensite.AsParallel.Where(Function(v) v > -999).DefaultIfEmpty().Min()
+            Dim Val_max_interv As Single = .Intensite.AsParallel.Where(Function(v) v > -999).DefaultIfEmpty().Max()
 
             ' The bin count grows with the log of the pixel count. For 1024*1024 = 1048576 pixels:
             ' ln = 13.863, *10/3/2 = 23.105, +1 = 24.105, stored as 24.
@@ -204,7 +204,7 @@ Partial Public Class X_2D
 
                     '*************************************************************************************************************************************************************
                     teta2 = Math.Atan(Math.Abs(distpele_col / -dist_source_det / Math.Cos(Gamma_Phi)))
-                    If distpe > (le_Detecteur.Sample_Distance_px_bin / Math.Tan(.Gonio_Deux_Theta)) Then
+                    If distpe > (le_Detecteur.Sample_Distance_px_bin / Math.Tan(.Gonio_Deux_Theta * rad)) Then
                         teta2 = pi - teta2
                     End If
 
@@ -243,13 +243,12 @@ Partial Public Class X_2D
                     uyp = M(2, 1) * unx + M(2, 2) * uny + M(2, 3) * unz
                     uzp = M(3, 1) * unx + M(3, 2) * uny + M(3, 3) * unz
 
-                    ' Declination is acos(|uyp|), in [0, π/2]. It is π only when uyp is within
-                    ' 1e-8 of -1.
+                    ' Declination is acos(|uyp|), in [0, π/2].
                     If Math.Abs(uyp - 1) < 0.00000001 Then
                         Torsion = 0
                     Else
                         If Math.Abs(uyp + 1) < 0.00000001 Then
-                            Torsion = 3.1415927
+                            Torsion = 0
                         Else
                             Torsion = Math.Acos(Math.Abs(uyp))
                         End If
@@ -441,10 +440,10 @@ Partial Public Class X_2D
                         Ugfactibeta = 0
                     Else
                         If Math.Abs(uyp + 1) < 0.00000001 Then
-                            Ugfactibeta = 3.1415927
+                            Ugfactibeta = 0
                         Else
                             If Math.Abs(uyp) < 0.0001 Then
-                                Ugfactibeta = 0
+                                Ugfactibeta = pi / 2
                             Else
                                 Ugfactibeta = Math.Acos(Math.Abs(uyp))
                             End If
@@ -480,15 +479,15 @@ Partial Public Class X_2D
                     .Vecteur_Diff_Y(col_ipix - 1, lin_ipix - 1) = uy_diff
                     .Vecteur_Diff_Z(col_ipix - 1, lin_ipix - 1) = uz_diff
 
+                    If Les_Parametres.Masque_bord Then
+                        If Math.Sin(pi / 2 - .Gonio_Khi * rad) * (Math.Cos(Gamma_Phi - pi / 2) * cos_ang_Theta * Math.Sin(teta2) - sin_ang_Theta * Math.Cos(teta2)) - Math.Cos(pi / 2 - .Gonio_Khi * rad) * Math.Sin(Gamma_Phi - pi / 2) * Math.Sin(teta2) <= 0.0 Then
+                            'j'identifie le pixel masqué par une valeur intensite=-1000 ce qui permet de ne pas les compter dans la moyenne 
+                            .Intensite_Bin(ind_point_detecteur) = -1000
+                        End If
+                    End If
                 Next
             Next
 
-            If Les_Parametres.Masque_bord Then
-                If Math.Sin(pi / 2 - .Gonio_Khi) * (Math.Cos(Gamma_Phi - pi / 2) * cos_ang_Theta * Math.Sin(teta2) - sin_ang_Theta * Math.Cos(teta2)) - Math.Cos(pi / 2 - .Gonio_Khi) * Math.Sin(Gamma_Phi - pi / 2) * Math.Sin(teta2) <= 0.0 Then
-                    'j'identifie le pixel masqué par une valeur intensite=-1000 ce qui permet de ne pas les compter dans la moyenne 
-                    .Intensite_Bin(ind_point_detecteur) = -1000
-                End If
-            End If
             ind_point_detecteur = -1
             For col_ipix = 0 To .Nb_Pixel_X - 1
                 For lin_ipix = 0 To .Nb_Pixel_Y - 1
@@ -617,10 +616,10 @@ Partial Public Class X_2D
                         Torsion = 0
                     Else
                         If Math.Abs(uyp + 1) < 0.00000001 Then
-                            Torsion = 3.1415927
+                            Torsion = 0
                         Else
                             If Math.Abs(uyp) < 0.000001 Then
-                                Torsion = pi / 2 * Math.Sign(uyp)
+                                Torsion = pi / 2
                             Else
                                 Torsion = Math.Acos(Math.Abs(uyp))
                             End If
