@@ -127,9 +127,9 @@ Partial Public Class X_2D
                     If Abs(vers_le_Haut - 1) < 0.00000001 Then
                         dt_reflechie = 0
                     ElseIf Abs(vers_le_Haut + 1) < 0.00000001 Then
-                        dt_reflechie = PI
-                    ElseIf Abs(vers_le_Haut) < 0.0001 Then
                         dt_reflechie = 0
+                    ElseIf Abs(vers_le_Haut) < 0.0001 Then
+                        dt_reflechie = PI / 2
                     Else
                         dt_reflechie = Acos(Abs(vers_le_Haut))    ' décli entre 0 et pi/2
                     End If
@@ -373,6 +373,7 @@ Partial Public Class X_2D
                     Diff_Y = -Sin_Demi * (GP * SD * ST - SP * GT) - Cos_Demi * Cos_Gamma * GP * GD + Cos_Demi * Sin_Gamma * (GP * SD * GT + SP * ST)
                     Diff_Z = Sin_Demi * GD * ST - Cos_Demi * Sin_Gamma * GD * GT - Cos_Demi * Cos_Gamma * SD
                     Facteur_Vol_Abs1 = SD * Sin(Theta_en_2T_et_demi) * Cos_Gamma - GD * (ST * Cos(Theta_en_2T_et_demi) - GT * Sin(Theta_en_2T_et_demi) * Sin_Gamma)
+                    Facteur_Vol_Abs2 = GD * ST
                     If Abs(Facteur_Vol_Abs1 + Facteur_Vol_Abs2) < 0.00001 Then
                         .Facteur_Vol_Abs(Position) = 1
                     Else
