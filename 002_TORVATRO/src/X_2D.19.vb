@@ -51,7 +51,7 @@ Partial Public Class X_2D
           Indice = Indice + 1
           Dist_Pix = Sqrt(X_Pix * X_Pix + le_Detecteur.Sample_Distance_px_bin * le_Detecteur.Sample_Distance_px_bin + Y_Pix * Y_Pix)
           Vx = -Y_Pix
-          Vy = le_Detecteur.Sample_Distance_px_bin * Sin_2T - X_Pix * Cos_2T
+          Vy = le_Detecteur.Sample_Distance_px_bin * Sin_2T + X_Pix * Cos_2T
           Vz = le_Detecteur.Sample_Distance_px_bin * Cos_2T - X_Pix * Sin_2T
           Norme = Sqrt(Vx * Vx + Vy * Vy + Vz * Vz)
           If Abs(Norme) > 0.000001 Then
@@ -80,6 +80,7 @@ Partial Public Class X_2D
           Vy_Ech = -Sin_Demi_2T * (Cos_Phi * Sin_Khi * Sin_Theta - Sin_Phi * Cos_Theta) - Cos_Demi_2T * Cos_Gamma * Cos_Phi * Cos_Khi + Cos_Demi_2T * Sin_Gamma * (Cos_Phi * Sin_Khi * Cos_Theta + Sin_Phi * Sin_Theta)
           Vz_Ech = Sin_Demi_2T * Cos_Khi * Sin_Theta - Cos_Demi_2T * Sin_Gamma * Cos_Khi * Cos_Theta - Cos_Demi_2T * Cos_Gamma * Sin_Khi
 
+          Sin_Incident = Cos_Khi * Sin_Theta
           Sin_Diffracte = Sin_Khi * Sin(Deux_Theta) * Cos_Gamma - Cos_Khi * (Sin_Theta * Cos(Deux_Theta) - Cos_Theta * Sin(Deux_Theta) * Sin_Gamma)
           ' The factor is kept at 1 when the denominator is within 1e-5 of zero, so the division
           ' is never done.
@@ -251,7 +252,7 @@ Partial Public Class X_2D
           ElseIf Abs(Vz_Ech + 1) < 1.0E-8 Then
             Declinaison = PI
           ElseIf Abs(Vz_Ech) < 0.000001 Then
-            Declinaison = 0
+            Declinaison = PI / 2
           Else
             Declinaison = Acos(Vz_Ech)
           End If
