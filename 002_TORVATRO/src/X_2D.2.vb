@@ -44,11 +44,12 @@ Partial Public Class X_2D
         End Try
 
         If Not Le_Fichier_CCD.Read_LSB(FileNumero) Then
-
+            FileClose(FileNumero)
             Read_Premier_Cliche = False
             Read_Premier_Cliche = Read_Premier_Cliche
             Exit Function
         End If
+        FileClose(FileNumero)
 
         ' When a measurement file exists, only the image size and intensities come from the TIFF.
         ' The centre is copied from the detector settings into the file object. Otherwise the
@@ -145,9 +146,9 @@ Partial Public Class X_2D
             Exit Sub
         End If
 
-        ' The match is case-sensitive under the default Option Compare Binary, so a name
-        ' containing ".TIF" but not ".tif" falls through to the format error below.
-        If InStr(Nom_Fichier, ".tif") > 0 Then
+        ' The match ignores case, so a name containing ".TIF" or ".tif" is accepted; any other
+        ' name falls through to the format error below.
+        If InStr(Nom_Fichier, ".tif", CompareMethod.Text) > 0 Then
 
             Dim Le_Fichier_Detect As New X_2D_Fichier_TIFF
             ' The same file number is reused for the metadata file after the TIFF has been closed.
@@ -236,6 +237,7 @@ Partial Public Class X_2D
                         .time_Stamp = timeStamp
                     Else
                         .Temps_Expo = Les_Cliches(Num_Cliche).Temps_Expo
+                        .time_Stamp = 0
                     End If
                     .Image_description = Le_Fichier_Detect.Tag_Text
                     .Nom_Fichier = Les_Cliches(Num_Cliche).Nom_Fichier
@@ -318,8 +320,11 @@ Partial Public Class X_2D
 
         ' Only the first line is read to choose the format. "#mesName" anywhere in it selects the
         ' new reader.
-        Ligne_lue = LineInput(FileNumero)
-        FileClose(FileNumero)
+        Try
+            Ligne_lue = LineInput(FileNumero)
+        Finally
+            FileClose(FileNumero)
+        End Try
 
         If InStr(Ligne_lue, "#mesName") > 0 Then
             Read_MES_New(DataFile_Mes)
