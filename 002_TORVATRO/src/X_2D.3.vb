@@ -56,6 +56,7 @@ Partial Public Class X_2D
 
         ' The file is reopened because sequential input cannot rewind after the counting pass.
         FileOpen(numero_fichier, DataFile_Mes, OpenMode.Input, OpenAccess.Read)
+        Try
         le_Detecteur.header_1 = LineInput(numero_fichier)
         If Mid(New String(le_Detecteur.header_1), 1, 12) <> "#Calibration" Then
             Dim txt0 As String = "A severe error occured during reading *.MES file, the '#Calibration' tag is missing. "
@@ -127,9 +128,9 @@ Partial Public Class X_2D
             tag = line.Split(New Char() {" ", ",", Chr(9)}, StringSplitOptions.RemoveEmptyEntries)
             new_cliche = New X_2D_Image_detecteur()
 
-            ' 18 tokens include Nb_Frames at index 9, and 17 tokens omit it. With any other count,
-            ' only the 180 degree Phi shift is applied and the exposure is still added. The file
-            ' name is the last token, so it cannot contain spaces, commas or tabs.
+            ' 18 tokens include Nb_Frames at index 9, and 17 tokens omit it. A row with any other
+            ' count is not added. The file name is the last token, so it cannot contain spaces,
+            ' commas or tabs.
             If tag.Length = 18 Then
 
                 new_cliche.indice = CInt(tag(0))
@@ -184,11 +185,14 @@ Partial Public Class X_2D
                 new_cliche.Nom_Fichier = CStr(tag(16))
             End If
 
-            ' Every exposure is shifted by 180 degrees, including rows that matched neither
-            ' layout. The result is not wrapped, so 270 becomes 450.
-            new_cliche.Gonio_Phi = new_cliche.Gonio_Phi + 180
-            Les_Cliches.Add(new_cliche)
+            ' Only rows that matched one of the layouts are shifted by 180 degrees and added.
+            ' The result is not wrapped, so 270 becomes 450.
+            If tag.Length = 17 Or tag.Length = 18 Then
+                new_cliche.Gonio_Phi = new_cliche.Gonio_Phi + 180
+                Les_Cliches.Add(new_cliche)
+            End If
         Next i
+        NB_Cliches = Les_Cliches.Count
 
         ' Ending here skips the default phase and integration settings set in the Else branch
         ' below.
@@ -358,6 +362,10 @@ Partial Public Class X_2D
             End With
         End If
         FileClose(numero_fichier)
+        Catch
+            FileClose(numero_fichier)
+            Throw
+        End Try
     End Sub
 
 
