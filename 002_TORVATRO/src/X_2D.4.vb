@@ -51,8 +51,10 @@ Partial Public Class X_2D
         End If
         ' LineInput cannot rewind, so the file is reopened to parse it from the start.
         FileOpen(ifich, DataFile_Mes, OpenMode.Input, OpenAccess.Read)
+        Try
         le_Detecteur.header_1 = LineInput(ifich)
         If Mid(le_Detecteur.header_1, 1, 8) <> "#mesName" Then
+            FileClose(ifich)
             Dim errormessage As String
             errormessage = "A severe error occured during reading the *.MES file, the '#mesName' tag is missing. "
             Dim my_Mbox As New MessageBox(errormessage, False, False, "echec")
@@ -68,6 +70,7 @@ Partial Public Class X_2D
         ' header_1 is overwritten by the second line, so only the #Calibration line is kept.
         le_Detecteur.header_1 = LineInput(ifich)
         If Mid(le_Detecteur.header_1, 1, 12) <> "#Calibration" Then
+            FileClose(ifich)
             Dim errormessage As String
             errormessage = "A severe error occured during reading the *.MES file, the '#Calibration' tag is missing. "
             Dim my_Mbox As New MessageBox(errormessage, False, False, "echec")
@@ -181,11 +184,14 @@ Partial Public Class X_2D
                 My_New_Images.Gonio_Os_z = CSng(valeur(16))
                 My_New_Images.Nom_Fichier = valeur(17)
             End If
-            ' Every image is still added and shifted, even when its row matched neither layout. No
+            ' Only rows that matched one of the layouts are shifted and added. No
             ' wrap is applied, so 10 becomes 190 and 200 becomes 380.
-            My_New_Images.Gonio_Phi = My_New_Images.Gonio_Phi + 180
-            Les_Cliches.Add(My_New_Images)
+            If valeur.Length = 17 Or valeur.Length = 18 Then
+                My_New_Images.Gonio_Phi = My_New_Images.Gonio_Phi + 180
+                Les_Cliches.Add(My_New_Images)
+            End If
         Next
+        NB_Cliches = Les_Cliches.Count
         ' A file holding only images ends here. Phases, pole figures, integration settings and
         ' binned detector values are left as they were, and Extended_MES is not set.
         If EOF(ifich) Then
@@ -371,6 +377,10 @@ Partial Public Class X_2D
         End If
 
         FileClose(ifich)
+        Catch
+            FileClose(ifich)
+            Throw
+        End Try
     End Sub
 
 
