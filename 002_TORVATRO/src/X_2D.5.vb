@@ -43,8 +43,8 @@ Partial Public Class X_2D
         Unit1 = FreeFile()
 
         Try
-            ' Read access with shared mode lets the file stay open elsewhere. Only the open is
-            ' guarded; a failure shows the message and leaves before any field is touched.
+            ' Read access with shared mode lets the file stay open elsewhere. The open is
+            ' guarded here; a failure shows the message and leaves before any field is touched.
             FileOpen(Unit1, Nom_Fichier, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
         Catch ExcepCharger_GFRM As Exception
             Dim message2 As String
@@ -58,6 +58,7 @@ Partial Public Class X_2D
 
         Dim ligne As String
 
+        Try
         '1ere  ligne
         ligne = ""
         ' The header is a run of fixed 80-byte records read one byte at a time. Chr turns each
@@ -938,7 +939,7 @@ Partial Public Class X_2D
         End If
         ' The description joins the stored header records, each preceded by a carriage return.
         Le_Cliche_Courant.Image_description = ""
-        For j = 0 To (Index_description - 1)
+        For j = 0 To Index_description
             Le_Cliche_Courant.Image_description += vbCr & Tableau_descriptions(j)
         Next j
         'Puis de donnees
@@ -1002,7 +1003,7 @@ Partial Public Class X_2D
                     If OVERFLO(i) = 255 Then
                         Compt_error += 1
                         If Compt_error >= NOVERFLOW Then GoTo Erreur_lecture
-                        Le_Cliche_Courant.Intensite_CCD(i) = Intens_5(Compt_error)
+                        Le_Cliche_Courant.Intensite_CCD(i) = Intens_5(Compt_error) And &HFFFF
                     Else
 
                         Le_Cliche_Courant.Intensite_CCD(i) = OVERFLO(i)
@@ -1107,7 +1108,7 @@ Partial Public Class X_2D
                     If Intens_32(i) = -1 Then       'c'est un debordement
                         Compt_error += 1
                         If Compt_error >= NOVERFLOW Then GoTo Erreur_lecture
-                        Le_Cliche_Courant.Intensite_CCD(i) = Intens_5long(Compt_error)
+                        Le_Cliche_Courant.Intensite_CCD(i) = CType(Intens_5long(Compt_error), Single) / 1000.0
                     ElseIf Intens_32(i) < 0 Then
                         Le_Cliche_Courant.Intensite_CCD(i) = CType((CType(4294967296.0!, Single) + CType(Intens_32(i), Single)) / 1000.0, Single)
                     Else
@@ -1208,6 +1209,10 @@ Partial Public Class X_2D
         Les_Cliches.Add(intensity_image)
 
         Exit Sub
+        Catch ExcepLecture_GFRM As Exception
+            FileClose(Unit1)
+            Throw
+        End Try
 
 ' Every failed keyword, size or overflow-count check jumps here. The file is closed and nothing is
 ' added to Les_Cliches, but Le_Cliche_Courant and le_Detecteur keep whatever the header had
