@@ -39,10 +39,12 @@ Partial Public Class X_2D
         Try
             FileOpen(fichier, Nom_fihier, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
         Catch ex As Exception
+            Throw
         End Try
         '
         Les_Parametres.Binning = 1
 
+        Try
         'on lit le header de 8192 octets
         For I = 1 To Tficmax
             ' Skips the 8192-byte header one byte at a time; the pixel data start right after it.
@@ -67,7 +69,9 @@ Partial Public Class X_2D
                 Le_Cliche_Courant.Intensite_CCD(Nbmot) = data(Nbmot) - Le_Cliche_Courant.Detect_BgPedestral
             End If
         Next
-        FileClose(fichier)
+        Finally
+            FileClose(fichier)
+        End Try
         'ATTENTION : il ne semble pas y avoir de max du signal dans le header du ge5 !
         'mais plutôt des infos sur l'éclairement (nbhistoire etct...) et autres...
         'le recalage en seuil bas (3avg) et haut (fin du signal linéaire) est donc à sa charge
@@ -91,6 +95,7 @@ Partial Public Class X_2D
         With le_Detecteur
             'Caracteristique du Detecteur
             .pixel_size_X_mm = 0.2
+            .pixel_size_Y_mm = 0.2
             .Sample_Distance_mm = 1400
             ' 1400 mm / 0.2 mm gives 7000 px.
             .Sample_Distance_px = .Sample_Distance_mm / .pixel_size_X_mm
@@ -349,6 +354,7 @@ Partial Public Class X_2D
             Dim Taillefich As Long
             Dim info As New System.IO.FileInfo(Nom_fihier)
             Taillefich = info.Length
+            FileClose(fichier)
         Catch exp As Exception
         End Try
 
