@@ -45,6 +45,7 @@ Partial Public Class X_2D
         Try
 
             FileOpen(fichierNum, Nom_fihier, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared, -1)
+            FileClose(fichierNum)
             Dim tempfile As New FileInfo(Nom_fihier)
             Dim NB_img As Long = tempfile.Length
         Catch ex As Exception
@@ -69,6 +70,7 @@ Partial Public Class X_2D
 
         If index_header >= 5000 Then
             MsgBox("The header is larger than 5000 bytes")
+            Exit Sub
         Else
             ' The four marker bytes are skipped, so data start four bytes after the header.
             debut_data = index_header + 4
@@ -148,6 +150,17 @@ Partial Public Class X_2D
         If TabResult(k) = 128 Then
             If k + 2 < TabResult.Length Then
                 newcolor = TabResult(k + 1) + TabResult(k + 2) * 256.0F
+                If newcolor = 32768 Then
+                    If k + 6 < TabResult.Length Then
+                        newcolor = TabResult(k + 3) + TabResult(k + 4) * 256.0F + TabResult(k + 5) * 256.0F * 256.0F + TabResult(k + 6) * 256.0F * 256.0F * 256.0F
+                        If newcolor > 2147483647 Then newcolor = newcolor - 4294967296
+                    Else
+                        newcolor = 0
+                    End If
+                    k = k + 4
+                ElseIf newcolor > 32767 Then
+                    newcolor = newcolor - 65536
+                End If
                 Le_Cliche_Courant.Intensite_CCD(0) = newcolor
             End If
             k = k + 3
