@@ -56,7 +56,11 @@ Partial Public Class X_2D
         Dim Fichier_xrdml As FileStream = New FileStream(Nom_Fichier, FileMode.Open, FileAccess.Read)
 
         ' Data file read first, mainly for header and needed for binary file
-        xmlDoc.Load(Fichier_xrdml)
+        Try
+            xmlDoc.Load(Fichier_xrdml)
+        Finally
+            Fichier_xrdml.Close()
+        End Try
 
 
         ' header elements on sample are needed
@@ -187,23 +191,23 @@ Partial Public Class X_2D
             For Each xn In xnList(i).ChildNodes
                 Select Case xn.Name
                     Case "kAlpha1"  '1.5405600
-                        ' These string-to-number conversions are implicit and follow the current
-                        ' culture's decimal separator.
-                        Xray_Tube.Long_Onde_Ka1 = xn.InnerText
+                        ' These string-to-number conversions use Val, which always reads a dot as
+                        ' the decimal separator.
+                        Xray_Tube.Long_Onde_Ka1 = Val(xn.InnerText)
 
                     Case "kAlpha2"  '1.5444300
-                        Xray_Tube.Long_Onde_Ka2 = xn.InnerText
+                        Xray_Tube.Long_Onde_Ka2 = Val(xn.InnerText)
 
                     Case "kBeta" '1.3925700
-                        Xray_Tube.Long_Onde_Kb = xn.InnerText
+                        Xray_Tube.Long_Onde_Kb = Val(xn.InnerText)
 
                     Case "ratioKAlpha2KAlpha1" '$0.5
-                        Xray_Tube.Ratio_Long_Onde = xn.InnerText
+                        Xray_Tube.Ratio_Long_Onde = Val(xn.InnerText)
 
                 End Select
             Next
             ''??Last
-            Select Case used_Wavelength
+            Select Case Xray_Tube.used_Wavelength
                 Case "K-Alpha"  '1.5405600
                     ' This is the intensity-weighted mean of K-alpha 1 and K-alpha 2. Example:
                     ' (1.54056 + 1.54443 * 0.5) / 1.5 ≈ 1.54185.
@@ -521,13 +525,13 @@ Partial Public Class X_2D
                                         manip(j).Pas_Regulier = True
 
 
-                                        manip(j).Pas2theta = (manip(j).Deux_theta_Fin - manip(j).Deux_theta_Ini) / data.Length
+                                        manip(j).Pas2theta = (manip(j).Deux_theta_Fin - manip(j).Deux_theta_Ini) / (data.Length - 1)
 
                                         ReDim manip(j).Deux_theta(0 To manip(j).Nb_Donnees_lu - 1)
                                         For ii As Long = 0 To manip(j).Nb_Donnees_lu - 1
                                             ' Each angle is rebuilt as start + index * step.
-                                            ' Example: start 10, step 0.1987, index 150 gives
-                                            ' about 39.80.
+                                            ' Example: start 10, step 0.2, index 150 gives
+                                            ' 40.
                                             manip(j).Deux_theta(ii) = manip(j).Deux_theta_Ini + ii * manip(j).Pas2theta
                                         Next
 
@@ -551,7 +555,7 @@ Partial Public Class X_2D
                                     ' A counts element always rebuilds the angle grid from
                                     ' startPosition and endPosition, so both must be read before
                                     ' counts in the same dataPoints.
-                                    manip(j).Pas2theta = (manip(j).Deux_theta_Fin - manip(j).Deux_theta_Ini) / data.Length
+                                    manip(j).Pas2theta = (manip(j).Deux_theta_Fin - manip(j).Deux_theta_Ini) / (data.Length - 1)
                                     For ii As Long = 0 To manip(j).Nb_Donnees_lu - 1
                                         manip(j).X_intensTOUT(ii) = data(ii)
                                         manip(j).Deux_theta(ii) = manip(j).Deux_theta_Ini + ii * manip(j).Pas2theta
@@ -592,13 +596,13 @@ Partial Public Class X_2D
                 .Echantillon(5) = "e"
 
                 .largColl = largColl
-                .kV = kV
-                .mA = mA
+                .kV = Xray_Tube.Xray_GV
+                .mA = Xray_Tube.Xray_GC
 
-                .Long_Onde_Moy = lambda
-                .Long_Onde_Ka1 = lambda_a_1
-                .Long_Onde_Ka2 = lambda_a_2
-                .Long_Onde_Kb = lambda_b
+                .Long_Onde_Moy = If(Xray_Tube.Long_Onde_Moy <> 0, Xray_Tube.Long_Onde_Moy, lambda)
+                .Long_Onde_Ka1 = Xray_Tube.Long_Onde_Ka1
+                .Long_Onde_Ka2 = Xray_Tube.Long_Onde_Ka2
+                .Long_Onde_Kb = Xray_Tube.Long_Onde_Kb
                 ' The tube and unit arrays have four elements, so the targets must hold at least
                 ' four.
                 For col As Integer = 0 To 3
@@ -607,7 +611,7 @@ Partial Public Class X_2D
                 For col As Integer = 0 To 3
                     .Unite_Long_Onde(col) = Unite_long_onde(col)
                 Next
-                .Ratio_Long_Onde = ratio_lambda
+                .Ratio_Long_Onde = Xray_Tube.Ratio_Long_Onde
 
             End With
             'Fin des parametres necessaires pour les autres fonctions
