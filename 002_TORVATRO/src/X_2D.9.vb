@@ -296,7 +296,7 @@ Partial Public Class X_2D
         i_Y_centre1 = Int(Y_centre1 + Y_centre_px)
         Num_pix_tt = i_X_centre + i_Y_centre1 * Nb_x_bin
 
-        If (i_X_centre >= 0) And (i_Y_centre1 >= 0) And (i_X_centre < Nb_x_bin) And (i_Y_centre1 < Nb_y_bin) Then
+        If (i_X_centre >= 0) And (i_Y_centre1 >= 0) And (i_X_centre < Nb_x_bin) And (i_Y_centre1 < Nb_y_bin - 1) Then
             If Le_Cliche_Courant.Intensite(Num_pix_tt) >= Intens_seuil Then
                 ' The gamma step is a quarter of the gamma change between this pixel and the pixel
                 ' one row below, and never less than 0.1°. This gives about four samples per
@@ -698,10 +698,10 @@ Partial Public Class X_2D
                             ' always sum to 1. For example, X_CENTRE = 10.25 gives 0.25 and 0.75.
                             ' Each sample therefore adds 1 to the count and the average stays in
                             ' intensity units.
-                            frac_x1 = (X_CENTRE - X_bin1)
-                            frac_x2 = (X_bin2 - X_CENTRE)
-                            frac_y1 = (Y_CENTRE - Y_bin1)
-                            frac_y2 = (Y_bin2 - Y_CENTRE)
+                            frac_x1 = (X_bin2 - X_CENTRE)
+                            frac_x2 = (X_CENTRE - X_bin1)
+                            frac_y1 = (Y_bin2 - Y_CENTRE)
+                            frac_y2 = (Y_CENTRE - Y_bin1)
 
                             X_to_plot(i_tt) = X_to_plot(i_tt) + .Intensite(Num_pix_tt) * frac_x1 * frac_y1 + _
                             .Intensite(Num_pix_tt + 1) * frac_x2 * frac_y1 + _
