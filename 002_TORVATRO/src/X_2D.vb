@@ -133,7 +133,7 @@ Partial Public Class X_2D
         ' bytes still unread. With LOF = 100 and Seek = 91, 10 bytes remain: a count of 10 passes
         ' and 11 throws. Each element takes at least one byte, so for wider elements this is only
         ' a loose upper bound.
-        If Nb > LOF(Num_Fichier) - Seek(Num_Fichier) + 1 Then
+        If Nb < 0 OrElse Nb > LOF(Num_Fichier) - Seek(Num_Fichier) + 1 Then
             Throw New InvalidDataException("Element count exceeds the remaining file length : " & Nb.ToString)
         End If
         Return Nb
@@ -206,9 +206,9 @@ Partial Public Class X_2D
             FileGet(Num_Fichier, Nb_Phases)                    ' Lecture de Nb_Phases
             FileGet(Num_Fichier, Phase_Courante)              'relecture de la phase courante necessaire
             Nb_Phases = Nombre_Lu(Num_Fichier, Nb_Phases)
-            ' With zero phases, Les_Phases is not cleared and keeps the phases it already held.
+            ' Les_Phases is always cleared, so with zero phases it ends up empty.
+            Les_Phases.Clear()
             If Nb_Phases > 0 Then
-                Les_Phases.Clear()
                 For k As Integer = 0 To Nb_Phases - 1
                     Dim la_phase As New Structure_Phase
                     la_phase.Read(Num_Fichier)
@@ -266,12 +266,14 @@ Partial Public Class X_2D
                 FileGet(Num_Fichier, Nb)
                 Nb = Nombre_Lu(Num_Fichier, Nb)
                 ' A count of 0 is what the writer stores when Flood_Fill_Values is Nothing. The
-                ' array is then not redimensioned and keeps its previous contents.
+                ' array is then set back to Nothing.
                 If Nb > 0 Then
                     ReDim .Flood_Fill_Values(Nb - 1)
                     ' The array is sized to the stored count first, so the single FileGet reads
                     ' exactly that many values.
                     FileGet(Num_Fichier, .Flood_Fill_Values)
+                Else
+                    .Flood_Fill_Values = Nothing
                 End If
             End With
 
