@@ -217,7 +217,8 @@ Public Class X_2D_Corrections
                 End With
             End If
 
-            ' Here pixel (column i, row j) lands at row i, column j of an image Nb_Pixel_Y wide.
+            ' Here pixel (column i, row j) lands at row Nb_Pixel_X - 1 - i, column j of an image
+            ' Nb_Pixel_Y wide.
             If Rotation_Angle = 270.0 Then
                 With Lo_X_2D.Le_Cliche_Courant
 
@@ -227,7 +228,7 @@ Public Class X_2D_Corrections
                         i = Int(k Mod .Nb_Pixel_X)
                         j = Int(k / .Nb_Pixel_X)
 
-                        buffer(i * .Nb_Pixel_Y + j) = .Intensite_CCD(k)
+                        buffer((.Nb_Pixel_X - i - 1) * .Nb_Pixel_Y + j) = .Intensite_CCD(k)
 
 
                     Next
@@ -314,20 +315,20 @@ Public Class X_2D_Corrections
             Case 1
                 With Lo_X_2D.Le_Cliche_Courant
                     buffer = .Intensite_CCD.Clone
-                    ReDim Temp1((OutLayers_Value * 2 + 1) * (OutLayers_Value * 2 + 1) - 1)
+                    ReDim Temp1((OutLayers_Value * 2 + 1) * (OutLayers_Value * 2 + 1) - 2)
                     For n = OutLayers_Value To .Nb_Pixel_Y - OutLayers_Value - 1
                         For m = OutLayers_Value To .Nb_Pixel_X - OutLayers_Value - 1
                             Nel_Val = -1
                             For l = -OutLayers_Value To OutLayers_Value
                                 For k = -OutLayers_Value To OutLayers_Value
-                                    If k = 0 And k = 0 Then Continue For
+                                    If l = 0 And k = 0 Then Continue For
                                     Nel_Val += 1
                                     Temp1(Nel_Val) = .Intensite_CCD(m + k + (n + l) * .Nb_Pixel_X)
                                 Next
                             Next
                             Array.Sort(Temp1)
 
-                            grad = (Temp1(OutLayers_Value * OutLayers_Value * 2) + Temp1(OutLayers_Value * OutLayers_Value * 2 + 1)) / 2
+                            grad = (Temp1(OutLayers_Value * OutLayers_Value * 2 + OutLayers_Value * 2 - 1) + Temp1(OutLayers_Value * OutLayers_Value * 2 + OutLayers_Value * 2)) / 2
                             If Math.Abs(grad - .Intensite_CCD(m + n * .Nb_Pixel_X)) > OutLayers_Threshold Then
                                 buffer(m + n * .Nb_Pixel_X) = grad
                             End If
@@ -424,8 +425,8 @@ Public Class X_2D_Corrections
                     Lo_X_2D.le_Detecteur.Pixel_Size_Y_mm_bin = Lo_X_2D.le_Detecteur.pixel_size_Y_mm * n
                 Case 3
 
-                    .Nb_Pixel_X_bin = CInt(.Nb_Pixel_X / n)
-                    .Nb_Pixel_Y_bin = CInt(.Nb_Pixel_Y / n)
+                    .Nb_Pixel_X_bin = .Nb_Pixel_X \ n
+                    .Nb_Pixel_Y_bin = .Nb_Pixel_Y \ n
                     ReDim .Intensite_Bin(.Nb_Pixel_X_bin * .Nb_Pixel_Y_bin - 1)
                     ReDim .Intensite(.Nb_Pixel_X_bin * .Nb_Pixel_Y_bin - 1)
 
@@ -552,6 +553,7 @@ Public Class X_2D_Corrections
 
         Select Case taille
             Case 0, 1
+                taille = 1
                 Larg_Ft = Largeur
                 Haut_Ft = Hauteur
                 ReDim Img_Stretch(Larg_Ft * Larg_Ft - 1)
@@ -561,15 +563,15 @@ Public Class X_2D_Corrections
                 Larg_Ft = Int(Largeur / 2)
                 Haut_Ft = Int(Hauteur / 2)
                 ReDim Img_Stretch(Larg_Ft * Larg_Ft - 1)
-                ReDim Img_Courante(Larg_Ft * Larg_Ft - 1)
+                ReDim Img_Courante(Larg_Ft * Haut_Ft - 1)
                 With Lo_X_2D.Le_Cliche_Courant
                     X2 = -1
-                    For X = 0 To .Nb_Pixel_X - 3 Step 2
+                    For X = 0 To .Nb_Pixel_X_bin - 3 Step 2
                         X2 += 1
                         Y2 = -1
-                        For Y = 0 To .Nb_Pixel_Y - 3 Step 2
+                        For Y = 0 To .Nb_Pixel_Y_bin - 3 Step 2
                             Y2 += 1
-                            Val = .Intensite_Bin(X + Y * .Nb_Pixel_X) + .Intensite_Bin(X + 1 + Y * .Nb_Pixel_X) + .Intensite_Bin(X + (Y + 1) * .Nb_Pixel_X) + .Intensite_Bin(X + 1 + (Y + 1) * .Nb_Pixel_X)
+                            Val = .Intensite_Bin(X + Y * .Nb_Pixel_X_bin) + .Intensite_Bin(X + 1 + Y * .Nb_Pixel_X_bin) + .Intensite_Bin(X + (Y + 1) * .Nb_Pixel_X_bin) + .Intensite_Bin(X + 1 + (Y + 1) * .Nb_Pixel_X_bin)
                             Img_Courante(X2 + Y2 * Larg_Ft) = Val / 4
                         Next
                     Next
@@ -585,22 +587,22 @@ Public Class X_2D_Corrections
                 With Lo_X_2D.Le_Cliche_Courant
                     Pos_St = -1
                     Y2 = -1
-                    For Y = 0 To .Nb_Pixel_Y - taille - 1 Step taille
+                    For Y = 0 To .Nb_Pixel_Y_bin - taille Step taille
 
                         Y2 += 1
                         X2 = -1
-                        For X = 0 To .Nb_Pixel_X - taille - 1 Step taille
+                        For X = 0 To .Nb_Pixel_X_bin - taille Step taille
 
                             X2 += 1
                             Pos_St += 1
 
                             Val = 0
-                            Pos_Ft = X + Y * .Nb_Pixel_X
+                            Pos_Ft = X + Y * .Nb_Pixel_X_bin
 
                             For l = 0 To taille - 1
                                 For p = 0 To taille - 1
 
-                                    Val += .Intensite_CCD(Pos_Ft + p + l * .Nb_Pixel_X)
+                                    Val += .Intensite_Bin(Pos_Ft + p + l * .Nb_Pixel_X_bin)
                                 Next
                             Next
                             Val /= taille
@@ -645,11 +647,11 @@ Public Class X_2D_Corrections
         If taille = 2 Then
             Val_Max = taille
             Val_Min = taille
-            For Y = 0 To Largeur * taille - taille - 1
+            For Y = 0 To Larg_Ft * taille - taille - 1
                 Y2 = Int(Y / taille)
                 X2 = Y Mod taille
                 Val_x = X2
-                For X = 0 To Hauteur * taille - taille - 1
+                For X = 0 To Haut_Ft * taille - taille - 1
                     Pos_St = Int(X / taille)
                     Pos_Ft = X Mod taille
                     Val_y = Pos_Ft
