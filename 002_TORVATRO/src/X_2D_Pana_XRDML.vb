@@ -331,7 +331,11 @@ Public Class X_2D_Pana_XRDML
         ' file is opened for reading only.
         Dim reader As New IO.FileStream(Nom_Fichier, IO.FileMode.Open, IO.FileAccess.Read)
 
-        doc.Load(reader)
+        Try
+            doc.Load(reader)
+        Finally
+            reader.Close()
+        End Try
         'Read the header
         '__________
 
@@ -607,7 +611,7 @@ Public Class X_2D_Pana_XRDML
                             Select Case Nchild.Name
                                 Case "crystal"
 
-                                    incidentBeamPath.monochromator.name = Nchild.InnerText
+                                    incidentBeamPath.monochromator.crystal.name = Nchild.InnerText
 
                                 Case "numberOfReflections"
                                     incidentBeamPath.monochromator.numberOfReflections = Nchild.InnerText
@@ -841,7 +845,7 @@ Public Class X_2D_Pana_XRDML
                             Select Case Nchild.Name
                                 Case "crystal"
 
-                                    diffractedBeamPath.monochromator.name = Nchild.InnerText
+                                    diffractedBeamPath.monochromator.crystal.name = Nchild.InnerText
 
                                 Case "numberOfReflections"
                                     diffractedBeamPath.monochromator.numberOfReflections = Nchild.InnerText
@@ -902,9 +906,9 @@ Public Class X_2D_Pana_XRDML
                                     For Each ee In Nchild
                                         Select Case ee.Name
                                             Case "lowerLevel"
-                                                diffractedBeamPath.Detector.lowerLevel = ee.Value
+                                                diffractedBeamPath.Detector.lowerLevel = ee.InnerText
                                             Case "upperLevel"
-                                                diffractedBeamPath.Detector.upperLevel = ee.Value
+                                                diffractedBeamPath.Detector.upperLevel = ee.InnerText
                                         End Select
                                     Next
 
@@ -1022,6 +1026,7 @@ Public Class X_2D_Pana_XRDML
 
                     Case "scanAxis"
                         Un_Scan.scanAxis = att.Value
+                        If i = 0 Then Me.ScanAxis = att.Value
                     Case "mode"
                         Un_Scan.mode = att.Value
 
@@ -1192,7 +1197,11 @@ Public Class X_2D_Pana_XRDML
                                                     ' Clone gives val_X its own array, so rewriting
                                                     ' val_X.Liste to match the intensities leaves
                                                     ' DTheta.Liste unchanged.
-                                                    Un_Scan.val_X.Liste = Un_Scan.DTheta.Liste.Clone
+                                                    If Un_Scan.DTheta.Liste IsNot Nothing Then
+                                                        Un_Scan.val_X.Liste = Un_Scan.DTheta.Liste.Clone
+                                                    Else
+                                                        ReDim Un_Scan.val_X.Liste(-1)
+                                                    End If
                                                 End If
                                                 If Next_One And ok_position Then Un_Scan.Pas_regulier = True
 
@@ -1231,7 +1240,7 @@ Public Class X_2D_Pana_XRDML
                                                     Un_Scan.val_X.Pas = Un_Scan.Omega.Pas
                                                     Un_Scan.val_X.StartPosition = Un_Scan.Omega.StartPosition
                                                     Un_Scan.val_X.EndPosition = Un_Scan.Omega.EndPosition
-                                                    Un_Scan.val_X.Liste = Un_Scan.Omega.Liste.Clone
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.Omega.Liste Is Nothing, New Single() {}, Un_Scan.Omega.Liste.Clone)
                                                 End If
                                             Case "Phi"
                                                 For Each ee In text.ChildNodes
@@ -1264,7 +1273,7 @@ Public Class X_2D_Pana_XRDML
                                                     Un_Scan.val_X.Pas = Un_Scan.Phi.Pas
                                                     Un_Scan.val_X.StartPosition = Un_Scan.Phi.StartPosition
                                                     Un_Scan.val_X.EndPosition = Un_Scan.Phi.EndPosition
-                                                    Un_Scan.val_X.Liste = Un_Scan.Phi.Liste.Clone
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.Phi.Liste Is Nothing, New Single() {}, Un_Scan.Phi.Liste.Clone)
                                                 End If
                                             ' Chi and Psi positions are kept in the same Chi
                                             ' field.
@@ -1300,7 +1309,7 @@ Public Class X_2D_Pana_XRDML
                                                     Un_Scan.val_X.Pas = Un_Scan.Chi.Pas
                                                     Un_Scan.val_X.StartPosition = Un_Scan.Chi.StartPosition
                                                     Un_Scan.val_X.EndPosition = Un_Scan.Chi.EndPosition
-                                                    Un_Scan.val_X.Liste = Un_Scan.Chi.Liste.Clone
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.Chi.Liste Is Nothing, New Single() {}, Un_Scan.Chi.Liste.Clone)
                                                 End If
                                             Case "Gamma"
                                                 For Each ee In text.ChildNodes
@@ -1335,7 +1344,7 @@ Public Class X_2D_Pana_XRDML
                                                     Un_Scan.val_X.Pas = Un_Scan.Gamma.Pas
                                                     Un_Scan.val_X.StartPosition = Un_Scan.Gamma.StartPosition
                                                     Un_Scan.val_X.EndPosition = Un_Scan.Gamma.EndPosition
-                                                    Un_Scan.val_X.Liste = Un_Scan.Gamma.Liste.Clone
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.Gamma.Liste Is Nothing, New Single() {}, Un_Scan.Gamma.Liste.Clone)
                                                 End If
 
 
@@ -1370,7 +1379,7 @@ Public Class X_2D_Pana_XRDML
                                                     Un_Scan.val_X.Pas = Un_Scan.X.Pas
                                                     Un_Scan.val_X.StartPosition = Un_Scan.X.StartPosition
                                                     Un_Scan.val_X.EndPosition = Un_Scan.X.EndPosition
-                                                    Un_Scan.val_X.Liste = Un_Scan.X.Liste.Clone
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.X.Liste Is Nothing, New Single() {}, Un_Scan.X.Liste.Clone)
                                                 End If
                                             Case "Y"
                                                 For Each ee In text.ChildNodes
@@ -1404,7 +1413,7 @@ Public Class X_2D_Pana_XRDML
                                                     Un_Scan.val_X.Pas = Un_Scan.Y.Pas
                                                     Un_Scan.val_X.StartPosition = Un_Scan.Y.StartPosition
                                                     Un_Scan.val_X.EndPosition = Un_Scan.Y.EndPosition
-                                                    Un_Scan.val_X.Liste = Un_Scan.Y.Liste.Clone
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.Y.Liste Is Nothing, New Single() {}, Un_Scan.Y.Liste.Clone)
                                                 End If
 
                                             Case "Z"
@@ -1440,7 +1449,7 @@ Public Class X_2D_Pana_XRDML
                                                     Un_Scan.val_X.Pas = Un_Scan.Z.Pas
                                                     Un_Scan.val_X.StartPosition = Un_Scan.Z.StartPosition
                                                     Un_Scan.val_X.EndPosition = Un_Scan.Z.EndPosition
-                                                    Un_Scan.val_X.Liste = Un_Scan.Z.Liste.Clone
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.Z.Liste Is Nothing, New Single() {}, Un_Scan.Z.Liste.Clone)
                                                 End If
                                         End Select
                                     Next
@@ -1472,7 +1481,8 @@ Public Class X_2D_Pana_XRDML
                                     ' regularly stepped.
                                     If Not (Un_Scan.val_X.Liste.Length = Un_Scan.Nb_data) Then
                                         Un_Scan.Pas_regulier = True
-                                        Un_Scan.Pas_X = (Un_Scan.val_X.EndPosition - Un_Scan.val_X.StartPosition) / liste_str.Length
+                                        Un_Scan.Pas_X = (Un_Scan.val_X.EndPosition - Un_Scan.val_X.StartPosition) / Math.Max(liste_str.Length - 1, 1)
+                                        ReDim Un_Scan.val_X.Liste(Un_Scan.Nb_data - 1)
                                         For j = 0 To Un_Scan.Nb_data - 1
                                             Un_Scan.val_X.Liste(j) = Un_Scan.val_X.StartPosition + j * Un_Scan.Pas_X
                                         Next
@@ -1490,7 +1500,8 @@ Public Class X_2D_Pana_XRDML
 
                                     If Not (Un_Scan.val_X.Liste.Length = Un_Scan.Nb_data) Then
                                         Un_Scan.Pas_regulier = True
-                                        Un_Scan.Pas_X = (Un_Scan.val_X.EndPosition - Un_Scan.val_X.StartPosition) / liste_str.Length
+                                        Un_Scan.Pas_X = (Un_Scan.val_X.EndPosition - Un_Scan.val_X.StartPosition) / Math.Max(liste_str.Length - 1, 1)
+                                        ReDim Un_Scan.val_X.Liste(Un_Scan.Nb_data - 1)
                                         For j = 0 To Un_Scan.Nb_data - 1
                                             Un_Scan.val_X.Liste(j) = Un_Scan.val_X.StartPosition + j * Un_Scan.Pas_X
                                         Next
