@@ -44,7 +44,8 @@ Partial Class Colorbars
     End Sub
 
     Private Sub btn_color1_Click(sender As Object, e As EventArgs) Handles btn_color1.Click
-        ColorDialog_colorbars.ShowDialog()
+        ColorDialog_colorbars.Color = btn_color1.BackColor
+        If ColorDialog_colorbars.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         btn_color1.BackColor = ColorDialog_colorbars.Color
         ' Picking either colour makes the custom two-colour scale the current choice before the
         ' previews are redrawn.
@@ -54,7 +55,8 @@ Partial Class Colorbars
     End Sub
 
     Private Sub btn_color2_Click(sender As Object, e As EventArgs) Handles btn_color2.Click
-        ColorDialog_colorbars.ShowDialog()
+        ColorDialog_colorbars.Color = btn_color2.BackColor
+        If ColorDialog_colorbars.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         btn_color2.BackColor = ColorDialog_colorbars.Color
         actualise_choice("PB_colorbar_CUSTOM")
         actualise_colorbars()
@@ -64,7 +66,7 @@ Partial Class Colorbars
         ' The dialog starts on the current colour, so closing it without a new pick leaves the
         ' button colour unchanged.
         ColorDialog_colorbars.Color = btn_monochrome.BackColor
-        ColorDialog_colorbars.ShowDialog()
+        If ColorDialog_colorbars.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
         btn_monochrome.BackColor = ColorDialog_colorbars.Color
         actualise_choice("PB_colorbar_MONOCHROME")
     End Sub
