@@ -153,7 +153,7 @@ Public Class gnddcl
 
                             angv2 = EULER1D(lo_EBSD.Phi1(i + 1, j), lo_EBSD.Phi0(i + 1, j), lo_EBSD.Phi2(i + 1, j))
                             Ok = True
-                            max_posit = lo_EBSD.LesMatSyms(0).Rows.Count
+                            max_posit = lo_EBSD.LesMatSyms(lo_EBSD.Phase(i, j) - 1).Rows.Count
                             angles_voisin = DesoFromMatandAXes2(angv1, angv2, tabsym1, tabsym2, tabsym3, tabsym4, tabsym5, tabsym6, tabsym7, tabsym8, tabsym9, max_posit, Ok)
 
                             tthetaD(i, j) = angles_voisin.deso
@@ -209,7 +209,7 @@ Public Class gnddcl
 
                             angv2 = EULER1D(lo_EBSD.Phi1(i, j + 1), lo_EBSD.Phi0(i, j + 1), lo_EBSD.Phi2(i, j + 1))
                             Ok = True
-                            max_posit = lo_EBSD.LesMatSyms(0).Rows.Count
+                            max_posit = lo_EBSD.LesMatSyms(lo_EBSD.Phase(i, j) - 1).Rows.Count
                             angles_voisin = DesoFromMatandAXes2(angv1, angv2, tabsym1, tabsym2, tabsym3, tabsym4, tabsym5, tabsym6, tabsym7, tabsym8, tabsym9, max_posit, Ok)
 
                             tthetaB(i, j) = angles_voisin.deso
@@ -341,7 +341,7 @@ Public Class gnddcl
             gnd23(i) = gnd23(i) * lo_EBSD.stepX / gndstep
             ' gnd33 is rebuilt from the already scaled 11 and 22 terms instead of being multiplied
             ' by the step ratio itself.
-            gnd33(i) = -gnd11(i) - gnd22(i)
+            gnd33(i) = gnd11(i) + gnd22(i)
             gnd11_22(i) = gnd11(i) - gnd22(i)
             normgnd(i) = Math.Sqrt(gnd11(i) * gnd11(i) + gnd22(i) * gnd22(i) + gnd12(i) * gnd12(i) + gnd23(i) * gnd23(i) + gnd21(i) * gnd21(i) + gnd13(i) * gnd13(i) + gnd33(i) * gnd33(i))
 
@@ -378,6 +378,7 @@ Public Class gnddcl
                 gnd22(i) = gnd22(i) / (EBSD_Interface.NUD_Burgers_vector.Value * 0.0000000001) / 0.000001
                 gnd23(i) = gnd23(i) / (EBSD_Interface.NUD_Burgers_vector.Value * 0.0000000001) / 0.000001
                 gnd33(i) = gnd33(i) / (EBSD_Interface.NUD_Burgers_vector.Value * 0.0000000001) / 0.000001
+                gnd11_22(i) = gnd11(i) - gnd22(i)
                 normgnd(i) = normgnd(i) / (EBSD_Interface.NUD_Burgers_vector.Value * 0.0000000001) / 0.000001
                 totalgnd(i) = totalgnd(i) / (EBSD_Interface.NUD_Burgers_vector.Value * 0.0000000001) / 0.000001
                 Dim ipix As Integer = (i Mod lo_EBSD.NbpixX)
@@ -648,6 +649,8 @@ Public Class gnddcl
             GND21Min_p(k) = 50000000.0
             GND23Min_p(k) = 50000000.0
             GND33Min_p(k) = 50000000.0
+            normGNDMin_p(k) = 50000000.0
+            totalGNDMin_p(k) = 50000000.0
             '------------------------------------------------------------------------------------------------------------------------------------------------------------------
 
             GND11Max_p(k) = -50000000.0
@@ -664,6 +667,7 @@ Public Class gnddcl
             GND23Max_p(k) = -50000000.0
             GND33Max_p(k) = -50000000.0
             For index4 = 0 To lo_EBSD.nbpix - 1
+                If lo_EBSD.Phase(index4 Mod lo_EBSD.NbpixX, index4 \ lo_EBSD.NbpixX) <> k Then Continue For
                 Dim valtemp As Single
                 Dim valtemp2 As Single
 
@@ -839,7 +843,7 @@ Public Class gnddcl
         For i = 0 To lo_EBSD.NbpixX - 1
             For j = 0 To lo_EBSD.NbpixY - 1
 
-                index3 += 1
+                index3 = j * lo_EBSD.NbpixX + i
                 If lo_EBSD.Phase(i, j) > 0 Then
                     indicepoints += 1
                     avDCL13_carto = avDCL13_carto + dcl13(index3)
@@ -873,7 +877,7 @@ Public Class gnddcl
             EBSD_Interface.TB_stepZ.BackColor = Color.FromArgb(255, 151, 192, 62)
         End If
 
-        Dim stepz As Single = Val(EBSD_Interface.TB_stepZ.Text)
+        Dim stepz As Single = CSng(EBSD_Interface.TB_stepZ.Text)
         ReDim array2(lo_EBSD.NbpixX * lo_EBSD.NbpixY - 1)
 
         ttheta3DD = Nothing
@@ -1126,25 +1130,25 @@ Public Class gnddcl
                 For j = 0 To lo_EBSD.NbpixY - 2
                     index4 = j * lo_EBSD.NbpixX + i
                     ' Un autre calcul
-                    ddgnd11dx(index4) = gnd11(index4 + 1) - gnd11(index4) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
-                    ddgnd12dx(index4) = gnd12(index4 + 1) - gnd12(index4) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
-                    ddgnd13dx(index4) = gnd13(index4 + 1) - gnd13(index4) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
-                    ddgnd11dy(index4) = gnd11(index4 + 1) - gnd11(index4) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
-                    ddgnd12dy(index4) = gnd12(index4 + 1) - gnd12(index4) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
-                    ddgnd13dy(index4) = gnd13(index4 + 1) - gnd13(index4) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
-                    ddgnd11dz(index4) = gnd11(index4 + 1) - gnd11(index4) / stepz * stepz / rdx
-                    ddgnd12dz(index4) = gnd12(index4 + 1) - gnd12(index4) / stepz * stepz / rdx
-                    ddgnd13dz(index4) = gnd13(index4 + 1) - gnd13(index4) / stepz * stepz / rdx
+                    ddgnd11dx(index4) = (gnd11(index4 + 1) - gnd11(index4)) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
+                    ddgnd12dx(index4) = (gnd12(index4 + 1) - gnd12(index4)) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
+                    ddgnd13dx(index4) = (gnd13(index4 + 1) - gnd13(index4)) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
+                    ddgnd11dy(index4) = (gnd11(index4 + lo_EBSD.NbpixX) - gnd11(index4)) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
+                    ddgnd12dy(index4) = (gnd12(index4 + lo_EBSD.NbpixX) - gnd12(index4)) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
+                    ddgnd13dy(index4) = (gnd13(index4 + lo_EBSD.NbpixX) - gnd13(index4)) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
+                    ddgnd11dz(index4) = (gnd11(index4 + 1) - gnd11(index4)) / stepz * stepz / rdx
+                    ddgnd12dz(index4) = (gnd12(index4 + 1) - gnd12(index4)) / stepz * stepz / rdx
+                    ddgnd13dz(index4) = (gnd13(index4 + 1) - gnd13(index4)) / stepz * stepz / rdx
 
-                    ddgnd21dx(index4) = gnd21(index4 + lo_EBSD.NbpixX) - gnd21(index4) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
-                    ddgnd22dx(index4) = gnd22(index4 + lo_EBSD.NbpixX) - gnd22(index4) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
-                    ddgnd23dx(index4) = gnd23(index4 + lo_EBSD.NbpixX) - gnd23(index4) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
-                    ddgnd21dy(index4) = gnd21(index4 + lo_EBSD.NbpixX) - gnd21(index4) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
-                    ddgnd22dy(index4) = gnd22(index4 + lo_EBSD.NbpixX) - gnd22(index4) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
-                    ddgnd23dy(index4) = gnd23(index4 + lo_EBSD.NbpixX) - gnd23(index4) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
-                    ddgnd21dz(index4) = gnd21(index4 + lo_EBSD.NbpixX) - gnd21(index4) / stepz * stepz / rdx
-                    ddgnd22dz(index4) = gnd22(index4 + lo_EBSD.NbpixX) - gnd22(index4) / stepz * stepz / rdx
-                    ddgnd23dz(index4) = gnd23(index4 + lo_EBSD.NbpixX) - gnd23(index4) / stepz * stepz / rdx
+                    ddgnd21dx(index4) = (gnd21(index4 + 1) - gnd21(index4)) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
+                    ddgnd22dx(index4) = (gnd22(index4 + 1) - gnd22(index4)) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
+                    ddgnd23dx(index4) = (gnd23(index4 + 1) - gnd23(index4)) / lo_EBSD.stepX * lo_EBSD.stepX / rdx
+                    ddgnd21dy(index4) = (gnd21(index4 + lo_EBSD.NbpixX) - gnd21(index4)) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
+                    ddgnd22dy(index4) = (gnd22(index4 + lo_EBSD.NbpixX) - gnd22(index4)) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
+                    ddgnd23dy(index4) = (gnd23(index4 + lo_EBSD.NbpixX) - gnd23(index4)) / lo_EBSD.stepY * lo_EBSD.stepY / rdx
+                    ddgnd21dz(index4) = (gnd21(index4 + lo_EBSD.NbpixX) - gnd21(index4)) / stepz * stepz / rdx
+                    ddgnd22dz(index4) = (gnd22(index4 + lo_EBSD.NbpixX) - gnd22(index4)) / stepz * stepz / rdx
+                    ddgnd23dz(index4) = (gnd23(index4 + lo_EBSD.NbpixX) - gnd23(index4)) / stepz * stepz / rdx
 
                     ' The 3x terms use the pixel's own value only, with no further layer to
                     ' difference against.
