@@ -177,11 +177,9 @@ Public Sub graindetection3D()
                     If lo_E_3D.lepixEuler(nx, ny, nz).PH <> 0 Then
 
                         kz = nx + ny * lo_E_3D.NbpixX + nz * nbpix_plan
-                        ' np advances only when h is not 1. h is reset to 0 for each seed and set
+                        ' np advances for each seed. h is reset to 0 for each seed and set
                         ' to 1 once a scan reaches the last hx, hy pair.
-                        If h <> 1 Then
-                            np += 1
-                        End If
+                        np += 1
                         igrain3D(nx, ny, nz) = np
                         ' The per-grain arrays are indexed by grain number, so slot 0 stays
                         ' unused.
@@ -326,7 +324,7 @@ Public Sub graindetection3D()
                                         xi = 0.0
                                         yi = 0.0
                                         zi = 0.0
-                                        ReDim lo_E_3D.GrEul3D(np)
+                                        ReDim Preserve lo_E_3D.GrEul3D(np)
                                         ' The grain orientation is the Euler set of the seed
                                         ' voxel, not an average over the grain.
                                         lo_E_3D.GrEul3D(np) = lo_E_3D.lepixEuler(nx, ny, nz)
@@ -339,11 +337,12 @@ Public Sub graindetection3D()
                                     If DB = False Then
                                         ' This walks the ray toward x = 0, labelling consecutive
                                         ' unlabelled voxels while each step stays within
-                                        ' tolerance. It stops at the first labelled voxel or the
-                                        ' first boundary. ttheta3DX(i) holds the pair (i, i+1),
+                                        ' tolerance. It stops at the first labelled voxel, the
+                                        ' first voxel of another phase or the first boundary.
+                                        ' ttheta3DX(i) holds the pair (i, i+1),
                                         ' which is the step just crossed.
                                         For i = nx1 - 1 To 0 Step -1
-                                            If igrain3D(i, ny1, nz1) <> 0 Then Exit For
+                                            If igrain3D(i, ny1, nz1) <> 0 Or lo_E_3D.lepixEuler(i, ny1, nz1).PH <> lo_E_3D.lepixEuler(nx1, ny1, nz1).PH Then Exit For
                                             n = nz1 * nbpix_plan + ny1 * lo_E_3D.NbpixX + i
                                             ' A value equal to the tolerance passes here (<=), but
                                             ' on the first step it is blocked by the flags, which
@@ -375,7 +374,7 @@ Public Sub graindetection3D()
                                         ' This is the same ray toward the high-x edge. Here the
                                         ' pair just crossed is (i-1, i), hence the index i - 1.
                                         For i = nx1 + 1 To lo_E_3D.NbpixX - 1
-                                            If igrain3D(i, ny1, nz1) <> 0 Then Exit For
+                                            If igrain3D(i, ny1, nz1) <> 0 Or lo_E_3D.lepixEuler(i, ny1, nz1).PH <> lo_E_3D.lepixEuler(nx1, ny1, nz1).PH Then Exit For
 
                                             n = nz1 * nbpix_plan + ny1 * lo_E_3D.NbpixX + i
                                             If lo_E_3D.ttheta3DX(i - 1, ny1, nz1) <= idismin Then
@@ -403,7 +402,7 @@ Public Sub graindetection3D()
                                         ' ttheta3DY and ttheta3DZ indexed at the lower voxel of
                                         ' each pair.
                                         For j = ny1 - 1 To 0 Step -1
-                                            If igrain3D(nx1, j, nz1) <> 0 Then Exit For
+                                            If igrain3D(nx1, j, nz1) <> 0 Or lo_E_3D.lepixEuler(nx1, j, nz1).PH <> lo_E_3D.lepixEuler(nx1, ny1, nz1).PH Then Exit For
                                             n = nz1 * nbpix_plan + j * lo_E_3D.NbpixX + nx1
                                             If lo_E_3D.ttheta3DY(nx1, j, nz1) <= idismin Then
                                                 igrain3D(nx1, j, nz1) = igrain3D(nx1, ny1, nz1)
@@ -427,7 +426,7 @@ Public Sub graindetection3D()
                                     If DD = False Then
 
                                         For j = ny1 + 1 To lo_E_3D.NbpixY - 1
-                                            If igrain3D(nx1, j, nz1) <> 0 Then Exit For
+                                            If igrain3D(nx1, j, nz1) <> 0 Or lo_E_3D.lepixEuler(nx1, j, nz1).PH <> lo_E_3D.lepixEuler(nx1, ny1, nz1).PH Then Exit For
                                             n = nz1 * nbpix_plan + j * lo_E_3D.NbpixX + nx1
                                             If lo_E_3D.ttheta3DY(nx1, j - 1, nz1) <= idismin Then
                                                 igrain3D(nx1, j, nz1) = igrain3D(nx1, ny1, nz1)
@@ -451,7 +450,7 @@ Public Sub graindetection3D()
 
                                     If DHG = False Then
                                         For k = nz1 - 1 To 0 Step -1
-                                            If igrain3D(nx1, ny1, k) <> 0 Then Exit For
+                                            If igrain3D(nx1, ny1, k) <> 0 Or lo_E_3D.lepixEuler(nx1, ny1, k).PH <> lo_E_3D.lepixEuler(nx1, ny1, nz1).PH Then Exit For
                                             n = k * nbpix_plan + ny1 * lo_E_3D.NbpixX + nx1
                                             If lo_E_3D.ttheta3DZ(nx1, ny1, k) <= idismin Then
 
@@ -476,7 +475,7 @@ Public Sub graindetection3D()
 
                                     If DHD = False Then
                                         For k = nz1 + 1 To lo_E_3D.NbpixZ - 1
-                                            If igrain3D(nx1, ny1, k) <> 0 Then Exit For
+                                            If igrain3D(nx1, ny1, k) <> 0 Or lo_E_3D.lepixEuler(nx1, ny1, k).PH <> lo_E_3D.lepixEuler(nx1, ny1, nz1).PH Then Exit For
                                             n = k * nbpix_plan + ny1 * lo_E_3D.NbpixX + nx1
                                             If lo_E_3D.ttheta3DZ(nx1, ny1, k - 1) <= idismin Then
 
@@ -502,6 +501,13 @@ Public Sub graindetection3D()
                                 Next hz
                             Next hy
                         Next hx
+                        ' When every pass is used, the grain is closed here in the same way.
+                        XG3D(np) = xi / surface(np)
+                        YG3D(np) = yi / surface(np)
+                        ZG3D(np) = zi / surface(np)
+                        ReDim Preserve lo_E_3D.GrEul3D(np)
+                        lo_E_3D.GrEul3D(np) = lo_E_3D.lepixEuler(nx, ny, nz)
+                        PixGrain = Nothing
 
                     End If
                 End If
