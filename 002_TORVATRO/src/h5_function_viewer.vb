@@ -99,6 +99,7 @@ Module h5_function_viewer
             Exit Sub
         End If
 
+        Try
         Dim typeId As Long = HDF.PInvoke.H5D.get_type(datasetId)
         Dim spaceId As Long = HDF.PInvoke.H5D.get_space(datasetId)
 
@@ -187,35 +188,35 @@ Module h5_function_viewer
                     Select Case dataType
                         Case "FLOAT"
                             Dim data As Single() = hdf5_read_single_H5T_NATIVE_FLOAT_1Darray(fileId, datasetPath)
-                            first = data(0).ToString
+                            If data.Length > 0 Then first = data(0).ToString
                             For iii As Integer = 0 To data.Length - 1
                                 active_PGB(iii, data.Length - 1, 0, 0)
                                 dataTable.Rows.Add(data(iii))
                             Next
                         Case "DOUBLE"
                             Dim data As Double() = hdf5_read_double_H5T_NATIVE_DOUBLE_1Darray(fileId, datasetPath)
-                            first = data(0).ToString
+                            If data.Length > 0 Then first = data(0).ToString
                             For iii As Integer = 0 To data.Length - 1
                                 active_PGB(iii, data.Length - 1, 0, 0)
                                 dataTable.Rows.Add(data(iii))
                             Next
                         Case "INTEGER"
                             Dim data As Integer() = hdf5_read_integer_H5T_NATIVE_INT_1Darray(fileId, datasetPath)
-                            first = data(0).ToString
+                            If data.Length > 0 Then first = data(0).ToString
                             For iii As Integer = 0 To data.Length - 1
                                 active_PGB(iii, data.Length - 1, 0, 0)
                                 dataTable.Rows.Add(data(iii))
                             Next
                         Case "UINT8"
                             Dim data As Byte() = hdf5_read_bytes_H5T_NATIVE_UINT8_1Darray(fileId, datasetPath)
-                            first = data(0).ToString
+                            If data.Length > 0 Then first = data(0).ToString
                             For iii As Integer = 0 To data.Length - 1
                                 active_PGB(iii, data.Length - 1, 0, 0)
                                 dataTable.Rows.Add(data(iii))
                             Next
                         Case "INT64"
                             Dim data As Long() = hdf5_read_long_H5T_NATIVE_INT64_1Darray(fileId, datasetPath)
-                            first = data(0).ToString
+                            If data.Length > 0 Then first = data(0).ToString
                             For iii As Integer = 0 To data.Length - 1
                                 active_PGB(iii, data.Length - 1, 0, 0)
                                 dataTable.Rows.Add(data(iii))
@@ -224,7 +225,7 @@ Module h5_function_viewer
 
                         Case "STRING"
                             Dim data As String() = hdf5_read_string_H5T_STRING_1Darray(fileId, datasetPath)
-                            first = data(0).ToString
+                            If data.Length > 0 Then first = data(0).ToString
                             For iii As Integer = 0 To data.Length - 1
                                 active_PGB(iii, data.Length - 1, 0, 0)
                                 dataTable.Rows.Add(data(iii))
@@ -237,8 +238,8 @@ Module h5_function_viewer
                     ladatagrid.DataSource = dataTable
                     ladatagrid.ResumeLayout()
                     ladatagrid.Visible = True
-                    fin_PGB()
                 End If
+                fin_PGB()
                 ' The type shown is the HDF5 class name, so an int32 and a uint8 array both read
                 ' INTEGER. Size comes from the dataspace.
                 lelabel.Text = "Array of " & typeClass.ToString & " Size: " & [dim](0).ToString & vbCrLf & "First Value = " & first
@@ -402,7 +403,9 @@ Module h5_function_viewer
         H5T.close(typeId)
         H5D.close(datasetId)
         H5S.close(spaceId)
-        H5_CloseAllObjects(fileId)
+        Finally
+            H5_CloseAllObjects(fileId)
+        End Try
     End Sub
 
     ''' <summary>
