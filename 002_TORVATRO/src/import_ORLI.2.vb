@@ -36,11 +36,11 @@ Partial Public Class import_ORLI
         FileExtension = StrConv(FileExtension, VbStrConv.Lowercase)
         If FileExtension = "txt" Then FichierType = 0
         If FileExtension = "smt" Or FileExtension = "tex" Then FichierType = 3 'SMT data
-        If FileExtension = "eom" Then FichierType = 4
+        If FileExtension = "geom" Then FichierType = 4
 
         lbl_geom_files.Visible = False
 
-        ' FichierType only changes for txt, smt, tex and eom, so any other extension keeps the
+        ' FichierType only changes for txt, smt, tex and geom, so any other extension keeps the
         ' value it already had when this method runs.
         Select Case FichierType
             Case 0 'TXT file
@@ -305,13 +305,13 @@ Partial Public Class import_ORLI
             RdBtonDegre.Checked = True
 
             N_file = 44
-            ' This loop only ends once FileOpen succeeds. There is no limit on retries.
+            ' This loop ends once FileOpen succeeds. A failure is passed on to the handler below.
             While 1
                 Try
                     FileOpen(N_file, DataFileFull, OpenMode.Input, OpenAccess.Read)
                     Exit While
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End While
 
@@ -403,14 +403,17 @@ Partial Public Class import_ORLI
             sline = objReader.ReadLine() 'inputparameter
             sline = objReader.ReadLine() 'Imagesize
 
-            For index = 0 To nbpix - 1
-                sline = objReader.ReadLine()
-                ' Empty entries are removed so that runs of spaces do not shift the fields. The
-                ' phase number is the fifth field.
-                words = sline.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
-                phaseloc(index) = words(4)
-            Next
-            objReader.Close()
+            Try
+                For index = 0 To nbpix - 1
+                    sline = objReader.ReadLine()
+                    ' Empty entries are removed so that runs of spaces do not shift the fields. The
+                    ' phase number is the fifth field.
+                    words = sline.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+                    phaseloc(index) = words(4)
+                Next
+            Finally
+                objReader.Close()
+            End Try
 
 
             ' The number of phases is taken as the largest phase number found, so the phase
