@@ -18,6 +18,7 @@ Partial Public Class import_ORLI
         Me.Cursor = Cursors.WaitCursor
         ' Create an instance of StreamReader to read from a file.
         Dim sr As New StreamReader(nomfich)
+        Try
 
         ' Skips LimNbLigne header lines; data rows start right after.
         For k = 1 To LimNbLigne
@@ -288,8 +289,11 @@ ZSMT:
         LORLI.C4 = C4
         LORLI.C5 = C5
 
-        Me.Cursor = Cursors.Default
-        Me.Enabled = True
+        Finally
+            sr.Close()
+            Me.Cursor = Cursors.Default
+            Me.Enabled = True
+        End Try
     End Sub
 
     ''' <summary>
@@ -304,6 +308,7 @@ ZSMT:
         Me.Cursor = Cursors.WaitCursor
         ' Create an instance of StreamReader to read from a file.
         Dim sr As New StreamReader(nomfich)
+        Try
 
         For k = 1 To LimNbLigne
             sline = sr.ReadLine()
@@ -569,7 +574,10 @@ ZSMT2:
         LORLI.C4 = C4
         LORLI.C5 = C5
 
-        Me.Cursor = Cursors.Default
-        Me.Enabled = True
+        Finally
+            sr.Close()
+            Me.Cursor = Cursors.Default
+            Me.Enabled = True
+        End Try
     End Sub
 End Class
