@@ -88,6 +88,11 @@ Partial Class import_ORLI
                 phi0(ind - 1) = phi0(i)
                 phi2(ind - 1) = phi2(i)
                 volfrac(ind - 1) = volfrac(i)
+                C1(ind - 1) = C1(i)
+                C2(ind - 1) = C2(i)
+                C3(ind - 1) = C3(i)
+                C4(ind - 1) = C4(i)
+                C5(ind - 1) = C5(i)
 
             End If
 
