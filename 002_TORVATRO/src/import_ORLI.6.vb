@@ -13,6 +13,7 @@ Partial Public Class import_ORLI
             ' The file is reread from its start each time the field is left, so a changed header
             ' count always counts from the first line.
             sr = New StreamReader(DataFileFull)
+            Using sr
             If Not IsNumeric(TextBoxNbLineHeader.Text) Then
                 TextBoxNbLineHeader.BackColor = Color.OrangeRed
                 TablVal(5) = 1
@@ -69,6 +70,7 @@ Partial Public Class import_ORLI
                     End Try
                 End If
             End If
+            End Using
         End If
     End Sub
 
@@ -209,8 +211,8 @@ Partial Public Class import_ORLI
         ' OpenFileDialog_orli.FileName must already be set when the form loads.
         DirName = Path.GetDirectoryName(OpenFileDialog_orli.FileName)
         DataFileFull = Path.GetFullPath(OpenFileDialog_orli.FileName)
-        ' Takes the last three characters, so "scan.txt" gives "txt".
-        FileExtension = Mid(DataFileFull, Len(DataFileFull) - 2, 3)
+        ' Takes the extension without its dot, so "scan.txt" gives "txt".
+        FileExtension = Path.GetExtension(DataFileFull).TrimStart("."c)
         FileSansExt = Path.GetFileNameWithoutExtension(OpenFileDialog_orli.FileName)
         ' "scan.txt" gives "scanorli.torvatro" in the same folder.
         Label21.Text = DirName + "\" + FileSansExt + "orli.torvatro"
