@@ -582,7 +582,7 @@ Partial Public Class import_patterns
 
                 Select Case FileType
 
-                    Case "BMP", "RAW"
+                    Case "BMP", "RAW", "TIF", "TIFF"
 
                         Select Case SELBEVEL_Filename_Format
 
