@@ -149,8 +149,8 @@ Partial Public Class import_patterns
                         NbOctPix = SELBEVEL_Kiku_PixOct
 
 
-                        unfichier.W = Kiku_H
-                        unfichier.H = Kiku_W
+                        unfichier.W = Kiku_W
+                        unfichier.H = Kiku_H
                         unfichier.pixoct = NbOctPix
 
                         Img___RAW_Read___Try_Calib(selectedfile_fullpath, unfichier)
@@ -300,7 +300,7 @@ Partial Public Class import_patterns
                         Next
                         m = compteur
 
-                    Case "H5oina", "H5OINA"
+                    Case "H5oina", "H5OINA", "h5oina"
                         EnTetebrut = Public_Function_H5Pinvoke.Img___Read_H5oina(selectedfile_fullpath)
                         Kiku_W = EnTetebrut.NX_kiku
                         Kiku_H = EnTetebrut.NY_kiku
@@ -944,7 +944,9 @@ Partial Public Class import_patterns
                         Dim F As Integer = FreeFile()
                         FileOpen(F, selectedfile_fullpath, OpenMode.Binary) 'ouvre un seul gros fichier 
                         FileGet(F, lesbytes)
-                        FilePut(55, lesbytes)
+                        If Kiku_File = True Then
+                            FilePut(55, lesbytes)
+                        End If
                         FileClose(F)
                 End Select
 
