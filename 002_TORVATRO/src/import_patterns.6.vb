@@ -200,8 +200,8 @@ Partial Public Class import_patterns
         ' This is the magnification of the map image. Example: a minimum of 500 with 120 columns
         ' gives Int(4.17 + 1) = 5.
         Dim m As Integer = Int(CSng(EBSD_Interface.NUD_min_reso_map.Value) / map_nx + 1)
-        ' Substring(0, 8) throws if FileSansExt is shorter than 8 characters.
-        Dim titre_map As String = DirName_TORVATRO & "\VirtualFSD" & FileSansExt.Substring(0, 8) & ".png"
+        ' Only the first 8 characters of FileSansExt are used, or the whole name if it is shorter.
+        Dim titre_map As String = DirName_TORVATRO & "\VirtualFSD" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         ' The previous FSD map is taken out of listmap before map_FSD is replaced, so each run
         ' leaves a single FSD map in the list.
         listmap.Remove(map_FSD)
