@@ -170,9 +170,10 @@ Partial Public Class instantplot
             Application.DoEvents()
             ' The bitmap matches the chart's current on-screen size, so resizing the form changes
             ' the saved image size.
-            Dim bmp As New Bitmap(CartesianChart_instantplot.Width, CartesianChart_instantplot.Height, Imaging.PixelFormat.Format32bppArgb)
-            CartesianChart_instantplot.DrawToBitmap(bmp, New Rectangle(0, 0, CartesianChart_instantplot.Width, CartesianChart_instantplot.Height))
-            bmp.Save(saveFileName)
+            Using bmp As New Bitmap(CartesianChart_instantplot.Width, CartesianChart_instantplot.Height, Imaging.PixelFormat.Format32bppArgb)
+                CartesianChart_instantplot.DrawToBitmap(bmp, New Rectangle(0, 0, CartesianChart_instantplot.Width, CartesianChart_instantplot.Height))
+                bmp.Save(saveFileName)
+            End Using
             ' The transparent background is restored after the file is written, so the on-screen
             ' look is unchanged.
             CartesianChart_instantplot.BackColor = Color.Transparent
