@@ -98,7 +98,7 @@ Partial Public Class instantplot
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
             Dim file_path_text As String = System.IO.Path.GetFullPath(SaveFileDialog1.FileName)
             Dim file_name_text As String = System.IO.Path.GetFileName(SaveFileDialog1.FileName)
-            Dim sw As New StreamWriter(file_path_text)
+            Using sw As New StreamWriter(file_path_text)
             Dim strdata As String
             strdata = ""
             For i = 0 To DataGridView_instantplot.ColumnCount - 1
@@ -121,6 +121,7 @@ Partial Public Class instantplot
                 sw.WriteLine(Columndata)
             Next
             sw.Close()
+            End Using
             Dim msgText As String = "The file " + file_name_text + " has been saved successfully"
             Dim result As DialogResult
             Dim form = New MessageBox(msgText, False, False, "succes")
@@ -167,11 +168,9 @@ Partial Public Class instantplot
                         ElseIf result = Windows.Forms.DialogResult.No Then
                         End If
                     End If
-                    ' Checks "Disorientation From Initial point" only if no earlier sibling was
-                    ' checked. A checked sibling after it can still be kept, so two may end up
-                    ' checked.
+                    ' Checks "Disorientation From Initial point" only if no sibling is checked.
                     If checked_disorientation_axis = 0 Then
-                        If childeNode.Text = "Disorientation From Initial point" Then childeNode.Checked = True
+                        If childeNode.Text = "Disorientation From Initial point" AndAlso Not parentNode.Nodes.Cast(Of TreeNode)().Any(Function(n) n.Checked) Then childeNode.Checked = True
                     End If
                 Next
             End If
