@@ -14,6 +14,7 @@ Partial Public Class Jalrotec
         Dim e As Integer
         Dim str As String
         Dim nb_sections As Integer
+        Try
         fichier_OUT.WriteLine("# TORVATRO - JALROTEC paremetres files 10/2021")
         fichier_OUT.WriteLine("# -----------------------------")
         fichier_OUT.WriteLine("# General")
@@ -95,8 +96,8 @@ Partial Public Class Jalrotec
         str = "Equal_Area"
         If (RBtn_Stereo.Checked = True) Then
             str = "Stereographic"
-            fichier_OUT.WriteLine(str + "         ' type of projection : Stereographic,Equal_Area")
         End If
+        fichier_OUT.WriteLine(str + "         ' type of projection : Stereographic,Equal_Area")
         fichier_OUT.WriteLine(NUD_azi.Value.ToString + "         ' Azimuth step (°)")
         fichier_OUT.WriteLine(NUD_inc.Value.ToString + "         ' Inclination step (°)")
         fichier_OUT.WriteLine(text_CB(CB_Show_Wulf, "plot wulf net ?"))
@@ -111,9 +112,9 @@ Partial Public Class Jalrotec
         str = "Points"
         If (RB_letter.Checked = True) Then
             str = "Names"
-            If (RB_symbol.Checked = True) Then
-                str = "Symbols"
-            End If
+        End If
+        If (RB_symbol.Checked = True) Then
+            str = "Symbols"
         End If
         fichier_OUT.WriteLine(str + "         ' type of components plot : Points,Names,Symbols")
 
@@ -179,8 +180,8 @@ Partial Public Class Jalrotec
             str = "Equal_Area"
             If (.Affiche_Stereo = True) Then
                 str = "Stereographic"
-                fichier_OUT.WriteLine(str + "         ' type of projection : Stereographic,Equal_Area")
             End If
+            fichier_OUT.WriteLine(str + "         ' type of projection : Stereographic,Equal_Area")
             fichier_OUT.WriteLine(text_Boolean(.Affiche_Wulf, "plot wulf net ?"))
             fichier_OUT.WriteLine(.Wulf_Trait.ToString + "         ' wulf net line thickness")
             ' The screen block has a wulf net step line that the form block lacks, and the form
@@ -267,9 +268,9 @@ Partial Public Class Jalrotec
         str = "Points"
         If (RB_letter_EUL.Checked = True) Then
             str = "Names"
-            If (RB_symbol_EUL.Checked = True) Then
-                str = "Symbols"
-            End If
+        End If
+        If (RB_symbol_EUL.Checked = True) Then
+            str = "Symbols"
         End If
         fichier_OUT.WriteLine(str + "         ' type of components plot : Points,Names,Symbols")
         fichier_OUT.WriteLine(NUD_fontsize_EUL.Value.ToString + "         ' Font Size")
@@ -317,8 +318,10 @@ Partial Public Class Jalrotec
         ' The 0.05 to 0.5 range appears only in the label; the text is saved unchecked.
         fichier_OUT.WriteLine(TB_SRS.Text + "        'strain rate sensitivity m between 0.05 and 0.5")
 
+        Finally
         ' Close flushes the buffered lines; nothing reaches the file before this point.
         fichier_OUT.Close()
+        End Try
     End Sub
 
 
