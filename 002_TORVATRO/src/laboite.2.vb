@@ -197,8 +197,8 @@ Partial Public Class laboite
                 ' step, e.g. 16 * 5 = 80. With both limits at 90 and a step of 5, Y_tole is also
                 ' 80. A zero lemaxphi1 gives NaN or infinity, not an exception.
                 X_tole = CSng(NUD_SphereDiam.Value) * lemaxphi1 / lemaxphi1 * pas_fi1
-                Y_tole = CSng(NUD_SphereDiam.Value) * lemaxphi2 / lemaxphi1 * pas_fi
-                Z_tole = CSng(NUD_SphereDiam.Value) * lemaxphi0 / lemaxphi1 * pas_fi2
+                Y_tole = CSng(NUD_SphereDiam.Value) * lemaxphi2 / lemaxphi1 * pas_fi2
+                Z_tole = CSng(NUD_SphereDiam.Value) * lemaxphi0 / lemaxphi1 * pas_fi
                 ' Every axis starts at -X_tole / 2, which centres the box along X around the
                 ' origin.
                 axeX = cylindre("X", -X_tole / 2, 0, 0, X_tole, 0.1, 0.1, 15, 255, Colors.Red.R, Colors.Red.G, Colors.Red.B)
@@ -213,9 +213,10 @@ Partial Public Class laboite
             Case "Pseudo 3D"
                 Select Case typecoupe
                     Case 1
-                        ' Only lemaxphi1 and lemaxphi2 are reassigned here; lemaxphi0 keeps its
-                        ' last value.
+                        ' All three limits are reassigned here. Phi runs along X in this case, so
+                        ' lemaxphi1, the X range read by init_grid, takes the Phi limit.
                         lemaxphi1 = EulerSec_NUD_odfmaxphi0
+                        lemaxphi0 = EulerSec_NUD_odfmaxphi0
                         lemaxphi2 = EulerSec_NUD_odfmaxphi2
                         X_tole = CSng(NUD_SphereDiam.Value) * lemaxphi0 / lemaxphi1 * pas_fi
                         ' The height comes from the elevation control, e.g. an elevation of 10
