@@ -74,6 +74,7 @@ Partial Public Class laboite
 
         ' Each frame's position is frame/(nbf-1), running from 0 to 1. With nbf = 101, frame 50
         ' sits at 0.5.
+        Try
         For frame As Single = 0 To nbf - 1
 
             Public_Functions.active_PGB(frame, nbf - 1, 0, 0)
@@ -107,7 +108,10 @@ Partial Public Class laboite
                     ' the sine back into range.
                     If thetaM >= 0 And thetaM <= 360 Then
                         TrB_Theta.Value = thetaM
-                    Else TrB_Theta.Value = 360 + thetaM
+                    ElseIf thetaM < 0 Then
+                        TrB_Theta.Value = 360 + thetaM
+                    Else
+                        TrB_Theta.Value = thetaM - 360
                     End If
 
                 ' sin(phi/2) rises from 0 to 1 at mid-video and falls back to 0. The value eases
@@ -135,9 +139,9 @@ Partial Public Class laboite
                     phi = frame / (nbf - 1) * 2 * Math.PI
                     Dim alphaM As Single = alpha0 + Math.Sin(phi) * alpha1 - Math.Sin(phi) * alpha0
 
-                    If alphaM >= 0 And alphaM <= 360 Then
+                    If alphaM >= 0 And alphaM <= TrB_Alpha.Maximum Then
                         TrB_Alpha.Value = alphaM
-                    Else TrB_Alpha.Value = 360 + alphaM
+                    Else TrB_Alpha.Value = Math.Min(Math.Max(alphaM, 0), TrB_Alpha.Maximum)
                     End If
 
                 Case "Half Sinus"
@@ -190,9 +194,12 @@ Partial Public Class laboite
             Dim IMG As New System.Drawing.Bitmap(MS)
 
             VF.WriteVideoFrame(IMG)
+            IMG.Dispose()
+            MS.Dispose()
 
         Next
 
+        Finally
         Public_Functions.fin_PGB()
 
         'Closing the video file
@@ -201,6 +208,7 @@ Partial Public Class laboite
         'Readjusting video resolution
         ElementHost1.Width = Decimal.Multiply(Decimal.Divide(ElementHost1.Width, NUD_VIDEO_QUALITY.Value), 2)
         ElementHost1.Height = Decimal.Multiply(Decimal.Divide(ElementHost1.Height, NUD_VIDEO_QUALITY.Value), 2)
+        End Try
 
 
         Dim DR As DialogResult
