@@ -162,6 +162,7 @@ Public Class latole
         ' Every mode divides by nb_video_frames - 1, so the last frame reaches the end value
         ' (Linear) or returns to the start (Triangle, Sinus, Half Sinus). For example, Linear from
         ' 0 to 360 over 72 frames moves 360/71 ≈ 5.07° per frame.
+        Try
         For nbframe = 0 To nb_video_frames - 1
 
             active_PGB(nbframe, nb_video_frames - 1, 0, 0)
@@ -189,8 +190,10 @@ Public Class latole
                     tmp_delta = H_rot_start + (Math.Sin(nbradian) * H_rot_end) - (Math.Sin(nbradian) * H_rot_start)
                     If tmp_delta >= 0 And tmp_delta <= 360 Then
                         TrB_Theta.Value = tmp_delta
-                    Else
+                    ElseIf tmp_delta < 0 Then
                         TrB_Theta.Value = 360 + tmp_delta
+                    Else
+                        TrB_Theta.Value = tmp_delta - 360
                     End If
 
                 ' Half Sinus uses sin(t/2) for a single arch: start, then end at the middle frame,
@@ -217,10 +220,10 @@ Public Class latole
                     nbradian = (nbframe / (nb_video_frames - 1)) * 2 * Math.PI
                     Dim tmp_delta As Single
                     tmp_delta = V_rot_start + (Math.Sin(nbradian) * V_rot_end) - (Math.Sin(nbradian) * V_rot_start)
-                    If tmp_delta >= 0 And tmp_delta <= 360 Then
+                    If tmp_delta >= 0 And tmp_delta <= TrB_Alpha.Maximum Then
                         TrB_Alpha.Value = tmp_delta
                     Else
-                        TrB_Alpha.Value = 360 + tmp_delta
+                        TrB_Alpha.Value = Min(Max(tmp_delta, 0), TrB_Alpha.Maximum)
                     End If
 
 
@@ -265,7 +268,10 @@ Public Class latole
             pngImage.Save(ms)
             Dim image As Bitmap = New Bitmap(ms)
             vfw.WriteVideoFrame(image)
+            image.Dispose()
+            ms.Dispose()
         Next
+        Finally
 
         fin_PGB()
 
@@ -275,6 +281,7 @@ Public Class latole
         ' hold the value used above.
         ElementHost1.Width = ElementHost1.Width / NUD_VIDEO_QUALITY.Value * 2
         ElementHost1.Height = ElementHost1.Height / NUD_VIDEO_QUALITY.Value * 2
+        End Try
 
         Dim tmp_msgbox As New MessageBox("The file " & tmp_fname & vbCrLf & " has been created in your working directory: " & vbCrLf & DirName_TORVATRO, False, False, "succes")
         Dim ret_messbox As DialogResult = tmp_msgbox.ShowDialog()
@@ -504,7 +511,7 @@ Public Class latole
                         Niv = FPFP(nbcourphi, nbcaspf)
 
                         Dim leCouleur As System.Drawing.Color
-                        leCouleur = Map_colorbar(IPF_XNIV(1), IPF_XNIV(PRM_nblevel), Niv, couleurs, intervals, colorbar_PoleFig.progression_type)
+                        leCouleur = Map_colorbar(IPF_XNIV(1), IPF_XNIV(PRM_nblevel), Niv, couleurs, intervals, colorbar_InvPole.progression_type)
                         Rouge = leCouleur.R
                         Vert = leCouleur.G
                         Bleu = leCouleur.B
@@ -551,7 +558,7 @@ Public Class latole
                         Niv = FPFP(nbcourphi, nbcaspf)
 
                         Dim leCouleur As System.Drawing.Color
-                        leCouleur = Map_colorbar(IPF_XNIV(1), IPF_XNIV(PRM_nblevel), Niv, couleurs, intervals, colorbar_PoleFig.progression_type)
+                        leCouleur = Map_colorbar(IPF_XNIV(1), IPF_XNIV(PRM_nblevel), Niv, couleurs, intervals, colorbar_InvPole.progression_type)
                         Rouge = leCouleur.R
                         Vert = leCouleur.G
                         Bleu = leCouleur.B
@@ -630,7 +637,7 @@ Public Class latole
                         Niv = FPFP(nbcourphi, nbcaspf)
 
                         Dim leCouleur As System.Drawing.Color
-                        leCouleur = Map_colorbar(IPF_XNIV(1), IPF_XNIV(PRM_nblevel), Niv, couleurs, intervals, colorbar_PoleFig.progression_type)
+                        leCouleur = Map_colorbar(IPF_XNIV(1), IPF_XNIV(PRM_nblevel), Niv, couleurs, intervals, colorbar_InvPole.progression_type)
                         Rouge = leCouleur.R
                         Vert = leCouleur.G
                         Bleu = leCouleur.B
