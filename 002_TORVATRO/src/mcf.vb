@@ -146,7 +146,9 @@ Public Class mcf
         maxim = Maxifromarray(map_mcf)
         mini = Minifromarray(map_mcf)
         ' The PNG name uses at most the first 8 characters of FileSansExt.
+        Dim oldImage As Image = PictureBox1.BackgroundImage
         PictureBox1.BackgroundImage = plotmcf(map_mcf, "Jet", Color.Red, mini, maxim, 5, DirName_TORVATRO & "\M.C.F.    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png")
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         Chart1.Visible = True
         Chart1.Series.Clear()
         Chart1.Legends.Clear()
@@ -166,7 +168,7 @@ Public Class mcf
             For L = 0 To clasdista - 1
                 ' Points sit at each distance box's lower edge, with one FastLine series per
                 ' misorientation class.
-                datax(L) = L * Ampdista
+                datax(L) = mindista + L * Ampdista
                 datayy(L) = map_mcf(k, L)
 
                 DataGridView1.Rows(L).Cells(k).Value = map_mcf(k, L)
@@ -335,7 +337,7 @@ Public Class mcf
     ''' </summary>
     Function smooth2D(ByVal array(,) As Single, ByVal size1 As Integer, ByVal size2 As Integer) As Array
 
-        Dim arraysmooth(size1, size2) As Single
+        Dim arraysmooth(size1 - 1, size2 - 1) As Single
 
         Dim A, B, C, D, E, F, G, H, K As Single
         Dim Somme_coef As Single
@@ -416,7 +418,7 @@ Public Class mcf
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         If map_mcf Is Nothing Then vazymcf()
         ' Each click smooths the current map again, so repeated clicks compound.
-        map_mcf = smooth2D(map_mcf, clastheta - 1, clasdista - 1)
+        map_mcf = smooth2D(map_mcf, clastheta, clasdista)
         plottout()
     End Sub
     Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs)
