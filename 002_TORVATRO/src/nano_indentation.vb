@@ -24,6 +24,7 @@ Public Module nano_indentation
 
         Dim val_a As Single = CSng(EBSD_Interface.NUD_nano_line_thick_grid.Value)
 
+        lePenRect.Dispose()
         lePenRect = New Pen(Color.FromArgb(255, 173, 255, 47), val_a)
 
 
@@ -80,6 +81,11 @@ Public Module nano_indentation
 
         Next
 
+        laBrosseRect.Dispose()
+        laBrosseRectdraw.Dispose()
+        lePenRect.Dispose()
+        lePenRectdraw.Dispose()
+
         ' g is disposed here, so the caller hands over ownership and must not draw on it
         ' afterwards.
         g.Flush()
@@ -116,6 +122,7 @@ Public Module nano_indentation
         ' this is 2.
         Dim val_a As Single = Math.Min(ratio * lo_EBSD.stepX, 12)
 
+        lePenRect.Dispose()
         lePenRect = New Pen(Color.FromArgb(255, 173, 255, 47), val_a)
 
         Dim P_BG As PointF = New PointF(loNANO.pt_BG.X * ratio, loNANO.pt_BG.Y * ratio)
@@ -163,10 +170,16 @@ Public Module nano_indentation
                 ' taillepoint is a radius in display pixels, independent of ratio, so the ellipse
                 ' box starts one radius up and to the left of the centre.
                 g.FillEllipse(myBrush1, lo_NANO.X_micron(j) * ratio - taillepoint, lo_NANO.Y_micron(j) * ratio - taillepoint, 2 * taillepoint, 2 * taillepoint)
+                myBrush1.Dispose()
 
             Next
         End If
 
+
+        laBrosseRect.Dispose()
+        laBrosseRectdraw.Dispose()
+        lePenRect.Dispose()
+        lePenRectdraw.Dispose()
 
         g.Flush()
         g.Dispose()
@@ -478,14 +491,16 @@ Public Module nano_indentation
         Dim interdist As Single = 8
         Dim x_point As Single = le_point.X
         Dim y_point As Single = le_point.Y
-        g.DrawLine(New Pen(lacouleur, 3), New PointF(x_point, y_point - delta), New PointF(x_point, y_point - interdist))
-        g.DrawLine(New Pen(lacouleur, 3), New PointF(x_point, y_point + interdist), New PointF(x_point, y_point + delta))
+        Using lePen3 As New Pen(lacouleur, 3), lePen1 As New Pen(lacouleur, 1)
+            g.DrawLine(lePen3, New PointF(x_point, y_point - delta), New PointF(x_point, y_point - interdist))
+            g.DrawLine(lePen3, New PointF(x_point, y_point + interdist), New PointF(x_point, y_point + delta))
 
-        g.DrawLine(New Pen(lacouleur, 3), New PointF(x_point - delta, y_point), New PointF(x_point - interdist, y_point))
-        g.DrawLine(New Pen(lacouleur, 3), New PointF(x_point + interdist, y_point), New PointF(x_point + delta, y_point))
+            g.DrawLine(lePen3, New PointF(x_point - delta, y_point), New PointF(x_point - interdist, y_point))
+            g.DrawLine(lePen3, New PointF(x_point + interdist, y_point), New PointF(x_point + delta, y_point))
 
-        g.DrawLine(New Pen(lacouleur, 1), New PointF(x_point, y_point - delta), New PointF(x_point, y_point + delta))
-        g.DrawLine(New Pen(lacouleur, 1), New PointF(x_point - delta, y_point), New PointF(x_point + delta, y_point))
+            g.DrawLine(lePen1, New PointF(x_point, y_point - delta), New PointF(x_point, y_point + delta))
+            g.DrawLine(lePen1, New PointF(x_point - delta, y_point), New PointF(x_point + delta, y_point))
+        End Using
 
 
     End Sub
@@ -565,6 +580,8 @@ Public Module nano_indentation
                 Next
             End If
         Next
+        myPen.Dispose()
+        myPen1.Dispose()
         Return listpoints
 
     End Function
