@@ -23,7 +23,7 @@ Partial Public Class phases_test
 
         Dim uniqueFileList = fileList.Distinct()
 
-        Dim xfild_n(), xfild_u() As String
+        Dim xfild_n(-1), xfild_u(-1) As String
         Dim p As Integer = 0
 
         For Each xmlfile In fileList
@@ -56,14 +56,14 @@ Partial Public Class phases_test
         nb_nuclea = 0
         nb_rares = 0
 
-        ' If no file was kept, the arrays are still Nothing and Length throws here.
+        ' If no file was kept, the arrays are empty and the loop does not run.
         For xm = 0 To xfild_u.Length - 1
             Dim PHO As New Structure_Phase
             PHO = phase_from_fichier_xml(xfild_u(xm), 3)
             ' StreamWriter creates or overwrites the file, and the folder must already exist. Two
             ' inputs in different subfolders that trim to the same name write to the same output.
             ' GetFiles gives no ordering guarantee, so which of them survives is not fixed.
-            Dim monecriture As New StreamWriter("D:\NEWPHASES\TORVATRO_" + xfild_n(xm) + ".xml")
+            Using monecriture As New StreamWriter("D:\NEWPHASES\TORVATRO_" + xfild_n(xm) + ".xml")
 
             ' The declaration must be the first line of the file. StreamWriter writes UTF-8 by
             ' default, which matches what is declared here.
@@ -250,8 +250,8 @@ Partial Public Class phases_test
                 p_ = p_ + 1
                 monecriture.WriteLine("		<family id=""" + p_.ToString + """>")
                 monecriture.WriteLine("			<plane>1,1,2</plane>")
-                monecriture.WriteLine("			<plane>-1,1,2</plane>")
-                monecriture.WriteLine("			<plane>1,-1,2</plane>")
+                monecriture.WriteLine("			<plane>-1,2,2</plane>")
+                monecriture.WriteLine("			<plane>1,-2,2</plane>")
                 monecriture.WriteLine("			<plane>-1,-1,2</plane>")
                 monecriture.WriteLine("			<plane>-2,1,2</plane>")
                 monecriture.WriteLine("			<plane>2,-1,2</plane>")
@@ -493,10 +493,10 @@ Partial Public Class phases_test
 
             monecriture.WriteLine("</material>")
 
-            ' There is no Try block. An exception on any file ends the whole run: earlier outputs
-            ' are complete, and the current one is left unclosed, so its buffered lines may never
-            ' reach disk.
+            ' An exception on any file ends the whole run: earlier outputs are complete, and the
+            ' Using block still closes the current one, so its buffered lines reach disk.
             monecriture.Close()
+            End Using
 
 
         Next
