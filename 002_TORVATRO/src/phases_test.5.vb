@@ -216,7 +216,7 @@ Partial Public Class phases_test
         Dim mesFichiers As String() = Directory.GetFiles(mypath + "\phases", "*.xml", SearchOption.AllDirectories)
         mesFichiers.Distinct()
         Dim liste_nom() As String
-        Dim liste_path() As String
+        Dim liste_path() As String = New String() {}
         Dim index_luc As Integer = 0
         For Each Fichiers As String In mesFichiers
             ' The marker is matched anywhere in the full path and is case-sensitive, so the
@@ -236,9 +236,9 @@ Partial Public Class phases_test
                 liste_path(index_luc - 1) = Fichiers
             End If
         Next
-        nb_metals = 0 : nb_steels = 0 : nb_oxides = 0 : nb_hidrid = 0 : nb_minera = 0 : nb_nuclea = 0 : nb_rares = 0
-        ' If every file was skipped or none was found, liste_path was never dimensioned, and
-        ' reading its Length throws.
+        nb_metals = 0 : nb_steels = 0 : nb_oxides = 0 : nb_hidrid = 0 : nb_minera = 0 : nb_nuclea = 0 : nb_rares = 0 : nb_biomed = 0
+        ' If every file was skipped or none was found, liste_path stays empty and the loop does
+        ' not run.
         For ijk As Integer = 0 To liste_path.Length - 1
 
             ' To read all the phases
