@@ -8,7 +8,7 @@ Partial Module Phases_IO
     ''' the Try fails. maxindex bounds h, k and l when the plane families are listed.
     ''' </summary>
     Function phase_from_fichier_xml(ByVal FileName As String, Optional ByVal maxindex As Integer = 3) As Structure_Phase
-        Dim aa As String = New IO.StreamReader(FileName).ReadToEnd
+        Dim aa As String = IO.File.ReadAllText(FileName)
         Dim Read_phase As Structure_Phase
         Dim token As String
         'Travail sur les fichiers ini
@@ -351,12 +351,21 @@ Partial Module Phases_IO
                 ' with Nothing. The name lookup is an exact string comparison with the symbol
                 ' column.
                 For i_atome_phase As Integer = 0 To Read_phase.NbAtome - 1
+                    index_atome_trouve = -1
                     For i_atome_ini As Integer = 0 To ntotal_atom_scatering_factors_atom_scat_from_the_file - 1
                         If Read_phase.NomAtome(i_atome_phase) = atom_id_atom_scat(i_atome_ini) Then
                             index_atome_trouve = i_atome_ini
                             Exit For
                         End If
                     Next
+                    ' An atom missing from the table takes the row of the nearest atomic number.
+                    If index_atome_trouve < 0 Then
+                        Dim z_atome As Integer = Tableau_periodique.les_atomes.FindIndex(Function(a) a.Symbol = Read_phase.NomAtome(i_atome_phase)) + 1
+                        index_atome_trouve = 0
+                        For i_atome_ini As Integer = 1 To ntotal_atom_scatering_factors_atom_scat_from_the_file - 1
+                            If Abs(numero_atomique_atom_scat(i_atome_ini) - z_atome) < Abs(numero_atomique_atom_scat(index_atome_trouve) - z_atome) Then index_atome_trouve = i_atome_ini
+                        Next
+                    End If
                     For k_col As Integer = 0 To 16
                         atom_scat(i_atome_phase, k_col) = atom_scatering_factors_atom_scat(index_atome_trouve, k_col)
                     Next
@@ -450,7 +459,7 @@ Partial Module Phases_IO
                     ' The interpolation below reads columns j_atome_scat - 1 and j_atome_scat, the
                     ' pair meant to bracket r.
                     j_atome_scat = i_atome_scat
-                    If (i_atome_scat = 1) Then j_atome_scat = 2
+                    If (i_atome_scat = 0) Then j_atome_scat = 1
                     If (i_atome_scat = 18) Then j_atome_scat = 17
                     'Fhkl=Sum(Fat.e^i(2pi(hu+kv+ls)))
                     Dim F_re As Single = 0 'partie reelle
