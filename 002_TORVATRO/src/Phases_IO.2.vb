@@ -172,15 +172,17 @@ Partial Module Phases_IO
         New Integer() {-i, -h, -k}
     }
 
-        'l reste inchangé.
+        'l prend les deux signes.
         For Each perm In permsHK
-            'Le 3ème de la permutation est i, il n'est pas stocké dans le vecteur.
-            Dim v As New vecteur With {.X = perm(0), .Y = perm(1), .Z = l}
+            For Each sL In {1, -1}
+                'Le 3ème de la permutation est i, il n'est pas stocké dans le vecteur.
+                Dim v As New vecteur With {.X = perm(0), .Y = perm(1), .Z = sL * l}
 
-            ' Only the three cyclic rotations and their full negation are used, and the sign of l
-            ' is never changed. Example: (1,0,l) with i=-1 gives (1,0), (0,-1), (-1,1), (-1,0),
-            ' (0,1), (1,-1), all with the same l.
-            AddUnique(fam, v)
+                ' Only the three cyclic rotations and their full negation are used, and l takes
+                ' both signs. Example: (1,0,l) with i=-1 gives (1,0), (0,-1), (-1,1), (-1,0),
+                ' (0,1), (1,-1), each with l and -l.
+                AddUnique(fam, v)
+            Next
         Next
 
         Return fam
@@ -334,7 +336,7 @@ Partial Module Phases_IO
         End If
     End Sub
     ''' <summary>
-    ''' Same loop as GetAllPlaneFamilies; only the key format "(hkl)" has no separators.
+    ''' Same loop as GetAllPlaneFamilies; only the key format "(hkl)" has no separators while maxH is below 10.
     ''' </summary>
     Public Function GetAllPlanes(maxH As Integer, system As String) As Dictionary(Of String, List(Of vecteur))
 
@@ -347,7 +349,7 @@ Partial Module Phases_IO
                 For l As Integer = 0 To maxH
                     If h = 0 AndAlso k = 0 AndAlso l = 0 Then Continue For
 
-                    Dim key As String = $"({h}{k}{l})"
+                    Dim key As String = If(maxH < 10, $"({h}{k}{l})", $"({h},{k},{l})")
                     Dim family = GetPlaneFamily(h, k, l, system)
                     allFamilies(key) = family
                 Next
