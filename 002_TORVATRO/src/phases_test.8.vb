@@ -107,6 +107,7 @@ Partial Public Class phases_test
                 list_classement.Add("Hf")
                 list_classement.Add("Hg")
                 list_classement.Add("Ho")
+                list_classement.Add("I")
                 list_classement.Add("In")
                 list_classement.Add("Ir")
                 list_classement.Add("K")
@@ -148,7 +149,7 @@ Partial Public Class phases_test
                 list_classement.Add("S")
                 list_classement.Add("Sb")
                 list_classement.Add("Sc")
-                list_classement.Add("Sc")
+                list_classement.Add("Se")
                 list_classement.Add("Si")
                 list_classement.Add("Sm")
                 list_classement.Add("Sn")
@@ -166,11 +167,12 @@ Partial Public Class phases_test
                 list_classement.Add("W")
                 list_classement.Add("Xe")
                 list_classement.Add("Y")
+                list_classement.Add("Yb")
                 list_classement.Add("Zn")
                 list_classement.Add("Zr")
 
             Case "Space Groups"
-                For i = 1 To 229
+                For i = 1 To 230
                     list_classement.Add(i.ToString)
                 Next
 
@@ -280,42 +282,42 @@ Partial Public Class phases_test
                 ' no box checked, no element filter applies. A checked box needs a selected item,
                 ' since SelectedItem.ToString is called on it.
                 If CB_filtre_atom1.Checked = True And CB_filtre_atom2.Checked = False And CB_filtre_atom3.Checked = False Then
-                    If phase_crystal.element_list.IndexOf(CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
+                    If Array.IndexOf(sep2, CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
                     If b_atom1_ok = False Then
                         Continue For
                     End If
                 ElseIf CB_filtre_atom1.Checked = False And CB_filtre_atom2.Checked = True And CB_filtre_atom3.Checked = False Then
-                    If phase_crystal.element_list.IndexOf(CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
+                    If Array.IndexOf(sep2, CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
                     If b_atom2_ok = False Then
                         Continue For
                     End If
                 ElseIf CB_filtre_atom1.Checked = False And CB_filtre_atom2.Checked = False And CB_filtre_atom3.Checked = True Then
-                    If phase_crystal.element_list.IndexOf(CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
+                    If Array.IndexOf(sep2, CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
                     If b_atom3_ok = False Then
                         Continue For
                     End If
                 ElseIf CB_filtre_atom1.Checked = True And CB_filtre_atom2.Checked = True And CB_filtre_atom3.Checked = False Then
-                    If phase_crystal.element_list.IndexOf(CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
-                    If phase_crystal.element_list.IndexOf(CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
+                    If Array.IndexOf(sep2, CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
+                    If Array.IndexOf(sep2, CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
                     If b_atom1_ok = False Or b_atom2_ok = False Then
                         Continue For
                     End If
                 ElseIf CB_filtre_atom1.Checked = True And CB_filtre_atom2.Checked = False And CB_filtre_atom3.Checked = True Then
-                    If phase_crystal.element_list.IndexOf(CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
-                    If phase_crystal.element_list.IndexOf(CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
+                    If Array.IndexOf(sep2, CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
+                    If Array.IndexOf(sep2, CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
                     If b_atom1_ok = False Or b_atom3_ok = False Then
                         Continue For
                     End If
                 ElseIf CB_filtre_atom1.Checked = False And CB_filtre_atom2.Checked = True And CB_filtre_atom3.Checked = True Then
-                    If phase_crystal.element_list.IndexOf(CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
-                    If phase_crystal.element_list.IndexOf(CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
+                    If Array.IndexOf(sep2, CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
+                    If Array.IndexOf(sep2, CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
                     If b_atom2_ok = False Or b_atom3_ok = False Then
                         Continue For
                     End If
                 ElseIf CB_filtre_atom1.Checked = True And CB_filtre_atom2.Checked = True And CB_filtre_atom3.Checked = True Then
-                    If phase_crystal.element_list.IndexOf(CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
-                    If phase_crystal.element_list.IndexOf(CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
-                    If phase_crystal.element_list.IndexOf(CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
+                    If Array.IndexOf(sep2, CB_atom_1.SelectedItem.ToString) >= 0 Then b_atom1_ok = True
+                    If Array.IndexOf(sep2, CB_atom_2.SelectedItem.ToString) >= 0 Then b_atom2_ok = True
+                    If Array.IndexOf(sep2, CB_atom_3.SelectedItem.ToString) >= 0 Then b_atom3_ok = True
                     If b_atom1_ok = False Or b_atom2_ok = False Or b_atom3_ok = False Then
                         Continue For
                     End If
@@ -399,6 +401,10 @@ Partial Public Class phases_test
                 ' Group nodes were added in list_classement order, so position p in that list is
                 ' also the index of its node here. This holds only until the empty groups are
                 ' removed at the end of the method.
+                If n_classe = 1000 Then
+                    nb_phases = nb_phases - 1
+                    Continue For
+                End If
                 root = Me.TreeView_Phases.Nodes(n_classe)
 
                 ' These replacements are case-sensitive and also apply inside longer words.
