@@ -133,7 +133,9 @@ Partial Public Class phases_test
         rect2.Height = rect.Height + enlargement
         ' The halo is the atom colour at alpha 64, about a quarter opacity. It is drawn first so
         ' the sphere covers its inner part.
-        g_sphere.FillEllipse(New SolidBrush(Color.FromArgb(64, pgBrushColors(0))), rect2)
+        Using halo_brush As New SolidBrush(Color.FromArgb(64, pgBrushColors(0)))
+            g_sphere.FillEllipse(halo_brush, rect2)
+        End Using
 
         '!Draw Path
         g_sphere.FillPath(pgBrush, pathGraph)
@@ -153,6 +155,10 @@ Partial Public Class phases_test
         '!Dispose of GDI objects
         pgBrush.Dispose()
         pathGraph.Dispose()
+        pen1.Dispose()
+        sf.Dispose()
+        b1.Dispose()
+        g_sphere.Dispose()
         Return bmp
 
     End Function
@@ -244,6 +250,10 @@ Partial Public Class phases_test
             '!Dispose of GDI objects
             pgBrush.Dispose()
             pathGraph.Dispose()
+            pen1.Dispose()
+            sf.Dispose()
+            b1.Dispose()
+            g_sphere.Dispose()
 
         Next
 
@@ -361,6 +371,8 @@ Partial Public Class phases_test
 
                 Dim IMG As New System.Drawing.Bitmap(memStream)
                 IMG.Save(savepath, System.Drawing.Imaging.ImageFormat.Png)
+                IMG.Dispose()
+                memStream.Dispose()
 
                 Dim mymessagebox As New MessageBox("The file: " & savepath & " has been saved in your working directory.", False, False, "succes")
                 Dim result_messagebox As DialogResult = mymessagebox.ShowDialog
@@ -409,6 +421,8 @@ Partial Public Class phases_test
             ' 100 px gives 90 degrees.
             BETA += (mouse_pos.X - e.X) / Panel3D.Width * 360
             ALPHA += (mouse_pos.Y - e.Y) / Panel3D.Height * 360
+            mouse_pos.X = e.X
+            mouse_pos.Y = e.Y
             Trace_une_maille_en_3D.change_Position_from_mouse(ZOOM, ALPHA, BETA)
         End If
 
@@ -619,7 +633,9 @@ Partial Public Class phases_test
         ' "Fe, C" gives Fe and C.
         Dim els() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, System.StringSplitOptions.RemoveEmptyEntries)
 
+        Dim ancienne_image As Image = btn_atom1.BackgroundImage
         btn_atom1.BackgroundImage = Nothing
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
         ' element_list must hold at least one entry; otherwise els(0) throws
         ' IndexOutOfRangeException outside the Try. The other buttons need two to five entries.
         Dim une_image As Image = draw_2D_atom_image(els(0), btn_atom_CS(0))
@@ -642,7 +658,9 @@ Partial Public Class phases_test
         End If
         Dim els() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, System.StringSplitOptions.RemoveEmptyEntries)
 
+        Dim ancienne_image As Image = btn_atom2.BackgroundImage
         btn_atom2.BackgroundImage = Nothing
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
         Dim une_image As Image = draw_2D_atom_image(els(1), btn_atom_CS(1))
         btn_atom2.BackgroundImage = une_image
 
@@ -662,7 +680,9 @@ Partial Public Class phases_test
         End If
         Dim els() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, System.StringSplitOptions.RemoveEmptyEntries)
 
+        Dim ancienne_image As Image = btn_atom3.BackgroundImage
         btn_atom3.BackgroundImage = Nothing
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
         Dim une_image As Image = draw_2D_atom_image(els(2), btn_atom_CS(2))
         btn_atom3.BackgroundImage = une_image
         Try
@@ -680,7 +700,9 @@ Partial Public Class phases_test
         End If
         Dim els() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, System.StringSplitOptions.RemoveEmptyEntries)
 
+        Dim ancienne_image As Image = btn_atom4.BackgroundImage
         btn_atom4.BackgroundImage = Nothing
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
         Dim une_image As Image = draw_2D_atom_image(els(3), btn_atom_CS(3))
         btn_atom4.BackgroundImage = une_image
 
@@ -699,7 +721,9 @@ Partial Public Class phases_test
         End If
         Dim els() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, System.StringSplitOptions.RemoveEmptyEntries)
 
+        Dim ancienne_image As Image = btn_atom5.BackgroundImage
         btn_atom5.BackgroundImage = Nothing
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
         Dim une_image As Image = draw_2D_atom_image(els(4), btn_atom_CS(4))
         btn_atom5.BackgroundImage = une_image
 
