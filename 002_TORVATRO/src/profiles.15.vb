@@ -266,6 +266,10 @@ Partial Class PROFILES
                     Dim DEJA_ROULE As New MessageBox("Another calculation is running, please wait for its end before launch another one." + vbCrLf + "We also recommand to don't have the sets of date in the same folder", False, False, "echec")
                     Dim re As DialogResult
                     re = DEJA_ROULE.ShowDialog()
+                    Me.Cursor = Cursors.Default
+                    Lbl_Scale_WRP.Visible = True
+                    NUD_scale_WRP.Visible = True
+                    fin_PGB()
                     If re = System.Windows.Forms.DialogResult.Yes Then
                         'nothing to do
                     ElseIf re = System.Windows.Forms.DialogResult.No Then
@@ -330,6 +334,8 @@ T1:
                         ' A negative value in the progress file is an error code from the fitting
                         ' program. The fit is abandoned and the panel is re-enabled.
                         If Val(AA) < 0 Then
+                            Lecteur_fichier_progress.Close()
+                            fichier_progress.Close()
                             MsgBox("The fitting fails, error code : " & AA)
                             Me.Cursor = Cursors.Default
                             Panel_Prof_calmet.Enabled = True
@@ -353,7 +359,7 @@ T1:
                     System.Threading.Thread.Sleep(500)
                     ' After the loop, a value above 101 means failure. A value of exactly 101 goes
                     ' on to read scans_fit.dat.
-                    If Val(AA) > 101 Then
+                    If Val(AA) > 101 Or xd >= 30 Then
 
                         MsgBox("The fitting fails")
 
