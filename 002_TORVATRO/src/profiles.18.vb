@@ -14,7 +14,7 @@ Partial Public Class PROFILES
     Inherits Form
 
     Private Sub Trouve_2theta()
-        ' Indices 0 to 100 give room for 101 in-range reflections, summed over all phases.
+        ' The arrays start with room for 101 in-range reflections, summed over all phases, and grow as needed.
         Dim larg_bande(100) As Single
         Dim ind_raie(100), ind_phase(100) As Integer
         Dim ind_prec As Integer = -1
@@ -35,6 +35,7 @@ Partial Public Class PROFILES
                 If lo_PROF.les_Phases(m).plans(n).Largeur_bande < la_teta And lo_PROF.les_Phases(m).plans(n).Largeur_bande > lta Then
                     i_phase = i_phase + 1
                     ind_prec = ind_prec + 1
+                    If ind_prec > UBound(larg_bande) Then ReDim Preserve larg_bande(ind_prec + 100), ind_raie(ind_prec + 100), ind_phase(ind_prec + 100)
                     larg_bande(ind_prec) = lo_PROF.les_Phases(m).plans(n).Largeur_bande
                     ind_raie(ind_prec) = n
                     ind_phase(ind_prec) = m
@@ -104,6 +105,9 @@ Partial Public Class PROFILES
                         GoTo piii77
                     Case 0
                         GoTo piii88
+                    Case Is < 0
+                        Prof_Initialisation = False
+                        Exit Sub
                 End Select
         End Select
         ip = 9
@@ -366,6 +370,7 @@ piii88:
 
         ' Any existing profiles_3Dview.png in mypath is overwritten.
         le_bitmap.Save(mypath & "\profiles_3Dview.png", ImageFormat.Png)
+        le_bitmap.Dispose()
 
     End Sub
     ''' <summary>
@@ -503,6 +508,7 @@ piii88:
         Dim writeSum As StreamWriter
         ' An existing _SUM.txt is overwritten.
         writeSum = New StreamWriter(DirName_TORVATRO + "\" + FileSansExt + "_SUM.txt")
+        Try
         writeSum.WriteLine("Sum from profile 1 to " + lo_PROF.Nb_Scans.ToString)
         writeSum.WriteLine("2theta(°)  /  Sum  /  Profile n°: " + NUD_profil.Value.ToString)
         ' The row count comes from lo_PROF.Nb_Donnees_lu, so the sum and the selected scan must
@@ -515,7 +521,9 @@ piii88:
 
         Next
 
-        writeSum.Close()
+        Finally
+            writeSum.Close()
+        End Try
 
         Dim writer_JSON = New StreamWriter(DirName_TORVATRO + "\" + FileSansExt + "_SUM.JSON")
 
