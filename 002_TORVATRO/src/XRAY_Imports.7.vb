@@ -39,9 +39,9 @@ Partial Public Class XRAY_Imports
         Dim ligne_start As String
         For NumCurrentFile = 1 To filenb  'loop on each file name
             'end XRDML code
+            Dim Num_file As Integer = 0
             Try
                 'XRDML code
-                Dim Num_file As Integer
                 Num_file = FreeFile()
                 i = 0
                 ' A failed FileOpen is passed to the outer Catch, which reports it.
@@ -153,6 +153,7 @@ D:
                 lbl_pfloaded.Visible = True
                 TB_outfilename.Text = FileSansExtXray
             Catch ex As Exception
+                If Num_file > 0 Then FileClose(Num_file)
                 ' Any read or parse error stops this file and shows the message. The dialog result
                 ' changes nothing.
                 Dim MB As New MessageBox("The file: " & DataFileFullXray & vbNewLine & " could not be properly read, please check the format or contact the TORVATRO team.", False, False, "echec")

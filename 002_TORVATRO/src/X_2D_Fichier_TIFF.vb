@@ -469,7 +469,7 @@ Public Class X_2D_Fichier_TIFF
                     binning_CCD_X = 1 : binning_CCD_Y = 1
                 Else
                     binning_CCD_X = Mid(chaine, x + y, member)
-                    binning_CCD_Y = Mid(chaine, x + y + 3, member)
+                    binning_CCD_Y = CInt(Val(Mid(chaine, x + y + member + 1)))
 
 
                     Xkhi_CCD = Extract_Single_Tag(chaine, "Chi:")
@@ -652,6 +652,9 @@ Public Class X_2D_Fichier_TIFF
                     ' dimension tableau
                     ReDim Intensite_octets(NbpixX_CCD * NbpixY_CCD - 1)
                     FileGet(N_file, Intensite_octets, Offset + 1)
+                    For i = 0 To NbpixX_CCD * NbpixY_CCD - 1
+                        Intensite_CCD(i) = Intensite_octets(i)
+                    Next
 
 
                 Case 16
@@ -699,7 +702,7 @@ Public Class X_2D_Fichier_TIFF
                 Case 326
 
                     ReDim Intensite_octets(3 * NbpixX_CCD * NbpixY_CCD - 1)
-                    FileGet(N_file, Intensite_octets, 8)
+                    FileGet(N_file, Intensite_octets, Offset + 1)
                     Dim compteur_pointeur As Integer = -3
 
                     For i = 0 To NbpixX_CCD * NbpixY_CCD - 1
@@ -849,7 +852,8 @@ Public Class X_2D_Fichier_TIFF
                         Tag_Text = Tag_Text & "# Photometric Interpretationn: " & val1.ToString & vbCrLf
 
                     Case 266 ' = 1: normal =2 inverted 
-                        FileGet(N_file, val1, y + 11 + (i - 1) * 12)
+                        FileGet(N_file, val_MSB_2, y + 11 + (i - 1) * 12)
+                        val1 = val_MSB_2(0) * 256 + val_MSB_2(1)
                         Tag_Text = Tag_Text & "# Byte Fill Order: " & val1.ToString & vbCrLf
 
                     Case 269 ' Document name
@@ -1120,7 +1124,7 @@ Public Class X_2D_Fichier_TIFF
                     binning_CCD_X = 1 : binning_CCD_Y = 1
                 Else
                     binning_CCD_X = Mid(chaine, x + z, member)
-                    binning_CCD_Y = Mid(chaine, x + z + 3, member)
+                    binning_CCD_Y = CInt(Val(Mid(chaine, x + z + member + 1)))
 
 
                     Xkhi_CCD = Extract_Single_Tag(chaine, "Chi:")
@@ -1286,6 +1290,9 @@ Public Class X_2D_Fichier_TIFF
                     ' dimension tableau
                     ReDim Intensite_octets(NbpixX_CCD * NbpixY_CCD - 1)
                     FileGet(N_file, Intensite_octets, Offset + 1)
+                    For i = 0 To NbpixX_CCD * NbpixY_CCD - 1
+                        Intensite_CCD(i) = Intensite_octets(i)
+                    Next
 
 
                 Case 16
@@ -1374,7 +1381,8 @@ Public Class X_2D_Fichier_TIFF
 
         Description_Image = Construit_Image_Description()
         Description_Image_NbCar = Description_Image.Length
-        Description_Image_Offset = Offset_IFD + 3 + non_reserve * 12
+        Description_Image_Offset = Offset_IFD + 6 + non_reserve * 12
+        FilePut(N_file, 0, Offset_IFD + 3 + non_reserve * 12)
 
         Nom_Logiciel = Construit_Image_Logiciel()
         Nom_Logiciel_NbCar = Nom_Logiciel.Length
@@ -1389,7 +1397,8 @@ Public Class X_2D_Fichier_TIFF
         Nom_Copyright_Offset = Nom_Artiste_Offset + (Nom_Artiste_NbCar \ 4 + 1) * 4
 
 
-        val_dword1 = Nom_Copyright_Offset + (Nom_Copyright_NbCar \ 4 + 1) * 4
+        Dim Offset_Resolution As Integer = Nom_Copyright_Offset + (Nom_Copyright_NbCar \ 4 + 1) * 4
+        val_dword1 = Offset_Resolution + 16
 
 
         ' 2.1 
@@ -1439,7 +1448,7 @@ Public Class X_2D_Fichier_TIFF
         i_val = 4
         word1_val = &H103
         word2_val = &H4
-        dword2_val = 0
+        dword2_val = 1
         dword1_val = 1
 
 
@@ -1518,8 +1527,10 @@ Public Class X_2D_Fichier_TIFF
         word1_val = &H11A 'decimal 282
         word2_val = &H5
         Dim dword1_val_unsigned, dword2_val_unsigned As UInteger
-        dword1_val_unsigned = 600
-        dword2_val_unsigned = 1
+        dword1_val_unsigned = 1
+        dword2_val_unsigned = CUInt(Offset_Resolution)
+        FilePut(N_file, 600, Offset_Resolution + 1)
+        FilePut(N_file, 1, Offset_Resolution + 5)
         FilePut(N_file, word1_val, Offset_IFD + 3 + (i_val - 1) * 12)
         FilePut(N_file, word2_val, Offset_IFD + 5 + (i_val - 1) * 12)
         FilePut(N_file, dword1_val_unsigned, Offset_IFD + 7 + (i_val - 1) * 12)
@@ -1532,8 +1543,10 @@ Public Class X_2D_Fichier_TIFF
         word1_val = &H11B 'decimal 283 
 
         word2_val = &H5
-        dword1_val_unsigned = 600
-        dword2_val_unsigned = 1
+        dword1_val_unsigned = 1
+        dword2_val_unsigned = CUInt(Offset_Resolution + 8)
+        FilePut(N_file, 600, Offset_Resolution + 9)
+        FilePut(N_file, 1, Offset_Resolution + 13)
         FilePut(N_file, word1_val, Offset_IFD + 3 + (i_val - 1) * 12)
         FilePut(N_file, word2_val, Offset_IFD + 5 + (i_val - 1) * 12)
         FilePut(N_file, dword1_val_unsigned, Offset_IFD + 7 + (i_val - 1) * 12)
@@ -1648,9 +1661,10 @@ Public Class X_2D_Fichier_TIFF
                 Dim salut_4 As Integer
                 ReDim profilB(2 * NbpixX_CCD * NbpixY_CCD - 1)
                 max_I = Intensite_CCD.Max
+                If max_I <= 0 Then max_I = 1
 
                 For i = 0 To 2 * NbpixX_CCD * NbpixY_CCD - 1 Step 2
-                    salut_4 = CInt(65534 * Intensite_CCD(i / 2) / max_I)
+                    salut_4 = Math.Max(0, CInt(65534 * Intensite_CCD(i / 2) / max_I))
                     profilB(i + 1) = salut_4 \ 256
                     profilB(i) = salut_4 Mod 256
 
@@ -1701,6 +1715,8 @@ Public Class X_2D_Fichier_TIFF
 
         Dim decal As Integer
         decal = Offset_IFD + 3 + non_reserve * 12 + 8
+        Dim Offset_Resolution As Integer = decal
+        decal = decal + 16
 
         ' 2.1 
         Dim i_val As Integer
@@ -1841,8 +1857,10 @@ Public Class X_2D_Fichier_TIFF
         word1_val = &H11A 'decimal 282
         word2_val = &H5
         Dim dword1_val_unsigned, dword2_val_unsigned As UInteger
-        dword1_val_unsigned = 600
-        dword2_val_unsigned = 1
+        dword1_val_unsigned = 1
+        dword2_val_unsigned = CUInt(Offset_Resolution)
+        FilePut(N_file, 600, Offset_Resolution + 1)
+        FilePut(N_file, 1, Offset_Resolution + 5)
         FilePut(N_file, word1_val, Offset_IFD + 3 + (i_val - 1) * 12)
         FilePut(N_file, word2_val, Offset_IFD + 5 + (i_val - 1) * 12)
         FilePut(N_file, dword1_val_unsigned, Offset_IFD + 7 + (i_val - 1) * 12)
@@ -1855,8 +1873,10 @@ Public Class X_2D_Fichier_TIFF
         word1_val = &H11B 'decimal 283 
 
         word2_val = &H5
-        dword1_val_unsigned = 600
-        dword2_val_unsigned = 1
+        dword1_val_unsigned = 1
+        dword2_val_unsigned = CUInt(Offset_Resolution + 8)
+        FilePut(N_file, 600, Offset_Resolution + 9)
+        FilePut(N_file, 1, Offset_Resolution + 13)
         FilePut(N_file, word1_val, Offset_IFD + 3 + (i_val - 1) * 12)
         FilePut(N_file, word2_val, Offset_IFD + 5 + (i_val - 1) * 12)
         FilePut(N_file, dword1_val_unsigned, Offset_IFD + 7 + (i_val - 1) * 12)

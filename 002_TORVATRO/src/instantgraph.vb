@@ -281,6 +281,7 @@ Public Class instantgraph
         Chart1.Visible = False
         Dim w As Integer = Chart1.Width
         Dim h As Integer = Chart1.Height
+        Dim seriesColor As Color = Chart1.Series(0).Color
         ' Integer times 1.5 is narrowed back to Integer with banker's rounding. For example, 681
         ' becomes 1021.5 and then 1022, and 608 becomes 912.
         Chart1.Width *= 1.5
@@ -298,6 +299,7 @@ Public Class instantgraph
         Chart1.ChartAreas(0).AxisX.LineColor = Color.Black
         Chart1.ChartAreas(0).AxisY.LineColor = Color.Blue
         Chart1.ChartAreas(0).AxisX.MajorGrid.LineColor = Color.Gray
+        Try
         Dim SFD As New SaveFileDialog
         If savechoice = 0 Then
             SFD.Title = "Save your Image picture as...."
@@ -318,6 +320,7 @@ Public Class instantgraph
         Else
             Chart1.SaveImage(DirName_TORVATRO & "\instant_plot.png", System.Drawing.Imaging.ImageFormat.Png)
         End If
+        Finally
         ' The restore must come after SaveImage, or the exported file would use the on-screen
         ' colours and size.
         Chart1.Width = w
@@ -334,7 +337,9 @@ Public Class instantgraph
         Chart1.ChartAreas(0).AxisX.LineColor = Color.FromArgb(255, 239, 236, 202)
         Chart1.ChartAreas(0).AxisY.LineColor = Color.FromArgb(255, 239, 236, 202)
         Chart1.ChartAreas(0).AxisX.MajorGrid.LineColor = Color.FromArgb(255, 239, 236, 202)
+        Chart1.Series(0).Color = seriesColor
         Chart1.Visible = True
+        End Try
     End Sub
 
     ''' <summary>
@@ -345,6 +350,7 @@ Public Class instantgraph
         Chart1.Visible = False
         Dim w As Integer = Chart1.Width
         Dim h As Integer = Chart1.Height
+        Dim seriesColor As Color = Chart1.Series(0).Color
         Chart1.Width *= 1.5
         Chart1.Height *= 1.5
         Chart1.BackColor = Color.White
@@ -380,6 +386,7 @@ Public Class instantgraph
         Chart1.ChartAreas(0).AxisX.LineColor = Color.FromArgb(255, 239, 236, 202)
         Chart1.ChartAreas(0).AxisY.LineColor = Color.FromArgb(255, 239, 236, 202)
         Chart1.ChartAreas(0).AxisX.MajorGrid.LineColor = Color.FromArgb(255, 239, 236, 202)
+        Chart1.Series(0).Color = seriesColor
         Chart1.Visible = True
 
     End Sub
@@ -511,7 +518,7 @@ Public Class instantgraph
                 For i = 0 To 18
                     Euler_angle_list(i, 1) = i * 5
                 Next
-            ' refsyslink is not called here either. The ten rows run φ1 from 45 to 90, which
+            ' refsyslink is not called here either. The ten rows run φ2 from 45 to 90, which
             ' matches the x positions i*5+45 plotted later.
             Case "FCC - Beta-fibre"
                 TB_P1.Text = "-"
@@ -527,7 +534,7 @@ Public Class instantgraph
                 TB_Mv.Text = "-"
                 TB_Mw.Text = "-"
                 ReDim Euler_angle_list(10, 2)
-                Euler_angle_list = {{45, 35.26, 90}, {50, 33.7475, 81.6975}, {55, 32.235, 73.395}, {60, 30.7225, 65.0925}, {63.43, 29.21, 56.79}, {70, 32.368, 52.484}, {75, 35.526, 48.178}, {80, 38.684, 43.872}, {85, 41.842, 39.566}, {90, 45, 35.26}}
+                Euler_angle_list = {{90, 35.26, 45}, {81.6975, 33.7475, 50}, {73.395, 32.235, 55}, {65.0925, 30.7225, 60}, {56.79, 29.21, 63.43}, {52.484, 32.368, 70}, {48.178, 35.526, 75}, {43.872, 38.684, 80}, {39.566, 41.842, 85}, {35.26, 45, 90}}
             ' These single-orientation cases change only φ1, Φ and φ2. The max boxes and
             ' Euler_angle_list keep their previous contents.
             Case "Cube"
@@ -1120,12 +1127,13 @@ Public Class instantgraph
     End Function
 
     ''' <summary>
-    ''' Places the whole table on the clipboard under the custom format name "##.##".
+    ''' Places the whole table on the clipboard in the standard text formats of the grid.
     ''' </summary>
     Private Sub CopyToClipboardToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles CopyToClipboardToolStripMenuItem1.Click
         ' SelectAll comes first so that SelectedCells covers every cell and not just the user's
         ' current selection.
         DataGridView1.SelectAll()
-        Clipboard.SetData("##.##", DataGridView1.SelectedCells)
+        Dim content As DataObject = DataGridView1.GetClipboardContent()
+        If content IsNot Nothing Then Clipboard.SetDataObject(content)
     End Sub
 End Class
