@@ -315,6 +315,7 @@ Partial Public Class Dview
             incr_zoom = NUD_video_ZOOM_END.Value - NUD_video_ZOOM_START.Value
             NbFrames = NUD_video_NBFRAMES.Value
             debut_PGB("Making Video", 0, 0)
+            Try
             For i = 0 To NbFrames - 1
                 '    ' on balance le point de vue sur les 3 axes
                 active_PGB(i, NbFrames - 1, 0, 0)
@@ -342,7 +343,7 @@ Partial Public Class Dview
                         If tmp_Teta >= 0 And tmp_Teta <= 360 Then
                             TrB_Theta.Value = tmp_Teta
                         Else
-                            TrB_Theta.Value = 360 + tmp_Teta
+                            TrB_Theta.Value = (360 + tmp_Teta) Mod 360
                         End If
                     Case "Half Sinus"
                         Dim tmp_cpt As Single
@@ -364,10 +365,10 @@ Partial Public Class Dview
                         Dim tmp_Alpha, tmp_cpt As Single
                         tmp_cpt = i / (NbFrames - 1) * 2 * Math.PI
                         tmp_Alpha = debut_rot_V + Math.Sin(tmp_cpt) * fin_rot_V - (Math.Sin(tmp_cpt) * debut_rot_V)
-                        If tmp_Alpha >= 0 And tmp_Alpha <= 360 Then
+                        If tmp_Alpha >= TrB_Alpha.Minimum And tmp_Alpha <= TrB_Alpha.Maximum Then
                             TrB_Alpha.Value = tmp_Alpha
                         Else
-                            TrB_Alpha.Value = 360 + tmp_Alpha
+                            TrB_Alpha.Value = Math.Min(Math.Max(tmp_Alpha, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
                         End If
                     Case "Half Sinus"
                         Dim tmp_cpt As Single
@@ -409,12 +410,16 @@ Partial Public Class Dview
                 ' VideoFileWriter.WriteVideoFrame takes a GDI+ bitmap.
                 Dim bm As New System.Drawing.Bitmap(stream)
                 writer.WriteVideoFrame(bm)
+                bm.Dispose()
+                stream.Dispose()
 
             Next ' boucle for NbFrames
+            Finally
             fin_PGB()
             writer.Close()
             ElementHost1.Width = ElementHost1.Width / NUD_VIDEO_QUALITY.Value * 2  ' on revient à la normale
             ElementHost1.Height = ElementHost1.Height / NUD_VIDEO_QUALITY.Value * 2 ' on revient à la normale
+            End Try
             Dim msg As String = "The file " + videoFileName + vbCrLf + " has been created"
             Dim newMsgBox = New MessageBox(msg, False, False, "succes")
         Else

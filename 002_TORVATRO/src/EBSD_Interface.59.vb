@@ -246,7 +246,7 @@ Partial Public Class EBSD_Interface
 
       Next i
       For j = 1 To 4
-         outputcolor = mcf.smooth2D(outputcolor, lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+         outputcolor = mcf.smooth2D(outputcolor, lo_EBSD.NbpixX, lo_EBSD.NbpixY)
       Next j
       ' The top contour level is fixed, and the bottom level is the smoothed minimum.
       gxMax = 0.2617994

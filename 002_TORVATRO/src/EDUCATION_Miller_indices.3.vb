@@ -448,6 +448,8 @@ Partial Public Class EDUCATION_Miller_indices
             ' on a 400 px panel adds 90.
             Me.BETA += ((Me.mouse_pos.X - e.X) / Me.Panel3D.Width) * 360
             Me.ALPHA += ((Me.mouse_pos.Y - e.Y) / Me.Panel3D.Height) * 360
+            Me.mouse_pos.X = e.X
+            Me.mouse_pos.Y = e.Y
             EDUCATION_Miller_indices_3D.change_Position_from_mouse(Me.ZOOM, Me.ALPHA, Me.BETA)
         End If
 

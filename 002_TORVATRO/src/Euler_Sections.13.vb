@@ -373,7 +373,7 @@ Partial Public Class Euler_Sections
                         Exit Sub
                     End If
 
-                    .DataGridView1.RowCount = j - 1
+                    .DataGridView1.RowCount = j
 
                     ' we draw the Max Min 
                     Dim result As statis

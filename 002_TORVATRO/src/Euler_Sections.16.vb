@@ -420,7 +420,7 @@ Partial Public Class Euler_Sections
         For t As Integer = 0 To arraysize
             moy = moy + tab(t)
         Next
-        moy = moy / arraysize
+        moy = moy / (arraysize + 1)
         For t As Integer = 0 To arraysize
             var = var + ((tab(t) - moy) ^ 2)
         Next

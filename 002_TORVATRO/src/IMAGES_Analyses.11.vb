@@ -569,7 +569,7 @@ Partial Public Class IMAGES_Analyses
         For i = 0 To arraysize
             moyenne += tab(i)
         Next
-        If arraysize > 0 Then moyenne /= arraysize
+        If arraysize > 0 Then moyenne /= (arraysize + 1)
 
         For i = 0 To arraysize
             var = var + (tab(i) - moyenne) ^ 2

@@ -379,7 +379,7 @@ Partial Public Class IMAGES_Analyses
                     .DataGridView1.Columns(1).HeaderText = "Y"        'Range Value 0-1000
                     .DataGridView1.Columns(2).HeaderText = "Int."  'Range Value 0-10000.00
                     If point_number = 0 Then Exit Sub
-                    .DataGridView1.RowCount = point_number - 1
+                    .DataGridView1.RowCount = point_number
 
                     Calcul_EcartType = calcecartype(y, point_number - 1)
                     .Chart1.ChartAreas(0).AxisX.Title = "Points"

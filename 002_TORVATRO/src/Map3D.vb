@@ -404,6 +404,7 @@ Public Class Map3D
         debut_PGB("Making Video", 0, 0)
         ' t = iframe / (NB_step − 1) runs from 0 on the first frame to 1 on the last, so both
         ' start and end values are reached exactly.
+        Try
         For iframe As Single = 0 To NB_step - 1
             active_PGB(iframe, NB_step - 1, 0, 0)
 
@@ -422,7 +423,7 @@ Public Class Map3D
                     ' three quarters and START at the end. A negative angle is raised by 360 so
                     ' the turn carries on past 0°.
                     Dim f1tmp As Single = (ROT_H_START + Math.Sin(a_rad) * ROT_H_END - Math.Sin(a_rad) * ROT_H_START)
-                    If (f1tmp >= 0 And f1tmp <= 360) Then Me.TrB_Theta.Value = f1tmp Else Me.TrB_Theta.Value = 360 + f1tmp
+                    If (f1tmp >= 0 And f1tmp <= 360) Then Me.TrB_Theta.Value = f1tmp Else Me.TrB_Theta.Value = (360 + f1tmp) Mod 360
                 Case "Half Sinus"
                     Dim a_rad As Single = iframe / (NB_step - 1) * 2 * Math.PI
                     ' sin(πt) rises from 0 to 1 and back, so the value goes from START to END at
@@ -438,7 +439,7 @@ Public Class Map3D
                 Case "Sinus"
                     Dim a_rad As Single = iframe / (NB_step - 1) * 2 * Math.PI
                     Dim f1tmp As Single = (ROT_V_START + Math.Sin(a_rad) * ROT_V_END - Math.Sin(a_rad) * ROT_V_START)
-                    If (f1tmp >= 0 And f1tmp <= 360) Then Me.TrB_Alpha.Value = f1tmp Else Me.TrB_Alpha.Value = 360 + f1tmp
+                    If (f1tmp >= Me.TrB_Alpha.Minimum And f1tmp <= Me.TrB_Alpha.Maximum) Then Me.TrB_Alpha.Value = f1tmp Else Me.TrB_Alpha.Value = Math.Min(Math.Max(f1tmp, Me.TrB_Alpha.Minimum), Me.TrB_Alpha.Maximum)
                 Case "Half Sinus"
                     Dim a_rad As Single = iframe / (NB_step - 1) * 2 * Math.PI
                     Me.TrB_Alpha.Value = Math.Min(Math.Max(ROT_V_START + Math.Sin(a_rad / 2) * ROT_V_END - Math.Sin(a_rad / 2) * ROT_V_START, 0), 360)
@@ -480,12 +481,14 @@ Public Class Map3D
             framejpg.Dispose()
             stream.Dispose()
         Next
+        Finally
         fin_PGB()
         videoWriter.Close()
 
         ' Undoes the scaling applied before the first frame.
         ElementHost1.Width = ElementHost1.Width / NUD_VIDEO_QUALITY.Value * 2
         ElementHost1.Height = ElementHost1.Height / NUD_VIDEO_QUALITY.Value * 2
+        End Try
         Dim MSGG As String = "The file " + OutStr + vbCrLf + " has been created in your working directory: " + vbCrLf + DirName_TORVATRO
         Dim Rslt3 As Windows.Forms.DialogResult
         Dim MSG3 As New MessageBox(MSGG, False, False, "succes")

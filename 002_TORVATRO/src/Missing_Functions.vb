@@ -1337,8 +1337,8 @@ Module Missing_Functions
     End Function
 
     ''' <summary>
-    ''' Mean, variance and (population) standard deviation of tab(0..arraysize), divided by
-    ''' arraysize as in the forms' calcecartype.
+    ''' Mean, variance and standard deviation of tab(0..arraysize): the sum by arraysize + 1, the
+    ''' squared deviations by arraysize, as in the forms' calcecartype.
     ''' </summary>
     Public Function calcecartype(ByVal tab() As Single, ByVal arraysize As Integer) As statis
         Dim result As statis
@@ -1346,7 +1346,7 @@ Module Missing_Functions
         For t As Integer = 0 To arraysize
             moy += tab(t)
         Next
-        moy /= arraysize
+        moy /= (arraysize + 1)
         For t As Integer = 0 To arraysize
             var += (tab(t) - moy) ^ 2
         Next

@@ -370,6 +370,7 @@ Public Class OPTI_LaBoule
 
         ' Every evolution divides by nbframes - 1. A frame count of 1 gives 0/0 = NaN, and 0
         ' frames skips the loop and writes an empty video.
+        Try
         For frame = 0 To nbframes - 1
 
             active_PGB(frame, nbframes - 1, 0, 0)
@@ -400,7 +401,7 @@ Public Class OPTI_LaBoule
                     If increm_plus_16 >= 0 And increm_plus_16 <= 360 Then
                         TrB_Theta.Value = increm_plus_16
                     Else
-                        TrB_Theta.Value = 360 + increm_plus_16
+                        TrB_Theta.Value = (360 + increm_plus_16) Mod 360
                     End If
 
                 Case "Half Sinus"
@@ -428,10 +429,10 @@ Public Class OPTI_LaBoule
                 Case "Sinus"
                     X_plus_16 = (frame / (nbframes - 1)) * 2 * Math.PI
                     increm_plus_16 = Rot_V_START + Sin(X_plus_16) * Rot_V_END - Sin(X_plus_16) * Rot_V_START
-                    If increm_plus_16 >= 0 And increm_plus_16 <= 360 Then
+                    If increm_plus_16 >= TrB_Alpha.Minimum And increm_plus_16 <= TrB_Alpha.Maximum Then
                         TrB_Alpha.Value = increm_plus_16
                     Else
-                        TrB_Alpha.Value = 360 + increm_plus_16
+                        TrB_Alpha.Value = Math.Min(Math.Max(increm_plus_16, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
                     End If
 
                 Case "Half Sinus"
@@ -487,12 +488,14 @@ Public Class OPTI_LaBoule
             myBitmap.Dispose()
             ms.Dispose()
         Next
+        Finally
         fin_PGB()
 
         VideoOutFile.Close()
 
         ElementHost1.Width = ElementHost1.Width / NUD_VIDEO_QUALITY.Value * 2
         ElementHost1.Height = ElementHost1.Height / NUD_VIDEO_QUALITY.Value * 2
+        End Try
 
 
         Dim msg = "The file " & VideoFileName & vbCrLf & " has been created in your working directory: " & vbCrLf & DirName_TORVATRO

@@ -1038,6 +1038,7 @@ Public Class Optical_Microscopy_3Dview
 
                 ' t = ix / (NB_FRAME − 1) runs from 0 to 1. At least two frames are needed so the
                 ' divisor is not zero; with 0 frames the loop does not run.
+                Try
                 For ix As Single = 0 To NB_FRAME - 1
 
                     active_PGB(ix, NB_FRAME - 1, 0, 0)
@@ -1070,7 +1071,7 @@ Public Class Optical_Microscopy_3Dview
 
                                 TrB_Theta.Value = result
                             Else
-                                TrB_Theta.Value = 360 + result
+                                TrB_Theta.Value = (360 + result) Mod 360
 
                             End If
 
@@ -1098,11 +1099,11 @@ Public Class Optical_Microscopy_3Dview
                             Dim temp As Single = ix / (NB_FRAME - 1) * 2 * Math.PI
                             Dim result As Single = VROT_start + Math.Sin(temp) * VROT_end - Math.Sin(temp) * VROT_start
 
-                            If result >= 0 And result <= 360 Then
+                            If result >= TrB_Alpha.Minimum And result <= TrB_Alpha.Maximum Then
 
                                 TrB_Alpha.Value = result
                             Else
-                                TrB_Alpha.Value = 360 + result
+                                TrB_Alpha.Value = Math.Min(Math.Max(result, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
 
                             End If
 
@@ -1156,6 +1157,7 @@ Public Class Optical_Microscopy_3Dview
                     stream4.Dispose()
 
                 Next
+                Finally
 
                 fin_PGB()
 
@@ -1166,6 +1168,7 @@ Public Class Optical_Microscopy_3Dview
                 ' and 1256 / 3 × 2 → 837.
                 ElementHost1.Width = Convert.ToInt32(ElementHost1.Width / NUD_VIDEO_QUALITY.Value * 2)
                 ElementHost1.Height = Convert.ToInt32(ElementHost1.Height / NUD_VIDEO_QUALITY.Value * 2)
+                End Try
 
                 Dim message As New MessageBox("The file " & filename & vbCrLf & " has been created", False, False, "succes")
 

@@ -31,7 +31,11 @@ Partial Public Class PROF
         'ouverture du fichier en lecture seule
         Dim flux As New System.IO.FileStream(Nom_Fichier, IO.FileMode.Open, IO.FileAccess.Read)
 
-        xrdmlDOC.Load(flux)
+        Try
+            xrdmlDOC.Load(flux)
+        Finally
+            flux.Close()
+        End Try
 
         'définitions attribute ou name
 
@@ -316,10 +320,10 @@ Partial Public Class PROF
                                     ' and the grid is then rebuilt as an even spacing.
                                     If Not (myScan.Pas_Regulier = False And myScan.Pas2theta > 0) Then
                                         myScan.Pas_Regulier = True
-                                        ' This uses the same span over count rule. For example,
-                                        ' start 20, end 80 and 600 intensities give a step of 0.1,
-                                        ' so the last point sits at 79.9.
-                                        myScan.Pas2theta = (myScan.Deux_theta_Fin - myScan.Deux_theta_Ini) / tab_ch.Length
+                                        ' The span is divided by the count less one. For example,
+                                        ' start 20, end 80 and 601 intensities give a step of 0.1,
+                                        ' so the last point sits at 80.
+                                        myScan.Pas2theta = (myScan.Deux_theta_Fin - myScan.Deux_theta_Ini) / (tab_ch.Length - 1)
                                         ReDim myScan.Deux_theta(myScan.Nb_Donnees_lu - 1)
                                         For n = 0 To myScan.Nb_Donnees_lu - 1
                                             myScan.Deux_theta(n) = myScan.Deux_theta_Ini + n * myScan.Pas2theta
@@ -340,7 +344,7 @@ Partial Public Class PROF
                                     myScan.Pas_Regulier = True
                                     ' Counts always rebuild an even grid and discard any
                                     ' listPositions read earlier in this scan.
-                                    myScan.Pas2theta = (myScan.Deux_theta_Fin - myScan.Deux_theta_Ini) / tab_ch.Length
+                                    myScan.Pas2theta = (myScan.Deux_theta_Fin - myScan.Deux_theta_Ini) / (tab_ch.Length - 1)
                                     For n = 0 To myScan.Nb_Donnees_lu - 1
                                         myScan.X_intensTOUT(n) = CSng(tab_ch(n))
                                         myScan.Deux_theta(n) = myScan.Deux_theta_Ini + n * myScan.Pas2theta

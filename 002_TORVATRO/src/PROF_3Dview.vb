@@ -361,6 +361,7 @@ Public Class PROF_3Dview
         debut_PGB("Making Video", 0, 0)
         ' Needs at least two frames, because every curve divides by NBFRAME − 1. The fraction t =
         ' i / (NBFRAME − 1) runs from 0 on the first frame to 1 on the last.
+        Try
         For i As Single = 0 To NBFRAME - 1
 
             active_PGB(i, NBFRAME - 1, 0, 0)
@@ -395,7 +396,7 @@ Public Class PROF_3Dview
                     If angle_evol >= 0 And angle_evol <= 360 Then
                         TrB_Theta.Value = CInt(angle_evol)
                     Else
-                        TrB_Theta.Value = CInt(360 + angle_evol)
+                        TrB_Theta.Value = CInt((360 + angle_evol) Mod 360)
                     End If
 
                 Case "Half Sinus"
@@ -422,10 +423,10 @@ Public Class PROF_3Dview
                     Dim speed_sin As Single = CSng(i / (NBFRAME - 1) * 2 * Math.PI)
                     Dim angle_evol As Single = CSng(ROT_V_START + Math.Sin(speed_sin) * ROT_V_END - Math.Sin(speed_sin) * ROT_V_START)
 
-                    If angle_evol >= 0 And angle_evol <= 360 Then
+                    If angle_evol >= TrB_Alpha.Minimum And angle_evol <= TrB_Alpha.Maximum Then
                         TrB_Alpha.Value = CInt(angle_evol)
                     Else
-                        TrB_Alpha.Value = CInt(360 + angle_evol)
+                        TrB_Alpha.Value = CInt(Math.Min(Math.Max(angle_evol, TrB_Alpha.Minimum), TrB_Alpha.Maximum))
                     End If
 
                 Case "Half Sinus"
@@ -475,6 +476,7 @@ Public Class PROF_3Dview
             ms.Dispose()
 
         Next
+        Finally
 
         fin_PGB()
         VFW.Close()
@@ -482,6 +484,7 @@ Public Class PROF_3Dview
         ' pixel off: 1256 × 2 / 3 = 837.33, which becomes 837.
         ElementHost1.Width = CInt(CDec(ElementHost1.Width) / CDec(NUD_VIDEO_QUALITY.Value) * 2)
         ElementHost1.Height = CInt(CDec(ElementHost1.Height) / CDec(NUD_VIDEO_QUALITY.Value) * 2)
+        End Try
         Dim myval As String = "The file " & nomV & vbCrLf & " has been created in your working directory: " & vbCrLf & DirName_TORVATRO
         Dim myres As DialogResult
         Dim myMessBox As New MessageBox(myval, False, False, "succes")

@@ -42,7 +42,7 @@ Partial Public Class PROF_Imports
                         For i = 0 To filenb - 1
                             DirNameXrayS(i) = Path.GetDirectoryName(OpenFileDialogPROF.FileNames(i))
                             DataFileFullXrayS(i) = Path.GetFullPath(OpenFileDialogPROF.FileNames(i))
-                            FileExtensionXrayS(i) = Mid(DataFileFullXray, Len(DataFileFullXray) - 2, 3)
+                            FileExtensionXrayS(i) = Mid(DataFileFullXrayS(i), Len(DataFileFullXrayS(i)) - 2, 3)
                             FileSansExtXrayS(i) = Path.GetFileNameWithoutExtension(OpenFileDialogPROF.FileNames(i))
                         Next i
                     Else

@@ -257,7 +257,7 @@ Partial Public Class Pole_Figures
         For j = 0 To arraysize 'on parcourt tous les elements de la colonnes cad tous les hkl
             moyenne = moyenne + tab(j)
         Next j
-        moyenne = moyenne / (arraysize)
+        moyenne = moyenne / (arraysize + 1)
         'calcul de la variance
         For j = 0 To arraysize 'on parcourt tous les elements de la colonnes cad tous les hkl
             variance = variance + (tab(j) - moyenne) ^ 2

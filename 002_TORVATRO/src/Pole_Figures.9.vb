@@ -436,7 +436,7 @@ New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imag
                     If Nb_Points_plot = 0 Then
                         Exit Sub
                     End If
-                    .DataGridView1.RowCount = Nb_Points_plot - 1
+                    .DataGridView1.RowCount = Nb_Points_plot
                     Dim Statistiq As Pole_Figures.statis
                     Statistiq = calcecartype(Array_Intens, Nb_Points_plot - 1)
                     .Chart1.ChartAreas(0).AxisX.Title = "Points"

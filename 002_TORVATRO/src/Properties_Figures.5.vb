@@ -315,7 +315,7 @@ Partial Public Class Properties_Figures
                     If Npoints = 0 Then
                         Exit Sub
                     End If
-                    .DataGridView1.RowCount = Npoints - 1
+                    .DataGridView1.RowCount = Npoints
 
                     ' Mean and standard deviation come from the stored intensities, that is, kept
                     ' samples plus zeros for points outside the figure.

@@ -338,6 +338,7 @@ Public Class Raman_3D
 
         debut_PGB("Making Video", 0, 0)
 
+        Try
         For k = 0 To nbfraimes - 1
 
             active_PGB(k, nbfraimes - 1, 0, 0)
@@ -369,7 +370,7 @@ Public Class Raman_3D
                     If Alor >= 0 And Alor <= 360 Then
                         TrB_Theta.Value = Alor
                     Else
-                        TrB_Theta.Value = 360 + Alor
+                        TrB_Theta.Value = (360 + Alor) Mod 360
                     End If
 
                 Case "Half Sinus"
@@ -392,10 +393,10 @@ Public Class Raman_3D
                 Case "Sinus"
                     Dim anglerad As Single = k / (nbfraimes - 1) * 2 * PI
                     Dim Aver As Single = start_V_rot + Sin(anglerad) * stop_V_rot - Sin(anglerad) * start_V_rot
-                    If Aver >= 0 And Aver <= 360 Then
+                    If Aver >= TrB_Alpha.Minimum And Aver <= TrB_Alpha.Maximum Then
                         TrB_Alpha.Value = Aver
                     Else
-                        TrB_Alpha.Value = 360 + Aver
+                        TrB_Alpha.Value = Math.Min(Math.Max(Aver, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
                     End If
                 Case "Half Sinus"
                     Dim anglerad As Single = k / (nbfraimes - 1) * 2 * PI
@@ -446,6 +447,7 @@ Public Class Raman_3D
             ImageSource.Dispose()
             stream.Dispose()
         Next
+        Finally
 
         fin_PGB()
         vidfilewriter.Close()
@@ -455,6 +457,7 @@ Public Class Raman_3D
         ' / 3 * 2 = 837.33 becomes 837.
         ElementHost1.Width = ElementHost1.Width / NUD_VIDEO_QUALITY.Value * 2
         ElementHost1.Height = ElementHost1.Height / NUD_VIDEO_QUALITY.Value * 2
+        End Try
 
         Dim uyyt = "The file " & namevideo & vbCrLf & " has been created in your working directory: " & vbCrLf & DirName_TORVATRO
         Dim reponse As System.Windows.Forms.DialogResult = New MessageBox(uyyt, False, False, "succes").ShowDialog()

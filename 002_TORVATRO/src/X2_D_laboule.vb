@@ -388,6 +388,7 @@ Public Class X2_D_laboule
         ' i / (NB_FRAMES - 1) goes from 0 to 1, so for Linear the first frame shows the start
         ' values and the last frame the end values. The defaults of 72 frames at 12 fps give 6
         ' seconds.
+        Try
         For i As Single = 0 To NB_FRAMES - 1
             active_PGB(i, NB_FRAMES - 1, 0, 0)
 
@@ -406,7 +407,7 @@ Public Class X2_D_laboule
                     ' angles are wrapped by adding 360: start 0 and end 90 give -90 at three
                     ' quarters, shown as 270.
                     Dim tmp1 As Single = HROT_s + Math.Sin(tmp) * HROT_e - Math.Sin(tmp) * HROT_s
-                    If (tmp1 >= 0 And tmp1 <= 360) Then Me.TrB_Theta.Value = tmp1 Else Me.TrB_Theta.Value = 360 + tmp1
+                    If (tmp1 >= 0 And tmp1 <= 360) Then Me.TrB_Theta.Value = tmp1 Else Me.TrB_Theta.Value = (360 + tmp1) Mod 360
 
                 Case "Half Sinus"
                     Dim tmp As Single = i / (NB_FRAMES - 1) * 2 * Math.PI
@@ -423,7 +424,7 @@ Public Class X2_D_laboule
                 Case "Sinus"
                     Dim tmp As Single = i / (NB_FRAMES - 1) * 2 * Math.PI
                     Dim tmp1 As Single = VROT_s + Math.Sin(tmp) * VROT_e - Math.Sin(tmp) * VROT_s
-                    If (tmp1 >= 0 And tmp1 <= 360) Then Me.TrB_Alpha.Value = tmp1 Else Me.TrB_Alpha.Value = 360 + tmp1
+                    If (tmp1 >= Me.TrB_Alpha.Minimum And tmp1 <= Me.TrB_Alpha.Maximum) Then Me.TrB_Alpha.Value = tmp1 Else Me.TrB_Alpha.Value = Math.Min(Math.Max(tmp1, Me.TrB_Alpha.Minimum), Me.TrB_Alpha.Maximum)
 
                 Case "Half Sinus"
                     Dim tmp As Single = i / (NB_FRAMES - 1) * 2 * Math.PI
@@ -468,12 +469,14 @@ Public Class X2_D_laboule
             memoriystr.Dispose()
 
         Next i
+        Finally
         fin_PGB()
 
 
         videoWriter.Close()
         ElementHost1.Width = Convert.ToInt32(ElementHost1.Width / NUD_VIDEO_QUALITY.Value * 2)
         ElementHost1.Height = Convert.ToInt32(ElementHost1.Height / NUD_VIDEO_QUALITY.Value * 2)
+        End Try
 
         Dim mensage As String = "The file " + VF_NOM + vbCrLf + " has been created in your working directory: " + vbCrLf + DirName_TORVATRO
 

@@ -195,10 +195,10 @@ Partial Public Class X_2D
                     st_2_Theta = 0
                 Else
                     If (Abs(YY_Rotat_pixel_solide_norm + 1.0) < 0.00000001) Then
-                        st_2_Theta = Math.PI
+                        st_2_Theta = 0
                     Else
                         If (Abs(YY_Rotat_pixel_solide_norm) < 0.000001) Then
-                            st_2_Theta = (Math.PI / 2.0) * Math.Sign(YY_Rotat_pixel_solide_norm)
+                            st_2_Theta = (Math.PI / 2.0)
                         Else
                             ' Abs keeps this result in [0, π/2], so the sign of the Y component is
                             ' not kept in the declination.
@@ -454,10 +454,10 @@ Partial Public Class X_2D
                     st_2_Theta = 0
                 Else
                     If (Abs(YY_Rotat_pixel_solide_norm + 1.0) < 0.00000001) Then
-                        st_2_Theta = Math.PI
+                        st_2_Theta = 0
                     Else
                         If (Abs(YY_Rotat_pixel_solide_norm) < 0.000001) Then
-                            st_2_Theta = (Math.PI / 2.0) * Math.Sign(YY_Rotat_pixel_solide_norm)
+                            st_2_Theta = (Math.PI / 2.0)
                         Else
                             st_2_Theta = Acos(Abs(YY_Rotat_pixel_solide_norm))
                         End If
@@ -683,10 +683,10 @@ Partial Public Class X_2D
                     st_2_Theta = 0
                 Else
                     If (Abs(YY_Rotat_pixel_solide_norm + 1.0) < 0.00000001) Then
-                        st_2_Theta = Math.PI
+                        st_2_Theta = 0
                     Else
                         If (Abs(YY_Rotat_pixel_solide_norm) < 0.000001) Then
-                            st_2_Theta = (Math.PI / 2.0) * Math.Sign(YY_Rotat_pixel_solide_norm)
+                            st_2_Theta = (Math.PI / 2.0)
                         Else
                             st_2_Theta = Acos(Abs(YY_Rotat_pixel_solide_norm))
                         End If

@@ -305,6 +305,7 @@ Public Class laboule
         debut_PGB("Making Video", 0, 0)
         ' Frame t maps to t / (NBframes - 1), so the first frame sits at 0 and the last exactly at
         ' 1. With 72 frames, frame 71 gives 1.
+        Try
         For t_video As Single = 0 To NBframes - 1
             active_PGB(t_video, NBframes - 1, 0, 0)
 
@@ -329,7 +330,7 @@ Public Class laboule
                     If angle >= 0 And angle <= 360 Then
                         TrB_Theta.Value = angle
                     Else
-                        TrB_Theta.Value = 360 + angle
+                        TrB_Theta.Value = (360 + angle) Mod 360
                     End If
                 Case "Half Sinus"
                     ' Half Sinus uses sin(α/2), which rises from 0 to 1 at the middle frame and
@@ -350,10 +351,10 @@ Public Class laboule
                 Case "Sinus"
                     Dim alpha As Single = t_video / (NBframes - 1) * 2 * Math.PI
                     Dim angle As Single = Rot_V_debut + (Math.Sin(alpha) * Rot_V_fin) - (Math.Sin(alpha) * Rot_V_debut)
-                    If angle >= 0 And angle <= 360 Then
+                    If angle >= TrB_Alpha.Minimum And angle <= TrB_Alpha.Maximum Then
                         TrB_Alpha.Value = angle
                     Else
-                        TrB_Alpha.Value = 360 + angle
+                        TrB_Alpha.Value = Math.Min(Math.Max(angle, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
                     End If
                 Case "Half Sinus"
                     Dim alpha As Single = t_video / (NBframes - 1) * 2 * Math.PI
@@ -403,6 +404,7 @@ Public Class laboule
             stream.Dispose()
 
         Next
+        Finally
 
         fin_PGB()
 
@@ -412,6 +414,7 @@ Public Class laboule
         ' This undoes the quality scaling applied before recording.
         ElementHost1.Width = (ElementHost1.Width / NUD_VIDEO_QUALITY.Value) * 2
         ElementHost1.Height = (ElementHost1.Height / NUD_VIDEO_QUALITY.Value) * 2
+        End Try
 
         Dim mes As String = "The file " + videofile + vbCrLf + " has been created in your working directory: " + vbCrLf + DirName_TORVATRO
         Dim Msg_answer As System.Windows.Forms.DialogResult

@@ -27,6 +27,7 @@ Partial Public Class phases_test
         ' must hold at least six names, or this line raises an index error outside the Try.
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom6.BackgroundImage IsNot Nothing Then btn_atom6.BackgroundImage.Dispose()
         btn_atom6.BackgroundImage = Nothing
         ' The icon is rebuilt even when draw_ok is False, so the button always shows the current
         ' toggle state.
@@ -55,6 +56,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom7.BackgroundImage IsNot Nothing Then btn_atom7.BackgroundImage.Dispose()
         btn_atom7.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(6), btn_atom_CS(6))
         btn_atom7.BackgroundImage = my_image
@@ -75,6 +77,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom8.BackgroundImage IsNot Nothing Then btn_atom8.BackgroundImage.Dispose()
         btn_atom8.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(7), btn_atom_CS(7))
         btn_atom8.BackgroundImage = my_image
@@ -95,6 +98,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom9.BackgroundImage IsNot Nothing Then btn_atom9.BackgroundImage.Dispose()
         btn_atom9.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(8), btn_atom_CS(8))
         btn_atom9.BackgroundImage = my_image
@@ -115,6 +119,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom10.BackgroundImage IsNot Nothing Then btn_atom10.BackgroundImage.Dispose()
         btn_atom10.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(9), btn_atom_CS(9))
         btn_atom10.BackgroundImage = my_image
@@ -135,6 +140,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom11.BackgroundImage IsNot Nothing Then btn_atom11.BackgroundImage.Dispose()
         btn_atom11.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(10), btn_atom_CS(10))
         btn_atom11.BackgroundImage = my_image
@@ -155,6 +161,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom12.BackgroundImage IsNot Nothing Then btn_atom12.BackgroundImage.Dispose()
         btn_atom12.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(11), btn_atom_CS(11))
         btn_atom12.BackgroundImage = my_image
@@ -175,6 +182,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom13.BackgroundImage IsNot Nothing Then btn_atom13.BackgroundImage.Dispose()
         btn_atom13.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(12), btn_atom_CS(12))
         btn_atom13.BackgroundImage = my_image
@@ -195,6 +203,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom14.BackgroundImage IsNot Nothing Then btn_atom14.BackgroundImage.Dispose()
         btn_atom14.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(13), btn_atom_CS(13))
         btn_atom14.BackgroundImage = my_image
@@ -215,6 +224,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom15.BackgroundImage IsNot Nothing Then btn_atom15.BackgroundImage.Dispose()
         btn_atom15.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(14), btn_atom_CS(14))
         btn_atom15.BackgroundImage = my_image
@@ -235,6 +245,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom16.BackgroundImage IsNot Nothing Then btn_atom16.BackgroundImage.Dispose()
         btn_atom16.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(15), btn_atom_CS(15))
         btn_atom16.BackgroundImage = my_image
@@ -255,6 +266,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom17.BackgroundImage IsNot Nothing Then btn_atom17.BackgroundImage.Dispose()
         btn_atom17.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(16), btn_atom_CS(16))
         btn_atom17.BackgroundImage = my_image
@@ -275,6 +287,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom18.BackgroundImage IsNot Nothing Then btn_atom18.BackgroundImage.Dispose()
         btn_atom18.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(17), btn_atom_CS(17))
         btn_atom18.BackgroundImage = my_image
@@ -295,6 +308,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom19.BackgroundImage IsNot Nothing Then btn_atom19.BackgroundImage.Dispose()
         btn_atom19.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(18), btn_atom_CS(18))
         btn_atom19.BackgroundImage = my_image
@@ -315,6 +329,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom20.BackgroundImage IsNot Nothing Then btn_atom20.BackgroundImage.Dispose()
         btn_atom20.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(19), btn_atom_CS(19))
         btn_atom20.BackgroundImage = my_image
@@ -335,6 +350,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom21.BackgroundImage IsNot Nothing Then btn_atom21.BackgroundImage.Dispose()
         btn_atom21.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(20), btn_atom_CS(20))
         btn_atom21.BackgroundImage = my_image
@@ -355,6 +371,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom22.BackgroundImage IsNot Nothing Then btn_atom22.BackgroundImage.Dispose()
         btn_atom22.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(21), btn_atom_CS(21))
         btn_atom22.BackgroundImage = my_image
@@ -379,6 +396,7 @@ Partial Public Class phases_test
         End If
         Dim str_atom_type() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries)
 
+        If btn_atom23.BackgroundImage IsNot Nothing Then btn_atom23.BackgroundImage.Dispose()
         btn_atom23.BackgroundImage = Nothing
         Dim my_image As System.Drawing.Image = draw_2D_atom_image(str_atom_type(22), btn_atom_CS(22))
         btn_atom23.BackgroundImage = my_image
