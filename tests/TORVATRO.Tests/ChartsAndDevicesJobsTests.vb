@@ -265,5 +265,49 @@ Public Class ChartsAndDevicesJobsTests
         Assert.Contains("[picture " & Path.Combine(rapport, "01_Test map.png"), File.ReadAllText(Path.Combine(rapport, "essai_report.pdf")))
         Directory.Delete(dossier, True)
     End Sub
+    ' --- issue 52, instantgraph.vb ---
+    ' Copy to clipboard draws the chart in print colours (blue series) and gives the screen colours
+    ' back afterwards, the series' own colour included.
+    <Fact>
+    Public Sub InstantGraphCopyToClipboardGivesTheSeriesColourBack()
+        Dim g As New TORVATRO.instantgraph
+        g.select_type(2)
+        g.Show()
+        Try
+            Dim chart = Membre(g, "Chart1")
+            For i = 0 To 19
+                chart.Series(0).Points.AddXY(i, 50 + i)
+            Next
+            chart.Series(0).Color = Color.GreenYellow
+            Appelle(g, "CopyToClipboardToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Equal(Color.GreenYellow.ToArgb(), CType(chart.Series(0).Color, Color).ToArgb())
+            Assert.True(CBool(chart.Visible))
+        Finally
+            g.Close()
+        End Try
+    End Sub
+
+    ' Copy to Clipboard on the profile table puts its cells on the clipboard as text, which other
+    ' programs paste.
+    <Fact>
+    Public Sub InstantGraphTableCopyPutsTheCellsAsText()
+        Dim g As New TORVATRO.instantgraph
+        g.select_type(2)
+        g.Show()
+        Try
+            Dim table = CType(Membre(g, "DataGridView1"), DataGridView)
+            table.ColumnCount = 3
+            table.RowCount = 2
+            table.Rows(0).SetValues(10.5, 20.5, 123.25)
+            table.Rows(1).SetValues(11.5, 21.5, 456.75)
+            Clipboard.Clear()
+            Appelle(g, "CopyToClipboardToolStripMenuItem1_Click", Nothing, EventArgs.Empty)
+            Dim texte = Clipboard.GetText()
+            Assert.Contains(456.75.ToString(), texte)
+        Finally
+            g.Close()
+        End Try
+    End Sub
+    ' --- end issue 52, instantgraph.vb ---
 
 End Class

@@ -147,4 +147,15 @@ Public Class EbsdInstantPlotTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
+    ' Issue 52 (instantplot.5.vb): with only "Disorientation Point to Point" checked, ticking "Plot
+    ' Disorientation Axis" keeps that one curve alone under On Pixels.
+    <Fact>
+    Public Sub DisorientationAxisBoxKeepsTheOneCheckedCurve()
+        Coche("Disorientation Point to Point")
+        Ctrl(Of CheckBox)(instant, "CB_show_dis_axis").Checked = True
+        Dim pixels = Ctrl(Of TreeView)(instant, "TreeView_instant_plot").Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "On Pixels")
+        Assert.Equal({"Disorientation Point to Point"}, pixels.Nodes.Cast(Of TreeNode).Where(Function(n) n.Checked).Select(Function(n) n.Text))
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
 End Class

@@ -15,7 +15,7 @@ Public Class EbsdJobTests
     End Sub
 
     ' A 4 x 3 map of Iron bcc: the first two columns one grain, the rest another.
-    Private Shared Function WriteCtf(path As String) As String
+    Private Shared Function WriteCtf(path As String, Optional gradient As Boolean = False) As String
         Dim lines As New List(Of String) From {"Channel Text File", "Prj" & vbTab & "test.cpr", "Author" & vbTab & "[Unknown]", "JobMode" & vbTab & "Grid",
             "XCells" & vbTab & "4", "YCells" & vbTab & "3", "XStep" & vbTab & "1", "YStep" & vbTab & "1",
             "AcqE1" & vbTab & "0", "AcqE2" & vbTab & "0", "AcqE3" & vbTab & "0",
@@ -24,7 +24,7 @@ Public Class EbsdJobTests
             "Phase" & vbTab & "X" & vbTab & "Y" & vbTab & "Bands" & vbTab & "Error" & vbTab & "Euler1" & vbTab & "Euler2" & vbTab & "Euler3" & vbTab & "MAD" & vbTab & "BC" & vbTab & "BS"}
         For y = 0 To 2
             For x = 0 To 3
-                Dim eul = If(x < 2, "10" & vbTab & "20" & vbTab & "30", "120" & vbTab & "45" & vbTab & "60")
+                Dim eul = If(gradient, (10 + x + y / 2) & vbTab & "20" & vbTab & "30", If(x < 2, "10" & vbTab & "20" & vbTab & "30", "120" & vbTab & "45" & vbTab & "60"))
                 lines.Add(String.Join(vbTab, "1", x, y, "8", "0", eul, "0.5", "150", "200"))
             Next
         Next
@@ -119,6 +119,35 @@ Public Class EbsdJobTests
             Assert.Equal(6, TORVATRO.ModulepublicDeclarations.NbPixInGrain(1))
             detection.detectcell(False, False, False)
             Assert.Equal(2, TORVATRO.ModulepublicDeclarations.nbcell)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Job 39: GND densities of a map whose orientation turns by a degree a pixel. The 33 term stays
+    ' the sum of the 11 and 22 terms once they are scaled to the step.
+    <Fact>
+    Public Sub GndThirtyThreeTermIsTheSumOfElevenAndTwentyTwo()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim ctf = WriteCtf(IO.Path.Combine(dir, "gradient.ctf"), True)
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "gradient_")
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "gradient"
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+            Run("Public_Functions", "read_space_groupe")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "gradient.h5atex"), "1_EBSD")
+            ' The sample frame that the map window's first frame button sets.
+            TORVATRO.ModulepublicDeclarations.mat_rot_frame = {1, 0, 0, 0, 1, 0, 0, 0, 1}
+            Dim gnd As New TORVATRO.gnddcl
+            gnd.plotGND(0, CSng(5 * Math.PI / 180), False)
+            Dim g = TORVATRO.ModulepublicDeclarations.gnd11
+            Assert.Contains(g, Function(v) v <> 0)
+            For i = 0 To g.Length - 1
+                Assert.Equal(g(i) + TORVATRO.ModulepublicDeclarations.gnd22(i), TORVATRO.ModulepublicDeclarations.gnd33(i), 3)
+            Next
         Finally
             Directory.Delete(dir, True)
         End Try

@@ -31,4 +31,21 @@ Public Class PhaseFilesTests
         Assert.Equal(5 / 12, m(2, 3), 3)
     End Sub
 
+    ' --- issue 52, Phases_IO.2.vb (hexagonal families) ---
+    ' Magnesium, hexagonal (P6_3/mmc): the {10-11} family, stored as (0,1,1), holds its twelve
+    ' planes, those with l = -1 as well, so (1,0,-1) is listed.
+    <Fact>
+    Public Sub MagnesiumPyramidalFamilyHoldsItsTwelvePlanes()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = New Drawing.Color(23) {}
+        Dim lire = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml")
+        Dim p = lire.Invoke(Nothing, New Object() {Path.Combine(TORVATRO.ModulepublicDeclarations.mypath, "phases", "TORVATRO_Mg.xml"), 1})
+        Assert.NotNull(p)
+        Dim familles = CType(p.les_familles_de_plans, IEnumerable(Of TORVATRO.phases_test.une_famille_de_plan))
+        Dim f011 = familles.Single(Function(f) f.h = 0 AndAlso f.k = 1 AndAlso f.l = 1)
+        Assert.Equal(12, f011.les_plans.Count)
+        Assert.Contains(f011.les_plans, Function(pl) pl.h = 1 AndAlso pl.k = 0 AndAlso pl.l = -1)
+    End Sub
+    ' --- end issue 52, Phases_IO.2.vb ---
+
 End Class

@@ -154,6 +154,19 @@ Public Class ProfilesJobTests
         Assert.Equal(5000D, Ctrl(Of NumericUpDown)(Defaut("PROF_Param_Fit"), "NUD_Nb_calls").Value)
     End Sub
 
+    ' Job 90: on a scan where the phase has no reflection (aluminium, Cu, 20 to 30°), find peaks
+    ' leaves the ten peak rows as they were, instead of filling them all with plane 0 of phase 0
+    ' and a 0 to 1.25° window.
+    <Fact>
+    Public Sub FindPeaksWithNoReflectionInTheScanLeavesThePeakRows()
+        Dim pr = Importe(1, Scan("al.dat", 1.5406, 20, 30, {25, 100, 0.3}))
+        Dim noms = Enumerable.Range(0, 10).SelectMany(Function(i) {"NUD_h_" & i, "NUD_k_" & i, "NUD_l_" & i, "NUD_pic_sta_" & i, "NUD_pic_end_" & i}).ToArray()
+        Dim avant = noms.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value).ToArray()
+        Clique(pr, "btn_find_peaks")
+        PasDeFaute()
+        Assert.Equal(avant, noms.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value).ToArray())
+    End Sub
+
     ' Job 92: with a Cr tube, a ferrite (211) and an austenite (220) peak fitted in two phases (the
     ' lattice boxes set to 0.2866 and 0.3593 nm), the austenite window gives the austenite share.
     <Fact>

@@ -172,4 +172,32 @@ Public Class TextureToolsJobTests
             End Sub)
     End Sub
 
+    ' A DAMASK .geom file goes through readGEOM; only the chosen phase is kept, and the list keeps
+    ' the file's whole extension as its origin.
+    <Fact>
+    Public Sub GeomFileImportKeepsTheChosenPhase()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim geom = Path.Combine(dossier, "damask.geom"), h5 = Path.Combine(dossier, "damask.h5atex")
+                ' The header preview reads 50 lines, so the file holds 30 grains; the even ones are of phase 2.
+                Dim grains = Enumerable.Range(1, 30)
+                File.WriteAllLines(geom, {"#-#", "<texture>", "#-#"}.Concat(grains.SelectMany(Function(g) {"[grain" & g & "]", "(gauss) phi1 " & g & " Phi 20 phi2 30 scatter 0.0 fraction 1.0"})).
+                                   Concat({"<microstructure>"}).Concat(grains.SelectMany(Function(g) {"[grain" & g & "]", "(constituent) phase " & (2 - g Mod 2) & " texture " & g & " fraction 1.0"})))
+                Dim dit As New List(Of String)
+                Dim main As New TORVATRO.MAIN()
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({geom}), dit)
+                    main.GetType().GetMethod("Btn_Open_ORLI_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
+                    Application.DoEvents()
+                End Using
+                CType(Controle("import_ORLI", "NUD_SelPhase"), NumericUpDown).Value = 2
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({h5}), dit)
+                    CType(Controle("import_ORLI", "btn_run"), Button).PerformClick()
+                    Application.DoEvents()
+                End Using
+                Dim liste = TORVATRO.ModulepublicDeclarations.lo_ORLI
+                Assert.Equal(15, liste.nbpoint_orli)
+                Assert.Equal(4 * Math.PI / 180, liste.phi1(1), 4)
+                Assert.Equal("damask.geom", liste.Origine)
+            End Sub)
+    End Sub
 End Class
