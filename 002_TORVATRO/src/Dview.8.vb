@@ -365,11 +365,7 @@ Partial Public Class Dview
                         Dim tmp_Alpha, tmp_cpt As Single
                         tmp_cpt = i / (NbFrames - 1) * 2 * Math.PI
                         tmp_Alpha = debut_rot_V + Math.Sin(tmp_cpt) * fin_rot_V - (Math.Sin(tmp_cpt) * debut_rot_V)
-                        If tmp_Alpha >= TrB_Alpha.Minimum And tmp_Alpha <= TrB_Alpha.Maximum Then
-                            TrB_Alpha.Value = tmp_Alpha
-                        Else
-                            TrB_Alpha.Value = Math.Min(Math.Max(tmp_Alpha, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
-                        End If
+                        TrB_Alpha.Value = Math.Min(Math.Max(tmp_Alpha, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
                     Case "Half Sinus"
                         Dim tmp_cpt As Single
                         tmp_cpt = i / (NbFrames - 1) * 2 * Math.PI

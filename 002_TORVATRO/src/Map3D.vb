@@ -439,7 +439,7 @@ Public Class Map3D
                 Case "Sinus"
                     Dim a_rad As Single = iframe / (NB_step - 1) * 2 * Math.PI
                     Dim f1tmp As Single = (ROT_V_START + Math.Sin(a_rad) * ROT_V_END - Math.Sin(a_rad) * ROT_V_START)
-                    If (f1tmp >= Me.TrB_Alpha.Minimum And f1tmp <= Me.TrB_Alpha.Maximum) Then Me.TrB_Alpha.Value = f1tmp Else Me.TrB_Alpha.Value = Math.Min(Math.Max(f1tmp, Me.TrB_Alpha.Minimum), Me.TrB_Alpha.Maximum)
+                    Me.TrB_Alpha.Value = Math.Min(Math.Max(f1tmp, Me.TrB_Alpha.Minimum), Me.TrB_Alpha.Maximum)
                 Case "Half Sinus"
                     Dim a_rad As Single = iframe / (NB_step - 1) * 2 * Math.PI
                     Me.TrB_Alpha.Value = Math.Min(Math.Max(ROT_V_START + Math.Sin(a_rad / 2) * ROT_V_END - Math.Sin(a_rad / 2) * ROT_V_START, 0), 360)

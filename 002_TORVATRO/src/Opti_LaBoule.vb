@@ -429,11 +429,7 @@ Public Class OPTI_LaBoule
                 Case "Sinus"
                     X_plus_16 = (frame / (nbframes - 1)) * 2 * Math.PI
                     increm_plus_16 = Rot_V_START + Sin(X_plus_16) * Rot_V_END - Sin(X_plus_16) * Rot_V_START
-                    If increm_plus_16 >= TrB_Alpha.Minimum And increm_plus_16 <= TrB_Alpha.Maximum Then
-                        TrB_Alpha.Value = increm_plus_16
-                    Else
-                        TrB_Alpha.Value = Math.Min(Math.Max(increm_plus_16, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
-                    End If
+                    TrB_Alpha.Value = Math.Min(Math.Max(increm_plus_16, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
 
                 Case "Half Sinus"
                     X_plus_16 = (frame / (nbframes - 1)) * 2 * Math.PI

@@ -1099,13 +1099,7 @@ Public Class Optical_Microscopy_3Dview
                             Dim temp As Single = ix / (NB_FRAME - 1) * 2 * Math.PI
                             Dim result As Single = VROT_start + Math.Sin(temp) * VROT_end - Math.Sin(temp) * VROT_start
 
-                            If result >= TrB_Alpha.Minimum And result <= TrB_Alpha.Maximum Then
-
-                                TrB_Alpha.Value = result
-                            Else
-                                TrB_Alpha.Value = Math.Min(Math.Max(result, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
-
-                            End If
+                            TrB_Alpha.Value = Math.Min(Math.Max(result, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
 
                         Case "Half Sinus"
                             Dim temp As Single = ix / (NB_FRAME - 1) * 2 * Math.PI

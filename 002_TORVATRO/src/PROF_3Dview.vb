@@ -423,11 +423,7 @@ Public Class PROF_3Dview
                     Dim speed_sin As Single = CSng(i / (NBFRAME - 1) * 2 * Math.PI)
                     Dim angle_evol As Single = CSng(ROT_V_START + Math.Sin(speed_sin) * ROT_V_END - Math.Sin(speed_sin) * ROT_V_START)
 
-                    If angle_evol >= TrB_Alpha.Minimum And angle_evol <= TrB_Alpha.Maximum Then
-                        TrB_Alpha.Value = CInt(angle_evol)
-                    Else
-                        TrB_Alpha.Value = CInt(Math.Min(Math.Max(angle_evol, TrB_Alpha.Minimum), TrB_Alpha.Maximum))
-                    End If
+                    TrB_Alpha.Value = CInt(Math.Min(Math.Max(angle_evol, TrB_Alpha.Minimum), TrB_Alpha.Maximum))
 
                 Case "Half Sinus"
                     Dim speed_sin As Single = CSng(i / (NBFRAME - 1) * 2 * Math.PI)

@@ -393,11 +393,7 @@ Public Class Raman_3D
                 Case "Sinus"
                     Dim anglerad As Single = k / (nbfraimes - 1) * 2 * PI
                     Dim Aver As Single = start_V_rot + Sin(anglerad) * stop_V_rot - Sin(anglerad) * start_V_rot
-                    If Aver >= TrB_Alpha.Minimum And Aver <= TrB_Alpha.Maximum Then
-                        TrB_Alpha.Value = Aver
-                    Else
-                        TrB_Alpha.Value = Math.Min(Math.Max(Aver, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
-                    End If
+                    TrB_Alpha.Value = Math.Min(Math.Max(Aver, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
                 Case "Half Sinus"
                     Dim anglerad As Single = k / (nbfraimes - 1) * 2 * PI
                     TrB_Alpha.Value = Math.Min(Math.Max(start_V_rot + Sin(anglerad / 2) * stop_V_rot - Sin(anglerad / 2) * start_V_rot, 0), 360)

@@ -424,7 +424,7 @@ Public Class X2_D_laboule
                 Case "Sinus"
                     Dim tmp As Single = i / (NB_FRAMES - 1) * 2 * Math.PI
                     Dim tmp1 As Single = VROT_s + Math.Sin(tmp) * VROT_e - Math.Sin(tmp) * VROT_s
-                    If (tmp1 >= Me.TrB_Alpha.Minimum And tmp1 <= Me.TrB_Alpha.Maximum) Then Me.TrB_Alpha.Value = tmp1 Else Me.TrB_Alpha.Value = Math.Min(Math.Max(tmp1, Me.TrB_Alpha.Minimum), Me.TrB_Alpha.Maximum)
+                    Me.TrB_Alpha.Value = Math.Min(Math.Max(tmp1, Me.TrB_Alpha.Minimum), Me.TrB_Alpha.Maximum)
 
                 Case "Half Sinus"
                     Dim tmp As Single = i / (NB_FRAMES - 1) * 2 * Math.PI

@@ -190,9 +190,6 @@ Partial Public Class XIPF
         Dim Mrs(2, 2) As Single
         Dim MiM(2, 2) As Single
 
-        Dim the_pen As New System.Drawing.Pen(Brushes.Fuchsia)
-        the_pen.Dispose()
-
         Dim theta As Single
         Dim omega As Single
         Dim Minimum As Single

@@ -37,8 +37,7 @@ Partial Public Class X_2D
 
             With Le_Cliche_Courant
 
-                Dim maCarto As New Bitmap(.Nb_Pixel_X_bin, .Nb_Pixel_Y_bin)
-                If Color_Channel <> 6 AndAlso Color_Channel >= 1 AndAlso Color_Channel <= 7 Then maCarto.Dispose()
+                Dim maCarto As Bitmap = If(Color_Channel <> 6 AndAlso Color_Channel >= 1 AndAlso Color_Channel <= 7, Nothing, New Bitmap(.Nb_Pixel_X_bin, .Nb_Pixel_Y_bin))
 
                 Select Case Color_Channel
                     Case 1
@@ -109,8 +108,7 @@ Partial Public Class X_2D
         ' pixels are opaque.
         If Layer_Plot_Carto = True Then
             With Le_Cliche_Courant
-                Dim maCarto As New Bitmap(.Nb_Pixel_X_bin, .Nb_Pixel_Y_bin)
-                If Layer_Color_Channel <> 6 AndAlso Layer_Color_Channel >= 1 AndAlso Layer_Color_Channel <= 7 Then maCarto.Dispose()
+                Dim maCarto As Bitmap = If(Layer_Color_Channel <> 6 AndAlso Layer_Color_Channel >= 1 AndAlso Layer_Color_Channel <= 7, Nothing, New Bitmap(.Nb_Pixel_X_bin, .Nb_Pixel_Y_bin))
 
                 Select Case Layer_Color_Channel
                     Case 1

@@ -1197,11 +1197,7 @@ Public Class X_2D_Pana_XRDML
                                                     ' Clone gives val_X its own array, so rewriting
                                                     ' val_X.Liste to match the intensities leaves
                                                     ' DTheta.Liste unchanged.
-                                                    If Un_Scan.DTheta.Liste IsNot Nothing Then
-                                                        Un_Scan.val_X.Liste = Un_Scan.DTheta.Liste.Clone
-                                                    Else
-                                                        ReDim Un_Scan.val_X.Liste(-1)
-                                                    End If
+                                                    Un_Scan.val_X.Liste = If(Un_Scan.DTheta.Liste Is Nothing, New Single() {}, Un_Scan.DTheta.Liste.Clone)
                                                 End If
                                                 If Next_One And ok_position Then Un_Scan.Pas_regulier = True
 

@@ -148,7 +148,7 @@ Public Sub graindetection3D()
     Dim Ex(2, 2), Ey, Ez As Single
 
     Dim DB, DH, DG, DD, DHG, DHD, DBG, DBD As Boolean
-    Dim h, cpt, kz, cpte As Integer
+    Dim cpt, kz, cpte As Integer
     Dim xi, yi, zi As Single
     Dim PixGrain As Integer()
 
@@ -177,8 +177,7 @@ Public Sub graindetection3D()
                     If lo_E_3D.lepixEuler(nx, ny, nz).PH <> 0 Then
 
                         kz = nx + ny * lo_E_3D.NbpixX + nz * nbpix_plan
-                        ' np advances for each seed. h is reset to 0 for each seed and set
-                        ' to 1 once a scan reaches the last hx, hy pair.
+                        ' np advances for each seed.
                         np += 1
                         igrain3D(nx, ny, nz) = np
                         ' The per-grain arrays are indexed by grain number, so slot 0 stays
@@ -197,7 +196,6 @@ Public Sub graindetection3D()
                         zi = nz * lo_E_3D.stepZ * surf_pix
 
                         cpte = 1
-                        h = 0
                         cpt = 0
                         Dim cptread As Integer = 0
 
@@ -209,12 +207,6 @@ Public Sub graindetection3D()
                             For hy = 0 To lo_E_3D.NbpixY - 1
                                 For hz = 0 To lo_E_3D.NbpixZ - 1
                                     progbar(hx, lo_E_3D.NbpixX - 1, "Grain Detection")
-
-                                    If hx = lo_E_3D.NbpixX - 1 And hy = lo_E_3D.NbpixY - 1 Then
-
-                                        h = 1
-
-                                    End If
 
                                     ' PixGrain(0) is never read. Slots 1..cpt hold the linear
                                     ' indices of voxels added to this grain, and each ReDim leaves

@@ -108,10 +108,7 @@ Partial Public Class laboite
                     ' the sine back into range.
                     If thetaM >= 0 And thetaM <= 360 Then
                         TrB_Theta.Value = thetaM
-                    ElseIf thetaM < 0 Then
-                        TrB_Theta.Value = 360 + thetaM
-                    Else
-                        TrB_Theta.Value = thetaM - 360
+                    Else TrB_Theta.Value = (360 + thetaM) Mod 360
                     End If
 
                 ' sin(phi/2) rises from 0 to 1 at mid-video and falls back to 0. The value eases
@@ -139,10 +136,7 @@ Partial Public Class laboite
                     phi = frame / (nbf - 1) * 2 * Math.PI
                     Dim alphaM As Single = alpha0 + Math.Sin(phi) * alpha1 - Math.Sin(phi) * alpha0
 
-                    If alphaM >= 0 And alphaM <= TrB_Alpha.Maximum Then
-                        TrB_Alpha.Value = alphaM
-                    Else TrB_Alpha.Value = Math.Min(Math.Max(alphaM, 0), TrB_Alpha.Maximum)
-                    End If
+                    TrB_Alpha.Value = Math.Min(Math.Max(alphaM, 0), TrB_Alpha.Maximum)
 
                 Case "Half Sinus"
                     phi = frame / (nbf - 1) * 2 * Math.PI

@@ -351,11 +351,7 @@ Public Class laboule
                 Case "Sinus"
                     Dim alpha As Single = t_video / (NBframes - 1) * 2 * Math.PI
                     Dim angle As Single = Rot_V_debut + (Math.Sin(alpha) * Rot_V_fin) - (Math.Sin(alpha) * Rot_V_debut)
-                    If angle >= TrB_Alpha.Minimum And angle <= TrB_Alpha.Maximum Then
-                        TrB_Alpha.Value = angle
-                    Else
-                        TrB_Alpha.Value = Math.Min(Math.Max(angle, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
-                    End If
+                    TrB_Alpha.Value = Math.Min(Math.Max(angle, TrB_Alpha.Minimum), TrB_Alpha.Maximum)
                 Case "Half Sinus"
                     Dim alpha As Single = t_video / (NBframes - 1) * 2 * Math.PI
                     TrB_Alpha.Value = Math.Min(Math.Max(Rot_V_debut + (Math.Sin(alpha / 2) * Rot_V_fin) - (Math.Sin(alpha / 2) * Rot_V_debut), 0), 360)

@@ -190,10 +190,8 @@ Public Class latole
                     tmp_delta = H_rot_start + (Math.Sin(nbradian) * H_rot_end) - (Math.Sin(nbradian) * H_rot_start)
                     If tmp_delta >= 0 And tmp_delta <= 360 Then
                         TrB_Theta.Value = tmp_delta
-                    ElseIf tmp_delta < 0 Then
-                        TrB_Theta.Value = 360 + tmp_delta
                     Else
-                        TrB_Theta.Value = tmp_delta - 360
+                        TrB_Theta.Value = (360 + tmp_delta) Mod 360
                     End If
 
                 ' Half Sinus uses sin(t/2) for a single arch: start, then end at the middle frame,
@@ -220,11 +218,7 @@ Public Class latole
                     nbradian = (nbframe / (nb_video_frames - 1)) * 2 * Math.PI
                     Dim tmp_delta As Single
                     tmp_delta = V_rot_start + (Math.Sin(nbradian) * V_rot_end) - (Math.Sin(nbradian) * V_rot_start)
-                    If tmp_delta >= 0 And tmp_delta <= TrB_Alpha.Maximum Then
-                        TrB_Alpha.Value = tmp_delta
-                    Else
-                        TrB_Alpha.Value = Min(Max(tmp_delta, 0), TrB_Alpha.Maximum)
-                    End If
+                    TrB_Alpha.Value = Min(Max(tmp_delta, 0), TrB_Alpha.Maximum)
 
 
                 Case "Half Sinus"
