@@ -457,6 +457,7 @@ Partial Public Class projstereo_EBSD
 
                                             End If
 
+                                            fillbrushb.Dispose()
                                         Next isy
                                         'fin de la boucle traçant toutes les variantes
 
@@ -1006,6 +1007,7 @@ fin_allpix:
                         g.FillEllipse(fillbrush, rec_target_r)
 
                     End If
+                    fillbrush.Dispose()
 
 
                 Next
@@ -1022,6 +1024,7 @@ fin_allpix:
                         Dim pen As New Pen(labels_clusters_couleurs(i), 2)
                         pen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
                         g.DrawLine(pen, P1(i), P2(i))
+                        pen.Dispose()
                     Next
 
 
@@ -1236,7 +1239,9 @@ fin_allpix:
                                 rec_target_r.Y = Abs(Yposition - epaisrefl_G / 2)
                                 rec_target_r.Width = epaisrefl_G
                                 rec_target_r.Height = epaisrefl_G
-                                g.FillEllipse(New SolidBrush(labels_clusters_couleurs(nbv)), rec_target_r)
+                                fillbrush = New SolidBrush(labels_clusters_couleurs(nbv))
+                                g.FillEllipse(fillbrush, rec_target_r)
+                                fillbrush.Dispose()
 
 
                             Else
@@ -1261,7 +1266,9 @@ fin_allpix:
                                 rec_target_r.Y = Abs(Yposition - epaisrefl_G / 2)
                                 rec_target_r.Width = epaisrefl_G
                                 rec_target_r.Height = epaisrefl_G
-                                g.FillEllipse(New SolidBrush(labels_clusters_couleurs(nbv)), rec_target_r)
+                                fillbrush = New SolidBrush(labels_clusters_couleurs(nbv))
+                                g.FillEllipse(fillbrush, rec_target_r)
+                                fillbrush.Dispose()
 
                             End If
 
@@ -1404,6 +1411,7 @@ fin_allpix:
                                 End If
 
                             Next isy
+                            pen.Dispose()
 skip:
                         Next
 
@@ -1412,10 +1420,15 @@ skip:
 
                 End If
                 ' The bitmap reaches the picture box only when lp is nonzero.
+                Dim oldImage As System.Drawing.Image = la_PicBox.Image
                 la_PicBox.Image = bmp
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             End If
 
         End If
+
+        g.Dispose()
+        If la_PicBox.Image IsNot bmp Then bmp.Dispose()
 
     End Sub
 
