@@ -404,6 +404,7 @@ REDO:
 
 
                         End If
+                        g1.Dispose()
 
                     End If
                 End If
@@ -516,6 +517,7 @@ REDO:
                 adxx = 0
                 adyx = 0
                 adzx = 0
+                g_ipf.Dispose()
                 Return
             Else
                 adxx = adxx / lemodule
@@ -675,11 +677,6 @@ GoTo2:
 
                 Dim lo_Rplvariante As TripletEuler
 
-                If EBSD_Interface.RB_y_in_a.Checked And (lo_EBSD.les_phases(lp - 1).SystemCrist = "Hexagonal") Then
-                    'on traite le cas particulier de la maille hexagonale vue le long dune autre direction
-                    lf2 = lf2 + PI / 3
-                End If
-
                 ' on determine en premier lieu la variante de transformation
 
                 matrice_travail = rotate_repere_frame_user(EULER(lf1, lf0, lf2))
@@ -717,6 +714,9 @@ GoTo2:
                 matrice_polaire(2) = matrice_polaire(2) / Norme
 
 
+                matrice_travailid(0, 0) = 1
+                matrice_travailid(1, 1) = 1
+                matrice_travailid(2, 2) = 1
                 matrice_polaire = MULTMATVEC(matrice_travailid, matrice_polaire, 2)
 
                 matrice_movements = ROTW(matrice_polaire(0), matrice_polaire(1), matrice_polaire(2), le_om)
@@ -761,6 +761,7 @@ GoTo2:
                     adxx = 0
                     adyx = 0
                     adzx = 0
+                    g_ipf.Dispose()
                     Return
                 Else
                     adxx = adxx / lemodule
@@ -860,6 +861,7 @@ REGOTO:
 
                 '-----fin tri
 
+                myBrush.Dispose()
                 myBrush = New SolidBrush(lacouleur)
 
                 'on ne dessine pas si ca na pas de sens
@@ -907,6 +909,7 @@ GoTo3:
                     If lo_EBSD.ttheta(indexpointer, mme) > 17.278759594743864 Then
                         Exit For
                     End If
+                    myBrush.Dispose()
                     Select Case mme
                         Case 0
                             axex1 = lo_EBSD.AxeDeso1(indexpointer, 0)
@@ -1052,11 +1055,14 @@ next4:
                             EBSD_Interface.lbl_local_ipf_miller_axis_B.Text = ledirection_indice_miller
                             g_ipf.DrawString("Bottom", lafontdaxe, myBrush, (rectangle_elipse_pixel_ipf.X + aekid), (rectangle_elipse_pixel_ipf.Y))
                         End If
+                        lafontdaxe.Dispose()
 
                     End If
                 Next
 
             End If
+            myBrush.Dispose()
+            g_ipf.Dispose()
 
         End If
     End Sub
