@@ -161,10 +161,13 @@ Partial Public Class projstereo_EBSD
         rectfdp.Width = pointsize
         rectfdp.Height = pointsize
         If is_circle_only Then
-            legraph.DrawEllipse(New Drawing.Pen(lacouleurforce, 1), rectfdp)
+            Using lepenfdp As New Drawing.Pen(lacouleurforce, 1)
+                legraph.DrawEllipse(lepenfdp, rectfdp)
+            End Using
         Else
             legraph.FillEllipse(mabrushfdp, rectfdp)
         End If
+        mabrushfdp.Dispose()
     End Sub
 
     ''' <summary>
@@ -203,9 +206,9 @@ Partial Public Class projstereo_EBSD
                     Miller(1) = Miller(1) / Miller(1)
                     Vect_to_Miller_IPF = Miller
                 Else
-                    ' The two nonzero components are divided by the smaller one and rounded.
+                    ' The two nonzero components are divided by the one of smaller magnitude and rounded.
                     ' Example: (0, 50, 100) gives (0, 1, 2); (0, 30, 70) gives (0, 1, 2).
-                    diviseur = Math.Min(Miller(1), Miller(2))
+                    diviseur = Math.Min(Math.Abs(Miller(1)), Math.Abs(Miller(2)))
                     Miller(1) = Miller(1) / diviseur
                     Miller(2) = Miller(2) / diviseur
                     Vect_to_Miller_IPF = Miller
@@ -215,13 +218,13 @@ Partial Public Class projstereo_EBSD
                     Miller(0) = Miller(0) / Miller(0)
                     Vect_to_Miller_IPF = Miller
                 Else
-                    diviseur = Math.Min(Miller(0), Miller(2))
+                    diviseur = Math.Min(Math.Abs(Miller(0)), Math.Abs(Miller(2)))
                     Miller(0) = Miller(0) / diviseur
                     Miller(2) = Miller(2) / diviseur
                     Vect_to_Miller_IPF = Miller
                 End If
             ElseIf Miller(2) = 0 Then
-                diviseur = Math.Min(Miller(0), Miller(1))
+                diviseur = Math.Min(Math.Abs(Miller(0)), Math.Abs(Miller(1)))
                 Miller(0) = Miller(0) / diviseur
                 Miller(1) = Miller(1) / diviseur
                 Vect_to_Miller_IPF = Miller
