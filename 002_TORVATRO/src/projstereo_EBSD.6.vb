@@ -81,7 +81,7 @@ Partial Public Class projstereo_EBSD
                 Dim matDataR(,) As Single = New Single(2, 2) {}
                 Dim matDataF(,) As Single = New Single(2, 2) {}
 
-                Dim lasym As String = lo_EBSD.LesSyms(lp - 1)
+                Dim lasym As String = StrConv(lo_EBSD.LesSyms(lp - 1), VbStrConv.ProperCase)
 
                 If CB_Show_AllP.Checked Then
                     ' Pixels on the map border are excluded, so no grain pixels are plotted for
@@ -139,8 +139,6 @@ Partial Public Class projstereo_EBSD
                                                         Dim r31 As Single = CSng(lo_EBSD.LesMatSyms(lp - 1).Rows(isym)(6)) * levecX + CSng(lo_EBSD.LesMatSyms(lp - 1).Rows(isym)(7)) * levecY + CSng(lo_EBSD.LesMatSyms(lp - 1).Rows(isym)(8)) * levecZ
 
                                                         Select Case lasym
-                                                            ' This block matches "Cubic" only, while the cursor
-                                                            ' block below also accepts "CUBIC".
                                                             Case "Cubic"
                                                                 If r11 < 0 Then r11 = -r11
                                                                 If r21 < 0 Then r21 = -r21
@@ -337,12 +335,13 @@ Partial Public Class projstereo_EBSD
                                                         RectanglePointsPanel.Width = size
                                                         RectanglePointsPanel.Height = size
                                                         gpanel.FillEllipse(brush, RectanglePointsPanel)
+                                                        brush.Dispose()
                                                     Else
-                                                        Continue For
+                                                        Exit Do
                                                     End If
                                                 End If
                                             Else
-                                                Continue For
+                                                Exit Do
                                             End If
                                             k = k + 1
                                         Loop Until k > 1
@@ -621,6 +620,7 @@ FinGrain:
                                         RectanglePointsPanel.Height = ssize
                                         gpanel.FillEllipse(Brushes.DodgerBlue, RectanglePointsPanel)
                                 End Select
+                                brush.Dispose()
                             Else
                                 Exit Do
                             End If
@@ -633,6 +633,11 @@ FinGrain:
                 Loop Until FF > 1
 
             End If
+            gpanel.Dispose()
+            aFont.Dispose()
+            Font1.Dispose()
+            mybrush.Dispose()
+            mybrush2.Dispose()
         End If
 
 
