@@ -93,9 +93,9 @@ Partial Public Class properties_ebsd
         map_prop_TC = New MAP
         ' The PNG name is the property prefix followed by the first 8 characters of FileSansExt.
         ' For "sample01_scan" that gives "THERMAL_CONDUCTIVITYsample01.png". A name shorter than 8
-        ' characters makes Substring throw. The colour scale spans the map's own minimum and
+        ' characters is used whole. The colour scale spans the map's own minimum and
         ' maximum.
-        map_prop_TC.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\THERMAL_CONDUCTIVITY" + FileSansExt.Substring(0, 8) + ".png", True, I_Step_G, N_Step_G)
+        map_prop_TC.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\THERMAL_CONDUCTIVITY" + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png", True, I_Step_G, N_Step_G)
         map_prop_TC.titre = "Thermal Conductivity Map TC" + NUD_prop_TC1.Value.ToString + NUD_prop_TC2.Value.ToString
         map_prop_TC.COMMENTAIRE = "Thermal Conductivity tensor (TC) = aik.ajl x TCkl"
         listmap.Add(map_prop_TC)
@@ -182,8 +182,8 @@ Partial Public Class properties_ebsd
         I_Step_G = I_Step_G + 1
         listmap.Remove(map_prop_ER)
         map_prop_ER = New MAP
-        ' This file name also needs FileSansExt to be at least 8 characters long.
-        map_prop_ER.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\ELECTRICAL_RESISTIVITY" + FileSansExt.Substring(0, 8) + ".png", True, I_Step_G, N_Step_G)
+        ' This file name also takes at most the first 8 characters of FileSansExt.
+        map_prop_ER.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\ELECTRICAL_RESISTIVITY" + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png", True, I_Step_G, N_Step_G)
         map_prop_ER.titre = "Electrical Resistivity Map ER" + NUD_prop_ER1.Value.ToString + NUD_prop_ER2.Value.ToString
         map_prop_ER.COMMENTAIRE = "Electrical Resistivity tensor (ER) = aik.ajl x ERkl"
         listmap.Add(map_prop_ER)
@@ -271,7 +271,7 @@ Partial Public Class properties_ebsd
         ' Drops the previous loss map so only the latest one stays listed.
         listmap.Remove(map_prop_ML)
         map_prop_ML = New MAP
-        map_prop_ML.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\MECH_LOS_COEFF" + FileSansExt.Substring(0, 8) + ".png", True, I_Step_G, N_Step_G)
+        map_prop_ML.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\MECH_LOS_COEFF" + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png", True, I_Step_G, N_Step_G)
         map_prop_ML.titre = "Mechanical Loss Coefficient Map ML" + NUD_prop_ML1.Value.ToString + NUD_prop_ML2.Value.ToString
         map_prop_ML.COMMENTAIRE = "Mechanical Loss Coefficient tensor (ML) = aik.ajl x MLkl"
         listmap.Add(map_prop_ML)
