@@ -116,7 +116,7 @@ Partial Public Class properties_ebsd
                             For n = 0 To 2
                                 For p = 0 To 2
                                     For q = 0 To 2
-                                        PE_dual(kl, ij, m) = PE_dual(kl, ij, m) + scrot(kl, n) * scrot(ij, p) * scrot(m, p) * piezo_coef_tens(n, p, q)
+                                        PE_dual(kl, ij, m) = PE_dual(kl, ij, m) + scrot(kl, n) * scrot(ij, p) * scrot(m, q) * piezo_coef_tens(n, p, q)
                                     Next q
                                 Next p
                             Next n
@@ -136,10 +136,11 @@ Partial Public Class properties_ebsd
                 Next m
             Next ij
         Next kl
+        Dim PE_moy As Single(,,) = CType(PE_dual.Clone(), Single(,,))
 
 
         ' Second pass: every PE_dual entry is set to 0 and summed again for each pixel, so the
-        ' totals from the pass above do not survive this loop.
+        ' averaged tensor is kept in PE_moy and put back after this loop.
         For j = 0 To lo_EBSD.NbpixY - 1
             For i = 0 To lo_EBSD.NbpixX - 1
                 'Matrice de passage
@@ -151,7 +152,7 @@ Partial Public Class properties_ebsd
                             For n = 0 To 2
                                 For p = 0 To 2
                                     For q = 0 To 2
-                                        PE_dual(k, l, m) = PE_dual(k, l, m) + scrot(k, n) * scrot(l, p) * scrot(m, p) * piezo_coef_tens(n, p, q)
+                                        PE_dual(k, l, m) = PE_dual(k, l, m) + scrot(k, n) * scrot(l, p) * scrot(m, q) * piezo_coef_tens(n, p, q)
                                     Next q
                                 Next p
                             Next n
@@ -161,22 +162,22 @@ Partial Public Class properties_ebsd
                             ' assignment survives, and by then all 27 entries hold this pixel's
                             ' values. Values outside these ranges match no If.
                             If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 0 Then LA_PROP_MAP(i, j) = PE_dual(0, 0, 0)
-                            If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 1 Then LA_PROP_MAP(i, j) = PE_dual(0, 0, 1)
-                            If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 2 Then LA_PROP_MAP(i, j) = PE_dual(0, 0, 2)
+                            If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 1 Then LA_PROP_MAP(i, j) = PE_dual(0, 1, 1)
+                            If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 2 Then LA_PROP_MAP(i, j) = PE_dual(0, 2, 2)
                             If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 3 Then LA_PROP_MAP(i, j) = PE_dual(0, 1, 2)
                             If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 4 Then LA_PROP_MAP(i, j) = PE_dual(0, 0, 2)
                             If NUD_prop_PE1.Value - 1 = 0 And NUD_prop_PE2.Value - 1 = 5 Then LA_PROP_MAP(i, j) = PE_dual(0, 0, 1)
 
                             If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 0 Then LA_PROP_MAP(i, j) = PE_dual(1, 0, 0)
-                            If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 1 Then LA_PROP_MAP(i, j) = PE_dual(1, 0, 1)
-                            If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 2 Then LA_PROP_MAP(i, j) = PE_dual(1, 0, 2)
+                            If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 1 Then LA_PROP_MAP(i, j) = PE_dual(1, 1, 1)
+                            If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 2 Then LA_PROP_MAP(i, j) = PE_dual(1, 2, 2)
                             If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 3 Then LA_PROP_MAP(i, j) = PE_dual(1, 1, 2)
                             If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 4 Then LA_PROP_MAP(i, j) = PE_dual(1, 0, 2)
                             If NUD_prop_PE1.Value - 1 = 1 And NUD_prop_PE2.Value - 1 = 5 Then LA_PROP_MAP(i, j) = PE_dual(1, 0, 1)
 
                             If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 0 Then LA_PROP_MAP(i, j) = PE_dual(2, 0, 0)
-                            If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 1 Then LA_PROP_MAP(i, j) = PE_dual(2, 0, 1)
-                            If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 2 Then LA_PROP_MAP(i, j) = PE_dual(2, 0, 2)
+                            If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 1 Then LA_PROP_MAP(i, j) = PE_dual(2, 1, 1)
+                            If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 2 Then LA_PROP_MAP(i, j) = PE_dual(2, 2, 2)
                             If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 3 Then LA_PROP_MAP(i, j) = PE_dual(2, 1, 2)
                             If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 4 Then LA_PROP_MAP(i, j) = PE_dual(2, 0, 2)
                             If NUD_prop_PE1.Value - 1 = 2 And NUD_prop_PE2.Value - 1 = 5 Then LA_PROP_MAP(i, j) = PE_dual(2, 0, 1)
@@ -200,6 +201,7 @@ Partial Public Class properties_ebsd
             Next i
         Next j
 
+        PE_dual = PE_moy
         lbl_PE_00.Text = Math.Round(PE_dual(0, 0, 0), Nbdecimale).ToString
         lbl_PE_01.Text = Math.Round(PE_dual(1, 0, 0), Nbdecimale).ToString
         lbl_PE_02.Text = Math.Round(PE_dual(2, 0, 0), Nbdecimale).ToString
@@ -228,9 +230,9 @@ Partial Public Class properties_ebsd
         ' after repeated runs.
         listmap.Remove(map_prop_PE)
         map_prop_PE = New MAP
-        ' The colour scale runs from the minimum to the maximum of LA_PROP_MAP. Substring(0, 8)
-        ' throws ArgumentOutOfRangeException when FileSansExt is shorter than 8 characters.
-        map_prop_PE.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\PIEZO_ELEC" + FileSansExt.Substring(0, 8) + ".png", True, I_Step_G, N_Step_G)
+        ' The colour scale runs from the minimum to the maximum of LA_PROP_MAP. The file name
+        ' uses at most the first 8 characters of FileSansExt.
+        map_prop_PE.faitunecartoPROPERTIES(LA_PROP_MAP, colorbar_prop_ebsd.name, Color.Red, Minifromarray(LA_PROP_MAP), Maxifromarray(LA_PROP_MAP), lo_EBSD.ifois, CB_GB_PROP.Checked, DirName_TORVATRO + "\PIEZO_ELEC" + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png", True, I_Step_G, N_Step_G)
         ' Joins the two 1-based selections, e.g. row 2 and column 4 give "Piezo Electric Map
         ' PE24".
         map_prop_PE.titre = "Piezo Electric Map PE" + NUD_prop_PE1.Value.ToString + NUD_prop_PE2.Value.ToString
