@@ -226,11 +226,11 @@ Partial Public Class properties_ebsd
         ' This is a second full pass over the pixels. Orientations are rotated again here because
         ' per-pixel results were not kept from the averaging pass.
         j = 0
+        I_Step_G = I_Step_G + 1
         For iY = 0 To lo_EBSD.NbpixY - 1
 
             j = j + 1
 
-            I_Step_G = I_Step_G + 1
             active_PGB(iY, lo_EBSD.NbpixY, I_Step_G, N_Step_G)
 
 
@@ -733,6 +733,7 @@ Partial Public Class properties_ebsd
         If CB_Prop_Map_Poisson_Ratio.Checked = True Then kiki = kiki + 1
         If CB_Prop_Map_Vickers_Hardness.Checked = True Then kiki = kiki + 1
         If CB_Prop_Map_Young_Modulus.Checked = True Then kiki = kiki + 1
+        N_Step_G = I_Step_G + kiki
         If kiki = 0 Then
             Dim RESULT As System.Windows.Forms.DialogResult
             RESULT = (New MessageBox("Select at least one assumption (Voigt, Reuss or Hill)", False, False, "info")).ShowDialog()
@@ -755,11 +756,10 @@ Partial Public Class properties_ebsd
                     listmap.Remove(map_prop_Bulk_V)
                     map_prop_Bulk_V = New MAP
                     ' The colour scale spans the minimum and maximum of this array. The file name
-                    ' takes the first 8 characters of FileSansExt, and String.Substring throws if
-                    ' the name is shorter than 8.
+                    ' takes at most the first 8 characters of FileSansExt.
                     map_prop_Bulk_V.faitunecartoPROPERTIES(LA_PROP_BULK_V, colorbar_prop_ebsd.name,
                                                            Drawing.Color.Red, Minifromarray(LA_PROP_BULK_V), Maxifromarray(LA_PROP_BULK_V), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                                                           DirName_TORVATRO & "\BULK_VOIGT" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                                                           DirName_TORVATRO & "\BULK_VOIGT" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
                     map_prop_Bulk_V.titre = "Voigt Bulk Modulus"
                     map_prop_Bulk_V.unite = "GPa"
                     map_prop_Bulk_V.COMMENTAIRE = ""
@@ -772,7 +772,7 @@ Partial Public Class properties_ebsd
                     map_prop_Bulk_R = New MAP
                     map_prop_Bulk_R.faitunecartoPROPERTIES(LA_PROP_BULK_R, colorbar_prop_ebsd.name,
                                         Drawing.Color.Red, Minifromarray(LA_PROP_BULK_R), Maxifromarray(LA_PROP_BULK_R), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                                        DirName_TORVATRO & "\BULK_REUSS" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                                        DirName_TORVATRO & "\BULK_REUSS" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
                     map_prop_Bulk_R.titre = "Reuss Bulk Modulus"
                     map_prop_Bulk_R.unite = "GPa"
                     map_prop_Bulk_R.COMMENTAIRE = ""
@@ -785,7 +785,7 @@ Partial Public Class properties_ebsd
                     map_prop_Bulk_H = New MAP
                     map_prop_Bulk_H.faitunecartoPROPERTIES(LA_PROP_BULK_H, colorbar_prop_ebsd.name,
                                                            Drawing.Color.Red, Minifromarray(LA_PROP_BULK_H), Maxifromarray(LA_PROP_BULK_H), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                                                           DirName_TORVATRO & "\BULK__HILL" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                                                           DirName_TORVATRO & "\BULK__HILL" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
                     map_prop_Bulk_H.titre = "Hill Bulk Modulus"
                     map_prop_Bulk_H.unite = "GPa"
                     map_prop_Bulk_H.COMMENTAIRE = "Hill Bulk Modulus B_Hill = ( B_Voigt + B_Reuss ) / 2"
@@ -801,7 +801,7 @@ Partial Public Class properties_ebsd
                     map_prop_Shear_V = New MAP
                     map_prop_Shear_V.faitunecartoPROPERTIES(LA_PROP_SHEAR_V, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_SHEAR_V), Maxifromarray(LA_PROP_SHEAR_V), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\SHEAR_VOIGT" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\SHEAR_VOIGT" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     map_prop_Shear_V.titre = "Voigt Shear Modulus"
                     map_prop_Shear_V.unite = "GPa"
@@ -815,7 +815,7 @@ Partial Public Class properties_ebsd
                     map_prop_Shear_R = New MAP
                     map_prop_Shear_R.faitunecartoPROPERTIES(LA_PROP_SHEAR_R, colorbar_prop_ebsd.name,
                                         Drawing.Color.Red, Minifromarray(LA_PROP_SHEAR_R), Maxifromarray(LA_PROP_SHEAR_R), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                                        DirName_TORVATRO & "\SHEAR_REUSS" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                                        DirName_TORVATRO & "\SHEAR_REUSS" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     map_prop_Shear_R.titre = "Reuss Shear Modulus"
                     map_prop_Shear_R.unite = "GPa"
@@ -829,7 +829,7 @@ Partial Public Class properties_ebsd
                     map_prop_Shear_H = New MAP
                     map_prop_Shear_H.faitunecartoPROPERTIES(LA_PROP_SHEAR_H, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_SHEAR_H), Maxifromarray(LA_PROP_SHEAR_H), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\SHEAR_HILL" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\SHEAR_HILL" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     map_prop_Shear_H.titre = "Hill Shear Modulus"
                     map_prop_Shear_H.unite = "GPa"
@@ -846,7 +846,7 @@ Partial Public Class properties_ebsd
                     map_prop_C_V = New MAP
                     map_prop_C_V.faitunecartoPROPERTIES(LA_PROP_MAP_V, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_MAP_V), Maxifromarray(LA_PROP_MAP_V), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\ELAST_VOIGT" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\ELAST_VOIGT" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     map_prop_C_V.titre = "Elastic Stiffness Map: C" & NUD_prop_1.Value.ToString & NUD_prop_2.Value.ToString & " Voigt"
                     map_prop_C_V.unite = "GPa"
@@ -860,7 +860,7 @@ Partial Public Class properties_ebsd
                     map_prop_C_R = New MAP
                     map_prop_C_R.faitunecartoPROPERTIES(LA_PROP_MAP_R, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_MAP_R), Maxifromarray(LA_PROP_MAP_R), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\ELAST_REUSS" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\ELAST_REUSS" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     map_prop_C_R.titre = "Elastic Stiffness Map: C" & NUD_prop_1.Value.ToString & NUD_prop_2.Value.ToString & " Reuss"
                     map_prop_C_R.unite = "GPa"
@@ -874,7 +874,7 @@ Partial Public Class properties_ebsd
                     map_prop_C_H = New MAP
                     map_prop_C_H.faitunecartoPROPERTIES(LA_PROP_MAP_H, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_MAP_H), Maxifromarray(LA_PROP_MAP_H), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\ELAST__HILL" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\ELAST__HILL" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     map_prop_C_H.titre = "Elastic Stiffness Map: C" & NUD_prop_1.Value.ToString & NUD_prop_2.Value.ToString & " Hill"
                     map_prop_C_H.unite = "GPa"
@@ -890,7 +890,7 @@ Partial Public Class properties_ebsd
                 map_prop_Poisson = New MAP
                 map_prop_Poisson.faitunecartoPROPERTIES(LA_PROP_POISSON, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_POISSON), Maxifromarray(LA_PROP_POISSON), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\POISSON_RATIO" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\POISSON_RATIO" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                 map_prop_Poisson.titre = "Poisson’s ratio"
                 map_prop_Poisson.unite = ""
@@ -905,7 +905,7 @@ Partial Public Class properties_ebsd
                 map_prop_Young = New MAP
                 map_prop_Young.faitunecartoPROPERTIES(LA_PROP_YOUNG, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_YOUNG), Maxifromarray(LA_PROP_YOUNG), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\YOUNG_MODULUS" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\YOUNG_MODULUS" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                 map_prop_Young.titre = "Young’s modulus"
                 map_prop_Young.unite = "GPa"
@@ -920,7 +920,7 @@ Partial Public Class properties_ebsd
                 map_prop_Vickers = New MAP
                 map_prop_Vickers.faitunecartoPROPERTIES(LA_PROP_VICKERS, colorbar_prop_ebsd.name,
                     Drawing.Color.Red, Minifromarray(LA_PROP_VICKERS), Maxifromarray(LA_PROP_VICKERS), lo_EBSD.ifois, CB_GB_PROP.Checked,
-                    DirName_TORVATRO & "\VICKERS_HARDNESS" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    DirName_TORVATRO & "\VICKERS_HARDNESS" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                 map_prop_Vickers.titre = "Vicker’s hardness"
                 map_prop_Vickers.unite = ""
