@@ -217,6 +217,7 @@ Public Class report_EBSD
         Dim bm As New Bitmap(Me.Width, Me.Height, Imaging.PixelFormat.Format32bppArgb)
         Me.DrawToBitmap(bm, New Rectangle(0, 0, Me.Width, Me.Height))
         bm.Save(DIR_REPORT + "\REPORT_SAVE.png", System.Drawing.Imaging.ImageFormat.Png)
+        bm.Dispose()
     End Sub
 
     Private Function PrintPanel() As Object
@@ -348,18 +349,20 @@ Public Class report_EBSD
         ouvrepresentation()
         Dim layouttitre As Microsoft.Office.Interop.PowerPoint.CustomLayout
         layouttitre = ppt_doc.Slides(1).CustomLayout
-        ' The count is raised before the duplicate, so Item(ppt_nbslide) is expected to be the new
-        ' copy.
+        ' The count is raised before the duplicate, and the copy is moved to that position, so
+        ' Item(ppt_nbslide) is the new copy.
         ppt_nbslide += 1
         ' Il y a plus de promptiude a un lapresentation.Slides(1).Duplicate que a l'usage de add et de son layout
         Try
-            Dim lapsovide2 As Microsoft.Office.Interop.PowerPoint.Slide = ppt_doc.Slides(1).Duplicate
+            Dim lapsovide2 As Microsoft.Office.Interop.PowerPoint.SlideRange = ppt_doc.Slides(1).Duplicate
+            lapsovide2.MoveTo(ppt_nbslide)
         Catch ex As Exception
         End Try
         Dim laps As Microsoft.Office.Interop.PowerPoint.Slide = ppt_doc.Slides.Item(ppt_nbslide)
         Dim lapath As String = mypath + "\tempimage"
         Dim lacartetemp As Bitmap = EBSD_Interface.savemapasclipboard2(map_BC, False, False, EBSD_Interface.CB_Map_Only.Checked, False)
         lacartetemp.Save(lapath, Imaging.ImageFormat.Png)
+        lacartetemp.Dispose()
         Dim sldwidth As Integer = ppt_doc.PageSetup.SlideWidth
         Dim sldheight As Integer = ppt_doc.PageSetup.SlideHeight
         Dim cartepng As Image = Image.FromFile(lapath)
@@ -384,6 +387,7 @@ Public Class report_EBSD
             lapewidthtarget = sldwidth
             lapeheighttarget = cartepng.Height * sldwidth / cartepng.Width
         End If
+        cartepng.Dispose()
         ' The top of 50 places the picture directly under the 50-point textbox.
         laps.Shapes.AddPicture(lapath, False, True, 0, 50, lapewidthtarget, lapeheighttarget)
         ' Forcing a collection with finalizers releases the Interop wrappers held by the local

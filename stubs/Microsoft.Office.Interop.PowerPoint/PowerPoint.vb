@@ -81,6 +81,11 @@ Namespace Microsoft.Office.Interop.PowerPoint
         Friend Sub InsertAfter(existing As Slide, copy As Slide)
             list.Insert(list.IndexOf(existing) + 1, copy)
         End Sub
+
+        Friend Sub Move(s As Slide, toPos As Integer)
+            list.Remove(s)
+            list.Insert(toPos - 1, s)
+        End Sub
     End Class
 
     Public Class CustomLayout
@@ -96,14 +101,29 @@ Namespace Microsoft.Office.Interop.PowerPoint
         End Sub
 
         ' The copy, with copies of this slide's shapes, goes right after this slide.
-        Public Function Duplicate() As Slide
+        Public Function Duplicate() As SlideRange
             Dim copy As New Slide(owner) With {.CustomLayout = CustomLayout}
             For Each s In Shapes.Items
                 copy.Shapes.Items.Add(s.Copy())
             Next
             owner.InsertAfter(Me, copy)
-            Return copy
+            Return New SlideRange(owner, copy)
         End Function
+    End Class
+
+    ' The slides a Duplicate made; MoveTo puts them at a 1-based position.
+    Public Class SlideRange
+        Private ReadOnly owner As Slides
+        Private ReadOnly slide As Slide
+
+        Friend Sub New(slides As Slides, s As Slide)
+            owner = slides
+            slide = s
+        End Sub
+
+        Public Sub MoveTo(toPos As Integer)
+            owner.Move(slide, toPos)
+        End Sub
     End Class
 
     Public Class Shapes
