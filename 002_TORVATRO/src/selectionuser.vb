@@ -70,16 +70,22 @@ Public Class UserRect
         If flagtrimcancel = False Then
 
 
-            g.DrawRectangle(New Pen(Color.Red), rect)
+            Using redPen As New Pen(Color.Red)
+                g.DrawRectangle(redPen, rect)
+            End Using
             check = True
             If check Then
                 For Each corner As PosSizableRect In [Enum].GetValues(GetType(PosSizableRect))
                     g.FillRectangle(Brushes.GhostWhite, GetRect(corner))
                 Next
-                g.DrawRectangle(New Pen(Color.DodgerBlue, 2), rect)
+                Using bluePen As New Pen(Color.DodgerBlue, 2)
+                    g.DrawRectangle(bluePen, rect)
+                End Using
 
                 ' Alpha 64 of 255 gives a fill about 25% opaque.
-                g.FillRectangle(New SolidBrush(Color.FromArgb(64, Color.DodgerBlue.R, Color.DodgerBlue.G, Color.DodgerBlue.B)), rect)
+                Using fillBrush As New SolidBrush(Color.FromArgb(64, Color.DodgerBlue.R, Color.DodgerBlue.G, Color.DodgerBlue.B))
+                    g.FillRectangle(fillBrush, rect)
+                End Using
                 lerecttrim = rect
 
 
@@ -221,9 +227,15 @@ Public Class UserRect
     ''' </summary>
     Private Sub TestIfRectInsideArea()
         If rect.X < 0 Then
+            If nodeSelected <> PosSizableRect.None Then
+                rect.Width += rect.X
+            End If
             rect.X = 0
         End If
         If rect.Y < 0 Then
+            If nodeSelected <> PosSizableRect.None Then
+                rect.Height += rect.Y
+            End If
             rect.Y = 0
         End If
         If rect.Width <= 0 Then
