@@ -6,7 +6,7 @@ Public Class tab_control_custom
         TabControl1.ItemSize = New Size(0, 1)
         TabControl1.SizeMode = TabSizeMode.Fixed
     End Sub
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button1.Click, Button2.Click
         Try
             Dim buttonName As String
             buttonName = CType(sender, Button).Name
