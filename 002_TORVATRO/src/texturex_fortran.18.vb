@@ -548,9 +548,9 @@ Partial Class Texturex_Fortran
             Next I_Phi
         Next I_Phi1
 
-        ' For orthorhombic symmetry the index is divided by 4. Three spellings of ORTH are
-        ' accepted here, while the weight choice at the top accepts only upper case.
-        If (TSymE = "ORTH") Or (TSymE = "orth") Or (TSymE = "Orth") Then
+        ' When the weight factor 32 was chosen for ORTH, the index is divided by 4. Other
+        ' spellings got the factor 8 at the top, so they are not divided.
+        If (Coef_Poids_Sym = 32) Then
             sumfgt = sumfgt * cdelta / 4.0
         Else
             sumfgt = sumfgt * cdelta
@@ -729,10 +729,10 @@ Partial Class Texturex_Fortran
 
                 For I_Phi = 1 To NB_PHI_02
                     Coef_Poids_Phi = 1.0
-                    ' In this variant the Phi end nodes are also halved, on top of the half-width
-                    ' end cells already in ttcos.
+                    ' The Phi end nodes keep full weight because their end cells are already
+                    ' half-width in ttcos.
                     If (I_Phi = 1) Or (I_Phi = Nb_Phi) Then
-                        Coef_Poids_Phi = 0.5
+                        Coef_Poids_Phi = 1.0
                     End If
                     Tcos2 = ttcos(I_Phi)
                     For I_Phi2 = 1 To Nb_Phi2
@@ -763,7 +763,7 @@ Partial Class Texturex_Fortran
                         If (TFGcS0 > TFGmax) Then TFGmax = TFGcS0
                         If (TFGcS0 < Volume1o) Then Volume1o = TFGcS0
 
-                        TFGA = TFGA + (Tcos2 * TFGcS0 * TFGcS0)
+                        TFGA = TFGA + (Poids_tot * Coef_Poids_cp * Tcos2 * TFGcS0 * TFGcS0)
 
                     Next I_Phi2
                 Next I_Phi
@@ -946,7 +946,7 @@ Partial Class Texturex_Fortran
                         For I_Phi = 1 To NB_PHI_02
                             Coef_Poids_Phi = 1.0
                             If ((I_Phi = 1) Or (I_Phi = Nb_Phi)) Then
-                                Coef_Poids_Phi = 0.5
+                                Coef_Poids_Phi = 1.0
                             End If
                             Tcos2 = ttcos(I_Phi)
                             For I_Phi2 = 1 To Nb_Phi2
