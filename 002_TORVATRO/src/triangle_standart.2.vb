@@ -120,6 +120,7 @@ Partial Public Class triangle_standart
                             Dim myBrush2 As New System.Drawing.SolidBrush(nsommmet_min.lacouleur)
 
                             g.FillRectangle(myBrush2, nsommmet_min.lerect)
+                            myBrush2.Dispose()
 
                         End If
 
@@ -132,6 +133,7 @@ Partial Public Class triangle_standart
         Next
 
         g.Flush()
+        g.Dispose()
         ' The file name embeds lasim, so each symmetry class is written to its own PNG.
         lebitmap.Save(mypath & "\IPF_COLORCODE_" & lasim & ".png", Imaging.ImageFormat.Png)
 
