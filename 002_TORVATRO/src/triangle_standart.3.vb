@@ -110,7 +110,7 @@ Partial Public Class triangle_standart
       theta3 = theta1 / PI * 4
       ' alpha * theta3 ramps from 0 at theta1 = 0 to 0.5 at pi/4 and back to 0 at pi/2, lightening
       ' the middle of the sector. Example: theta1 = pi/8 adds 0.25 to each channel.
-      If theta1 > 0 And theta1 < PI / 4 Then '0 => 1
+      If theta1 >= 0 And theta1 < PI / 4 Then '0 => 1
         theta3 = theta1 / PI * 4
         B = Math.Max(Math.Min(B + alpha * theta3, 1), 0)
         temp = Math.Max(Math.Min(temp + alpha * theta3, 1), 0)
@@ -122,8 +122,7 @@ Partial Public Class triangle_standart
         temp = Math.Max(Math.Min(temp + alpha * theta3, 1), 0)
         G = Math.Max(Math.Min(G + alpha * theta3, 1), 0)
       Else
-        ' This branch is also reached when theta1 is exactly 0, which a direction on +X or along Z
-        ' produces, because the first range starts strictly above 0. Returning here sets only
+        ' This branch is reached only when theta1 lies outside 0..pi/2. Returning here sets only
         ' leflag; position and colour stay unassigned.
         triangle_1_2_2Sm.leflag = False
         Exit Function
@@ -290,7 +289,7 @@ Partial Public Class triangle_standart
       theta3 = theta / PI * 8
       ' This is the same ramp at twice the angular rate: it peaks at 0.5 at pi/8 and returns to 0
       ' at pi/4. The other half dips to -0.5 at 3pi/8.
-      If theta > 0 And theta < PI / 8 Then '0 => 1
+      If theta >= 0 And theta < PI / 8 Then '0 => 1
         theta3 = theta / PI * 8
         B = Math.Max(Math.Min(B + alpha * theta3, 1), 0)
         temp = Math.Max(Math.Min(temp + alpha * theta3, 1), 0)
@@ -453,7 +452,7 @@ Partial Public Class triangle_standart
       G = theta / PI * 3 * R
       temp = 1 - G - B
       theta3 = theta / PI * 6
-      If theta > 0 And theta < PI / 6 Then '0 => 1
+      If theta >= 0 And theta < PI / 6 Then '0 => 1
         theta3 = theta / PI * 6
         B = Math.Max(Math.Min(B + alpha * theta3, 1), 0)
         temp = Math.Max(Math.Min(temp + alpha * theta3, 1), 0)
@@ -561,7 +560,7 @@ Partial Public Class triangle_standart
       G = theta / middle * R
       temp = 1 - G - B
       theta3 = theta / intervalle
-      If theta > 0 And theta < intervalle Then '0 => 1
+      If theta >= 0 And theta < intervalle Then '0 => 1
         theta3 = theta / intervalle
         B = Math.Max(Math.Min(B + alpha * theta3, 1), 0)
         temp = Math.Max(Math.Min(temp + alpha * theta3, 1), 0)
