@@ -52,7 +52,7 @@ Partial Public Class triangle_standart
                 Const ck As Double = Math.PI / 4 / 2
                 Dim diff As Single = theta / (Math.PI) * 4
                 If theta > 0 And theta < ck Then
-                    diff = theta / (Math.PI) * 4
+                    diff = theta / (Math.PI) * 8
                     xxa = Math.Max(Math.Min(xxa + decxy * diff, 1.0), 0)
                     xb = Math.Max(Math.Min(xb + decxy * diff, 1.0), 0)
                     yb = Math.Max(Math.Min(yb + decxy * diff, 1.0), 0)
@@ -217,7 +217,7 @@ fin:
                 xb = 1 - yb - xxa
                 Const ck As Double = Math.PI / 4 / 2
                 Dim diff As Single = theta / (Math.PI) * 4
-                If theta > 0 And theta < ck Then
+                If theta >= 0 And theta < ck Then
                     diff = theta / (Math.PI) * 8
                     xxa = Math.Max(Math.Min(xxa + decxy * diff, 1.0), 0)
                     xb = Math.Max(Math.Min(xb + decxy * diff, 1.0), 0)
@@ -463,9 +463,9 @@ fin:
                         Dim aa2 As Boolean = False
                         krresult = Public_Functions.DesoFromMatandAXes2(ok, khi, mu, mv, mw, tu, tv, tw, Ix, Iy, Iz, NBSyM, aa2).deso
 
-                        ' The angle is rounded to the nearest degree. For example, 0.7854 rad
+                        ' The angle is truncated to the whole degree below. For example, 0.7854 rad
                         ' gives 45.
-                        ideso = CInt(krresult * 180 / Math.PI)
+                        ideso = CInt(Math.Floor(krresult * 180 / Math.PI))
                         deso(ideso) += 1
                         ll += 1
 
@@ -775,6 +775,7 @@ fin:
                         Dim semibras As New System.Drawing.SolidBrush(Color.FromArgb(255, xxa * 255, ya * 255, xa * 255))
 
                         MonGraphic.FillRectangle(semibras, rectt)
+                        semibras.Dispose()
 
 
 
@@ -788,6 +789,7 @@ fin:
 
         ' Flush pushes the pending drawing to the screen before the completion message.
         MonGraphic.Flush()
+        MonGraphic.Dispose()
         MsgBox("fini")
     End Sub
 End Class
