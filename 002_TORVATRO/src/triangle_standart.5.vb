@@ -281,6 +281,7 @@ Partial Public Class triangle_standart
                         ' colour come from latableramx123.
                         tmpBrush = New SolidBrush(latableramx123.lacouleur)
                         tmpGraphics.FillRectangle(tmpBrush, latableramx123.lerect)
+                        tmpBrush.Dispose()
 
 
                     Catch ex As Exception
@@ -293,6 +294,7 @@ Partial Public Class triangle_standart
 
         ' Flush makes GDI+ finish any pending drawing before the bitmap is encoded.
         tmpGraphics.Flush()
+        tmpGraphics.Dispose()
         ' The file name carries lasim, so each key writes its own PNG under mypath and replaces an
         ' earlier file for the same key.
         Img2.Save(mypath + "\IPF_COLORCODE_" + lasim + ".png", System.Drawing.Imaging.ImageFormat.Png)
