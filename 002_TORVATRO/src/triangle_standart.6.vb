@@ -1176,7 +1176,8 @@ Partial Public Class triangle_standart
         Dim segpoin As Drawing.Point = pointlist(0)
 
         For i = 0 To (pointlist.Count - 1) ' on somme sur tous les points
-            For j = i + 1 To (pointlist.Count - 1)
+            For j = 1 To (pointlist.Count - 1)
+                If j > pointlist.Count - 1 Then Exit For
 
                 If (segpoin.Y = pointlist(j).Y And segpoin.X + 1 = pointlist(j).X) Then ' voisin à droite
                     segpoin = pointlist(j)
@@ -1208,8 +1209,8 @@ Partial Public Class triangle_standart
                 End If
 
 ENDLOOP:
-                ' True is returned as soon as segpoin equals curpoin, the first point of the list.
-                If (curpoin.Y = segpoin.Y And curpoin.X = segpoin.X) Then
+                ' True is returned once segpoin, after at least two steps, is a neighbour of curpoin, the first point of the list.
+                If (listsecond.Count > 1 And Math.Abs(curpoin.X - segpoin.X) + Math.Abs(curpoin.Y - segpoin.Y) = 1) Then
                     Return True
                 End If
 
