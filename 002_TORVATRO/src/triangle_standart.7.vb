@@ -44,7 +44,7 @@ Partial Public Class triangle_standart
                     ' The boundary pixel reads its neighbour before that neighbour is rewritten,
                     ' so this order matters. With all angles at zero, the boundary pixel gets -1
                     ' degree (-0.01745 rad) and the neighbour gets -0.5 degree (-0.00873 rad).
-                    If (lamatrice(i + 1, j) = 255) Then
+                    If (i <= 1197 AndAlso lamatrice(i + 1, j) = 255) Then
                         lo_EBSD.Phi1(i, j) = lo_EBSD.Phi1(i + 1, j) - Math.PI / 180.0
                         lo_EBSD.Phi0(i, j) = lo_EBSD.Phi0(i + 1, j) - Math.PI / 180.0
                         lo_EBSD.Phi2(i, j) = lo_EBSD.Phi2(i + 1, j) - Math.PI / 180.0
@@ -52,7 +52,7 @@ Partial Public Class triangle_standart
                         lo_EBSD.Phi0(i + 1, j) = lo_EBSD.Phi0(i + 2, j) - 0.5 * Math.PI / 180.0
                         lo_EBSD.Phi2(i + 1, j) = lo_EBSD.Phi2(i + 2, j) - 0.5 * Math.PI / 180.0
                     End If
-                    If (lamatrice(i - 1, j) = 255) Then
+                    If (i >= 2 AndAlso lamatrice(i - 1, j) = 255) Then
                         lo_EBSD.Phi1(i, j) = lo_EBSD.Phi1(i - 1, j) - Math.PI / 180.0
                         lo_EBSD.Phi0(i, j) = lo_EBSD.Phi0(i - 1, j) - Math.PI / 180.0
                         lo_EBSD.Phi2(i, j) = lo_EBSD.Phi2(i - 1, j) - Math.PI / 180.0
@@ -60,7 +60,7 @@ Partial Public Class triangle_standart
                         lo_EBSD.Phi0(i - 1, j) = lo_EBSD.Phi0(i - 2, j) - 0.5 * Math.PI / 180.0
                         lo_EBSD.Phi2(i - 1, j) = lo_EBSD.Phi2(i - 2, j) - 0.5 * Math.PI / 180.0
                     End If
-                    If (lamatrice(i, j + 1) = 255) Then
+                    If (j <= 697 AndAlso lamatrice(i, j + 1) = 255) Then
                         lo_EBSD.Phi1(i, j) = lo_EBSD.Phi1(i, j + 1) - Math.PI / 180.0
                         lo_EBSD.Phi0(i, j) = lo_EBSD.Phi0(i, j + 1) - Math.PI / 180.0
                         lo_EBSD.Phi2(i, j) = lo_EBSD.Phi2(i, j + 1) - Math.PI / 180.0
@@ -70,7 +70,7 @@ Partial Public Class triangle_standart
                     End If
                     ' When several neighbours are 255, each branch overwrites the boundary pixel,
                     ' so the last matching direction decides its angles.
-                    If (lamatrice(i, j - 1) = 255) Then
+                    If (j >= 2 AndAlso lamatrice(i, j - 1) = 255) Then
                         lo_EBSD.Phi1(i, j) = lo_EBSD.Phi1(i, j - 1) - Math.PI / 180.0
                         lo_EBSD.Phi0(i, j) = lo_EBSD.Phi0(i, j - 1) - Math.PI / 180.0
                         lo_EBSD.Phi2(i, j) = lo_EBSD.Phi2(i, j - 1) - Math.PI / 180.0
