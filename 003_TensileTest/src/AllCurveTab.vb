@@ -91,7 +91,12 @@ Public Class AllCurveTab
     Private Sub Button_Overview_Click(sender As Object, e As EventArgs) Handles Button_2x12.Click, Button_2x2.Click, Button_21x2.Click, Button_2x1.Click, Button_1x2.Click, Button_1x1.Click
 
         ' Resetta tutte le immagini
+        Dim oldCharts(TableLayoutPanel_Charts.Controls.Count - 1) As Control
+        TableLayoutPanel_Charts.Controls.CopyTo(oldCharts, 0)
         TableLayoutPanel_Charts.Controls.Clear()
+        For Each oldChart As Control In oldCharts
+            oldChart.Dispose()
+        Next
         ' The old charts were cleared above, so ChangeDisplay starts from an empty grid; all
         ' buttons return to their plain image before the pressed one gets its V image.
         Button_1x1.BackgroundImage = My.Resources.GRID_1x1
@@ -166,9 +171,12 @@ Public Class AllCurveTab
 
             For j As Integer = 0 To RowCount - 1
 
+                ' Cells covered by the span of the chart at (0,0) get no chart of their own.
+                If (ColSpan > 0 AndAlso j = 0 AndAlso i > 0 AndAlso i < ColSpan) OrElse (RowSpan > 0 AndAlso i = 0 AndAlso j > 0 AndAlso j < RowSpan) Then Continue For
+
                 Dim newChart As New AllCurvesChart(_tensileTestList)
                 ' Add takes column then row, so i walks columns and j rows, giving one chart per
-                ' cell of the ColCount by RowCount grid.
+                ' free cell of the ColCount by RowCount grid.
                 TableLayoutPanel_Charts.Controls.Add(newChart, i, j)
 
 
