@@ -65,7 +65,11 @@ Public Class AllCurvesChart
         ' Must run before binding, because Value reads the current selection, which is only set on
         ' the first fill.
         UpdateComboBoxItems(test.Acquisition)
-        Chart.Series(test.Id).Points.DataBindXY(test.Acquisition.Find(_XPropertyCombobox.Value).Value, test.Acquisition.Find(_YPropertyCombobox.Value).Value)
+        If test.Acquisition.Find(_XPropertyCombobox.Value).Value IsNot Nothing AndAlso test.Acquisition.Find(_YPropertyCombobox.Value).Value IsNot Nothing Then
+            Chart.Series(test.Id).Points.DataBindXY(test.Acquisition.Find(_XPropertyCombobox.Value).Value, test.Acquisition.Find(_YPropertyCombobox.Value).Value)
+        Else
+            serie.Enabled = False
+        End If
     End Sub
 
     Public Sub UpdateSeries()
@@ -101,9 +105,9 @@ Public Class AllCurvesChart
             ' acquisitions can share the chart.
             If Tensile.Acquisition.Find(_XPropertyCombobox.Value).Value IsNot Nothing And Tensile.Acquisition.Find(_YPropertyCombobox.Value).Value IsNot Nothing Then
 
-                ' Binds raw values; the unit box is refilled to its first unit when the quantity
-                ' changes, which raises ConvertSerie.
-                Chart.Series(Tensile.Id).Points.DataBindXY(Tensile.Acquisition.Find(_XPropertyCombobox.Value).Value, Tensile.Acquisition.Find(_YPropertyCombobox.Value).Value)
+                ' Binds values in the units currently selected; the unit box is refilled to its
+                ' first unit when the quantity changes, which raises ConvertSerie.
+                Chart.Series(Tensile.Id).Points.DataBindXY(Tensile.Acquisition.Find(_XPropertyCombobox.Value).ConvertTo(_XUnitCombobox.Text), Tensile.Acquisition.Find(_YPropertyCombobox.Value).ConvertTo(_YUnitCombobox.Text))
 
                 Chart.Series(Tensile.Id).Enabled = True
 
