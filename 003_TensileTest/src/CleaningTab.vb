@@ -119,8 +119,8 @@ Public Class CleaningTab
         Else
             Dim previousNUDFrom = CType(TableLayoutPanel_ROIzone.Controls($"NUDFrom{currentCount - 2}"), NumericUpDown)
             Dim previousNUDTo = CType(TableLayoutPanel_ROIzone.Controls($"NUDTo{currentCount - 2}"), NumericUpDown)
-            newNUDFrom.Value = Convert.ToDouble(previousNUDTo.Value) + _tensileTest.Acquisition.TrueStrain.Value.Max * 0.01
-            newNUDTo.Value = newNUDFrom.Value + Increment
+            newNUDFrom.Value = Math.Min(CDec(Convert.ToDouble(previousNUDTo.Value) + _tensileTest.Acquisition.TrueStrain.Value.Max * 0.01), newNUDFrom.Maximum)
+            newNUDTo.Value = Math.Min(newNUDFrom.Value + Increment, newNUDTo.Maximum)
         End If
 
         ' The values are set before the handlers are attached. Otherwise UpdateROI would run while
