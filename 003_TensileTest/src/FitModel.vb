@@ -379,7 +379,7 @@ Public MustInherit Class FitModel
         Inherits FitModel
 
         Public Sub New()
-            MyBase.New("Nordara", CurveDomain.Domains.Plastic, AddressOf Law, AddressOf Derivative, {0, 0, 0, 0}, {0, 0, 500}, {1000, 1000, 2, 2}, {100, 100, 0.1, 0.1},
+            MyBase.New("Nordara", CurveDomain.Domains.Plastic, AddressOf Law, AddressOf Derivative, {0, 0, 0, 0}, {0, 0, 0, 0}, {1000, 1000, 2, 2}, {100, 100, 0.1, 0.1},
                        "σ = (K1 * ε + K2 * ε ^ n) ^ m", {"K1", "K2", "n", "m"})
         End Sub
 
