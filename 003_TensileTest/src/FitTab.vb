@@ -50,14 +50,14 @@ Public Class FitTab
         For Each dom As CurveDomain In _tensileTest.DomainList
             ComboBox_DomainSelector.Items.Add(dom.Name.ToString)
         Next
-        ' Setting the index raises SelectedIndexChanged, which loads the domain's range and
-        ' energy. An empty DomainList makes this line throw.
-        ComboBox_DomainSelector.SelectedIndex = 0
-
         NUD_ROIFrom.Minimum = CDec(_tensileTest.Acquisition.TrueStrain.Value.Min)
         NUD_ROIFrom.Maximum = CDec(_tensileTest.Acquisition.TrueStrain.Value.Max)
         NUD_ROITo.Minimum = CDec(NUD_ROIFrom.Minimum)
         NUD_ROITo.Maximum = CDec(NUD_ROIFrom.Maximum)
+
+        ' Setting the index raises SelectedIndexChanged, which loads the domain's range and
+        ' energy. An empty DomainList makes this line throw.
+        ComboBox_DomainSelector.SelectedIndex = 0
         ' Energy divided by section area gives J/mm², shown with three decimals.
         Label_Energy.Text = (_tensileTest.Item(ComboBox_DomainSelector.Text).Energy / TensileTest.Sample.Section).ToString("F3")
 
@@ -94,6 +94,7 @@ Public Class FitTab
     End Sub
 
     Private Sub NUD_ROIFrom_ValueChanged(sender As Object, e As EventArgs) Handles NUD_ROIFrom.ValueChanged
+        If ComboBox_DomainSelector.SelectedIndex < 0 Then Return
 
         ' A From above To falls back to the stored bound. The assignment raises this handler once
         ' more with that value.
@@ -109,6 +110,7 @@ Public Class FitTab
     End Sub
 
     Private Sub NUD_ROITo_ValueChanged(sender As Object, e As EventArgs) Handles NUD_ROITo.ValueChanged
+        If ComboBox_DomainSelector.SelectedIndex < 0 Then Return
 
         ' A To below From falls back to the stored bound, the same way as From.
         If NUD_ROITo.Value < NUD_ROIFrom.Value Then
