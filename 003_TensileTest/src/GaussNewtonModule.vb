@@ -27,9 +27,8 @@ Module GaussNewtonModule
             Dim jacobian(numPoints - 1, numParams - 1) As Single
             For i As Integer = 0 To numPoints - 1
                 For j As Integer = 0 To numParams - 1
-                    ' JacobianElement gives the derivatives of a * x + b whatever model is passed.
-                    ' Any parameter index above 1 gets a zero column.
-                    jacobian(i, j) = JacobianElement(xData(i), paramsCopy, j)
+                    ' Partial derivatives of the given model, one per parameter.
+                    jacobian(i, j) = model.Derivative(xData(i), paramsCopy)(j)
                     If Single.IsNaN(jacobian(i, j)) OrElse Single.IsInfinity(jacobian(i, j)) Then
                         Console.WriteLine("Erreur dans la Jacobienne à l'indice (" & i & ", " & j & ")")
                         ' Exit For leaves only the innermost For, so after the message the outer
@@ -42,7 +41,7 @@ Module GaussNewtonModule
             ' Calcul des résidus
             Dim residuals(numPoints - 1) As Single
             For i As Integer = 0 To numPoints - 1
-                residuals(i) = ((yData(i) - model.Law(xData(i), paramsCopy)) ^ 2)
+                residuals(i) = CSng(yData(i) - model.Law(xData(i), paramsCopy))
                 If Single.IsNaN(residuals(i)) OrElse Single.IsInfinity(residuals(i)) Then
                     Console.WriteLine("Erreur dans les résidus à l'indice " & i)
                     Exit For
@@ -57,8 +56,8 @@ Module GaussNewtonModule
             Dim smallValue As Double = 0.000001
             For i As Integer = 0 To numParams - 1
                 ' JᵀJ built this way has non-negative diagonal entries; adding 1e-6 keeps Cholesky
-                ' defined for a zero column. For example, a third parameter gets diagonal 1e-6, a
-                ' zero right-hand side and a zero step.
+                ' defined for a zero column. For example, a parameter the model ignores gets diagonal
+                ' 1e-6, a zero right-hand side and a zero step.
                 jtj(i, i) += smallValue
             Next
 
