@@ -207,14 +207,14 @@ Public Class H5File
         H5S.close(dataspaceId)
         H5D.close(datasetId)
 
-        ' A single element of rank 0 or 1 comes back as a scalar. This is how WriteData stores
-        ' non-array values.
-        If totalSize = 1 AndAlso (RowCount = 0 Or RowCount = 1) Then
+        ' A single element of rank 0 or 1 comes back as a scalar unless T is an array type. This
+        ' is how WriteData stores non-array values.
+        If totalSize = 1 AndAlso (RowCount = 0 Or RowCount = 1) AndAlso Not GetType(T).IsArray Then
             Value = ConvertBytes(Of T)(BytesData)
-        ElseIf totalSize > 1 AndAlso RowCount = 1 Then
+        ElseIf totalSize >= 1 AndAlso RowCount = 1 Then
             Value = ConvertBytes(Of T)(BytesData, totalSize)
-        ElseIf totalSize > 1 AndAlso RowCount = 2 Then
-            Value = ConvertBytes(Of T)(BytesData, totalSize, RowCount)
+        ElseIf totalSize >= 1 AndAlso RowCount = 2 Then
+            Value = ConvertBytes(Of T)(BytesData, CInt(dimensions(0)), CInt(dimensions(1)))
         End If
         Return Value
     End Function
@@ -246,11 +246,11 @@ Public Class H5File
     End Function
 
     ''' <summary>
-    ''' elementSize comes from the marshalled size of T's element type, so T must be an array type
-    ''' here.
+    ''' elementSize is the stored size of one element, taken from the buffer length. T must be an
+    ''' array type here.
     ''' </summary>
     Private Function ConvertBytes(Of T)(ByVal dataBytes() As Byte, ByVal RowCount As Integer) As T
-        Dim elementSize As Integer = Marshal.SizeOf(GetType(T).GetElementType)
+        Dim elementSize As Integer = dataBytes.Length \ RowCount
         Dim elementType As Type = GetType(T).GetElementType()
 
         If elementType Is GetType(Boolean) Then
@@ -292,7 +292,7 @@ Public Class H5File
         ElseIf elementType Is GetType(String) Then
             Dim result(RowCount - 1) As String
             For i As Integer = 0 To RowCount - 1
-                result(i) = BitConverter.ToString(dataBytes, i * elementSize)
+                result(i) = System.Text.Encoding.ASCII.GetString(dataBytes, i * elementSize, elementSize).TrimEnd(vbNullChar)
             Next
             Return CType(CObj(result), T)
         Else
@@ -301,14 +301,14 @@ Public Class H5File
     End Function
 
     Private Function ConvertBytes(Of T)(ByVal dataBytes() As Byte, ByVal RowCount As Integer, ByVal ColCount As Integer) As T
-        Dim elementSize As Integer = Marshal.SizeOf(GetType(T).GetElementType)
+        Dim elementSize As Integer = dataBytes.Length \ (RowCount * ColCount)
         Dim elementType As Type = GetType(T).GetElementType()
 
         If elementType Is GetType(Boolean) Then
             Dim result(RowCount - 1, ColCount - 1) As Boolean
             For i As Integer = 0 To RowCount - 1
                 For j As Integer = 0 To ColCount - 1
-                    result(i, j) = BitConverter.ToBoolean(dataBytes, i * elementSize)
+                    result(i, j) = BitConverter.ToBoolean(dataBytes, (i * ColCount + j) * elementSize)
                 Next
             Next
             Return CType(CObj(result), T)
@@ -316,7 +316,7 @@ Public Class H5File
             Dim result(RowCount - 1, ColCount - 1) As Short
             For i As Integer = 0 To RowCount - 1
                 For j As Integer = 0 To ColCount - 1
-                    result(i, j) = BitConverter.ToInt16(dataBytes, i * elementSize)
+                    result(i, j) = BitConverter.ToInt16(dataBytes, (i * ColCount + j) * elementSize)
                 Next
             Next
             Return CType(CObj(result), T)
@@ -324,7 +324,7 @@ Public Class H5File
             Dim result(RowCount - 1, ColCount - 1) As Integer
             For i As Integer = 0 To RowCount - 1
                 For j As Integer = 0 To ColCount - 1
-                    result(i, j) = BitConverter.ToInt32(dataBytes, i * elementSize)
+                    result(i, j) = BitConverter.ToInt32(dataBytes, (i * ColCount + j) * elementSize)
                 Next
             Next
             Return CType(CObj(result), T)
@@ -332,7 +332,7 @@ Public Class H5File
             Dim result(RowCount - 1, ColCount - 1) As Long
             For i As Integer = 0 To RowCount - 1
                 For j As Integer = 0 To ColCount - 1
-                    result(i, j) = BitConverter.ToInt64(dataBytes, i * elementSize)
+                    result(i, j) = BitConverter.ToInt64(dataBytes, (i * ColCount + j) * elementSize)
                 Next
             Next
             Return CType(CObj(result), T)
@@ -340,7 +340,7 @@ Public Class H5File
             Dim result(RowCount - 1, ColCount - 1) As Single
             For i As Integer = 0 To RowCount - 1
                 For j As Integer = 0 To ColCount - 1
-                    result(i, j) = BitConverter.ToSingle(dataBytes, i * elementSize)
+                    result(i, j) = BitConverter.ToSingle(dataBytes, (i * ColCount + j) * elementSize)
                 Next
             Next
             Return CType(CObj(result), T)
@@ -348,7 +348,7 @@ Public Class H5File
             Dim result(RowCount - 1, ColCount - 1) As Double
             For i As Integer = 0 To RowCount - 1
                 For j As Integer = 0 To ColCount - 1
-                    result(i, j) = BitConverter.ToDouble(dataBytes, i * elementSize)
+                    result(i, j) = BitConverter.ToDouble(dataBytes, (i * ColCount + j) * elementSize)
                 Next
             Next
             Return CType(CObj(result), T)
@@ -356,7 +356,7 @@ Public Class H5File
             Dim result(RowCount - 1, ColCount - 1) As String
             For i As Integer = 0 To RowCount - 1
                 For j As Integer = 0 To ColCount - 1
-                    result(i, j) = BitConverter.ToString(dataBytes, i * elementSize)
+                    result(i, j) = System.Text.Encoding.ASCII.GetString(dataBytes, (i * ColCount + j) * elementSize, elementSize).TrimEnd(vbNullChar)
                 Next
             Next
             Return CType(CObj(result), T)
@@ -393,7 +393,7 @@ Public Class H5File
             ' A string is one element of the 256-byte string type, held in a scalar dataspace.
             dataspaceId = H5S.create(H5S.class_t.SCALAR)
         Else
-            dataspaceId = H5S.create_simple(1, dimensions, Nothing)
+            dataspaceId = H5S.create_simple(dimensions.Length, dimensions, Nothing)
         End If
 
         Dim datasetId1 = H5D.create(FileId, DataSetName, datatypeId, dataspaceId, 0, 0, 0)
@@ -413,6 +413,7 @@ Public Class H5File
         H5D.write(datasetId1, datatypeId, 0, 0, 0, DataPtr)
 
         Handle.Free()
+        If If(GetType(T).IsArray, GetType(T).GetElementType(), GetType(T)) Is GetType(String) Then H5T.close(datatypeId)
         H5S.close(dataspaceId)
         H5D.close(datasetId1)
         H5F.close(FileId)
