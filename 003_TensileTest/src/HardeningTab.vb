@@ -85,20 +85,20 @@ Public Class HardeningTab
     ''' as xData.
     ''' </summary>
     Private Function GetWorkHardeningRate(xData As Double(), yData As Double(), Optional XAsStrain As Boolean = True) As (Double(), Double())
-        ' The arrays hold Count - 1 elements. Element 0 is never written, so it stays at (0, 0).
+        ' The arrays hold Count - 1 elements. Element i - 1 holds the slope ending at point i.
         Dim XValues = New Double(xData.Count - 2) {}
         Dim YValues = New Double(xData.Count - 2) {}
 
-        ' With fewer than three points this loop does not run.
-        For i As Integer = 1 To xData.Count - 2 Step 1
-            XValues(i) = If(XAsStrain, xData(i), yData(i))
+        ' With fewer than two points this loop does not run.
+        For i As Integer = 1 To xData.Count - 1 Step 1
+            XValues(i - 1) = If(XAsStrain, xData(i), yData(i))
             Dim denom As Double = xData(i) - xData(i - 1)
 
             ' Repeated strain values would divide by zero; they plot as 0 instead.
             If denom = 0 Then
-                YValues(i) = 0
+                YValues(i - 1) = 0
             Else
-                YValues(i) = (yData(i) - yData(i - 1)) / denom
+                YValues(i - 1) = (yData(i) - yData(i - 1)) / denom
 
             End If
         Next
