@@ -118,10 +118,16 @@ Public MustInherit Class PhysicalQuantity
             Return _unitList
         End Get
         Set(value As String())
-            If _dimension <> 0 Then
-                CheckUnit()
-            End If
+            Dim previous = _unitList
             _unitList = value
+            If _dimension <> 0 Then
+                Try
+                    CheckUnit()
+                Catch
+                    _unitList = previous
+                    Throw
+                End Try
+            End If
         End Set
     End Property
 
@@ -152,8 +158,8 @@ Public MustInherit Class PhysicalQuantity
             ' Convert value in SI
             newValues(i) = _convertDict(oldUnitTuple.Item2).Item1(value(i)) * (_orderFactorDict(oldUnitTuple.Item1) ^ _dimension)
             ' Convert SI value in new unit with desired order
-            newValues(i) = (_convertDict(newUnitTuple.Item2).Item2(newValues(i)) ^ _dimension) /
-                          _orderFactorDict(newUnitTuple.Item1)
+            newValues(i) = _convertDict(newUnitTuple.Item2).Item2(newValues(i)) /
+                          (_orderFactorDict(newUnitTuple.Item1) ^ _dimension)
         Next
 
         Return newValues
