@@ -78,7 +78,8 @@ Public Class ProjectPanel
         Button_SaveProjectAs.Enabled = hasData
         _tensileTestModule.ButtonTab_Fitting.Visible = hasData
         _tensileTestModule.ButtonTab_Fitting.Enabled = hasData
-        _tensileTestModule.ButtonTab_Cleaning.Visible = _tensileTestModule.ButtonTab_Cleaning.Enabled = hasData
+        _tensileTestModule.ButtonTab_Cleaning.Visible = hasData
+        _tensileTestModule.ButtonTab_Cleaning.Enabled = hasData
         _tensileTestModule.ButtonTab_Hardening.Visible = hasData
         _tensileTestModule.ButtonTab_Hardening.Enabled = hasData
 
