@@ -5,7 +5,7 @@ Module PublicModule
     ''' </summary>
     Public Function GetUnixTimestamp() As Double
         Dim UnixEpoch = New Date(1970, 1, 1, 0, 0, 0, 0)
-        Dim Utc As TimeSpan = (DateTime.Now - UnixEpoch)
+        Dim Utc As TimeSpan = (DateTime.UtcNow - UnixEpoch)
         Return Utc.TotalSeconds
     End Function
 
@@ -18,10 +18,10 @@ Module PublicModule
 
         Dim s, t As Single
 
-        s = (y3 - y1 + (x3 - x1) * (y2 - y1) / (x2 - x1)) / (slopeTerm + deltaY)
-        t = x3 - x1 + s * (x4 - x3) / (x2 - x1)
+        s = (y3 - y1 - (x3 - x1) * (y2 - y1) / (x2 - x1)) / (slopeTerm + deltaY)
+        t = (x3 - x1 + s * (x4 - x3)) / (x2 - x1)
 
-        If (s <= 1 And t >= 0) Then
+        If (s >= 0 And s <= 1 And t >= 0 And t <= 1) Then
             Return True
         Else
             Return False
