@@ -273,6 +273,7 @@ Public Class TensileTest
             Else
                 'Is there a value over 0.2%
                 Dim i = Array.FindIndex(_acquisition.TrueStrain.Value, Function(s) s >= 0.002)
+                If i < 0 Then Return (0, 0, 0)
                 Return (i, _acquisition.TrueStrain.Value(i), _acquisition.TrueStress.Value(i))
             End If
         End Function
