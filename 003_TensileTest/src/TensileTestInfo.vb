@@ -57,11 +57,10 @@ Public Class TensileTestInfo
                     Me.TableLayoutPanel_AcquisitionProps.Controls.Add(C0, 0, i)
                     Me.TableLayoutPanel_AcquisitionProps.Controls.Add(C1, 1, i)
                     Me.TableLayoutPanel_AcquisitionProps.Controls.Add(C2, 2, i)
+                    i += 1
                 End If
 
             End If
-
-            i += 1
 
         Next
 
