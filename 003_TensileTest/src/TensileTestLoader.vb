@@ -136,6 +136,9 @@ Public Class TensileTestLoader
         DataGridView_ParserData.ColumnCount = 1
 
         'Reset Combo
+        For controlIndex = TableLayoutPanel_ParserUnit.Controls.Count - 1 To 0 Step -1
+            TableLayoutPanel_ParserUnit.Controls(controlIndex).Dispose()
+        Next
         TableLayoutPanel_ParserUnit.Controls.Clear()
         TableLayoutPanel_ParserUnit.ColumnCount = 1
         TableLayoutPanel_ParserUnit.ColumnStyles.Clear()
@@ -166,14 +169,14 @@ Public Class TensileTestLoader
 
         For lineIndex = 0 To DataGridView_ParserData.RowCount - 1
             splitedLine = _firstDataLines(lineIndex + _headerOffset).Split({_selectedSeparator}, StringSplitOptions.RemoveEmptyEntries)
-            ' The grid width is taken from the first data row only. Rows that split into nothing
+            ' The grid width is taken from the first data row only. Fields a row lacks
             ' are shown blank.
             If splitedLine.Count > 0 AndAlso lineIndex = 0 Then
                 DataGridView_ParserData.ColumnCount = splitedLine.Count
             End If
 
             For splitedLineIndex = 0 To DataGridView_ParserData.ColumnCount - 1
-                If splitedLine.Count = 0 Then
+                If splitedLineIndex >= splitedLine.Count Then
                     DataGridView_ParserData.Rows(lineIndex).Cells(splitedLineIndex).Value = ""
                 Else
                     DataGridView_ParserData.Rows(lineIndex).Cells(splitedLineIndex).Value = splitedLine(splitedLineIndex)
