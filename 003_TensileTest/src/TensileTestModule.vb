@@ -98,8 +98,11 @@ Public Class TensileTestModule
             Panel_MainView.Controls.Clear()
             Panel_Project.Controls.Clear()
 
-            Dispose()
-            Me.Close()
+            _projectPanel.Dispose()
+            _allCurveTab.Dispose()
+            _fitTab.Dispose()
+            _cleaningTab.Dispose()
+            _hardeningTab.Dispose()
         Else
             ' Any answer but Yes keeps the module open.
             e.Cancel = True
