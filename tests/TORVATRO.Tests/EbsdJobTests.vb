@@ -152,4 +152,90 @@ Public Class EbsdJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' Piezoelectric map (properties_ebsd.7) of a file with a short name. On the first grain
+    ' (orientation 0, 0, 0) the chosen component PE12 is the entered coefficient (TB_PE10), and the
+    ' label of that component shows the map's mean, not the last pixel.
+    <Fact>
+    Public Sub PiezoMapShowsTheChosenComponentAndTheLabelShowsItsMean()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim ctf = WriteCtf(IO.Path.Combine(dir, "grains.ctf"))
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "grains___")
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+            Run("Public_Functions", "read_space_groupe")
+            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            For y = 0 To 2
+                For x = 0 To 1
+                    map.Phi1(x, y) = 0 : map.Phi0(x, y) = 0 : map.Phi2(x, y) = 0
+                Next
+            Next
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "abc"
+            Dim f As New TORVATRO.properties_ebsd
+            f.Show()
+            Try
+                Dim c = Function(n As String) f.Controls.Find(n, True)(0)
+                c("TB_PE10").Text = "5"
+                c("TB_PE23").Text = "2"
+                CType(c("NUD_prop_PE1"), Windows.Forms.NumericUpDown).Value = 1
+                CType(c("NUD_prop_PE2"), Windows.Forms.NumericUpDown).Value = 2
+                f.vazycalculPE()
+                Dim carte = CType(GetType(TORVATRO.properties_ebsd).GetField("LA_PROP_MAP", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Single(,))
+                Assert.Equal(5.0F, carte(0, 0), 4)
+                Dim moyenne = carte.Cast(Of Single)().Average()
+                Assert.NotEqual(Math.Round(carte(3, 2), 2), Math.Round(moyenne, 2))
+                Assert.True(Math.Abs(CDbl(c("lbl_PE_10").Text) - moyenne) < 0.01, c("lbl_PE_10").Text & " <> " & moyenne)
+            Finally
+                f.Close()
+            End Try
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Elastic maps (properties_ebsd.8) of a file with a short name, Young's modulus and Poisson's
+    ' ratio ticked, no grain boundaries drawn: the progress counts the two passes over the pixels
+    ' and the two maps, and ends at its last step.
+    <Fact>
+    Public Sub ElasticMapsProgressEndsAtItsLastStep()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim ctf = WriteCtf(IO.Path.Combine(dir, "grains.ctf"))
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "grains___")
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+            Run("Public_Functions", "read_space_groupe")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "abc"
+            Dim f As New TORVATRO.properties_ebsd
+            f.Show()
+            Try
+                Dim c = Function(n As String) f.Controls.Find(n, True)(0)
+                ' Iron: C11 = 230, C12 = 135, C44 = 117 GPa.
+                For i = 0 To 5
+                    For k = 0 To 5
+                        c("TB_vel" & i & k).Text = If(i = k, If(i < 3, "230", "117"), If(i < 3 AndAlso k < 3, "135", "0"))
+                    Next
+                Next
+                CType(c("CB_Prop_Map_Poisson_Ratio"), Windows.Forms.CheckBox).Checked = True
+                CType(c("CB_GB_PROP"), Windows.Forms.CheckBox).Checked = False
+                f.vazycalculE()
+                Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+                Dim barre = CType(formes.GetType().GetProperty("ProgressBar").GetValue(formes), Windows.Forms.Form)
+                Assert.Equal("Current step: 4/4", barre.Controls.Find("lbl_decompte", True)(0).Text)
+            Finally
+                f.Close()
+            End Try
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class

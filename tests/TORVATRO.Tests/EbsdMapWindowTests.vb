@@ -81,4 +81,33 @@ Public Class EbsdMapWindowTests
                 Assert.NotNull(pb.Image)
             End Sub, 40, 30, 0.5)
     End Sub
+
+    ' Redrawing the pole figure for another pixel releases the picture it replaces (each new pixel
+    ' left one bitmap behind in the picture box).
+    <Fact>
+    Public Sub PoleFigureForAnotherPixelReleasesThePictureItReplaces()
+        Sur_La_Carte(
+            Sub(dossier)
+                Dim pb = EbsdMapFaultsTests.Champ(Of PictureBox)(EbsdMapFaultsTests.Carte(), "PB_FDP")
+                Using p As New TORVATRO.projstereo_EBSD()
+                    p.traceaxefdp(0, 0, 0, 1, 5, 5, pb, 1, 1, 0, True, False, False, False, False, 1, 1, 1, 0, False, False, 1, TORVATRO.ModulepublicDeclarations.currentmap)
+                    Dim avant = pb.Image
+                    p.traceaxefdp(0, 0, 0, 1, 6, 5, pb, 1, 1, 0, True, False, False, False, False, 1, 1, 1, 0, False, False, 1, TORVATRO.ModulepublicDeclarations.currentmap)
+                    Assert.NotSame(avant, pb.Image)
+                    Assert.Throws(Of ArgumentException)(Function() avant.Width)
+                End Using
+            End Sub)
+    End Sub
+
+    ' The IPF Miller label of a direction with one zero index and two of opposite signs keeps
+    ' their signs ([0 1 -2] read [0 -1 1], [-1 2 0] read [1 -2 0]: the divisor was the signed
+    ' minimum).
+    <Theory>
+    <InlineData(0.0, 0.4472136, -0.8944272, 0, 1, -2)>
+    <InlineData(-0.4472136, 0.8944272, 0.0, -1, 2, 0)>
+    Public Sub IpfMillerLabelKeepsTheSignsOfADirectionWithAZeroIndex(x As Double, y As Double, z As Double, h As Integer, k As Integer, l As Integer)
+        Using p As New TORVATRO.projstereo_EBSD()
+            Assert.Equal({h, k, l}, CType(p.Vect_to_Miller_IPF(x, y, z), Integer()))
+        End Using
+    End Sub
 End Class

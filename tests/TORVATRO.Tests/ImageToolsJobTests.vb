@@ -188,3 +188,40 @@ Partial Public Class ImageToolsJobTests
     End Sub
 End Class
 ' --- end issue 48, DIC.vb ---
+
+' --- issue 54, selectionuser.vb and tab_control_custom.vb ---
+Partial Public Class ImageToolsJobTests
+    ' The selection (10, 10, 100, 100) dragged by its left handle 15 px past the box's left edge
+    ' stops at the edge, and its right edge stays at 110.
+    <Fact>
+    Public Sub Selection_tiree_par_la_gauche_au_dela_du_bord()
+        TORVATRO.ModulepublicDeclarations.flagtrim = False
+        TORVATRO.ModulepublicDeclarations.flagtrimcancel = False
+        Dim boite As New PictureBox With {.Size = New Drawing.Size(300, 300)}
+        Dim selection As New TORVATRO.UserRect(New Drawing.Rectangle(10, 10, 100, 100))
+        selection.SetPictureBox(boite)
+        Dim souris = Sub(evenement As String, x As Integer)
+                         boite.GetType().GetMethod(evenement, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(boite, {New MouseEventArgs(MouseButtons.Left, 1, x, 60, 0)})
+                     End Sub
+        souris("OnMouseDown", 10)
+        souris("OnMouseMove", -5)
+        souris("OnMouseUp", -5)
+        Dim rect = CType(GetType(TORVATRO.UserRect).GetField("rect", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(selection), Drawing.Rectangle)
+        Assert.Equal(New Drawing.Rectangle(0, 10, 110, 100), rect)
+    End Sub
+
+    ' Each of the two buttons of the custom tab control shows its own page.
+    <Fact>
+    Public Sub Onglets_choisis_par_les_deux_boutons()
+        Dim f = CType(Activator.CreateInstance(Programme.GetType("TORVATRO.tab_control_custom", True)), Form)
+        f.Show()
+        Application.DoEvents()
+        Dim onglets = Ctrl(Of TabControl)(f, "TabControl1")
+        Clique(f, "Button2")
+        Assert.Equal("TabPage2", onglets.SelectedTab.Name)
+        Clique(f, "Button1")
+        Assert.Equal("TabPage1", onglets.SelectedTab.Name)
+        PasDeFaute()
+    End Sub
+End Class
+' --- end issue 54 ---

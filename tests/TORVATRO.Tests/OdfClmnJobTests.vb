@@ -148,4 +148,33 @@ Public Class OdfClmnJobTests
             End Sub)
     End Sub
 
+    ' Issue 54: the texture index of a uniform ODF on the orthotropic grid (phi1 0 to 360, Phi and
+    ' phi2 0 to 90 degrees by 5) is 1, whichever of the accepted spellings of ORTH is given.
+    <Theory>
+    <InlineData("ORTH")>
+    <InlineData("orth")>
+    Public Sub UniformOdfHasTextureIndexOne(symetrie As String)
+        Dim tf = Activator.CreateInstance(GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Texturex_Fortran", True), True)
+        Dim pose = Sub(champ As String, valeur As Object) tf.GetType().GetField(champ, Tous).SetValue(tf, valeur)
+        Dim uniforme(73, 19, 19) As Double
+        For i = 1 To 73
+            For j = 1 To 19
+                For k = 1 To 19
+                    uniforme(i, j, k) = 1.0
+                Next
+            Next
+        Next
+        pose("TSymE", symetrie) : pose("la_Phase", New TORVATRO.Structure_Phase With {.SYM = "O"})
+        pose("nb_phi1", 73) : pose("nb_phi", 19) : pose("nb_phi2", 19) : pose("Angular_Step", 5.0) : pose("Angular_Step_rad", 5 * Math.PI / 180)
+        pose("lmaxi", 7) : pose("Lmaxp", 8) : pose("Lmaxp_Sup", 8) : pose("MulZ", 4)
+        For Each t In {"css1", "css2", "pcss1", "pcss2"}
+            pose(t, New Double(0, 0, 0, 0) {})
+        Next
+        pose("fgt", uniforme) : pose("fgt_Chapo", New Double(73, 19, 19) {})
+
+        tf.GetType().GetMethod("FTEXCT", Tous).Invoke(tf, Nothing)
+
+        Assert.Equal(1.0, CDbl(tf.GetType().GetField("TIndex", Tous).GetValue(tf)), 6)
+    End Sub
+
 End Class

@@ -185,4 +185,32 @@ Public Class PoleFigureIpfJobTests
         File.Delete(txt)
     End Sub
 
+    ' A direction on +X or along Z lies on an edge or at the pole of the sector: it is drawn and
+    ' coloured like its neighbours, not flagged out of the key.
+    <Theory>
+    <InlineData("triangle_1_2_2Sm", 1.0F, 0.0F, 0.0F)>
+    <InlineData("triangle_4_4_4sm", 0.0F, 0.0F, 1.0F)>
+    <InlineData("triangle_3_6", 0.0F, 0.0F, 1.0F)>
+    <InlineData("triangle_3_6_6sm", 0.0F, 0.0F, 1.0F)>
+    <InlineData("triangle_m3", 0.0F, 0.0F, 1.0F)>
+    Public Sub ColourKeyDrawsDirectionsOnTheSectorEdge(fonction As String, x As Single, y As Single, z As Single)
+        Using cle As New TORVATRO.triangle_standart
+            Dim point = cle.GetType().GetMethod(fonction, Tous).Invoke(cle, {x, y, z, 400, 400})
+            Assert.True(CBool(point.GetType().GetField("leflag").GetValue(point)))
+        End Using
+    End Sub
+
+    ' The circuit button's own eight points hold a closed circuit, as does a square listed in order;
+    ' three points in a row do not.
+    <Theory>
+    <InlineData(True, "0,0 1,0 2,0 0,1 1,1 2,1 1,2 0,2")>
+    <InlineData(True, "0,0 1,0 1,1 0,1")>
+    <InlineData(False, "0,0 2,0 1,0")>
+    Public Sub CircuitCheckFindsTheClosedCircuit(ferme As Boolean, points As String)
+        Dim liste = points.Split(" "c).Select(Function(p) New Drawing.Point(CInt(p.Split(","c)(0)), CInt(p.Split(","c)(1)))).ToList()
+        Using cle As New TORVATRO.triangle_standart
+            Assert.Equal(ferme, CBool(cle.GetType().GetMethod("circuit_ferme", Tous).Invoke(cle, {liste})))
+        End Using
+    End Sub
+
 End Class

@@ -32,4 +32,21 @@ Public Class HDF5Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TablesAndOneElementArraysAreReadBackAsWritten()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim h5 As New Global.TensileTest.H5File(path)
+            Dim table(,) As Double = {{1, 2, 3}, {4, 5, 6}}
+            h5.WriteData("Table", table)
+            h5.WriteData("One", New Double() {42})
+            h5.WriteData("Flags", New Boolean() {True, False, True})
+            Assert.Equal(table, h5.ReadData(Of Double(,))("Table"))
+            Assert.Equal(New Double() {42}, h5.ReadData(Of Double())("One"))
+            Assert.Equal(New Boolean() {True, False, True}, h5.ReadData(Of Boolean())("Flags"))
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+
 End Class

@@ -174,6 +174,67 @@ Public Class TensileTestJobsTests
         File.Delete(path)
     End Sub
 
+    <Fact>
+    Public Sub YieldWithoutFitOrOffsetStrainIsZero()
+        Dim m As New TensileTest.Metal With {.DataCount = 3}                      ' a test stopped at 0.1 % strain
+        m.Sample.Length = 50 : m.Sample.Section = 10
+        m.Acquisition.Displacement.Value = {0, 0.02, 0.05}
+        m.Acquisition.Force.Value = {0, 200, 500}
+        m.UpdateValue()
+        m.InitRoi()
+        Assert.Equal((0, 0F, 0F), m.Yield)
+    End Sub
+
+    <Fact>
+    Public Sub InfoListsOnlyMappedDataSets()
+        Using info As New TensileTestInfo(NewMetal())                             ' Time is unmapped
+            Dim grid = Find(Of TableLayoutPanel)(info, "TableLayoutPanel_AcquisitionProps")
+            Assert.Equal(6, grid.RowCount)
+            Assert.Equal("Engineering Strain", grid.GetControlFromPosition(0, 2).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LoaderPreviewsAShortLastLine()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "tt_short.txt")
+        File.WriteAllLines(path, {"Machine X"}.Concat(Enumerable.Range(0, 24).Select(Function(i) $"{i}{vbTab}{i}{vbTab}{3 * i}")).Concat(
+                           {"24" & vbTab & "24"}))                                 ' the last line was cut short
+        TensileTestLoader.Dialog.FileName = path
+        Dim err As Exception = Nothing, cell As Object = Nothing
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.OfType(Of TensileTestLoader).FirstOrDefault
+                               If f Is Nothing OrElse Not f.Visible Then Return
+                               t.Stop()
+                               Try
+                                   Find(Of NumericUpDown)(f, "NUD_LineDisplayed").Value = 30  ' the whole file
+                                   cell = Find(Of DataGridView)(f, "DataGridView_ParserData").Rows(24).Cells(2).Value
+                               Catch ex As Exception
+                                   err = ex
+                               End Try
+                               f.Close()
+                           End Sub
+        t.Start()
+        Using loader As New TensileTestLoader(path)
+        End Using
+        Assert.Null(err)
+        Assert.Equal("", cell)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheModuleReleasesItsTabs()
+        Dim project As New TENS
+        project.TensileTestList.Add(NewMetal())
+        Using m As New TensileTestModule(project), t = AnswerDialogs()
+            m.Show()
+            Dim tabs = Find(Of Panel)(m, "Panel_MainView").Controls.Cast(Of Control).Concat(Find(Of Panel)(m, "Panel_Project").Controls.Cast(Of Control)).ToList
+            m.Close()                                                               ' answered Yes
+            Assert.True(m.IsDisposed)
+            Assert.Equal(5, tabs.Count)
+            Assert.All(tabs, Sub(c) Assert.True(c.IsDisposed, c.Name))
+        End Using
+    End Sub
+
     ' ---------------------------------------------------------------- rules
 
     <Fact>
@@ -206,6 +267,25 @@ Public Class TensileTestJobsTests
         Dim d = m.Acquisition.Displacement.Value, f = m.Acquisition.Force.Value
         Assert.Equal(((f(0) + f(1)) * (d(1) - d(0)) + (f(1) + f(2)) * (d(2) - d(1))) / 2 / 1000, elastic.Energy, 9)
         Assert.Null(m("elastic"))                                                   ' names match case-sensitively
+    End Sub
+
+    <Fact>
+    Public Sub HardeningRateHasOneSlopePerStepFromTheFirst()
+        Dim m = NewMetal()
+        Using tab As New HardeningTab
+            tab.InitTab(m)
+            Dim points = Find(Of Chart)(tab, "Chart_Hardening").Series("Data").Points
+            Assert.Equal(m.DataCount - 1, points.Count)
+            Assert.Equal(m.Acquisition.TrueStrain.Value(1), points(0).XValue)
+            Assert.InRange(points(0).YValues(0), 190000, 210000)                   ' elastic slope, not a point at the origin
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AreaUnitsConvertWithSquaredPrefix()
+        Dim area As New PhysicalQuantity.Length With {.Dimension = 2}
+        Assert.Equal(0.00001, area.ConvertTo({10}, "m")(0), 12)                    ' 10 mm² = 1e-5 m²
+        Assert.Equal(10, area.ConvertTo({10}, "mm")(0), 9)
     End Sub
 
 End Class
