@@ -26,9 +26,10 @@ Module GaussNewtonModule
             ' Calcul de la Jacobienne
             Dim jacobian(numPoints - 1, numParams - 1) As Single
             For i As Integer = 0 To numPoints - 1
+                ' Partial derivatives of the given model, one per parameter.
+                Dim derivatives() As Single = model.Derivative(xData(i), paramsCopy)
                 For j As Integer = 0 To numParams - 1
-                    ' Partial derivatives of the given model, one per parameter.
-                    jacobian(i, j) = model.Derivative(xData(i), paramsCopy)(j)
+                    jacobian(i, j) = derivatives(j)
                     If Single.IsNaN(jacobian(i, j)) OrElse Single.IsInfinity(jacobian(i, j)) Then
                         Console.WriteLine("Erreur dans la Jacobienne à l'indice (" & i & ", " & j & ")")
                         ' Exit For leaves only the innermost For, so after the message the outer

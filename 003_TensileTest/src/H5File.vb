@@ -413,7 +413,7 @@ Public Class H5File
         H5D.write(datasetId1, datatypeId, 0, 0, 0, DataPtr)
 
         Handle.Free()
-        If If(GetType(T).IsArray, GetType(T).GetElementType(), GetType(T)) Is GetType(String) Then H5T.close(datatypeId)
+        If GetType(T) Is GetType(String) Then H5T.close(datatypeId)
         H5S.close(dataspaceId)
         H5D.close(datasetId1)
         H5F.close(FileId)
