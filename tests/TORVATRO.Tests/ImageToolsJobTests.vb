@@ -15,6 +15,8 @@ Partial Public Class ImageToolsJobTests
     Private ReadOnly garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
     ' The name the next file dialog gets.
     Private aChoisir As String
+    ' The thumbnail maker of a file dialog already told to stop.
+    Private vignettesArretees As Object
 
     Public Sub New()
         TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
@@ -67,6 +69,16 @@ Partial Public Class ImageToolsJobTests
         For Each f In Application.OpenForms.Cast(Of Form).ToList()
             If f.GetType().Name = "DialogForm" Then
                 Dim dlg = f.GetType().GetField("owner", champs).GetValue(f)
+                ' Mono's file dialog makes the thumbnails of the listed images on a thread that holds
+                ' a lock while it hands each one over; closing the dialog meanwhile waits on that lock
+                ' for ever. The thread is stopped first, and the dialog answered at a later tick.
+                Dim vue = GetType(FileDialog).GetField("mwfFileView", champs).GetValue(dlg)
+                Dim vignettes = vue.GetType().GetField("thumbCreator", champs).GetValue(vue)
+                If vignettes IsNot Nothing AndAlso vignettes IsNot vignettesArretees Then
+                    vignettes.GetType().GetField("stopped", champs).SetValue(vignettes, True)
+                    vignettesArretees = vignettes
+                    Continue For
+                End If
                 CType(GetType(FileDialog).GetField("fileNameComboBox", champs).GetValue(dlg), ComboBox).Text = aChoisir
                 CType(GetType(FileDialog).GetField("openSaveButton", champs).GetValue(dlg), Button).PerformClick()
             ElseIf TypeOf f Is TORVATRO.MessageBox Then
