@@ -15,8 +15,6 @@ Partial Public Class ImageToolsJobTests
     Private ReadOnly garde As Threading.ThreadExceptionEventHandler = Sub(o, ev) fautes.Add(ev.Exception.ToString)
     ' The name the next file dialog gets.
     Private aChoisir As String
-    ' The thumbnail maker of a file dialog already told to stop.
-    Private vignettesArretees As Object
 
     Public Sub New()
         TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
@@ -74,9 +72,9 @@ Partial Public Class ImageToolsJobTests
                 ' for ever. The thread is stopped first, and the dialog answered at a later tick.
                 Dim vue = GetType(FileDialog).GetField("mwfFileView", champs).GetValue(dlg)
                 Dim vignettes = vue.GetType().GetField("thumbCreator", champs).GetValue(vue)
-                If vignettes IsNot Nothing AndAlso vignettes IsNot vignettesArretees Then
-                    vignettes.GetType().GetField("stopped", champs).SetValue(vignettes, True)
-                    vignettesArretees = vignettes
+                Dim arret = If(vignettes Is Nothing, Nothing, vignettes.GetType().GetField("stopped", champs))
+                If arret IsNot Nothing AndAlso Not CBool(arret.GetValue(vignettes)) Then
+                    arret.SetValue(vignettes, True)
                     Continue For
                 End If
                 CType(GetType(FileDialog).GetField("fileNameComboBox", champs).GetValue(dlg), ComboBox).Text = aChoisir
