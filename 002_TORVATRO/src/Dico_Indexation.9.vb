@@ -117,10 +117,14 @@ Partial Public Class Dico_Indexation
         Dim selectionthickness As Single = 2
 
 
+        pen_blanc.Dispose()
         pen_blanc = New Pen(Color.FromArgb(255, 255, 255, 255), selectionthickness)
         ' A 40-pixel white cross marks the pattern centre, already scaled to display size.
         maskimg.DrawLine(pen_blanc, xpc * ratio_affichage - 20, ypc * ratio_affichage, xpc * ratio_affichage + 20, ypc * ratio_affichage)    'croix pour marquer le pic
         maskimg.DrawLine(pen_blanc, xpc * ratio_affichage, ypc * ratio_affichage - 20, xpc * ratio_affichage, ypc * ratio_affichage + 20)    'croix pour marquer le pic
+        pen_blanc.Dispose()
+        maskimg.Dispose()
+        image_out.Dispose()
 
 
         ' Restarted here so the reported time covers only the dictionary search.
@@ -424,7 +428,7 @@ Partial Public Class Dico_Indexation
 
             Dim alpha As Single
             ' The band's offset from the centre scales with the detector distance in pixels.
-            alpha = Math.Atan(PI / 2 - Prod_Scalaire_angle(normal(i), vecteur_direction)) * laD
+            alpha = Math.Tan(PI / 2 - Prod_Scalaire_angle(normal(i), vecteur_direction)) * laD
 
 
             Dim ligne_centre As PointF
@@ -462,7 +466,12 @@ Partial Public Class Dico_Indexation
 
 
         Next
+        pen_couleur.Dispose()
+        pen_blanc.Dispose()
+        maskimg.Dispose()
+        Dim ancienne_image As System.Drawing.Image = PB_pattern_sim.Image
         PB_pattern_sim.Image = image_out
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
 
     End Sub
 
