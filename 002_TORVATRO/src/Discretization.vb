@@ -263,7 +263,8 @@ Public Class Discretization
                         Me.Cursor = Cursors.Default
                         Exit Sub
                     ElseIf res = DialogResult.Cancel Then
-
+                        Me.Cursor = Cursors.Default
+                        Exit Sub
                     End If
                 Else
                     fich_3 = New StreamWriter(titre_Orli)
@@ -314,7 +315,8 @@ Public Class Discretization
             Public_Functions.fin_PGB()
 
         Catch ex As Exception
-
+            Dim mybox2 As New MessageBox(ex.Message, False, False, "info")
+            mybox2.ShowDialog()
         End Try
 
         ' This runs after any exception in the save block has been caught, so the form closes
@@ -460,7 +462,7 @@ Public Class Discretization
             NUD_NbOr.Enabled = False
             NUD_random.Enabled = False
             Try
-                lbl_poidscst.Text = (Int((1.458 * 10 ^ 6 * 2) / (NUD_Regul.Value) ^ 3)).ToString
+                lbl_poidscst.Text = (Int((1.458 * 10 ^ 6 * 2) / (NUD_PoidsCst.Value) ^ 3)).ToString
             Catch ex As Exception
             End Try
         Else
