@@ -265,10 +265,10 @@ Partial Class Distrib
                         ReDim HistValNb(HistClas - 1, maxphase - 1)
 
                         For i = 1 To nbgrain
-                            ' Both bounds are strict: grains with 0 neighbours, or with exactly
-                            ' the maximum count, are left out of the bins. Grains of phase 0 are
-                            ' excluded too.
-                            If nbneig2(i) > HistMin And nbneig2(i) < HistMax And GrPhase(i) <> 0 Then
+                            ' The lower bound is strict, so grains with 0 neighbours are left out
+                            ' of the bins, while grains with exactly the maximum count are kept.
+                            ' Grains of phase 0 are excluded too.
+                            If nbneig2(i) > HistMin And nbneig2(i) <= HistMax And GrPhase(i) <> 0 Then
                                 j = Int((nbneig2(i) - HistMin) / HistAmpl)
                                 ' RB_NBfrac weights each grain by 1. Otherwise each grain is
                                 ' weighted by its surface, and letotal then holds the total
@@ -587,7 +587,7 @@ Partial Class Distrib
                         ' order. nbcouplegrains ends as the last index, one less than the count.
                         Dim nbcouplegrains As Integer = -1
                         Dim TB_desocouple(maxphase - 1, 1) As Single
-                        Dim TB_surfacecouple(0) As Single
+                        Dim TB_surfacecouple(maxphase - 1, 1) As Single
 
                         Dim matgrain1listinguemat(8), matgrain2listinguemat(8) As Single
                         For i = 1 To nbgrain
@@ -600,10 +600,10 @@ Partial Class Distrib
                                 End If
                             Next
                         Next
-                        ' Pairs are stored under a single counter shared by all phases.
-                        ' TB_surfacecouple uses the same index.
+                        ' Pairs are stored in their phase row, at the index counted by nbneig for
+                        ' that phase. TB_surfacecouple uses the same row and index.
                         ReDim TB_desocouple(maxphase - 1, nbcouplegrains)
-                        ReDim Preserve TB_surfacecouple(nbcouplegrains)
+                        ReDim TB_surfacecouple(maxphase - 1, nbcouplegrains)
 
                         I_Step_G += 1
                         debut_PGB("Grains Disor. Uncorrelated", I_Step_G, N_Step_G)
@@ -639,8 +639,8 @@ Partial Class Distrib
                                     matgrain2listinguemat = EULER1D(GrEul(j).fi1, GrEul(j).fi, GrEul(j).fi2)
                                     nbcouplegrains += 1
                                     nbneig(GrPhase(i) - 1) += 1
-                                    TB_desocouple(GrPhase(i) - 1, nbcouplegrains) = DesoFromMatnew(matgrain1listinguemat, matgrain2listinguemat, matsym0, matsym1, matsym2, matsym3, matsym4, matsym5, matsym6, matsym7, matsym8, k)
-                                    TB_surfacecouple(nbcouplegrains) = surface(i) * surface(j)
+                                    TB_desocouple(GrPhase(i) - 1, nbneig(GrPhase(i) - 1) - 1) = DesoFromMatnew(matgrain1listinguemat, matgrain2listinguemat, matsym0, matsym1, matsym2, matsym3, matsym4, matsym5, matsym6, matsym7, matsym8, k)
+                                    TB_surfacecouple(GrPhase(i) - 1, nbneig(GrPhase(i) - 1) - 1) = surface(i) * surface(j)
                                 End If
                             Next
                         Next
@@ -722,10 +722,10 @@ Partial Class Distrib
                                         End If
                                     Else
                                         If k >= 0 And k < HistClas Then
-                                            HistValNb(k, i) += TB_surfacecouple(j)
+                                            HistValNb(k, i) += TB_surfacecouple(i, j)
                                         End If
                                         If k >= 0 And k < HistClas Then
-                                            letotal(i) += TB_surfacecouple(j)
+                                            letotal(i) += TB_surfacecouple(i, j)
                                         End If
                                     End If
                                 End If
@@ -1272,8 +1272,8 @@ Partial Class Distrib
                 Select Case treetext
                     Case "Disorientation", "Grains Disorientations", "Grains Disor. Uncorrelated"
                         DataGridView1.RowCount = HistClas
-                        ' Three columns per phase: x, value and running integral. KDE raises the
-                        ' column count to four per phase.
+                        ' Three columns per phase: x, value and running integral. KDE adds one
+                        ' column per phase after all of them.
                         DataGridView1.ColumnCount = 3 * maxphase
                         If CB_Kernel_Density_Estimation.Checked = True Then
                             DataGridView1.ColumnCount = 4 * maxphase
@@ -1283,7 +1283,7 @@ Partial Class Distrib
                                 DataGridView1.Rows(j).Cells((i - 1) * 3).Value = La_serie(i).Values(j).X
                                 DataGridView1.Rows(j).Cells((i - 1) * 3 + 1).Value = HistValNb(j, i - 1)
                                 If CB_Kernel_Density_Estimation.Checked = True Then
-                                    DataGridView1.Rows(j).Cells((i - 1) * 3 + 3).Value = HistValNbKDE(j, i - 1)
+                                    DataGridView1.Rows(j).Cells(3 * CInt(maxphase) + i - 1).Value = HistValNbKDE(j, i - 1)
                                 End If
 
                             Next
@@ -1321,7 +1321,7 @@ Partial Class Distrib
                                 DataGridView1.Rows(j).Cells((i - 1) * 3).Value = La_serie(i).Values(j).X
                                 DataGridView1.Rows(j).Cells((i - 1) * 3 + 1).Value = HistValNb(j, i - 1)
                                 If CB_Kernel_Density_Estimation.Checked = True Then
-                                    DataGridView1.Rows(j).Cells((i - 1) * 3 + 3).Value = HistValNbKDE(j, i - 1)
+                                    DataGridView1.Rows(j).Cells(3 * CInt(maxphase) + i - 1).Value = HistValNbKDE(j, i - 1)
                                 End If
 
                             Next
@@ -1352,7 +1352,7 @@ Partial Class Distrib
                                 DataGridView1.Rows(j).Cells((i - 1) * 3).Value = La_serie(i).Values(j).X
                                 DataGridView1.Rows(j).Cells((i - 1) * 3 + 1).Value = HistValNb(j, i - 1)
                                 If CB_Kernel_Density_Estimation.Checked = True Then
-                                    DataGridView1.Rows(j).Cells((i - 1) * 3 + 3).Value = HistValNbKDE(j, i - 1)
+                                    DataGridView1.Rows(j).Cells(3 * CInt(maxphase) + i - 1).Value = HistValNbKDE(j, i - 1)
                                 End If
 
                             Next
@@ -1391,8 +1391,8 @@ Partial Class Distrib
                     DataGridView1.Columns(3 * (i - 1) + 1).Width = 100
                     DataGridView1.Columns(3 * (i - 1) + 2).Width = 100
                     If CB_Kernel_Density_Estimation.Checked = True Then
-                        DataGridView1.Columns(3 * (i - 1) + 3).HeaderText = "K.D.E."
-                        DataGridView1.Columns(3 * (i - 1) + 3).Width = 100
+                        DataGridView1.Columns(3 * (DataGridView1.ColumnCount \ 4) + i - 1).HeaderText = "K.D.E."
+                        DataGridView1.Columns(3 * (DataGridView1.ColumnCount \ 4) + i - 1).Width = 100
                     End If
 
 
