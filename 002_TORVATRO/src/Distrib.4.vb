@@ -55,9 +55,8 @@ Partial Public Class Distrib
 
         Next
 
-        ' The mean is shifted back only when HistMin is negative. A positive HistMin is never
-        ' added.
-        If HistMin < 0 Then
+        ' The mean is shifted back by HistMin to the data origin.
+        If HistMin <> 0 Then
             moyenne = moyenne + HistMin
         End If
 
@@ -65,10 +64,12 @@ Partial Public Class Distrib
         variance = variance / total
         ecartype = Math.Sqrt(variance)
 
+        skewness = 0
+        kurtosis = 0
         For i As Integer = 0 To HistClas - 1
 
-            skewness = skewness + (HistValNb(i, 0) * (((i + 1) * HistAmpl - HistAmpl / 2 - moyenne) ^ 3))
-            kurtosis = kurtosis + (HistValNb(i, 0) * (((i + 1) * HistAmpl - HistAmpl / 2 - moyenne) ^ 4))
+            skewness = skewness + (HistValNb(i, 0) * (((i + 1) * HistAmpl - HistAmpl / 2 + HistMin - moyenne) ^ 3))
+            kurtosis = kurtosis + (HistValNb(i, 0) * (((i + 1) * HistAmpl - HistAmpl / 2 + HistMin - moyenne) ^ 4))
 
         Next
 
@@ -97,9 +98,10 @@ Partial Public Class Distrib
             CartesianChart1.BackColor = Color.White
             System.Windows.Forms.Application.DoEvents()
 
-            Dim bitmap As New Bitmap(CartesianChart1.Width, CartesianChart1.Height, Imaging.PixelFormat.Format32bppArgb)
-            Me.CartesianChart1.DrawToBitmap(bitmap, New Rectangle(0, 0, CartesianChart1.Width, CartesianChart1.Height))
-            bitmap.Save(filePath)
+            Using bitmap As New Bitmap(CartesianChart1.Width, CartesianChart1.Height, Imaging.PixelFormat.Format32bppArgb)
+                Me.CartesianChart1.DrawToBitmap(bitmap, New Rectangle(0, 0, CartesianChart1.Width, CartesianChart1.Height))
+                bitmap.Save(filePath)
+            End Using
 
             ' Restores the on-screen transparent background once the file is written.
             CartesianChart1.BackColor = Color.Transparent
@@ -201,12 +203,12 @@ Partial Public Class Distrib
         k = -1
         For Each p1 As DataVisualization.Charting.DataPoint In Chart1.Series(0).Points
             i = i + 1
-            ' Selected class i becomes the closed range [HistAmpl·(i−1), HistAmpl·i]. With
-            ' HistAmpl = 5, i = 3 gives 10 to 15. The range starts at zero, not at HistMin.
+            ' Selected class i becomes the closed range [HistMin + HistAmpl·i, HistMin + HistAmpl·(i+1)].
+            ' With HistMin = 0 and HistAmpl = 5, i = 3 gives 15 to 20.
             If Chart1.Series(0).Points.ElementAt(i).Color = Drawing.Color.GreenYellow Then
                 k = k + 1
                 ReDim Preserve lesrangs(k)
-                lesrangs(k).Y = HistAmpl * i
+                lesrangs(k).Y = HistMin + HistAmpl * (i + 1)
                 lesrangs(k).X = lesrangs(k).Y - HistAmpl
             End If
         Next
@@ -316,6 +318,12 @@ Partial Public Class Distrib
             Next
         Next
 
+        yellowFill.Dispose()
+        blueFill.Dispose()
+        redPen.Dispose()
+        bluePen.Dispose()
+        g.Dispose()
+
         nomfich = cree_nom_de_fichier_suffix(datafilefull_TORVATRO, ".ebsd.torvatro", "_SUB_")
         ' The subset file is written only when flagsub is set. AA marks the chosen pixels inside
         ' the min/max box.
@@ -371,6 +379,12 @@ Partial Public Class Distrib
                 Next
             Next
         Next
+
+        yellowFill.Dispose()
+        blueFill.Dispose()
+        redPen.Dispose()
+        bluePen.Dispose()
+        g.Dispose()
 
         nomfich = cree_nom_de_fichier_suffix(datafilefull_TORVATRO, ".ebsd.torvatro", "_SUB_")
         If flagsub Then Call write_torvatro_subset(AA, minx, maxx, miny, maxy, nomfich, lo_EBSD.KIKU_flag, True, True, "")
