@@ -80,6 +80,12 @@ Partial Public Class Distrib
             Next
         Next
 
+        mylinepen.Dispose()
+        myipen.Dispose()
+        soliBrush1.Dispose()
+        myBrush.Dispose()
+        mygraph.Dispose()
+
         ' The name is built even when no subset is written.
         name_torvatro_file = cree_nom_de_fichier_suffix(datafilefull_TORVATRO, ".ebsd.torvatro", "_SUB_")
 
@@ -163,6 +169,12 @@ Partial Public Class Distrib
                 End If
             Next
         Next
+
+        mylinepen.Dispose()
+        myipen.Dispose()
+        soliBrush1.Dispose()
+        myBrush.Dispose()
+        mygraph.Dispose()
 
         name_torvatro_file = cree_nom_de_fichier_suffix(datafilefull_TORVATRO, ".ebsd.torvatro", "_SUB_")
 
@@ -382,9 +394,9 @@ Partial Public Class Distrib
             Next
         Next
 
-        ' Counts the share of pixels with phase 0, inside or outside the selection. Example: a
-        ' 10×10 window with 80 indexed pixels gives (100-80)/100 = 0.2.
-        subset_ebsd.Hit_Rate = CSng((subset_ebsd.NbpixX * subset_ebsd.NbpixY - nbpixphase) / (subset_ebsd.NbpixX * subset_ebsd.NbpixY))
+        ' Counts the share of pixels with a phase above 0 among all window pixels, inside or outside
+        ' the selection. Example: a 10×10 window with 80 indexed pixels gives 80/100 = 0.8.
+        subset_ebsd.Hit_Rate = CSng(nbpixphase / (subset_ebsd.NbpixX * subset_ebsd.NbpixY))
 
         'Fill in the hit rate information
         subset_ebsd.Coverage = subset_ebsd.Hit_Rate
