@@ -161,27 +161,27 @@ Partial Public Class Distrib
 
         ' When the BEAMX width differs from the Phi1 width, the source's optional arrays are
         ' reallocated zero-filled. This changes lo_EBSD itself, not only the subset.
-        If lo_EBSD.BEAMX.GetLength(0) <> lo_EBSD.Phi1.GetLength(0) Then
+        If lo_EBSD.BEAMX IsNot Nothing AndAlso lo_EBSD.BEAMX.GetLength(0) <> lo_EBSD.Phi1.GetLength(0) Then
             Dim x1 As Integer = lo_EBSD.NbpixX - 1
             Dim x2 As Integer = lo_EBSD.NbpixY
-            ReDim lo_EBSD.BAND(x1, x1) 'Band Contrast
-            ReDim lo_EBSD.BEAMX(x1, x1) 'X Coordinates
-            ReDim lo_EBSD.BEAMY(x1, x1)  'y Coordinates
-            ReDim lo_EBSD.DD(x1, x1)  'Pattern Center Distance
-            ReDim lo_EBSD.PCX(x1, x1)  'Pattern Center Abscissa
-            ReDim lo_EBSD.PCY(x1, x1)  'Pattern Center Ordinate
-            ReDim lo_EBSD.PQ(x1, x1)  'Pattern Center Quality
-            ReDim lo_EBSD.X(x1, x1) 'X Coordinates
-            ReDim lo_EBSD.Y(x1, x1) 'y Coordinates
-            ReDim lo_EBSD.FSDTopo(x1, x1) 'Topology Fixed at10.0 for all pixels
-            ReDim lo_EBSD.FSDcolorR(x1, x1) 'KIKUCHI Red Value
-            ReDim lo_EBSD.FSDcolorG(x1, x1) 'KIKUCHI Green Value
-            ReDim lo_EBSD.FSDcolorB(x1, x1) 'KIKUCHI Blue Value
-            ReDim lo_EBSD.FSD(x1, x1) 'Forward Scatter Detector
-            ReDim lo_EBSD.SQ(x1, x1) 'Sharpness
-            ReDim lo_EBSD.IQPQ(x1, x1) 'Image Quality built as accumulition of PQ
-            ReDim lo_EBSD.MEC(x1, x1) 'Mean Error
-            ReDim lo_EBSD.IndFit(x1, x1) 'Indexing Fit
+            ReDim lo_EBSD.BAND(x1, x2 - 1) 'Band Contrast
+            ReDim lo_EBSD.BEAMX(x1, x2 - 1) 'X Coordinates
+            ReDim lo_EBSD.BEAMY(x1, x2 - 1)  'y Coordinates
+            ReDim lo_EBSD.DD(x1, x2 - 1)  'Pattern Center Distance
+            ReDim lo_EBSD.PCX(x1, x2 - 1)  'Pattern Center Abscissa
+            ReDim lo_EBSD.PCY(x1, x2 - 1)  'Pattern Center Ordinate
+            ReDim lo_EBSD.PQ(x1, x2 - 1)  'Pattern Center Quality
+            ReDim lo_EBSD.X(x1, x2 - 1) 'X Coordinates
+            ReDim lo_EBSD.Y(x1, x2 - 1) 'y Coordinates
+            ReDim lo_EBSD.FSDTopo(x1, x2 - 1) 'Topology Fixed at10.0 for all pixels
+            ReDim lo_EBSD.FSDcolorR(x1, x2 - 1) 'KIKUCHI Red Value
+            ReDim lo_EBSD.FSDcolorG(x1, x2 - 1) 'KIKUCHI Green Value
+            ReDim lo_EBSD.FSDcolorB(x1, x2 - 1) 'KIKUCHI Blue Value
+            ReDim lo_EBSD.FSD(x1, x2 - 1) 'Forward Scatter Detector
+            ReDim lo_EBSD.SQ(x1, x2 - 1) 'Sharpness
+            ReDim lo_EBSD.IQPQ(x1, x2 - 1) 'Image Quality built as accumulition of PQ
+            ReDim lo_EBSD.MEC(x1, x2 - 1) 'Mean Error
+            ReDim lo_EBSD.IndFit(x1, x2 - 1) 'Indexing Fit
         End If
 
         xsous_ebsd = -1
@@ -380,11 +380,7 @@ Partial Public Class Distrib
             End If
             CB_Kernel_Density_Estimation.Checked = False
             Panel_KDE.Enabled = False
-        Else
-            Panel_KDE.Enabled = True
-        End If
-
-        If e.Node.Text = "Disorientation" Then
+        ElseIf e.Node.Text = "Disorientation" Then
             CB_Kernel_Density_Estimation.Checked = False
             Panel_KDE.Enabled = False
         Else
