@@ -146,9 +146,9 @@ Partial Public Class Dview
         'Add cube
         init_tole_2()
 
-        axeX_2 = cylindre("X", -X_tole / 2, -Y_tole / 4, -Z_tole / 2, X_tole * 1.1, 0.1, 0.1, 15, 128, 255, 0, 0)
-        axeY_2 = cylindre("Y", -X_tole / 2, -Y_tole / 4, -Z_tole / 2, X_tole * 0.25, 0.1, 0.1, 15, 128, 255, 0, 0)
-        axeZ_2 = cylindre("Z", -X_tole / 2, -Y_tole / 4, -Z_tole / 2, X_tole * 1.1, 0.1, 0.1, 15, 128, 255, 0, 0)
+        axeX_2 = cylindre("X", -X_tole / 2, -Y_tole / 2, -Z_tole / 2, X_tole * 1.1, 0.1, 0.1, 15, 128, 255, 0, 0)
+        axeY_2 = cylindre("Y", -X_tole / 2, -Y_tole / 2, -Z_tole / 2, X_tole * 0.25, 0.1, 0.1, 15, 128, 255, 0, 0)
+        axeZ_2 = cylindre("Z", -X_tole / 2, -Y_tole / 2, -Z_tole / 2, X_tole * 1.1, 0.1, 0.1, 15, 128, 255, 0, 0)
 
         paxeX_2 = cylindre("X", -X_tole / 2 + X_tole * 1.1, -Y_tole / 2, -Z_tole / 2, X_tole * 0.1, 0.25, 0, 15, 128, 255, 0, 0)
         paxeY_2 = cylindre("Y", -X_tole / 2, -Y_tole / 2 + X_tole * 0.25, -Z_tole / 2, X_tole * 0.1, 0.25, 0, 15, 128, 255, 0, 0)
