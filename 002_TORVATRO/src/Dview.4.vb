@@ -80,10 +80,9 @@ Partial Public Class Dview
             Dim r As Single = 0.2
             Dim r1c As Single = 0.2
 
-            ' Assigning a Single to an Integer rounds to the nearest whole number, with ties going
-            ' to even. A0 = 2.5 gives l = 2, and 3.5 gives 4. For a non-integer A0 the tubes then
-            ' do not end exactly on the far corners.
-            Dim l As Integer = A0
+            ' l keeps the full cube size, so the tubes end exactly on the far corners even for a
+            ' non-integer A0.
+            Dim l As Single = A0
 
 
             For theta = 0 To 360 Step taille
@@ -200,8 +199,8 @@ Partial Public Class Dview
                 Dim pa110a As Point3D = New Point3D(p0x + r * Math.Cos(r1), p0y + l, p0z + r * Math.Sin(r1))
                 Dim pa010a As Point3D = New Point3D(p0x + r * Math.Cos(r0), p0y + l, p0z + r * Math.Sin(r0))
 
-                cube.Children.Add(CreateTriangleModel(pa011a, pa111a, pa110a, couleur2))
-                cube.Children.Add(CreateTriangleModel(pa110a, pa010a, pa011a, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa011a, pa110a, pa111a, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa110a, pa011a, pa010a, couleur2))
 
                 p0x = p100.X
                 p0y = p100.Y
@@ -211,8 +210,8 @@ Partial Public Class Dview
                 Dim pa100c As Point3D = New Point3D(p0x + r * Math.Cos(r1), p0y + l, p0z + r * Math.Sin(r1))
                 Dim pa000c As Point3D = New Point3D(p0x + r * Math.Cos(r0), p0y + l, p0z + r * Math.Sin(r0))
 
-                cube.Children.Add(CreateTriangleModel(pa001c, pa101c, pa100c, couleur2))
-                cube.Children.Add(CreateTriangleModel(pa100c, pa000c, pa001c, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa001c, pa100c, pa101c, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa100c, pa001c, pa000c, couleur2))
 
                 p0x = p101.X
                 p0y = p101.Y
@@ -222,8 +221,8 @@ Partial Public Class Dview
                 Dim pa110d As Point3D = New Point3D(p0x + r * Math.Cos(r1), p0y + l, p0z + r * Math.Sin(r1))
                 Dim pa010d As Point3D = New Point3D(p0x + r * Math.Cos(r0), p0y + l, p0z + r * Math.Sin(r0))
 
-                cube.Children.Add(CreateTriangleModel(pa011d, pa111d, pa110d, couleur2))
-                cube.Children.Add(CreateTriangleModel(pa110d, pa010d, pa011d, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa011d, pa110d, pa111d, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa110d, pa011d, pa010d, couleur2))
 
                 p0x = p001.X
                 p0y = p001.Y
@@ -233,8 +232,8 @@ Partial Public Class Dview
                 Dim pa111e As Point3D = New Point3D(p0x + r * Math.Cos(r1), p0y + l, p0z + r * Math.Sin(r1))
                 Dim pa011e As Point3D = New Point3D(p0x + r * Math.Cos(r0), p0y + l, p0z + r * Math.Sin(r0))
 
-                cube.Children.Add(CreateTriangleModel(pa010e, pa110e, pa111e, couleur2))
-                cube.Children.Add(CreateTriangleModel(pa111e, pa011e, pa010e, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa010e, pa111e, pa110e, couleur2))
+                cube.Children.Add(CreateTriangleModel(pa111e, pa010e, pa011e, couleur2))
             Next
 
 
