@@ -89,7 +89,7 @@ Partial Public Class Dview
             Dim z0 As Single
             Dim r1 As Single
             Dim r2 As Single
-            Dim l As Integer
+            Dim l As Single
 
             x0 = P7.X
             y0 = P7.Y
@@ -100,9 +100,7 @@ Partial Public Class Dview
             ' scale with A0.
             r1 = 0.2
             r2 = 0.2
-            ' Assigning to an Integer rounds A0, so the tubes end exactly at the next corner only
-            ' when A0 is whole. For example, A0 = 2.5 gives l = 2, because half values round to
-            ' even.
+            ' l keeps A0 unrounded, so each tube ends exactly at the next corner.
             l = A0
 
             ' Being of a circle in 3D
