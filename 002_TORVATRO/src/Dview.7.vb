@@ -14,6 +14,7 @@ Partial Public Class Dview
     ''' <remarks></remarks>
     Public Sub init_hexa(ByVal A0 As Single, ByVal C0 As Single, ByVal couleur As Color)
         'Génère les points du polyèdre
+        Dim lacouleur As Color = couleur
         Dim alpha As Single = Math.Sqrt(3) * A0 / 2
         ' Bottom hexagon at y = -C0/2 with side A0, centred on the Y axis. Corners c and f sit at
         ' distance A0 on X, and the other four at (±A0/2, ±alpha), also A0 from the axis. A0 = 2
@@ -84,9 +85,8 @@ Partial Public Class Dview
             ' epaisseur is the ring size at the start and la_rad at the far end. Kept equal, the
             ' tubes have straight sides; making them differ tapers every tube.
             Dim epaisseur As Single = 0.2
-            ' longueur_cylindre is Int32, so assigning A0 or C0 rounds it to a whole number,
-            ' halves to even. C0 = 2.5 gives a length of 2, and C0 = 4.6 gives 5.
-            Dim longueur_cylindre As Int32 = A0
+            ' longueur_cylindre is Single, so assigning A0 or C0 keeps the exact length.
+            Dim longueur_cylindre As Single = A0
             Dim m1, m2, m3, m4 As Point3D
 
             colorcube = Color.FromArgb(255, 42, 76, 110)
