@@ -77,7 +77,7 @@ Partial Public Class Dview
                     CZ_dummy2 = pl
                     ph = AX_dummy2 / ph_sym_a
                     pk = BY_dummy2 / ph_sym_b
-                    pl = AX_dummy2 / ph_sym_a / Math.Tan(Sin_beta) + CZ_dummy2 / ph_sym_c
+                    pl = -AX_dummy2 / ph_sym_a / Math.Tan(Sin_beta) + CZ_dummy2 / ph_sym_c / Math.Sin(Sin_beta)
 
 
                 Case "Triclinic", "TRICLINIC"
@@ -110,12 +110,24 @@ Partial Public Class Dview
             alphaanim = Acos(plan_h * R1 + plan_k * R2 + plan_l * R3)
 
             ' The cross product is the axis that tilts the plane normal onto R. If the normal is
-            ' parallel to R, it is zero and the division below yields NaN.
+            ' parallel to R, it is zero and an axis perpendicular to R is used instead.
             Vect_R.X = plan_k * R3 - plan_l * R2
             Vect_R.Y = plan_l * R1 - plan_h * R3
             Vect_R.Z = plan_h * R2 - plan_k * R1
 
             X_dummy = Math.Sqrt(Vect_R.X * Vect_R.X + Vect_R.Y * Vect_R.Y + Vect_R.Z * Vect_R.Z)
+            If X_dummy = 0 Then
+                If Abs(R1) < 0.9 Then
+                    Vect_R.X = 0
+                    Vect_R.Y = R3
+                    Vect_R.Z = -R2
+                Else
+                    Vect_R.X = -R3
+                    Vect_R.Y = 0
+                    Vect_R.Z = R1
+                End If
+                X_dummy = Math.Sqrt(Vect_R.X * Vect_R.X + Vect_R.Y * Vect_R.Y + Vect_R.Z * Vect_R.Z)
+            End If
             Vect_R.X = Vect_R.X / X_dummy
             Vect_R.Y = Vect_R.Y / X_dummy
             Vect_R.Z = Vect_R.Z / X_dummy
