@@ -59,10 +59,11 @@ Partial Public Class EBSD
 
         'Lecture des infos de la phase
         For i = 0 To 22
-            FileGet(66, a)
+            FileGet(lenumfile, a)
             lemot = lemot & a
         Next i
         Dim spg As space_groupe
+        Dim ra As New Random
         For i = 0 To Nbphase - 1
             les_phases(i) = New Structure_Phase
             FileGet(lenumfile, les_phases(i).latt_a)
@@ -76,8 +77,8 @@ Partial Public Class EBSD
             ' group derived from the lattice parameters.
             If les_phases(i).Spatial_Grp = 0 Or les_phases(i).Spatial_Grp >= 231 Then
                 Dim sy As Integer = Public_Functions.space_group_from_crystal_sym(Public_Functions.detectsym(les_phases(i).latt_a, les_phases(i).Latt_b, les_phases(i).latt_c, les_phases(i).latt_al, les_phases(i).latt_be, les_phases(i).latt_ga))
-                spg = les_spaces_groupes(sy)
-                les_phases(i).Spatial_Grp = spg.Numero - 1
+                spg = les_spaces_groupes(Math.Max(sy - 1, 0))
+                les_phases(i).Spatial_Grp = sy
             Else
                 ' The stored number is 1-based and the table is 0-based, so group 225 reads entry
                 ' 224.
@@ -87,7 +88,7 @@ Partial Public Class EBSD
             ' The phase name is a fixed 30-character field. A blank name becomes "Phase_" plus the
             ' 1-based index, for example "Phase_3".
             For ii = 0 To 29
-                FileGet(66, a)
+                FileGet(lenumfile, a)
                 toto = toto & a
             Next ii
             toto = Trim(toto)
@@ -101,14 +102,13 @@ Partial Public Class EBSD
             FileGet(lenumfile, laBlue)
             FileGet(lenumfile, opac)
             ' CByte throws OverflowException if any stored component is outside 0..255.
-            les_phases(i).couleur = Color.FromArgb(CByte(lared), CByte(lagreen), CByte(laBlue), CByte(opac))
+            les_phases(i).couleur = Color.FromArgb(CByte(opac), CByte(lared), CByte(lagreen), CByte(laBlue))
             ' Black (alpha ignored) counts as no color. It takes the palette entry for this phase
             ' index, or a random color once the palette runs out.
             If les_phases(i).couleur.R = 0 And les_phases(i).couleur.G = 0 And les_phases(i).couleur.B = 0 Then
                 If i < labels_clusters_couleurs.Length Then
                     les_phases(i).couleur = labels_clusters_couleurs(i)
                 Else
-                    Dim ra As New Random
                     ' Next excludes its upper bound, so each channel is 32..254, which keeps the
                     ' random color away from black.
                     Dim val1 As Byte = ra.Next(32, 255)
@@ -188,7 +188,7 @@ Partial Public Class EBSD
                     FileGet(lenumfile, lagreen)
                     FileGet(lenumfile, laBlue)
                     FileGet(lenumfile, opac)
-                    les_phases(i).atome_couleur(j) = Color.FromArgb(CByte(lared), CByte(lagreen), CByte(laBlue), CByte(opac))
+                    les_phases(i).atome_couleur(j) = Color.FromArgb(CByte(opac), CByte(lared), CByte(lagreen), CByte(laBlue))
                 Next j
             End If
         Next i
@@ -322,7 +322,7 @@ Partial Public Class EBSD
         If lo_EBSD.Drift_Correction_int = 1 Then lo_EBSD.Drift_Correction = True
         lo_EBSD.Static_Backgroung_Correction = False
         If lo_EBSD.Static_Backgroung_Correction_int = 1 Then lo_EBSD.Static_Backgroung_Correction = True
-        Return LoEbsd
+        Return Me
     End Function
 
     ''' <summary>
