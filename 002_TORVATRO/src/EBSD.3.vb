@@ -102,7 +102,7 @@ Partial Public Class EBSD
         If lo_EBSD.Static_Backgroung_Correction_int = 1 Then lo_EBSD.Static_Backgroung_Correction = True
         Dim temp As String = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -110,7 +110,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -118,7 +118,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -126,7 +126,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -134,7 +134,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -142,7 +142,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -150,7 +150,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -158,7 +158,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -166,7 +166,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -174,7 +174,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -182,7 +182,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -190,7 +190,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -198,7 +198,7 @@ Partial Public Class EBSD
 
         temp = ""
         For i = 0 To 511
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             temp = temp & c
         Next
         temp = Microsoft.VisualBasic.Trim(temp)
@@ -239,7 +239,7 @@ Partial Public Class EBSD
         ReDim LesMatSyms(Nbphase - 1)
         ReDim LesQuatSyms(Nbphase - 1)
         For i = 0 To 22
-            FileGet(66, c)
+            FileGet(lenumfile, c)
             nn = nn & c
         Next
         Dim spg As Space_groupe
@@ -254,14 +254,14 @@ Partial Public Class EBSD
             FileGet(lenumfile, les_phases(iph).Spatial_Grp)
             If les_phases(iph).Spatial_Grp = 0 Or les_phases(iph).Spatial_Grp >= 231 Then
                 Dim num_ig = space_group_from_crystal_sym(detectsym(les_phases(iph).latt_a, les_phases(iph).Latt_b, les_phases(iph).latt_c, les_phases(iph).latt_al, les_phases(iph).latt_be, les_phases(iph).latt_ga))
-                spg = les_spaces_groupes(num_ig)
-                les_phases(iph).Spatial_Grp = spg.Numero - 1
+                spg = les_spaces_groupes(Math.Max(num_ig - 1, 0))
+                les_phases(iph).Spatial_Grp = num_ig
             Else
                 spg = les_spaces_groupes(les_phases(iph).Spatial_Grp - 1)
             End If
             nn = ""
             For i = 0 To 29
-                FileGet(66, c)
+                FileGet(lenumfile, c)
                 nn = nn & c
             Next
             nn = Microsoft.VisualBasic.Trim(nn)
@@ -272,12 +272,12 @@ Partial Public Class EBSD
             FileGet(lenumfile, vv)
             FileGet(lenumfile, bb)
             FileGet(lenumfile, aa)
-            les_phases(iph).couleur = Color.FromArgb(CByte(rr), CByte(vv), CByte(bb), CByte(aa))
+            les_phases(iph).couleur = Color.FromArgb(CByte(aa), CByte(rr), CByte(vv), CByte(bb))
             If les_phases(iph).couleur.R = 0 And les_phases(iph).couleur.G = 0 And les_phases(iph).couleur.B = 0 Then
                 If iph < labels_clusters_couleurs.Length Then
                     les_phases(iph).couleur = labels_clusters_couleurs(iph)
                 Else
-                    Dim alea As New Random()
+                    Static alea As New Random()
                     les_phases(iph).couleur = Color.FromArgb(255, CByte(alea.Next(32, 255)), CByte(alea.Next(32, 255)), CByte(alea.Next(32, 255)))
                 End If
             End If
@@ -341,7 +341,7 @@ Partial Public Class EBSD
                     FileGet(lenumfile, vv)
                     FileGet(lenumfile, bb)
                     FileGet(lenumfile, aa)
-                    les_phases(iph).atome_couleur(i) = Color.FromArgb(CByte(rr), CByte(vv), CByte(bb), CByte(aa))
+                    les_phases(iph).atome_couleur(i) = Color.FromArgb(CByte(aa), CByte(rr), CByte(vv), CByte(bb))
                 Next
             End If
         Next
@@ -439,7 +439,7 @@ Partial Public Class EBSD
 
         If PGB Then active_PGB(90, 100, I_Step_G, N_Step_G)
 
-        Return ebsd
+        Return Me
     End Function
 
 
