@@ -124,13 +124,13 @@ Partial Public Class EBSD
                 FileGet(lenumfile, .latt_be)
                 FileGet(lenumfile, .latt_ga)
                 ' Forcing 0 means the group is always detected from the lattice parameters just
-                ' read. The stored value is Numero - 1.
+                ' read. The stored value is the detected group number.
                 .Spatial_Grp = 0
 
                 If .Spatial_Grp = 0 Or .Spatial_Grp >= 231 Then
                     numspgroup = space_group_from_crystal_sym(detectsym(.latt_a, .Latt_b, .latt_c, .latt_al, .latt_be, .latt_ga))
-                    toto = les_spaces_groupes(numspgroup)
-                    .Spatial_Grp = toto.Numero - 1
+                    toto = les_spaces_groupes(Math.Max(numspgroup - 1, 0))
+                    .Spatial_Grp = numspgroup
                 Else
                     toto = les_spaces_groupes(.Spatial_Grp - 1)
                 End If
@@ -149,7 +149,7 @@ Partial Public Class EBSD
                     If i < labels_clusters_couleurs.Length Then
                         .couleur = labels_clusters_couleurs(i)
                     Else
-                        Dim rand As New Random
+                        Static rand As New Random
                         'phase color
                         Dim r As Byte = rand.Next(32, CInt(255))
                         Dim g As Byte = rand.Next(32, CInt(255))
@@ -262,7 +262,7 @@ Partial Public Class EBSD
 
         active_PGB(90, 100, I_Step_G, N_Step_G)
 
-        Return lec
+        Return Me
 
     End Function
 
@@ -394,7 +394,7 @@ Partial Public Class EBSD
         nbpix = NbpixX * NbpixY
         surfpix = stepX * stepY  'Phi2 va de 0 a 2Pi et Phi1 de -Pi a Pi
 
-        Return lec
+        Return Me
 
     End Function
 
