@@ -60,15 +60,15 @@ Partial Public Class EBSD
         Next
         ' Reused for every pixel. The loop below overwrites the first Rows.Count entries, and that
         ' count is passed along with them.
-        Dim tempoA() As Double = New Double(24) {}
-        Dim tempoB() As Double = New Double(24) {}
-        Dim tempoC() As Double = New Double(24) {}
-        Dim tempoD() As Double = New Double(24) {}
-        Dim tempoE() As Double = New Double(24) {}
-        Dim tempoF() As Double = New Double(24) {}
-        Dim tempoG() As Double = New Double(24) {}
-        Dim tempoH() As Double = New Double(24) {}
-        Dim tempoI() As Double = New Double(24) {}
+        Dim tempoA() As Double = New Double(48) {}
+        Dim tempoB() As Double = New Double(48) {}
+        Dim tempoC() As Double = New Double(48) {}
+        Dim tempoD() As Double = New Double(48) {}
+        Dim tempoE() As Double = New Double(48) {}
+        Dim tempoF() As Double = New Double(48) {}
+        Dim tempoG() As Double = New Double(48) {}
+        Dim tempoH() As Double = New Double(48) {}
+        Dim tempoI() As Double = New Double(48) {}
 
 
         For i = 0 To NbpixX - 1
@@ -207,7 +207,7 @@ Partial Public Class EBSD
             Dim ratio1 As Integer = CType(Int(100 - EBSD_Interface.NUD_BC_IPF_ratio.Value), Integer)
             map_IPF.titre = ratio1.ToString + "% of I.P.F. Map [" + bptitre + "]" + bptitre4 + " and " + (100 - ratio1).ToString + "% of B.C."
         Else
-            map_IPF.titre = "I.P.F. Map " + bptitre + " of phase " + laphase.ToString
+            map_IPF.titre = "I.P.F. Map " + bptitre + bptitre4
         End If
         map_IPF.legendetype = "ipf"
         Dim bp_reso As Integer
@@ -289,15 +289,15 @@ Partial Public Class EBSD
                 tempI(k, j) = CDbl(lo_EBSD.LesMatSyms(j).Rows(k)(8))
             Next
         Next
-        Dim tempoA() As Double = New Double(24) {}
-        Dim tempoB() As Double = New Double(24) {}
-        Dim tempoC() As Double = New Double(24) {}
-        Dim tempoD() As Double = New Double(24) {}
-        Dim tempoE() As Double = New Double(24) {}
-        Dim tempoF() As Double = New Double(24) {}
-        Dim tempoG() As Double = New Double(24) {}
-        Dim tempoH() As Double = New Double(24) {}
-        Dim tempoI() As Double = New Double(24) {}
+        Dim tempoA() As Double = New Double(48) {}
+        Dim tempoB() As Double = New Double(48) {}
+        Dim tempoC() As Double = New Double(48) {}
+        Dim tempoD() As Double = New Double(48) {}
+        Dim tempoE() As Double = New Double(48) {}
+        Dim tempoF() As Double = New Double(48) {}
+        Dim tempoG() As Double = New Double(48) {}
+        Dim tempoH() As Double = New Double(48) {}
+        Dim tempoI() As Double = New Double(48) {}
 
         ' Inclusive upper bound, matching ReDim couleurIPF_grains(nbgrain).
         For G As Integer = 0 To nbgrain
