@@ -169,7 +169,7 @@ Partial Public Class EBSD
                                         'iROI = angle entre direction cristallo [001] et vecteur normal au plan de projection passant par h0,i0,j0
                                         'Methode "hexagonale" connue depuis Calcul de [001]
                                         '"tROI"=tan(pi/4-iROI/2); "deso"=desorientation du pt 
-                                        iROI = Math.Atan(j0 / les_phases(laphase - 1).latt_c * les_phases(laphase - 1).latt_a / HROI)
+                                        iROI = Math.Atan(j0 / les_phases(CInt(Phase(im, j1) - 1)).latt_c * les_phases(CInt(Phase(im, j1) - 1)).latt_a / HROI)
                                         tROI = Math.Tan(Math.PI / 4 - iROI * 0.5)
                                         'deso est l'angle ou intensité de la désorientation du pt
                                         deso = Math.Acos(h0 / HROI)
@@ -197,9 +197,9 @@ Partial Public Class EBSD
                                     'cf calcul des coordonnées standards
                                     For imat = 1 To NBR - 1
                                         With MatSym111.Rows(imat)
-                                            h0 = .Item(0) * h0 + .Item(3) * i0 + .Item(6) * j0
-                                            i0 = .Item(1) * h0 + .Item(4) * i0 + .Item(7) * j0
-                                            j0 = .Item(2) * h0 + .Item(5) * i0 + .Item(8) * j0
+                                            h0 = .Item(0) * a + .Item(3) * b + .Item(6) * c
+                                            i0 = .Item(1) * a + .Item(4) * b + .Item(7) * c
+                                            j0 = .Item(2) * a + .Item(5) * b + .Item(8) * c
                                         End With
                                         If h0 < 0 Then h0 = -h0
                                         If i0 < 0 Then i0 = -i0
@@ -217,7 +217,7 @@ Partial Public Class EBSD
                                         'le rayon est = hc.cosi/(Rrt(h + (l/hc)²))
                                         'iROI = angle entre direction cristallo [001] et vecteur normal au plan de projection passant par h0,i0,j0
                                         '"tROI"=tan(pi/4-iROI/2); "deso"=desorientation du pt 
-                                        iROI = Math.Atan(j0 / les_phases(laphase - 1).latt_c * les_phases(laphase - 1).latt_a / HROI)
+                                        iROI = Math.Atan(j0 / les_phases(CInt(Phase(im, j1) - 1)).latt_c * les_phases(CInt(Phase(im, j1) - 1)).latt_a / HROI)
                                         tROI = Math.Tan(Math.PI / 4 - iROI * 0.5)
                                         'deso est l'angle ou intensité de la désorientation du pt
                                         deso = Math.Acos(h0 / HROI)
@@ -235,9 +235,9 @@ Partial Public Class EBSD
                                     'cf calcul des coordonnées standards
                                     For imat = 1 To NBR - 1
                                         With MatSym111.Rows(imat)
-                                            h0 = .Item(0) * h0 + .Item(3) * i0 + .Item(6) * j0
-                                            i0 = .Item(1) * h0 + .Item(4) * i0 + .Item(7) * j0
-                                            j0 = .Item(2) * h0 + .Item(5) * i0 + .Item(8) * j0
+                                            h0 = .Item(0) * a + .Item(3) * b + .Item(6) * c
+                                            i0 = .Item(1) * a + .Item(4) * b + .Item(7) * c
+                                            j0 = .Item(2) * a + .Item(5) * b + .Item(8) * c
                                         End With
                                         If h0 < 0 Then h0 = -h0
                                         If i0 < 0 Then i0 = -i0
@@ -274,9 +274,9 @@ Partial Public Class EBSD
                                     'cf calcul des coordonnées standards
                                     For imat = 1 To NBR - 1
                                         With MatSym111.Rows(imat)
-                                            h0 = .Item(0) * h0 + .Item(3) * i0 + .Item(6) * j0
-                                            i0 = .Item(1) * h0 + .Item(4) * i0 + .Item(7) * j0
-                                            j0 = .Item(2) * h0 + .Item(5) * i0 + .Item(8) * j0
+                                            h0 = .Item(0) * a + .Item(3) * b + .Item(6) * c
+                                            i0 = .Item(1) * a + .Item(4) * b + .Item(7) * c
+                                            j0 = .Item(2) * a + .Item(5) * b + .Item(8) * c
                                         End With
                                         ' The sign of h0 is kept, so deso can reach pi; this is
                                         ' why green is scaled by 1/pi instead of a larger factor.
