@@ -121,6 +121,7 @@ Partial Public Class EBSD_Imports
                 FileOpen(N_file, filefull, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
                 MsgBox("Error" & ex.ToString, vbOKOnly, "Error")
+                Exit Sub
             End Try
 
             sline = LineInput(N_file)
@@ -143,6 +144,7 @@ Partial Public Class EBSD_Imports
             i = 0
             ' Data rows start at line seven, after the four lines read above and the two skipped
             ' ones.
+            Try
             While Not EOF(N_file)
 
                 i = i + 1
@@ -153,6 +155,10 @@ Partial Public Class EBSD_Imports
                 xtmp(i - 1) = sstring(6)
                 ytmp(i - 1) = sstring(7)
             End While
+            Catch ex As Exception
+                FileClose(N_file)
+                Throw
+            End Try
 
             ' Extent is the span between the first and last data rows plus one, e.g. a first value
             ' of 0 and a last of 99 give 100. With no data rows i stays 0 and index -1 throws.
@@ -277,10 +283,10 @@ Partial Public Class EBSD_Imports
                 End Select
 
                 ' Names are set to a fixed width. Up to 30 characters they are padded to 30, e.g.
-                ' "Cubic MES" gets 21 spaces; longer names are cut to 29.
+                ' "Cubic MES" gets 21 spaces; longer names are cut to 30.
                 Dim buf As String = DGW_Phases.Rows(7).Cells(i).Value.ToString
                 If buf.Length > 30 Then ' si le nom est trop long on le coupe
-                    buf = buf.Substring(0, 29)
+                    buf = buf.Substring(0, 30)
                 Else
                     For j = buf.Length To 29  ' sinon on le complete en ajoutant des espaces
                         buf = buf & " "
