@@ -324,7 +324,7 @@ Partial Public Class EBSD3D
 
         Dim levtkname As String = DirName_TORVATRO & "\GND.vtk"
         ' StreamWriter with a path overwrites any existing GND.vtk in DirName_TORVATRO.
-        Dim levtk As StreamWriter = New StreamWriter(levtkname)
+        Using levtk As StreamWriter = New StreamWriter(levtkname)
 
         levtk.WriteLine("# vtk DataFile Version 3.8")
         levtk.WriteLine("# Output File")
@@ -367,6 +367,7 @@ Partial Public Class EBSD3D
         write_lookup_table_vtk("alpha_33", levtk, lo_E_3D.gnd33_3D)
 
         levtk.Close()
+        End Using
 
     End Sub
 
