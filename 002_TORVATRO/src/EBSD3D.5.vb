@@ -80,8 +80,8 @@ Partial Public Class EBSD3D
                                         Itheta += 1
                                     Next
                                 Next m
-                                .Spectre_Reel(compteur_l) = Somme_Spectre_Reel(compteur_l) / Nb_Val_Reel
-                                .Spectre_Imag(compteur_l) = Somme_Spectre_Imag(compteur_l) / Nb_Val_Imag
+                                .Spectre_Reel(compteur_l) = If(Nb_Val_Reel > 0, Somme_Spectre_Reel(compteur_l) / Nb_Val_Reel, 0)
+                                .Spectre_Imag(compteur_l) = If(Nb_Val_Imag > 0, Somme_Spectre_Imag(compteur_l) / Nb_Val_Imag, 0)
                                 compteur_l += 1
                             Loop While compteur_l <= 45
                             ' This trims the 46 computed values to lmaxpp - 1 entries (indices 0
