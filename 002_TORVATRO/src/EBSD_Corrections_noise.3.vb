@@ -106,7 +106,7 @@ Partial Public Class EBSD_Corrections_noise
                             End If
 
                             'normal
-                            theta = Math.Atan(1 / Sqrt(1 + pix2 * pix2))
+                            theta = Math.Atan(1 / Sqrt(1 + If(pix1 <> 0, (pix2 / pix1) * (pix2 / pix1), pix2 * pix2)))
                             un = Math.Tan((Math.PI / 4) - theta / 2)
 
                             ' G is 1 at the pole and falls with radius; R takes the rest and B
@@ -161,9 +161,9 @@ Partial Public Class EBSD_Corrections_noise
                             pix3 = proj3_old
                             For nvect = 1 To nvect - 1
                                 With A_matsym.Rows(nvect)
-                                    pix1 = .Item(0) * pix1 + .Item(3) * pix2 + .Item(6) * pix3
-                                    pix2 = .Item(1) * pix1 + .Item(4) * pix2 + .Item(7) * pix3
-                                    pix3 = .Item(2) * pix1 + .Item(5) * pix2 + .Item(8) * pix3
+                                    pix1 = .Item(0) * proj1_old + .Item(3) * proj2_old + .Item(6) * proj3_old
+                                    pix2 = .Item(1) * proj1_old + .Item(4) * proj2_old + .Item(7) * proj3_old
+                                    pix3 = .Item(2) * proj1_old + .Item(5) * proj2_old + .Item(8) * proj3_old
                                 End With
                                 If pix1 < 0 Then pix1 = -pix1
                                 If pix2 < 0 Then pix2 = -pix2
@@ -195,9 +195,9 @@ Partial Public Class EBSD_Corrections_noise
                             pix3 = proj3_old
                             For nvect = 1 To nvect - 1
                                 With A_matsym.Rows(nvect)
-                                    pix1 = .Item(0) * pix1 + .Item(3) * pix2 + .Item(6) * pix3
-                                    pix2 = .Item(1) * pix1 + .Item(4) * pix2 + .Item(7) * pix3
-                                    pix3 = .Item(2) * pix1 + .Item(5) * pix2 + .Item(8) * pix3
+                                    pix1 = .Item(0) * proj1_old + .Item(3) * proj2_old + .Item(6) * proj3_old
+                                    pix2 = .Item(1) * proj1_old + .Item(4) * proj2_old + .Item(7) * proj3_old
+                                    pix3 = .Item(2) * proj1_old + .Item(5) * proj2_old + .Item(8) * proj3_old
                                 End With
 
                                 If pix1 < 0 Then pix1 = -pix1
@@ -228,9 +228,9 @@ Partial Public Class EBSD_Corrections_noise
                             pix3 = proj3_old
                             For nvect = 1 To nvect - 1
                                 With A_matsym.Rows(nvect)
-                                    pix1 = .Item(0) * pix1 + .Item(3) * pix2 + .Item(6) * pix3
-                                    pix2 = .Item(1) * pix1 + .Item(4) * pix2 + .Item(7) * pix3
-                                    pix3 = .Item(2) * pix1 + .Item(5) * pix2 + .Item(8) * pix3
+                                    pix1 = .Item(0) * proj1_old + .Item(3) * proj2_old + .Item(6) * proj3_old
+                                    pix2 = .Item(1) * proj1_old + .Item(4) * proj2_old + .Item(7) * proj3_old
+                                    pix3 = .Item(2) * proj1_old + .Item(5) * proj2_old + .Item(8) * proj3_old
                                 End With
 
                                 ' pix1 keeps its sign here, so p can reach π, which is why B below
