@@ -109,6 +109,10 @@ Partial Public Class EBSD_Corrections_noise
             F = l + maxX + 1
             G = l - maxX - 1
             H = l - maxX + 1
+            ' In the first or last column, the neighbours that would wrap onto the other edge are
+            ' set to -1 so that the range guard leaves them out.
+            If l Mod maxX = 0 Then D = -1 : E = -1 : G = -1
+            If l Mod maxX = maxX - 1 Then C = -1 : F = -1 : H = -1
             active_PGB(l, lo_EBSD.nbpix)
             ' Only the iteration whose phas equals this pixel's phase does any work. The loop
             ' serves to pick the matching symmetry set when there are several phases.
@@ -360,8 +364,8 @@ Partial Public Class EBSD_Corrections_noise
                     End If
                 End If
                 ' The test is strictly greater: with minneighspike = 5, at least six of the eight
-                ' neighbours must disagree. Pixels in the first and last rows have fewer in-range
-                ' neighbours, so they can reach fewer counts.
+                ' neighbours must disagree. Pixels in the first and last rows and columns have fewer
+                ' in-range neighbours, so they can reach fewer counts.
                 If neigh > minneighspike Then
                     ' Each neighbour is tried in turn as the reference, in the order C, A, D, B,
                     ' F, E, G, H. The first one that gathers at least four agreeing neighbours
