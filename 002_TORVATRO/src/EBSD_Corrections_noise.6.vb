@@ -87,6 +87,8 @@ Partial Public Class EBSD_Corrections_noise
             upxlefx = pix - lo_EBSD.NbpixX - 1
             downxrigx = pix + lo_EBSD.NbpixX + 1
             downxlefx = pix + lo_EBSD.NbpixX - 1
+            If pix Mod lo_EBSD.NbpixX = 0 Then upy = -1 : upxlefx = -1 : downxlefx = -1
+            If pix Mod lo_EBSD.NbpixX = lo_EBSD.NbpixX - 1 Then downy = -1 : upxrigx = -1 : downxrigx = -1
             ' j_fx picks which neighbour serves as the reference qbest. They are tried in the
             ' order upxlefx, lindx, upxrigx, upy, downy, downxlefx, rigx, downxrigx.
             For j_fx = 1 To 8
