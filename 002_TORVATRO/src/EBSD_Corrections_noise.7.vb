@@ -406,6 +406,7 @@ Partial Public Class EBSD_Corrections_noise
         ' ---------------------------------------------------------------------------
         If lemax = 0 Then
             lbl_pgbar.Text = " "
+            Exit Sub
         Else
             ' The i + 1 makes the last index, i = lemax - 1, read 100%; below 0.5% one decimal is
             ' shown, so i = 0 with lemax = 1000 gives "0.1%" rather than "0%".
