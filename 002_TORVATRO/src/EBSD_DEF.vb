@@ -49,9 +49,9 @@ Partial Public Class EBSD
 
         ' fichier image
         listmap.Remove(map_BOUND)
-        ' FileSansExt needs at least 8 characters, otherwise Substring throws before any map is
-        ' built.
-        Dim fichier1 As String = DirName_TORVATRO & "\BOUNDARIES " & FileSansExt.Substring(0, 8) & ".png"
+        ' At most the first 8 characters of FileSansExt go into the image file name, before any
+        ' map is built.
+        Dim fichier1 As String = DirName_TORVATRO & "\BOUNDARIES " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         ' The old map was removed from listmap above, so the list never holds two boundaries maps
         ' of this kind.
         map_BOUND = New MAP
@@ -76,7 +76,7 @@ Partial Public Class EBSD
 
         ' fichier image
         listmap.Remove(map_BOUNDPAR)
-        Dim fichier2 As String = DirName_TORVATRO & "\BOUND_PARTI " & FileSansExt.Substring(0, 8) & ".png"
+        Dim fichier2 As String = DirName_TORVATRO & "\BOUND_PARTI " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         '------------------------
         ' ecritures des données et trace des lignes de joints de grains
         '------------------------
@@ -104,7 +104,7 @@ Partial Public Class EBSD
 
             ' fichier image
             listmap.Remove(map_BOUNDPAR_SPLIT)
-            Dim fichier4 As String = DirName_TORVATRO & "\BOUND_SPLIT " & FileSansExt.Substring(0, 8) & ".png"
+            Dim fichier4 As String = DirName_TORVATRO & "\BOUND_SPLIT " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
             '------------------------
             ' ecritures des données et trace des lignes de joints de grains
             '------------------------
@@ -133,7 +133,7 @@ Partial Public Class EBSD
 
         ' fichier image
         listmap.Remove(map_BOUNDCOL)
-        Dim fichier1 As String = DirName_TORVATRO & "\COLOR_BOUNDARIES " & FileSansExt.Substring(0, 8) & ".png"
+        Dim fichier1 As String = DirName_TORVATRO & "\COLOR_BOUNDARIES " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         map_BOUNDCOL = New MAP
         map_BOUNDCOL.faitunemapboundcol(backgroungmap, thickness, nonindex, phascol, quelphase, phlacol, lo_EBSD.ifois, fichier1, True)
         map_BOUNDCOL.unite = "°"
