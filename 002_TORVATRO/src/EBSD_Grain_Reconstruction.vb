@@ -459,15 +459,15 @@ Module EBSD_Grain_Reconstruction
         lORChoisie.matsym_phase_parent = New Single(nbmatsymParent - 1)() {}
         For mm = 0 To nbmatsymParent - 1
             lORChoisie.matsym_phase_parent(mm) = New Single(8) {}
-            lORChoisie.matsym_phase_parent(mm)(0) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(0)
-            lORChoisie.matsym_phase_parent(mm)(1) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(1)
-            lORChoisie.matsym_phase_parent(mm)(2) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(2)
-            lORChoisie.matsym_phase_parent(mm)(3) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(3)
-            lORChoisie.matsym_phase_parent(mm)(4) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(4)
-            lORChoisie.matsym_phase_parent(mm)(5) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(5)
-            lORChoisie.matsym_phase_parent(mm)(6) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(6)
-            lORChoisie.matsym_phase_parent(mm)(7) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(7)
-            lORChoisie.matsym_phase_parent(mm)(8) = structure_phase.LesMatSyms(PhaseEnfant - 1).Rows(mm).Item(8)
+            lORChoisie.matsym_phase_parent(mm)(0) = structure_phase.LesMatSyms(0).Rows(mm).Item(0)
+            lORChoisie.matsym_phase_parent(mm)(1) = structure_phase.LesMatSyms(0).Rows(mm).Item(1)
+            lORChoisie.matsym_phase_parent(mm)(2) = structure_phase.LesMatSyms(0).Rows(mm).Item(2)
+            lORChoisie.matsym_phase_parent(mm)(3) = structure_phase.LesMatSyms(0).Rows(mm).Item(3)
+            lORChoisie.matsym_phase_parent(mm)(4) = structure_phase.LesMatSyms(0).Rows(mm).Item(4)
+            lORChoisie.matsym_phase_parent(mm)(5) = structure_phase.LesMatSyms(0).Rows(mm).Item(5)
+            lORChoisie.matsym_phase_parent(mm)(6) = structure_phase.LesMatSyms(0).Rows(mm).Item(6)
+            lORChoisie.matsym_phase_parent(mm)(7) = structure_phase.LesMatSyms(0).Rows(mm).Item(7)
+            lORChoisie.matsym_phase_parent(mm)(8) = structure_phase.LesMatSyms(0).Rows(mm).Item(8)
         Next
         nbmatsym = LO_EBSD.LesMatSyms(PhaseEnfant - 1).Rows.Count
         lORChoisie.matsym_phase_child = New Single(nbmatsym - 1)() {}
