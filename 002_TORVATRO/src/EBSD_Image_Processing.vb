@@ -75,6 +75,8 @@ Partial Public Class EBSD
         Somline3X = 0 : somline5X = 0 : somline10X = 0 : somline15X = 0
         Somline3Y = 0 : somline5Y = 0 : somline10Y = 0 : somline15Y = 0
         bound15 = 0 : bound35 = 0 : bound515 = 0
+        G_3X = 0 : G_5X = 0 : G_10X = 0 : G_15X = 0
+        G_3Y = 0 : G_5Y = 0 : G_10Y = 0 : G_15Y = 0
 
 		Dim theta_3, theta_5, theta_10, theta_15 As Single
         Dim arr_nnc3X(lo_EBSD.NbpixY - 1), arr_nnc5X(lo_EBSD.NbpixY - 1), arr_nnc10X(lo_EBSD.NbpixY - 1), arr_nnc15X(lo_EBSD.NbpixY - 1) As Integer
@@ -387,8 +389,8 @@ Partial Public Class EBSD
             If ttheta(counter, 1) >= theta_3 And ttheta(counter, 1) < theta_5 Then bound35 += 1
             If ttheta(counter, 0) >= theta_5 And ttheta(counter, 0) < theta_15 Then bound515 += 1
             If ttheta(counter, 1) >= theta_5 And ttheta(counter, 1) < theta_15 Then bound515 += 1
-            If ttheta(counter, 0) >= theta_15 Then bound15 += 1
-            If ttheta(counter, 1) >= theta_15 Then bound15 += 1
+            If ttheta(counter, 0) >= theta_15 And ttheta(counter, 0) < 900.0 Then bound15 += 1
+            If ttheta(counter, 1) >= theta_15 And ttheta(counter, 1) < 900.0 Then bound15 += 1
         Next
 
         ' If no pair reaches 3 degrees, b_35 is 0 and the three shares come out NaN.
