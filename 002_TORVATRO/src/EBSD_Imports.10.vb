@@ -31,6 +31,7 @@ Partial Public Class EBSD_Imports
         Strings_tbl_col5 = ""
         Strings_tbl_col6 = ""
         Dim FS As New System.IO.StreamReader(filefull)
+        Try
         ' Skips the LimNbLigne header lines so that the first ReadLine in the loop returns pixel
         ' 0.
         For N = 1 To LimNbLigne
@@ -50,7 +51,7 @@ Partial Public Class EBSD_Imports
         ' half of NbY data lines. For 5 x 4 that is 20 - 2 = 18.
         If hexaflag = True Then
             '  retirer ligne impaires vides toutes les n*2 lignes
-            nbpix = CInt(TBoxNbX.Text) * CInt(TBoxNbY.Text) - CInt(CInt(TBoxNbY.Text) / 2)
+            nbpix = CInt(TBoxNbX.Text) * CInt(TBoxNbY.Text) - (CInt(TBoxNbY.Text) \ 2)
         End If
         debut_PGB("Importing Data", 0, 0)
 
@@ -140,6 +141,7 @@ Partial Public Class EBSD_Imports
 
         LEBSD.manufacturer = "EDAX"
         LEBSD.sourcesoftware = "ang"
+        Dim anciennes_phases As Structure_Phase() = LEBSD.les_phases
 
         With LEBSD
             .Project_label = IO.Path.GetFileName(filefull)
@@ -182,10 +184,10 @@ Partial Public Class EBSD_Imports
                 If Not DGW_Phases.Rows(7).Cells(n1).Value Is Nothing Then
                     temp_string = DGW_Phases.Rows(7).Cells(n1).Value.ToString
                 End If
-                ' Names longer than 30 characters keep their first 29. Names of 30 or fewer are
+                ' Names longer than 30 characters keep their first 30. Names of 30 or fewer are
                 ' padded with spaces to 30, so "Ferrite" becomes 7 letters plus 23 spaces.
                 If temp_string.Length > 30 Then
-                    temp_string = temp_string.Substring(0, 29)
+                    temp_string = temp_string.Substring(0, 30)
                 Else
                     For kk = temp_string.Length To 29
 
@@ -194,7 +196,7 @@ Partial Public Class EBSD_Imports
                 End If
                 .les_phases(n1).Nom = temp_string
                 Try
-                    .les_phases(n1).couleur = LEBSD.les_phases(n1).couleur
+                    .les_phases(n1).couleur = anciennes_phases(n1).couleur
                 Catch ex As Exception
 
                 End Try
@@ -258,6 +260,9 @@ Partial Public Class EBSD_Imports
 
         StatusLabel.Text = "File written successfully"
         Return LEBSD
+        Finally
+            FS.Close()
+        End Try
     End Function
     ''' <summary>
     ''' Only the header read by init_read_files is used. Every pixel gets zero orientation and
@@ -296,6 +301,7 @@ Partial Public Class EBSD_Imports
         Next
         LEBSD.manufacturer = "NORDIF"
         LEBSD.sourcesoftware = "NORDIF"
+        Dim anciennes_phases As Structure_Phase() = LEBSD.les_phases
 
         With LEBSD
             .NbpixX = NbPixX
@@ -335,7 +341,7 @@ Partial Public Class EBSD_Imports
                     temp_string = DGW_Phases.Rows(7).Cells(n1).Value.ToString
                 End If
                 If temp_string.Length > 30 Then
-                    temp_string = temp_string.Substring(0, 29)
+                    temp_string = temp_string.Substring(0, 30)
                 Else
                     For kk = temp_string.Length To 29
                         temp_string = temp_string & " "
@@ -343,7 +349,7 @@ Partial Public Class EBSD_Imports
                 End If
                 .les_phases(n1).Nom = temp_string
                 Try
-                    .les_phases(n1).couleur = LEBSD.les_phases(n1).couleur
+                    .les_phases(n1).couleur = anciennes_phases(n1).couleur
                 Catch ex As Exception
 
                 End Try
@@ -490,6 +496,9 @@ Partial Public Class EBSD_Imports
                         MAD(N_Col, n_ligne) = cpr_Spacing
                         BC(N_Col, n_ligne) = CR
                         bs(N_Col, n_ligne) = LF
+                        For i = 0 To CPR_NB_EDX - 1
+                            FileGet(N_file, ErrFlag)
+                        Next
                 End Select
 
             Next
@@ -499,6 +508,7 @@ Partial Public Class EBSD_Imports
         init_read_files(filefull)
         LEBSD.manufacturer = "Oxford Instrument"
         LEBSD.sourcesoftware = "Channel5"
+        Dim anciennes_phases As Structure_Phase() = LEBSD.les_phases
 
         With LEBSD
             .NbpixX = NbPixX
@@ -538,7 +548,7 @@ Partial Public Class EBSD_Imports
                     temp_string = DGW_Phases.Rows(7).Cells(n1).Value.ToString
                 End If
                 If temp_string.Length > 30 Then
-                    temp_string = temp_string.Substring(0, 29)
+                    temp_string = temp_string.Substring(0, 30)
                 Else
                     For kk = temp_string.Length To 29
                         temp_string = temp_string & " "
@@ -546,7 +556,7 @@ Partial Public Class EBSD_Imports
                 End If
                 .les_phases(n1).Nom = temp_string
                 Try
-                    .les_phases(n1).couleur = LEBSD.les_phases(n1).couleur
+                    .les_phases(n1).couleur = anciennes_phases(n1).couleur
                 Catch ex As Exception
 
                 End Try
