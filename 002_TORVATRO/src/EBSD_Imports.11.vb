@@ -44,6 +44,7 @@ Partial Public Class EBSD_Imports
             .InsertionDistance = 0
 
             ' ReDim without Preserve replaces any earlier phase list.
+            Dim anciennes_phases As Structure_Phase() = .les_phases
             ReDim .les_phases(NbPhase - 1)
             Dim nompas As String
             For nPh = 0 To NbPhase - 1
@@ -62,7 +63,7 @@ Partial Public Class EBSD_Imports
                 ' Names are padded with spaces to 30 characters, so "phase 1" (7 chars) gets 23
                 ' spaces; longer names are cut short.
                 If nompas.Length() > 30 Then
-                    nompas = nompas.Substring(0, 29)
+                    nompas = nompas.Substring(0, 30)
                 Else
                     For i2 = nompas.Length() To 29
                         nompas += " "
@@ -70,7 +71,7 @@ Partial Public Class EBSD_Imports
                 End If
                 .les_phases(nPh).Nom = nompas
                 Try
-                    .les_phases(nPh).couleur = LEBSD.les_phases(nPh).couleur
+                    .les_phases(nPh).couleur = anciennes_phases(nPh).couleur
                 Catch erx As Exception
 
                 End Try
