@@ -26,7 +26,7 @@ Partial Public Class EBSD_Imports
 
         ' An empty Manufacturer, whether missing or unreadable, passes this test and the import
         ' goes on. Any other value must begin with "Bruker".
-        If Not Manufacturer = "" AndAlso Not Manufacturer.Substring(0, 6) = "Bruker" Then
+        If Not Manufacturer = "" AndAlso Not Manufacturer.StartsWith("Bruker", StringComparison.Ordinal) Then
 
             Dim prompt_routine As String = "Your file must be created by BRUKER Nano to be read by TORVATRO"
             Dim result As DialogResult
@@ -37,6 +37,8 @@ Partial Public Class EBSD_Imports
             With New MessageBox(prompt_routine, qyf, yqf, "echec")
                 result = .ShowDialog()
             End With
+
+            h5_function_viewer.H5_CloseAllObjects(file_id)
 
             ' Every dialog answer is ignored. The function then reaches its end with no Return, so
             ' the caller gets Nothing for a refused file.
@@ -95,7 +97,7 @@ Partial Public Class EBSD_Imports
             ' function returns Nothing.
             While indice_reel <= nb_scans - 1
                 Public_Functions.debut_PGB("Importing Scan " & (indice_reel + 1).ToString, 0, 0)
-                Dim folder_name As String = "/Scan " + (indice_reel + 1).ToString
+                Dim folder_name As String = "/Scan " + nb_scans_loop(indice_reel).ToString
 
                 ' The file is reopened here because every object on the earlier handle was closed
                 ' after the scan probe.
@@ -103,7 +105,7 @@ Partial Public Class EBSD_Imports
                 Dim FSCAN_dataset As New EBSD
                 FSCAN_dataset.manufacturer = Manufacturer
                 FSCAN_dataset.H5oina_version = H5oina_version
-                FSCAN_dataset.Project_File = "Scan " & (indice_reel + 1).ToString
+                FSCAN_dataset.Project_File = "Scan " & nb_scans_loop(indice_reel).ToString
 
 
                 ' Each header field has its own Try. A missing or unreadable entry leaves that
@@ -280,6 +282,7 @@ Partial Public Class EBSD_Imports
                 ' Phases are probed as 1, 2, 3 … up to 1000. The loop stops at the first phase
                 ' whose LatticeConstants dataset will not open or whose first constant cannot be
                 ' read. A gap in the numbering therefore hides every later phase.
+                Try
                 While loop_phase <= 1000
 
                     Phase_adress = folder_name & "/EBSD/Header/Phases/" & (loop_phase).ToString
@@ -328,6 +331,10 @@ Partial Public Class EBSD_Imports
 
                     loop_phase = loop_phase + 1
                 End While
+                Catch ex As Exception
+                    h5_function_viewer.H5_CloseAllObjects(file_id)
+                    Throw
+                End Try
                 FSCAN_dataset.Nbphase = nb_phase
 
                 Try
