@@ -246,7 +246,9 @@ Partial Public Class EBSD_Imports
             phases_test.ShowDialog()
             ' A positive gamma angle is taken as the sign that the dialog returned a phase.
             If la_phase_courante.latt_ga > 0.0 Then
-                ReDim Preserve LEBSD.les_phases(numero_phase_courante - 1)
+                If LEBSD.les_phases Is Nothing OrElse LEBSD.les_phases.Length < numero_phase_courante Then
+                    ReDim Preserve LEBSD.les_phases(numero_phase_courante - 1)
+                End If
                 LEBSD.les_phases(numero_phase_courante - 1) = New Structure_Phase
                 LEBSD.les_phases(numero_phase_courante - 1) = la_phase_courante
                 ' Lattice lengths are shown at ten times their stored value. Angles are shown
@@ -475,11 +477,13 @@ Partial Public Class EBSD_Imports
             TextBoxNbLineHeader.BackColor = Color.OrangeRed
             TablVal(5) = 1
             CtrlVal()
+            stream.Close()
             Exit Sub
         Else
             If CDbl(TextBoxNbLineHeader.Text) < 0 Then
                 TextBoxNbLineHeader.BackColor = Color.OrangeRed
                 TablVal(5) = 1
+                stream.Close()
                 Exit Sub
             Else
 
@@ -531,6 +535,8 @@ Partial Public Class EBSD_Imports
 
                 Catch ex As Exception
                     MsgBox("Error" + ex.ToString, MsgBoxStyle.OkOnly, "Error")
+                Finally
+                    stream.Close()
                 End Try
             End If
         End If
