@@ -48,6 +48,7 @@ Partial Public Class EBSD_Imports
         ErrPhase = 0
         Dim flag As Integer
         Dim Laue_grp As Integer
+        Dim Laue_grp_phase() As Integer = {}
         Dim values() As String
         Dim reader As New StreamReader(filefull)
         FichierType = 0
@@ -180,8 +181,10 @@ Partial Public Class EBSD_Imports
                 FileOpen(N_file, filefull, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
                 MsgBox("Error" & ex.ToString, vbOKOnly, "Error")
+                Exit Sub
             End Try
 
+            Try
             For i = 1 To 4
                 sline = LineInput(N_file)
             Next
@@ -284,6 +287,10 @@ Partial Public Class EBSD_Imports
             End If
 
             TBoxNbPhase.Text = sline
+            Catch ex As Exception
+                FileClose(N_file)
+                Throw
+            End Try
             If ErrVal <> 1 Then
                 ' The header length is 14 fixed lines plus one line per phase: with 2 phases,
                 ' data starts after 16 lines.
@@ -297,6 +304,7 @@ Partial Public Class EBSD_Imports
                 ReDim sym_alpha(NbPhase - 1)
                 ReDim sym_beta(NbPhase - 1)
                 ReDim sym_gamma(NbPhase - 1)
+                ReDim Laue_grp_phase(NbPhase - 1)
                 ' Grid rows: 0 to 2 are a, b, c; 3 to 5 are alpha, beta, gamma; 6 is the
                 ' symmetry number; 7 is the name; 8 is a button cell.
                 DGW_Phases.RowCount = 9
@@ -329,9 +337,9 @@ Partial Public Class EBSD_Imports
                         sym_alpha(j) = READ_abg(0)
                         sym_beta(j) = READ_abg(1)
                         sym_gamma(j) = READ_abg(2)
-                        ' Only the value from the last phase line survives this loop; it is
-                        ' copied to every phase at the end.
+                        ' Each phase keeps its own value; Laue_grp holds the last one read.
                         Laue_grp = values(3)
+                        Laue_grp_phase(j) = Laue_grp
 
                         Try
                             ' A number outside 1..230, or one that does not convert, is
@@ -460,8 +468,10 @@ FinLectureType1:
                 FileOpen(N_file, datafilefull_TORVATRO, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
                 MsgBox("Error" & ex.ToString, vbOKOnly, "Error")
+                Exit Sub
             End Try
             Dim icount As Integer = 0
+            Dim Phasenumber As Integer = 0
             Dim ione As Integer
             Dim SpaceGroup() As String
             Dim Laue_Group() As Integer
@@ -514,6 +524,7 @@ FinLectureType1:
                     ' phase number seen until NbPhase overwrites it after the header.
                     If values(1) = "Phase" AndAlso IsNumeric(values(2)) Then
                         icount += 1
+                        If icount = 1 Then Phasenumber = CInt(values(2))
                         If TBoxNbPhase.Text = "" Then
                             TBoxNbPhase.Text = values(2)
                         Else
@@ -679,13 +690,14 @@ FinLectureType1:
             TextBtnCell_1.Style.ForeColor = Color.GhostWhite
             TextBtnCell_1.Style.BackColor = Color.DodgerBlue
             Dim lsq As Integer
-            ' Phase i goes into column NbPhase-1-i, but the header of column i reads "#" plus
-            ' Str(i+1), and Str puts a leading space on positive numbers, giving "# 1". So the
+            ' Phase i goes into column i, and the header of column i reads "#" plus
+            ' Str(i+1); Str puts a leading space on positive numbers, giving "# 1". So the
             ' grid, and the les_phases array built from it column by column, list phases in
-            ' reverse file order. With 3 phases, file phase 0 lands in column 2 under the
-            ' header "# 3".
+            ' file order. When the first Phase line carries a number above 1 (phases listed
+            ' from the last down), phase i goes into column NbPhase-1-i instead, as in the ANG
+            ' header reader, so column i still holds phase number i+1.
             For i = 0 To NbPhase - 1
-                Dim j As Integer = NbPhase - 1 - i
+                Dim j As Integer = If(Phasenumber > 1, NbPhase - 1 - i, i)
                 Try
                     ' The symmetry number shown is always derived from the lattice here;
                     ' PointGroupID values are not used. An unlisted system string keeps lsq
@@ -787,8 +799,10 @@ FinLectureType2:
                 FileOpen(N_file, datafilefull_TORVATRO, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
                 MsgBox("Error" & ex.ToString, vbOKOnly, "Error")
+                Exit Sub
             End Try
             Dim icount As Integer = 0
+            Dim Phasenumber As Integer = 0
             Dim SpaceGroup() As String
             Dim Laue_Group() As Integer
 
@@ -833,9 +847,10 @@ FinLectureType2:
                     ' replacement also runs here before spaces are collapsed.
                     If ((values(1) = "Phase") AndAlso Not (values(2) = "index:")) Then
                         icount += 1
+                        If icount = 1 AndAlso IsNumeric(values(2)) Then Phasenumber = CInt(values(2))
                         If TBoxNbPhase.Text = "" Then
                             TBoxNbPhase.Text = values(2)
-                        Else
+                        ElseIf IsNumeric(values(2)) AndAlso IsNumeric(TBoxNbPhase.Text) Then
                             TBoxNbPhase.Text = Math.Max(CInt(values(2)), CInt(TBoxNbPhase.Text)).ToString()
                         End If
                         ReDim Preserve sym_a(0 To icount - 1)
@@ -976,10 +991,11 @@ FinLectureType2:
             TextBtnCell_1.Style.ForeColor = Color.GhostWhite
             TextBtnCell_1.Style.BackColor = Color.DodgerBlue
             Dim lsq As Integer
-            ' Same reversed fill as the HEADER-section reader: phase i goes into column
-            ' NbPhase-1-i while the header of column i is numbered i+1.
+            ' Same fill as the HEADER-section reader: phase i goes into column
+            ' i, or NbPhase-1-i when the first Phase line carries a number above 1, and the
+            ' header of column i is numbered i+1.
             For i = 0 To NbPhase - 1
-                Dim j As Integer = NbPhase - 1 - i
+                Dim j As Integer = If(Phasenumber > 1, NbPhase - 1 - i, i)
                 Try
                     Dim SymStr = detectsym(sym_a(i), sym_b(i), sym_c(i), sym_alpha(i), sym_beta(i), sym_gamma(i))
                     Select Case SymStr
@@ -1595,10 +1611,9 @@ FinLectureType4:
                 .les_phases(i).latt_be = CSng(DGW_Phases.Rows(4).Cells(i).Value)
                 .les_phases(i).latt_ga = CSng(DGW_Phases.Rows(5).Cells(i).Value)
                 .les_phases(i).Spatial_Grp = CInt(DGW_Phases.Rows(6).Cells(i).Value)
-                ' Laue_grp is only assigned while reading a channel file's phase lines, and it
-                ' keeps the last phase's value. Every phase gets that one value. For the other
-                ' file types it stays 0.
-                .les_phases(i).Laue_Grp = Laue_grp
+                ' The Laue group is only read from a channel file's phase lines, one value per
+                ' phase. For the other file types it stays 0.
+                .les_phases(i).Laue_Grp = If(i < Laue_grp_phase.Length, Laue_grp_phase(i), Laue_grp)
                 ' The Integer i is compared with the string cases after conversion, so phases
                 ' 0 to 6 get fixed colours and the rest get DodgerBlue.
                 Select Case i
@@ -1620,10 +1635,10 @@ FinLectureType4:
                         .les_phases(i).couleur = Color.DodgerBlue
                 End Select
                 ' Names up to 30 characters are padded to exactly 30: "Iron" gets 26 spaces.
-                ' Longer names are cut to their first 29 characters.
-                Dim texte As String = DGW_Phases.Rows(7).Cells(i).Value.ToString
+                ' Longer names are cut to their first 30 characters.
+                Dim texte As String = Convert.ToString(DGW_Phases.Rows(7).Cells(i).Value)
                 If texte.Length > 30 Then
-                    texte = texte.Substring(0, 29)
+                    texte = texte.Substring(0, 30)
 
                 Else
                     For itext = texte.Length To 29
