@@ -29,6 +29,8 @@ Partial Public Class EBSD_Imports
         FichierType = 0
         Dim index As Integer = 0
         Dim element As String()
+        Dim SymetriesLues() As Integer
+        Dim phasesLues As Boolean = False
 
         ' The preview stops at end of file (ReadLine returns Nothing and Split throws), after 500
         ' lines, or once 30 lines have been counted from the first line that starts with "Phase"
@@ -99,13 +101,14 @@ Partial Public Class EBSD_Imports
             RdBtonDegre.Checked = True
             N_file = 44
             Try
-                ' On failure only a message is shown, and the LineInput calls below then run
-                ' against a file number that is not open.
+                ' On failure a message is shown and the import stops.
                 FileOpen(N_file, filefull, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
                 MsgBox("Error" & ex.ToString, MsgBoxStyle.OkOnly, "Error")
+                Exit Sub
             End Try
 
+            Try
             For m = 1 To 4
                 sline = LineInput(N_file)
             Next m
@@ -197,6 +200,7 @@ Partial Public Class EBSD_Imports
                 ReDim sym_alpha(0 To NbPhase - 1)
                 ReDim sym_beta(0 To NbPhase - 1)
                 ReDim sym_gamma(0 To NbPhase - 1)
+                ReDim SymetriesLues(0 To NbPhase - 1)
 
                 ' One column per phase and nine rows: a, b, c, alpha, beta, gamma, space group,
                 ' name, and a button row.
@@ -234,6 +238,7 @@ Partial Public Class EBSD_Imports
                         ' Symetry is overwritten for each phase, so after the loop it holds the
                         ' value from the last phase line.
                         Symetry = ligne(3)
+                        SymetriesLues(k) = Symetry
 
                         Try
                             s = ligne(4)
@@ -301,12 +306,17 @@ Partial Public Class EBSD_Imports
                         GoTo l1
                     End Try
                 Next k
+                phasesLues = True
 
                 CtrlPhase()
                 ' The pixel total is the grid product, e.g. 200 by 150 gives 30000.
                 nbpix = NbPixX * NbPixY
             End If
-' Every path through the header parsing, including a phase error, closes file 44 here.
+            Catch ex As Exception
+                FileClose(N_file)
+                Throw
+            End Try
+' Every normal path through the header parsing, including a phase error, closes file 44 here.
 l1:
             FileClose(N_file)
 
@@ -330,10 +340,11 @@ l1:
             Btn_noisered.Enabled = False
         End If
         'Transfert des critères Laue group et Xstal System de la Routine EBSD à la routine principale==========
+        If Not phasesLues Then Exit Sub
         With Me.LEBSD
 
-            ' This runs whatever happened above and reads the grid cells rather than the sym
-            ' arrays, so all NbPhase columns must already be filled.
+            ' This runs only after every phase line was read, and reads the grid cells rather
+            ' than the sym arrays, so all NbPhase columns are already filled.
             .Nbphase = Me.NbPhase
             ReDim .les_phases(0 To NbPhase - 1)
             For i = 0 To NbPhase - 1
@@ -345,8 +356,8 @@ l1:
                 .les_phases(i).latt_be = DGW_Phases.Rows(4).Cells(i).Value
                 .les_phases(i).latt_ga = DGW_Phases.Rows(5).Cells(i).Value
                 .les_phases(i).Spatial_Grp = DGW_Phases.Rows(6).Cells(i).Value
-                ' Every phase gets the same Symetry value, the one from the last phase line.
-                .les_phases(i).Laue_Grp = Symetry
+                ' Each phase gets the Symetry value read from its own phase line.
+                .les_phases(i).Laue_Grp = SymetriesLues(i)
                 '''couleurs automatique/phase:
                 Select Case i
                     Case CInt("0")
@@ -368,10 +379,10 @@ l1:
                 End Select
 
                 ' Names become exactly 30 characters by space padding, e.g. "Iron" gets 26 spaces.
-                ' Names longer than 30 characters are cut to their first 29 characters.
+                ' Names longer than 30 characters are cut to their first 30 characters.
                 Dim lenom As String = DGW_Phases.Rows(7).Cells(i).Value.ToString
                 If lenom.Length > 30 Then
-                    lenom = lenom.Substring(0, 29)
+                    lenom = lenom.Substring(0, 30)
                 Else
                     For j = lenom.Length To 29
                         lenom += " "
