@@ -507,7 +507,7 @@ Partial Public Class EBSD_Imports
             ' Placeholder phase: a = b = c = 1, all angles 90, space group 222, and row 8 holds a
             ' button cell.
             For i As Integer = 0 To nb_phase - 1 ' Default phase initialization
-                DGW_Phases.Columns(i).HeaderText = "#" & Str(1)
+                DGW_Phases.Columns(i).HeaderText = "#" & Str(i + 1)
                 DGW_Phases.Columns(i).Width = 70
                 DGW_Phases.Rows(0).Cells(i).Value = 1
                 DGW_Phases.Rows(1).Cells(i).Value = 1
@@ -647,7 +647,7 @@ Partial Public Class EBSD_Imports
                 Dim name As String = DGW_Phases.Rows(7).Cells(i).Value.ToString
                 'Name is limited to 30 caracters (more will make a crash)
                 If name.Length > 30 Then
-                    name = name.Substring(0, 29)
+                    name = name.Substring(0, 30)
                 Else
                     For jj As Integer = name.Length To 29
                         name += " "
