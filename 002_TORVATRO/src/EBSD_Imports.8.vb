@@ -18,6 +18,7 @@ Partial Public Class EBSD_Imports
 
 
         monstream = New StreamReader(filefull)
+        monstream.Close()
 
         Dim ligne As Integer = 0
         Dim lignecpr As Integer = 0
@@ -94,6 +95,7 @@ Partial Public Class EBSD_Imports
 
                     If NbPhase < 0 Then
                         MsgBox("The number of phases is not correct in the CPR file, try to export your data to *.ctf file format.", MsgBoxStyle.Information, "JTEX")
+                        Exit Sub
                     End If
 
                     TBoxNbPhase.Text = NbPhase
@@ -520,7 +522,7 @@ Partial Public Class EBSD_Imports
 
                     ligne = 1
                     nomchamp = "spacegroup="
-                    Do While (Not (Mid(tabcpr(i + ligne), 1, 1) = "["))
+                    Do While (i + ligne <= lignecpr) AndAlso (Not (Mid(tabcpr(i + ligne), 1, 1) = "["))
                         sym_Spatial(numphase - 1) = Extract_Integer_Texte(tabcpr(i + ligne), nomchamp)
                         ligne = ligne + 1
                         If sym_Spatial(numphase - 1) > 0 Then
@@ -720,10 +722,10 @@ Partial Public Class EBSD_Imports
 
 
                             ' The name is brought to a fixed width. "Iron" gets 26 spaces to reach
-                            ' 30 characters, and a name longer than 30 keeps its first 29.
+                            ' 30 characters, and a name longer than 30 keeps its first 30.
                             Dim TextPhase As String = DGW_Phases.Rows(7).Cells(i).Value.ToString
                             If TextPhase.Length > 30 Then
-                                TextPhase = TextPhase.Substring(0, 29)
+                                TextPhase = TextPhase.Substring(0, 30)
                             Else
                                 For j = TextPhase.Length To 29
                                     TextPhase = TextPhase + " "
