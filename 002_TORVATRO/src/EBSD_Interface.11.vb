@@ -140,14 +140,14 @@ Partial Public Class EBSD_Interface
         ReDim lenbdisor(0 To nbintervallel - 1, 0 To nbintervallec - 1)
         Dim inter, interc As Integer
         Dim lenbdisortotal As Integer = 0
-        For idpoint = 0 To nbidoneighbor - 1
+        For idpoint = 0 To nbidoneighbor
             If lesvaleurs(idpoint) > rangeminline And lesvaleurs(idpoint) <= rangemaxline Then
                 If lesdisor(idpoint) >= rangemincolonne And lesdisor(idpoint) <= rangemaxcolonne Then
                     ' For example, angle 47 and disorientation 12 fall in bin (9, 2).
                     inter = Int((lesvaleurs(idpoint) - rangeminline) / pasline)
                     interc = Int((lesdisor(idpoint) - rangemincolonne) / pascolonne)
-                    If inter > nbintervallel Then inter = nbintervallel
-                    If interc > nbintervallec Then interc = nbintervallec
+                    If inter > nbintervallel - 1 Then inter = nbintervallel - 1
+                    If interc > nbintervallec - 1 Then interc = nbintervallec - 1
                     lenbvaleur(inter, interc) += 1
                     lenbdisor(inter, interc) += lestaille(idpoint)
                     lenbdisortotal += lestaille(idpoint)
@@ -159,7 +159,7 @@ Partial Public Class EBSD_Interface
                 ' lenbvaleur becomes a percentage of pairs, and lenbdisor becomes a percentage of
                 ' boundary pixels. A zero divisor gives NaN or Infinity in Single rather than an
                 ' error.
-                lenbvaleur(ii, j) = lenbvaleur(ii, j) / nbidoneighbor * 100
+                lenbvaleur(ii, j) = lenbvaleur(ii, j) / (nbidoneighbor + 1) * 100
                 lenbdisor(ii, j) = lenbdisor(ii, j) / lenbdisortotal * 100
 
             Next
@@ -170,13 +170,13 @@ Partial Public Class EBSD_Interface
         Dim chaine As String
         chaine = "disor\angle   "
         ' Each column is labelled by its bin's upper edge, so bin 0 is labelled 5°.
-        For ii = 0 To nbintervallel - 1 - 1 ' int 180/5
+        For ii = 0 To nbintervallel - 1 ' int 180/5
             chaine = chaine + ((ii + 1) * pasline).ToString + "°   "
         Next
         myWriterout.WriteLine(chaine)
-        For j = 0 To nbintervallec - 1 - 1 ' int 65/5
+        For j = 0 To nbintervallec - 1 ' int 65/5
             chaine2(j) = ((j + 1) * pascolonne).ToString + "°   "
-            For idpti = 0 To nbintervallel - 1 - 1
+            For idpti = 0 To nbintervallel - 1
                 chaine2(j) = chaine2(j) + lenbvaleur(idpti, j).ToString + "  "
             Next
             myWriterout.WriteLine(chaine2(j))
@@ -186,29 +186,29 @@ Partial Public Class EBSD_Interface
         myWriterout.WriteLine("Weighted by the boundary lentgh")
 
         chaine = "disor\angle   "
-        For ii = 0 To nbintervallel - 1 - 1 ' int 180/5
+        For ii = 0 To nbintervallel - 1 ' int 180/5
             chaine = chaine + ((ii + 1) * pasline).ToString + "°   "
         Next
         myWriterout.WriteLine(chaine)
 
-        For j = 0 To nbintervallec - 1 - 1 ' int 65/5
+        For j = 0 To nbintervallec - 1 ' int 65/5
             chaine2(j) = ((j + 1) * pascolonne).ToString + "°   "
-            For idpti = 0 To nbintervallel - 1 - 1
+            For idpti = 0 To nbintervallel - 1
                 chaine2(j) = chaine2(j) + lenbdisor(idpti, j).ToString + "  "
             Next
             myWriterout.WriteLine(chaine2(j))
         Next
 
         ' Chart X values are the lower edges (i*5), unlike the labels in the file.
-        Dim lepoucet(0 To nbintervallel - 1 - 1), lenbvalpoucent(0 To nbintervallel - 1 - 1) As Single
+        Dim lepoucet(0 To nbintervallel - 1), lenbvalpoucent(0 To nbintervallel - 1) As Single
         ChartBound_normal.Visible = True
         ChartBound_normal.Series.Clear()
-        Dim lenbdisorpoucentaire(0 To nbintervallel - 1 - 1), lenbdisorpoucentaire_somme(0 To nbintervallel - 1 - 1), leanbaire(0 To nbintervallel - 1 - 1) As Single
+        Dim lenbdisorpoucentaire(0 To nbintervallel - 1), lenbdisorpoucentaire_somme(0 To nbintervallel - 1), leanbaire(0 To nbintervallel - 1) As Single
         Dim valll As Integer, textg As String
         ' One series per disorientation bin, added from the highest bin down. Names j*5 are
         ' distinct, so Series.Add does not meet a duplicate name.
-        For j = nbintervallec - 1 - 1 To 0 Step -1
-            For i = 0 To nbintervallel - 1 - 1
+        For j = nbintervallec - 1 To 0 Step -1
+            For i = 0 To nbintervallel - 1
                 lepoucet(i) = i * 5
                 If CB_Bound_weighted.Checked = True Then
                     lenbvalpoucent(i) = lenbdisor(i, j)
@@ -248,7 +248,7 @@ Partial Public Class EBSD_Interface
         myWriterout.WriteLine("")
         myWriterout.WriteLine("For All GB Disorientations")
         myWriterout.WriteLine("Angles(°)   Weighted   Not Weighted")
-        For j = 0 To nbintervallel - 1 - 1
+        For j = 0 To nbintervallel - 1
 
             myWriterout.WriteLine(((j + 1) * 5).ToString + "  " + lenbdisorpoucentaire_somme(j).ToString + "  " + leanbaire(j).ToString)
         Next
