@@ -141,7 +141,7 @@ Partial Public Class EBSD_Interface
         Dim combien As Integer = 0 'n = the number of pixels that verify the condition in the middle/bound
 
         Dim p1, p2 As Integer
-        For h2 = 0 To ct - 1
+        For h2 = 0 To ct
             If (angle0_2(h2) > min_interval And angle0_2(h2) <= max_interval) And (lonbound_grainG(h2) >= min_interval2 And lonbound_grainG(h2) <= max_interval2) Then
                 ' Example: angle 37, misorientation 12 gives p1 = 7, p2 = 2. An angle of 180 gives
                 ' 36 and a misorientation of 65 gives 13, so both are clamped into the last bin.
@@ -159,7 +159,7 @@ Partial Public Class EBSD_Interface
             For p2 = 0 To size_interval2 - 1
                 ' angle1 becomes a fraction of pairs and bound a fraction of boundary pixels. A
                 ' zero divisor gives NaN or Infinity in floating point, not an exception.
-                angle1_interval(p1, p2) = angle1_interval(p1, p2) / ct
+                angle1_interval(p1, p2) = angle1_interval(p1, p2) / (ct + 1)
                 bound_interval(p1, p2) = bound_interval(p1, p2) / combien
             Next p2
         Next p1
@@ -175,15 +175,15 @@ Partial Public Class EBSD_Interface
         Dim texte(0 To size_interval2 - 1) As String
 
         Dim ch As String = "disor\angle" & "   "
-        ' Only bins 0..34 and 0..11 are written. Each is labelled by its upper edge, for example
+        ' All bins 0..35 and 0..12 are written. Each is labelled by its upper edge, for example
         ' bin 0 as 5°.
-        For p1 = 0 To size_interval - 2
+        For p1 = 0 To size_interval - 1
             ch = ch & ((p1 + 1) * width_interval).ToString & "°" & "   "
         Next p1
         out_normal_Stats.WriteLine(ch)
-        For p2 = 0 To size_interval2 - 2
+        For p2 = 0 To size_interval2 - 1
             texte(p2) = ((p2 + 1) * width_interval2).ToString & "°" & "   "
-            For p1 = 0 To size_interval - 2
+            For p1 = 0 To size_interval - 1
                 texte(p2) = texte(p2) & angle1_interval(p1, p2).ToString & "  "
             Next p1
             out_normal_Stats.WriteLine(texte(p2))
@@ -194,23 +194,23 @@ Partial Public Class EBSD_Interface
         '***stats pondérée par la longueur de joint*********
         out_normal_Stats.WriteLine("Weighted by the boundary lentgh")
         ch = "disor\angle" & "   "
-        For p1 = 0 To size_interval - 2
+        For p1 = 0 To size_interval - 1
             ch = ch & ((p1 + 1) * width_interval).ToString & "°" & "   "
         Next p1
         out_normal_Stats.WriteLine(ch)
-        For p2 = 0 To size_interval2 - 2
+        For p2 = 0 To size_interval2 - 1
             texte(p2) = ((p2 + 1) * width_interval2).ToString & "°" & "   "
-            For p1 = 0 To size_interval - 2
+            For p1 = 0 To size_interval - 1
                 texte(p2) = texte(p2) & bound_interval(p1, p2).ToString & "  "
             Next p1
             out_normal_Stats.WriteLine(texte(p2))
         Next p2
-        Dim angle2_interval(0 To size_interval - 2) As Single
-        Dim bound2_interval(0 To size_interval - 2) As Single
+        Dim angle2_interval(0 To size_interval - 1) As Single
+        Dim bound2_interval(0 To size_interval - 1) As Single
         ChartBound_normal.Visible = True
         ChartBound_normal.Series.Clear()
-        For h2 = 0 To size_interval2 - 2
-            For h1 = 0 To size_interval - 2
+        For h2 = 0 To size_interval2 - 1
+            For h1 = 0 To size_interval - 1
                 ' The chart uses lower bin edges for X and for series names (bin 0 as 0°), unlike
                 ' the upper-edge labels in the text file.
                 angle2_interval(h1) = h1 * 5
@@ -220,7 +220,7 @@ Partial Public Class EBSD_Interface
             Dim name_series = (h2 * 5).ToString + "°"
             ChartBound_normal.Series.Add(name_series)
             ChartBound_normal.Series(name_series).Points.DataBindXY(angle2_interval, bound2_interval)
-            ' labels_clusters_couleurs needs at least 12 entries, one per plotted misorientation
+            ' labels_clusters_couleurs needs at least 13 entries, one per plotted misorientation
             ' bin.
             ChartBound_normal.Series(name_series).Color = labels_clusters_couleurs(h2)
         Next h2
@@ -301,11 +301,24 @@ Partial Public Class EBSD_Interface
             REp = EULER(fiR, thetaR, phiR)
 
             ' Axis from the antisymmetric part of REp and angle from acos((trace - 1) / 2). For a
-            ' zero or 180° rotation that part vanishes, normQ is 0 and the axis is undefined.
+            ' zero or 180° rotation that part vanishes and normQ is 0, so the axis is then taken
+            ' from the diagonal and the symmetric part of REp.
             normQ = Sqrt((REp(1, 2) - REp(2, 1)) ^ 2 + (REp(2, 0) - REp(0, 2)) ^ 2 + (REp(0, 1) - REp(1, 0)) ^ 2)
-            QuaternMat(0) = (REp(1, 2) - REp(2, 1)) / normQ
-            QuaternMat(1) = (REp(2, 0) - REp(0, 2)) / normQ
-            QuaternMat(2) = (REp(0, 1) - REp(1, 0)) / normQ
+            If normQ = 0 Then
+                QuaternMat(0) = Sqrt(Max(0.0F, (REp(0, 0) + 1) / 2))
+                QuaternMat(1) = Sqrt(Max(0.0F, (REp(1, 1) + 1) / 2))
+                QuaternMat(2) = Sqrt(Max(0.0F, (REp(2, 2) + 1) / 2))
+                If QuaternMat(0) > 0 Then
+                    If REp(0, 1) < 0 Then QuaternMat(1) = -QuaternMat(1)
+                    If REp(0, 2) < 0 Then QuaternMat(2) = -QuaternMat(2)
+                ElseIf REp(1, 2) < 0 Then
+                    QuaternMat(2) = -QuaternMat(2)
+                End If
+            Else
+                QuaternMat(0) = (REp(1, 2) - REp(2, 1)) / normQ
+                QuaternMat(1) = (REp(2, 0) - REp(0, 2)) / normQ
+                QuaternMat(2) = (REp(0, 1) - REp(1, 0)) / normQ
+            End If
             QuaternMat(3) = Acos((REp(0, 0) + REp(1, 1) + REp(2, 2) - 1) / 2)
             ' The axis is rounded to 3 decimals and the angle to 2 through a string round trip, so
             ' the rotation applied is the rounded one.
