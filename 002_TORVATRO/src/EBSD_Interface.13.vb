@@ -184,13 +184,13 @@ Partial Public Class EBSD_Interface
 							l(k) = k
 						Next
 
-						' All eight slots of g are sorted, not only 0 to numdeso. l(3) is then the
-						' fourth smallest of the eight.
-						Array.Sort(Of Single, Integer)(g, l)
+						' Only slots 0 to numdeso of g are sorted. l(numdeso \ 2) is then the
+						' middle of the stored neighbours.
+						Array.Sort(Of Single, Integer)(g, l, 0, numdeso + 1)
 						If numdeso > 0 And mindeso < maxangle_filtre Then
-							lo_EBSD.Phi1(i, j) = EulerArrayAsc(l(3)).fi1
-							lo_EBSD.Phi0(i, j) = EulerArrayAsc(l(3)).fi
-							lo_EBSD.Phi2(i, j) = EulerArrayAsc(l(3)).fi2
+							lo_EBSD.Phi1(i, j) = EulerArrayAsc(l(numdeso \ 2)).fi1
+							lo_EBSD.Phi0(i, j) = EulerArrayAsc(l(numdeso \ 2)).fi
+							lo_EBSD.Phi2(i, j) = EulerArrayAsc(l(numdeso \ 2)).fi2
 
 						End If
 
@@ -209,7 +209,7 @@ Partial Public Class EBSD_Interface
 	Private Sub kuwahara_filtre2()
 
 		Dim euler1(8), euler2(8), euler3(8) As Single
-		Dim deso(7) As Single
+		Dim deso(8) As Single
 		Dim numvoisx As Integer
 		Dim numvoisy As Integer
 		Dim g(3) As Single
@@ -284,9 +284,9 @@ Partial Public Class EBSD_Interface
 					' misorientations summing to 0.06 give 0.06 / 2 = 0.03.
 					g(0) = 0
 					ng(0) = -1
-					' m runs 0 to 7, so the block's ninth cell (column 2, row 2) is not read. In
-					' this first block that cell is the pixel itself.
-					For m As Integer = 0 To 8 - 1
+					' m runs 0 to 8, so all nine cells of the block are read. In this first
+					' block the ninth cell (column 2, row 2) is the pixel itself.
+					For m As Integer = 0 To 9 - 1
 						numvoisx = Int(m Mod 3)
 						numvoisy = Int(m / 3)
 
@@ -312,7 +312,7 @@ Partial Public Class EBSD_Interface
 
 					g(1) = 0
 					ng(1) = -1
-					For m As Integer = 0 To 8 - 1
+					For m As Integer = 0 To 9 - 1
 						numvoisx = Int(m Mod 3)
 						numvoisy = Int(m / 3)
 
@@ -326,11 +326,9 @@ Partial Public Class EBSD_Interface
 							End If
 						End If
 					Next
-					' The division runs before the ng check. In Single arithmetic one member gives
-					' +Infinity or NaN, so the block loses the comparison. No member gives 0 / -1,
-					' which passes; min is then reset to 1000 while minposi keeps its earlier
-					' block.
-					If min > g(1) / ng(1) Then
+					' The ng check runs before the division, so a block with fewer than two
+					' members is never compared and min and minposi keep the earlier block.
+					If ng(1) > 0 AndAlso min > g(1) / ng(1) Then
 						If ng(1) > 0 Then
 							min = g(1) / ng(1)
 							minposi = 2
@@ -341,7 +339,7 @@ Partial Public Class EBSD_Interface
 
 					g(2) = 0
 					ng(2) = -1
-					For m As Integer = 0 To 8 - 1
+					For m As Integer = 0 To 9 - 1
 						numvoisx = Int(m Mod 3)
 						numvoisy = Int(m / 3)
 
@@ -355,7 +353,7 @@ Partial Public Class EBSD_Interface
 							End If
 						End If
 					Next
-					If min > g(2) / ng(2) Then
+					If ng(2) > 0 AndAlso min > g(2) / ng(2) Then
 						If ng(2) > 0 Then
 							min = g(2) / ng(2)
 							minposi = 3
@@ -366,7 +364,7 @@ Partial Public Class EBSD_Interface
 
 					g(3) = 0
 					ng(3) = -1
-					For m As Integer = 0 To 8 - 1
+					For m As Integer = 0 To 9 - 1
 						numvoisx = Int(m Mod 3)
 						numvoisy = Int(m / 3)
 
@@ -380,7 +378,7 @@ Partial Public Class EBSD_Interface
 							End If
 						End If
 					Next
-					If min > g(3) / ng(3) Then
+					If ng(3) > 0 AndAlso min > g(3) / ng(3) Then
 						If ng(3) > 0 Then
 							min = g(3) / ng(3)
 							minposi = 4
