@@ -181,14 +181,14 @@ Partial Public Class EBSD_Interface
 
                     ' Copies of the centre orientation follow the neighbour entries. The highest
                     ' index is nbvois+7, at most 19, which fits tabquat.
-                    For compteur = nbvois + 1 To nbvois + 7
+                    For compteur = nbvois To nbvois + 7
                         tabquat(compteur) = EulToQuat(lo_EBSD.Phi1(ix, iy), lo_EBSD.Phi0(ix, iy), lo_EBSD.Phi2(ix, iy))
                     Next
 
 
                     ' A point with no accepted neighbour keeps its own orientation.
                     If nbvois > 0 Then
-                        Dim euler As TripletEuler = moyenneorientation(tabquat, nbvois, CInt(lo_EBSD.Phase(ix, iy)))
+                        Dim euler As TripletEuler = moyenneorientation(tabquat, nbvois + 8, CInt(lo_EBSD.Phase(ix, iy)))
                         ' Results are written back into the same arrays. Points at ix-1 and iy-1
                         ' are therefore already smoothed when later points read them, so the
                         ' output depends on scan order.
