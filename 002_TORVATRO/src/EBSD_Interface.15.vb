@@ -167,8 +167,8 @@ Partial Public Class EBSD_Interface
 
         End With
 
-        For zz = 0 To nb - 1
-            If TW_Results.Nodes.Item(zz).IsExpanded Then
+        For zz = 0 To nb
+            If Not TW_Results.Nodes.Item(zz).IsExpanded Then
                 TW_Results.Nodes.Item(zz).Expand()
             End If
 
@@ -280,6 +280,7 @@ Partial Public Class EBSD_Interface
                         ' The same grain info is written both over the map and in Panel43.
                         write_info_grain(g1, NGr, Color.GhostWhite)
                         write_info_grain(g12, NGr, Color.GhostWhite)
+                        g12.Dispose()
                     End If
 
                     If ToolStripBtnNeigh.Checked Then
@@ -325,6 +326,11 @@ Partial Public Class EBSD_Interface
 
                     Dim ras = CSng(PictureBox1.BackgroundImage.Height / lo_EBSD.NbpixY / lo_EBSD.stepY)
 
+                    g1.Dispose()
+                    myBrushNvxCenter.Dispose()
+                    myBrushOldCenter.Dispose()
+                    myPenBordsGrainCour.Dispose()
+                    myPenBordsGrainCour2.Dispose()
                     Me.Cursor = Cursors.Default
                 End If
             End If
@@ -391,9 +397,14 @@ Partial Public Class EBSD_Interface
                             draw_un_tallaza(g1, g12, NGr, numjd, True)
                         End If
 
-
-                        Me.Cursor = Cursors.Default
+                        g1.Dispose()
+                        g12.Dispose()
                     End If
+                    myBrushNvxCenter.Dispose()
+                    myBrushOldCenter.Dispose()
+                    myPenBordsGrainCour.Dispose()
+                    myPenBordsGrainCour2.Dispose()
+                    Me.Cursor = Cursors.Default
                 End If
             End If
         Catch ex As Exception
