@@ -117,6 +117,7 @@ Partial Public Class EBSD_Interface
             End If
         Next
         FileClose(44)
+        my_graphic.Dispose()
 
         ' The new bitmap starts fully transparent, so only the drawn pixels cover BackgroundImage.
         ' Any previous overlay image is replaced.
