@@ -91,8 +91,8 @@ Partial Public Class EBSD_Interface
         ' left edge, and a grain in the lower half puts it at the top. One line height is kept as
         ' a margin from the panel border.
         Dim lequadrant As Integer
-        If lexgrain > (lo_EBSD.NbpixX / 2) Then
-            If leygrain > (lo_EBSD.NbpixY / 2) Then
+        If lexgrain > (PictureBox1.BackgroundImage.Width / 2) Then
+            If leygrain > (PictureBox1.BackgroundImage.Height / 2) Then
                 lequadrant = 4
                 rectangle1.Y = lasizedutext.Height
                 rectangle1.X = lasizedutext.Height
@@ -104,7 +104,7 @@ Partial Public Class EBSD_Interface
 
 
         Else
-            If leygrain > (lo_EBSD.NbpixY / 2) Then
+            If leygrain > (PictureBox1.BackgroundImage.Height / 2) Then
                 lequadrant = 3
                 rectangle1.Y = lasizedutext.Height
                 rectangle1.X = Panel43.Width - rectangle1.Width - lasizedutext.Height
@@ -623,7 +623,15 @@ Partial Public Class EBSD_Interface
                 Exit Sub
             End If
 
+            laPoliceTr.Dispose()
+            nomgraintr.Dispose()
         Next
+        li_trace_color_point.Dispose()
+        li_trace_color_pen_select.Dispose()
+        li_trace_pen_marqueur.Dispose()
+        pen_select.Dispose()
+        pen_select_idem.Dispose()
+        pen_select_idem_trace.Dispose()
         g.Flush()
         ' The Graphics passed in is disposed here, so the caller must not draw with it afterwards.
         g.Dispose()
