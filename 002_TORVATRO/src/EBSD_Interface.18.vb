@@ -289,42 +289,43 @@ Partial Public Class EBSD_Interface
                             End If
 
 
+                            Dim faces_brush As New SolidBrush(faces_color)
                             Dim Pstart_f(3) As PointF
                             Pstart_f(0) = pStart(0)
                             Pstart_f(1) = pStart(1)
                             Pstart_f(2) = pStart(2)
                             Pstart_f(3) = pStart(3)
-                            g.FillPolygon(New SolidBrush(faces_color), Pstart_f)
+                            g.FillPolygon(faces_brush, Pstart_f)
 
                             Pstart_f(0) = pStart2(0)
                             Pstart_f(1) = pStart2(1)
                             Pstart_f(2) = pStart2(2)
                             Pstart_f(3) = pStart2(3)
-                            g.FillPolygon(New SolidBrush(faces_color), Pstart_f)
+                            g.FillPolygon(faces_brush, Pstart_f)
 
                             Pstart_f(0) = pStart3(0)
                             Pstart_f(1) = pStart3(1)
                             Pstart_f(2) = pStart3(2)
                             Pstart_f(3) = pStart3(3)
-                            g.FillPolygon(New SolidBrush(faces_color), Pstart_f)
+                            g.FillPolygon(faces_brush, Pstart_f)
 
                             Pstart_f(0) = pStart4(0)
                             Pstart_f(1) = pStart4(1)
                             Pstart_f(2) = pStart4(2)
                             Pstart_f(3) = pStart4(3)
-                            g.FillPolygon(New SolidBrush(faces_color), Pstart_f)
+                            g.FillPolygon(faces_brush, Pstart_f)
 
                             Pstart_f(0) = pStart5(0)
                             Pstart_f(1) = pStart5(1)
                             Pstart_f(2) = pStart5(2)
                             Pstart_f(3) = pStart5(3)
-                            g.FillPolygon(New SolidBrush(faces_color), Pstart_f)
+                            g.FillPolygon(faces_brush, Pstart_f)
 
                             Pstart_f(0) = pStart6(0)
                             Pstart_f(1) = pStart6(1)
                             Pstart_f(2) = pStart6(2)
                             Pstart_f(3) = pStart6(3)
-                            g.FillPolygon(New SolidBrush(faces_color), Pstart_f)
+                            g.FillPolygon(faces_brush, Pstart_f)
 
                             'hexagons
                             Dim pStart_g(5) As PointF
@@ -337,7 +338,7 @@ Partial Public Class EBSD_Interface
                             pStart_g(4) = P(4)
                             pStart_g(5) = P(5)
 
-                            g.FillPolygon(New SolidBrush(faces_color), pStart_g)
+                            g.FillPolygon(faces_brush, pStart_g)
 
                             pStart_g(0) = P(6)
                             pStart_g(1) = P(7)
@@ -346,7 +347,8 @@ Partial Public Class EBSD_Interface
                             pStart_g(4) = P(10)
                             pStart_g(5) = P(11)
 
-                            g.FillPolygon(New SolidBrush(faces_color), pStart_g)
+                            g.FillPolygon(faces_brush, pStart_g)
+                            faces_brush.Dispose()
 
                         End If
 
@@ -609,10 +611,10 @@ Partial Public Class EBSD_Interface
 
                         Dim bottom_left As New PointF
                         ' Each point is moved so that the centre of the projected bounding box
-                        ' lands at XG(i)*Xscale plus half a stepX, and YG(i)*Xscale plus half a
-                        ' stepY.
-                        bottom_left.X = x_min + halfX - XG(i) * Xscale - (lo_EBSD.stepX * Xscale / 2)
-                        bottom_left.Y = y_min + halfY - YG(i) * Xscale - (lo_EBSD.stepY * Xscale / 2)
+                        ' lands at XG(i)*Xscale plus pos_X and half a stepX, and YG(i)*Xscale plus
+                        ' pos_Y and half a stepY.
+                        bottom_left.X = x_min + halfX - XG(i) * Xscale - pos_X - (lo_EBSD.stepX * Xscale / 2)
+                        bottom_left.Y = y_min + halfY - YG(i) * Xscale - pos_Y - (lo_EBSD.stepY * Xscale / 2)
 
                         For j = 0 To 7
                             P(j).X = P(j).X - bottom_left.X
@@ -721,44 +723,46 @@ Partial Public Class EBSD_Interface
                                 faces_color = Color.FromArgb(Transparency_level, btn_color_unitcell_faces.BackColor)
                             End If
 
+                            Dim faces_brush As New SolidBrush(faces_color)
                             Dim pstart_f(3) As PointF
                             pstart_f(0) = pStart(0)
                             pstart_f(1) = pStart(1)
                             pstart_f(2) = pStart(2)
                             pstart_f(3) = pStart(3)
-                            g.FillPolygon(New SolidBrush(faces_color), pstart_f)
+                            g.FillPolygon(faces_brush, pstart_f)
 
                             pstart_f(0) = pStart2(0)
                             pstart_f(1) = pStart2(1)
                             pstart_f(2) = pStart2(2)
                             pstart_f(3) = pStart2(3)
-                            g.FillPolygon(New SolidBrush(faces_color), pstart_f)
+                            g.FillPolygon(faces_brush, pstart_f)
 
                             pstart_f(0) = pStart3(0)
                             pstart_f(1) = pStart3(1)
                             pstart_f(2) = pStart3(2)
                             pstart_f(3) = pStart3(3)
-                            g.FillPolygon(New SolidBrush(faces_color), pstart_f)
+                            g.FillPolygon(faces_brush, pstart_f)
 
                             pstart_f(0) = pStart4(0)
                             pstart_f(1) = pStart4(1)
                             pstart_f(2) = pStart4(2)
                             pstart_f(3) = pStart4(3)
-                            g.FillPolygon(New SolidBrush(faces_color), pstart_f)
+                            g.FillPolygon(faces_brush, pstart_f)
 
 
                             pstart_f(0) = pStart5(0)
                             pstart_f(1) = pStart5(1)
                             pstart_f(2) = pStart5(2)
                             pstart_f(3) = pStart5(3)
-                            g.FillPolygon(New SolidBrush(faces_color), pstart_f)
+                            g.FillPolygon(faces_brush, pstart_f)
 
 
                             pstart_f(0) = pStart6(0)
                             pstart_f(1) = pStart6(1)
                             pstart_f(2) = pStart6(2)
                             pstart_f(3) = pStart6(3)
-                            g.FillPolygon(New SolidBrush(faces_color), pstart_f)
+                            g.FillPolygon(faces_brush, pstart_f)
+                            faces_brush.Dispose()
 
                         End If
 
@@ -926,6 +930,11 @@ Partial Public Class EBSD_Interface
         ' Disposes the Graphics passed in by the caller. Any drawing on g after this call fails.
         g.Flush()
         g.Dispose()
+        IPF_RED.Dispose()
+        IPF_GREEN.Dispose()
+        pen_IPF_BLUE.Dispose()
+        pen_IPF_RED.Dispose()
+        pen_cell.Dispose()
 
         ' And binds tighter than Or, so fin_PGB runs when PGB is set and this is the last step,
         ' and also whenever n_step is 0, even with PGB False.
