@@ -65,7 +65,7 @@ Partial Public Class EBSD_Interface
                 ' surface 100 with aspect ratio 4 gives demiy ≈ 2.82 and demix ≈ 11.28.
                 Dim demiy As Single = CSng(Sqrt(surface(i) / PI / aspect_ratio(i)))
                 Dim demix As Single = aspect_ratio(i) * demiy
-                Dim angle As Single = CSng((PI - angle_ratio(i))) 'Dans la frame image, il y a une inversion des y, donc correction avec PI-
+                Dim angle As Single = CSng(180 - angle_ratio(i)) 'angle_ratio est en degrés ; dans la frame image, il y a une inversion des y, donc correction avec 180-
                 Dim r As New RectangleF
                 r.Width = 2 * demix * u
                 r.Height = 2 * demiy * u
@@ -87,7 +87,9 @@ Partial Public Class EBSD_Interface
                     ' Phases are indexed from 0 while GrPha counts from 1.
                     If RB_ellipse_intcolor_phasecolor.Checked Then : LaCouleur = Color.FromArgb(alpha, lo_EBSD.les_phases(GrPha(i) - 1).couleur) : End If
                     If RB_ellipse_intcolor_samecolor.Checked Then : LaCouleur = Color.FromArgb(alpha, btn_ellipse_intcolor_samecolor.BackColor) : End If
-                    g.FillEllipse(New SolidBrush(LaCouleur), r)
+                    Using br As New SolidBrush(LaCouleur)
+                        g.FillEllipse(br, r)
+                    End Using
                 End If
                 g.DrawEllipse(pen, r)
                 ' Translate and Rotate accumulate on g, so each grain must reset the transform
