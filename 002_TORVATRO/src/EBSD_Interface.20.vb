@@ -69,6 +69,7 @@ Partial Public Class EBSD_Interface
 
         ' This pen replaces the one made above. It takes its colour from the unit cell button with
         ' alpha tr, and serves both the dotted wireframe and the solid face outlines.
+        pen_perle.Dispose()
         pen_perle = New Pen(Color.FromArgb(tr, btn_color_unitcell.BackColor), unit_cell_line_thickness)
 
         ' scale_micron divides each grain size in pixels, so a larger size setting draws larger
@@ -556,7 +557,7 @@ Partial Public Class EBSD_Interface
                         X2(n_trie) = New PointF(MG(n_trie).X + XG(i) * rap2 + pos_X + lo_EBSD.stepX / 2 * rap2, MG(n_trie).Y + YG(i) * rap2 + pos_Y + lo_EBSD.stepY / 2 * rap2)
                     Next
 
-                    pen_perle_epais = New Pen(Color.FromArgb(255, 255, 0, 0), unit_cell_line_thickness)
+                    pen_perle_epais.Width = unit_cell_line_thickness
 
                     Dim X3(17) As PointF
 
@@ -1247,55 +1248,56 @@ Partial Public Class EBSD_Interface
 
                         ' An upper bound of -1 gives an empty array. The copy trims the buffer to
                         ' the points actually stored for this face.
+                        gr_Brush_FILL.Color = couleurIPF
                         Dim cell10_draw(ind_points_cell(0)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(0)
                             cell10_draw(ind_points_pt) = CELL10(ind_points_pt)
                         Next
-                        If cell_draw_true(0) Then g.FillPolygon(New SolidBrush(couleurIPF), cell10_draw)
+                        If cell_draw_true(0) Then g.FillPolygon(gr_Brush_FILL, cell10_draw)
 
                         Dim cell11_draw(ind_points_cell(1)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(1)
                             cell11_draw(ind_points_pt) = CELL11(ind_points_pt)
                         Next
-                        If cell_draw_true(1) Then g.FillPolygon(New SolidBrush(couleurIPF), cell11_draw)
+                        If cell_draw_true(1) Then g.FillPolygon(gr_Brush_FILL, cell11_draw)
 
 
                         Dim cell12_draw(ind_points_cell(2)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(2)
                             cell12_draw(ind_points_pt) = CELL12(ind_points_pt)
                         Next
-                        If cell_draw_true(2) Then g.FillPolygon(New SolidBrush(couleurIPF), cell12_draw)
+                        If cell_draw_true(2) Then g.FillPolygon(gr_Brush_FILL, cell12_draw)
 
 
                         Dim cell13_draw(ind_points_cell(3)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(3)
                             cell13_draw(ind_points_pt) = CELL13(ind_points_pt)
                         Next
-                        If cell_draw_true(3) Then g.FillPolygon(New SolidBrush(couleurIPF), cell13_draw)
+                        If cell_draw_true(3) Then g.FillPolygon(gr_Brush_FILL, cell13_draw)
 
                         Dim cell14_draw(ind_points_cell(4)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(4)
                             cell14_draw(ind_points_pt) = CELL14(ind_points_pt)
                         Next
-                        If cell_draw_true(4) Then g.FillPolygon(New SolidBrush(couleurIPF), cell14_draw)
+                        If cell_draw_true(4) Then g.FillPolygon(gr_Brush_FILL, cell14_draw)
 
                         Dim cell15_draw(ind_points_cell(5)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(5)
                             cell15_draw(ind_points_pt) = CELL15(ind_points_pt)
                         Next
-                        If cell_draw_true(5) Then g.FillPolygon(New SolidBrush(couleurIPF), cell15_draw)
+                        If cell_draw_true(5) Then g.FillPolygon(gr_Brush_FILL, cell15_draw)
 
                         Dim cell16_draw(ind_points_cell(6)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(6)
                             cell16_draw(ind_points_pt) = CELL16(ind_points_pt)
                         Next
-                        If cell_draw_true(6) Then g.FillPolygon(New SolidBrush(couleurIPF), cell16_draw)
+                        If cell_draw_true(6) Then g.FillPolygon(gr_Brush_FILL, cell16_draw)
 
                         Dim cell17_draw(ind_points_cell(7)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(7)
                             cell17_draw(ind_points_pt) = CELL17(ind_points_pt)
                         Next
-                        If cell_draw_true(7) Then g.FillPolygon(New SolidBrush(couleurIPF), cell17_draw)
+                        If cell_draw_true(7) Then g.FillPolygon(gr_Brush_FILL, cell17_draw)
 
                         ' Outlines are drawn only after every fill of this grain, so no later fill
                         ' covers an earlier outline. Each segment follows the stored boundary
@@ -1771,14 +1773,14 @@ Partial Public Class EBSD_Interface
                     ' The shift moves the projected cell so the centre of its bounding box, not
                     ' the cell origin, lands on the target point. X2 and the crossing points in X3
                     ' get the same shift so the crossing points stay on their edges.
-                    centre_shift.X = x_min + half_width - XG(i) * rap2 - lo_EBSD.stepX * rap2 / 2
-                    centre_shift.Y = y_min + half_height - YG(i) * rap2 - lo_EBSD.stepY * rap2 / 2
+                    centre_shift.X = x_min + half_width - XG(i) * rap2 - pos_X - lo_EBSD.stepX * rap2 / 2
+                    centre_shift.Y = y_min + half_height - YG(i) * rap2 - pos_Y - lo_EBSD.stepY * rap2 / 2
                     For n_trie = 0 To 7
                         X2(n_trie).X = X2(n_trie).X - centre_shift.X
                         X2(n_trie).Y = X2(n_trie).Y - centre_shift.Y
                     Next
 
-                    pen_perle_epais = New Pen(Color.FromArgb(255, 255, 0, 0), unit_cell_line_thickness)
+                    pen_perle_epais.Width = unit_cell_line_thickness
 
                     Dim X3(11) As PointF
 
@@ -2243,6 +2245,7 @@ Partial Public Class EBSD_Interface
                         End If
 
                         'une face est tracée si elle a au moins 3 points et contient le sommet le plus en avant
+                        gr_Brush_FILL.Color = couleurIPF
                         Dim cell10_draw(ind_points_cell(0)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(0)
                             cell10_draw(ind_points_pt) = CELL10(ind_points_pt)
@@ -2253,39 +2256,39 @@ Partial Public Class EBSD_Interface
                         ' exactly three faces, so exactly the three faces that do not touch
                         ' ind_front pass the test. Example: ind_front = 0 selects CELL10, CELL11
                         ' and CELL14 and skips CELL12, CELL13 and CELL15.
-                        If ind_points_cell(0) > 1 And (ind_front = 0 Or ind_front = 4 Or ind_front = 3 Or ind_front = 7) Then g.FillPolygon(New SolidBrush(couleurIPF), cell10_draw)
+                        If ind_points_cell(0) > 1 And (ind_front = 0 Or ind_front = 4 Or ind_front = 3 Or ind_front = 7) Then g.FillPolygon(gr_Brush_FILL, cell10_draw)
 
                         Dim cell11_draw(ind_points_cell(1)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(1)
                             cell11_draw(ind_points_pt) = CELL11(ind_points_pt)
                         Next
-                        If ind_points_cell(1) > 1 And (ind_front = 0 Or ind_front = 4 Or ind_front = 1 Or ind_front = 5) Then g.FillPolygon(New SolidBrush(couleurIPF), cell11_draw)
+                        If ind_points_cell(1) > 1 And (ind_front = 0 Or ind_front = 4 Or ind_front = 1 Or ind_front = 5) Then g.FillPolygon(gr_Brush_FILL, cell11_draw)
 
 
                         Dim cell12_draw(ind_points_cell(2)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(2)
                             cell12_draw(ind_points_pt) = CELL12(ind_points_pt)
                         Next
-                        If ind_points_cell(2) > 1 And (ind_front = 1 Or ind_front = 2 Or ind_front = 6 Or ind_front = 5) Then g.FillPolygon(New SolidBrush(couleurIPF), cell12_draw)
+                        If ind_points_cell(2) > 1 And (ind_front = 1 Or ind_front = 2 Or ind_front = 6 Or ind_front = 5) Then g.FillPolygon(gr_Brush_FILL, cell12_draw)
 
 
                         Dim cell13_draw(ind_points_cell(3)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(3)
                             cell13_draw(ind_points_pt) = CELL13(ind_points_pt)
                         Next
-                        If ind_points_cell(3) > 1 And (ind_front = 2 Or ind_front = 3 Or ind_front = 7 Or ind_front = 6) Then g.FillPolygon(New SolidBrush(couleurIPF), cell13_draw)
+                        If ind_points_cell(3) > 1 And (ind_front = 2 Or ind_front = 3 Or ind_front = 7 Or ind_front = 6) Then g.FillPolygon(gr_Brush_FILL, cell13_draw)
 
                         Dim cell14_draw(ind_points_cell(4)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(4)
                             cell14_draw(ind_points_pt) = CELL14(ind_points_pt)
                         Next
-                        If ind_points_cell(4) > 1 And (ind_front = 0 Or ind_front = 1 Or ind_front = 2 Or ind_front = 3) Then g.FillPolygon(New SolidBrush(couleurIPF), cell14_draw)
+                        If ind_points_cell(4) > 1 And (ind_front = 0 Or ind_front = 1 Or ind_front = 2 Or ind_front = 3) Then g.FillPolygon(gr_Brush_FILL, cell14_draw)
 
                         Dim cell15_draw(ind_points_cell(5)) As PointF
                         For ind_points_pt = 0 To ind_points_cell(5)
                             cell15_draw(ind_points_pt) = CELL15(ind_points_pt)
                         Next
-                        If ind_points_cell(5) > 1 And (ind_front = 4 Or ind_front = 5 Or ind_front = 6 Or ind_front = 7) Then g.FillPolygon(New SolidBrush(couleurIPF), cell15_draw)
+                        If ind_points_cell(5) > 1 And (ind_front = 4 Or ind_front = 5 Or ind_front = 6 Or ind_front = 7) Then g.FillPolygon(gr_Brush_FILL, cell15_draw)
 
                         ' This test must stay identical to the matching fill test above, or
                         ' outlines would be drawn around faces that are not filled.
@@ -2347,6 +2350,10 @@ Partial Public Class EBSD_Interface
         ' The Graphics passed in is disposed here, so the caller must not draw with it after this
         ' method returns, and must not pass a Graphics it still needs.
         g.Dispose()
+        gr_Brush_SELECT.Dispose()
+        gr_Brush_FILL.Dispose()
+        pen_perle.Dispose()
+        pen_perle_epais.Dispose()
         ' And binds tighter than Or, so this reads (PGB And n_step = i_step) Or n_step = 0. With
         ' the default n_step of 0, fin_PGB runs even when PGB is False. A multi-step run only
         ' closes the bar on the call where i_step equals n_step.
