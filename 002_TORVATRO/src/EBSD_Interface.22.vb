@@ -30,6 +30,10 @@ Partial Public Class EBSD_Interface
         ' The old layer object is dropped before being replaced. Removing and re-adding the name
         ' keeps a single "Bound Special" entry, so running this again does not add a duplicate.
         listlayer.Remove(layer_TALLAZA_PARTI)
+        If layer_TALLAZA_PARTI IsNot Nothing Then
+            If layer_TALLAZA_PARTI.legraphic IsNot Nothing Then layer_TALLAZA_PARTI.legraphic.Dispose()
+            If layer_TALLAZA_PARTI.limage IsNot Nothing Then layer_TALLAZA_PARTI.limage.Dispose()
+        End If
         layer_TALLAZA_PARTI = New LAYER
         layer_TALLAZA_PARTI.nommap = "Bound Special"
         list_layer_TALLAZA.Remove("Bound Special")
@@ -86,6 +90,10 @@ Partial Public Class EBSD_Interface
             If PictureBox1.BackgroundImage.Width > 4000 Then layer_scale = 1
 
             listlayer.Remove(layer_TALLAZA_SPLIT)
+            If layer_TALLAZA_SPLIT IsNot Nothing Then
+                If layer_TALLAZA_SPLIT.legraphic IsNot Nothing Then layer_TALLAZA_SPLIT.legraphic.Dispose()
+                If layer_TALLAZA_SPLIT.limage IsNot Nothing Then layer_TALLAZA_SPLIT.limage.Dispose()
+            End If
             layer_TALLAZA_SPLIT = New LAYER
             layer_TALLAZA_SPLIT.nommap = "Bound Consistent/Inconsistent"
             list_layer_TALLAZA.Remove("Bound Consistent/Inconsistent")
@@ -233,14 +241,16 @@ Partial Public Class EBSD_Interface
                             ' Percentages are shares of the boundaries counted in the checked
                             ' ranges, not of all boundaries. With c1 = 30 and c2 = 10, nbtot is
                             ' 40, giving 75% and 25%. If nothing falls in any checked range, nbtot
-                            ' is 0 and the Single division gives NaN instead of raising.
+                            ' is 0 and every percentage stays 0.
                             nbtot = c1 + c2 + c3 + c4 + c5 + c6
-                            c1 = c1 / nbtot * 100
-                            c2 = c2 / nbtot * 100
-                            c3 = c3 / nbtot * 100
-                            c4 = c4 / nbtot * 100
-                            c5 = c5 / nbtot * 100
-                            c6 = c6 / nbtot * 100
+                            If nbtot > 0 Then
+                                c1 = c1 / nbtot * 100
+                                c2 = c2 / nbtot * 100
+                                c3 = c3 / nbtot * 100
+                                c4 = c4 / nbtot * 100
+                                c5 = c5 / nbtot * 100
+                                c6 = c6 / nbtot * 100
+                            End If
                             ' Index 0 to 5 matches ranges 1 to 6. Unchecked ranges are stored as
                             ' 0.
                             ReDim bound_pourcent(5)
@@ -325,6 +335,10 @@ Partial Public Class EBSD_Interface
         If PictureBox1.BackgroundImage.Width > 4000 Then layer_scale = 1
 
         listlayer.Remove(layer_TALLAZA_CUSTOM)
+        If layer_TALLAZA_CUSTOM IsNot Nothing Then
+            If layer_TALLAZA_CUSTOM.legraphic IsNot Nothing Then layer_TALLAZA_CUSTOM.legraphic.Dispose()
+            If layer_TALLAZA_CUSTOM.limage IsNot Nothing Then layer_TALLAZA_CUSTOM.limage.Dispose()
+        End If
         layer_TALLAZA_CUSTOM = New LAYER
         layer_TALLAZA_CUSTOM.nommap = "Bound Custom"
         list_layer_TALLAZA.Remove("Bound Custom")
@@ -355,6 +369,10 @@ Partial Public Class EBSD_Interface
         If PictureBox1.BackgroundImage.Width > 4000 Then layer_scale = 1
 
         listlayer.Remove(layer_TALLAZA_PHASE)
+        If layer_TALLAZA_PHASE IsNot Nothing Then
+            If layer_TALLAZA_PHASE.legraphic IsNot Nothing Then layer_TALLAZA_PHASE.legraphic.Dispose()
+            If layer_TALLAZA_PHASE.limage IsNot Nothing Then layer_TALLAZA_PHASE.limage.Dispose()
+        End If
         layer_TALLAZA_PHASE = New LAYER
         layer_TALLAZA_PHASE.nommap = "Bound Phases"
         list_layer_TALLAZA.Remove("Bound Phases")
