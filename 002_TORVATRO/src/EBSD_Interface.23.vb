@@ -78,7 +78,7 @@ Partial Public Class EBSD_Interface
                             ' passes 2.
                             If RB_x_in_a.Checked = True Then symetrydegree = 1
                             Dim n As vecteur = calculnormal(v_plan(0), v_plan(1), v_plan(2), hphase, symetrydegree)
-                            v_plan(0) = n.X : v_plan(1) = n.Y : v_plan(2) = n.Z
+                            Dim v_n() As Single = {CSng(n.X), CSng(n.Y), CSng(n.Z)}
                             ' This writes to la_phase_courante, which keeps these settings after
                             ' the click is over.
                             la_phase_courante.hexa_conv = "X_in_A"
@@ -96,7 +96,7 @@ Partial Public Class EBSD_Interface
 
 
                             For hexa_indice = 0 To leph - 1
-                                v_res = MULTVECtable(v_plan, mysymdata_phase, hexa_indice)
+                                v_res = MULTVECtable(v_n, mysymdata_phase, hexa_indice)
 
 
                                 For indX = 0 To 2
@@ -154,7 +154,7 @@ Partial Public Class EBSD_Interface
                         If RB_x_in_a.Checked = True Then symetrydegree = 1
                         Dim n As vecteur = calculnormal(v_plan(0), v_plan(1), v_plan(2), lo_EBSD.les_phases(indp - 1), symetrydegree)
 
-                        v_plan(0) = n.X : v_plan(1) = n.Y : v_plan(2) = n.Z
+                        Dim v_n() As Single = {CSng(n.X), CSng(n.Y), CSng(n.Z)}
                         If CB_FullFam.Checked = True Then
                             leph = lo_EBSD.LesMatSyms(indp - 1).Rows.Count
                         Else : leph = 1
@@ -163,7 +163,7 @@ Partial Public Class EBSD_Interface
 
 
                         For hexa_indice = 0 To leph - 1
-                            v_res = MULTVECtable(v_plan, lo_EBSD.LesMatSyms(indp - 1), hexa_indice)
+                            v_res = MULTVECtable(v_n, lo_EBSD.LesMatSyms(indp - 1), hexa_indice)
                             ' The symmetry product is renormalised before it is rotated. A
                             ' zero-length result is skipped and adds nothing to the line.
                             norm_n = CSng(Math.Sqrt(v_res(0) * v_res(0) + v_res(1) * v_res(1) + v_res(2) * v_res(2)))
@@ -197,7 +197,7 @@ Partial Public Class EBSD_Interface
                                 Else
                                     Dim leh_equiv As Single = CSng(Math.Sqrt(NUD_Tr_h.Value * NUD_Tr_h.Value + NUD_Tr_k.Value * NUD_Tr_k.Value + NUD_Tr_l.Value * NUD_Tr_l.Value))
                                     stringdesindicesetfamille = "[ " & CInt((v_res(0) * leh_equiv)).ToString & " " & CInt((v_res(1) * leh_equiv)).ToString & " " & CInt((v_res(2) * leh_equiv)).ToString & " ]"
-                                    anglesenstring &= stringdesindicesetfamille & "0 "
+                                    anglesenstring &= stringdesindicesetfamille & " 0 "
                                 End If
 
                             End If
@@ -241,6 +241,9 @@ Partial Public Class EBSD_Interface
                     bitmapList.Add(savemapasclipboard2(currentmap, True, False, CB_Map_Only.Checked, False))
                 Next
                 To_powerpoint.ExportBitmapsToPowerPoint(bitmapList, saveFileDialog.FileName)
+                For Each bmp In bitmapList
+                    bmp.Dispose()
+                Next
 
                 Dim myresult = New MessageBox("The file: " & saveFileDialog.FileName & " has been saved in your working directory.", True, True, "succes").ShowDialog
                 If myresult = DialogResult.Yes Then Exit Sub
@@ -257,11 +260,14 @@ Partial Public Class EBSD_Interface
 
                 ' Each image is named after nommap, so two maps with the same name write the same
                 ' PNG file and the later one remains.
-                savemapasclipboard2(currentmap, False, CB_dark_background.Checked, CB_Map_Only.Checked, False).Save(DirName_TORVATRO & "\" & currentmap.nommap & ".png", ImageFormat.Png)
+                Using bmp = savemapasclipboard2(currentmap, False, CB_dark_background.Checked, CB_Map_Only.Checked, False)
+                    bmp.Save(DirName_TORVATRO & "\" & currentmap.nommap & ".png", ImageFormat.Png)
+                End Using
 
             Next
         Catch ex As Exception
-
+            Dim errresult = New MessageBox("The image " & currentmap.nommap & " could not be saved: " & ex.Message, False, False, "info").ShowDialog
+            Exit Sub
         End Try
 
         Dim myresult = New MessageBox("All the images are located in your working directory.", False, False, "succes").ShowDialog
