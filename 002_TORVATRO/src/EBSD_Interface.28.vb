@@ -331,9 +331,9 @@ Partial Public Class EBSD_Interface
                     average_angle += normale_angle
                 Next
                 ' When no link exceeds minang, lenght_pix is 0 and these Single divisions give NaN
-                ' or infinity rather than an exception. The angle sum covers every point, but it
-                ' is divided by the count of links kept.
-                lesjdg(igr)(idigrain).Av_Material_Angle = average_angle / lenght_pix
+                ' or infinity rather than an exception. The angle sum covers every point and is
+                ' divided by the count of points.
+                lesjdg(igr)(idigrain).Av_Material_Angle = average_angle / lesjdg(igr)(idigrain).les_points.Count
                 lesjdg(igr)(idigrain).Av_Disor = averagedisor / lenght_pix
                 lesjdg(igr)(idigrain).Length_Pixels = lenght_pix
             Next
