@@ -248,6 +248,10 @@ Partial Public Class EBSD_Interface
             ' Removes the previous layer before a new one replaces it, so listlayer does not keep
             ' the old one.
             listlayer.Remove(layer_desoaxis)
+            If Not layer_desoaxis Is Nothing Then
+                If Not layer_desoaxis.legraphic Is Nothing Then layer_desoaxis.legraphic.Dispose()
+                If Not layer_desoaxis.limage Is Nothing Then layer_desoaxis.limage.Dispose()
+            End If
             layer_desoaxis = New LAYER
             layer_desoaxis.nommap = "Disor. Axes"
             layer_desoaxis.limage = New System.Drawing.Bitmap(PictureBox1.BackgroundImage.Width * (layer_scale), PictureBox1.BackgroundImage.Height * (layer_scale), System.Drawing.Imaging.PixelFormat.Format32bppArgb)
@@ -301,11 +305,8 @@ Partial Public Class EBSD_Interface
         Public_Functions.fin_PGB()
     End Sub
     Private Sub ComboBoxColoringBGInt_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxColoringBGInt.SelectedIndexChanged
-        ' The dialog result is not read. On Cancel, ColorDialog.Color still holds its last value,
-        ' and that value is stored.
         If ComboBoxColoringBGInt.SelectedItem = "Custom Color..." Then
-            ColorDialog1.ShowDialog()
-            lacouleurduBGint = ColorDialog1.Color
+            If ColorDialog1.ShowDialog() = DialogResult.OK Then lacouleurduBGint = ColorDialog1.Color
 
         End If
     End Sub
@@ -432,39 +433,32 @@ Partial Public Class EBSD_Interface
     End Sub
 
     Private Sub btn_color1_Click(sender As Object, e As EventArgs) Handles btn_color1.Click
-        ColorDialog1.ShowDialog()
-        btn_color1.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color1.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_color2_Click(sender As Object, e As EventArgs) Handles btn_color2.Click
-        ColorDialog1.ShowDialog()
-        btn_color2.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color2.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_color3_Click(sender As Object, e As EventArgs) Handles btn_color3.Click
-        ColorDialog1.ShowDialog()
-        btn_color3.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color3.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_color4_Click(sender As Object, e As EventArgs) Handles btn_color4.Click
-        ColorDialog1.ShowDialog()
-        btn_color4.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color4.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_color5_Click(sender As Object, e As EventArgs) Handles btn_color5.Click
-        ColorDialog1.ShowDialog()
-        btn_color5.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color5.BackColor = ColorDialog1.Color
 
     End Sub
 
     Private Sub btn_color6_Click(sender As Object, e As EventArgs) Handles btn_color6.Click
-        ColorDialog1.ShowDialog()
-        btn_color6.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color6.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_color_phase_Click(sender As Object, e As EventArgs) Handles btn_color_phase.Click
-        ColorDialog1.ShowDialog()
-        btn_color_phase.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color_phase.BackColor = ColorDialog1.Color
     End Sub
 
     ''' <summary>
@@ -630,6 +624,7 @@ Partial Public Class EBSD_Interface
                 Phi2(ipix, jpix) = GrEulTWINS(PixInGrain(k)).fi2
             Next k
         Next m
+        FileClose(44)
         Dim OutPath_f As String = DirName_TORVATRO + "\" + FileSansExt + "_MOTHER" + ".ebsd.torvatro"
         Dim pixx(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1) As Integer
         For i = 0 To lo_EBSD.NbpixX - 1
