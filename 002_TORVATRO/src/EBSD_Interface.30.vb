@@ -37,12 +37,12 @@ Partial Public Class EBSD_Interface
 
             Dim npix As Integer
             npix = 0
-            Do While lo_EBSD.Phi1(nx, ny) = 0 And lo_EBSD.Phi0(nx, ny) = 0 And lo_EBSD.Phi2(nx, ny) = 0
+            Do
                 nx = Int(npix Mod lo_EBSD.NbpixX)
-                ny = CInt(Int(npix) / lo_EBSD.NbpixX)
+                ny = Int(npix / lo_EBSD.NbpixX)
                 loquat = EulToQuat(lo_EBSD.Phi1(nx, ny), lo_EBSD.Phi0(nx, ny), lo_EBSD.Phi2(nx, ny))
                 npix = npix + 1
-            Loop
+            Loop While lo_EBSD.Phi1(nx, ny) = 0 And lo_EBSD.Phi0(nx, ny) = 0 And lo_EBSD.Phi2(nx, ny) = 0
             Dim Quatgros As Weldetec
             Quatgros.q1 = 0
             Quatgros.q2 = 0
@@ -52,8 +52,8 @@ Partial Public Class EBSD_Interface
             Dim quatkeep As Weldetec
             Dim loquat2 As Weldetec
             Dim seqphase As DataTable
-            ' Entry 0 is not added to the sum.
-            For frk = 1 To NumPixInGrain - 1
+            ' Entries 0 to NumPixInGrain - 1 are added to the sum.
+            For frk = 0 To NumPixInGrain - 1
                 ' The pixel index is ny * NbpixX + nx. For example, with NbpixX = 100, index 250
                 ' gives nx = 50 and ny = Int(2.5) = 2.
                 nxtest = Int(PixInGrainII(frk) Mod lo_EBSD.NbpixX)
@@ -115,8 +115,9 @@ Partial Public Class EBSD_Interface
                     End If
                 End If
             Next
-            ' A one-pixel grain takes its pixel's Euler angles directly, with no averaging.
-            If NumPixInGrain = 1 Then
+            ' A one-pixel grain takes its pixel's Euler angles directly, with no averaging, as does
+            ' a grain with nothing summed (all its pixels twins or phase 0).
+            If NumPixInGrain = 1 OrElse (Quatgros.q1 = 0 And Quatgros.q2 = 0 And Quatgros.q3 = 0 And Quatgros.q4 = 0) Then
                 nx = Int(PixInGrainII(0) Mod lo_EBSD.NbpixX)
                 ny = Int(PixInGrainII(0) / lo_EBSD.NbpixX)
                 GrEulTWINS(g).fi1 = lo_EBSD.Phi1(nx, ny)
@@ -139,9 +140,10 @@ Partial Public Class EBSD_Interface
     End Sub
 
     Private Sub btn_show_unindexed_Click(sender As Object, e As EventArgs) Handles btn_show_unindexed.Click
-        ColorDialog1.ShowDialog()
-        btn_show_unindexed.BackColor = ColorDialog1.Color
-        Couleur_non_indexed = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then
+            btn_show_unindexed.BackColor = ColorDialog1.Color
+            Couleur_non_indexed = ColorDialog1.Color
+        End If
     End Sub
 
     Private Sub btn_map_calculator_Click(sender As Object, e As EventArgs) Handles btn_map_calculator.Click
@@ -197,9 +199,8 @@ Partial Public Class EBSD_Interface
         ' The old phase map is removed first so listmap holds only one phase map.
         listmap.Remove(map_PH)
         map_PH = New MAP
-        ' FileSansExt must have at least 8 characters, or Substring throws
-        ' ArgumentOutOfRangeException.
-        map_PH.faitunemap_phase(lo_EBSD.Phase, "phasemap", Color.White, lo_EBSD.PhaseMin, lo_EBSD.PhaseMax, lo_EBSD.ifois, DirName_TORVATRO + "\PHASES    " + FileSansExt.Substring(0, 8) + ".png", True, 0, 0)
+        ' Up to the first 8 characters of FileSansExt are used in the file name.
+        map_PH.faitunemap_phase(lo_EBSD.Phase, "phasemap", Color.White, lo_EBSD.PhaseMin, lo_EBSD.PhaseMax, lo_EBSD.ifois, DirName_TORVATRO + "\PHASES    " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png", True, 0, 0)
         affectemap(map_PH)
         listmap.Add(map_PH)
         map_PH.titre = "Phases"
@@ -232,11 +233,11 @@ Partial Public Class EBSD_Interface
             ReDim Preserve FileSansExtADDMAP(NbDirName - 1)
             DirNameADDMAP(NbDirName - 1) = System.IO.Path.GetDirectoryName(OpenFileDialogADDMAP.FileName)
             datafilefullADDMAP(NbDirName - 1) = System.IO.Path.GetFullPath(OpenFileDialogADDMAP.FileName)
-            ' This keeps only the last three characters of the path, so a ".tiff" file gives
-            ' "iff".
-            FileExtensionADDMAP(NbDirName - 1) = Mid(datafilefullADDMAP(NbDirName - 1), Len(datafilefullADDMAP(NbDirName - 1)) - 2, 3)
+            ' The extension is stored without its leading dot.
+            FileExtensionADDMAP(NbDirName - 1) = Mid(System.IO.Path.GetExtension(datafilefullADDMAP(NbDirName - 1)), 2)
             FileSansExtADDMAP(NbDirName - 1) = System.IO.Path.GetFileNameWithoutExtension(OpenFileDialogADDMAP.FileName)
             ' Image.FromFile keeps the file locked until the image is disposed.
+            If img_bkg_superimposed IsNot Nothing Then img_bkg_superimposed.Dispose()
             img_bkg_superimposed = Image.FromFile(datafilefullADDMAP(NbDirName - 1))
             AutosizeImage_EBSDmap_BKG(img_bkg_superimposed, PB_bkg_image, PictureBoxSizeMode.CenterImage)
             CB_add_bkg_image.Enabled = True
@@ -373,7 +374,7 @@ Partial Public Class EBSD_Interface
         Else
             Dim icolone As Integer, ilni As Integer
             For ilni = 0 To lo_EBSD.NbpixY - 1
-                active_PGB(ilni, lo_EBSD.NbpixX - 1, 0, 0)
+                active_PGB(ilni, lo_EBSD.NbpixY - 1, 0, 0)
                 For icolone = 0 To lo_EBSD.NbpixX - 1
                     If lo_EBSD.Phase(icolone, ilni) = NUD_everyini.Value Then
                         lo_EBSD.Phase(icolone, ilni) = NUD_everyto.Value
@@ -392,7 +393,7 @@ Partial Public Class EBSD_Interface
         ' The phase map is rebuilt from the changed Phase array so the display matches it.
         listmap.Remove(map_PH)
         map_PH = New MAP
-        map_PH.faitunemap_phase(lo_EBSD.Phase, "phasemap", Color.White, lo_EBSD.PhaseMin, lo_EBSD.PhaseMax, lo_EBSD.ifois, DirName_TORVATRO + "\PHASES    " + FileSansExt.Substring(0, 8) + ".png", True, 0, 0)
+        map_PH.faitunemap_phase(lo_EBSD.Phase, "phasemap", Color.White, lo_EBSD.PhaseMin, lo_EBSD.PhaseMax, lo_EBSD.ifois, DirName_TORVATRO + "\PHASES    " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png", True, 0, 0)
         affectemap(map_PH)
         map_PH.titre = "Phases"
         listmap.Add(map_PH)
