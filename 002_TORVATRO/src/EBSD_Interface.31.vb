@@ -149,8 +149,8 @@ Partial Public Class EBSD_Interface
             Next
         Next
 
-        lo_EBSD.UserName = NomUTILISATEUR & " " & NomUTILISATEUR2
-        lo_EBSD.Project_label = TB_dataset_name_phase.Text
+        returndata.UserName = NomUTILISATEUR & " " & NomUTILISATEUR2
+        returndata.Project_label = TB_dataset_name_phase.Text
 
         Save_un_dataset_h5(returndata, True)
     End Sub
@@ -328,7 +328,7 @@ Partial Public Class EBSD_Interface
         Analyse_TALLAZA()
 
 
-        ' Any error from make_stat_bound_normal2 is discarded without a message. fin_PGB runs
+        ' Any error from make_stat_bound_normal2 is shown to the user. fin_PGB runs
         ' either way.
         Try
             make_stat_bound_normal2(False)
@@ -337,6 +337,7 @@ Partial Public Class EBSD_Interface
             fin_PGB()
         Catch ex As Exception
             fin_PGB()
+            Call New MessageBox(ex.Message, False, False, "info").ShowDialog()
         End Try
     End Sub
 
@@ -359,6 +360,7 @@ Partial Public Class EBSD_Interface
             fin_PGB()
         Catch ex As Exception
             fin_PGB()
+            Call New MessageBox(ex.Message, False, False, "info").ShowDialog()
         End Try
 
     End Sub
