@@ -154,7 +154,7 @@ Partial Public Class EBSD_Interface
 
                                 I_Step_G = I_Step_G + 1
 
-                                map_gnd11_22.plotlagnd_NEW(gnd33, "GND a11a22", "logposneg", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                                map_gnd11_22.plotlagnd_NEW(gnd11_22, "GND a11a22", "logposneg", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                                 currentmap = map_gnd11_22
                                 redraw(currentmap)
 
@@ -207,7 +207,7 @@ Partial Public Class EBSD_Interface
 
                                 I_Step_G = I_Step_G + 1
 
-                                map_gnd11_22.plotlagnd_NEW(gnd33, "GND a11a22", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                                map_gnd11_22.plotlagnd_NEW(gnd11_22, "GND a11a22", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                                 currentmap = map_gnd11_22
                                 redraw(currentmap)
 
@@ -269,7 +269,7 @@ Partial Public Class EBSD_Interface
 
                                 I_Step_G = I_Step_G + 1
 
-                                map_gnd11_22.plotlagnd_NEW(gnd33, "GND a11a22", "logposneg", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                                map_gnd11_22.plotlagnd_NEW(gnd11_22, "GND a11a22", "logposneg", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                                 currentmap = map_gnd11_22
                                 redraw(currentmap)
 
@@ -321,7 +321,7 @@ Partial Public Class EBSD_Interface
 
                                 I_Step_G = I_Step_G + 1
 
-                                map_gnd11_22.plotlagnd_NEW(gnd33, "GND a11a22", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                                map_gnd11_22.plotlagnd_NEW(gnd11_22, "GND a11a22", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                                 currentmap = map_gnd11_22
                                 redraw(currentmap)
 
@@ -483,20 +483,20 @@ Partial Public Class EBSD_Interface
                         t33 = gnd33(I) * g(2, 2)
 
 
-                        ' GNDijc is row i, column j of the transpose of t multiplied by G, which
-                        ' is Gᵀ·Aᵀ·G. So GND12c takes the (2,1) entry of Gᵀ·A·G, not the (1,2)
-                        ' entry. Worked case: if g were the identity, GND12c = gnd21, GND21c =
-                        ' gnd12, GND33c = gnd33 and GND11c = 0.
+                        ' GNDijc is row i, column j of the transpose of G multiplied by t, which
+                        ' is Gᵀ·A·G. So GND12c takes the (1,2) entry of Gᵀ·A·G. Worked case: if
+                        ' g were the identity, GND12c = gnd12, GND21c = gnd21, GND33c = gnd33
+                        ' and GND11c = 0.
                         GND11c(I) = t11 * g(0, 0) + t21 * g(1, 0) + t31 * g(2, 0)
-                        GND12c(I) = t11 * g(0, 1) + t21 * g(1, 1) + t31 * g(2, 1)
-                        GND13c(I) = t11 * g(0, 2) + t21 * g(1, 2) + t31 * g(2, 2)
+                        GND12c(I) = t12 * g(0, 0) + t22 * g(1, 0) + t32 * g(2, 0)
+                        GND13c(I) = t13 * g(0, 0) + t23 * g(1, 0) + t33 * g(2, 0)
 
-                        GND21c(I) = t12 * g(0, 0) + t22 * g(1, 0) + t32 * g(2, 0)
+                        GND21c(I) = t11 * g(0, 1) + t21 * g(1, 1) + t31 * g(2, 1)
                         GND22c(I) = t12 * g(0, 1) + t22 * g(1, 1) + t32 * g(2, 1)
-                        GND23c(I) = t12 * g(0, 2) + t22 * g(1, 2) + t32 * g(2, 2)
+                        GND23c(I) = t13 * g(0, 1) + t23 * g(1, 1) + t33 * g(2, 1)
 
-                        GND31c(I) = t13 * g(0, 0) + t23 * g(1, 0) + t33 * g(2, 0)
-                        GND32c(I) = t13 * g(0, 1) + t23 * g(1, 1) + t33 * g(2, 1)
+                        GND31c(I) = t11 * g(0, 2) + t21 * g(1, 2) + t31 * g(2, 2)
+                        GND32c(I) = t12 * g(0, 2) + t22 * g(1, 2) + t32 * g(2, 2)
                         GND33c(I) = t13 * g(0, 2) + t23 * g(1, 2) + t33 * g(2, 2)
 
                     Next
@@ -734,10 +734,10 @@ Partial Public Class EBSD_Interface
                         listmap.Remove(map_gnd23)
                         listmap.Remove(map_gnd33)
 
-                        listmap.Remove(map_gnd12)
-                        listmap.Remove(map_gnd13)
-                        listmap.Remove(map_gnd21)
-                        listmap.Remove(map_gnd23)
+                        listmap.Remove(map_gnd11)
+                        listmap.Remove(map_gnd22)
+                        listmap.Remove(map_gnd31)
+                        listmap.Remove(map_gnd32)
 
                         map_gnd12 = New MAP
                         map_gnd13 = New MAP
@@ -847,58 +847,58 @@ Partial Public Class EBSD_Interface
 
                             I_Step_G = I_Step_G + 1
 
-                            map_gnd12.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            map_gnd11.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            currentmap = map_gnd11
+                            redraw(currentmap)
+
+                            I_Step_G = I_Step_G + 1
+
+                            map_gnd12.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                             currentmap = map_gnd12
                             redraw(currentmap)
 
+
                             I_Step_G = I_Step_G + 1
 
-                            map_gnd13.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            map_gnd13.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                             currentmap = map_gnd13
                             redraw(currentmap)
 
-
                             I_Step_G = I_Step_G + 1
 
-                            map_gnd21.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            map_gnd21.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                             currentmap = map_gnd21
                             redraw(currentmap)
 
                             I_Step_G = I_Step_G + 1
 
-                            map_gnd23.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            map_gnd22.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            currentmap = map_gnd22
+                            redraw(currentmap)
+
+
+                            I_Step_G = I_Step_G + 1
+
+                            map_gnd23.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                             currentmap = map_gnd23
                             redraw(currentmap)
 
                             I_Step_G = I_Step_G + 1
 
-                            map_gnd33.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            map_gnd31.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            currentmap = map_gnd31
+                            redraw(currentmap)
+
+                            I_Step_G = I_Step_G + 1
+
+                            map_gnd32.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                            currentmap = map_gnd32
+                            redraw(currentmap)
+
+                            I_Step_G = I_Step_G + 1
+
+                            map_gnd33.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                             currentmap = map_gnd33
-                            redraw(currentmap)
-
-
-                            I_Step_G = I_Step_G + 1
-
-                            map_gnd12.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                            currentmap = map_gnd12
-                            redraw(currentmap)
-
-                            I_Step_G = I_Step_G + 1
-
-                            map_gnd13.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                            currentmap = map_gnd13
-                            redraw(currentmap)
-
-                            I_Step_G = I_Step_G + 1
-
-                            map_gnd21.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                            currentmap = map_gnd21
-                            redraw(currentmap)
-
-                            I_Step_G = I_Step_G + 1
-
-                            map_gnd23.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, custom1, custom3, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                            currentmap = map_gnd23
                             redraw(currentmap)
 
 
@@ -906,61 +906,63 @@ Partial Public Class EBSD_Interface
 
                         val_gnd_min_max()
 
+                        If Not CB_GND_custom_scale.Checked Then
                         I_Step_G = I_Step_G + 1
 
-                        map_gnd12.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        map_gnd11.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        currentmap = map_gnd11
+                        redraw(currentmap)
+
+                        I_Step_G = I_Step_G + 1
+
+                        map_gnd12.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                         currentmap = map_gnd12
                         redraw(currentmap)
 
+
                         I_Step_G = I_Step_G + 1
 
-                        map_gnd13.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        map_gnd13.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                         currentmap = map_gnd13
                         redraw(currentmap)
 
-
                         I_Step_G = I_Step_G + 1
 
-                        map_gnd21.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        map_gnd21.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                         currentmap = map_gnd21
                         redraw(currentmap)
 
                         I_Step_G = I_Step_G + 1
 
-                        map_gnd23.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        map_gnd22.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        currentmap = map_gnd22
+                        redraw(currentmap)
+
+
+                        I_Step_G = I_Step_G + 1
+
+                        map_gnd23.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                         currentmap = map_gnd23
                         redraw(currentmap)
 
                         I_Step_G = I_Step_G + 1
 
-                        map_gnd33.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        map_gnd31.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        currentmap = map_gnd31
+                        redraw(currentmap)
+
+                        I_Step_G = I_Step_G + 1
+
+                        map_gnd32.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        currentmap = map_gnd32
+                        redraw(currentmap)
+
+                        I_Step_G = I_Step_G + 1
+
+                        map_gnd33.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
                         currentmap = map_gnd33
                         redraw(currentmap)
-
-
-                        I_Step_G = I_Step_G + 1
-
-                        map_gnd12.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                        currentmap = map_gnd12
-                        redraw(currentmap)
-
-                        I_Step_G = I_Step_G + 1
-
-                        map_gnd13.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                        currentmap = map_gnd13
-                        redraw(currentmap)
-
-                        I_Step_G = I_Step_G + 1
-
-                        map_gnd21.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                        currentmap = map_gnd21
-                        redraw(currentmap)
-
-                        I_Step_G = I_Step_G + 1
-
-                        map_gnd23.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                        currentmap = map_gnd23
-                        redraw(currentmap)
+                        End If
 
                     End If
 
@@ -968,15 +970,15 @@ Partial Public Class EBSD_Interface
 
                         I_Step_G = I_Step_G + 1
 
-                        map_gndnor.plotlagnd_NEW(normgnd, "GND norm3D  ", "log", colorbar_GNDnorm.name, val_nud_nor_min, val_nud_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                        currentmap = map_gndnor
+                        map_gndnor3D.plotlagnd_NEW(normgnd3D, "GND norm3D  ", "log", colorbar_GNDnorm.name, val_nud_nor_min, val_nud_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        currentmap = map_gndnor3D
                         redraw(currentmap)
                     Else
 
                         I_Step_G = I_Step_G + 1
 
-                        map_gndnor.plotlagnd_NEW(normgnd, "GND norm3D  ", "", colorbar_GNDnorm.name, val_nud_nor_min, val_nud_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
-                        currentmap = map_gndnor
+                        map_gndnor3D.plotlagnd_NEW(normgnd3D, "GND norm3D  ", "", colorbar_GNDnorm.name, val_nud_nor_min, val_nud_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G)
+                        currentmap = map_gndnor3D
                         redraw(currentmap)
                     End If
 
@@ -1014,10 +1016,10 @@ Partial Public Class EBSD_Interface
                         listmap.Add(map_gnd23)
                         listmap.Add(map_gnd33)
 
-                        listmap.Add(map_gnd12)
-                        listmap.Add(map_gnd13)
-                        listmap.Add(map_gnd21)
-                        listmap.Add(map_gnd23)
+                        listmap.Add(map_gnd11)
+                        listmap.Add(map_gnd22)
+                        listmap.Add(map_gnd31)
+                        listmap.Add(map_gnd32)
 
                     End If
 
