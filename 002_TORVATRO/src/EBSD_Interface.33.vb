@@ -247,13 +247,13 @@ Partial Public Class EBSD_Interface
                         ' times the product above. With myrot the identity matrix, GND33c equals
                         ' gnd33 and GND11c and GND22c are zero.
                         GND11c(X_Y_pt_dans_Grain) = found_X_Y * myrot(0, 0) + found_X_Y_2 * myrot(1, 0) + found_D * myrot(2, 0)
-                        GND12c(X_Y_pt_dans_Grain) = found_X_Y * myrot(0, 1) + found_X_Y_2 * myrot(1, 1) + found_D * myrot(2, 1)
-                        GND13c(X_Y_pt_dans_Grain) = found_X_Y * myrot(0, 2) + found_X_Y_2 * myrot(1, 2) + found_D * myrot(2, 2)
-                        GND21c(X_Y_pt_dans_Grain) = found_A * myrot(0, 0) + found_B * myrot(1, 0) + found_C * myrot(2, 0)
+                        GND12c(X_Y_pt_dans_Grain) = found_A * myrot(0, 0) + found_B * myrot(1, 0) + found_C * myrot(2, 0)
+                        GND13c(X_Y_pt_dans_Grain) = found_G * myrot(0, 0) + found_H * myrot(1, 0) + found_I * myrot(2, 0)
+                        GND21c(X_Y_pt_dans_Grain) = found_X_Y * myrot(0, 1) + found_X_Y_2 * myrot(1, 1) + found_D * myrot(2, 1)
                         GND22c(X_Y_pt_dans_Grain) = found_A * myrot(0, 1) + found_B * myrot(1, 1) + found_C * myrot(2, 1)
-                        GND23c(X_Y_pt_dans_Grain) = found_A * myrot(0, 2) + found_B * myrot(1, 2) + found_C * myrot(2, 2)
-                        GND31c(X_Y_pt_dans_Grain) = found_G * myrot(0, 0) + found_H * myrot(1, 0) + found_I * myrot(2, 0)
-                        GND32c(X_Y_pt_dans_Grain) = found_G * myrot(0, 1) + found_H * myrot(1, 1) + found_I * myrot(2, 1)
+                        GND23c(X_Y_pt_dans_Grain) = found_G * myrot(0, 1) + found_H * myrot(1, 1) + found_I * myrot(2, 1)
+                        GND31c(X_Y_pt_dans_Grain) = found_X_Y * myrot(0, 2) + found_X_Y_2 * myrot(1, 2) + found_D * myrot(2, 2)
+                        GND32c(X_Y_pt_dans_Grain) = found_A * myrot(0, 2) + found_B * myrot(1, 2) + found_C * myrot(2, 2)
                         GND33c(X_Y_pt_dans_Grain) = found_G * myrot(0, 2) + found_H * myrot(1, 2) + found_I * myrot(2, 2)
                     Next
 
@@ -375,10 +375,10 @@ Partial Public Class EBSD_Interface
                         listmap.Remove(map_gnd21)
                         listmap.Remove(map_gnd23)
                         listmap.Remove(map_gnd33)
-                        listmap.Remove(map_gnd12)
-                        listmap.Remove(map_gnd13)
-                        listmap.Remove(map_gnd21)
-                        listmap.Remove(map_gnd23)
+                        listmap.Remove(map_gnd11)
+                        listmap.Remove(map_gnd22)
+                        listmap.Remove(map_gnd31)
+                        listmap.Remove(map_gnd32)
 
                         ' Nine new objects, one name per index pair of the tensor.
                         map_gnd12 = New MAP : map_gnd13 = New MAP : map_gnd21 = New MAP : map_gnd23 = New MAP : map_gnd33 = New MAP : map_gnd11 = New MAP : map_gnd22 = New MAP : map_gnd31 = New MAP : map_gnd32 = New MAP
@@ -411,7 +411,7 @@ Partial Public Class EBSD_Interface
                         map_gndnor3D.unite = "µm" & ChrW(&H207B) & ChrW(&HB9)
                     End If
 
-                    map_gndnor3D.titre = "Entrywise Norm Of the Nye Tensor (3D)"
+                    map_gndnor3D.titre = "Entrywise Norm Of the Nye Tensor (3D)" : map_gndnor3D.COMMENTAIRE = "Entrywise Norm Of the Nye Tensor (3D), the elastic curvature Is calculated from the crystallographic orientations, the elastic contribution Is neglected. " & COMMENTAIRE_parametre_GND
                     ' The disclination maps get a fixed "µm-2" unit in plain characters,
                     ' independent of the Burgers vector and step options.
                     map_dcl11 = New MAP : map_dcl21 = New MAP : map_dcl31 = New MAP
@@ -433,35 +433,43 @@ Partial Public Class EBSD_Interface
                             val_gnd_aij_max = TB_gnd_aij_max.Text
                             val_gnd_nor_min = TB_gnd_nor_min.Text
                             val_gnd_nor_max = TB_gnd_nor_max.Text
-                            I_Step_G += 1 : map_gnd12.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd12 : redraw(currentmap)
-                            I_Step_G += 1 : map_gnd13.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd13 : redraw(currentmap)
-                            I_Step_G += 1 : map_gnd21.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd21 : redraw(currentmap)
-                            I_Step_G += 1 : map_gnd23.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd23 : redraw(currentmap)
-                            I_Step_G += 1 : map_gnd33.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd33 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd11.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd11 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd12.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd12 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd13.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd13 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd21.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd21 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd22.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd22 : redraw(currentmap)
 
-                            I_Step_G += 1 : map_gnd12.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd12 : redraw(currentmap)
-                            I_Step_G += 1 : map_gnd13.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd13 : redraw(currentmap)
-                            I_Step_G += 1 : map_gnd21.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd21 : redraw(currentmap)
-                            I_Step_G += 1 : map_gnd23.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd23 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd23.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd23 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd31.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd31 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd32.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd32 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd33.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, val_gnd_aij_min, val_gnd_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd33 : redraw(currentmap)
+                        Else
+                            'Adjust to the part "cerise"
+                            val_gnd_min_max()
+                            I_Step_G += 1 : map_gnd11.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd11 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd12.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd12 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd13.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd13 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd21.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd21 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd22.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd22 : redraw(currentmap)
+
+                            I_Step_G += 1 : map_gnd23.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd23 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd31.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd31 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd32.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd32 : redraw(currentmap)
+                            I_Step_G += 1 : map_gnd33.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd33 : redraw(currentmap)
                         End If
-                        'Adjust to the part "cerise"
-                        val_gnd_min_max()
-                        I_Step_G += 1 : map_gnd12.plotlagnd_NEW(gnd11, "GND a11   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd12 : redraw(currentmap)
-                        I_Step_G += 1 : map_gnd13.plotlagnd_NEW(gnd12, "GND a12   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd13 : redraw(currentmap)
-                        I_Step_G += 1 : map_gnd21.plotlagnd_NEW(gnd13, "GND a13   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd21 : redraw(currentmap)
-                        I_Step_G += 1 : map_gnd23.plotlagnd_NEW(gnd21, "GND a21   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd23 : redraw(currentmap)
-                        I_Step_G += 1 : map_gnd33.plotlagnd_NEW(gnd22, "GND a22   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd33 : redraw(currentmap)
-
-                        I_Step_G += 1 : map_gnd12.plotlagnd_NEW(gnd23, "GND a23   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd12 : redraw(currentmap)
-                        I_Step_G += 1 : map_gnd13.plotlagnd_NEW(gnd31, "GND a31   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd13 : redraw(currentmap)
-                        I_Step_G += 1 : map_gnd21.plotlagnd_NEW(gnd32, "GND a32   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd21 : redraw(currentmap)
-                        I_Step_G += 1 : map_gnd23.plotlagnd_NEW(gnd33, "GND a33   ", "", colorbar_GNDaij.name, val_nud_aij_min, val_nud_aij_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gnd23 : redraw(currentmap)
 
                     End If
-                    If CB_GND_Log_Scale.Checked = True Then
-                        I_Step_G += 1 : map_gndnor.plotlagnd_NEW(normgnd, "GND norm3D  ", "log", colorbar_GNDnorm.name, val_nud_nor_min, val_nud_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gndnor : redraw(currentmap)
+                    If CB_GND_custom_scale.Checked = True Then
+                        val_gnd_nor_min = TB_gnd_nor_min.Text
+                        val_gnd_nor_max = TB_gnd_nor_max.Text
                     Else
-                        I_Step_G += 1 : map_gndnor.plotlagnd_NEW(normgnd, "GND norm3D  ", "", colorbar_GNDnorm.name, val_nud_nor_min, val_nud_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gndnor : redraw(currentmap)
+                        val_gnd_nor_min = val_nud_nor_min
+                        val_gnd_nor_max = val_nud_nor_max
+                    End If
+                    If CB_GND_Log_Scale.Checked = True Then
+                        I_Step_G += 1 : map_gndnor3D.plotlagnd_NEW(normgnd, "GND norm3D  ", "log", colorbar_GNDnorm.name, val_gnd_nor_min, val_gnd_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gndnor3D : redraw(currentmap)
+                    Else
+                        I_Step_G += 1 : map_gndnor3D.plotlagnd_NEW(normgnd, "GND norm3D  ", "", colorbar_GNDnorm.name, val_gnd_nor_min, val_gnd_nor_max, btn_tallaza_color_GND.BackColor, True, I_Step_G, N_Step_G) : currentmap = map_gndnor3D : redraw(currentmap)
                     End If
 
                     map_gndnor3D.titre = "Entrywise Norm Of the Nye Tensor (3D)"
@@ -473,7 +481,7 @@ Partial Public Class EBSD_Interface
                         map_gnd11.COMMENTAIRE = CStr(_alpha) & _11_sub & " component Of Nye Tensor, the elastic curvature Is calculated from the crystallographic orientations, the elastic contribution Is neglected. " & COMMENTAIRE_parametre_GND : map_gnd22.COMMENTAIRE = CStr(_alpha) & _22_sub & " component Of Nye Tensor, the elastic curvature Is calculated from the crystallographic orientations, the elastic contribution Is neglected. " & COMMENTAIRE_parametre_GND : map_gnd31.COMMENTAIRE = CStr(_alpha) & _31_sub & " component Of Nye Tensor, the elastic curvature Is calculated from the crystallographic orientations, the elastic contribution Is neglected. " & COMMENTAIRE_parametre_GND : map_gnd32.COMMENTAIRE = CStr(_alpha) & _32_sub & " component Of Nye Tensor, the elastic curvature Is calculated from the crystallographic orientations, the elastic contribution Is neglected. " & COMMENTAIRE_parametre_GND
 
 
-                        listmap.Add(map_gnd12) : listmap.Add(map_gnd13) : listmap.Add(map_gnd21) : listmap.Add(map_gnd23) : listmap.Add(map_gnd33) : listmap.Add(map_gnd12) : listmap.Add(map_gnd13) : listmap.Add(map_gnd21) : listmap.Add(map_gnd23)
+                        listmap.Add(map_gnd11) : listmap.Add(map_gnd12) : listmap.Add(map_gnd13) : listmap.Add(map_gnd21) : listmap.Add(map_gnd22) : listmap.Add(map_gnd23) : listmap.Add(map_gnd31) : listmap.Add(map_gnd32) : listmap.Add(map_gnd33)
                     End If
                     listmap.Add(map_gndnor3D)
                     ' The 3D norm map is added last and made the current map.
