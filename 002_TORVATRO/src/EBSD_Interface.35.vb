@@ -3,9 +3,9 @@ Partial Public Class EBSD_Interface
     Inherits System.Windows.Forms.Form
 
     Private Sub btn_rescale_Click(sender As Object, e As EventArgs)
-        ' nommap must be at least six characters long, and only its first six characters are
-        ' compared against the cases below.
-        Select Case currentmap.nommap.Substring(0, 6) 'on enleve le numero de la map si il y en a un avant d'afficher
+        ' For GND and DCL maps the whole nommap is compared; for other maps only its first six
+        ' characters (or fewer, for a shorter name) are compared against the cases below.
+        Select Case If(currentmap.nommap.StartsWith("GND") OrElse currentmap.nommap.StartsWith("DCL"), currentmap.nommap, currentmap.nommap.Substring(0, Math.Min(6, currentmap.nommap.Length))) 'on enleve le numero de la map si il y en a un avant d'afficher
             Case "GRAV_1"
                 ' The old map is removed from listmap while map_GRAV_1 still refers to it, and
                 ' then the new MAP is added, so listmap never holds both maps.
@@ -171,6 +171,7 @@ Partial Public Class EBSD_Interface
         ' These marks are drawn straight onto the control surface rather than into
         ' BackgroundImage, so the next repaint or redraw erases them.
         g = PictureBox1.CreateGraphics
+        Try
         Dim diametreind As Single = 24
         Dim coefzoom As Single
         ' coefzoom is the number of screen pixels per map point, taken from the longer side of the
@@ -220,7 +221,17 @@ Partial Public Class EBSD_Interface
             Next j
         Next i
 
-
+        Finally
+            g.Dispose()
+            br1.Dispose()
+            brcross.Dispose()
+            penmax.Dispose()
+            penmaxcircle.Dispose()
+            br2.Dispose()
+            brmin.Dispose()
+            penmin.Dispose()
+            penmincircle.Dispose()
+        End Try
 
     End Sub
     Private Sub ToolStripMeasure_Click(sender As Object, e As EventArgs) Handles ToolStripMeasure.Click
@@ -257,11 +268,11 @@ Partial Public Class EBSD_Interface
                     typeiimage = ImageFormat.Png
                 End If
                 Try
-                    ' Any exception from building or saving the image leads to the same message,
-                    ' and nothing is written.
+                    ' Any exception from building or saving the image is reported with its own
+                    ' message, and nothing is written.
                     savemapasclipboard2(currentmap, False, CB_dark_background.Checked, CB_Map_Only.Checked, False).Save(savebmp.FileName, typeiimage)
                 Catch ex As Exception
-                    MsgBox("The current image Is used by another application, please choose another name", MsgBoxStyle.Information, "A T E X - Info")
+                    MsgBox("The image could not be saved: " & ex.Message, MsgBoxStyle.Information, "A T E X - Info")
 
                 End Try
 
