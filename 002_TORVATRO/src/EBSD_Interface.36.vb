@@ -183,6 +183,7 @@ Partial Public Class EBSD_Interface
                     pading_div_8 = padding / 8
                     pading_div_16 = padding / 16
                     pading_div_32 = padding / 32
+                    pading_left = padding
                 End If
                 ' Half of this label width is added to every canvas width below, so the colorbar's
                 ' end label is not clipped.
@@ -193,6 +194,8 @@ Partial Public Class EBSD_Interface
 
                 ' Every branch replaces newimage and g. Sizes are rounded up to even. Without
                 ' fondblanc the new bitmap is left unfilled.
+                g.Dispose()
+                newimage.Dispose()
                 If CB_show_legende.Checked = False Then
                     Dim total_width As Integer = width1 + padding_div_2 + padding_div_4 + WidthColorbarleMax.Width / 2
                     Dim total_height As Integer = height1 + padding
@@ -237,7 +240,7 @@ Partial Public Class EBSD_Interface
                 End If
                 Dim note As String
                 ' With _blank the sized and possibly white canvas is returned with nothing drawn
-                ' on it, and the restore of the picture box at the end of this block is skipped.
+                ' on it, after the picture box is restored.
                 If _blank = False Then
 
                     'Calcul des longueurs réelles 
@@ -492,6 +495,9 @@ Partial Public Class EBSD_Interface
                         Dim position_y_colorbar As Integer
                         Dim widthcolorbar As Integer
                         Dim heightcolorbar As Integer
+                        ' fw is the left edge of the contour keys and of the vertical info
+                        ' block, half a padding to the right of the colorbar position.
+                        fw = padding + width1 + pading_div_8 + padding_div_2
                         'COLORBAR
                         If CB_legende_colorbar.Checked = True Then
                             If legend_vertical = True Then
@@ -507,10 +513,6 @@ Partial Public Class EBSD_Interface
                                 trace_une_colorbar(g, New Rectangle(position_x, position_y_colorbar, width1, 24), lamap, False, fontsizecolorbar, b, 4, 10, 0, 60, isPHASE, RB_distrib_histo.Checked)
                             End If
 
-                            ' fw is the left edge of the contour keys and of the vertical info
-                            ' block, half a padding to the right of the colorbar. It is assigned
-                            ' only here and stays 0 when the colorbar is hidden.
-                            fw = padding + width1 + pading_div_8 + padding_div_2
                             If ToolStripBtnIsolignes.Checked = True Then
                                 'Drawing the levels curves together with the colorbar
                                 Dim characsize As SizeF = g.MeasureString("00.0e+22", myfontinfo)
@@ -936,8 +938,16 @@ Partial Public Class EBSD_Interface
                     nbzoomcount = 0
                     redraw(lamap)
 
+                Else
+                    PictureBox1.Width = Panel43.Width
+                    PictureBox1.Height = Panel43.Height
+                    PictureBox1.Location = New Point(0, 0)
+                    nbzoomcount = 0
+                    redraw(lamap)
                 End If
 
+                g.Dispose()
+                immapcliche.Dispose()
                 Return newimage
             End With
         Catch ex As Exception
