@@ -164,6 +164,8 @@ Partial Public Class EBSD_Interface
         'normal 
         leGraphics.FillRectangle(Brushes.White, bordoulo - 2 * bordounetppp, bordoulo - 2 * bordounetppp, optfactx + 4 * bordounetppp, optfacty + 4 * bordounetppp)
         leGraphics.DrawRectangle(mypentrans, bordoulo - 2 * bordounetppp, bordoulo - 2 * bordounetppp, optfactx + 4 * bordounetppp, optfacty + 4 * bordounetppp)
+        leGraphics.Dispose()
+        lebitmap.Dispose()
 
         If tatile = True Then
             ' Vertical layout: width is three margins plus half a label, height is the bar length
@@ -183,7 +185,7 @@ Partial Public Class EBSD_Interface
         Dim tempgrid As Single
         Dim resolocor As Single
         tempgrid = Math.Max(optfactx, optfacty)
-        resolocor = ModulepublicDeclarations.lo_EBSD.NbpixX * ModulepublicDeclarations.lo_EBSD.stepX / optfactx 'nb pixel * micron by pixel / taille de la figure generee
+        resolocor = ModulepublicDeclarations.lo_EBSD.NbpixX * ModulepublicDeclarations.lo_EBSD.stepX / CInt(orgX) 'nb pixel * micron by pixel / taille de la figure generee
         ' A tenth of the generated size, converted to microns. Example: 2000 px for 250 µm gives
         ' 0.125 µm/px, so 200 px is 25 µm, which the ladder rounds to 20.
         tempgrid = CInt(tempgrid / 10) 'd'abord un valeur grossiere
@@ -301,6 +303,17 @@ Partial Public Class EBSD_Interface
         ' Zoom count is reset before the on-screen map is redrawn.
         nbzoomcount = 0
         redraw(lamap)
+        leGraphics.Dispose()
+        myfontgrossetitre.Dispose()
+        myfontgrosse.Dispose()
+        myfontgrossetrace.Dispose()
+        myfontgrossetrace2.Dispose()
+        myfontgrossetrace_selact.Dispose()
+        mybrush.Dispose()
+        mybrushtrans.Dispose()
+        mypentrans.Dispose()
+        mypentransblack.Dispose()
+        mypenblank.Dispose()
         Return lebitmap
     End Function
 End Class
