@@ -15,6 +15,7 @@ Partial Public Class Dview
     '#########################################################################################################
     Sub init_hexa_old(A0 As Single, C0 As Single, couleur As System.Windows.Media.Color)
         ' construit un hexagone de longueur de coté AO et de hauteur CO
+        Dim lacouleur As System.Windows.Media.Color = couleur
         Dim sqr3 As Single
         Dim p1, p2, p3, p4, p5, p6 As Point3D
         Dim p11, p21, p31, p41, p51, p61 As Point3D
