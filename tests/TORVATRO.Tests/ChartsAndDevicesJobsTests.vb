@@ -116,6 +116,88 @@ Public Class ChartsAndDevicesJobsTests
         File.Delete(png)
     End Sub
 
+    ' Distrib on a map of two phases (left half 1, right half 2). With K.D.E. on, each phase keeps
+    ' its x, value and integral columns and the K.D.E. columns follow them all (phase 1's K.D.E.
+    ' was written under phase 2's x). Uncorrelated grain disorientations of phase 2 are binned
+    ' (they were stored after phase 1's pairs, where its row was read as empty).
+    <Fact>
+    Public Sub DistribOfATwoPhaseMapKeepsEachPhaseInItsColumns()
+        Dim m = CarteCourante()
+        Dim e = TORVATRO.ModulepublicDeclarations.lo_EBSD
+        e.Nbphase = 2
+        e.les_phases = {New TORVATRO.Structure_Phase With {.Nom = "Iron"}, New TORVATRO.Structure_Phase With {.Nom = "Nickel"}}
+        For i = 10 To 19
+            For j = 0 To 19
+                e.Phase(i, j) = 2
+            Next
+        Next
+        Dim sym As New System.Data.DataTable
+        For c = 0 To 8 : sym.Columns.Add("m" & c, GetType(Double)) : Next
+        sym.Rows.Add(1.0, 0.0, 0.0, 0.0, 1.0, 0.0, 0.0, 0.0, 1.0)
+        e.LesMatSyms = {sym, sym}
+        Dim dit As New List(Of String)
+        Dim d As New TORVATRO.Distrib
+        Try
+            d.Show()
+            Dim grille = CType(Membre(d, "DataGridView1"), DataGridView)
+            CType(Membre(d, "CB_Kernel_Density_Estimation"), CheckBox).Checked = True
+            d.faitlhisto(m.titre, False)
+            Assert.Equal(8, grille.ColumnCount)
+            For r = 0 To grille.RowCount - 1
+                Assert.Equal(grille.Rows(r).Cells(0).Value, grille.Rows(r).Cells(3).Value)
+                Assert.IsType(Of Single)(grille.Rows(r).Cells(6).Value)
+                Assert.IsType(Of Single)(grille.Rows(r).Cells(7).Value)
+            Next
+            Assert.Equal({m.titre, "K.D.E.", "K.D.E."}, {grille.Columns(3).HeaderText, grille.Columns(6).HeaderText, grille.Columns(7).HeaderText})
+
+            ' Grains 1-3 of phase 1 at 0, 10 and 20 degrees about ND, grains 4-5 of phase 2 at 0 and 30.
+            CType(Membre(d, "CB_Kernel_Density_Estimation"), CheckBox).Checked = False
+            TORVATRO.ModulepublicDeclarations.nbgrain = 5
+            TORVATRO.ModulepublicDeclarations.GrPhase = {0, 1, 1, 1, 2, 2}
+            TORVATRO.ModulepublicDeclarations.surface = {0, 1, 1, 1, 1, 1}
+            TORVATRO.ModulepublicDeclarations.GrSize = {0, 1, 1, 1, 1, 1}
+            ReDim TORVATRO.ModulepublicDeclarations.GrEul(5)
+            For Each g In {2, 3, 5}
+                TORVATRO.ModulepublicDeclarations.GrEul(g).fi1 = CSng({0, 0, 10, 20, 0, 30}(g) * Math.PI / 180)
+            Next
+            Using t = Repond("", dit)
+                d.faitlhisto("Grains Disor. Uncorrelated", False)
+            End Using
+            Dim phase2 = grille.Rows.Cast(Of DataGridViewRow).Select(Function(r) CDbl(r.Cells(4).Value)).ToList()
+            Assert.True(phase2.Last() > 0, "phase 2's 30-degree pair not binned: " & String.Join(" ", phase2))
+        Finally
+            d.Close()
+            TORVATRO.ModulepublicDeclarations.nbgrain = 0
+            TORVATRO.ModulepublicDeclarations.GrPhase = Nothing
+            TORVATRO.ModulepublicDeclarations.surface = Nothing
+            TORVATRO.ModulepublicDeclarations.GrSize = Nothing
+            TORVATRO.ModulepublicDeclarations.GrEul = Nothing
+        End Try
+    End Sub
+
+    ' Mean, skewness and kurtosis of a histogram of 1, 1 and 2 counts in classes of width 2 from
+    ' -10 and from 10, each computed twice: mean -6.5 or 13.5 (a positive minimum was not added
+    ' back; a negative one was, but skewness and kurtosis then took centres from the minimum),
+    ' skewness -0.4934 and excess kurtosis -1.3719 each time (they were summed on top of the last).
+    <Fact>
+    Public Sub DistribStatisticsOfAShiftedHistogramAreTakenFromItsOrigin()
+        Dim d As New TORVATRO.Distrib
+        Dim champ = Function(nom As String) d.GetType().GetField(nom, Tous)
+        champ("HistAmpl").SetValue(d, 2.0F)
+        champ("HistClas").SetValue(d, 3)
+        champ("HistValNb").SetValue(d, New Single(,) {{1}, {1}, {2}})
+        For Each mini In {-10.0F, 10.0F}
+            champ("HistMin").SetValue(d, mini)
+            For fois = 1 To 2
+                Appelle(d, "calcecartype")
+                Assert.Equal(mini + 3.5, CSng(champ("moyenne").GetValue(d)), 3)
+                Assert.Equal(-0.4934, CSng(champ("skewness").GetValue(d)), 3)
+                Assert.Equal(-1.3719, CSng(champ("kurtosis").GetValue(d)), 3)
+            Next
+        Next
+        d.Dispose()
+    End Sub
+
     <Fact>
     Public Sub InstantGraphDrawsGivenPointsAndSavesThemAsPng()
         Dim png = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".png")

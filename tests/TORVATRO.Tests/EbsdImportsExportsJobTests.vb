@@ -396,4 +396,170 @@ Public Class EbsdImportsExportsJobTests
     End Sub
     ' ---- end of issue 48 block (EBSD_Imports.13.vb) ----
 
+    ' ---- Issue 56, EBSD_Imports.10.vb ----
+    ' A hexagonal .ang of 3 rows (3, 2 and 3 points, 8 data lines): the last line is read too (it was
+    ' left out, CInt(1.5) taking 2 short rows), and a phase colour set before the import is kept.
+    <Fact>
+    Public Sub HexAngWithOddRowsKeepsItsLastLineAndPhaseColour()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim ang = IO.Path.Combine(dir, "hexa.ang")
+            Dim lines As New List(Of String) From {"# TEM_PIXperUM          1.000000", "# WorkingDistance       15.000000", "#",
+                "# Phase 1", "# MaterialName  	Iron", "# Formula     	Fe", "# Symmetry              43",
+                "# LatticeConstants      2.870 2.870 2.870  90.000  90.000  90.000", "#",
+                "# GRID: HexGrid", "# XSTEP: 1.000000", "# YSTEP: 1.000000", "# NCOLS_ODD: 3", "# NCOLS_EVEN: 2", "# NROWS: 3", "#", "# OPERATOR: 	x", "#"}
+            For i = 0 To 7
+                lines.Add("  " & If(i = 7, "2.09440", "0.17453") & " 0.34907 0.52360  " & i & ".00000  0.00000  " & (100 + i) & ".0  0.900  0  1  0.500")
+            Next
+            File.WriteAllLines(ang, lines)
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_ANG_header(ang, dir, "hexa____")
+            import.LEBSD.les_phases = {New TORVATRO.Structure_Phase With {.couleur = Drawing.Color.Lime}}
+            Dim map As TORVATRO.EBSD = import.read_ANG_file_to_EBSD(ang)
+            Assert.Equal(2.0944F, map.Phi1(2, 2), 4)
+            Assert.Equal(Drawing.Color.Lime, map.les_phases(0).couleur)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' ---- end of issue 56 block (EBSD_Imports.10.vb) ----
+
+    ' Job 20: a .MES map with a data row cut short fails to read but lets its file go, so the
+    ' corrected file is read next (the file stayed open and locked, and the next read could not
+    ' open it).
+    <Fact>
+    Public Sub MesMapWithAShortRowLetsItsFileGo()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim mes = IO.Path.Combine(dir, "scan.MES")
+            Dim tete = {"MES", "1", "1", "0.5 0.5", "", ""}
+            Dim ligne = Function(x As Integer, y As Integer) String.Join(" ", 1, 0, 0, 0, 0, 0, x, y, 0, 0, 0)
+            File.WriteAllLines(mes, tete.Concat({ligne(0, 0), "1 0 0"}))
+            Dim import As New TORVATRO.EBSD_Imports
+            Assert.ThrowsAny(Of Exception)(Sub() import.read_MES_header(mes, dir, "scan"))
+            Using verrou = File.Open(mes, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            End Using
+            File.WriteAllLines(mes, tete.Concat({ligne(0, 0), ligne(3, 2)}))
+            import.read_MES_header(mes, dir, "scan")
+            Assert.Equal("4", import.Controls.Find("TBoxNbX", True)(0).Text)
+            Assert.Equal("3", import.Controls.Find("TBoxNbY", True)(0).Text)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' ---- Issue 56, EBSD_Imports.3/4/8/11.vb (and the same faults in EBSD_Imports.9.vb) ----
+    ' A .ctf of iron (Laue group 11) and titanium (Laue group 9, a 40-character name), after a .ctf
+    ' whose YCells line has no value: the failed header frees file number 44, each phase keeps its
+    ' own Laue group from read_CTF_header and from the batch reader (oklis), names keep 30
+    ' characters, and the map keeps the header's phase colours.
+    <Fact>
+    Public Sub CtfPhasesKeepTheirOwnLaueGroupNameAndColour()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Dim dit As New List(Of String)
+        Dim t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+        Try
+            Dim nom = "Titanium alpha hexagonal close packed Ti"
+            Dim tete = {"Channel Text File"}.Concat(("Prj x.cpr|Author x|JobMode Grid|XCells 4|YCells 3|XStep 1|YStep 1|AcqE1 0|AcqE2 0|AcqE3 0|" &
+                "CS0 Mag 1000 Coverage 100 Device 0 KV 20 TiltAngle 70 TiltAxis 0|Phases 2|2.866;2.866;2.866 90;90;90 Iron 11 229|" &
+                "2.95;2.95;4.68 90;90;120 " & nom.Replace(" ", "_") & " 9 194|Phase X Y Bands Error Euler1 Euler2 Euler3 MAD BC BS").Replace(" ", vbTab).Replace("_", " ").Split("|"c)).ToArray()
+            Dim ctf = IO.Path.Combine(dir, "fer.ctf")
+            File.WriteAllLines(ctf, tete.Concat(Enumerable.Range(0, 12).Select(Function(i) String.Join(vbTab, 1 + i Mod 2, i Mod 4, i \ 4, 8, 0, 10, 20, 30, 0.5, 100, 200))))
+            Dim coupe = IO.Path.Combine(dir, "coupe.ctf")
+            File.WriteAllLines(coupe, tete.Take(5).Concat({"YCells"}))
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ctf
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Assert.ThrowsAny(Of Exception)(Sub() Call New TORVATRO.EBSD_Imports().read_CTF_header(coupe, dir, "coupe__"))
+
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "fer__")
+            Dim lot As New TORVATRO.EBSD_Imports
+            lot.oklis(ctf, dir, "fer__")
+            For Each lu In {import.LEBSD, lot.LEBSD}
+                Assert.Equal({11, 9}, lu.les_phases.Select(Function(p) p.Laue_Grp).ToArray())
+                Assert.Equal(nom.Substring(0, 30), lu.les_phases(1).Nom)
+            Next
+            Dim map As TORVATRO.EBSD = import.read_CTF_file_to_EBSD(ctf)
+            Assert.Equal({Drawing.Color.Red, Drawing.Color.Blue}, map.les_phases.Select(Function(p) p.couleur).ToArray())
+            Assert.Equal(nom.Substring(0, 30), map.les_phases(1).Nom)
+            Assert.Empty(dit)
+        Finally
+            t.Stop()
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' The batch reader (oklis) on an EDAX header of iron (Phase 1) and nickel (Phase 2): column i,
+    ' and so phase i of the map, is phase number i+1, whether the header lists the phases from 1 up
+    ' or from the last down.
+    <Fact>
+    Public Sub AngHeaderPhasesGoToTheColumnsOfTheirNumbers()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim fer = {"# Phase 1", "# MaterialName  " & vbTab & "Iron", "# LatticeConstants      2.870 2.870 2.870  90.000  90.000  90.000", "#"}
+            Dim nickel = {"# Phase 2", "# MaterialName  " & vbTab & "Nickel", "# LatticeConstants      3.520 3.520 3.520  90.000  90.000  90.000", "#"}
+            For Each phases In {fer.Concat(nickel), nickel.Concat(fer)}
+                Dim ang = IO.Path.Combine(dir, "deux.ang")
+                File.WriteAllLines(ang, {"# TEM_PIXperUM          1.000000", "#"}.Concat(phases).Concat({"# GRID: SqrGrid", "# XSTEP: 1.000000", "# YSTEP: 1.000000",
+                    "# NCOLS_ODD: 2", "# NCOLS_EVEN: 2", "# NROWS: 1", "#"}).Concat({"  0.1 0.2 0.3  0.00000  0.00000 100.0  0.900  1  0  0.500",
+                    "  0.1 0.2 0.3  1.00000  0.00000 100.0  0.900  2  0  0.500"}))
+                TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
+                TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+                Dim lot As New TORVATRO.EBSD_Imports
+                lot.oklis(ang, dir, "deux__")
+                Assert.Equal({2.87F, 3.52F}, lot.LEBSD.les_phases.Select(Function(p) p.latt_a).ToArray())
+                Assert.Equal({"Iron", "Nickel"}, lot.LEBSD.les_phases.Select(Function(p) p.Nom.Trim()).ToArray())
+            Next
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' A .mes map (MAIN > Open EBSD): the map keeps the phase colour its header gave (it was copied
+    ' from the phase list just emptied).
+    <Fact>
+    Public Sub MesMapKeepsThePhaseColourOfItsHeader()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim mes = IO.Path.Combine(dir, "carte.mes")
+            File.WriteAllLines(mes, {"MES", "x", "x", "1 1", "x", "x"}.Concat(Enumerable.Range(0, 12).Select(Function(i) "1 0 0 0 0 0 " & (i Mod 4) & " " & (i \ 4))))
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = mes
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_MES_header(mes, dir, "carte__")
+            Dim map As TORVATRO.EBSD = import.read_MES_file_to_EBSD(mes)
+            Assert.Equal(4, map.NbpixX)
+            Assert.Equal(Drawing.Color.Red, map.les_phases(0).couleur)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' The .cpr of CprCrcMapIsReadIntoAnEbsdMap without the SpaceGroup key, as older files have it:
+    ' the header is read and the space group comes from the lattice (cubic, 222).
+    <Fact>
+    Public Sub CprWhoseLastPhaseHasNoSpaceGroupIsRead()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim cpr = IO.Path.Combine(dir, "grains.cpr")
+            File.WriteAllLines(cpr, {"[General]", "Version=5.0", "JobMode=RegularGrid", "[Job]", "NoOfPoints=12", "xCells=4", "yCells=3", "GridDistX=1", "GridDistY=1",
+                "Coverage=100", "Magnification=100", "kV=20", "TiltAngle=70", "TiltAxis=0", "[Acquisition Surface]", "Euler1=0", "Euler2=0", "Euler3=0",
+                "[Fields]", "Count=9", "Field1=3", "Field2=4", "Field3=5", "Field4=6", "Field5=7", "Field6=8", "Field7=10", "Field8=11", "Field9=12",
+                "[Phases]", "Count=1", "[Phase1]", "StructureName=Iron bcc", "a=2.866", "b=2.866", "c=2.866", "alpha=90", "beta=90", "gamma=90", "LaueGroup=11"})
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = cpr
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CPR_header(cpr, dir, "grains__")
+            Assert.Equal(222, import.LEBSD.les_phases(0).Spatial_Grp)
+            Assert.Equal("iron bcc", import.LEBSD.les_phases(0).Nom.Trim())
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+    ' ---- end of issue 56 block ----
+
 End Class

@@ -238,4 +238,201 @@ Public Class EbsdJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' The 4 x 3 map of WriteCtf saved and reopened, as the map window holds it.
+    Private Shared Function Grains(dir As String) As TORVATRO.EBSD
+        Dim ctf = WriteCtf(IO.Path.Combine(dir, "grains.ctf"))
+        Dim import As New TORVATRO.EBSD_Imports
+        import.read_CTF_header(ctf, dir, "grains___")
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+        Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+        Run("Public_Functions", "read_space_groupe")
+        Return Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+    End Function
+
+    ' Noise corrections (EBSD_Corrections_noise.4 and .6) at the left edge of the map. The pixel
+    ' left of column 0 is not the last pixel of the row before: an unindexed pixel of the left
+    ' grain is filled from that grain, not from the grain on the right edge, and a pixel of the
+    ' left edge has five neighbours, too few to reach the spike count of 7.
+    <Fact>
+    Public Sub NoiseCorrectionsAtTheLeftEdgeUseOnlyTheNeighboursInTheMap()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim map = Grains(dir)
+            map.Phase(0, 2) = 0
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            Dim champ = Function(f As Object, n As String) GetType(TORVATRO.EBSD_Corrections_noise).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
+            Dim noise As New TORVATRO.EBSD_Corrections_noise
+            Try
+                noise.init_noise()
+                CType(noise.Controls.Find("CB_Zero_Full", True)(0), Windows.Forms.CheckBox).Checked = False
+                CType(noise.Controls.Find("NUD_Zero_Neigh", True)(0), Windows.Forms.NumericUpDown).Value = 3
+                CType(noise.Controls.Find("NUD_Zero_Tolang", True)(0), Windows.Forms.NumericUpDown).Value = 5
+                noise.vazy_zero_solution()
+                Assert.Equal(1.0F, CType(champ(noise, "Phase_NR"), Single())(8))
+                Assert.Equal(CSng(10 * Math.PI / 180), CType(champ(noise, "Phi1_NR"), Single())(8), 3)
+            Finally
+                noise.Close()
+            End Try
+
+            ' The whole map one grain but the left pixel of the middle row (init_noise set mypath
+            ' to the test host's folder).
+            TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+            map = Grains(dir)
+            For y = 0 To 2
+                For x = 0 To 3
+                    map.Phi1(x, y) = map.Phi1(0, 0) : map.Phi0(x, y) = map.Phi0(0, 0) : map.Phi2(x, y) = map.Phi2(0, 0)
+                Next
+            Next
+            map.Phi1(0, 1) = CSng(120 * Math.PI / 180) : map.Phi0(0, 1) = CSng(45 * Math.PI / 180) : map.Phi2(0, 1) = CSng(60 * Math.PI / 180)
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            noise = New TORVATRO.EBSD_Corrections_noise
+            Try
+                noise.init_noise()
+                CType(noise.Controls.Find("CB_spike_Full", True)(0), Windows.Forms.CheckBox).Checked = False
+                CType(noise.Controls.Find("NUD_Spike_Neigh", True)(0), Windows.Forms.NumericUpDown).Value = 6
+                CType(noise.Controls.Find("NUD_Spike_TolAng", True)(0), Windows.Forms.NumericUpDown).Value = 5
+                noise.vazy_spikes()
+                Assert.Equal(CSng(120 * Math.PI / 180), CType(champ(noise, "Phi1_NR"), Single())(4), 3)
+            Finally
+                noise.Close()
+            End Try
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Line intercepts (EBSD_Image_Processing) of the map with a 4 degree boundary in each row
+    ' before the high-angle one, and one unindexed pixel: its two pairs (marked 999) are not
+    ' high-angle boundaries, so the shares are 50 / 50, and a second run gives the same
+    ' grain-size numbers as the first.
+    <Fact>
+    Public Sub InterceptsSkipUnindexedPairsAndGiveTheSameResultTwice()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim map = Grains(dir)
+            For y = 0 To 2
+                map.Phi1(2, y) = CSng(14 * Math.PI / 180) : map.Phi0(2, y) = map.Phi0(0, 0) : map.Phi2(2, y) = map.Phi2(0, 0)
+            Next
+            map.Phase(0, 2) = 0
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            map.intercepts(False)
+            Assert.Equal(50.0F, TORVATRO.ModulepublicDeclarations.bound15, 3)
+            Assert.Equal(50.0F, TORVATRO.ModulepublicDeclarations.bound35, 3)
+            Dim premier = {TORVATRO.ModulepublicDeclarations.G_3X, TORVATRO.ModulepublicDeclarations.G_5X, TORVATRO.ModulepublicDeclarations.G_15X}
+            map.intercepts(False)
+            Assert.Equal(premier, {TORVATRO.ModulepublicDeclarations.G_3X, TORVATRO.ModulepublicDeclarations.G_5X, TORVATRO.ModulepublicDeclarations.G_15X})
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' An old TORVATRO map of 2 x 2 pixels of phase 1, laid out as MAIN's "EBSD", "EBS3" and
+    ' "EBSD_old" types are read: one phase of the given cell with space group 0 (so the group comes
+    ' from the cell), named "Iron", its colour stored as red 200, green 100, blue 50, opacity 255.
+    Private Shared Sub WriteOldMap(path As String, kind As String, cell As Single())
+        Using w As New BinaryWriter(File.Create(path))
+            Dim texte = Sub(t As String, n As Integer) w.Write(Text.Encoding.ASCII.GetBytes(t.PadRight(n)))
+            If kind = "EBSD_old" Then
+                w.Write(2) : w.Write(2) : w.Write(1.0F) : w.Write(1.0F) : w.Write(1)
+                For Each v In cell : w.Write(v) : Next
+            Else
+                w.Write(0.0F) : w.Write(2) : w.Write(2) : w.Write(1.0F) : w.Write(1.0F) : w.Write(1)
+                For k = 1 To 14 : w.Write(0.0F) : Next
+                If kind = "EBS3" Then
+                    For k = 1 To 28 : w.Write(0) : Next
+                    For k = 1 To 13 : texte("", 512) : Next
+                End If
+                texte("Phases", 23)
+                For Each v In cell : w.Write(v) : Next
+                w.Write(0) : texte("Iron", 30)
+                For Each v In {200, 100, 50, 255, 0} : w.Write(v) : Next
+                texte("", 23) : texte("", 23)
+            End If
+            For Each v In {1.0F, 0.1F, 0.2F, 0.3F, 0.5F, 100.0F, 200.0F}.Concat(Enumerable.Repeat(0.0F, If(kind = "EBS3", 9, 0)))
+                For k = 1 To 4 : w.Write(v) : Next
+            Next
+            If kind <> "EBSD_old" Then texte("", 23)
+        End Using
+    End Sub
+
+    ' FileOpen keeps its file numbers per assembly: the test's open file number is handed to the
+    ' program's table (f), or taken out of it again (Nothing).
+    Private Shared Sub CanalDuProgramme(numero As Integer, f As String)
+        Dim vb = GetType(FileSystem).Assembly
+        Dim cache = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim projet = vb.GetType("Microsoft.VisualBasic.CompilerServices.ProjectData").GetMethod("GetProjectData", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        Dim donnees = Function(a As Assembly) projet.GetType().GetMethod("GetAssemblyData", cache).Invoke(projet, {a})
+        Dim table = vb.GetType("Microsoft.VisualBasic.CompilerServices.AssemblyData")
+        Dim canal = If(f Is Nothing, Nothing, table.GetMethod("GetChannelObj", cache).Invoke(donnees(GetType(EbsdJobTests).Assembly), {numero}))
+        table.GetMethod("SetChannelObj", cache).Invoke(donnees(GetType(TORVATRO.EBSD).Assembly), {numero, canal})
+    End Sub
+
+    ' Old TORVATRO maps read under a file number other than 66 give back the map they filled; the
+    ' phase keeps its stored colour, and a cell of space group 0 takes the group of its own system
+    ' (a cubic cell had read past the end of the group table, a hexagonal one took group 195, cubic).
+    <Fact>
+    Public Sub OldTorvatroMapsKeepTheirPhaseColourAndCrystalSystem()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Run("Public_Functions", "read_space_groupe")
+        Try
+            For Each kind In {"EBSD", "EBS3", "EBSD_old"}
+                For Each cas In {({2.866F, 2.866F, 2.866F, 90, 90, 90}, 230, "CUBIC"), ({3.21F, 3.21F, 5.21F, 90, 90, 120}, 194, "HEXAGONAL")}
+                    Dim f = IO.Path.Combine(dir, kind & cas.Item2 & ".torvatro")
+                    WriteOldMap(f, kind, cas.Item1)
+                    Dim map As New TORVATRO.EBSD
+                    TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+                    FileOpen(77, f, OpenMode.Binary, OpenAccess.Read)
+                    Try
+                        CanalDuProgramme(77, f)
+                        Dim lu = If(kind = "EBSD", map.Read_EBSD2(77, False), If(kind = "EBS3", map.Read_EBSD3(77, False), map.Read_EBSD(77)))
+                        Assert.Same(map, lu)
+                    Finally
+                        CanalDuProgramme(77, Nothing)
+                        FileClose(77)
+                    End Try
+                    Assert.Equal(2, map.NbpixX)
+                    Assert.Equal(cas.Item2, map.les_phases(0).Spatial_Grp)
+                    Assert.Equal(cas.Item3, map.LesSyms(0))
+                    If kind <> "EBSD_old" Then
+                        Assert.Equal("Iron", map.les_phases(0).Nom)
+                        Assert.Equal(Drawing.Color.FromArgb(255, 200, 100, 50).ToArgb(), map.les_phases(0).couleur.ToArgb())
+                    End If
+                Next
+            Next
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+    ' Job 28: the IPF map drawn for all phases without band contrast is titled for all phases (the
+    ' title named phase 1 whatever the option).
+    <Fact>
+    Public Sub IpfMapWithoutBandContrastIsTitledForAllPhases()
+        Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim carte = CType(formes.GetType().GetProperty("EBSD_Interface").GetValue(formes), Windows.Forms.Form)
+        Dim bc = CType(carte.Controls.Find("CB_BC_IPF", True)(0), Windows.Forms.CheckBox)
+        Try
+            Dim ctf = WriteCtf(IO.Path.Combine(dir, "grains.ctf"))
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_CTF_header(ctf, dir, "grains___")
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            TORVATRO.ModulepublicDeclarations.FileSansExt = "grains__"
+            Run("TORVATRO_HDF5", "Save_un_dataset_h5", import.read_CTF_file_to_EBSD(ctf), False)
+            Run("Public_Functions", "read_space_groupe")
+            Dim map As TORVATRO.EBSD = Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
+            TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+            bc.Checked = False
+            map.IPF_EBSD(0, 0, 1, 1, False)
+            Assert.Equal("I.P.F. Map Z (all phases)", TORVATRO.ModulepublicDeclarations.map_IPF.titre)
+        Finally
+            bc.Checked = True
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class

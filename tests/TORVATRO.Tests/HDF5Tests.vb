@@ -109,4 +109,34 @@ Public Class HDF5Tests
         End Try
     End Sub
 
+    ' ---- Issue 56, EBSD_Imports.12.vb ----
+    ' A Bruker .h5 whose only scan is "Scan 2" (a 2 x 1 map): the import reads that scan, not the
+    ' absent "Scan 1", and the map keeps "Scan 2" as the path of its patterns.
+    <Fact>
+    Public Sub BrukerFileWithOnlyScan2IsImportedFromScan2()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5")
+        Try
+            Dim fileId As Long = CLng(Run("HDF5Compat", "H5FCreateUTF8", path, 2UL, 0L, 0L))
+            Dim h5g = Type.GetType("HDF.PInvoke.H5G, HDF.PInvoke", True)
+            For Each g In {"/Scan 2", "/Scan 2/EBSD", "/Scan 2/EBSD/Header", "/Scan 2/EBSD/Data"}
+                h5g.GetMethod("close").Invoke(Nothing, {h5g.GetMethod("create").Invoke(Nothing, {fileId, g, 0L, 0L, 0L})})
+            Next
+            Run("TORVATRO_HDF5", "hdf5_write_single_H5T_NATIVE_FLOAT", fileId, "/Scan 2/EBSD/Header/Magnification", 100.0F)
+            Run("TORVATRO_HDF5", "hdf5_write_integer_H5T_NATIVE_INT32", fileId, "/Scan 2/EBSD/Header/NCOLS", 2)
+            Run("TORVATRO_HDF5", "hdf5_write_integer_H5T_NATIVE_INT32", fileId, "/Scan 2/EBSD/Header/NROWS", 1)
+            For Each angle In {"phi1", "PHI", "phi2"}
+                Run("TORVATRO_HDF5", "hdf5_write_single_H5T_NATIVE_FLOAT_1Darray", fileId, "/Scan 2/EBSD/Data/" & angle, New Single() {10, 30})
+            Next
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            Dim map As TORVATRO.EBSD = New TORVATRO.EBSD_Imports().Read_HDF5_to_EBSD(path, IO.Path.GetTempPath(), "scan2___")
+            Assert.Equal(2, map.NbpixX)
+            Assert.Equal(CSng(30 * Math.PI / 180), map.Phi1(1, 0), 4)
+            Assert.Equal("Scan 2", map.Project_File)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+    ' ---- end of issue 56 block (EBSD_Imports.12.vb) ----
+
 End Class
