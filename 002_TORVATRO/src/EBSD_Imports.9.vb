@@ -41,7 +41,7 @@ Partial Public Class EBSD_Imports
         If hexaflag Then
             ' In a hexagonal grid the short rows hold one point fewer, so the file holds X*Y minus
             ' one point per short row. For example, X=5 and Y=4 give 20-2=18 rows (5+4+5+4).
-            Me.nbpix = CInt(TBoxNbX.Text) * CInt(TBoxNbY.Text) - CInt(CInt(TBoxNbY.Text) / 2)
+            Me.nbpix = CInt(TBoxNbX.Text) * CInt(TBoxNbY.Text) - (CInt(TBoxNbY.Text) \ 2)
         End If
 
         debut_PGB("Importing Data", 0, 0)
@@ -244,6 +244,7 @@ Partial Public Class EBSD_Imports
 
             ' The phase grid holds one column per phase. Rows 0-5 hold lattice lengths and angles,
             ' row 6 the space group, and row 7 an optional name.
+            Dim anciennes_phases As Structure_Phase() = .les_phases
             ReDim .les_phases(NbPhase - 1)
             For k As Integer = 0 To NbPhase - 1
                 .les_phases(k) = New Structure_Phase
@@ -270,7 +271,7 @@ Partial Public Class EBSD_Imports
                 End If
                 .les_phases(k).Nom = phasename
                 Try
-                    .les_phases(k).couleur = LEBSD.les_phases(k).couleur
+                    .les_phases(k).couleur = anciennes_phases(k).couleur
                 Catch ex As Exception
                 End Try
 
@@ -354,7 +355,7 @@ Partial Public Class EBSD_Imports
         tablePixels.Columns.Add("BS")
 
         If hexaflag Then
-            Me.nbpix = CInt(TBoxNbX.Text) * CInt(TBoxNbY.Text) - CInt(CInt(TBoxNbY.Text) / 2)
+            Me.nbpix = CInt(TBoxNbX.Text) * CInt(TBoxNbY.Text) - (CInt(TBoxNbY.Text) \ 2)
         End If
 
         debut_PGB("Importing Data", 0, 0)
@@ -486,6 +487,7 @@ Partial Public Class EBSD_Imports
             .WorkingDistance = le_WorkingDistance
             .InsertionDistance = le_InsertionDistance
 
+            Dim anciennes_phases As Structure_Phase() = .les_phases
             ReDim .les_phases(NbPhase - 1)
             For k As Integer = 0 To NbPhase - 1
                 .les_phases(k) = New Structure_Phase
@@ -509,7 +511,7 @@ Partial Public Class EBSD_Imports
                 End If
                 .les_phases(k).Nom = phasename
                 Try
-                    .les_phases(k).couleur = LEBSD.les_phases(k).couleur
+                    .les_phases(k).couleur = anciennes_phases(k).couleur
                 Catch ex As Exception
                 End Try
             Next
