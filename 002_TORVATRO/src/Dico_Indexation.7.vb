@@ -250,8 +250,8 @@ Partial Public Class Dico_Indexation
             If (la_phase_courante.Spatial_Grp = 0) Or (la_phase_courante.Spatial_Grp >= 231) Then
                 Dim num_spg As Integer = space_group_from_crystal_sym(detectsym(la_phase_courante.latt_a, la_phase_courante.Latt_b, la_phase_courante.latt_c, la_phase_courante.latt_al, la_phase_courante.latt_be, la_phase_courante.latt_ga))
 
-                sg = (les_spaces_groupes(num_spg))
-                la_phase_courante.Spatial_Grp = sg.Numero - 1
+                sg = (les_spaces_groupes(Math.Max(num_spg - 1, 0)))
+                la_phase_courante.Spatial_Grp = num_spg
             Else
                 sg = (les_spaces_groupes(la_phase_courante.Spatial_Grp - 1))
             End If

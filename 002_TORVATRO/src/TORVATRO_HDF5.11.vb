@@ -121,8 +121,8 @@ Partial Module TORVATRO_HDF5
         If struct_TORVATRO_Phase.Spatial_Grp = 0 Or struct_TORVATRO_Phase.Spatial_Grp >= 231 Then
             Dim index_spatialgroup As Integer
             index_spatialgroup = space_group_from_crystal_sym(detectsym(struct_TORVATRO_Phase.latt_a, struct_TORVATRO_Phase.Latt_b, struct_TORVATRO_Phase.latt_c, struct_TORVATRO_Phase.latt_al, struct_TORVATRO_Phase.latt_be, struct_TORVATRO_Phase.latt_ga))
-            Space_Grp = les_spaces_groupes(index_spatialgroup)
-            struct_TORVATRO_Phase.Spatial_Grp = Space_Grp.Numero - 1
+            Space_Grp = les_spaces_groupes(Math.Max(index_spatialgroup - 1, 0))
+            struct_TORVATRO_Phase.Spatial_Grp = index_spatialgroup
         Else
             Space_Grp = les_spaces_groupes(struct_TORVATRO_Phase.Spatial_Grp - 1)
         End If

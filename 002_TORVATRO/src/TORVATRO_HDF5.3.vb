@@ -569,11 +569,11 @@ Partial Module TORVATRO_HDF5
                 If dataset_ebsd.les_phases(iph).Spatial_Grp <= 0 Or dataset_ebsd.les_phases(iph).Spatial_Grp >= 231 Then
 
                     ' The crystal symmetry detected from the lattice lengths and angles is mapped
-                    ' to an index into les_spaces_groupes.
+                    ' to a space-group number, found at that number - 1 in les_spaces_groupes.
                     Dim isym As Integer = space_group_from_crystal_sym(detectsym(dataset_ebsd.les_phases(iph).latt_a, dataset_ebsd.les_phases(iph).Latt_b, dataset_ebsd.les_phases(iph).latt_c, dataset_ebsd.les_phases(iph).latt_al, dataset_ebsd.les_phases(iph).latt_be, dataset_ebsd.les_phases(iph).latt_ga))
 
-                    isp = ModulepublicDeclarations.les_spaces_groupes(isym)
-                    dataset_ebsd.les_phases(iph).Spatial_Grp = isp.Numero - 1
+                    isp = ModulepublicDeclarations.les_spaces_groupes(Math.Max(isym - 1, 0))
+                    dataset_ebsd.les_phases(iph).Spatial_Grp = isym
                 Else
                     ' rechercher le groupe si ce n'est pas déjà fait
                     isp = ModulepublicDeclarations.les_spaces_groupes(dataset_ebsd.les_phases(iph).Spatial_Grp - 1)
