@@ -261,9 +261,9 @@ Partial Public Class EBSD_Imports
                 End If
 
                 ' Names are padded with spaces to 30 characters. Names longer than 30 are cut to
-                ' 29 characters.
+                ' 30 characters.
                 If phasename.Length > 30 Then
-                    phasename = phasename.Substring(0, 29)
+                    phasename = phasename.Substring(0, 30)
                 Else
                     For t As Integer = phasename.Length To 29
                         phasename = phasename & " "
@@ -503,7 +503,7 @@ Partial Public Class EBSD_Imports
                     phasename = DGW_Phases.Rows(7).Cells(k).Value.ToString
                 End If
                 If phasename.Length > 30 Then
-                    phasename = phasename.Substring(0, 29)
+                    phasename = phasename.Substring(0, 30)
                 Else
                     For t As Integer = phasename.Length To 29
                         phasename = phasename & " "

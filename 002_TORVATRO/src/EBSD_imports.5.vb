@@ -625,10 +625,10 @@ L100:
 
 
                 ' Names are fixed to 30 characters: "Iron" is padded with 26 spaces, while a name
-                ' longer than 30 keeps only its first 29.
+                ' longer than 30 keeps only its first 30.
                 Dim XderTitre As String = DGW_Phases.Rows(7).Cells(i).Value.ToString
                 If XderTitre.Length > 30 Then
-                    XderTitre = XderTitre.Substring(0, 29)
+                    XderTitre = XderTitre.Substring(0, 30)
                 Else
                     For i1 = XderTitre.Length To 29
                         XderTitre = XderTitre & " "
