@@ -179,4 +179,10 @@ Public Class LAYER
     Public commentaire As String
     Public legraphic As Graphics
 
+    ' Releases the layer's Graphics and image, before the layer is replaced.
+    Public Sub libere()
+        If legraphic IsNot Nothing Then legraphic.Dispose()
+        If limage IsNot Nothing Then limage.Dispose()
+    End Sub
+
 End Class

@@ -349,10 +349,7 @@ Partial Public Class EBSD_Interface
         ' The old layer object is removed from listlayer before the variable is replaced. After
         ' the reassignment it could no longer be found by reference.
         listlayer.Remove(layer_TALLAZA_COLOR)
-        If layer_TALLAZA_COLOR IsNot Nothing Then
-            If layer_TALLAZA_COLOR.legraphic IsNot Nothing Then layer_TALLAZA_COLOR.legraphic.Dispose()
-            If layer_TALLAZA_COLOR.limage IsNot Nothing Then layer_TALLAZA_COLOR.limage.Dispose()
-        End If
+        layer_TALLAZA_COLOR?.libere()
         layer_TALLAZA_COLOR = New LAYER
         layer_TALLAZA_COLOR.nommap = "Bound Colored"
         ' Removing the name before adding it keeps a single "Bound Colored" entry however often

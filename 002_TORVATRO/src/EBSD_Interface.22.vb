@@ -30,10 +30,7 @@ Partial Public Class EBSD_Interface
         ' The old layer object is dropped before being replaced. Removing and re-adding the name
         ' keeps a single "Bound Special" entry, so running this again does not add a duplicate.
         listlayer.Remove(layer_TALLAZA_PARTI)
-        If layer_TALLAZA_PARTI IsNot Nothing Then
-            If layer_TALLAZA_PARTI.legraphic IsNot Nothing Then layer_TALLAZA_PARTI.legraphic.Dispose()
-            If layer_TALLAZA_PARTI.limage IsNot Nothing Then layer_TALLAZA_PARTI.limage.Dispose()
-        End If
+        layer_TALLAZA_PARTI?.libere()
         layer_TALLAZA_PARTI = New LAYER
         layer_TALLAZA_PARTI.nommap = "Bound Special"
         list_layer_TALLAZA.Remove("Bound Special")
@@ -90,10 +87,7 @@ Partial Public Class EBSD_Interface
             If PictureBox1.BackgroundImage.Width > 4000 Then layer_scale = 1
 
             listlayer.Remove(layer_TALLAZA_SPLIT)
-            If layer_TALLAZA_SPLIT IsNot Nothing Then
-                If layer_TALLAZA_SPLIT.legraphic IsNot Nothing Then layer_TALLAZA_SPLIT.legraphic.Dispose()
-                If layer_TALLAZA_SPLIT.limage IsNot Nothing Then layer_TALLAZA_SPLIT.limage.Dispose()
-            End If
+            layer_TALLAZA_SPLIT?.libere()
             layer_TALLAZA_SPLIT = New LAYER
             layer_TALLAZA_SPLIT.nommap = "Bound Consistent/Inconsistent"
             list_layer_TALLAZA.Remove("Bound Consistent/Inconsistent")
@@ -335,10 +329,7 @@ Partial Public Class EBSD_Interface
         If PictureBox1.BackgroundImage.Width > 4000 Then layer_scale = 1
 
         listlayer.Remove(layer_TALLAZA_CUSTOM)
-        If layer_TALLAZA_CUSTOM IsNot Nothing Then
-            If layer_TALLAZA_CUSTOM.legraphic IsNot Nothing Then layer_TALLAZA_CUSTOM.legraphic.Dispose()
-            If layer_TALLAZA_CUSTOM.limage IsNot Nothing Then layer_TALLAZA_CUSTOM.limage.Dispose()
-        End If
+        layer_TALLAZA_CUSTOM?.libere()
         layer_TALLAZA_CUSTOM = New LAYER
         layer_TALLAZA_CUSTOM.nommap = "Bound Custom"
         list_layer_TALLAZA.Remove("Bound Custom")
@@ -369,10 +360,7 @@ Partial Public Class EBSD_Interface
         If PictureBox1.BackgroundImage.Width > 4000 Then layer_scale = 1
 
         listlayer.Remove(layer_TALLAZA_PHASE)
-        If layer_TALLAZA_PHASE IsNot Nothing Then
-            If layer_TALLAZA_PHASE.legraphic IsNot Nothing Then layer_TALLAZA_PHASE.legraphic.Dispose()
-            If layer_TALLAZA_PHASE.limage IsNot Nothing Then layer_TALLAZA_PHASE.limage.Dispose()
-        End If
+        layer_TALLAZA_PHASE?.libere()
         layer_TALLAZA_PHASE = New LAYER
         layer_TALLAZA_PHASE.nommap = "Bound Phases"
         list_layer_TALLAZA.Remove("Bound Phases")

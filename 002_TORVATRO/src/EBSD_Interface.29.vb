@@ -248,10 +248,7 @@ Partial Public Class EBSD_Interface
             ' Removes the previous layer before a new one replaces it, so listlayer does not keep
             ' the old one.
             listlayer.Remove(layer_desoaxis)
-            If Not layer_desoaxis Is Nothing Then
-                If Not layer_desoaxis.legraphic Is Nothing Then layer_desoaxis.legraphic.Dispose()
-                If Not layer_desoaxis.limage Is Nothing Then layer_desoaxis.limage.Dispose()
-            End If
+            layer_desoaxis?.libere()
             layer_desoaxis = New LAYER
             layer_desoaxis.nommap = "Disor. Axes"
             layer_desoaxis.limage = New System.Drawing.Bitmap(PictureBox1.BackgroundImage.Width * (layer_scale), PictureBox1.BackgroundImage.Height * (layer_scale), System.Drawing.Imaging.PixelFormat.Format32bppArgb)

@@ -932,19 +932,13 @@ Partial Public Class EBSD_Interface
                     End If
 
                     'legend: fin
-                    PictureBox1.Width = Panel43.Width
-                    PictureBox1.Height = Panel43.Height
-                    PictureBox1.Location = New Point(0, 0)
-                    nbzoomcount = 0
-                    redraw(lamap)
 
-                Else
-                    PictureBox1.Width = Panel43.Width
-                    PictureBox1.Height = Panel43.Height
-                    PictureBox1.Location = New Point(0, 0)
-                    nbzoomcount = 0
-                    redraw(lamap)
                 End If
+                PictureBox1.Width = Panel43.Width
+                PictureBox1.Height = Panel43.Height
+                PictureBox1.Location = New Point(0, 0)
+                nbzoomcount = 0
+                redraw(lamap)
 
                 g.Dispose()
                 immapcliche.Dispose()
