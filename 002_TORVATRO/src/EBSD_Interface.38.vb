@@ -20,6 +20,7 @@ Partial Public Class EBSD_Interface
         Dim tick As Font = New Font(BASEfont, FontSize_colorbar, FontStyle.Bold)
         Dim tickbrush As SolidBrush = New SolidBrush(couleurtext)
         Dim tickpen As Pen = New Pen(couleurtext, pen_with)
+        Try
         Dim length_tick As Integer = Tick_length
         Dim angle As Single
         ' With angle 270 the gradient runs upward, so the first blend colour sits at the bottom of
@@ -90,7 +91,7 @@ Partial Public Class EBSD_Interface
                         If boucle = 1 Then
                             couleur = Color.OrangeRed
                         End If
-                        gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                        remplir_rect(gimage, couleur, Laposition)
 
                         Dim lataillelegende As SizeF = gimage.MeasureString(textlegende, tick)
                         If boucle = 0 Then
@@ -121,7 +122,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = Color.DodgerBlue
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
 
 
                             gimage.DrawString("Consistent " & Math.Round(lamap.frac_coherent / (lamap.frac_coherent + lamap.frac_incoherent) * 100, 1).ToString & "% | of total boundaries " & Math.Round(lamap.frac_coherent * 100, 1).ToString & "%", tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -132,7 +133,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = Color.OrangeRed
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
 
                             gimage.DrawString("Inconsistent " & Math.Round(lamap.frac_incoherent / (lamap.frac_coherent + lamap.frac_incoherent) * 100, 1).ToString & "% | of total boundaries " & Math.Round(lamap.frac_incoherent * 100, 1).ToString & "%", tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
                             actual_pos += Laposition.Width + textpos + lataillelegende.Width
@@ -155,7 +156,7 @@ Partial Public Class EBSD_Interface
                         Laposition.Width = 2 * lacolorbar.Width * 1.61
                         Laposition.Height = 2 * lacolorbar.Width
                         Dim couleur As Color = labels_clusters_couleurs(boucle)
-                        gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                        remplir_rect(gimage, couleur, Laposition)
 
                         Dim lataillelegende As SizeF = gimage.MeasureString(textlegende, tick)
 
@@ -201,7 +202,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = labels_clusters_couleurs(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
 
                             If Not EBSD_PCA.prop_surf Is Nothing Then
                                 gimage.DrawString("Cl. " & (boucle + 1).ToString & " | Nb: " & Math.Round(EBSD_PCA.clusters.Proportions(boucle) * 100, 2).ToString & "% | Surf: " & Math.Round(EBSD_PCA.prop_surf(boucle) * 100, 2).ToString & "%", tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -216,7 +217,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = labels_clusters_couleurs(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
 
                             If Not EBSD_PCA.prop_surf Is Nothing Then
                                 gimage.DrawString("Cl. " & (boucle + 1).ToString & " | Nb: " & Math.Round(EBSD_PCA.clusters.Proportions(boucle) * 100, 2).ToString & "% | Surf: " & Math.Round(EBSD_PCA.prop_surf(boucle) * 100, 2).ToString & "%", tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -244,7 +245,7 @@ Partial Public Class EBSD_Interface
                         Laposition.Width = 2 * lacolorbar.Width * 1.61
                         Laposition.Height = 2 * lacolorbar.Width
                         Dim couleur As Color = labels_clusters_couleurs(boucle)
-                        gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                        remplir_rect(gimage, couleur, Laposition)
 
                         Dim lataillelegende As SizeF = gimage.MeasureString(textlegende, tick)
 
@@ -320,7 +321,7 @@ Partial Public Class EBSD_Interface
                                 Laposition.Width = 2 * lacolorbar.Height * 1.61
                                 Laposition.Height = 2 * lacolorbar.Height
                                 Dim couleur As Color = Ncolor(cont_col, cont_row)
-                                gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                                remplir_rect(gimage, couleur, Laposition)
 
                                 If Not prop_surf Is Nothing Then
                                     gimage.DrawString("Cl. " & compteur.ToString & " | Nb: " & Math.Round(Nboder(cont_col, cont_row) * 100, 2).ToString & "% | Surf: " & Math.Round(Nprop_surf(cont_col, cont_row) * 100, 2).ToString & "%", tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -373,7 +374,7 @@ Partial Public Class EBSD_Interface
                         Laposition.Width = 2 * lacolorbar.Width * 1.61
                         Laposition.Height = 2 * lacolorbar.Width
                         Dim couleur As Color = lo_EBSD.les_phases(boucle).couleur
-                        gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                        remplir_rect(gimage, couleur, Laposition)
 
                         Dim lataillelegende As SizeF = gimage.MeasureString("9. " & longueurmaxi, tick)
 
@@ -443,7 +444,7 @@ Partial Public Class EBSD_Interface
                                 Laposition.Width = 2 * lacolorbar.Height * 1.61
                                 Laposition.Height = 2 * lacolorbar.Height
                                 Dim couleur As Color = Ncolor(cont_col, cont_row)
-                                gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                                remplir_rect(gimage, couleur, Laposition)
 
                                 gimage.DrawString(compteur.ToString & ". " & Nboder(cont_col, cont_row) & " | " & Nprop(cont_col, cont_row).ToString & "%", tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
                             End If
@@ -464,7 +465,7 @@ Partial Public Class EBSD_Interface
                     For boucle = 0 To ListFiles.Length - 1
 
                         ' Each entry of ListFiles is a file path loaded as a key image.
-                        Dim img As Image = Image.FromFile(ListFiles(boucle))
+                        Using img As Image = Image.FromFile(ListFiles(boucle))
                         gimage.InterpolationMode = InterpolationMode.HighQualityBicubic
                         ' The scale drops in 1 % steps until the image is no wider than 10 × the
                         ' bar width; images are never enlarged. Example: a 400 px image beside a
@@ -485,6 +486,7 @@ Partial Public Class EBSD_Interface
                         gimage.DrawImage(img, Laposition, New Rectangle(0, 0, img.Width, img.Height), GraphicsUnit.Pixel)
 
                         Lapos = Lapos + Laposition.Height + delta
+                        End Using
 
 
 
@@ -495,7 +497,7 @@ Partial Public Class EBSD_Interface
                     Dim Ypos As Integer = 0
                     For boucle = 0 To ListFiles.Length - 1
 
-                        Dim img As Image = Image.FromFile(ListFiles(boucle))
+                        Using img As Image = Image.FromFile(ListFiles(boucle))
                         gimage.InterpolationMode = InterpolationMode.HighQualityBicubic
                         Dim coefmul As Single = 1
                         Dim newheigth As Integer = img.Height
@@ -518,6 +520,7 @@ Partial Public Class EBSD_Interface
                         Laposition.Height = img.Height * coefmul
                         gimage.DrawImage(img, Laposition, New Rectangle(0, 0, img.Width, img.Height), GraphicsUnit.Pixel)
                         Lapos += Laposition.Width + delta
+                        End Using
 
                     Next
                 End If
@@ -540,7 +543,7 @@ Partial Public Class EBSD_Interface
                         Laposition.Width = 2 * lacolorbar.Width * 1.61
                         Laposition.Height = 2 * lacolorbar.Width
                         Dim couleur As Color = lacouleurbound(boucle)
-                        gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                        remplir_rect(gimage, couleur, Laposition)
 
                         ' The outline is drawn after the fill so the border stays on top.
                         gimage.DrawRectangle(tickpen, Laposition)
@@ -566,7 +569,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = lacouleurbound(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
 
                             gimage.DrawRectangle(tickpen, Laposition)
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -578,7 +581,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = lacouleurbound(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
 
                             gimage.DrawRectangle(tickpen, Laposition)
 
@@ -609,7 +612,7 @@ Partial Public Class EBSD_Interface
                         Laposition.Width = 2 * lacolorbar.Width * 1.61
                         Laposition.Height = 2 * lacolorbar.Width
                         Dim couleur As Color = OR_color(boucle)
-                        gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                        remplir_rect(gimage, couleur, Laposition)
                         gimage.DrawRectangle(tickpen, Laposition)
 
                         Dim lataillelegende As SizeF = gimage.MeasureString(OR_name_max & " | 100.00%", tick)
@@ -631,7 +634,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = OR_color(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
                             gimage.DrawRectangle(tickpen, Laposition)
 
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -643,7 +646,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = OR_color(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
                             gimage.DrawRectangle(tickpen, Laposition)
 
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -672,7 +675,7 @@ Partial Public Class EBSD_Interface
                         Laposition.Width = 2 * lacolorbar.Width * 1.61
                         Laposition.Height = 2 * lacolorbar.Width
                         Dim couleur As Color = COMPO_color(boucle)
-                        gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                        remplir_rect(gimage, couleur, Laposition)
                         gimage.DrawRectangle(tickpen, Laposition)
 
                         Dim lataillelegende As SizeF = gimage.MeasureString(COMPO_name_max & " | 100.00%", tick)
@@ -694,7 +697,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = COMPO_color(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
                             gimage.DrawRectangle(tickpen, Laposition)
 
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -706,7 +709,7 @@ Partial Public Class EBSD_Interface
                             Laposition.Width = 2 * lacolorbar.Height * 1.61
                             Laposition.Height = 2 * lacolorbar.Height
                             Dim couleur As Color = COMPO_color(boucle)
-                            gimage.FillRectangle(New SolidBrush(couleur), Laposition)
+                            remplir_rect(gimage, couleur, Laposition)
                             gimage.DrawRectangle(tickpen, Laposition)
 
                             gimage.DrawString(textlegende, tick, tickbrush, New Point(Laposition.X + Laposition.Width + textpos, Laposition.Y))
@@ -1051,6 +1054,8 @@ Partial Public Class EBSD_Interface
                     End Try
                 End If
 
+                If lagbrush IsNot Nothing Then lagbrush.Dispose()
+
             ' Symmetric bar for signed data: the smallest magnitude sits at the centre, maxneeded
             ' at both ends, with negatives mirrored.
             Case "logposneg"
@@ -1369,6 +1374,8 @@ Partial Public Class EBSD_Interface
                     End Try
                 End If
 
+                If lagbrushposneg IsNot Nothing Then lagbrushposneg.Dispose()
+
             ' Linear bar with a tick every pas and separate end labels for leMin and leMax.
             Case Else
                 If Not (lamap.colorbartype <> "" And lamap.leMax <> lamap.leMin) Then
@@ -1535,14 +1542,14 @@ Partial Public Class EBSD_Interface
                             'on le positionne verticalement
                             For boucle = 0 To Ntick - 1
                                 Dim shiftrect As RectangleF = New Rectangle(Laposition.X, Laposition.Y + boucle * Laposition.Height / Ntick, Laposition.Width, Laposition.Height / Ntick)
-                                gimage.FillRectangle(New SolidBrush(myBlend0.Colors(Ntick - boucle - 1)), shiftrect)
+                                remplir_rect(gimage, myBlend0.Colors(Ntick - boucle - 1), shiftrect)
 
                             Next
                         Else
                             'on le positionne horizontalement
                             For boucle = 0 To Ntick - 1
                                 Dim shiftrect As RectangleF = New Rectangle(Laposition.X + boucle * Laposition.Width / Ntick, Laposition.Y, Laposition.Width / Ntick, Laposition.Height)
-                                gimage.FillRectangle(New SolidBrush(myBlend0.Colors(boucle)), shiftrect)
+                                remplir_rect(gimage, myBlend0.Colors(boucle), shiftrect)
 
                             Next
                         End If
@@ -1575,6 +1582,7 @@ Partial Public Class EBSD_Interface
                                     gimage.FillRectangle(myBrush, Laposition2)
                                 End Using
 
+                                lagbrush.Dispose()
                                 lagbrush = New LinearGradientBrush(Laposition2, Color.White, Color.Black, angle)
                                 lagbrush.InterpolationColors = myBlend0phase
                             Next
@@ -1652,8 +1660,10 @@ Partial Public Class EBSD_Interface
                                     barrehisto.Y = barrehisto.Y
                                     ' Each bin becomes a bar filled with its mapped colour and
                                     ' outlined in DimGray.
-                                    gimage.FillRectangles(New SolidBrush(couleur), {barrehisto})
-                                    gimage.DrawRectangles(New Pen(Color.DimGray, 1), {barrehisto})
+                                    remplir_rect(gimage, couleur, barrehisto)
+                                    Using contour As New Pen(Color.DimGray, 1)
+                                        gimage.DrawRectangles(contour, {barrehisto})
+                                    End Using
                                 End If
                             Next
                             If Not histotype Then
@@ -1691,8 +1701,10 @@ Partial Public Class EBSD_Interface
                                 If histotype Then
                                     barrehistolargeur.X = barrehistolargeur.X - barrehistolargeur.Width
                                     barrehistolargeur.Y = barrehistolargeur.Y - dec / 2
-                                    gimage.FillRectangles(New SolidBrush(couleur), {barrehistolargeur})
-                                    gimage.DrawRectangles(New Pen(Color.DimGray, 1), {barrehistolargeur})
+                                    remplir_rect(gimage, couleur, barrehistolargeur)
+                                    Using contour As New Pen(Color.DimGray, 1)
+                                        gimage.DrawRectangles(contour, {barrehistolargeur})
+                                    End Using
                                 End If
                             Next
                             If Not histotype Then
@@ -1705,6 +1717,8 @@ Partial Public Class EBSD_Interface
 
                     End Try
                 End If
+
+                If lagbrush IsNot Nothing Then lagbrush.Dispose()
 
                 ' End labels: min goes at the bottom or left end, and max plus the unit at the top
                 ' or right end. In scientific mode both use the format found above.
@@ -1825,7 +1839,18 @@ Partial Public Class EBSD_Interface
                 End If
         End Select
 
+        Finally
+            tickpen.Dispose()
+            tickbrush.Dispose()
+            tick.Dispose()
+        End Try
         Return
+    End Sub
+
+    Private Sub remplir_rect(ByVal g As Graphics, ByVal couleur As Color, ByVal rect As RectangleF)
+        Using pinceau As New SolidBrush(couleur)
+            g.FillRectangle(pinceau, rect)
+        End Using
     End Sub
 
 
