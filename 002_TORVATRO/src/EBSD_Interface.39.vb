@@ -122,6 +122,7 @@ Partial Public Class EBSD_Interface
             Dim fontsize_g = CInt(GrSize(igrain) * invstep_X / scale * 12 / 16 / 5)
             If fontsize_g < 8 Then fontsize_g = 8
             If fontsize_g > 24 Then fontsize_g = 24
+            font_grain.Dispose()
             font_grain = New Drawing.Font("Arial", fontsize_g, FontStyle.Bold)
 
             Dim ecart_text = 4 * scale
@@ -139,7 +140,7 @@ Partial Public Class EBSD_Interface
 
             Dim textsize = g.MeasureString(igrain.ToString, font_grain)
             Dim pos_x_text = (x_grain_barycentre * invstep_X + ecart_text) / scale
-            Dim pos_y_text = (y_grain_barycentre * invstep_X) / scale
+            Dim pos_y_text = (y_grain_barycentre * invstep_Y) / scale
 
             ' Labels that would run past the right or bottom edge flip to the left of or above
             ' the centre.
@@ -147,14 +148,14 @@ Partial Public Class EBSD_Interface
                 pos_x_text = (x_grain_barycentre * invstep_X - ecart_text) / scale - textsize.Width
             End If
             If (pos_y_text + textsize.Height > PictureBox1.BackgroundImage.Height) Then
-                pos_y_text = (y_grain_barycentre * invstep_X - ecart_text) / scale - textsize.Height
+                pos_y_text = (y_grain_barycentre * invstep_Y - ecart_text) / scale - textsize.Height
             End If
 
             ' Converts the label's box from background pixels to map pixel indices and clamps
             ' it to the map. It sums luma (0.3 R + 0.59 G + 0.11 B) of the map colours under
             ' the text.
             For i = Math.Max(pos_x_text / PictureBox1.BackgroundImage.Width * lo_EBSD.NbpixX, 0) To Math.Min((pos_x_text + textsize.Width) / PictureBox1.BackgroundImage.Width * lo_EBSD.NbpixX, lo_EBSD.NbpixX - 1)
-                For j = Math.Max(pos_y_text / PictureBox1.BackgroundImage.Width * lo_EBSD.NbpixX, 0) To Math.Min((pos_y_text + textsize.Height) / PictureBox1.BackgroundImage.Width * lo_EBSD.NbpixX, lo_EBSD.NbpixY - 1)
+                For j = Math.Max(pos_y_text / PictureBox1.BackgroundImage.Height * lo_EBSD.NbpixY, 0) To Math.Min((pos_y_text + textsize.Height) / PictureBox1.BackgroundImage.Height * lo_EBSD.NbpixY, lo_EBSD.NbpixY - 1)
                     countpix = countpix + 1
                     lacouleurdugrain = currentmap.lescouleurdelamap(i, j)
                     localbrightness = localbrightness + (0.3 * lacouleurdugrain.R + 0.59 * lacouleurdugrain.G + 0.11 * lacouleurdugrain.B)
@@ -170,6 +171,8 @@ Partial Public Class EBSD_Interface
                 breversecolor = Color.GhostWhite
             End If
 
+            maPenRGColor.Dispose()
+            mabrushSRGColor.Dispose()
             maPenRGColor = New Pen(breversecolor, 2)
             mabrushSRGColor = New SolidBrush(breversecolor)
 
@@ -180,13 +183,14 @@ Partial Public Class EBSD_Interface
             fontsize_g = CInt(fontsize_g * invstep_X / scale)
             If fontsize_g < 32 Then fontsize_g = 32
             If fontsize_g > 48 Then fontsize_g = 48
+            font_grain.Dispose()
             font_grain = New Drawing.Font("Arial", fontsize_g, FontStyle.Bold)
 
             ' This overwrites the pos_X and pos_Y arguments with half a map step in layer
             ' pixels. The cross and label then sit on pixel centres, whatever offset the
             ' caller passed.
             pos_X = lo_EBSD.stepX / 2 * invstep_X
-            pos_Y = lo_EBSD.stepY / 2 * invstep_X
+            pos_Y = lo_EBSD.stepY / 2 * invstep_Y
             g.DrawLine(maPenRGColor, (x_grain_barycentre * invstep_X - ecart) + pos_X, (y_grain_barycentre * invstep_Y) + pos_Y, (x_grain_barycentre * invstep_X + ecart) + pos_X, (y_grain_barycentre * invstep_Y) + pos_Y)
             g.DrawLine(maPenRGColor, (x_grain_barycentre * invstep_X) + pos_X, (y_grain_barycentre * invstep_Y - ecart) + pos_Y, (x_grain_barycentre * invstep_X) + pos_X, (y_grain_barycentre * invstep_Y + ecart) + pos_Y)
             ' Multiplying by scale takes the label position back from background pixels to
@@ -194,6 +198,10 @@ Partial Public Class EBSD_Interface
             g.DrawString(igrain.ToString, font_grain, mabrushSRGColor, pos_x_text * scale + pos_X, pos_y_text * scale + pos_Y)
 
         Next
+        font_grain.Dispose()
+        maPenRGColor.Dispose()
+        maPenBlColor.Dispose()
+        mabrushSRGColor.Dispose()
         g.Flush()
         ' This disposes the Graphics passed in, so a caller's Graphics is unusable after this
         ' call. The legraphic of a layer built by create_layer_grainID is already disposed
@@ -210,6 +218,7 @@ Partial Public Class EBSD_Interface
         ' the ellipses.
         gr = PictureBox1.CreateGraphics
         drawellipse(gr, 0, 0)
+        gr.Dispose()
 
     End Sub
 
@@ -301,7 +310,7 @@ Partial Public Class EBSD_Interface
                             yp1 = x1 * sina + y1 * cosa + YG(igrain) - yo1
 
                             xp1 = xp1 * invstep_X
-                            yp1 = yp1 * invstep_X
+                            yp1 = yp1 * invstep_Y
                             ' Points are converted to integer pixels here.
                             If i > 0 Then g.DrawLine(maPenSDodgerBlue, New System.Drawing.Point(xp1 + pos_X, yp1 + pos_Y), New System.Drawing.Point(xp2 + pos_X, yp2 + pos_Y))
                             xp2 = xp1
@@ -311,6 +320,11 @@ Partial Public Class EBSD_Interface
                     End Try
                 End If
             Next
+            maBrushTranslucideToFill.Dispose()
+            maBrushFindGrain.Dispose()
+            maPenSGreenYellow.Dispose()
+            maPenSDodgerBlue.Dispose()
+            maPenFindGrain.Dispose()
             Me.Cursor = Cursors.Default
         Else
             ' When the button is unchecked, redrawing the map clears the overlays.
@@ -598,6 +612,12 @@ Partial Public Class EBSD_Interface
                     yp2 = yp1
                 Next i
             End If
+
+            maBrushTranslucideToFill.Dispose()
+            maBrushFindGrain.Dispose()
+            maPenSGreenYellow.Dispose()
+            maPenSDodgerBlue.Dispose()
+            g.Dispose()
 
         Catch ex As Exception
         End Try
