@@ -16,8 +16,8 @@ Partial Public Class EBSD_Interface
         ' written, because grains are numbered from 1.
         If avdesoaver Is Nothing Then ReDim avdesoaver(nbgrain), avdesoaverMAX(nbgrain)
         If avdesograv Is Nothing Then ReDim avdesograv(nbgrain), avdesogravMAX(nbgrain)
-        If avdesoaver.Length < nbgrain Then ReDim Preserve avdesoaver(nbgrain), avdesoaverMAX(nbgrain)
-        If avdesograv.Length < nbgrain Then ReDim Preserve avdesograv(nbgrain), avdesogravMAX(nbgrain)
+        If avdesoaver.Length <= nbgrain Then ReDim Preserve avdesoaver(nbgrain), avdesoaverMAX(nbgrain)
+        If avdesograv.Length <= nbgrain Then ReDim Preserve avdesograv(nbgrain), avdesogravMAX(nbgrain)
         debut_PGB("Writing TORVATRO_OUT_InfosGrains.txt", I_Step_G, N_Step_G)
         ' The binary file holds one record per grain, in grain order: an Integer, the neighbour
         ' count, then that many Integer neighbour IDs. It is read sequentially, so every record
@@ -28,6 +28,7 @@ Partial Public Class EBSD_Interface
         Dim i As Integer
         Dim nbvois As Integer
         Dim ln As String
+        Try
         For n = 1 To nbgrain
             active_PGB(n, nbgrain, I_Step_G, N_Step_G)
             'les Voisins
@@ -267,8 +268,10 @@ Partial Public Class EBSD_Interface
             End If
 
         Next
+        Finally
         FF.Close()
         FileClose(66)
+        End Try
         ' The progress bar is closed only on the last step of a multi-step run, or when the method
         ' is called on its own (N_Step_G = 0). This lets a caller chain several steps under one
         ' bar.
