@@ -46,7 +46,7 @@ Partial Public Class EBSD_Interface
         For i = 1 To unit_cell_compt_grains
             ' Drawing through CreateGraphics is not kept by the control, so the cells placed
             ' earlier are drawn again before the new one is added.
-            drawunitcell(GrEul(unit_cell_list_grains(i - 1)).fi1, GrEul(unit_cell_list_grains(i - 1)).fi, GrEul(unit_cell_list_grains(i - 1)).fi2, GrPhase(unit_cell_list_grains(i - 1)) - 1, unit_cell_POS_grains(i - 1).X, unit_cell_POS_grains(i - 1).Y, GrSize(unit_cell_list_grains(i - 1)), myDraw, 0, 0)
+            drawunitcell(GrEul(unit_cell_list_grains(i - 1)).fi1, GrEul(unit_cell_list_grains(i - 1)).fi, GrEul(unit_cell_list_grains(i - 1)).fi2, GrPhase(unit_cell_list_grains(i - 1)) - 1, unit_cell_POS_grains(i - 1).X, unit_cell_POS_grains(i - 1).Y, unit_cell_SIZE_grains(i - 1), myDraw, 0, 0)
         Next
         For i = 1 To unit_cell_compt_pixels
             drawunitcell(lo_EBSD.Phi1(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phi0(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phi2(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phase(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y) - 1, unit_cell_POS_pixels(i - 1).X, unit_cell_POS_pixels(i - 1).Y, unit_cell_SIZE_pixels(i - 1), myDraw, 0, 0)
@@ -70,6 +70,7 @@ Partial Public Class EBSD_Interface
         unit_cell_POS_grains(unit_cell_compt_grains - 1).Y = pixely
         unit_cell_SIZE_grains(unit_cell_compt_grains - 1) = SizeToUse
         drawunitcell(GrEul(igra).fi1, GrEul(igra).fi, GrEul(igra).fi2, GrPhase(igra) - 1, pixelx, pixely, SizeToUse, myDraw, 0, 0)
+        myDraw.Dispose()
 
     End Sub
 
@@ -95,7 +96,7 @@ Partial Public Class EBSD_Interface
         Dim myDraw As Graphics = PictureBox1.CreateGraphics
         Dim SizeToUse As Single
         For i = 1 To unit_cell_compt_grains
-            drawunitcell(GrEul(unit_cell_list_grains(i - 1)).fi1, GrEul(unit_cell_list_grains(i - 1)).fi, GrEul(unit_cell_list_grains(i - 1)).fi2, GrPhase(unit_cell_list_grains(i - 1)) - 1, unit_cell_POS_grains(i - 1).X, unit_cell_POS_grains(i - 1).Y, GrSize(unit_cell_list_grains(i - 1)), myDraw, 0, 0)
+            drawunitcell(GrEul(unit_cell_list_grains(i - 1)).fi1, GrEul(unit_cell_list_grains(i - 1)).fi, GrEul(unit_cell_list_grains(i - 1)).fi2, GrPhase(unit_cell_list_grains(i - 1)) - 1, unit_cell_POS_grains(i - 1).X, unit_cell_POS_grains(i - 1).Y, unit_cell_SIZE_grains(i - 1), myDraw, 0, 0)
         Next
         For i = 1 To unit_cell_compt_pixels
             drawunitcell(lo_EBSD.Phi1(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phi0(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phi2(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phase(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y) - 1, unit_cell_POS_pixels(i - 1).X, unit_cell_POS_pixels(i - 1).Y, unit_cell_SIZE_pixels(i - 1), myDraw, 0, 0)
@@ -117,6 +118,7 @@ Partial Public Class EBSD_Interface
         unit_cell_POS_pixels(unit_cell_compt_pixels - 1).Y = pixely
         unit_cell_SIZE_pixels(unit_cell_compt_pixels - 1) = SizeToUse
         drawunitcell(lo_EBSD.Phi1(NumPixXlocMouse, NumPixYlocMouse), lo_EBSD.Phi0(NumPixXlocMouse, NumPixYlocMouse), lo_EBSD.Phi2(NumPixXlocMouse, NumPixYlocMouse), lo_EBSD.Phase(NumPixXlocMouse, NumPixYlocMouse) - 1, pixelx, pixely, SizeToUse, myDraw, 0, 0)
+        myDraw.Dispose()
 
     End Sub
 
