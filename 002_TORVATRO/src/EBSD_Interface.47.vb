@@ -300,45 +300,46 @@ Partial Public Class EBSD_Interface
                 ' One array is refilled for every face. FillPolygon draws at once, so refilling
                 ' the array does not change faces already drawn.
                 Dim Listpointface(3) As PointF
+                Dim w_brushface As New SolidBrush(w_colorface)
 
                 Listpointface(0) = w_pointface1(0)
                 Listpointface(1) = w_pointface1(1)
                 Listpointface(2) = w_pointface1(2)
                 Listpointface(3) = w_pointface1(3)
 
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
                 Listpointface(0) = w_pointface2(0)
                 Listpointface(1) = w_pointface2(1)
                 Listpointface(2) = w_pointface2(2)
                 Listpointface(3) = w_pointface2(3)
 
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 Listpointface(0) = w_pointface3(0)
                 Listpointface(1) = w_pointface3(1)
                 Listpointface(2) = w_pointface3(2)
                 Listpointface(3) = w_pointface3(3)
 
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
                 Listpointface(0) = w_pointface4(0)
                 Listpointface(1) = w_pointface4(1)
                 Listpointface(2) = w_pointface4(2)
                 Listpointface(3) = w_pointface4(3)
 
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 Listpointface(0) = w_pointface5(0)
                 Listpointface(1) = w_pointface5(1)
                 Listpointface(2) = w_pointface5(2)
                 Listpointface(3) = w_pointface5(3)
 
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
                 Listpointface(0) = w_pointface6(0)
                 Listpointface(1) = w_pointface6(1)
                 Listpointface(2) = w_pointface6(2)
                 Listpointface(3) = w_pointface6(3)
 
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 ' The two hexagonal end faces are filled as six-point polygons in corner order.
                 Dim w_listpoint(5) As PointF
@@ -349,7 +350,7 @@ Partial Public Class EBSD_Interface
                 w_listpoint(3) = w_pointf(3)
                 w_listpoint(4) = w_pointf(4)
                 w_listpoint(5) = w_pointf(5)
-                g.FillPolygon(New SolidBrush(w_colorface), w_listpoint)
+                g.FillPolygon(w_brushface, w_listpoint)
 
                 w_listpoint(0) = w_pointf(6)
                 w_listpoint(1) = w_pointf(7)
@@ -357,7 +358,8 @@ Partial Public Class EBSD_Interface
                 w_listpoint(3) = w_pointf(9)
                 w_listpoint(4) = w_pointf(10)
                 w_listpoint(5) = w_pointf(11)
-                g.FillPolygon(New SolidBrush(w_colorface), w_listpoint)
+                g.FillPolygon(w_brushface, w_listpoint)
+                w_brushface.Dispose()
             End If
 
             ' Flags 0 to 3 are all set to True and nothing in this branch clears one, so every
@@ -685,43 +687,45 @@ Partial Public Class EBSD_Interface
                 End If
 
                 Dim Listpointface(3) As PointF
+                Dim w_brushface As New SolidBrush(w_colorface)
 
                 Listpointface(0) = hkl_pointface1(0)
                 Listpointface(1) = hkl_pointface1(1)
                 Listpointface(2) = hkl_pointface1(2)
                 Listpointface(3) = hkl_pointface1(3)
 
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 Listpointface(0) = hkl_pointface2(0)
                 Listpointface(1) = hkl_pointface2(1)
                 Listpointface(2) = hkl_pointface2(2)
                 Listpointface(3) = hkl_pointface2(3)
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 Listpointface(0) = hkl_pointface3(0)
                 Listpointface(1) = hkl_pointface3(1)
                 Listpointface(2) = hkl_pointface3(2)
                 Listpointface(3) = hkl_pointface3(3)
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 Listpointface(0) = hkl_pointface4(0)
                 Listpointface(1) = hkl_pointface4(1)
                 Listpointface(2) = hkl_pointface4(2)
                 Listpointface(3) = hkl_pointface4(3)
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 Listpointface(0) = hkl_pointface5(0)
                 Listpointface(1) = hkl_pointface5(1)
                 Listpointface(2) = hkl_pointface5(2)
                 Listpointface(3) = hkl_pointface5(3)
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
 
                 Listpointface(0) = hkl_pointface6(0)
                 Listpointface(1) = hkl_pointface6(1)
                 Listpointface(2) = hkl_pointface6(2)
                 Listpointface(3) = hkl_pointface6(3)
-                g.FillPolygon(New SolidBrush(w_colorface), Listpointface)
+                g.FillPolygon(w_brushface, Listpointface)
+                w_brushface.Dispose()
             End If
 
             Dim stroke_xyz1(4), stroke_shclu(4), stroke_xyz2(4), stroke_zxy1(4), stroke_zxy2(4), stroke_zchu(4) As Boolean
@@ -827,6 +831,12 @@ Partial Public Class EBSD_Interface
                 g.DrawLine(myPenXYZ1, hkl_pointface6(3), hkl_pointface6(0))
             End If
         End If
+
+        myBrusholdshclu.Dispose()
+        myBrusholdxyz1.Dispose()
+        myPenXYZ1.Dispose()
+        myPenshclu.Dispose()
+        myPenoldxyz1.Dispose()
 
         ' The cursor is reset only after all drawing; an exception above skips this line.
         Me.Cursor = Cursors.Default
