@@ -27,6 +27,7 @@ Partial Public Class EBSD_Interface
         Try
             For n_lay = 0 To layer_unitcell.Length - 1
                 listlayer.Remove(layer_unitcell(n_lay))
+                layer_unitcell(n_lay)?.libere()
             Next
         Catch ex As Exception
 
@@ -70,29 +71,34 @@ Partial Public Class EBSD_Interface
     End Sub
 
     Private Sub btn_color_unitcell_Click(sender As System.Object, e As System.EventArgs) Handles btn_color_unitcell.Click
-        ' The dialog result is not checked, so Cancel still applies the dialog's current colour.
-        ColorDialog1.ShowDialog()
-        btn_color_unitcell.BackColor = ColorDialog1.Color
+        ' The colour is applied only when the dialog is confirmed with OK.
+        If ColorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            btn_color_unitcell.BackColor = ColorDialog1.Color
+        End If
     End Sub
 
     Private Sub btn_show_phase_grain_Click(sender As System.Object, e As System.EventArgs) Handles btn_show_phase_grain.Click
-        ColorDialog1.ShowDialog()
-        btn_show_phase_grain.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            btn_show_phase_grain.BackColor = ColorDialog1.Color
+        End If
     End Sub
 
     Private Sub btn_show_phase_bound_Click(sender As System.Object, e As System.EventArgs) Handles btn_show_phase_bound.Click
-        ColorDialog1.ShowDialog()
-        btn_show_phase_bound.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            btn_show_phase_bound.BackColor = ColorDialog1.Color
+        End If
     End Sub
 
     Private Sub btn_phase_color_Click(sender As System.Object, e As System.EventArgs) Handles btn_phase_color.Click
-        ColorDialog1.ShowDialog()
-        btn_phase_color.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            btn_phase_color.BackColor = ColorDialog1.Color
+        End If
     End Sub
 
     Private Sub btn_showGB_grainint_Click(sender As System.Object, e As System.EventArgs) Handles btn_showGB_grainint.Click
-        ColorDialog1.ShowDialog()
-        btn_showGB_grainint.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            btn_showGB_grainint.BackColor = ColorDialog1.Color
+        End If
     End Sub
 
 End Class
