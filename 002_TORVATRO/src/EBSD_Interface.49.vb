@@ -278,7 +278,7 @@ Partial Public Class EBSD_Interface
             Dim myDataFile As String = Path.GetFullPath(SaveFileDialog_ctf.FileName)
             If RB_export_to_ctf.Checked = True Then
                 ' This StreamWriter overwrites any existing file at this path.
-                Dim fctf As New StreamWriter(myDataFile)
+                Using fctf As New StreamWriter(myDataFile)
                 debut_PGB("Writing ctf file", 0, 0)
                 fctf.WriteLine("Channel Text File")
                 fctf.WriteLine("Prj" & vbTab & "\\from torvatro software.cpr")
@@ -334,7 +334,7 @@ Partial Public Class EBSD_Interface
                         fctf.WriteLine((lo_EBSD.Phase(i, j)).ToString + vbTab & lx.ToString & vbTab & ly.ToString + vbTab + "8" + vbTab + "0" + vbTab & (Round((lo_EBSD.Phi1(i, j)) * 180.0F / PI, 3)).ToString & vbTab & (Round((lo_EBSD.Phi0(i, j)) * 180.0F / PI, 3)).ToString & vbTab & (Round((lo_EBSD.Phi2(i, j)) * 180.0F / PI, 3)).ToString & vbTab & (lo_EBSD.MAD(i, j)).ToString & vbTab & BC_u16.ToString & vbTab & BS_u16.ToString)
                     Next
                 Next
-                fctf.Close()
+                End Using
                 Dim succes_box As New MessageBox("The ctf file has been written successfully In your working directory.", False, False, "succes")
                 succes_box.ShowDialog()
                 fin_PGB()
@@ -342,7 +342,7 @@ Partial Public Class EBSD_Interface
 
             If RB_export_to_smt.Checked = True Then
 
-                Dim fsmt As New StreamWriter(myDataFile)
+                Using fsmt As New StreamWriter(myDataFile)
 
                 debut_PGB("Writing smt file", 0, 0)
                 If CB_export_orli_grain.Checked Then
@@ -360,7 +360,7 @@ Partial Public Class EBSD_Interface
                     fsmt.WriteLine("B " + cmpt.ToString)
 
                     For i = 1 To nbgrain
-                        active_PGB(0, nbgrain - 1, 0, 0)
+                        active_PGB(i - 1, nbgrain - 1, 0, 0)
 
                         If GrPhase(i) = NUD_export_orli_phase.Value Then
                             ' Grain angles are converted as stored, so negative angles give
@@ -435,13 +435,13 @@ Partial Public Class EBSD_Interface
                 End If
                 Dim succes_box As New MessageBox("The SMT file has been written successfully In your working directory.", False, False, "succes")
                 succes_box.ShowDialog()
-                fsmt.Close()
+                End Using
                 fin_PGB()
             End If
 
             If RB_export_to_txt.Checked = True Then
                 debut_PGB("Writing txt file", 0, 0)
-                Dim ftxt As New StreamWriter(myDataFile)
+                Using ftxt As New StreamWriter(myDataFile)
                 If CB_export_orli_grain.Checked Then
                     Dim cmpt As Integer = 0
                     For i = 1 To nbgrain
@@ -455,7 +455,7 @@ Partial Public Class EBSD_Interface
                     ftxt.WriteLine("B " + cmpt.ToString)
 
                     For i = 1 To nbgrain
-                        active_PGB(0, nbgrain - 1, 0, 0)
+                        active_PGB(i - 1, nbgrain - 1, 0, 0)
 
                         If GrPhase(i) = NUD_export_orli_phase.Value Then
                             ' Each TXT grain row starts with the grain number, which SMT rows
@@ -518,7 +518,7 @@ Partial Public Class EBSD_Interface
                 End If
                 Dim succes_box As New MessageBox("The TXT file has been written successfully In your working directory.", False, False, "succes")
                 succes_box.ShowDialog()
-                ftxt.Close()
+                End Using
                 fin_PGB()
             End If
 
