@@ -20,13 +20,12 @@ Partial Public Class EBSD_Interface
     ''' failure keep their new text.
     ''' </summary>
     Private Sub parti_rang_text(lenum As Integer, lemax As Single, lemin As Single)
-        ' These two lines always reformat the labels of criterion 1, whatever lenum is, and they
-        ' run outside the Try.
-        lbl_Parti_rangmax_1.Text = CSng(lbl_Parti_rangmax_1.Text).ToString("0.00e0")
-        lbl_Parti_rangmin_1.Text = CSng(lbl_Parti_rangmin_1.Text).ToString("0.00e0")
         Try
             Select Case lenum
                 Case 1
+                    ' These two lines reformat the labels of criterion 1 before its conversion.
+                    lbl_Parti_rangmax_1.Text = CSng(lbl_Parti_rangmax_1.Text).ToString("0.00e0")
+                    lbl_Parti_rangmin_1.Text = CSng(lbl_Parti_rangmin_1.Text).ToString("0.00e0")
                     If Not (CB_Parti_1.SelectedItem Is Nothing) Then
                         Select Case CB_Parti_1.SelectedItem.ToString
                             ' Phase needs no conversion, so its labels are left as they are.
@@ -124,20 +123,20 @@ Partial Public Class EBSD_Interface
         Select Case NUD_Parti_Quantities.Value
             Case 1
                 I_Step_G = I_Step_G + 1
-                ' work_done only holds the result of the last seeparti call.
+                ' work_done is False if any seeparti call fails.
                 work_done = seeparti(1, CB_parti_NOT_1.Checked, False)
             Case 2
                 I_Step_G = I_Step_G + 1
                 work_done = seeparti(1, CB_parti_NOT_1.Checked, False)
                 I_Step_G = I_Step_G + 1
-                work_done = seeparti(2, CB_parti_NOT_2.Checked, False)
+                work_done = seeparti(2, CB_parti_NOT_2.Checked, False) And work_done
             Case 3
                 I_Step_G = I_Step_G + 1
                 work_done = seeparti(1, CB_parti_NOT_1.Checked, False)
                 I_Step_G = I_Step_G + 1
-                work_done = seeparti(2, CB_parti_NOT_2.Checked, False)
+                work_done = seeparti(2, CB_parti_NOT_2.Checked, False) And work_done
                 I_Step_G = I_Step_G + 1
-                work_done = seeparti(3, CB_parti_NOT_3.Checked, False)
+                work_done = seeparti(3, CB_parti_NOT_3.Checked, False) And work_done
         End Select
         If work_done = False Then
             Dim L_MessageBox As New MessageBox("Something wrong happened, the data could not be partitioned", False, False, "echec")
@@ -198,7 +197,7 @@ Partial Public Class EBSD_Interface
                     ' Any positive value counts as selected and is normalised to 1, which the
                     ' complement inversion below relies on. The same pass finds the bounding box
                     ' of the selection. If nothing is selected, the bounds keep their starting
-                    ' values and reach the writer unchanged.
+                    ' values and the partitioning stops below when a file would be written.
                     If partitot(px, py) > 0 Then
                         partitot(px, py) = 1
                         If px <= xmin Then
@@ -216,6 +215,14 @@ Partial Public Class EBSD_Interface
                     End If
                 Next
             Next
+            If xmax < 0 AndAlso (CB_complementary_subset.Checked OrElse Not CB_partionning_stat.Checked) Then
+                Dim L_MessageBox As New MessageBox("No pixel matches the selected ranges, the data could not be partitioned", False, False, "echec")
+                L_MessageBox.ShowDialog()
+                I_Step_G = 0
+                N_Step_G = 0
+                fin_PGB()
+                Exit Sub
+            End If
             ymax = ymax 'we need plus on in so that in the end ny + 1 and nx + 1 records are exported to properly plot pcolor object
             xmax = xmax
             ' The extra row or column is added only when the box touches the last pixel row or
