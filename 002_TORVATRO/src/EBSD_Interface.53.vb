@@ -191,6 +191,11 @@ Partial Public Class EBSD_Interface
 
             End If
             lblGrInfo.Visible = True
+            ginfograin.Dispose()
+            blueBrushTransparant.Dispose()
+            redBrushOpaque.Dispose()
+            pinkPen.Dispose()
+            greenPen.Dispose()
 
             Me.Cursor = Cursors.Default
 
@@ -265,6 +270,12 @@ Partial Public Class EBSD_Interface
                         draw_grain_croix_et_numero(ginfograin, idgris, Color.GhostWhite)
                     End If
                 Next
+                ginfograin.Dispose()
+                blueBrushTransparant.Dispose()
+                redBrushOpaque.Dispose()
+                pinkPen.Dispose()
+                greenPen.Dispose()
+                FontBrush.Dispose()
 
             End If
         Catch
@@ -340,6 +351,11 @@ Partial Public Class EBSD_Interface
             Next
         Next
         fin_PGB()
+        ginfograin.Dispose()
+        piebrush.Dispose()
+        piebrushpointeur.Dispose()
+        Pinkpen.Dispose()
+        Bluepen.Dispose()
 
     End Sub
     ''' <summary>
@@ -368,8 +384,10 @@ Partial Public Class EBSD_Interface
 
                 ' Rounding to 4 decimals, half away from zero, matches the other subset routines.
                 theVal = Math.Round(lesdata(i, j), 4, MidpointRounding.AwayFromZero)
+                Dim inRange As Boolean = False
                 For k = 0 To lesrangs.Length - 1
                     If theVal >= lesrangs(k).X AndAlso theVal <= lesrangs(k).Y Then
+                        inRange = True
 
                         If lenum = 1 Then
                             parti1(i, j) = 1
@@ -381,12 +399,11 @@ Partial Public Class EBSD_Interface
                             parti3(i, j) = 1
                         End If
 
-                    ElseIf toshow Then
-
-                        ginfograin.FillRectangle(New SolidBrush(Color.Black), i * Step_X + pos_X, j * Step_X + pos_Y, Step_X, Step_X)
-
                     End If
                 Next
+                If toshow AndAlso Not inRange Then
+                    ginfograin.FillRectangle(Brushes.Black, i * Step_X + pos_X, j * Step_X + pos_Y, Step_X, Step_X)
+                End If
 
             Next
 
@@ -463,6 +480,11 @@ Partial Public Class EBSD_Interface
             Next
         Next
         fin_PGB()
+        ginfograin.Dispose()
+        piebrush.Dispose()
+        piebrushpointeur.Dispose()
+        Pinkpen.Dispose()
+        Bluepen.Dispose()
 
     End Sub
 
