@@ -77,6 +77,11 @@ lacondition:
             Next
         Next
         Call fin_PGB()
+        lepen.Dispose()
+        lepenblanc.Dispose()
+        lepen2.Dispose()
+        lepenblanc2.Dispose()
+        g.Dispose()
     End Sub
     Private Sub NUD_Parti_Quantities_ValueChanged(sender As Object, e As EventArgs) Handles NUD_Parti_Quantities.ValueChanged
         ' Only 1, 2 and 3 are handled; any other value leaves the panels as they were. The panel
