@@ -317,18 +317,18 @@ Partial Public Class EBSD_Interface
                 CB_Size.Items.Add("512 x 512")
                 CB_Size.Items.Add("1024 x 1024")
         End Select
-        ' Changing the selection of a freshly cleared list raises CB_Size_SelectedIndexChanged
-        ' here, before the spin box limits below are set.
-        CB_Size.SelectedItem = CB_Size.Items(0)
         Dim fullsize As Boolean = True
         NUD_X_PD2.Minimum = 0
         NUD_Y_PD2.Minimum = 0
         ' PD2 never exceeds the shorter side, so both maxima are zero or positive. With NbpixX =
-        ' 300 and PD2 = 256, the X offset runs from 0 to 44 and starts centred at 22.
+        ' 300 and PD2 = 256, the X offset runs from 0 to 44 and is first centred at 22.
         NUD_X_PD2.Maximum = lo_EBSD.NbpixX - PD2
         NUD_Y_PD2.Maximum = lo_EBSD.NbpixY - PD2
         NUD_X_PD2.Value = (lo_EBSD.NbpixX - PD2) \ 2
         NUD_Y_PD2.Value = (lo_EBSD.NbpixY - PD2) \ 2
+        ' Changing the selection of a freshly cleared list raises CB_Size_SelectedIndexChanged
+        ' here, after the spin box limits above are set, so the full map pins both offsets to 0.
+        CB_Size.SelectedItem = CB_Size.Items(0)
         Try
             preview_zone(fullsize)
         Catch ex As Exception
@@ -480,7 +480,8 @@ Partial Public Class EBSD_Interface
             rectangleEVPFFTF.Y = NUD_Y_PD2.Value * corX
             rectangleEVPFFTF.Width = pd2 * corX
             rectangleEVPFFTF.Height = rectangleEVPFFTF.Width
-            graphic.DrawRectangle(New Pen(Brushes.GreenYellow, 3), rectangleEVPFFTF)
+            Dim penF As New Pen(Brushes.GreenYellow, 3)
+            graphic.DrawRectangle(penF, rectangleEVPFFTF)
 
             Dim rectangleEVPFFTZ As Rectangle
             ' The dashed inner square is inset by a twentieth of the side on each edge. For pd2 =
@@ -496,39 +497,48 @@ Partial Public Class EBSD_Interface
             ' Alpha 196 of 255 dims the four bands above, below, left and right of the zone, so
             ' only the zone stays bright.
             Dim tranc As Integer = 196
+            Dim dimbrush As New SolidBrush(Color.FromArgb(tranc, 38, 46, 54))
             Dim rectangleEVPFFT1 As Rectangle
             rectangleEVPFFT1.X = 0
             rectangleEVPFFT1.Y = 0
             rectangleEVPFFT1.Width = lo_EBSD.NbpixX * corX
             rectangleEVPFFT1.Height = NUD_Y_PD2.Value * corX
-            graphic.FillRectangle(New SolidBrush(Color.FromArgb(tranc, 38, 46, 54)), rectangleEVPFFT1)
+            graphic.FillRectangle(dimbrush, rectangleEVPFFT1)
             Dim rectangleEVPFFT2 As Rectangle
             rectangleEVPFFT2.X = 0
             rectangleEVPFFT2.Y = NUD_Y_PD2.Value * corX + rectangleEVPFFTF.Height
             rectangleEVPFFT2.Width = lo_EBSD.NbpixX * corX
             rectangleEVPFFT2.Height = (lo_EBSD.NbpixY - NUD_Y_PD2.Value) * corX - rectangleEVPFFTF.Height + 1
-            graphic.FillRectangle(New SolidBrush(Color.FromArgb(tranc, 38, 46, 54)), rectangleEVPFFT2)
+            graphic.FillRectangle(dimbrush, rectangleEVPFFT2)
             Dim rectangleEVPFFT3 As Rectangle
             rectangleEVPFFT3.X = 0
             rectangleEVPFFT3.Y = NUD_Y_PD2.Value * corX
             rectangleEVPFFT3.Width = NUD_X_PD2.Value * corX
             rectangleEVPFFT3.Height = rectangleEVPFFTF.Height
-            graphic.FillRectangle(New SolidBrush(Color.FromArgb(tranc, 38, 46, 54)), rectangleEVPFFT3)
+            graphic.FillRectangle(dimbrush, rectangleEVPFFT3)
             Dim rectangleEVPFFT4 As Rectangle
             rectangleEVPFFT4.X = NUD_X_PD2.Value * corX + rectangleEVPFFTF.Width
             rectangleEVPFFT4.Y = NUD_Y_PD2.Value * corX
             rectangleEVPFFT4.Width = (lo_EBSD.NbpixX - NUD_X_PD2.Value) * corX - rectangleEVPFFTF.Width
             rectangleEVPFFT4.Height = rectangleEVPFFTF.Height
-            graphic.FillRectangle(New SolidBrush(Color.FromArgb(tranc, 38, 46, 54)), rectangleEVPFFT4)
+            graphic.FillRectangle(dimbrush, rectangleEVPFFT4)
 
             ' The crosshair marks the zone's top-left corner, which is the X/Y offset shown in the
             ' spin boxes.
-            graphic.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(rectangleEVPFFTF.X - 10, rectangleEVPFFTF.Y), New Point(rectangleEVPFFTF.X + 10, rectangleEVPFFTF.Y))
-            graphic.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(rectangleEVPFFTF.X, rectangleEVPFFTF.Y - 10), New Point(rectangleEVPFFTF.X, rectangleEVPFFTF.Y + 10))
+            Dim penC As New Pen(Brushes.DodgerBlue, 3)
+            graphic.DrawLine(penC, New Point(rectangleEVPFFTF.X - 10, rectangleEVPFFTF.Y), New Point(rectangleEVPFFTF.X + 10, rectangleEVPFFTF.Y))
+            graphic.DrawLine(penC, New Point(rectangleEVPFFTF.X, rectangleEVPFFTF.Y - 10), New Point(rectangleEVPFFTF.X, rectangleEVPFFTF.Y + 10))
 
             Dim font As New Font("Arial", 10, FontStyle.Bold)
             Dim fontbrush As New SolidBrush(Color.GreenYellow)
             graphic.DrawString(" FDM EVPFFT selected zone", font, fontbrush, New Point(rectangleEVPFFTF.X + 10, rectangleEVPFFTF.Y - 20))
+            fontbrush.Dispose()
+            font.Dispose()
+            penC.Dispose()
+            dimbrush.Dispose()
+            pento.Dispose()
+            penF.Dispose()
+            graphic.Dispose()
 
         Catch ex As Exception
 
@@ -554,7 +564,8 @@ Partial Public Class EBSD_Interface
             rectangleEVPFFT.Y = 0
             rectangleEVPFFT.Width = lo_EBSD.NbpixX * corX
             rectangleEVPFFT.Height = lo_EBSD.NbpixY * corX
-            graphic.DrawRectangle(New Pen(Brushes.GreenYellow, 3), rectangleEVPFFT)
+            Dim penF As New Pen(Brushes.GreenYellow, 3)
+            graphic.DrawRectangle(penF, rectangleEVPFFT)
 
             ' The margin uses the longer side on both axes, so it is equal all round. A 400 x 300
             ' map gives 20 map pixels on each side and a 360 x 260 dashed rectangle.
@@ -571,6 +582,11 @@ Partial Public Class EBSD_Interface
             Dim font As New Font("Arial", 12, FontStyle.Bold)
             Dim fontbrush As New SolidBrush(Color.GreenYellow)
             graphic.DrawString(" FDM EVPFFT full map", font, fontbrush, New Point(rectangleEVPFFT2.X + 10, rectangleEVPFFT2.Y + 10))
+            fontbrush.Dispose()
+            font.Dispose()
+            pento.Dispose()
+            penF.Dispose()
+            graphic.Dispose()
 
         Catch ex As Exception
 
