@@ -44,10 +44,10 @@ Partial Public Class EBSD_Interface
 
         ' The copy reads source indexes offset .. offset + size - 1, so each offset plus PD2 must
         ' not exceed that source dimension.
-        Dim borneinfX As Integer = NUD_X_PD2.Value
-        Dim borneinfY As Integer = NUD_Y_PD2.Value
-        Dim bornesupX As Integer = NUD_X_PD2.Value + nbpixX_new
-        Dim bornesupY As Integer = NUD_Y_PD2.Value + nbpixY_new
+        Dim borneinfX As Integer = If(EVPFFT_full_flag, 0, NUD_X_PD2.Value)
+        Dim borneinfY As Integer = If(EVPFFT_full_flag, 0, NUD_Y_PD2.Value)
+        Dim bornesupX As Integer = borneinfX + nbpixX_new
+        Dim bornesupY As Integer = borneinfY + nbpixY_new
         ' Starting at -1 and incrementing before use makes the first destination index 0. Offset
         ' 10 with PD2 64 maps source 10..73 to 0..63.
         Dim i1 As Integer = -1
@@ -406,7 +406,7 @@ Partial Public Class EBSD_Interface
 
         Dim x0 As Integer
 
-        For i = 0 To lo_EBSD.NbpixY - 1 Step NUD_taillepoints.Value
+        For i = 0 To lo_EBSD.NbpixX - 1 Step NUD_taillepoints.Value
 
             'generer des nbres aleatoires dont l ecart entre 2 ligne suive a peu pres une distance correspondante a la moiyee bande litris
 
@@ -437,7 +437,7 @@ Partial Public Class EBSD_Interface
 
 
         '2) suivant x max
-        For i = 0 To lo_EBSD.NbpixY - 1 Step NUD_taillepoints.Value
+        For i = 0 To lo_EBSD.NbpixX - 1 Step NUD_taillepoints.Value
 
 
             generator.Next(0, nbpixX_new - 1)
@@ -469,7 +469,7 @@ Partial Public Class EBSD_Interface
 
 
         '3) suivant y=ay, il faut determiner les abscice sur les quels se met l allee.....
-        For i = 0 To lo_EBSD.NbpixX - 1 Step NUD_taillepoints.Value
+        For i = 0 To lo_EBSD.NbpixY - 1 Step NUD_taillepoints.Value
 
 
             x = generator.Next(0, EVPFFT_maxlongueur / space - 1)
@@ -498,7 +498,7 @@ Partial Public Class EBSD_Interface
 
 
         '4) suivant y = ax, il faut determiner les abscice sur les quels se met l allee.....
-        For i = 0 To lo_EBSD.NbpixX - 1 Step NUD_taillepoints.Value
+        For i = 0 To lo_EBSD.NbpixY - 1 Step NUD_taillepoints.Value
 
 
             x = generator.Next(lo_EBSD.NbpixX - EVPFFT_maxlongueur / space, lo_EBSD.NbpixX - 1)
@@ -555,7 +555,7 @@ Partial Public Class EBSD_Interface
         lo_EBSD_EVPFTT.InsertionDistance = lo_EBSD.InsertionDistance
 
         ' CInt rounds each scaled step to the nearest integer: a step of 0.25 adds 2500.
-        Dim natal As Single = lo_EBSD_EVPFTT.NbpixX + lo_EBSD_EVPFTT.NbpixY + CInt(lo_EBSD_EVPFTT.Magnification) + CInt(10000 * lo_EBSD_EVPFTT.stepX) + CInt(10000 * lo_EBSD_EVPFTT.stepY)
+        Dim natal As Single = nbpixX_new + nbpixY_new + CInt(lo_EBSD_EVPFTT.Magnification) + CInt(10000 * lo_EBSD_EVPFTT.stepX) + CInt(10000 * lo_EBSD_EVPFTT.stepY)
         lo_EBSD_EVPFTT.lecodefichier = natal
 
         ReDim lo_EBSD_EVPFTT.Phase(nbpixX_new - 1, nbpixY_new - 1)
@@ -605,7 +605,7 @@ Partial Public Class EBSD_Interface
             For i = 0 To nbpixX_new - 1
                 If matrice(i, j) = 1 Then
                     cpt += 1
-                    tableau_phase(cpt - 1) = lo_EBSD.Phase(i, j)
+                    tableau_phase(cpt - 1) = phas_new(i, j)
                 End If
 
             Next
@@ -652,8 +652,15 @@ Partial Public Class EBSD_Interface
             Next
         End If
 
-        ' Only the phase table is compacted here. The per-pixel phase values copied above keep
-        ' their source numbers.
+        ' The phase table is compacted here, and the per-pixel phase values copied above are
+        ' renumbered to match it.
+        Dim phases_trouvees() As Single = la_phase.ToArray()
+        Dim decalage As Integer = If(Minifromarray1D(tableau_phase) = 0, 0, 1)
+        For i = 0 To nbpixX_new - 1
+            For j = 0 To nbpixY_new - 1
+                lo_EBSD_EVPFTT.Phase(i, j) = Array.IndexOf(phases_trouvees, phas_new(i, j)) + decalage
+            Next
+        Next
         lo_EBSD_EVPFTT.Nbphase = TOT
 
         ' Saves before refreshing the display, so a failed save leaves the previous preview on
