@@ -44,7 +44,7 @@ Partial Public Class EBSD_Interface
         ' Clear removes both the items and the columns of ListView2.
         ListView2.Clear()
 
-        Dim ratio_c_a As Integer
+        Dim ratio_c_a As Single
 
         Select Case CStr(CB_Ideal.SelectedItem)
 
@@ -441,15 +441,16 @@ Partial Public Class EBSD_Interface
 
 
     ''' <summary>
-    ''' ItemSelectionChanged fires for deselection as well as selection, so each of those opens the
+    ''' ItemSelectionChanged fires for deselection as well as selection; only a selection opens the
     ''' colour dialog for that item.
     ''' </summary>
     Private Sub ListView2_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles ListView2.ItemSelectionChanged
         Dim indice_item As Integer
         indice_item = e.ItemIndex
-        ColorDialog1.ShowDialog()
-        ' Whatever ColorDialog1.Color holds is applied, whatever the dialog returned.
-        ListView2.Items(indice_item).ForeColor = ColorDialog1.Color
+        ' ColorDialog1.Color is applied only when the dialog returns OK.
+        If e.IsSelected AndAlso ColorDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            ListView2.Items(indice_item).ForeColor = ColorDialog1.Color
+        End If
     End Sub
 
     ''' <summary>
