@@ -107,16 +107,16 @@ Partial Public Class EBSD_Interface
             ' previous rows; p3 and p4 are the next and previous pixels in the row.
             p1 = i + nX
             p2 = i - nX
-            p3 = i + 1
-            p4 = i - 1
+            p3 = If(i Mod nX = nX - 1, -1, i + 1)
+            p4 = If(i Mod nX = 0, -1, i - 1)
 
             ' p5 and p6 are the diagonals in the next row. p7 and p8 are the diagonals in the
             ' previous row.
-            p5 = i + nX - 1
-            p6 = i + nX + 1
+            p5 = If(i Mod nX = 0, -1, i + nX - 1)
+            p6 = If(i Mod nX = nX - 1, -1, i + nX + 1)
 
-            p7 = i - nX - 1
-            p8 = i - nX + 1
+            p7 = If(i Mod nX = 0, -1, i - nX - 1)
+            p8 = If(i Mod nX = nX - 1, -1, i - nX + 1)
 
             ' Progress is updated once per pixel, whether or not it is refined.
             active_PGB(i, nP, 0, 0)
