@@ -77,17 +77,15 @@ Partial Public Class EBSD_Interface
     End Sub
     Private Sub btn_phase_color_grainsize_Click(sender As Object, e As EventArgs) Handles btn_phase_color_grainsize.Click
 
-        ' The dialog result is not checked. On Cancel, the button takes the dialog's current
-        ' Color, which is the last colour picked in this dialog, shared with the other colour
-        ' button.
-        ColorDialog1.ShowDialog()
-        btn_phase_color_grainsize.BackColor = ColorDialog1.Color
+        ' The button colour changes only when the dialog is closed with OK.
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then
+            btn_phase_color_grainsize.BackColor = ColorDialog1.Color
+        End If
 
     End Sub
     Private Sub btn_tallaza_color_GRAINSIZE_Click(sender As Object, e As EventArgs) Handles btn_tallaza_color_GRAINSIZE.Click
 
-        ColorDialog1.ShowDialog()
-        btn_tallaza_color_GRAINSIZE.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_tallaza_color_GRAINSIZE.BackColor = ColorDialog1.Color
 
     End Sub
     Private Sub CB_custom_scale_GRAINS_CheckedChanged(sender As Object, e As EventArgs) Handles CB_custom_scale_GRAINS.CheckedChanged
@@ -579,6 +577,7 @@ Partial Public Class EBSD_Interface
             Next
 
             Dim mox1, mox2, mox3, mox4, mox5 As Single
+            Dim nb1, nb2, nb3, nb4, nb5 As Integer
             mox1 = 0.0
             mox2 = 0.0
             mox3 = 0.0
@@ -589,28 +588,33 @@ Partial Public Class EBSD_Interface
                 ' exact Single equality.
                 If moyintercept_b_cu(mi) < 999990.0 Then
                     mox1 = mox1 + moyintercept_b_cu(mi)
+                    nb1 = nb1 + 1
                 End If
                 If moyintercept_b_chro(mi) < 999990.0 Then
                     mox2 = mox2 + moyintercept_b_chro(mi)
+                    nb2 = nb2 + 1
                 End If
                 If moyintercept_b_cu1(mi) < 999990.0 Then
                     mox3 = mox3 + moyintercept_b_cu1(mi)
+                    nb3 = nb3 + 1
                 End If
                 If moyintercept_b_chro1(mi) < 999990.0 Then
                     mox4 = mox4 + moyintercept_b_chro1(mi)
+                    nb4 = nb4 + 1
                 End If
                 If moyintercept_b_cu10(mi) < 999990.0 Then
                     mox5 = mox5 + moyintercept_b_cu10(mi)
+                    nb5 = nb5 + 1
                 End If
             Next
 
-            ' Lines that kept the 999999 marker add nothing to the sum but still count in
-            ' NB_PIXEY. So the average runs over all rows, including rows with no boundary.
-            moyintercept_L1(ang) = mox1 / NB_PIXEY
-            moyintercept_L2(ang) = mox2 / NB_PIXEY
-            moyintercept_L3(ang) = mox3 / NB_PIXEY
-            moyintercept_L4(ang) = mox4 / NB_PIXEY
-            final_intercept15(ang) = mox5 / NB_PIXEY
+            ' Lines that kept the 999999 marker add nothing to the sum and do not count in the
+            ' divisor. So the average runs over the rows with at least one boundary.
+            moyintercept_L1(ang) = If(nb1 > 0, mox1 / nb1, 0.0F)
+            moyintercept_L2(ang) = If(nb2 > 0, mox2 / nb2, 0.0F)
+            moyintercept_L3(ang) = If(nb3 > 0, mox3 / nb3, 0.0F)
+            moyintercept_L4(ang) = If(nb4 > 0, mox4 / nb4, 0.0F)
+            final_intercept15(ang) = If(nb5 > 0, mox5 / nb5, 0.0F)
         Next
 
         fin_PGB()
