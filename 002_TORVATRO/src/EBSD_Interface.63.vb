@@ -114,6 +114,14 @@ Partial Public Class EBSD_Interface
                 Dim largeurligne As Integer = 75
                 trace_une_colorbar(grafimage, New Rectangle(tx, largeurligne, CInt([long]), 6), lamap, False, 10, Color.GhostWhite, 1, 4, 2, 30, CB_add_distribution.Checked, RB_distrib_histo.Checked)
             End If
+            grafimage.Dispose()
+            brush.Dispose()
+            pen.Dispose()
+            font.Dispose()
+            font2.Dispose()
+            myBrush.Dispose()
+            drawFont.Dispose()
+            brush2.Dispose()
 
         Catch ex As Exception
 
@@ -312,6 +320,7 @@ Partial Public Class EBSD_Interface
         Dim map_rx(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1) As Integer
         Dim map_rx_non(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1) As Integer
         FileOpen(44, mypath & "\PixInGrain2.Bin", OpenMode.Binary)
+        Try
         For i As Int32 = 1 To nbgrain
 
             surface_tot = surface_tot + surface(i)
@@ -350,6 +359,10 @@ Partial Public Class EBSD_Interface
 
 
         Next
+        Catch ex As Exception
+            FileClose(44)
+            Throw
+        End Try
         prc_grain = prc_grain_RX / nbgrain * 100
         prc_surface = prc_surface_RX / surface_tot * 100
         Dim prc_surface_urx_with_nonindex As Single = 100 - indexrate * prc_surface / 100
@@ -413,15 +426,11 @@ Partial Public Class EBSD_Interface
     End Sub
 
     Private Sub btn_legende_color_Click(sender As Object, e As EventArgs) Handles btn_legende_color.Click
-        ColorDialog1.ShowDialog()
-        ' ColorDialog1 is shared with the other colour buttons. On cancel it keeps its last
-        ' colour, so the button takes that colour even when nothing was chosen.
-        btn_legende_color.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_legende_color.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_color_unitcell_faces_Click(sender As Object, e As EventArgs) Handles btn_color_unitcell_faces.Click
-        ColorDialog1.ShowDialog()
-        btn_color_unitcell_faces.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color_unitcell_faces.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_save_maps_Click(sender As Object, e As EventArgs) Handles btn_save_maps.Click
