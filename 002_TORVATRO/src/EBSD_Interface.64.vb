@@ -122,6 +122,7 @@ Partial Public Class EBSD_Interface
             Dim nom_nosuffix As String = Path.GetFileNameWithoutExtension(OpenFileDialog_resu_ebsd.FileName)
             Dim ches As String = photoname
             FileOpen(55, ches, OpenMode.Binary)
+            Try
             ma_string = ""
             FileGetObject(55, ma_string)
             If ma_string <> "ATEXFILE" Then
@@ -249,6 +250,9 @@ Partial Public Class EBSD_Interface
             Next
             CreateMyListView()
             FileClose(55)
+            Finally
+                FileClose(55)
+            End Try
         End If
 
         ' Runs whether or not the dialog was confirmed, so it must accept being called without a
@@ -393,6 +397,7 @@ Partial Public Class EBSD_Interface
         ' it.
         le_g = PictureBox1.CreateGraphics
         drw_completion(le_g)
+        le_g.Dispose()
     End Sub
 
     Private Sub CB_GB_only_B_CheckedChanged(sender As Object, e As EventArgs)
