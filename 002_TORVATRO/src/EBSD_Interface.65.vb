@@ -404,7 +404,7 @@ ooo:
         gg = New MAP
 
 
-        gg.faitunemap_old(dist, "Jetnonindex", Color.White, Minifromarray(dist), Maxifromarray(dist), lo_EBSD.ifois, DirName_TORVATRO & "\DIST_TO_GB" + FileSansExt.Substring(0, 8) + ".png", True, I_Step_G, N_Step_G)
+        gg.faitunemap_old(dist, "Jetnonindex", Color.White, Minifromarray(dist), Maxifromarray(dist), lo_EBSD.ifois, DirName_TORVATRO & "\DIST_TO_GB" + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png", True, I_Step_G, N_Step_G)
 
         gg.titre = "Shorter distance to grain boundaries"
         listmap.Add(gg)
