@@ -72,10 +72,11 @@ Partial Public Class EBSD_Interface
         Dim GradX() As Single = Table_2D_to_1D_single(X_GRAD(data, Operat, lo_EBSD.stepX, Oper_frame_deriv))
         Dim GradY() As Single = Table_2D_to_1D_single(Y_GRAD(data, Operat, lo_EBSD.stepY, Oper_frame_deriv))
 
-        Dim GradXmax As Single = Maxifromarray1D(GradX)
-        Dim GradYmax As Single = Maxifromarray1D(GradY)
+        Dim GradXmax As Single = Math.Max(Math.Abs(Maxifromarray1D(GradX)), Math.Abs(Minifromarray1D(GradX)))
+        Dim GradYmax As Single = Math.Max(Math.Abs(Maxifromarray1D(GradY)), Math.Abs(Minifromarray1D(GradY)))
 
         Dim GradMax As Single = Math.Max(GradXmax, GradYmax)
+        If GradMax = 0 Then GradMax = 1
 
         N_Step_G = 0
         I_Step_G = 0
@@ -144,10 +145,10 @@ Partial Public Class EBSD_Interface
             Next
         Next
 
-        ' These per-point buffers hold 25 entries, so the copy below stays in bounds only while
-        ' the current phase's symmetry table has at most 25 rows.
-        Dim Uno0(0 To 24), Duo0(0 To 24), Tre0(0 To 24), Hkl0(0 To 24) As Double
-        Dim uvw0(0 To 24), vuw0(0 To 24), wuv0(0 To 24), UVu0(0 To 24), UuV0(0 To 24) As Double
+        ' These per-point buffers hold 49 entries, matching the 49 symmetry rows of each phase
+        ' column above.
+        Dim Uno0(0 To 48), Duo0(0 To 48), Tre0(0 To 48), Hkl0(0 To 48) As Double
+        Dim uvw0(0 To 48), vuw0(0 To 48), wuv0(0 To 48), UVu0(0 To 48), UuV0(0 To 48) As Double
 
         Dim Iu, Iv, Iw As Single
         Iu = CSng(NUD_IPF_1.Value)
@@ -193,8 +194,8 @@ Partial Public Class EBSD_Interface
             MinVal = Minifromarray1D(GradX)
             MaxVal = Maxifromarray1D(GradX)
 
-            MinVal = 0
             MaxVal = Math.Max(Math.Abs(MinVal), Math.Abs(MaxVal))
+            MinVal = 0
 
             ' The automatic limits are written back to the text boxes.
             TB_operators_minval.Text = MinVal.ToString
@@ -204,9 +205,9 @@ Partial Public Class EBSD_Interface
         For yy = 0 To lo_EBSD.NbpixY - 1 'boucle le long des Y
             For xx = 0 To lo_EBSD.NbpixX - 1 ' boucle le long des X
                 Iptt += 1
-                ' Phase 0 points never get an arrow. The lower limit is tested on the absolute X
-                ' gradient, the upper limit on the signed value.
-                If lo_EBSD.Phase(xx, yy) > 0 AndAlso (GradX(Iptt) <= MaxVal And Math.Abs(GradX(Iptt)) >= MinVal) Then
+                ' Phase 0 points never get an arrow. The lower and upper limits are both tested on
+                ' the absolute X gradient.
+                If lo_EBSD.Phase(xx, yy) > 0 AndAlso (Math.Abs(GradX(Iptt)) <= MaxVal And Math.Abs(GradX(Iptt)) >= MinVal) Then
 
                     kphase += 1 '=icompteur
 
@@ -284,7 +285,7 @@ Partial Public Class EBSD_Interface
 
                     ' Components are scaled by the largest component over both axes, so the
                     ' largest one is drawn at longueur_vecteur. A map whose gradients are all zero
-                    ' gives GradMax 0 and non-finite arrows.
+                    ' uses a scale of 1 and gives zero-length arrows.
                     leP.X = CSng(GradX(Iptt) * longueur_vecteur / GradMax)
                     leP.Y = CSng(GradY(Iptt) * longueur_vecteur / GradMax)
                     les_vecteurs.Add(leP)
