@@ -556,10 +556,9 @@ Partial Public Class EBSD_Interface
         ' I_Step_G counts progress across all map and layer builders, out of N_Step_G. It is
         ' incremented before each builder receives it.
         I_Step_G += 1
-        ' FileSansExt.Substring(0, 8) throws ArgumentOutOfRangeException when the file name is
-        ' shorter than 8 characters. The same precondition applies to every map file name built
-        ' below.
-        map_BC.faitunemap_old(lo_EBSD.BC, "Gray", Color.White, lo_EBSD.BCMin, lo_EBSD.BCMax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "BAND_CONTRAST " & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+        ' This map file name, like every map file name built below, takes at most the first 8
+        ' characters of FileSansExt.
+        map_BC.faitunemap_old(lo_EBSD.BC, "Gray", Color.White, lo_EBSD.BCMin, lo_EBSD.BCMax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "BAND_CONTRAST " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
         affectemap(map_BC)
         map_BC.titre = "Band Contrast"
         listmap.Add(map_BC)
@@ -568,8 +567,8 @@ Partial Public Class EBSD_Interface
         map_BS = New MAP
         I_Step_G += 1
         ' The prefixes "BAND_SLOPE", "M.A.D.    ", "All Euler " and "PHASES    " are each ten
-        ' characters, padded with spaces, ahead of the eight-character file stem.
-        map_BS.faitunemap_old(lo_EBSD.BS, "Jetnonindex", Color.White, lo_EBSD.BSMin, lo_EBSD.BSMax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "BAND_SLOPE " & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+        ' characters, padded with spaces, ahead of the file stem of at most eight characters.
+        map_BS.faitunemap_old(lo_EBSD.BS, "Jetnonindex", Color.White, lo_EBSD.BSMin, lo_EBSD.BSMax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "BAND_SLOPE " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
         affectemap(map_BS)
         map_BS.titre = "Band Slope"
         listmap.Add(map_BS)
@@ -578,7 +577,7 @@ Partial Public Class EBSD_Interface
         map_MAD = New MAP
         map_MAD.unite = "°"
         I_Step_G += 1
-        map_MAD.faitunemap_old(lo_EBSD.MAD, "Jetnonindex", Color.White, lo_EBSD.MADMin, lo_EBSD.MADMax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "M.A.D.    " & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+        map_MAD.faitunemap_old(lo_EBSD.MAD, "Jetnonindex", Color.White, lo_EBSD.MADMin, lo_EBSD.MADMax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "M.A.D.    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
         affectemap(map_MAD)
         map_MAD.titre = "Misorientation Average Deviation"
         listmap.Add(map_MAD)
@@ -587,7 +586,7 @@ Partial Public Class EBSD_Interface
         map_Euler = New MAP
         map_Euler.unite = ""
         I_Step_G += 1
-        map_Euler.faitunemapEuler(lo_EBSD.MAD, "Jetnonindex", Color.White, lo_EBSD.ifois, DirName_TORVATRO & "\" & "All Euler " & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+        map_Euler.faitunemapEuler(lo_EBSD.MAD, "Jetnonindex", Color.White, lo_EBSD.ifois, DirName_TORVATRO & "\" & "All Euler " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
         affectemap(map_Euler)
         map_Euler.titre = "Euler Angles Map"
         map_Euler.COMMENTAIRE = "Each of the three Euler Angles (" & _phi & _1_sub & ", " & _phi & ", " & _phi & _2_sub & ") Ranges are placed respectively on Red, Green and Blue channels to color the map"
@@ -708,7 +707,7 @@ Partial Public Class EBSD_Interface
         ' phase map
         listmap.Remove(map_PH)
         map_PH = New MAP
-        Dim filename_PH As String = DirName_TORVATRO & "\" & "PHASES    " & FileSansExt.Substring(0, 8) & ".png"
+        Dim filename_PH As String = DirName_TORVATRO & "\" & "PHASES    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
         I_Step_G += 1
         map_PH.faitunemap_phase(lo_EBSD.Phase, "phasemap", Color.White, lo_EBSD.PhaseMin, lo_EBSD.PhaseMax, lo_EBSD.ifois, filename_PH, True, I_Step_G, N_Step_G)
