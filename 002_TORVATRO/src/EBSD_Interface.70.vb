@@ -108,10 +108,10 @@ Partial Public Class EBSD_Interface
                     Euler = EULER1D_DP(lo_EBSD.Phi1(ix, iy), lo_EBSD.Phi0(ix, iy), lo_EBSD.Phi2(ix, iy))
                     Dim Nbvalrefine As Integer = 0
                     ' The window is clamped to the map edges, so border pixels average fewer
-                    ' neighbours. With a half window of 2 and ix 10, columns 8 to 11 are scanned.
+                    ' neighbours. With a half window of 2 and ix 10, columns 8 to 12 are scanned.
                     ' The centre pixel is inside the window and is counted too.
-                    For ii = Math.Max(0, ix - demideltapix) To Math.Min(lo_EBSD.NbpixX - 1, ix + demideltapix - 1)
-                        For ji = Math.Max(0, iy - demideltapix) To Math.Min(lo_EBSD.NbpixY - 1, iy + demideltapix - 1)
+                    For ii = Math.Max(0, ix - demideltapix) To Math.Min(lo_EBSD.NbpixX - 1, ix + demideltapix)
+                        For ji = Math.Max(0, iy - demideltapix) To Math.Min(lo_EBSD.NbpixY - 1, iy + demideltapix)
                             Euler__ = EULER1D_DP(lo_EBSD.Phi1(ii, ji), lo_EBSD.Phi0(ii, ji), lo_EBSD.Phi2(ii, ji))
                             Dim echange As Boolean = False
                             ' The misorientation comes back in radians and is turned into degrees
@@ -403,8 +403,19 @@ Partial Public Class EBSD_Interface
         Else
             echelle = CSng((PictureBox1.BackgroundImage.Height) / (lo_EBSD.NbpixY))
         End If
-        ' Uses layer_scale as it stands on entry. The value chosen after the loop sets the bitmap
-        ' size.
+        ' Oversampling by image width: 4 up to 2000 px, 3 up to 3000, 2 up to 4000, else 1. For
+        ' example, 2500 px gives a bitmap 7500 px wide. The same value scales the arrows and the
+        ' bitmap.
+        layer_scale = 4 '1 à 4
+        If PictureBox1.BackgroundImage.Width > 2000 Then
+            layer_scale = 3
+        End If
+        If PictureBox1.BackgroundImage.Width > 3000 Then
+            layer_scale = 2
+        End If
+        If PictureBox1.BackgroundImage.Width > 4000 Then
+            layer_scale = 1
+        End If
         echelle = echelle * layer_scale
 
         Dim ii As Integer = -1
@@ -513,21 +524,9 @@ Partial Public Class EBSD_Interface
             Next
         Next
 
-        ' Oversampling by image width: 4 up to 2000 px, 3 up to 3000, 2 up to 4000, else 1. For
-        ' example, 2500 px gives a bitmap 7500 px wide.
-        layer_scale = 4 '1 à 4
-        If PictureBox1.BackgroundImage.Width > 2000 Then
-            layer_scale = 3
-        End If
-        If PictureBox1.BackgroundImage.Width > 3000 Then
-            layer_scale = 2
-        End If
-        If PictureBox1.BackgroundImage.Width > 4000 Then
-            layer_scale = 1
-        End If
-
         ' Removed before being replaced and again before Add, so listlayer holds one WBV layer.
         listlayer.Remove(layer_WBV)
+        layer_WBV?.libere()
 
         layer_WBV = New LAYER()
 
