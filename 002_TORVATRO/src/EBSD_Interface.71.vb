@@ -290,7 +290,7 @@ Partial Public Class EBSD_Interface
                     If coolvalue_TB = 0 Then coolvalue_TB = 1
 
                     ' Both maps get the same direction label for each pixel.
-                    map_WBVmag.lesdonneesdelamap2(wbv_x, wbv_y) = "[" + (valeur_pixel.x / coolvalue_TB).ToString("##0.000") + " " + (valeur_pixel.y / coolvalue_TB).ToString("##0.000") + " " + (valeur_pixel.z / coolvalue_TB).ToString("##0.000") + "]"
+                    If CB_WBV_plot_WBV_mag.Checked = True Then map_WBVmag.lesdonneesdelamap2(wbv_x, wbv_y) = "[" + (valeur_pixel.x / coolvalue_TB).ToString("##0.000") + " " + (valeur_pixel.y / coolvalue_TB).ToString("##0.000") + " " + (valeur_pixel.z / coolvalue_TB).ToString("##0.000") + "]"
                     map_WBVdir.lesdonneesdelamap2(wbv_x, wbv_y) = "[" + (valeur_pixel.x / coolvalue_TB).ToString("##0.000") + " " + (valeur_pixel.y / coolvalue_TB).ToString("##0.000") + " " + (valeur_pixel.z / coolvalue_TB).ToString("##0.000") + "]"
 
                 Next
@@ -305,7 +305,11 @@ Partial Public Class EBSD_Interface
         End If
 
         CreateMyListView()
-        currentmap = map_WBVmag
+        If CB_WBV_plot_WBV_mag.Checked = True Then
+            currentmap = map_WBVmag
+        ElseIf CB_WBV_plot_WBV_dir.Checked = True Then
+            currentmap = map_WBVdir
+        End If
         redraw(currentmap)
 
         If CB_WBV_plot_WBV_arrows.Checked = True Then plot_WBV(method, Nothing, 0, 0)
@@ -437,10 +441,14 @@ Partial Public Class EBSD_Interface
 
         End While
 
-        graphics1.DrawEllipse(New Pen(Color.GhostWhite, 2), Ellipse)
+        Using penEllipse As New Pen(Color.GhostWhite, 2)
+            graphics1.DrawEllipse(penEllipse, Ellipse)
+        End Using
 
         graphics1.DrawLine(colorpen, New PointF(colorbrush1, centpicboxy), New PointF(colorbrush2, centpicboxy))
         graphics1.DrawLine(colorpen, New PointF(centpicboxx, colorbrush4), New PointF(centpicboxx, colorbrush3))
+        colorpen.Dispose()
+        graphics1.Dispose()
 
         la_PicBox.BackgroundImage = bitmap1
 
