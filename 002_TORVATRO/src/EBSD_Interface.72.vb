@@ -14,7 +14,9 @@ Partial Public Class EBSD_Interface
     Private Sub Rotation_drawPF()
         'Cette procédure permet de mettre à jour le tracé de la figure de pole
         Dim PF_tracking As Bitmap = New Bitmap(PictureBox_Rotation.Width, PictureBox_Rotation.Height, Imaging.PixelFormat.Format32bppArgb)
+        Dim ancienne_image As Image = PictureBox_Rotation.Image
         PictureBox_Rotation.Image = PF_tracking
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
         PF_tracking = CType(PictureBox_Rotation.Image, Bitmap)
         Dim figure_pole = Graphics.FromImage(PF_tracking)
         figure_pole.SmoothingMode = Drawing2D.SmoothingMode.HighSpeed
@@ -67,7 +69,12 @@ Partial Public Class EBSD_Interface
             Dim norme_rot As Single = Sqrt(rotationx * rotationx + rotationy * rotationy + rotationz * rotationz)
             ' A zero axis cannot be normalised. Leaving here keeps the frame already on the box
             ' but draws no poles.
-            If norme_rot = 0 Then Exit Sub
+            If norme_rot = 0 Then
+                figure_pole.Dispose()
+                crayon.Dispose()
+                font.Dispose()
+                Exit Sub
+            End If
             rotationx = rotationx / norme_rot
             rotationy = rotationy / norme_rot
             rotationz = rotationz / norme_rot
@@ -161,6 +168,12 @@ Partial Public Class EBSD_Interface
             Pfy = -1 * centrer * Tan(thetaij / 2) * Cos(phiij + PI) + Ycentre
             figure_pole.DrawEllipse(crayon3, New Rectangle(Pfx - tickness_rot / 2, Pfy - tickness_rot / 2, tickness_rot, tickness_rot))
         End If
+        figure_pole.Dispose()
+        crayon.Dispose()
+        crayon1.Dispose()
+        crayon2.Dispose()
+        crayon3.Dispose()
+        font.Dispose()
     End Sub
 
     ''' <summary>
@@ -317,7 +330,7 @@ Partial Public Class EBSD_Interface
         For i2 = 0 To pasy - 1 - largeur_I Step largeur_I
             limy = i2 + largeur_I
             ' Progress is reported per row of cells, out of pasy / le_step.
-            active_PGB(i2, CSng(pasy / largeur_I), 0, 0)
+            active_PGB(i2 \ largeur_I, CSng(pasy / largeur_I), 0, 0)
             For i3 = 0 To pasx - 1 - largeur_I Step largeur_I
                 limx = i3 + largeur_I
                 X1 = i3
@@ -586,13 +599,11 @@ sortie:
                 End If
             End If
         Next
+        pen.Dispose()
     End Sub
 
     Private Sub btn_Twin_phase_color_Click(sender As Object, e As EventArgs) Handles btn_Twin_phase_color.Click
-        ' The dialog result is not checked. On Cancel, the Color property keeps its previous
-        ' value, and that value is applied again.
-        ColorDialog1.ShowDialog()
-        btn_Twin_phase_color.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_Twin_phase_color.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_PCA_Click(sender As Object, e As EventArgs) Handles btn_PCA.Click
