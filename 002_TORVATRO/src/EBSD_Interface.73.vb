@@ -157,12 +157,11 @@ Partial Public Class EBSD_Interface
 
         'cherche si il y a d'autre carte phase dans listme 
         Try
-            For f = 0 To listmap.Count - 1 Step 1
+            For f = listmap.Count - 1 To 0 Step -1
                 Dim chaine As String = listmap(f).titre
                 ' Every map this routine makes is titled "Clusters on ...", so this drops the
-                ' cluster map of an earlier run before the new one is added. Any exception, such
-                ' as a title shorter than seven characters, ends the whole scan and is ignored.
-                If listmap(f).titre.Substring(0, 7) = "Cluster" Then
+                ' cluster map of an earlier run before the new one is added.
+                If listmap(f).titre.StartsWith("Cluster") Then
                     listmap.Remove(listmap(f))
                 End If
             Next
