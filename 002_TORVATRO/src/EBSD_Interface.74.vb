@@ -169,10 +169,11 @@ Partial Public Class EBSD_Interface
         btn_colorbar_pat.BackgroundImage = colorbar_pat.Image_Colorbar_H
     End Sub
     Private Sub btn_pat_boundcolor_Click(sender As Object, e As EventArgs) Handles btn_pat_boundcolor.Click
-        ' The dialog result is not checked. ColorDialog1 is shared by all the colour buttons, so
-        ' it opens on the last colour chosen for any of them.
-        ColorDialog1.ShowDialog()
-        btn_pat_boundcolor.BackColor = ColorDialog1.Color
+        ' The colour is taken only when the dialog is confirmed. ColorDialog1 is shared by all the
+        ' colour buttons, so it opens on the last colour chosen for any of them.
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then
+            btn_pat_boundcolor.BackColor = ColorDialog1.Color
+        End If
     End Sub
     Private Sub TB_pat_min_BC_TextChanged(sender As Object, e As EventArgs) Handles TB_pat_min_BC.TextChanged, TB_pat_max_BC.TextChanged, TB_pat_min_BS.TextChanged, TB_pat_max_BS.TextChanged, TB_pat_min_MAD.TextChanged, TB_pat_max_MAD.TextChanged, TB_pat_min_Bands.TextChanged, TB_pat_max_Bands.TextChanged, TB_pat_min_BeamX.TextChanged, TB_pat_max_BeamX.TextChanged, TB_pat_min_BeamY.TextChanged, TB_pat_max_BeamY.TextChanged, TB_pat_min_DD.TextChanged, TB_pat_max_DD.TextChanged, TB_pat_min_PCX.TextChanged, TB_pat_max_PCX.TextChanged, TB_pat_min_PCY.TextChanged, TB_pat_max_PCY.TextChanged, TB_pat_min_PQ.TextChanged, TB_pat_max_PQ.TextChanged
         ' sender is Object, so .text is late-bound. While typing, the range is ±1e8, narrower than
@@ -183,12 +184,10 @@ Partial Public Class EBSD_Interface
         repli_Petit_Panel(Panel_Texture_Results, Panel_Texture_results_Taille)
     End Sub
     Private Sub btn_trace_color_Click(sender As Object, e As EventArgs) Handles btn_trace_color.Click
-        ColorDialog1.ShowDialog()
-        btn_trace_color.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_trace_color.BackColor = ColorDialog1.Color
     End Sub
     Private Sub btn_trace_text_color_Click(sender As Object, e As EventArgs) Handles btn_trace_text_color.Click
-        ColorDialog1.ShowDialog()
-        btn_trace_text_color.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_trace_text_color.BackColor = ColorDialog1.Color
     End Sub
     Private Sub btn_colorbar_discli_norme_Click(sender As Object, e As EventArgs) Handles btn_colorbar_discli_norme.Click
         lacolorbaractuelle = colorbar_discli_norme
@@ -218,6 +217,7 @@ Partial Public Class EBSD_Interface
         ' The old layer is removed before it is replaced and again before Add, so the layer list
         ' holds this layer once, at the end.
         listlayer.Remove(layer_traces)
+        layer_traces?.libere()
         layer_traces = New LAYER()
         layer_traces.nommap = "Plan Traces"
         ' A new bitmap starts as transparent black, so with the alpha format only the traces drawn
@@ -276,7 +276,9 @@ Partial Public Class EBSD_Interface
         Dim GRAPH = PictureBox1.CreateGraphics
         For I = 1 To unit_traces_compt_grains
             ' GrPhase minus 1 passes a zero-based phase index.
-            draw_traces(GrEul(unit_traces_list_grains(I - 1)).fi1, GrEul(unit_traces_list_grains(I - 1)).fi, GrEul(unit_traces_list_grains(I - 1)).fi2, GrPhase(unit_traces_list_grains(I - 1)) - 1, unit_traces_POS_grains(I - 1).X, unit_traces_POS_grains(I - 1).Y, GrSize(unit_traces_list_grains(I - 1)), GRAPH, 0, 0)
+            If unit_traces_list_grains(I - 1) > 0 Then
+                draw_traces(GrEul(unit_traces_list_grains(I - 1)).fi1, GrEul(unit_traces_list_grains(I - 1)).fi, GrEul(unit_traces_list_grains(I - 1)).fi2, GrPhase(unit_traces_list_grains(I - 1)) - 1, unit_traces_POS_grains(I - 1).X, unit_traces_POS_grains(I - 1).Y, unit_traces_SIZE_grains(I - 1), GRAPH, 0, 0)
+            End If
         Next
 
         For I = 1 To unit_traces_compt_pixels
@@ -307,7 +309,10 @@ Partial Public Class EBSD_Interface
         unit_traces_POS_grains(unit_traces_compt_grains - 1).Y = lapos_graphiqueY
         unit_traces_SIZE_grains(unit_traces_compt_grains - 1) = the_size_grain
 
-        draw_traces(GrEul(IGRAIN_local).fi1, GrEul(IGRAIN_local).fi, GrEul(IGRAIN_local).fi2, GrPhase(IGRAIN_local) - 1, lapos_graphiqueX, lapos_graphiqueY, the_size_grain, GRAPH, 0, 0)
+        If IGRAIN_local > 0 Then
+            draw_traces(GrEul(IGRAIN_local).fi1, GrEul(IGRAIN_local).fi, GrEul(IGRAIN_local).fi2, GrPhase(IGRAIN_local) - 1, lapos_graphiqueX, lapos_graphiqueY, the_size_grain, GRAPH, 0, 0)
+        End If
+        GRAPH.Dispose()
 
     End Sub
 
