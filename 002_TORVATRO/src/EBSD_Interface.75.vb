@@ -71,13 +71,15 @@ Partial Public Class EBSD_Interface
 
         'Draw the saved selections (grains)
         For unit_traces_compteur_draw_grain As Int32 = 1 To unit_traces_compt_grains
+            If unit_traces_list_grains(unit_traces_compteur_draw_grain - 1) > 0 Then
             draw_traces(GrEul(unit_traces_list_grains(unit_traces_compteur_draw_grain - 1)).fi1,
                 GrEul(unit_traces_list_grains(unit_traces_compteur_draw_grain - 1)).fi,
                 GrEul(unit_traces_list_grains(unit_traces_compteur_draw_grain - 1)).fi2,
                 GrPhase(unit_traces_list_grains(unit_traces_compteur_draw_grain - 1)) - 1,
                 unit_traces_POS_grains(unit_traces_compteur_draw_grain - 1).X,
                 unit_traces_POS_grains(unit_traces_compteur_draw_grain - 1).Y,
-                GrSize(unit_traces_list_grains(unit_traces_compteur_draw_grain - 1)), g, 0, 0)
+                unit_traces_SIZE_grains(unit_traces_compteur_draw_grain - 1), g, 0, 0)
+            End If
         Next
 
         'Draw the saved selections (pixels)
@@ -127,6 +129,7 @@ Partial Public Class EBSD_Interface
             loc_ratioYpix,
             sizetobegive_grains,
             g, 0, 0)
+        g.Dispose()
 
     End Sub
 
@@ -314,6 +317,7 @@ Partial Public Class EBSD_Interface
         ' Drops the previous triple-point layer before its reference is replaced. Otherwise the
         ' old bitmap would stay in the list.
         listlayer.Remove(layer_triple)
+        layer_triple?.libere()
         layer_triple = New LAYER
         layer_triple.nommap = "Triple Points"
         ' A 32bpp ARGB bitmap starts fully transparent, so only the drawn points cover the maps
@@ -346,11 +350,12 @@ Partial Public Class EBSD_Interface
 
         ' BLANC
         listlayer.Remove(layer_TALLAZA_WHITE)
+        layer_TALLAZA_WHITE?.libere()
         layer_TALLAZA_WHITE = New LAYER
         ' The boundary angle threshold is part of the layer name, so layers built at different
         ' thresholds get different names.
         layer_TALLAZA_WHITE.nommap = "Bound White > " + NUD_MinBoundAngle.Value.ToString + "°"
-        list_layer_TALLAZA.Remove(layer_TALLAZA_WHITE.nommap)
+        list_layer_TALLAZA.Remove("Bound White")
         list_layer_TALLAZA.Add("Bound White")
         layer_TALLAZA_WHITE.limage = New Bitmap(PictureBox1.BackgroundImage.Width * layer_scale, PictureBox1.BackgroundImage.Height * layer_scale, Imaging.PixelFormat.Format32bppArgb)
         layer_TALLAZA_WHITE.legraphic = Graphics.FromImage(layer_TALLAZA_WHITE.limage)
@@ -362,9 +367,10 @@ Partial Public Class EBSD_Interface
 
         ' Rouge
         listlayer.Remove(layer_TALLAZA_ROUGE)
+        layer_TALLAZA_ROUGE?.libere()
         layer_TALLAZA_ROUGE = New LAYER
         layer_TALLAZA_ROUGE.nommap = "Bound Red > " + NUD_MinBoundAngle.Value.ToString + "°"
-        list_layer_TALLAZA.Remove(layer_TALLAZA_ROUGE.nommap)
+        list_layer_TALLAZA.Remove("Bound Red")
         list_layer_TALLAZA.Add("Bound Red")
         layer_TALLAZA_ROUGE.limage = New Bitmap(PictureBox1.BackgroundImage.Width * layer_scale, PictureBox1.BackgroundImage.Height * layer_scale, Imaging.PixelFormat.Format32bppArgb)
         layer_TALLAZA_ROUGE.legraphic = Graphics.FromImage(layer_TALLAZA_ROUGE.limage)
@@ -377,9 +383,10 @@ Partial Public Class EBSD_Interface
 
         ' VERT
         listlayer.Remove(layer_TALLAZA_VERT)
+        layer_TALLAZA_VERT?.libere()
         layer_TALLAZA_VERT = New LAYER
         layer_TALLAZA_VERT.nommap = "Bound Green > " + NUD_MinBoundAngle.Value.ToString + "°"
-        list_layer_TALLAZA.Remove(layer_TALLAZA_VERT.nommap)
+        list_layer_TALLAZA.Remove("Bound Green")
         list_layer_TALLAZA.Add("Bound Green")
         layer_TALLAZA_VERT.limage = New Bitmap(PictureBox1.BackgroundImage.Width * layer_scale, PictureBox1.BackgroundImage.Height * layer_scale, Imaging.PixelFormat.Format32bppArgb)
         layer_TALLAZA_VERT.legraphic = Graphics.FromImage(layer_TALLAZA_VERT.limage)
@@ -391,9 +398,10 @@ Partial Public Class EBSD_Interface
 
         ' BLEU
         listlayer.Remove(layer_TALLAZA_BLEU)
+        layer_TALLAZA_BLEU?.libere()
         layer_TALLAZA_BLEU = New LAYER
         layer_TALLAZA_BLEU.nommap = "Bound Blue > " + NUD_MinBoundAngle.Value.ToString + "°"
-        list_layer_TALLAZA.Remove(layer_TALLAZA_BLEU.nommap)
+        list_layer_TALLAZA.Remove("Bound Blue")
         list_layer_TALLAZA.Add("Bound Blue")
         layer_TALLAZA_BLEU.limage = New Bitmap(PictureBox1.BackgroundImage.Width * layer_scale, PictureBox1.BackgroundImage.Height * layer_scale, Imaging.PixelFormat.Format32bppArgb)
         layer_TALLAZA_BLEU.legraphic = Graphics.FromImage(layer_TALLAZA_BLEU.limage)
@@ -405,9 +413,10 @@ Partial Public Class EBSD_Interface
 
         '   NOIR
         listlayer.Remove(layer_TALLAZA_BLACK)
+        layer_TALLAZA_BLACK?.libere()
         layer_TALLAZA_BLACK = New LAYER
         layer_TALLAZA_BLACK.nommap = "Bound Black > " + NUD_MinBoundAngle.Value.ToString + "°"
-        list_layer_TALLAZA.Remove(layer_TALLAZA_BLACK.nommap)
+        list_layer_TALLAZA.Remove("Bound Black")
         list_layer_TALLAZA.Add("Bound Black")
         layer_TALLAZA_BLACK.limage = New Bitmap(PictureBox1.BackgroundImage.Width * layer_scale, PictureBox1.BackgroundImage.Height * layer_scale, Imaging.PixelFormat.Format32bppArgb)
         layer_TALLAZA_BLACK.legraphic = Graphics.FromImage(layer_TALLAZA_BLACK.limage)
@@ -419,9 +428,10 @@ Partial Public Class EBSD_Interface
         i_step += 1
 
         listlayer.Remove(layer_TALLAZA_AXES_COLOR)
+        layer_TALLAZA_AXES_COLOR?.libere()
         layer_TALLAZA_AXES_COLOR = New LAYER
         layer_TALLAZA_AXES_COLOR.nommap = "Bound Axes IPF Colored > " + NUD_MinBoundAngle.Value.ToString + "°"
-        list_layer_TALLAZA.Remove(layer_TALLAZA_AXES_COLOR.nommap)
+        list_layer_TALLAZA.Remove("Bound Axes IPF Colored")
         list_layer_TALLAZA.Add("Bound Axes IPF Colored")
         layer_TALLAZA_AXES_COLOR.limage = New Bitmap(PictureBox1.BackgroundImage.Width * layer_scale, PictureBox1.BackgroundImage.Height * layer_scale, Imaging.PixelFormat.Format32bppArgb)
         layer_TALLAZA_AXES_COLOR.legraphic = Graphics.FromImage(layer_TALLAZA_AXES_COLOR.limage)
@@ -432,9 +442,10 @@ Partial Public Class EBSD_Interface
         i_step += 1
 
         listlayer.Remove(layer_TALLAZA_AXES_PROJ)
+        layer_TALLAZA_AXES_PROJ?.libere()
         layer_TALLAZA_AXES_PROJ = New LAYER
         layer_TALLAZA_AXES_PROJ.nommap = "Bound Dis. Axes Proj. > " + NUD_MinBoundAngle.Value.ToString + "°"
-        list_layer_TALLAZA.Remove(layer_TALLAZA_AXES_PROJ.nommap)
+        list_layer_TALLAZA.Remove("Bound Disor. Axes Proj.")
         list_layer_TALLAZA.Add("Bound Disor. Axes Proj.")
         layer_TALLAZA_AXES_PROJ.limage = New Bitmap(PictureBox1.BackgroundImage.Width * layer_scale, PictureBox1.BackgroundImage.Height * layer_scale, Imaging.PixelFormat.Format32bppArgb)
         layer_TALLAZA_AXES_PROJ.legraphic = Graphics.FromImage(layer_TALLAZA_AXES_PROJ.limage)
