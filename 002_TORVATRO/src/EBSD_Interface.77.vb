@@ -139,8 +139,8 @@ Partial Public Class EBSD_Interface
             Call debut_PGB("Plotting Disor Axes Projection Layer", i_step, n_step)
         End If
 
-        ' Outer loop over columns, inner loop over rows. The progress bar therefore receives an
-        ' index that jumps by NbpixX at each step and restarts near 0 for each new column.
+        ' Outer loop over columns, inner loop over rows, so the progress bar is given the
+        ' column-major count ii * NbpixY + j.
         For ii = 0 To lo_EBSD.NbpixX - 1  'on parcourt la largeur
 
             For j = 0 To lo_EBSD.NbpixY - 1  'puis la longueur
@@ -151,7 +151,7 @@ Partial Public Class EBSD_Interface
 
                 'Application de la barre de progression
                 If PGB Then
-                    Call active_PGB(ipix, lo_EBSD.nbpix, i_step, n_step)
+                    Call active_PGB(ii * lo_EBSD.NbpixY + j, lo_EBSD.nbpix, i_step, n_step)
                 End If
 
 
@@ -392,6 +392,7 @@ Partial Public Class EBSD_Interface
 
         ' Arrows are drawn only after the full scan, with origin (0, 0) and layer_scale.
         Call QUIVERaxis_graphics_AXIS(mespointsfirst, "cartesien", mespointslast, listecouleur, g, x_orig, y_orig, layer_scale)
+        mon_pen_gb.Dispose()
 
         'Application de la barre de progression
 
@@ -447,6 +448,10 @@ Partial Public Class EBSD_Interface
 
         Dim pos_X1, pos_Y1, pos_X2, pos_Y2 As Single
 
+        ' The pen takes the button's colour with alpha forced to 255.
+        Dim lacouleur = btn_color_phase.BackColor
+        Dim mon_pen_gb1 As New Pen(Color.FromArgb(255, lacouleur), bval)
+
         For ii = 0 To lo_EBSD.NbpixX - 1  'on parcourt la largeur
 
             For j = 0 To lo_EBSD.NbpixY - 1  'puis la longueur
@@ -454,12 +459,8 @@ Partial Public Class EBSD_Interface
                 ib = j * lo_EBSD.NbpixX + ii
 
                 If PGB Then
-                    Call active_PGB(ib, lo_EBSD.nbpix, i_step, n_step)
+                    Call active_PGB(ii * lo_EBSD.NbpixY + j, lo_EBSD.nbpix, i_step, n_step)
                 End If
-
-                ' The pen takes the button's colour with alpha forced to 255.
-                Dim lacouleur = btn_color_phase.BackColor
-                Dim mon_pen_gb1 As New Pen(Color.FromArgb(255, lacouleur), bval)
 
                 ' Only ttheta entries above 998 are drawn by this layer. The pair is skipped when
                 ' both pixels have phase 0.
@@ -492,6 +493,7 @@ Partial Public Class EBSD_Interface
             Next
 
         Next
+        mon_pen_gb1.Dispose()
         ' This sub disposes the Graphics it was handed, so the caller must not draw with g
         ' afterwards. Flush comes first so pending drawing is sent before disposal.
         g.Flush()
@@ -567,7 +569,7 @@ Partial Public Class EBSD_Interface
 
                 'Application de la barre de progression
                 If PGB Then
-                    Call active_PGB(ib, lo_EBSD.nbpix, i_step, n_step)
+                    Call active_PGB(ii * lo_EBSD.NbpixY + j, lo_EBSD.nbpix, i_step, n_step)
                 End If
 
                 ' Phase values are one-based, with 0 meaning no phase, while laphase indexes
@@ -584,6 +586,8 @@ Partial Public Class EBSD_Interface
             Next
 
         Next
+        myBrush.Dispose()
+        mon_pen_gb.Dispose()
         ' As in the phase-boundary layer, the caller's Graphics is flushed and then disposed here,
         ' so it cannot be reused.
         g.Flush()
