@@ -39,7 +39,7 @@ Partial Public Class EBSD_Interface
             For y = 0 To lo_EBSD.NbpixY - 1
                 i = y * lo_EBSD.NbpixX + x
                 If PGB Then
-                    active_PGB(i, lo_EBSD.nbpix, i_step, n_step)
+                    active_PGB(x * lo_EBSD.NbpixY + y, lo_EBSD.nbpix, i_step, n_step)
                 End If
                 ' Phase 0 marks an unindexed point, which is filled as one whole cell.
                 If lo_EBSD.Phase(x, y) = 0 Then
@@ -47,6 +47,8 @@ Partial Public Class EBSD_Interface
                 End If
             Next y
         Next x
+        brush.Dispose()
+        pen_default.Dispose()
         g.Flush()
         ' The Graphics passed in is disposed here, so the caller must not draw with it again after
         ' this call.
@@ -99,7 +101,7 @@ Partial Public Class EBSD_Interface
                 ' = 2 gives 403.
                 i = y * lo_EBSD.NbpixX + x
                 If PGB Then
-                    active_PGB(i, lo_EBSD.nbpix, i_step, n_step)
+                    active_PGB(x * lo_EBSD.NbpixY + y, lo_EBSD.nbpix, i_step, n_step)
                 End If
 
                 ' Slot 0 holds the angle with the right-hand neighbour and is drawn as the
@@ -108,7 +110,6 @@ Partial Public Class EBSD_Interface
                 ' to the maximum is not drawn.
                 If lo_EBSD.ttheta(i, 0) >= thetamin And lo_EBSD.ttheta(i, 0) < thetamax Then
                     colorgrain = Map_colorbar(thetamin, thetamax, lo_EBSD.ttheta(i, 0), colorbar, colorbar_interval, colorbar_TALLAZA.progression_type)
-                    pen_colored = New System.Drawing.Pen(Color.FromArgb(255, colorgrain), NUD_Size_Bound_Global.Value)
                     pen_colored = New System.Drawing.Pen(Color.FromArgb(255, colorgrain), thickness_default)
                     ' The bounds test must come first so that AndAlso skips Phase(x + 1, y) on the
                     ' last column. An edge between two unindexed points is never drawn.
@@ -121,10 +122,10 @@ Partial Public Class EBSD_Interface
                         ' this array feeds the histogram.
                         CustomColor(x, y, 0) = lo_EBSD.ttheta(i, 0)
                     End If
+                    pen_colored.Dispose()
                 End If
                 If lo_EBSD.ttheta(i, 1) >= thetamin And lo_EBSD.ttheta(i, 1) < thetamax Then
                     colorgrain = Map_colorbar(thetamin, thetamax, lo_EBSD.ttheta(i, 1), colorbar, colorbar_interval, colorbar_TALLAZA.progression_type)
-                    pen_colored = New System.Drawing.Pen(Color.FromArgb(255, colorgrain), NUD_Size_Bound_Global.Value)
                     pen_colored = New System.Drawing.Pen(Color.FromArgb(255, colorgrain), thickness_default)
                     If y + 1 < lo_EBSD.NbpixY AndAlso (lo_EBSD.Phase(x, y + 1) <> 0 Or lo_EBSD.Phase(x, y) <> 0) Then
                         Pos_x1 = (x) * facteur_scale
@@ -133,6 +134,7 @@ Partial Public Class EBSD_Interface
                         g.DrawLine(pen_colored, Pos_x1, Pos_y1, Pos_x2, Pos_y1)
                         CustomColor(x, y, 1) = lo_EBSD.ttheta(i, 1)
                     End If
+                    pen_colored.Dispose()
                 End If
             Next y
         Next x
@@ -188,6 +190,8 @@ Partial Public Class EBSD_Interface
             ''Draw Min and Max Bound Angle
             g.DrawString(Math.Round(thetamin * 180 / Math.PI, 1).ToString + "°", labelfont, Brushes.GhostWhite, labelpos.X, posy - labelsize.Height / 2)
             g.DrawString(Math.Round(thetamax * 180 / Math.PI, 1).ToString + "°", labelfont, Brushes.GhostWhite, labelpos2.X, posy - labelsize.Height / 2)
+            labelfont.Dispose()
+            Scale_background.Dispose()
 
 
             'Add distribution such as histo or density
@@ -243,8 +247,10 @@ Partial Public Class EBSD_Interface
                             ' bar.
                             rectsinter(0).X = rectsinter(0).X - rectsinter(0).Width
                             rectsinter(0).Y = rectsinter(0).Y - decalage / 2
-                            g.FillRectangles(New SolidBrush(colorinter), rectsinter)
-                            g.DrawRectangles(New Pen(Color.DimGray, 1), rectsinter)
+                            Using binBrush As New SolidBrush(colorinter), binPen As New Pen(Color.DimGray, 1)
+                                g.FillRectangles(binBrush, rectsinter)
+                                g.DrawRectangles(binPen, rectsinter)
+                            End Using
                         End If
                     Next
 
@@ -255,6 +261,7 @@ Partial Public Class EBSD_Interface
 
         End If
 
+        pen_default.Dispose()
         g.Flush()
         g.Dispose()
         If (PGB And n_step = i_step) Or n_step = 0 Then
