@@ -124,7 +124,7 @@ Partial Public Class EBSD_Interface
                                 ' This is the angle between the symmetry-equivalent direction and
                                 ' the boundary axis. ax_tol is in degrees; for example, 5 degrees
                                 ' is about 0.0873 rad.
-                                Dim aangle As Single = Math.Acos(ax3D(0) * lo_EBSD.AxeDeso1(ii, 0) + ax3D(1) * lo_EBSD.AxeDeso2(ii, 0) + ax3D(2) * lo_EBSD.AxeDeso3(ii, 0))
+                                Dim aangle As Single = Math.Acos(Math.Max(-1.0, Math.Min(1.0, ax3D(0) * lo_EBSD.AxeDeso1(ii, 0) + ax3D(1) * lo_EBSD.AxeDeso2(ii, 0) + ax3D(2) * lo_EBSD.AxeDeso3(ii, 0))))
 
                                 If (Math.Abs(aangle) < ((ax_tol * Math.PI) / 180.0#)) Then
                                     bg = True
@@ -136,6 +136,7 @@ Partial Public Class EBSD_Interface
                             If (bg = True) Then
                                 ColorGB = Map_colorbar(minbound, maxbound, lo_EBSD.ttheta(ii, 0), colorbar_custom, intervals_custom, colorbar_TALLAZA.progression_type)
 
+                                pen.Dispose()
                                 pen = New Pen(Color.FromArgb(255, ColorGB), sizebound)
                                 ' The right edge of cell (i, j) is a vertical segment. With a
                                 ' ratio of 5, cell (3, 2) draws from (20, 10) to (20, 15).
@@ -160,7 +161,7 @@ Partial Public Class EBSD_Interface
                             For k As Integer = 0 To nbsym1 - 1
 
                                 ax3D = MULTVECtable(mm, lo_EBSD.LesMatSyms(CInt(Math.Round(lo_EBSD.Phase(i, j) - 1))), k)
-                                Dim aangle As Single = Math.Acos(ax3D(0) * lo_EBSD.AxeDeso1(ii, 1) + ax3D(1) * lo_EBSD.AxeDeso2(ii, 1) + ax3D(2) * lo_EBSD.AxeDeso3(ii, 1))
+                                Dim aangle As Single = Math.Acos(Math.Max(-1.0, Math.Min(1.0, ax3D(0) * lo_EBSD.AxeDeso1(ii, 1) + ax3D(1) * lo_EBSD.AxeDeso2(ii, 1) + ax3D(2) * lo_EBSD.AxeDeso3(ii, 1))))
                                 If (Math.Abs(aangle) < ((ax_tol * Math.PI) / 180.0#)) Then
                                     flagboundparG(ii) = True
                                     nbd = nbd + 1
@@ -171,6 +172,7 @@ Partial Public Class EBSD_Interface
                             If (bo = True) Then
                                 ColorGB = Map_colorbar(minbound, maxbound, lo_EBSD.ttheta(ii, 1), colorbar_custom, intervals_custom, colorbar_TALLAZA.progression_type)
 
+                                pen.Dispose()
                                 pen = New Pen(Color.FromArgb(255, ColorGB), sizebound)
 
                                 ' The lower edge of cell (i, j) is a horizontal segment at y = (j
@@ -339,8 +341,10 @@ Partial Public Class EBSD_Interface
                             Rectangle(0).X = Rectangle(0).X - Rectangle(0).Width
 
                             Rectangle(0).Y = Rectangle(0).Y - position_y_rect / 2
-                            g.FillRectangles(New SolidBrush(ColorGB2), Rectangle)
-                            g.DrawRectangles(New Pen(Color.DimGray, 1), Rectangle)
+                            Using brushBin As New SolidBrush(ColorGB2), penBin As New Pen(Color.DimGray, 1)
+                                g.FillRectangles(brushBin, Rectangle)
+                                g.DrawRectangles(penBin, Rectangle)
+                            End Using
 
                         End If
                     Next
@@ -352,6 +356,7 @@ Partial Public Class EBSD_Interface
             End If
         End If
 
+        pen.Dispose()
         g.Flush()
         g.Dispose()
         Me.Cursor = Cursors.Default
