@@ -181,6 +181,7 @@ Partial Public Class EBSD_Interface
                     ' shared with the cell to the right.
                     If lo_EBSD.ttheta(i, 0) >= color_def1 And lo_EBSD.ttheta(i, 0) < color_def2 Then 'we check if the oris bound for a line becomme default is respected
 
+                        GB.Dispose()
                         GB = New Pen(Color.FromArgb(255, couleur_default), longeur)
 
                         ' The last column has no right neighbour, and skipping it keeps Phase(i_x
@@ -204,6 +205,7 @@ Partial Public Class EBSD_Interface
                     ' horizontal segment at y = (i_y + 1) * a.
                     If lo_EBSD.ttheta(i, 1) >= color_def1 And lo_EBSD.ttheta(i, 1) < color_def2 Then  'we check if the oris bound for a line becomme default is respected
 
+                        GB.Dispose()
                         GB = New Pen(Color.FromArgb(255, couleur_default), longeur)
 
                         ' The last row has no lower neighbour, and this check keeps Phase(..., i_y
@@ -345,6 +347,7 @@ couche_suivante:
                     ' id picks the colour in csl_col, so csl_col must hold an entry for every id
                     ' that detection can return. The segment lies on the right edge, x = (i_x + 1)
                     ' * a.
+                    GB.Dispose()
                     GB = New Pen(Color.FromArgb(255, csl_col(CSL_detect_D(i).id)), defaut_thick)
 
                     If i_x + 1 < lo_EBSD.NbpixX Then
@@ -363,6 +366,7 @@ couche_suivante:
                 If CSL_detect_B(i).id > -1 Then
                     ' CSL_detect_B describes the edge shared with the cell below, drawn
                     ' horizontally at y = (i_y + 1) * a.
+                    GB.Dispose()
                     GB = New Pen(Color.FromArgb(255, csl_col(CSL_detect_B(i).id)), defaut_thick)
 
                     If i_y + 1 < lo_EBSD.NbpixY Then
@@ -450,6 +454,7 @@ couche_suivante:
                 If CSL_detect_D(i).id > -1 Then
                     ' The id indexes csl_col exactly as in draw_TALLAZA_CSL. Values of -1 or below
                     ' leave the edge undrawn.
+                    GB.Dispose()
                     GB = New Pen(Color.FromArgb(255, csl_col(CSL_detect_D(i).id)), defaut_thick)
 
                     If i_x + 1 < lo_EBSD.NbpixX Then
@@ -466,6 +471,7 @@ couche_suivante:
 
                 'Top boundary line
                 If CSL_detect_B(i).id > -1 Then
+                    GB.Dispose()
                     GB = New Pen(Color.FromArgb(255, csl_col(CSL_detect_B(i).id)), defaut_thick)
 
                     If i_y + 1 < lo_EBSD.NbpixY Then
@@ -577,6 +583,7 @@ couche_suivante:
                             ' the scale bar labels show. The value is therefore converted before
                             ' it is mapped onto the palette.
                             couleur_default = Map_colorbar(minbound, maxbound, deso_D(i) * 180 / Pi, colorpal, colorpos, colorbar_TALLAZA.progression_type)
+                            GB.Dispose()
                             GB = New Pen(Color.FromArgb(255, couleur_default), defaut_thick)
 
                             min_x = (i_x + 1) * a
@@ -597,6 +604,7 @@ couche_suivante:
                             ' deso_B is the misorientation across the lower edge. It is converted
                             ' to degrees in the same way before colour mapping.
                             couleur_default = Map_colorbar(minbound, maxbound, deso_B(i) * 180 / Pi, colorpal, colorpos, colorbar_TALLAZA.progression_type)
+                            GB.Dispose()
                             GB = New Pen(Color.FromArgb(255, couleur_default), defaut_thick)
 
                             min_x = i_x * a
@@ -741,8 +749,10 @@ couche_suivante:
                             ' 2 = -5 is subtracted from Y.
                             point_initial(0).X = point_initial(0).X - point_initial(0).Width
                             point_initial(0).Y = point_initial(0).Y - shift / 2
-                            g.FillRectangles(New SolidBrush(col_tampon), point_initial)
-                            g.DrawRectangles(New Pen(Color.DimGray, 1), point_initial)
+                            Using bin_fill As New SolidBrush(col_tampon), bin_edge As New Pen(Color.DimGray, 1)
+                                g.FillRectangles(bin_fill, point_initial)
+                                g.DrawRectangles(bin_edge, point_initial)
+                            End Using
                         End If
 
                     Next
@@ -751,6 +761,8 @@ couche_suivante:
                 End Try
 
             End If
+            thisFont.Dispose()
+            scalebar_Fill.Dispose()
         End If
 
         ' As in the other layers, g is disposed here, so the caller must not use it afterwards.
