@@ -138,11 +138,11 @@ Partial Public Class EBSD_Interface
         ' SelectedIndexChanged, so the dialog opens again only after another item has been picked
         ' in between.
         If Combo_Gradient_color.SelectedItem = "Custom Color..." Then
-            ColorDialog_gradient.ShowDialog()
-            ' The dialog result is not read. Gradient_couleur_fleche takes whatever
-            ' ColorDialog_gradient.Color holds when the dialog closes, and this is the only place
-            ' in this file that assigns it.
-            Gradient_couleur_fleche = ColorDialog_gradient.Color
+            If ColorDialog_gradient.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                ' Gradient_couleur_fleche takes ColorDialog_gradient.Color only when the dialog is
+                ' confirmed, and this is the only place in this file that assigns it.
+                Gradient_couleur_fleche = ColorDialog_gradient.Color
+            End If
         End If
     End Sub
 
