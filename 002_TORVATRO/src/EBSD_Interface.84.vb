@@ -184,6 +184,7 @@ Partial Public Class EBSD_Interface
                                 lo_NANO.Rot_B(i)(j) = CSng(y(8))
                                 lo_NANO.Piezo_X(i)(j) = CSng(y(9))
                                 lo_NANO.Force_A(i)(j) = CSng(y(10))
+                                lo_NANO.Force_B(i)(j) = CSng(y(11))
                                 lo_NANO.Gripper(i)(j) = CSng(y(12))
                                 lo_NANO.Voltage_A(i)(j) = CSng(y(13))
                                 lo_NANO.Voltage_B(i)(j) = CSng(y(14))
@@ -200,6 +201,7 @@ Partial Public Class EBSD_Interface
                                 lo_NANO.Real_Force(i)(j) = CSng(y(25))
                                 lo_NANO.Real_Stiffness(i)(j) = CSng(y(26))
                                 lo_NANO.Contact_Depth(i)(j) = CSng(y(27))
+                                lo_NANO.Area(i)(j) = CSng(y(28))
                                 lo_NANO.Hardness(i)(j) = CSng(y(29))
                                 lo_NANO.Reduced_Mod(i)(j) = CSng(y(30))
 
@@ -275,6 +277,9 @@ Partial Public Class EBSD_Interface
                 NUD_pt4_Y.Value = lo_NANO.pt_BD.Y
 
 
+                Combo_nano_quantities.Items.Clear()
+                Combo_nano_Xaxis.Items.Clear()
+                Combo_nano_Yaxis.Items.Clear()
                 populate_combo_list_quantities(Combo_nano_quantities, legende_txt)
                 ' Item 29 requires the legend to have at least 30 entries, otherwise this throws
                 ' outside the Try.
@@ -395,6 +400,7 @@ Partial Public Class EBSD_Interface
         ' The previous grid layer is dropped before the reference is replaced; afterwards it could
         ' no longer be found for removal.
         listlayer.Remove(layer_nano_grid)
+        layer_nano_grid?.libere()
         layer_nano_grid = New LAYER
 
         layer_nano_grid.nommap = "Nano Grid"
