@@ -148,6 +148,7 @@ proch_NANO:
         ' The layer bitmap is four times the size of the background image.
         layer_scale = 4
         listlayer.Remove(layer_nano_quantity)
+        layer_nano_quantity?.libere()
         layer_nano_quantity = New LAYER
 
         layer_nano_quantity.nommap = "Nano Quantity"
