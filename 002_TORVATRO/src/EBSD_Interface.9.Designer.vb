@@ -323,7 +323,7 @@ Partial Class EBSD_Interface
         Me.NUD_phase_grains.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.NUD_phase_grains.ForeColor = System.Drawing.Color.FromArgb(CType(CType(38, Byte), Integer), CType(CType(46, Byte), Integer), CType(CType(54, Byte), Integer))
         Me.NUD_phase_grains.Location = New System.Drawing.Point(125, 118)
-        Me.NUD_phase_grains.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.NUD_phase_grains.Minimum = New Decimal(New Integer() {0, 0, 0, 0})
         Me.NUD_phase_grains.Name = "NUD_phase_grains"
         Me.NUD_phase_grains.Size = New System.Drawing.Size(40, 20)
         Me.NUD_phase_grains.TabIndex = 446
