@@ -292,19 +292,19 @@ Partial Public Class EBSD_Interface
                 idgr = -1
                 ' Only the first differing neighbour is taken, in the order right, left, below,
                 ' above. A pixel touching several grains gets a normal towards one of them only.
-                If i + 1 > 0 And i + 1 < lo_EBSD.NbpixX - 1 AndAlso igr <> igrain(i + 1, j) Then
+                If i + 1 >= 0 And i + 1 <= lo_EBSD.NbpixX - 1 AndAlso igr <> igrain(i + 1, j) Then
                     idgr = igrain(i + 1, j)
                     lecouple(i, j, 0) = igr
                     lecouple(i, j, 1) = idgr
-                ElseIf i - 1 > 0 And i - 1 < lo_EBSD.NbpixX - 1 AndAlso igr <> igrain(i - 1, j) Then
+                ElseIf i - 1 >= 0 And i - 1 <= lo_EBSD.NbpixX - 1 AndAlso igr <> igrain(i - 1, j) Then
                     idgr = igrain(i - 1, j)
                     lecouple(i, j, 0) = igr
                     lecouple(i, j, 1) = idgr
-                ElseIf j + 1 > 0 And j + 1 < lo_EBSD.NbpixY - 1 AndAlso igr <> igrain(i, j + 1) Then
+                ElseIf j + 1 >= 0 And j + 1 <= lo_EBSD.NbpixY - 1 AndAlso igr <> igrain(i, j + 1) Then
                     idgr = igrain(i, j + 1)
                     lecouple(i, j, 0) = igr
                     lecouple(i, j, 1) = idgr
-                ElseIf j - 1 > 0 And j - 1 < lo_EBSD.NbpixY - 1 AndAlso igr <> igrain(i, j - 1) Then
+                ElseIf j - 1 >= 0 And j - 1 <= lo_EBSD.NbpixY - 1 AndAlso igr <> igrain(i, j - 1) Then
                     idgr = igrain(i, j - 1)
                     lecouple(i, j, 0) = igr
                     lecouple(i, j, 1) = idgr
@@ -446,6 +446,7 @@ Partial Public Class EBSD_Interface
 
         ' Put the result on top !
         listlayer.Remove(Layer_normale)
+        Layer_normale?.libere()
         Layer_normale = New LAYER
         Layer_normale.Nommap = "Normals"
         ' The bitmap is layer_scale times the background size, in ARGB so the layer can carry
