@@ -121,7 +121,7 @@ Partial Public Class EBSD_Interface
                                                        SystemL, SystemM, SystemN,
                                                        SystemO, SystemP, SystemQ,
                                                        Nbreflections, False).deso
-                                    If deso_tempo(indexdeso_tempo) < Deso_tol Then
+                                    If deso_tempo(indexdeso_tempo) < Deso_tol AndAlso lo_EBSD.Phase(f + x2 - 2, g + y2 - 2) <> 0 Then
                                         Nb_desomoy(0) = Nb_desomoy(0) + 1
                                         deso_moy(0) = deso_moy(0) + deso_tempo(indexdeso_tempo)
                                         ' Only the second pixel of each accepted pair is stored,
@@ -174,7 +174,7 @@ Partial Public Class EBSD_Interface
                                                        SystemL, SystemM, SystemN,
                                                        SystemO, SystemP, SystemQ,
                                                        Nbreflections, False).deso
-                                    If deso_tempo(indexdeso_tempo) < Deso_tol Then
+                                    If deso_tempo(indexdeso_tempo) < Deso_tol AndAlso lo_EBSD.Phase(f + x2 - 2 + 2, g + y2 - 2) <> 0 Then
                                         Nb_desomoy(1) = Nb_desomoy(1) + 1
                                         deso_moy(1) = deso_moy(1) + deso_tempo(indexdeso_tempo)
                                         qua2(Nb_desomoy(1)) = Public_Functions.EulToQuat(lo_EBSD.Phi1(f + x2 - 2 + 2, g + y2 - 2), lo_EBSD.Phi0(f + x2 - 2 + 2, g + y2 - 2), lo_EBSD.Phi2(f + x2 - 2 + 2, g + y2 - 2))
@@ -184,10 +184,10 @@ Partial Public Class EBSD_Interface
                         End If
                     Next
 
-                    ' The ratio is taken before the count is checked. As a Single division it
+                    ' The count is checked before the ratio is compared. As a Single division it
                     ' never throws: a count of 0 gives an infinity or NaN, and -1 gives zero. The
                     ' strict > keeps the earlier window on a tie.
-                    If deso_centralmoy > deso_moy(1) / Nb_desomoy(1) Then
+                    If Nb_desomoy(1) > 0 AndAlso deso_centralmoy > deso_moy(1) / Nb_desomoy(1) Then
                         If Nb_desomoy(1) > 0 Then
                             deso_centralmoy = deso_moy(1) / Nb_desomoy(1)
                             Choix = 2
@@ -225,7 +225,7 @@ Partial Public Class EBSD_Interface
                                                        SystemL, SystemM, SystemN,
                                                        SystemO, SystemP, SystemQ,
                                                        Nbreflections, False).deso
-                                    If deso_tempo(indexdeso_tempo) < Deso_tol Then
+                                    If deso_tempo(indexdeso_tempo) < Deso_tol AndAlso lo_EBSD.Phase(f + x2 - 2, g + y2 - 2 + 2) <> 0 Then
                                         Nb_desomoy(2) = Nb_desomoy(2) + 1
                                         deso_moy(2) = deso_moy(2) + deso_tempo(indexdeso_tempo)
                                         qua3(Nb_desomoy(2)) = Public_Functions.EulToQuat(lo_EBSD.Phi1(f + x2 - 2, g + y2 - 2 + 2), lo_EBSD.Phi0(f + x2 - 2, g + y2 - 2 + 2), lo_EBSD.Phi2(f + x2 - 2, g + y2 - 2 + 2))
@@ -235,7 +235,7 @@ Partial Public Class EBSD_Interface
                         End If
                     Next
 
-                    If deso_centralmoy > deso_moy(2) / Nb_desomoy(2) Then
+                    If Nb_desomoy(2) > 0 AndAlso deso_centralmoy > deso_moy(2) / Nb_desomoy(2) Then
                         If Nb_desomoy(2) > 0 Then
                             deso_centralmoy = deso_moy(2) / Nb_desomoy(2)
                             Choix = 3
@@ -273,7 +273,7 @@ Partial Public Class EBSD_Interface
                                                        SystemL, SystemM, SystemN,
                                                        SystemO, SystemP, SystemQ,
                                                        Nbreflections, False).deso
-                                    If deso_tempo(indexdeso_tempo) < Deso_tol Then
+                                    If deso_tempo(indexdeso_tempo) < Deso_tol AndAlso lo_EBSD.Phase(f + x2 - 2 + 2, g + y2 - 2 + 2) <> 0 Then
                                         Nb_desomoy(3) = Nb_desomoy(3) + 1
                                         deso_moy(3) = deso_moy(3) + deso_tempo(indexdeso_tempo)
                                         qua4(Nb_desomoy(3)) = Public_Functions.EulToQuat(lo_EBSD.Phi1(f + x2 - 2 + 2, g + y2 - 2 + 2), lo_EBSD.Phi0(f + x2 - 2 + 2, g + y2 - 2 + 2), lo_EBSD.Phi2(f + x2 - 2 + 2, g + y2 - 2 + 2))
@@ -283,7 +283,7 @@ Partial Public Class EBSD_Interface
                         End If
                     Next
 
-                    If deso_centralmoy > deso_moy(3) / Nb_desomoy(3) Then
+                    If Nb_desomoy(3) > 0 AndAlso deso_centralmoy > deso_moy(3) / Nb_desomoy(3) Then
                         If Nb_desomoy(3) > 0 Then
                             deso_centralmoy = deso_moy(3) / Nb_desomoy(3)
                             Choix = 4
