@@ -27,6 +27,7 @@ Partial Public Class EBSD_Interface
             End Select
             Exit Sub
         End Try
+        Try
         filewriter.WriteLine(
                     "X(p)," &
                     "Y(p)," &
@@ -84,11 +85,11 @@ Partial Public Class EBSD_Interface
         End If
         ' Preserve keeps the values already computed and zero-fills the added entries. Each MAX
         ' array is resized together with its partner, and only the partner's length is checked.
-        If avdesoaver.Length < nbgrain Then
+        If avdesoaver.Length <= nbgrain Then
             ReDim Preserve avdesoaver(nbgrain)
             ReDim Preserve avdesoaverMAX(nbgrain)
         End If
-        If avdesograv.Length < nbgrain Then
+        If avdesograv.Length <= nbgrain Then
             ReDim Preserve avdesograv(nbgrain)
             ReDim Preserve avdesogravMAX(nbgrain)
         End If
@@ -306,8 +307,10 @@ Partial Public Class EBSD_Interface
                 End If
                 Next
         Next
+        Finally
         ' Closing flushes the buffered rows and releases the file so it can be opened again.
         filewriter.Close()
+        End Try
         FileClose(66)
         ' The progress bar is closed only after the last step of a multi-step run, or when the run
         ' has no steps (N_Step_G = 0).
