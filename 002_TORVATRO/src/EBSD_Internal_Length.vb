@@ -44,6 +44,11 @@ Public Class EBSD_Internal_Length
     Dim flag_draw_zone As Boolean = False
 
     ''' <summary>
+    ''' True while the source is an opened or generated image rather than the current map.
+    ''' </summary>
+    Private flag_source_image As Boolean = False
+
+    ''' <summary>
     ''' Rotationally averaged power per radius, scaled so its peak is 1. Index r runs from 0 to
     ''' largeur/2 - 1.
     ''' </summary>
@@ -89,6 +94,7 @@ Public Class EBSD_Internal_Length
     ''' checked, and shows it in PB_IMAGE. Sets largeur and hauteur to the map size.
     ''' </summary>
     Private Sub init_current_map()
+        flag_source_image = False
         largeur = lo_EBSD.NbpixX
         hauteur = lo_EBSD.NbpixY
 
@@ -134,6 +140,7 @@ Public Class EBSD_Internal_Length
         Me.largeur = largeur
         Me.hauteur_image = hauteur
         Me.largeur_image = largeur
+        flag_source_image = True
         ReDim image_to_test(largeur - 1, hauteur - 1)
         ReDim image_to_test_ini(largeur - 1, hauteur - 1)
         For x = 0 To largeur - 1
@@ -424,7 +431,7 @@ Public Class EBSD_Internal_Length
             Next
             For xx = 361 To 720
                 Dim theta As Single = CSng(xx / 4) * PI / 180
-                Dim yy As Single = Abs(r * Sin(theta))
+                Dim yy As Single = largeur / 2 - r * Sin(theta)
                 som(r) += Abs(FFTordre(r + largeur / 2, CInt(yy)))
                 somph(r) += Abs(ph(r + largeur / 2, CInt(yy)))
             Next
@@ -610,6 +617,12 @@ Public Class EBSD_Internal_Length
                     val(r) = som(r)
                 Next
                 'as the fft remove one side and is not centered, the slope is not symetrical. the first plateau start at r=2
+            Else
+                For r = 2 To largeur / 2 - 1
+                    dist(r) = largeur / (r - 1)
+                    dist(r) = dist(r) * pixel_size
+                    val(r) = som(r)
+                Next
             End If
             .ChartAreas(0).AxisX.Minimum = 0
             Dim x_max As Single
@@ -846,17 +859,19 @@ Public Class EBSD_Internal_Length
 
 
     Private Sub btn_open_Click(sender As Object, e As EventArgs) Handles btn_open.Click
-        'lecture
-        lo_EBSD.stepX = 1 'we define the unit in pixels
-        lo_EBSD.stepY = 1
-
         OpenFileDialog1.Multiselect = False
         OpenFileDialog1.Filter = "BMP file|*.bmp;"
 
-        If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            file_image_name = IO.Path.GetFullPath(OpenFileDialog1.FileNames(0))
-            Dim imageTest = DirectCast(Image.FromFile(OpenFileDialog1.FileNames(0)), Bitmap)
+        If OpenFileDialog1.ShowDialog <> Windows.Forms.DialogResult.OK Then
+            Return
         End If
+
+        'lecture
+        lo_EBSD.stepX = 1 'we define the unit in pixels
+        lo_EBSD.stepY = 1
+        file_image_name = IO.Path.GetFullPath(OpenFileDialog1.FileNames(0))
+        Using imageTest = DirectCast(Image.FromFile(OpenFileDialog1.FileNames(0)), Bitmap)
+        End Using
 
         Dim fic_bmp As MOD_Image.Fichier_BMP
         fic_bmp = New MOD_Image.Fichier_BMP()
@@ -873,6 +888,7 @@ Public Class EBSD_Internal_Length
         ' Two copies are kept: image_to_test is replaced by the crop, while image_to_test_ini
         ' stays as the source.
         ReDim image_to_test_ini(largeur - 1, hauteur - 1)
+        flag_source_image = True
 
         For x = 0 To largeur - 1
             For y = 0 To hauteur - 1
@@ -987,7 +1003,7 @@ Public Class EBSD_Internal_Length
         NUD_X_PD2.Minimum = 0 'position of the 0 in pixel dans to x.y coordinate on image
         NUD_Y_PD2.Minimum = 0
         ' Set after CB_Size is filled, so these source-based limits replace the ones
-        ' CB_Size_SelectedIndexChanged derives from the map size. The limits keep the square
+        ' CB_Size_SelectedIndexChanged sets first. The limits keep the square
         ' inside the source, and the start value centres it; for example, width 430 with PD2 256
         ' gives 87.
         NUD_X_PD2.Maximum = largeur - PD2
@@ -1018,18 +1034,26 @@ Public Class EBSD_Internal_Length
                     PD2 = 512
                 Case "1024 x 1024"
                     PD2 = 1024
+                Case "2048 x 2048"
+                    PD2 = 2048
             End Select
             NUD_X_PD2.Minimum = 0 'position of the 0 in pixel from x.y coordinate on image
             NUD_Y_PD2.Minimum = 0
-            ' These limits come from the current map size, not from an opened or generated image.
-            NUD_X_PD2.Maximum = lo_EBSD.NbpixX - PD2
-            NUD_Y_PD2.Maximum = lo_EBSD.NbpixY - PD2
-            NUD_X_PD2.Value = (lo_EBSD.NbpixX - PD2) \ 2
-            NUD_Y_PD2.Value = (lo_EBSD.NbpixY - PD2) \ 2
+            ' These limits come from the source: the current map, or an opened or generated image.
+            Dim src_w As Integer = If(flag_source_image, largeur_image, lo_EBSD.NbpixX)
+            Dim src_h As Integer = If(flag_source_image, hauteur_image, lo_EBSD.NbpixY)
+            NUD_X_PD2.Maximum = src_w - PD2
+            NUD_Y_PD2.Maximum = src_h - PD2
+            NUD_X_PD2.Value = (src_w - PD2) \ 2
+            NUD_Y_PD2.Value = (src_h - PD2) \ 2
 
             If flag_draw_zone = True Then
                 Dim moinsun As Boolean = False
-                Call preview_zone(moinsun)
+                If flag_source_image Then
+                    Call preview_zone_image(moinsun)
+                Else
+                    Call preview_zone(moinsun)
+                End If
                 Call draw_zone_pd2(PD2)
             End If
         Catch ex As Exception
@@ -1041,7 +1065,11 @@ Public Class EBSD_Internal_Length
         Try
             If flag_draw_zone = True Then
                 Dim moinsun As Boolean = False
-                Call preview_zone(moinsun)
+                If flag_source_image Then
+                    Call preview_zone_image(moinsun)
+                Else
+                    Call preview_zone(moinsun)
+                End If
                 Call draw_zone_pd2(PD2)
             End If
         Catch ex As Exception
@@ -1058,7 +1086,11 @@ Public Class EBSD_Internal_Length
 
             If flag_draw_zone = True Then
                 Dim moinsun As Boolean = False
-                Call preview_zone(moinsun)
+                If flag_source_image Then
+                    Call preview_zone_image(moinsun)
+                Else
+                    Call preview_zone(moinsun)
+                End If
                 Call draw_zone_pd2(PD2)
             End If
         Catch ex As Exception
@@ -1240,9 +1272,11 @@ Public Class EBSD_Internal_Length
     Private Sub draw_zone_pd2(ByVal area_size As Integer)
         Try
             PB_IMAGE.Refresh()
-            ' Display pixels per map pixel. An 860-pixel-wide image of a 430-pixel map gives 2, so
-            ' X0 = 87 is drawn at 174.
-            Dim zoom_factor As Single = PB_IMAGE.Image.Width / lo_EBSD.NbpixX
+            ' Display pixels per source pixel (map or opened image). An 860-pixel-wide image of a
+            ' 430-pixel map gives 2, so X0 = 87 is drawn at 174.
+            Dim src_w As Integer = If(flag_source_image, largeur_image, lo_EBSD.NbpixX)
+            Dim src_h As Integer = If(flag_source_image, hauteur_image, lo_EBSD.NbpixY)
+            Dim zoom_factor As Single = PB_IMAGE.Image.Width / src_w
             Dim grapharea As System.Drawing.Graphics = PB_IMAGE.CreateGraphics
             '**********************************************************************
             'draw square around selected zone
@@ -1252,7 +1286,9 @@ Public Class EBSD_Internal_Length
             rect.Y = NUD_Y_PD2.Value * zoom_factor
             rect.Width = area_size * zoom_factor
             rect.Height = rect.Width
-            grapharea.DrawRectangle(New System.Drawing.Pen(System.Drawing.Brushes.GreenYellow, 3), rect)
+            Using pen_zone As New System.Drawing.Pen(System.Drawing.Brushes.GreenYellow, 3)
+                grapharea.DrawRectangle(pen_zone, rect)
+            End Using
 
             ' Alpha 196 out of 255, in the form's background colour.
             Dim transparancy As Integer = 196
@@ -1260,19 +1296,23 @@ Public Class EBSD_Internal_Length
             'draw the top 
             rect_up.X = 0
             rect_up.Y = 0
-            rect_up.Width = lo_EBSD.NbpixX * zoom_factor
+            rect_up.Width = src_w * zoom_factor
             rect_up.Height = NUD_Y_PD2.Value * zoom_factor
-            grapharea.FillRectangle(New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54)), rect_up)
+            Using shade As New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54))
+                grapharea.FillRectangle(shade, rect_up)
+            End Using
 
             'bottom
             Dim rect_do As System.Drawing.Rectangle
             rect_do.X = 0
             rect_do.Y = NUD_Y_PD2.Value * zoom_factor + rect.Height
-            rect_do.Width = lo_EBSD.NbpixX * zoom_factor
+            rect_do.Width = src_w * zoom_factor
             ' Spans from the bottom of the square to the bottom of the map.
-            rect_do.Height = (lo_EBSD.NbpixY - NUD_Y_PD2.Value) * zoom_factor - rect.Height + 1
+            rect_do.Height = (src_h - NUD_Y_PD2.Value) * zoom_factor - rect.Height + 1
 
-            grapharea.FillRectangle(New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54)), rect_do)
+            Using shade As New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54))
+                grapharea.FillRectangle(shade, rect_do)
+            End Using
 
             Dim rect_le As System.Drawing.Rectangle
             'left
@@ -1280,22 +1320,31 @@ Public Class EBSD_Internal_Length
             rect_le.Y = NUD_Y_PD2.Value * zoom_factor
             rect_le.Width = NUD_X_PD2.Value * zoom_factor
             rect_le.Height = rect.Height
-            grapharea.FillRectangle(New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54)), rect_le)
+            Using shade As New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54))
+                grapharea.FillRectangle(shade, rect_le)
+            End Using
 
             Dim rect_ri As System.Drawing.Rectangle
             'right 
             rect_ri.X = NUD_X_PD2.Value * zoom_factor + rect.Width
             rect_ri.Y = NUD_Y_PD2.Value * zoom_factor
-            rect_ri.Width = (lo_EBSD.NbpixX - NUD_X_PD2.Value) * zoom_factor - rect.Width
+            rect_ri.Width = (src_w - NUD_X_PD2.Value) * zoom_factor - rect.Width
             rect_ri.Height = rect.Height
 
-            grapharea.FillRectangle(New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54)), rect_ri)
-            grapharea.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.DodgerBlue, 3), New Point(rect.X - 10, rect.Y), New Point(rect.X + 10, rect.Y))
-            grapharea.DrawLine(New System.Drawing.Pen(System.Drawing.Brushes.DodgerBlue, 3), New Point(rect.X, rect.Y - 10), New Point(rect.X, rect.Y + 10))
+            Using shade As New SolidBrush(Color.FromArgb(transparancy, 38, 46, 54))
+                grapharea.FillRectangle(shade, rect_ri)
+            End Using
+            Using pen_cross As New System.Drawing.Pen(System.Drawing.Brushes.DodgerBlue, 3)
+                grapharea.DrawLine(pen_cross, New Point(rect.X - 10, rect.Y), New Point(rect.X + 10, rect.Y))
+                grapharea.DrawLine(pen_cross, New Point(rect.X, rect.Y - 10), New Point(rect.X, rect.Y + 10))
+            End Using
 
             Dim myfont As New Font("Arial", 10, FontStyle.Bold)
             Dim myBrushes As New SolidBrush(Color.GreenYellow)
             grapharea.DrawString(" Selected Area", myfont, myBrushes, New Point(rect.X + 10, rect.Y - 20))
+            myBrushes.Dispose()
+            myfont.Dispose()
+            grapharea.Dispose()
 
 
         Catch ex As Exception
@@ -1379,11 +1428,12 @@ Public Class EBSD_Internal_Length
             Dim imagechio As Bitmap = CType(PB_FFT.Image, Bitmap)
             ' The saved bitmap is largeur × hauteur, the size of the last analysed region,
             ' whatever size is displayed.
-            Dim imageScreenSaved As Bitmap = New Bitmap(largeur, hauteur)
-            Using gb As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(imageScreenSaved)
-                gb.DrawImage(imagechio, 0, 0, imageScreenSaved.Width + 1, imageScreenSaved.Height + 1)
+            Using imageScreenSaved As Bitmap = New Bitmap(largeur, hauteur)
+                Using gb As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(imageScreenSaved)
+                    gb.DrawImage(imagechio, 0, 0, imageScreenSaved.Width + 1, imageScreenSaved.Height + 1)
+                End Using
+                imageScreenSaved.Save(SaveFileDialog_internal.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End Using
-            imageScreenSaved.Save(SaveFileDialog_internal.FileName, System.Drawing.Imaging.ImageFormat.Png)
         End If
     End Sub
 
@@ -1392,11 +1442,12 @@ Public Class EBSD_Internal_Length
         SaveFileDialog_internal.FileName = "Analyzed_Area"
         If SaveFileDialog_internal.ShowDialog() = DialogResult.OK AndAlso SaveFileDialog_internal.FileName <> String.Empty Then
             Dim imagechio As Bitmap = CType(PB_IMAGE.Image, Bitmap)
-            Dim imageScreenSaved As Bitmap = New Bitmap(largeur, hauteur)
-            Using gb As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(imageScreenSaved)
-                gb.DrawImage(imagechio, 0, 0, imageScreenSaved.Width + 1, imageScreenSaved.Height + 1)
+            Using imageScreenSaved As Bitmap = New Bitmap(largeur, hauteur)
+                Using gb As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(imageScreenSaved)
+                    gb.DrawImage(imagechio, 0, 0, imageScreenSaved.Width + 1, imageScreenSaved.Height + 1)
+                End Using
+                imageScreenSaved.Save(SaveFileDialog_internal.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End Using
-            imageScreenSaved.Save(SaveFileDialog_internal.FileName, System.Drawing.Imaging.ImageFormat.Png)
         End If
     End Sub
 
@@ -1405,11 +1456,12 @@ Public Class EBSD_Internal_Length
         SaveFileDialog_internal.FileName = "Rotationally_Averaged_FFT_Power_Spectrum"
         If SaveFileDialog_internal.ShowDialog() = DialogResult.OK AndAlso SaveFileDialog_internal.FileName <> String.Empty Then
             Dim imagechio As Bitmap = CType(PB_FFTintegre.Image, Bitmap)
-            Dim imageScreenSaved As Bitmap = New Bitmap(largeur, hauteur)
-            Using gb As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(imageScreenSaved)
-                gb.DrawImage(imagechio, 0, 0, imageScreenSaved.Width + 1, imageScreenSaved.Height + 1)
+            Using imageScreenSaved As Bitmap = New Bitmap(largeur, hauteur)
+                Using gb As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(imageScreenSaved)
+                    gb.DrawImage(imagechio, 0, 0, imageScreenSaved.Width + 1, imageScreenSaved.Height + 1)
+                End Using
+                imageScreenSaved.Save(SaveFileDialog_internal.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End Using
-            imageScreenSaved.Save(SaveFileDialog_internal.FileName, System.Drawing.Imaging.ImageFormat.Png)
         End If
     End Sub
 
