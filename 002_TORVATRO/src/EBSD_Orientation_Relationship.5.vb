@@ -322,7 +322,7 @@ Partial Public Class EBSD_Orientation_Relationship
                                     ' relation that fits the phase pair, so after the n1 loop they
                                     ' hold the last such relation's angles.
                                     CSL_detect_new_D(id_pix).deso_tot = CSL_detect_new_D(id_pix).deso_plan + CSL_detect_new_D(id_pix).deso_dir
-                                    If CSL_detect_new_D(id_pix).deso_tot < test1 Then
+                                    If CSL_detect_new_D(id_pix).deso_tot < test1 And CSL_detect_new_D(id_pix).deso_plan <= csl_plane_tol(n1) * Math.PI / 180.0# And CSL_detect_new_D(id_pix).deso_dir <= csl_dir_tol(n1) * Math.PI / 180.0# Then
 
                                         test1 = CSL_detect_new_D(id_pix).deso_tot
                                         id_csl_D = n1
@@ -413,8 +413,8 @@ Partial Public Class EBSD_Orientation_Relationship
 
                                     '==============================================================================================================================
 
-                                    EuleurA = EULER1Dtrans(lo_EBSD.Phi1(i, ii), lo_EBSD.Phi0(i, ii), lo_EBSD.Phi2(i, ii))
-                                    EuleurB = EULER1Dtrans(lo_EBSD.Phi1(i, ii + 1), lo_EBSD.Phi0(i, ii + 1), lo_EBSD.Phi2(i, ii + 1))
+                                    EuleurA = EULER1D(lo_EBSD.Phi1(i, ii), lo_EBSD.Phi0(i, ii), lo_EBSD.Phi2(i, ii))
+                                    EuleurB = EULER1D(lo_EBSD.Phi1(i, ii + 1), lo_EBSD.Phi0(i, ii + 1), lo_EBSD.Phi2(i, ii + 1))
 
                                     Dim normale1 As vecteur = calculnormal(csl_h1(n1), csl_k1(n1), csl_l1(n1), lo_EBSD.les_phases(NumMat1 - 1), irotation)
                                     gc1.x = normale1.X
@@ -426,8 +426,8 @@ Partial Public Class EBSD_Orientation_Relationship
                                     gc2.y = normale2.Y
                                     gc2.z = normale2.Z
 
-                                    gA = Prod_Mat_Vect1D(EuleurA, gc1)
-                                    gB = Prod_Mat_Vect1D(EuleurB, gc2)
+                                    gA = Normalise_Vect(gc1)
+                                    gB = Normalise_Vect(gc2)
 
                                     If lo_EBSD.les_phases(NumMat1 - 1).SystemCrist = "Hexagonal" Then
                                         pt1x = csl_u1(n1)
@@ -470,8 +470,8 @@ Partial Public Class EBSD_Orientation_Relationship
                                         gc2.z = csl_w2(n1)
                                     End If
 
-                                    Dim gA1 As VecteurIndexation = Prod_Mat_Vect1D(EuleurA, gc1)
-                                    Dim gB1 As VecteurIndexation = Prod_Mat_Vect1D(EuleurB, gc2)
+                                    Dim gA1 As VecteurIndexation = Normalise_Vect(gc1)
+                                    Dim gB1 As VecteurIndexation = Normalise_Vect(gc2)
 
                                     Dim dg1 As Single = Single.MaxValue
                                     Dim db1 As Single = Single.MaxValue
@@ -494,6 +494,9 @@ Partial Public Class EBSD_Orientation_Relationship
 
                                             sis1 = Normalise_Vect(sis1)
                                             sis11 = Normalise_Vect(sis11)
+
+                                            sis1 = Prod_Mat_Vect1D(EuleurA, sis1)
+                                            sis11 = Prod_Mat_Vect1D(EuleurB, sis11)
 
                                             If Math.Acos(sis1.x * sis11.x + sis1.y * sis11.y + sis1.z * sis11.z) < dg1 Then
                                                 dg1 = Math.Acos(sis1.x * sis11.x + sis1.y * sis11.y + sis1.z * sis11.z)
@@ -518,6 +521,9 @@ Partial Public Class EBSD_Orientation_Relationship
                                             sis3 = Normalise_Vect(sis3)
                                             sis33 = Normalise_Vect(sis33)
 
+                                            sis3 = Prod_Mat_Vect1D(EuleurA, sis3)
+                                            sis33 = Prod_Mat_Vect1D(EuleurB, sis33)
+
                                             If Math.Acos(sis3.x * sis33.x + sis3.y * sis33.y + sis3.z * sis33.z) < db1 Then
                                                 db1 = Math.Acos(sis3.x * sis33.x + sis3.y * sis33.y + sis3.z * sis33.z)
                                                 CSL_detect_new_B(id_pix).deso_dir = db1
@@ -527,7 +533,7 @@ Partial Public Class EBSD_Orientation_Relationship
                                     Next
 
                                     CSL_detect_new_B(id_pix).deso_tot = CSL_detect_new_B(id_pix).deso_plan + CSL_detect_new_B(id_pix).deso_dir
-                                    If CSL_detect_new_B(id_pix).deso_tot < min1 Then
+                                    If CSL_detect_new_B(id_pix).deso_tot < min1 And CSL_detect_new_B(id_pix).deso_plan <= csl_plane_tol(n1) * Math.PI / 180.0# And CSL_detect_new_B(id_pix).deso_dir <= csl_dir_tol(n1) * Math.PI / 180.0# Then
 
                                         min1 = CSL_detect_new_B(id_pix).deso_tot
                                         id_csl_B = n1
@@ -591,7 +597,10 @@ Partial Public Class EBSD_Orientation_Relationship
         For n1 = 0 To nbcsl - 1
             ' The fraction is matched boundaries over all neighbour pairs of the relation's two
             ' phases, both orders. For example, 30 matches over 80 + 40 pairs gives 0.25.
-            volfraccsl(n1) /= (nbpixi(csl_pha1(n1), csl_pha2(n1)) + nbpixi(csl_pha2(n1), csl_pha1(n1)))
+            Dim nbpaires As Integer = nbpixi(csl_pha1(n1), csl_pha2(n1)) + If(csl_pha1(n1) = csl_pha2(n1), 0, nbpixi(csl_pha2(n1), csl_pha1(n1)))
+            If nbpaires > 0 Then
+                volfraccsl(n1) /= nbpaires
+            End If
         Next
 
         ' Closes the progress bar opened by debut_PGB.
