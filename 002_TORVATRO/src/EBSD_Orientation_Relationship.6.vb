@@ -256,17 +256,18 @@ Partial Public Class EBSD_Orientation_Relationship
                                 ' min_depl_boundaries_xy is reset per pixel, not per relationship,
                                 ' so it tracks the best fit across all relationships for this
                                 ' boundary.
-                                If CSL_detect_new_D(indexpix).deso_tot < min_depl_boundaries_xy Then
+                                If CSL_detect_new_D(indexpix).deso_tot < min_depl_boundaries_xy And CSL_detect_new_D(indexpix).deso_tot <= (csl_plane_tol(icsl) * Math.PI) / 180 Then
                                     min_depl_boundaries_xy = CSL_detect_new_D(indexpix).deso_tot
                                     index_boundaries_xy = icsl
                                 End If
 
                                 ' The tolerance is in degrees and deso_tot is in radians, so 5
                                 ' degrees becomes about 0.0873 rad. The id written is the
-                                ' best-fitting relationship seen so far for this boundary from
-                                ' this pixel, which can be an earlier icsl than the one just
-                                ' tested. A later relationship overwrites the id only when it
-                                ' passes its own tolerance, and ids are never reset to -1 here.
+                                ' best-fitting relationship within its own tolerance seen so far
+                                ' for this boundary from this pixel, which can be an earlier icsl
+                                ' than the one just tested. A later relationship overwrites the id
+                                ' only when it passes its own tolerance, and ids are never reset to
+                                ' -1 here.
                                 If CSL_detect_new_D(indexpix).deso_tot <= (csl_plane_tol(icsl) * Math.PI) / 180 Then
                                     CSL_detect_new_D(indexpix).id = index_boundaries_xy
                                 End If
@@ -372,7 +373,7 @@ Partial Public Class EBSD_Orientation_Relationship
                                     Next
                                 Next
 
-                                If CSL_detect_new_D(indexpix - 1).deso_tot < min_depl_boundaries_x Then
+                                If CSL_detect_new_D(indexpix - 1).deso_tot < min_depl_boundaries_x And CSL_detect_new_D(indexpix - 1).deso_tot <= (csl_plane_tol(icsl) * Math.PI) / 180 Then
                                     min_depl_boundaries_x = CSL_detect_new_D(indexpix - 1).deso_tot
                                     index_boundaries_x = icsl
                                 End If
@@ -469,7 +470,7 @@ Partial Public Class EBSD_Orientation_Relationship
                                     Next
                                 Next
 
-                                If CSL_detect_new_B(indexpix - lo_EBSD.NbpixX).deso_tot < min_depl_boundaries_y Then
+                                If CSL_detect_new_B(indexpix - lo_EBSD.NbpixX).deso_tot < min_depl_boundaries_y And CSL_detect_new_B(indexpix - lo_EBSD.NbpixX).deso_tot <= (csl_plane_tol(icsl) * Math.PI) / 180 Then
                                     min_depl_boundaries_y = CSL_detect_new_B(indexpix - lo_EBSD.NbpixX).deso_tot
                                     index_boundaries_y = icsl
                                 End If
@@ -564,7 +565,7 @@ Partial Public Class EBSD_Orientation_Relationship
                                     Next
 
                                 Next
-                                If CSL_detect_new_B(indexpix).deso_tot < min_depl_tot Then
+                                If CSL_detect_new_B(indexpix).deso_tot < min_depl_tot And CSL_detect_new_B(indexpix).deso_tot <= (csl_plane_tol(icsl) * Math.PI) / 180 Then
                                     min_depl_tot = CSL_detect_new_B(indexpix).deso_tot
                                     index_tot = icsl
                                 End If
@@ -585,7 +586,7 @@ Partial Public Class EBSD_Orientation_Relationship
             For y As Integer = 0 To lo_EBSD.NbpixY - 1
                 Dim indexpix As Integer = y * lo_EBSD.NbpixX + x
                 If lo_EBSD.Phase(x, y) > 0 Then
-                    If x + 1 < lo_EBSD.NbpixX - 1 Then
+                    If x < lo_EBSD.NbpixX - 1 Then
                         ' ttheta column 0 goes with the right neighbour and column 1 with the
                         ' lower one. Only boundaries above the minimum angle set in the form,
                         ' converted from degrees to radians, count as interfaces.
@@ -596,7 +597,7 @@ Partial Public Class EBSD_Orientation_Relationship
                         End If
                     End If
 
-                    If y + 1 < lo_EBSD.NbpixY - 1 Then
+                    If y < lo_EBSD.NbpixY - 1 Then
                         If lo_EBSD.ttheta(indexpix, 1) > EBSD_Interface.NUD_MinBoundAngle.Value * Math.PI / 180 Then
                             If lo_EBSD.Phase(x, y + 1) > 0 Then nb_interface += 1
                         End If
@@ -636,7 +637,7 @@ Partial Public Class EBSD_Orientation_Relationship
             ' A phase pair is counted under whichever order its two pixels appear, so both orders
             ' are added. For example, 40 + 20 gives 60, and 30 marked boundaries give 0.5. With no
             ' such pairs the share is 0.
-            Dim totalboundspha1pha2 = nb_boundaries(csl_pha1(icsl), csl_pha2(icsl)) + nb_boundaries(csl_pha2(icsl), csl_pha1(icsl))
+            Dim totalboundspha1pha2 = nb_boundaries(csl_pha1(icsl), csl_pha2(icsl)) + If(csl_pha1(icsl) = csl_pha2(icsl), 0, nb_boundaries(csl_pha2(icsl), csl_pha1(icsl)))
             If totalboundspha1pha2 > 0 Then
                 volfraccsl(icsl) = volfraccsl(icsl) / totalboundspha1pha2
             Else
