@@ -146,6 +146,7 @@ Partial Public Class EBSD_Orientation_Relationship
             ' single entry in listlayer. The same Remove then Add on list_layer_TALLAZA keeps one copy
             ' of the name.
             listlayer.Remove(layer_TALLAZA_OR_nearest)
+            layer_TALLAZA_OR_nearest?.libere()
             layer_TALLAZA_OR_nearest = New LAYER
             layer_TALLAZA_OR_nearest.nommap = "O.R. Nearest"
             list_layer_TALLAZA.Remove("O.R. Nearest")
@@ -165,6 +166,7 @@ Partial Public Class EBSD_Orientation_Relationship
         Try
             For i = 0 To layer_TALLAZA_OR.Length - 1
                 listlayer.Remove(layer_TALLAZA_OR(i))
+                layer_TALLAZA_OR(i)?.libere()
             Next
         Catch ex As Exception
 
