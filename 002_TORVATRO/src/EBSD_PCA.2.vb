@@ -99,6 +99,9 @@ Partial Public Class EBSD_PCA
             Next
             lbl_nb_prof.Text = count.ToString
         Catch ex As Exception
+            ' The designer raises this handler before the form is shown; only a switch the user
+            ' makes is reported.
+            If Visible Then System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
