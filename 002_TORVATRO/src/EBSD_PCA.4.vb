@@ -688,6 +688,7 @@ Partial Public Class EBSD_PCA
     Private Sub read_data(ByVal lefichier As String)
         Dim separateur As String
         Dim monfileReader As StreamReader = New StreamReader(lefichier)
+        Try
         monfileReader.ReadLine()
         Dim Parametres = monfileReader.ReadLine().Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
         ' Any separator name other than "Tabulation" or "Space" is used literally. Only its first
@@ -739,7 +740,9 @@ Partial Public Class EBSD_PCA
             Next
         Next
 
+        Finally
         monfileReader.Close()
+        End Try
 
     End Sub
 
@@ -783,7 +786,9 @@ Partial Public Class EBSD_PCA
         Dim oWord = New Microsoft.Office.Interop.Word.Document
         oWord.PageSetup.Orientation = Microsoft.Office.Interop.Word.WdOrientation.wdOrientLandscape
         oWord.Content.Text = "Hello World"
-        oWord.ExportAsFixedFormat("C:\Users\labuser\Documents\DATA_TEST_New\EBSD\myfilename.pdf", Microsoft.Office.Interop.Word.WdExportFormat.wdExportFormatPDF)
+        Dim pdfDir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "DATA_TEST_New\EBSD")
+        Directory.CreateDirectory(pdfDir)
+        oWord.ExportAsFixedFormat(Path.Combine(pdfDir, "myfilename.pdf"), Microsoft.Office.Interop.Word.WdExportFormat.wdExportFormatPDF)
         oWord.Close(False)
 
     End Sub
