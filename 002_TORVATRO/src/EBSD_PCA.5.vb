@@ -18,6 +18,7 @@ Partial Public Class EBSD_PCA
             GRAPH_PCA()
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -138,9 +139,9 @@ Partial Public Class EBSD_PCA
 
 
         Try
-            For i = 0 To listmap.Count - 1
+            For i = listmap.Count - 1 To 0 Step -1
                 Dim strt As String = listmap.Item(i).titre
-                If listmap.Item(i).titre.Substring(0, 7) = "Cluster" Then listmap.Remove(listmap.Item(i))
+                If listmap.Item(i).titre.StartsWith("Cluster") Then listmap.Remove(listmap.Item(i))
             Next
         Catch ex As Exception
         End Try
@@ -175,10 +176,10 @@ Partial Public Class EBSD_PCA
         map_EBSD_clusters.nommap = name_out
 
         If RB_On_grains.Checked Then
-            ' FileSansExt must have at least 8 characters or Substring throws.
-            map_EBSD_clusters.faitunemapgrain_PCA(labels_clusters, data, lo_EBSD.ifois, DirName_TORVATRO & "\" & name_out & FileSansExt.Substring(0, 8) & ".png", True, 0, 0)
+            ' At most the first 8 characters of FileSansExt are used in the file name.
+            map_EBSD_clusters.faitunemapgrain_PCA(labels_clusters, data, lo_EBSD.ifois, DirName_TORVATRO & "\" & name_out & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, 0, 0)
         Else
-            map_EBSD_clusters.faitunemap_pixels_PCA(labels_clusters, data, "tt", Color.White, 0, 1, lo_EBSD.ifois, DirName_TORVATRO & "\" & name_out & FileSansExt.Substring(0, 8) & ".png", True, 0, 0)
+            map_EBSD_clusters.faitunemap_pixels_PCA(labels_clusters, data, "tt", Color.White, 0, 1, lo_EBSD.ifois, DirName_TORVATRO & "\" & name_out & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, 0, 0)
         End If
         listmap.Remove(map_EBSD_clusters)
         listmap.Add(map_EBSD_clusters)
