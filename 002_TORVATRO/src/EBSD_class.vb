@@ -42,7 +42,7 @@ Partial Public Class EBSD : Implements ICloneable
                     Dim co_deso As Integer = 0
                     If k - NbpixX >= 0 Then If ttheta(k - NbpixX, 0) < tol1 Then co_deso += 1 'HH
                     If k - NbpixX >= 0 Then If ttheta(k - NbpixX, 1) < tol1 Then co_deso += 1 'HB
-                    If k - NbpixX + 1 >= 0 Then If ttheta(k - NbpixX + 1, 1) < tol1 Then co_deso += 1 'BD de la Maille du H
+                    If k - NbpixX + 1 >= 0 AndAlso i < NbpixX - 1 Then If ttheta(k - NbpixX + 1, 1) < tol1 Then co_deso += 1 'BD de la Maille du H
 
                     If co_deso = 3 Then pasfini_DH(k) = 1
                 End If
@@ -52,7 +52,7 @@ Partial Public Class EBSD : Implements ICloneable
                     'Vérif voisin du Bas
                     Dim co_deso As Integer = 0
                     If k + NbpixX <= nbpix - 1 Then If ttheta(k + NbpixX, 0) < tol1 Then co_deso += 1  'HH
-                    If k + 1 <= nbpix - 1 Then If ttheta(k + 1, 1) < tol1 Then co_deso += 1 'HB
+                    If k + 1 <= nbpix - 1 AndAlso i < NbpixX - 1 Then If ttheta(k + 1, 1) < tol1 Then co_deso += 1 'HB
                     If ttheta(k, 1) < tol1 Then co_deso += 1 'BD de la maille courante
 
                     If co_deso = 3 Then pasfini_DB(k) = 1
@@ -85,6 +85,7 @@ Partial Public Class EBSD : Implements ICloneable
         ' The file holds, per grain, the grain number, the pixel count, then that many pixel
         ' indices as Integers, in this order. File number 44 must not already be open.
         FileOpen(44, mypath & "\PixInGrain2.Bin", OpenMode.Binary)
+        Try
 
         ' Every record must be read in full, including skipped grains, or the next FileGet lands
         ' mid-record. Exit For still reaches FileClose below.
@@ -117,8 +118,10 @@ Partial Public Class EBSD : Implements ICloneable
 
         Next
 
-        fin_PGB()
-        FileClose(44)
+            fin_PGB()
+        Finally
+            FileClose(44)
+        End Try
 
     End Sub
 
@@ -426,6 +429,7 @@ Partial Public Class EBSD : Implements ICloneable
                 If next_prob(u) = 1 And u <> tab_depart(v) Then
                     Dim legraphicslimit As Graphics = EBSD_Interface.PictureBox1.CreateGraphics
                     Dim chemin0 As un_chemin = Cherche_gros(graph, not_visited, next_prob, tab_depart(v), u, llll, cccc, legraphicslimit, min_X, min_Y, llll)
+                    legraphicslimit.Dispose()
                     If chemin0.ok_chemin Then
                         nb_traj += 1
                         les_chemins(nb_traj - 1) = chemin0
@@ -565,9 +569,9 @@ Partial Public Class EBSD : Implements ICloneable
         Dim N_C As Integer = N_deb
 
         'distances locales
-        Dim d_B As Single = graph(N_B, 1)
+        Dim d_B As Single = If(N_B >= 0, graph(N_B, 1), 1000000000)
         Dim d_V As Single = graph(N_C, 1)
-        Dim d_G As Single = graph(N_G, 0)
+        Dim d_G As Single = If(N_G >= 0, graph(N_G, 0), 1000000000)
         Dim d_D As Single = graph(N_C, 0)
 
 
@@ -792,7 +796,9 @@ DONEX:
                         Dim mypos_X As Integer = Int(mon_ipix Mod lo_EBSD.NbpixX)
                         Dim mypos_Y As Integer = Int(mon_ipix / lo_EBSD.NbpixX)
 
-                        legraphic.FillEllipse(New SolidBrush(Color.FromArgb(128, 0, 255, 0)), mypos_X * facteur * lo_EBSD.stepX - mini_largeur / 2, mypos_Y * facteur * lo_EBSD.stepY - mini_largeur / 2, mini_largeur, mini_largeur)
+                        Using lebrush As New SolidBrush(Color.FromArgb(128, 0, 255, 0))
+                            legraphic.FillEllipse(lebrush, mypos_X * facteur * lo_EBSD.stepX - mini_largeur / 2, mypos_Y * facteur * lo_EBSD.stepY - mini_largeur / 2, mini_largeur, mini_largeur)
+                        End Using
 
                     End If
 
