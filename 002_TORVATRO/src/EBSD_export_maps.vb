@@ -337,6 +337,7 @@ Public Class EBSD_export_maps
                     For m As Integer = 1 To nbgrain
                         FileGet(66, Ind_neighb)
                         FileGet(66, nbneighb)
+                        str = ""
                         If nbneighb > 0 Then
                             ReDim neighb(nbneighb - 1)
                             FileGet(66, neighb)
