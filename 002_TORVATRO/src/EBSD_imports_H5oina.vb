@@ -56,9 +56,9 @@ Partial Public Class EBSD_Imports
 
             ' barre de progression
             debut_PGB("Importing Project " & (iproj + 1).ToString(), 0, 0)
-            ' The group path is built from the loop counter, so project groups are read as /1, /2
-            ' and so on in order.
-            Dim projpath As String = "/" & (iproj + 1).ToString()
+            ' The group path is built from the group numbers found by the probe, in the order they
+            ' were found.
+            Dim projpath As String = "/" & projet_disponibles(iproj).ToString()
 
             'ouvrir le fichier
             Dim fid As Long
@@ -151,11 +151,11 @@ Partial Public Class EBSD_Imports
             Catch ex As Exception
             End Try
             Try
-                ldata.DataRotation_EUL1 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(fid, projpath & "/EBSD/Header/Specimen Orientation Euler", 1) * 180 / Math.PI
+                ldata.DataRotation_EUL2 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(fid, projpath & "/EBSD/Header/Specimen Orientation Euler", 1) * 180 / Math.PI
             Catch ex As Exception
             End Try
             Try
-                ldata.DataRotation_EUL1 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(fid, projpath & "/EBSD/Header/Specimen Orientation Euler", 2) * 180 / Math.PI
+                ldata.DataRotation_EUL3 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(fid, projpath & "/EBSD/Header/Specimen Orientation Euler", 2) * 180 / Math.PI
             Catch ex As Exception
             End Try
 
@@ -539,6 +539,7 @@ Partial Public Class EBSD_Imports
 
             Dim nbphase As Integer = 0
             'd'abord la liste des phases
+            Try
             For igen As Integer = 1 To 1000
                 ' Phase groups are numbered from 1 with no gaps. The first number whose Lattice
                 ' Angles dataset will not open ends the list, with a cap of 1000.
@@ -613,6 +614,10 @@ Partial Public Class EBSD_Imports
                 End Try
 
             Next
+            Catch ex As Exception
+                h5_function_viewer.H5_CloseAllObjects(fid)
+                Throw
+            End Try
             ' Nbphase always equals the number of slots filled in les_phases.
             ldata.Nbphase = nbphase
 
