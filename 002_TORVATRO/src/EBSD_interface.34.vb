@@ -222,6 +222,7 @@ Partial Public Class EBSD_Interface
         ' values per phase, then seven per-pixel arrays. FileGet fills each array using its
         ' current bounds, so every ReDim must come before its read.
         FileOpen(55, datafilefullGND, OpenMode.Binary)
+        Try
 
         FileGet(55, NbpixXGND)
         FileGet(55, NbpixYGND)
@@ -289,7 +290,9 @@ Partial Public Class EBSD_Interface
             FileGet(55, BSGND)
         End If
 
-        FileClose(55)
+        Finally
+            FileClose(55)
+        End Try
     End Sub
     Private Sub btn_properties_Click(sender As Object, e As EventArgs) Handles btn_properties.Click
         properties_ebsd.Show()
@@ -353,6 +356,8 @@ Partial Public Class EBSD_Interface
         ' drawn.
         Dim file As New System.IO.StreamWriter(DirName_TORVATRO + "\TORVATRO_OUT_triple.txt")
         file.WriteLine("X   Y   triple Or quadruple: 3 or 4)")
+        Dim brushQuad As New SolidBrush(Color.FromArgb(128, 255, 0, 0))
+        Dim brushTriple As New SolidBrush(Color.FromArgb(128, 0, 255, 0))
 
         For i = 0 To lo_EBSD.NbpixX - 1
             For j = 0 To lo_EBSD.NbpixY - 1
@@ -361,10 +366,10 @@ Partial Public Class EBSD_Interface
                 If itripleplot(i, j) = 2 Then
                     ' The ellipse is centred one pixel step right and down from the pixel origin,
                     ' then shifted by pos_X and pos_Y.
-                    g.FillEllipse(New SolidBrush(Color.FromArgb(128, 255, 0, 0)), i * scale_remontee * lo_EBSD.stepX - triple_Size / 2 + scale_remontee * lo_EBSD.stepX + pos_X, j * scale_remontee * lo_EBSD.stepY - triple_Size / 2 + scale_remontee * lo_EBSD.stepY + pos_Y, triple_Size, triple_Size)
+                    g.FillEllipse(brushQuad, i * scale_remontee * lo_EBSD.stepX - triple_Size / 2 + scale_remontee * lo_EBSD.stepX + pos_X, j * scale_remontee * lo_EBSD.stepY - triple_Size / 2 + scale_remontee * lo_EBSD.stepY + pos_Y, triple_Size, triple_Size)
                     file.WriteLine(i.ToString + "  " + j.ToString + "  " + "4")
                 ElseIf itripleplot(i, j) = 1 Then
-                    g.FillEllipse(New SolidBrush(Color.FromArgb(128, 0, 255, 0)), i * scale_remontee * lo_EBSD.stepX - triple_Size / 2 + scale_remontee * lo_EBSD.stepX + pos_X, j * scale_remontee * lo_EBSD.stepY - triple_Size / 2 + scale_remontee * lo_EBSD.stepY + pos_Y, triple_Size, triple_Size)
+                    g.FillEllipse(brushTriple, i * scale_remontee * lo_EBSD.stepX - triple_Size / 2 + scale_remontee * lo_EBSD.stepX + pos_X, j * scale_remontee * lo_EBSD.stepY - triple_Size / 2 + scale_remontee * lo_EBSD.stepY + pos_Y, triple_Size, triple_Size)
                     file.WriteLine(i.ToString + "  " + j.ToString + "  " + "3")
                 End If
             Next
@@ -373,6 +378,8 @@ Partial Public Class EBSD_Interface
         ' The Graphics object passed in is disposed here, so the caller must not draw with it
         ' afterwards.
         file.Close()
+        brushQuad.Dispose()
+        brushTriple.Dispose()
         g.Flush()
         g.Dispose()
         Cursor = Cursors.Default
