@@ -89,11 +89,11 @@ Partial Public Class EBSD_Interface
 
                 Dim boul As Integer = 0
 
-                ' Smoothing walks the magnified grid (map size times ifois on each axis), so each
-                ' map pixel is visited ifois squared times per pass. For example, with ifois 2 a
-                ' 100 by 80 map gives 200 by 160 = 32000 visits, four for each pixel.
-                Dim nbpxM As Integer = (NbpixX) * (lo_EBSD.ifois)
-                Dim nbpyM As Integer = (NbpixY) * (lo_EBSD.ifois)
+                ' Smoothing walks the map grid itself, whatever the display magnification, so each
+                ' map pixel is visited once per pass. For example, a 100 by 80 map gives 8000
+                ' visits.
+                Dim nbpxM As Integer = (NbpixX)
+                Dim nbpyM As Integer = (NbpixY)
 
                 Dim edgecase As Boolean = False
 
@@ -147,8 +147,8 @@ Partial Public Class EBSD_Interface
                             iy = Int(PosMagPoint / nbpxM)
                             ix = Int(PosMagPoint Mod nbpxM)
 
-                            PosDefY = Int(iy / lo_EBSD.ifois)
-                            PosDefX = Int(ix / lo_EBSD.ifois)
+                            PosDefY = iy
+                            PosDefX = ix
                             PosCurrentPoint = PosDefY * lo_EBSD.NbpixX + PosDefX
 
                             ' These are flat row-major indices of the neighbours: P1 up, P2 down,
@@ -164,10 +164,9 @@ Partial Public Class EBSD_Interface
                             P8X = PosCurrentPoint + lo_EBSD.NbpixX + 1
                             P9X = PosCurrentPoint + lo_EBSD.NbpixX - 1
 
-                            ' On the first pass every visit reads inputMap, so repeat visits give
-                            ' the same value. Later passes read and write smoothedMap in place, so
-                            ' each repeat visit smooths the pixel again, and neighbours already
-                            ' updated in this pass feed into it.
+                            ' On the first pass every visit reads inputMap. Later passes read and
+                            ' write smoothedMap in place, so neighbours already updated in this
+                            ' pass feed into it.
                             If iterations = 1 Then ' In first case smoothedMap have to smooth inputMap
 
                                 ' Border and corner pixels average only the neighbours inside the
