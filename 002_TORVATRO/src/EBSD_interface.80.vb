@@ -86,6 +86,7 @@ Partial Public Class EBSD_Interface
                 If lo_EBSD.Phase(i, j) = 0 Then
                 Else
 
+                    u = ax_u : v = ax_v : w = ax_w
                     ' For a hexagonal phase, the four-index direction is turned into Cartesian
                     ' components before the comparison.
                     If lo_EBSD.LesSyms(lo_EBSD.Phase(i, j) - 1) = "Hexagonal" Then
@@ -245,13 +246,13 @@ Partial Public Class EBSD_Interface
             Dim table_angprojG(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1, 48) As Single
             Dim table_angprojGD(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1, 48) As Single
 
-            ' The loops stop one short in both directions because k = 1 and k = 2 read pixels
-            ' (i+1, j) and (i, j+1).
-            For j = 0 To lo_EBSD.NbpixY - 2
+            ' The loops cover every pixel; k = 1 and k = 2 read pixels (i+1, j) and (i, j+1),
+            ' so each is skipped when that neighbour lies outside the map.
+            For j = 0 To lo_EBSD.NbpixY - 1
 
                 active_PGB(j, lo_EBSD.NbpixY, I_Step_G, N_Step_G)
 
-                For i = 0 To lo_EBSD.NbpixX - 2
+                For i = 0 To lo_EBSD.NbpixX - 1
 
 
                     '--- Rotation repere frame user bound ---
@@ -261,6 +262,9 @@ Partial Public Class EBSD_Interface
                         '--- case of left and right grain
 
                         For k = 0 To 2
+
+                            If k = 1 And i + 1 > lo_EBSD.NbpixX - 1 Then Continue For
+                            If k = 2 And j + 1 > lo_EBSD.NbpixY - 1 Then Continue For
 
                             Dim BOUNDpl(2) As Single
                             Dim GRAINaxB(2) As Single
@@ -393,11 +397,11 @@ Partial Public Class EBSD_Interface
                                 ' Traces are undirected lines, so the projected angle is also
                                 ' tried shifted by 180. For a trace of 5 and a projection of 178,
                                 ' this gives min(173, 7) = 7.
-                                angleDA = Math.Min(Math.Abs(table_angles(i, j) - table_angprojD(i, j, nb1)), Math.Abs(table_angles(i, j) - (table_angprojD(i, j, nb1) - 180)))
+                                angleDA = Math.Min(Math.Min(Math.Abs(table_angles(i, j) - table_angprojD(i, j, nb1)), Math.Abs(table_angles(i, j) - (table_angprojD(i, j, nb1) - 180))), Math.Abs(table_angles(i, j) - (table_angprojD(i, j, nb1) + 180)))
 
                                 For nb3 = 0 To nbmat_ph - 1
 
-                                    angleDB = Math.Min(Math.Abs(table_angles(i, j) - table_angprojG(i, j, nb3)), Math.Abs(table_angles(i, j) - (table_angprojG(i, j, nb3) - 180)))
+                                    angleDB = Math.Min(Math.Min(Math.Abs(table_angles(i, j) - table_angprojG(i, j, nb3)), Math.Abs(table_angles(i, j) - (table_angprojG(i, j, nb3) - 180))), Math.Abs(table_angles(i, j) - (table_angprojG(i, j, nb3) + 180)))
 
                                     ' A boundary is consistent when some variant of this grain and
                                     ' some variant of the neighbour are both within tolerance of
@@ -430,11 +434,11 @@ pass0:
 
                                 ' An upper edge is compared with this pixel's own variants and
                                 ' with the variants of the pixel above.
-                                angleDA = Math.Min(Math.Abs(table_angles(i, j) - table_angprojD(i, j, nb1)), Math.Abs(table_angles(i, j) - (table_angprojD(i, j, nb1) - 180)))
+                                angleDA = Math.Min(Math.Min(Math.Abs(table_angles(i, j) - table_angprojD(i, j, nb1)), Math.Abs(table_angles(i, j) - (table_angprojD(i, j, nb1) - 180))), Math.Abs(table_angles(i, j) - (table_angprojD(i, j, nb1) + 180)))
 
                                 For nb2 = 0 To nbmat_ph - 1
 
-                                    angleDB = Math.Min(Math.Abs(table_angles(i, j) - table_angprojGD(i, j, nb2)), Math.Abs(table_angles(i, j) - (table_angprojGD(i, j, nb2) - 180)))
+                                    angleDB = Math.Min(Math.Min(Math.Abs(table_angles(i, j) - table_angprojGD(i, j, nb2)), Math.Abs(table_angles(i, j) - (table_angprojGD(i, j, nb2) - 180))), Math.Abs(table_angles(i, j) - (table_angprojGD(i, j, nb2) + 180)))
 
                                     If angleDA < NUD_split_coherent_tol.Value And angleDB < NUD_split_coherent_tol.Value Then
                                         table_anproj_g(i, j) = 2
@@ -490,6 +494,7 @@ pass1:
                                 y1 = j * size
                                 y2 = (j + 1) * size
                                 g.DrawLine(MonPen, x1, y1, x1, y2)
+                                MonPen.Dispose()
                             End If
                         End If
 
@@ -512,6 +517,7 @@ pass1:
                                 x2 = (i + 1) * size
                                 y1 = (j + 1) * size
                                 g.DrawLine(MonPen, x1, y1, x2, y1)
+                                MonPen.Dispose()
                             End If
                         End If
                     End If
