@@ -96,6 +96,7 @@ Public Class EBSD_isolignes
         ' The old layer is removed while layer_isolines still refers to it. After the reassignment
         ' below it could no longer be found in listlayer.
         listlayer.Remove(layer_isolines)
+        layer_isolines?.libere()
         layer_isolines = New LAYER() : layer_isolines.nommap = "Isolines"
         ' 32-bit ARGB format, so the undrawn parts of the overlay stay transparent over the map.
         layer_isolines.limage = New Bitmap(EBSD_Interface.PictureBox1.BackgroundImage.Width * layer_scale, EBSD_Interface.PictureBox1.BackgroundImage.Height * layer_scale, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
@@ -295,6 +296,8 @@ Public Class EBSD_isolignes
                     End If
                 Next
             Next
+        Else
+            arrays = CType(array.Clone(), Single())
         End If
         vazy_smooth = arrays
     End Function
@@ -699,8 +702,10 @@ suite:
                         Inter(ip) = Inter(ip - 1) + (Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1)
                     Next
                     NUD_Increment.Enabled = False
-                    NUD_Increment.Minimum = (Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1)
-                    NUD_Increment.Value = Math.Min((Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1), NUD_Increment.Maximum)
+                    If NUD_nblevel.Value > 1 Then
+                        NUD_Increment.Minimum = (Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1)
+                        NUD_Increment.Value = Math.Min((Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1), NUD_Increment.Maximum)
+                    End If
                 Case "Sqrt(2)"
                     For ip = 2 To NUD_nblevel.Value
                         ' Each step covers the remaining gap split over the remaining levels,
@@ -814,21 +819,33 @@ suite:
     End Sub
 
     ''' <summary>
-    ''' Colours one box by whether it parses as a Single, and enables or disables both the adapt and
-    ''' draw buttons to match.
+    ''' Colours one box by whether it parses as a Single. The adapt and draw buttons are enabled only
+    ''' when every level box and the min and max boxes parse.
     ''' </summary>
     Private Sub checktextbox(latextbox As TextBox)
         Try
             Dim x As Single = CType(latextbox.Text, Single)
             latextbox.BackColor = Color.DodgerBlue
-            Btn_ADPlevel.Enabled = True
-            Btn_SAve_Param.Enabled = True
+            Dim allok As Boolean = all_boxes_parse()
+            Btn_ADPlevel.Enabled = allok
+            Btn_SAve_Param.Enabled = allok
         Catch ex As Exception
             latextbox.BackColor = Color.OrangeRed
             Btn_ADPlevel.Enabled = False
             Btn_SAve_Param.Enabled = False
         End Try
     End Sub
+
+    Private Function all_boxes_parse() As Boolean
+        Try
+            For Each tb As TextBox In New TextBox() {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7, TextBox8, TextBox9, TextBox10, TextBox11, TextBox12, TB_minlevel, TB_maxlevel}
+                Dim v As Single = CType(tb.Text, Single)
+            Next
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     ''' <summary>
     ''' Repeats the selection rule of Init_Plot_Param but leaves the min, max and level boxes as
@@ -893,7 +910,8 @@ suite:
     End Sub
 
     Private Sub btn_color_TallaZa_Click(sender As Object, e As EventArgs) Handles btn_color_TallaZa.Click
-        ColorDialog1.ShowDialog()
-        btn_color_TallaZa.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            btn_color_TallaZa.BackColor = ColorDialog1.Color
+        End If
     End Sub
 End Class
