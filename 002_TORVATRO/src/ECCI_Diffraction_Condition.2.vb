@@ -47,7 +47,7 @@ Partial Public Class ECCI_Diffraction_Condition
                 End If
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -85,7 +85,7 @@ Partial Public Class ECCI_Diffraction_Condition
                 End If
 
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
 
@@ -114,7 +114,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -141,7 +141,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -166,7 +166,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -191,7 +191,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -216,7 +216,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -241,7 +241,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
@@ -266,7 +266,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
