@@ -56,9 +56,9 @@ Partial Public Class ECCI_Diffraction_Condition
 
         ' The upper bound 4n³+6n²+3n equals ((2n+1)³−1)/2, which is 62 for n = 2. The sign
         ' expansion below writes at most that many rows, so it fits exactly. Column 0 is never
-        ' used; columns 1 to 3 hold the three indices. The "P" branch writes 43 rows, which needs
-        ' n ≥ 2.
-        Dim indices(CInt(4 * indice_max ^ 3 + 6 * indice_max ^ 2 + 3 * indice_max), 3) As Integer
+        ' used; columns 1 to 3 hold the three indices. The "P" branch writes 43 rows, so at least
+        ' 43 rows are always allocated.
+        Dim indices(Math.Max(42, CInt(4 * indice_max ^ 3 + 6 * indice_max ^ 2 + 3 * indice_max)), 3) As Integer
         ' Holds the (n+1)³−1 non-negative triples other than the origin, with one spare row.
         Dim indices_old(CInt((indice_max + 1) ^ 3), 3) As Integer
         For ph = 0 To Declaration_indexation.NbPhases - 1
@@ -148,6 +148,7 @@ Partial Public Class ECCI_Diffraction_Condition
         'Génération des différentes combinaisons : pour 3 plans c'est (4i^3+6i^2+3i), pour 4 plans un peu plus compliqué...Combinaisons avec répétition d'ordre 3 parmi (2n+1).
 
         lstream = New System.IO.StreamReader(mypath & "\INI_FILE_TORVATRO_atom_scat.ini")
+        Try
         ' The header line carries the 17 sampling points of the table in fields 2 to 18, the same
         ' columns as the element rows; fields 0 and 1 are skipped. A line with fewer fields throws
         ' on the par index.
@@ -200,7 +201,9 @@ Partial Public Class ECCI_Diffraction_Condition
             Atom_Scat_Coef(global_index, 16) = CSng(par(18))
             global_index += 1
         Loop
-        lstream.Close()
+        Finally
+            lstream.Close()
+        End Try
 
 
         ' The number of element rows loaded; the name search below stops here.
@@ -455,7 +458,7 @@ Partial Public Class ECCI_Diffraction_Condition
                 loc_liste_at(loc_index, 2) = -loc_liste_at(loc_index - 3, 2)
                 loc_liste_at(loc_index, 3) = loc_liste_at(loc_index - 1, 3)
 
-                ReDim indices_old(NbAtomREF - 1, 3)
+                ReDim indices_old(CInt((indice_max + 1) ^ 3), 3)
                 'Position des atomes de la maille primitive
 
                 loc_index = 0
@@ -768,7 +771,7 @@ Partial Public Class ECCI_Diffraction_Condition
                 d_index = counter
 
                 If d_index = 1 Then d_index = 2
-                If d_index = 18 Then d_index = 17
+                If d_index = 17 Then d_index = 16
                 x_struct = 0
                 y_struct = 0
                 ' x_struct and y_struct are the real and imaginary sums of
@@ -868,8 +871,9 @@ Partial Public Class ECCI_Diffraction_Condition
 
                 End If
             Next
-            ' The loop stops one short, so the last entry is always kept here; with a single entry
+            ' The loop stops one short, so the last entry, if any, is kept here; with a single entry
             ' it is copied onto itself.
+            If Cur_nbys > 0 Then
             u = u + 1
 
             les_phases(ph).famille(u).d_hkl = les_phases(ph).famille(Cur_nbys - 1).d_hkl
@@ -877,6 +881,7 @@ Partial Public Class ECCI_Diffraction_Condition
             les_phases(ph).famille(u).k = les_phases(ph).famille(Cur_nbys - 1).k
             les_phases(ph).famille(u).l = les_phases(ph).famille(Cur_nbys - 1).l
             les_phases(ph).famille(u).Struct_Fact = les_phases(ph).famille(Cur_nbys - 1).Struct_Fact
+            End If
 
             Cur_nbys = u + 1
             les_phases(ph).Nb_Famille = Cur_nbys
