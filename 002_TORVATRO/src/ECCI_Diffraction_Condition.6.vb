@@ -48,8 +48,8 @@ Partial Public Class ECCI_Diffraction_Condition
         If la_phase_courante.Spatial_Grp = 0 Or la_phase_courante.Spatial_Grp >= 231 Then
             'When the space group given by the user is not existing we automaticly give the first space_group of the corresponding system in order to avoid crashes
             Dim num_groupe As Integer = Public_Functions.space_group_from_crystal_sym(detectsym(la_phase_courante.latt_a, la_phase_courante.Latt_b, la_phase_courante.latt_c, la_phase_courante.latt_al, la_phase_courante.latt_be, la_phase_courante.latt_ga))
-            le_groupe = les_spaces_groupes(num_groupe)
-            la_phase_courante.Spatial_Grp = le_groupe.Numero - 1
+            le_groupe = les_spaces_groupes(Math.Max(num_groupe, 1) - 1)
+            la_phase_courante.Spatial_Grp = le_groupe.Numero
         Else
             le_groupe = les_spaces_groupes(la_phase_courante.Spatial_Grp - 1)
         End If
@@ -121,8 +121,8 @@ Partial Public Class ECCI_Diffraction_Condition
         ix = -1
         For i As Single = thetamin_rad To thetamax_rad
             ix = ix + 1
-            elpt.X = x(ix)
-            elpt.Y = y(ix)
+            elpt.X = PB_pattern_sim.Width / 2 + x(ix)
+            elpt.Y = PB_pattern_sim.Height / 2 + y(ix)
 
             g.DrawEllipse(pen_cercle, elpt)
         Next
@@ -214,9 +214,9 @@ Partial Public Class ECCI_Diffraction_Condition
                     ic = 1 / c / Math.Sin(alpha_rad) / Math.Sin(c1x)
 
                     For i = 0 To tous_nbplan_to_plot - 1
-                        DCPS(i, 1) = plan_h(i) * ia
-                        DCPS(i, 2) = plan_k(i) * ib
-                        DCPS(i, 3) = plan_l(i) * ic
+                        DCPS(i, 1) = tous_plan_h(i) * ia
+                        DCPS(i, 2) = tous_plan_k(i) * ib
+                        DCPS(i, 3) = tous_plan_l(i) * ic
                     Next
 
                     ' Triclinic volume factor 1 − cos²α − cos²β − cos²γ + 2cosα·cosβ·cosγ. It
@@ -237,9 +237,9 @@ Partial Public Class ECCI_Diffraction_Condition
                     b = bsy
                     c = csy
                     For i = 0 To tous_nbplan_to_plot - 1
-                        DCPS(i, 1) = plan_h(i) / a
-                        DCPS(i, 2) = plan_k(i) / b
-                        DCPS(i, 3) = plan_l(i) / c
+                        DCPS(i, 1) = tous_plan_h(i) / a
+                        DCPS(i, 2) = tous_plan_k(i) / b
+                        DCPS(i, 3) = tous_plan_l(i) / c
                     Next
 
                     volume_maille = a * b * c
@@ -251,11 +251,11 @@ Partial Public Class ECCI_Diffraction_Condition
                     c = csy
                     beta_rad = betasy
                     For i = 0 To tous_nbplan_to_plot - 1
-                        DCPS(i, 1) = plan_h(i) / a
-                        DCPS(i, 2) = plan_k(i) / b
+                        DCPS(i, 1) = tous_plan_h(i) / a
+                        DCPS(i, 2) = tous_plan_k(i) / b
                         ' Monoclinic third component −h/(a·tanβ) + l/c. At β = 90° the tangent
                         ' term vanishes and this reduces to l/c.
-                        DCPS(i, 3) = -plan_h(i) / a / Math.Tan(beta_rad) + plan_l(i) / c
+                        DCPS(i, 3) = -tous_plan_h(i) / a / Math.Tan(beta_rad) + tous_plan_l(i) / c
                     Next
 
                     volume_maille = a * b * c * Math.Sin(beta_rad)
@@ -269,10 +269,10 @@ Partial Public Class ECCI_Diffraction_Condition
                     c2z = Math.Acos((Math.Cos(gamma_rad) * Math.Cos(gamma_rad) - Math.Cos(gamma_rad)) / Math.Sin(gamma_rad) / Math.Sin(gamma_rad))
                     ia = 1 / a / Math.Sin(gamma_rad) / Math.Sin(c2z)
 
-                    For i = 1 To nbplan_to_plot
-                        DCPS(i, 1) = plan_h(i) / a
-                        DCPS(i, 2) = -plan_h(i) / a / Math.Tan(gamma_rad) + plan_k(i) / b / Math.Sin(gamma_rad)
-                        DCPS(i, 3) = ia * ((plan_h(i) + plan_k(i)) * Math.Cos(c2z) + plan_l(i))
+                    For i = 0 To tous_nbplan_to_plot - 1
+                        DCPS(i, 1) = tous_plan_h(i) / a
+                        DCPS(i, 2) = -tous_plan_h(i) / a / Math.Tan(gamma_rad) + tous_plan_k(i) / b / Math.Sin(gamma_rad)
+                        DCPS(i, 3) = ia * ((tous_plan_h(i) + tous_plan_k(i)) * Math.Cos(c2z) + tous_plan_l(i))
                     Next
                     volume_maille = a * b * c * Math.Sqrt(1 - 3 * Math.Cos(gamma_rad) ^ 2 + 2 * Math.Cos(gamma_rad) ^ 3)
                     volume_maille = volume_maille * Math.PI / lambda
@@ -453,9 +453,9 @@ Partial Public Class ECCI_Diffraction_Condition
         ' coordinates to pixels.
         dphiok = 0.4
 
-        ' Only the first two kept planes, 0 and 1, are drawn.
+        ' At most the first two kept planes, 0 and 1, are drawn.
         bilam = 180
-        For iplan As Integer = 0 To 1
+        For iplan As Integer = 0 To Math.Min(1, aupsmaxi - 1)
             If Math.Asin(lambda / 2.0 / tous_plan_dhkl(iplan)) < bilam / Modulepublicfunction.rad Then
                 cos_rot = (y_bord2(iplan) - y_bord1(iplan)) / Math.Sqrt((x_bord2(iplan) - x_bord1(iplan)) ^ 2 + (y_bord2(iplan) - y_bord1(iplan)) ^ 2)
                 lni = CLng(Math.Acos(cos_rot) * Modulepublicfunction.rad * 10) - 900
@@ -572,10 +572,23 @@ Partial Public Class ECCI_Diffraction_Condition
                 g_Camera_length_pattern.FillEllipse(texete, 70, 70, 140, 70)
                 textput = New Pen(texete, 15)
                 g_Camera_length_pattern.DrawLine(textput, wcliche + x_bord1(iplan) * dphiok, ljcliche + y_bord1(iplan) * dphiok, wcliche + x_bord2(iplan) * dphiok, ljcliche + y_bord2(iplan) * dphiok)
+                textput.Dispose()
+                texete.Dispose()
+                g_sphere2.Dispose()
+                g_sphere.Dispose()
+                hscope2.Dispose()
+                bmp_degrade.Dispose()
             End If
         Next iplan
 
+        pen_ligne.Dispose()
+        g_Camera_length_pattern.Dispose()
+
+        Dim old_image As Image = Me.PB_pattern_sim.BackgroundImage
         Me.PB_pattern_sim.BackgroundImage = hscope1
+        If old_image IsNot Nothing Then
+            old_image.Dispose()
+        End If
 
     End Sub
 
