@@ -205,8 +205,8 @@ Partial Public Class EDUCATION_Miller_indices
 
                 list_phase(i - 1) = IO.Path.GetFileNameWithoutExtension(fileName)
                 ' Drops the first five characters of the file name, so TORVATRO_Fe gives Fe. A name
-                ' shorter than five characters throws here.
-                list_phase(i - 1) = list_phase(i - 1).Substring(5, list_phase(i - 1).Length - 5)
+                ' shorter than five characters is kept whole.
+                If list_phase(i - 1).Length >= 5 Then list_phase(i - 1) = list_phase(i - 1).Substring(5, list_phase(i - 1).Length - 5)
                 list_phase_path(i - 1) = fileName
 
 
