@@ -126,38 +126,38 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 ' Each side face is the rectangle between two neighbouring bottom corners and the
                 ' two corners above them, split along one diagonal into two triangles, giving 12
                 ' triangles for the six sides.
-                cube.Children.Add(CreateTriangleModel(PE, PD, PDp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PE, PDp, PEp, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PE, PD, PDp, couleur))
+                cube.Children.Add(CreateTriangleModel(PE, PDp, PEp, couleur))
 
-                cube.Children.Add(CreateTriangleModel(PD, PC, PCp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PD, PCp, PDp, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PD, PC, PCp, couleur))
+                cube.Children.Add(CreateTriangleModel(PD, PCp, PDp, couleur))
 
-                cube.Children.Add(CreateTriangleModel(PC, PB, PBp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PC, PBp, PCp, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PC, PB, PBp, couleur))
+                cube.Children.Add(CreateTriangleModel(PC, PBp, PCp, couleur))
 
-                cube.Children.Add(CreateTriangleModel(PB, PA, PAp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PB, PAp, PBp, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PB, PA, PAp, couleur))
+                cube.Children.Add(CreateTriangleModel(PB, PAp, PBp, couleur))
 
-                cube.Children.Add(CreateTriangleModel(PA, PF, PFp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PA, PFp, PAp, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PA, PF, PFp, couleur))
+                cube.Children.Add(CreateTriangleModel(PA, PFp, PAp, couleur))
 
-                cube.Children.Add(CreateTriangleModel(PF, PE, PEp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PF, PEp, PFp, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PF, PE, PEp, couleur))
+                cube.Children.Add(CreateTriangleModel(PF, PEp, PFp, couleur))
 
                 ' The bottom hexagon is a fan of four triangles: A-F-E, A-E-D and A-D-B cover A
                 ' through E, and B-D-C closes the C corner. The top cap below uses the same split
                 ' on the upper corners.
-                cube.Children.Add(CreateTriangleModel(PA, PF, PE, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PA, PE, PD, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PA, PD, PB, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PA, PF, PE, couleur))
+                cube.Children.Add(CreateTriangleModel(PA, PE, PD, couleur))
+                cube.Children.Add(CreateTriangleModel(PA, PD, PB, couleur))
 
-                cube.Children.Add(CreateTriangleModel(PB, PD, PC, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PB, PD, PC, couleur))
 
 
-                cube.Children.Add(CreateTriangleModel(PAp, PFp, PEp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PAp, PEp, PDp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PAp, PDp, PBp, lacouleur))
-                cube.Children.Add(CreateTriangleModel(PBp, PDp, PCp, lacouleur))
+                cube.Children.Add(CreateTriangleModel(PAp, PFp, PEp, couleur))
+                cube.Children.Add(CreateTriangleModel(PAp, PEp, PDp, couleur))
+                cube.Children.Add(CreateTriangleModel(PAp, PDp, PBp, couleur))
+                cube.Children.Add(CreateTriangleModel(PBp, PDp, PCp, couleur))
 
             End If
 
