@@ -70,10 +70,10 @@ Partial Public Class ECCI_Diffraction_Condition
                     vectmm.y = les_phases(ip).famille(m).k / max_temp
                     vectmm.z = les_phases(ip).famille(m).l / max_temp
                     Dim prod_scalaire = System.Math.Abs(Prod_Scal_Norm(vectnn, vectmm))
-                    ' Only the lengths of the scaled vectors are compared. The earlier family
-                    ' keeps its selection, and any later one whose scaled norm matches within
-                    ' 0.00001 is unchecked. For example, (1 0 0) and (-1 0 0) both have norm 1.
-                    If (Math.Abs(Norm_vect(vectnn) - Norm_vect(vectmm)) < 0.00001) Then
+                    ' The lengths and directions of the scaled vectors are compared. The earlier
+                    ' family keeps its selection, and any later parallel one whose scaled norm
+                    ' matches within 0.00001 is unchecked. For example, (1 0 0) and (-1 0 0).
+                    If (Math.Abs(Norm_vect(vectnn) - Norm_vect(vectmm)) < 0.00001) AndAlso (Math.Abs(prod_scalaire - 1) < 0.00001) Then
                         ' Nodes(m) is addressed by family index, which matches the node order only
                         ' while one phase is listed; actualise_la_phase sets NbPhases to 1.
                         TreeView_reflectors.Nodes(m).Checked = False
@@ -145,7 +145,7 @@ Partial Public Class ECCI_Diffraction_Condition
                     calculation()
                 End If
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         End If
     End Sub
