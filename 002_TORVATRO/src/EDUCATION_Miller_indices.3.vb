@@ -13,6 +13,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim objReader As New System.IO.StreamReader(FileName)
         Dim xmlt_txt As String
         xmlt_txt = objReader.ReadToEnd()
+        objReader.Close()
 
         ' An empty result is treated as "not a phase file", and no other field is read.
         Dim check As String = read_xml_balise("crystallographic_info", 0, xmlt_txt)
@@ -186,7 +187,9 @@ Partial Public Class EDUCATION_Miller_indices
         outerShadowPath.Height = rect.Height + Padding
         ' The shadow is the surround color at alpha 64 on a circle 6 px larger than the sphere. It
         ' is drawn first so the sphere covers its center.
-        oGraphics.FillEllipse(New SolidBrush(Color.FromArgb(64, SurroundColor(0))), outerShadowPath)
+        Dim shadowBrush As New SolidBrush(Color.FromArgb(64, SurroundColor(0)))
+        oGraphics.FillEllipse(shadowBrush, outerShadowPath)
+        shadowBrush.Dispose()
 
 
         oGraphics.FillPath(pgb, oPath)
@@ -200,6 +203,10 @@ Partial Public Class EDUCATION_Miller_indices
 
         pgb.Dispose()
         oPath.Dispose()
+        pCircle.Dispose()
+        font3.Dispose()
+        Brush3.Dispose()
+        oGraphics.Dispose()
 
         Return oImage
     End Function
@@ -280,6 +287,10 @@ Partial Public Class EDUCATION_Miller_indices
 
             pgb.Dispose()
             oPath.Dispose()
+            pCircle.Dispose()
+            font3.Dispose()
+            Brush3.Dispose()
+            oGraphics.Dispose()
         Next
 
 
@@ -393,11 +404,14 @@ Partial Public Class EDUCATION_Miller_indices
                     encoder.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(render_bitmap))
 
                     encoder.Save(stream)
+                    stream.Position = 0
 
                     ' The WPF bitmap is encoded to PNG in memory and reloaded as a GDI+ Bitmap, so
                     ' the WinForms Save can write the file.
                     Dim bmp As Bitmap = New Bitmap(stream)
                     bmp.Save(param, Imaging.ImageFormat.Png)
+                    bmp.Dispose()
+                    stream.Dispose()
 
                     Dim texte = "The file: " & param & " has been saved in your working directory."
                     Dim manageform = New MessageBox(texte, False, False, "succes")
@@ -543,6 +557,7 @@ Partial Public Class EDUCATION_Miller_indices
         ' element_list must contain at least as many entries as the button number. Otherwise the
         ' index below throws outside the Try.
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom1.BackgroundImage IsNot Nothing Then Me.btn_atom1.BackgroundImage.Dispose()
         Me.btn_atom1.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(0), Me.btn_atom_CS(0))
         Me.btn_atom1.BackgroundImage = image_
@@ -567,6 +582,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom2.BackgroundImage IsNot Nothing Then Me.btn_atom2.BackgroundImage.Dispose()
         Me.btn_atom2.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(1), Me.btn_atom_CS(1))
         Me.btn_atom2.BackgroundImage = image_
@@ -590,6 +606,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom3.BackgroundImage IsNot Nothing Then Me.btn_atom3.BackgroundImage.Dispose()
         Me.btn_atom3.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(2), Me.btn_atom_CS(2))
         Me.btn_atom3.BackgroundImage = image_
@@ -613,6 +630,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom4.BackgroundImage IsNot Nothing Then Me.btn_atom4.BackgroundImage.Dispose()
         Me.btn_atom4.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(3), Me.btn_atom_CS(3))
         Me.btn_atom4.BackgroundImage = image_
@@ -636,6 +654,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom5.BackgroundImage IsNot Nothing Then Me.btn_atom5.BackgroundImage.Dispose()
         Me.btn_atom5.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(4), Me.btn_atom_CS(4))
         Me.btn_atom5.BackgroundImage = image_
@@ -659,6 +678,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom6.BackgroundImage IsNot Nothing Then Me.btn_atom6.BackgroundImage.Dispose()
         Me.btn_atom6.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(5), Me.btn_atom_CS(5))
         Me.btn_atom6.BackgroundImage = image_
@@ -681,6 +701,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom7.BackgroundImage IsNot Nothing Then Me.btn_atom7.BackgroundImage.Dispose()
         Me.btn_atom7.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(6), Me.btn_atom_CS(6))
         Me.btn_atom7.BackgroundImage = image_
@@ -703,6 +724,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom8.BackgroundImage IsNot Nothing Then Me.btn_atom8.BackgroundImage.Dispose()
         Me.btn_atom8.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(7), Me.btn_atom_CS(7))
         Me.btn_atom8.BackgroundImage = image_
@@ -725,6 +747,7 @@ Partial Public Class EDUCATION_Miller_indices
         Dim liste_element() As String
 
         liste_element = Me.laphase_common.element_list.Split(New Char() {",", vbTab, vbCr, vbLf, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
+        If Me.btn_atom9.BackgroundImage IsNot Nothing Then Me.btn_atom9.BackgroundImage.Dispose()
         Me.btn_atom9.BackgroundImage = Nothing
         Dim image_ As Image = draw_2D_atom_image(liste_element(8), Me.btn_atom_CS(8))
         Me.btn_atom9.BackgroundImage = image_

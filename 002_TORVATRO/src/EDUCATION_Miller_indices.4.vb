@@ -18,6 +18,7 @@ Partial Public Class EDUCATION_Miller_indices
         ' With RemoveEmptyEntries, runs of separators give no empty names, so "Fe, O:Ti" gives
         ' {"Fe", "O", "Ti"}. The comma appears twice in the array; the duplicate changes nothing.
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom10.BackgroundImage IsNot Nothing Then btn_atom10.BackgroundImage.Dispose()
         btn_atom10.BackgroundImage = Nothing
         ' liste(9) needs at least ten names in element_list. This lookup sits outside the Try, so
         ' a shorter list raises from the click itself. The flag is flipped first so the image is
@@ -45,6 +46,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom11.BackgroundImage IsNot Nothing Then btn_atom11.BackgroundImage.Dispose()
         btn_atom11.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(10), btn_atom_CS(10)) 'send the name of the atom
         btn_atom11.BackgroundImage = xx
@@ -64,6 +66,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom12.BackgroundImage IsNot Nothing Then btn_atom12.BackgroundImage.Dispose()
         btn_atom12.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(11), btn_atom_CS(11)) 'send the name of the atom
         btn_atom12.BackgroundImage = xx
@@ -83,6 +86,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom13.BackgroundImage IsNot Nothing Then btn_atom13.BackgroundImage.Dispose()
         btn_atom13.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(12), btn_atom_CS(12)) 'send the name of the atom
         btn_atom13.BackgroundImage = xx
@@ -102,6 +106,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom14.BackgroundImage IsNot Nothing Then btn_atom14.BackgroundImage.Dispose()
         btn_atom14.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(13), btn_atom_CS(13)) 'send the name of the atom
         btn_atom14.BackgroundImage = xx
@@ -121,6 +126,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom15.BackgroundImage IsNot Nothing Then btn_atom15.BackgroundImage.Dispose()
         btn_atom15.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(14), btn_atom_CS(14)) 'send the name of the atom
         btn_atom15.BackgroundImage = xx
@@ -140,6 +146,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom16.BackgroundImage IsNot Nothing Then btn_atom16.BackgroundImage.Dispose()
         btn_atom16.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(15), btn_atom_CS(15)) 'send the name of the atom
         btn_atom16.BackgroundImage = xx
@@ -159,6 +166,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom17.BackgroundImage IsNot Nothing Then btn_atom17.BackgroundImage.Dispose()
         btn_atom17.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(16), btn_atom_CS(16)) 'send the name of the atom
         btn_atom17.BackgroundImage = xx
@@ -178,6 +186,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom18.BackgroundImage IsNot Nothing Then btn_atom18.BackgroundImage.Dispose()
         btn_atom18.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(17), btn_atom_CS(17)) 'send the name of the atom
         btn_atom18.BackgroundImage = xx
@@ -197,6 +206,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom19.BackgroundImage IsNot Nothing Then btn_atom19.BackgroundImage.Dispose()
         btn_atom19.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(18), btn_atom_CS(18)) 'send the name of the atom
         btn_atom19.BackgroundImage = xx
@@ -216,6 +226,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom20.BackgroundImage IsNot Nothing Then btn_atom20.BackgroundImage.Dispose()
         btn_atom20.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(19), btn_atom_CS(19)) 'send the name of the atom
         btn_atom20.BackgroundImage = xx
@@ -235,6 +246,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom21.BackgroundImage IsNot Nothing Then btn_atom21.BackgroundImage.Dispose()
         btn_atom21.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(20), btn_atom_CS(20)) 'send the name of the atom
         btn_atom21.BackgroundImage = xx
@@ -254,6 +266,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom22.BackgroundImage IsNot Nothing Then btn_atom22.BackgroundImage.Dispose()
         btn_atom22.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(21), btn_atom_CS(21)) 'send the name of the atom
         btn_atom22.BackgroundImage = xx
@@ -273,6 +286,7 @@ Partial Public Class EDUCATION_Miller_indices
         End If
 
         Dim liste() As String = laphase_common.element_list.Split(New Char() {","c, ControlChars.Tab, ControlChars.Cr, ControlChars.Lf, " "c, ":"c, "/"c, ","c}, StringSplitOptions.RemoveEmptyEntries) 'list of atomes with "," ":" "/", spaces, tabs and line breaks as separators
+        If btn_atom23.BackgroundImage IsNot Nothing Then btn_atom23.BackgroundImage.Dispose()
         btn_atom23.BackgroundImage = Nothing
         Dim xx As Image = draw_2D_atom_image(liste(22), btn_atom_CS(22)) 'send the name of the atom
         btn_atom23.BackgroundImage = xx
