@@ -73,6 +73,7 @@ Partial Module Indexation_Module
         Dim FileStream_Parameters As New System.IO.StreamReader(mypath + "\INI_FILE_TORVATRO_atom_scat.ini")
         Dim File_Data As String     ' Read line
         Dim Data_Params() As String  'Holds names and values of parameters
+        Try
 
         ' The first line is a header. Its fields from the third on give the 17 grid values that
         ' S_Theta_sin_Lambda is later compared against.
@@ -97,7 +98,9 @@ Partial Module Indexation_Module
             interix += 1
         End While
 
-        FileStream_Parameters.Close()
+        Finally
+            FileStream_Parameters.Close()
+        End Try
 
         interv = interix
 
@@ -649,7 +652,7 @@ Partial Module Indexation_Module
 
                 interii = tmpchar
                 If tmpchar = 1 Then interii = 2
-                If tmpchar = 18 Then interii = 17
+                If tmpchar = 17 Then interii = 16
 
 
                 Somme_Real = 0

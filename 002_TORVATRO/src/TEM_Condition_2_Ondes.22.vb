@@ -61,6 +61,7 @@ Partial Public Class TEM_Condition_2_Ondes
     ' The first line holds the 17-point sin(theta)/lambda grid in fields 2 to 18. Each later line
     ' holds a name, an index and 17 coefficients on that grid.
     fic_rech8 = New StreamReader(mypath & "\INI_FILE_TORVATRO_atom_scat.ini")
+    Try
     ll = fic_rech8.ReadLine.Split(New Char() {",", ";", " ", vbTab}, StringSplitOptions.RemoveEmptyEntries)
     sGAB(0) = CSng(ll(2))
     sGAB(1) = CSng(ll(3))
@@ -108,7 +109,9 @@ Partial Public Class TEM_Condition_2_Ondes
       Coefs_m(im, 16) = CSng(ll(18))
       im = im + 1
     Loop
-    fic_rech8.Close()
+    Finally
+      fic_rech8.Close()
+    End Try
     Nb_atom_ref = im
 
 
@@ -223,7 +226,7 @@ Partial Public Class TEM_Condition_2_Ondes
         ' j0 is the upper grid point. The form factor is linearly interpolated between sGAB(j0 -
         ' 1) and sGAB(j0).
         j0 = i0 : If i0 = 1 Then j0 = 2
-        If i0 = 18 Then j0 = 17
+        If i0 = 17 Then j0 = 16
         struc_fact = 0 : struc_factR = 0
 
         For in11 = 0 To les_phases(ib).NbAtome - 1

@@ -78,6 +78,7 @@ Partial Public Class TEM_Condition_2_Ondes
         ' values. Fields split on comma, semicolon, space or tab with empty fields dropped, and at
         ' most 102 element lines fit.
         Dim objReader As New System.IO.StreamReader(mypath & "\INI_FILE_TORVATRO_atom_scat.ini")
+        Try
         T_Ini = objReader.ReadLine.Split(New Char() {","c, ";"c, " "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
 
         TRxi_ray(0) = T_Ini(2)
@@ -122,7 +123,9 @@ Partial Public Class TEM_Condition_2_Ondes
             Tdispersion_atom(iTi, 16) = T_Ini(18)
             iTi = iTi + 1
         Loop
-        objReader.Close()
+        Finally
+            objReader.Close()
+        End Try
 
         FVAR = iTi
 
@@ -486,8 +489,8 @@ Partial Public Class TEM_Condition_2_Ondes
                 If partk = 1 Then
                     fe_dq = 2
                 End If
-                If partk = 18 Then
-                    fe_dq = 17
+                If partk = 17 Then
+                    fe_dq = 16
                 End If
 
                 Coord_X_i = 0.0
