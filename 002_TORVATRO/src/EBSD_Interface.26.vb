@@ -24,10 +24,7 @@ Partial Class EBSD_Interface
         ' Only the "Custom Color..." entry opens the picker; other entries leave lacouleurduBG
         ' unchanged here.
         If ComboBoxColoringBG.SelectedItem = "Custom Color..." Then
-            ColorDialog1.ShowDialog()
-            ' Assigned whether or not the dialog was confirmed; after a cancel, ColorDialog1.Color
-            ' still holds its previous value.
-            lacouleurduBG = ColorDialog1.Color
+            If ColorDialog1.ShowDialog() = DialogResult.OK Then lacouleurduBG = ColorDialog1.Color
         End If
     End Sub
 

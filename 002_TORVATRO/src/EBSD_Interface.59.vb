@@ -378,9 +378,7 @@ Partial Public Class EBSD_Interface
    End Sub
 
    Private Sub btn_phase_colorDCL_Click(sender As Object, e As EventArgs) Handles btn_phase_colorDCL.Click
-      ' The dialog result is ignored, so Cancel reapplies the previously chosen color.
-      ColorDialog1.ShowDialog()
-      btn_phase_colorDCL.BackColor = ColorDialog1.Color
+      If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_phase_colorDCL.BackColor = ColorDialog1.Color
    End Sub
 
 End Class

@@ -201,9 +201,7 @@ Partial Public Class EBSD_Interface
 
     End Sub
     Private Sub btn_nonindex_layer_color_Click(sender As Object, e As EventArgs) Handles btn_nonindex_layer_color.Click
-        ' The dialog result is not checked. Cancel leaves ColorDialog1.Color at its last
-        ' value, and that value is applied.
-        ColorDialog1.ShowDialog()
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         btn_nonindex_layer_color.BackColor = ColorDialog1.Color
         Couleur_non_indexed = ColorDialog1.Color
     End Sub
@@ -468,13 +466,11 @@ labelx:
     End Sub
 
     Private Sub btn_ellipse_bordercolor_Click(sender As Object, e As EventArgs) Handles btn_ellipse_bordercolor.Click
-        ColorDialog1.ShowDialog()
-        btn_ellipse_bordercolor.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_ellipse_bordercolor.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub btn_ellipse_intcolor_samecolor_Click(sender As Object, e As EventArgs) Handles btn_ellipse_intcolor_samecolor.Click
-        ColorDialog1.ShowDialog()
-        btn_ellipse_bordercolor.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_ellipse_bordercolor.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub CB_ellipse_customthickness_CheckedChanged(sender As Object, e As EventArgs) Handles CB_ellipse_customthickness.CheckedChanged
