@@ -884,7 +884,7 @@ Partial Public Class EBSD_Interface
                         ' The counters give how many entries are used. The lists are zero-based
                         ' and phase numbers are passed minus 1.
                         For i = 1 To unit_cell_compt_grains
-                            drawunitcell(GrEul(unit_cell_list_grains(i - 1)).fi1, GrEul(unit_cell_list_grains(i - 1)).fi, GrEul(unit_cell_list_grains(i - 1)).fi2, GrPhase(unit_cell_list_grains(i - 1)) - 1, unit_cell_POS_grains(i - 1).X, unit_cell_POS_grains(i - 1).Y, GrSize(unit_cell_list_grains(i - 1)), g, padding_div_2, padding_div_2)
+                            drawunitcell(GrEul(unit_cell_list_grains(i - 1)).fi1, GrEul(unit_cell_list_grains(i - 1)).fi, GrEul(unit_cell_list_grains(i - 1)).fi2, GrPhase(unit_cell_list_grains(i - 1)) - 1, unit_cell_POS_grains(i - 1).X, unit_cell_POS_grains(i - 1).Y, unit_cell_SIZE_grains(i - 1), g, padding_div_2, padding_div_2)
                         Next
                         For i = 1 To unit_cell_compt_pixels
                             drawunitcell(lo_EBSD.Phi1(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phi0(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phi2(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y), lo_EBSD.Phase(unit_cell_list_pixels(i - 1).X, unit_cell_list_pixels(i - 1).Y) - 1, unit_cell_POS_pixels(i - 1).X, unit_cell_POS_pixels(i - 1).Y, unit_cell_SIZE_pixels(i - 1), g, padding_div_2, padding_div_2)
