@@ -21,7 +21,7 @@ Public Class EbsdBoundaryRelationsTests
     End Function
 
     ' Writes the map as an Oxford .ctf, imports it into ors_____.h5atex and opens that from MAIN.
-    Private Shared Function Carte(dossier As String) As Form
+    Private Shared Function Carte(dossier As String, Optional choix As Func(Of Integer, Integer, String) = Nothing) As Form
         Dim lignes As New List(Of String) From {"Channel Text File", "Prj" & vbTab & "ors.cpr", "Author" & vbTab & "[Unknown]", "JobMode" & vbTab & "Grid",
             "XCells" & vbTab & "16", "YCells" & vbTab & "10", "XStep" & vbTab & "1", "YStep" & vbTab & "1", "AcqE1" & vbTab & "0", "AcqE2" & vbTab & "0", "AcqE3" & vbTab & "0",
             "Euler angles refer to Sample Coordinate system (CS0)!" & vbTab & "Mag" & vbTab & "100" & vbTab & "KV" & vbTab & "20", "Phases" & vbTab & "2",
@@ -31,6 +31,7 @@ Public Class EbsdBoundaryRelationsTests
             For x = 0 To 15
                 Dim grain = If(y >= 6 AndAlso x >= 8 AndAlso x <= 11, "1 0 0 0", If(y >= 6 AndAlso x >= 4 AndAlso x <= 7, "2 5.7685 48.1897 5.7685",
                                If(x <= 2 AndAlso y <= 2, "2 345.4064 70.5420 60.6233", "2 37 52 71"))).Split(" "c)
+                If choix IsNot Nothing Then grain = choix(x, y).Split(" "c)
                 lignes.Add(String.Join(vbTab, grain(0), x, y, "8", "0", grain(1), grain(2), grain(3), "0.5", "150", "200"))
             Next
         Next
@@ -135,5 +136,52 @@ Public Class EbsdBoundaryRelationsTests
             End Sub)
     End Sub
     ' --- end issue 48, CSL_Detection.6.vb ---
+
+    ' --- issue 58, group G6: EBSD_Orientation_Relationship.6.vb ---
+    ' Runs "Do Map" on the O.R. window with the relations given as "name|phase1|phase2|plane1|
+    ' plane2|dir1|dir2" (indices as "h k l") and returns grid row "row" (%).
+    Private Shared Function PartsOr(carte As Form, row As Integer, ParamArray relations() As String) As Double()
+        Dim f = Fenetre(carte, "btn_OR", "EBSD_Orientation_Relationship")
+        For Each r In relations
+            Dim p = r.Split("|"c)
+            CType(f.Controls.Find("NUDPhase1", True).Single(), NumericUpDown).Value = CInt(p(1))
+            CType(f.Controls.Find("NUDPhase2", True).Single(), NumericUpDown).Value = CInt(p(2))
+            For Each c In {"Plane1_h|3|0", "Plane1_k|3|1", "Plane1_l|3|2", "Plane2_h|4|0", "Plane2_k|4|1", "Plane2_l|4|2",
+                           "Dir1_u|5|0", "Dir1_v|5|1", "Dir1_w|5|2", "Dir2_u|6|0", "Dir2_v|6|1", "Dir2_w|6|2"}
+                Dim q = c.Split("|"c)
+                CType(f.Controls.Find("NUD_" & q(0), True).Single(), NumericUpDown).Value = CInt(p(CInt(q(1))).Split(" "c)(CInt(q(2))))
+            Next
+            CType(f.Controls.Find("TB_NAME", True).Single(), TextBox).Text = p(0)
+            CType(f.Controls.Find("btn_Add", True).Single(), Button).PerformClick()
+        Next
+        Using t = OdfClmnJobTests.Repond(New Queue(Of String)(), New List(Of String))
+            CType(f.Controls.Find("btn_createmapideal", True).Single(), Button).PerformClick()
+            Application.DoEvents()
+        End Using
+        Dim grille = CType(f.Controls.Find("DataGridView1", True).Single(), DataGridView)
+        Return Enumerable.Range(0, relations.Length).Select(Function(i) Math.Round(CDbl(grille.Rows(row).Cells(i).Value), 2)).ToArray()
+    End Function
+
+    ' The M|T twin entered as a relation of the bcc phase with itself, (112)[11-1] // (112)[-1-11]:
+    ' its 6 segments over the 258 bcc/bcc neighbour pairs, each pair counted once (was 1.16%).
+    <Fact>
+    Public Sub OrOfAPhaseWithItselfCountsEachPairOnce()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Assert.Equal({2.33}, PartsOr(Carte(dossier), 0, "Tw|2|2|1 1 2|1 1 2|1 1 -1|-1 -1 1"))
+            End Sub)
+    End Sub
+
+    ' C above E on the last two rows, x 4 to 7, in K-S relation under M: the 4 C|E segments are 4
+    ' of the 12 boundaries of the map, those of the last row pair included (was 4 of 8: 50%).
+    <Fact>
+    Public Sub OrShareOfAllBoundariesCountsTheLastRowPair()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Dim plan = Carte(dossier, Function(x, y) If(x < 4 OrElse x > 7 OrElse y < 8, "2 37 52 71", If(y = 8, "2 5.7685 48.1897 5.7685", "1 0 0 0")))
+                Assert.Equal({33.33}, PartsOr(plan, 1, "K-S|1|2|1 1 1|1 1 0|1 -1 0|1 -1 1"))
+            End Sub)
+    End Sub
+    ' --- end issue 58, group G6 ---
 
 End Class

@@ -562,4 +562,47 @@ Public Class EbsdImportsExportsJobTests
     End Sub
     ' ---- end of issue 56 block ----
 
+    ' ---- issue 58, group G7 (EBSD_imports.5.vb) ----
+
+    ' An .ang holding only its header, no data line yet: the header is read without a fault (the
+    ' second pass read past the end of the file and split Nothing).
+    <Fact>
+    Public Sub AngWithOnlyItsHeaderIsReadWithoutFault()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim ang = IO.Path.Combine(dir, "vide.ang")
+            File.WriteAllLines(ang, {"# TEM_PIXperUM          1.000000", "#", "# Phase 1", "# MaterialName  " & vbTab & "Iron",
+                "# LatticeConstants      2.870 2.870 2.870  90.000  90.000  90.000", "#", "# GRID: SqrGrid", "# NROWS: 3", "#"})
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            Assert.Null(Record.Exception(Sub() import.read_ANG_header(ang, dir, "vide____")))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' An .ang whose phase has no MaterialName line: the header reader shows its "Error NbPhase"
+    ' and ends without a fault (the phase count was kept, and the phase loop read the empty name).
+    <Fact>
+    Public Sub AngPhaseWithoutMaterialNameEndsOnItsMessage()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim ang = IO.Path.Combine(dir, "sansnom.ang")
+            File.WriteAllLines(ang, {"# TEM_PIXperUM          1.000000", "#", "# Phase 1", "# Formula     " & vbTab & "Fe",
+                "# LatticeConstants      2.870 2.870 2.870  90.000  90.000  90.000", "#", "# GRID: SqrGrid", "# XSTEP: 1.000000", "# YSTEP: 1.000000",
+                "# NCOLS_ODD: 2", "# NCOLS_EVEN: 2", "# NROWS: 1", "#", "  0.1 0.2 0.3  0.00000  0.00000 100.0  0.900  1  0  0.500",
+                "  0.1 0.2 0.3  1.00000  0.00000 100.0  0.900  1  0  0.500"})
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            Dim t = Repond(IO.Path.Combine(dir, "rien.h5atex"))
+            Dim faute = Record.Exception(Sub() import.read_ANG_header(ang, dir, "sansnom_"))
+            t.Stop()
+            Assert.Null(faute)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
 End Class

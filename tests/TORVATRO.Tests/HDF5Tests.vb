@@ -139,4 +139,35 @@ Public Class HDF5Tests
     End Sub
     ' ---- end of issue 56 block (EBSD_Imports.12.vb) ----
 
+    ' ---- issue 58, group G7 (EBSD_imports_H5oina.vb) ----
+    ' An .h5oina whose only project is group "2" (a 2 x 1 map): the import reads group 2, not the
+    ' absent group 1, and the three specimen orientation angles go to their own fields (all three
+    ' went to the first).
+    <Fact>
+    Public Sub H5oinaWithOnlyProject2IsImportedFromProject2()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5oina")
+        Try
+            Dim fileId As Long = CLng(Run("HDF5Compat", "H5FCreateUTF8", path, 2UL, 0L, 0L))
+            Dim h5g = Type.GetType("HDF.PInvoke.H5G, HDF.PInvoke", True)
+            For Each g In {"/2", "/2/EBSD", "/2/EBSD/Header", "/2/EBSD/Data"}
+                h5g.GetMethod("close").Invoke(Nothing, {h5g.GetMethod("create").Invoke(Nothing, {fileId, g, 0L, 0L, 0L})})
+            Next
+            Run("TORVATRO_HDF5", "hdf5_write_single_H5T_NATIVE_FLOAT", fileId, "/2/EBSD/Header/Magnification", 100.0F)
+            Run("TORVATRO_HDF5", "hdf5_write_integer_H5T_NATIVE_INT32", fileId, "/2/EBSD/Header/X Cells", 2)
+            Run("TORVATRO_HDF5", "hdf5_write_integer_H5T_NATIVE_INT32", fileId, "/2/EBSD/Header/Y Cells", 1)
+            Run("TORVATRO_HDF5", "hdf5_write_single_H5T_NATIVE_FLOAT_1Darray", fileId, "/2/EBSD/Header/Specimen Orientation Euler", New Single() {CSng(Math.PI / 18), CSng(Math.PI / 9), CSng(Math.PI / 6)})
+            Run("TORVATRO_HDF5", "hdf5_write_single_H5T_NATIVE_FLOAT_1Darray", fileId, "/2/EBSD/Data/Euler", New Single() {0.1F, 0.2F, 0.3F, 0.4F, 0.5F, 0.6F})
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            Dim map As TORVATRO.EBSD = New TORVATRO.EBSD_Imports().Read_H5oina_to_EBSD(path, IO.Path.GetTempPath(), "proj2___")
+            Assert.Equal(2, map.NbpixX)
+            Assert.Equal(1, map.NbpixY)
+            Assert.Equal(10.0, CDbl(map.DataRotation_EUL1), 3)
+            Assert.Equal(20.0, CDbl(map.DataRotation_EUL2), 3)
+            Assert.Equal(30.0, CDbl(map.DataRotation_EUL3), 3)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+
 End Class

@@ -57,4 +57,54 @@ Public Class TemEcciJobTests
         fenetre.Close()
     End Sub
 
+    ' ---- Issue 58, ECCI_Diffraction_Condition.5.vb and .6.vb ----
+    ' Ferrite stretched to a tetragonal cell (c = 0.35 nm, I4/mmm, 139), as a user phase would be.
+    Private Shared Function FenetreTetragonale() As TORVATRO.ECCI_Diffraction_Condition
+        Dim fenetre As New TORVATRO.ECCI_Diffraction_Condition
+        fenetre.Show()
+        Application.DoEvents()
+        TORVATRO.ModulepublicDeclarations.la_phase_courante.latt_c = 0.35F
+        TORVATRO.ModulepublicDeclarations.la_phase_courante.Spatial_Grp = 139
+        GetType(TORVATRO.ECCI_Diffraction_Condition).GetMethod("actualise_la_phase", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fenetre, Nothing)
+        Return fenetre
+    End Function
+
+    ' In a tetragonal cell {110} and {101}, {200} and {002} are distinct families: both stay ticked.
+    ' Only a parallel family of the same scaled length, as {202} to {101}, is unticked.
+    <Fact>
+    Public Sub EcciTetragonalFamiliesOfOtherDirectionsStayTicked()
+        Dim fenetre = FenetreTetragonale()
+        Dim noeuds = Ctrl(Of TreeView)(fenetre, "TreeView_reflectors").Nodes.Cast(Of TreeNode)()
+        Dim coche = Function(hkl As String) noeuds.First(Function(n) n.Text.StartsWith("( " & hkl & " )")).Checked
+        Assert.True(coche("1 0 1"))
+        Assert.True(coche("1 1 0"))
+        Assert.True(coche("0 0 2"))
+        Assert.True(coche("2 0 0"))
+        Assert.False(coche("2 0 2"))
+        fenetre.Close()
+    End Sub
+
+    ' The Pattern button of a tetragonal phase draws the bands of the ticked planes' symmetry images.
+    <Fact>
+    Public Sub EcciPatternOfATetragonalPhaseIsDrawn()
+        Dim fenetre = FenetreTetragonale()
+        fenetre.Tra_kikuchi()
+        Assert.NotNull(Ctrl(Of PictureBox)(fenetre, "PB_pattern_sim").BackgroundImage)
+        fenetre.Close()
+    End Sub
+
+    ' With no reflector ticked the Pattern button draws the centre cross alone.
+    <Fact>
+    Public Sub EcciPatternWithNoReflectorTickedIsDrawn()
+        Dim fenetre As New TORVATRO.ECCI_Diffraction_Condition
+        fenetre.Show()
+        Application.DoEvents()
+        For Each n As TreeNode In Ctrl(Of TreeView)(fenetre, "TreeView_reflectors").Nodes
+            n.Checked = False
+        Next
+        fenetre.Tra_kikuchi()
+        Assert.NotNull(Ctrl(Of PictureBox)(fenetre, "PB_pattern_sim").BackgroundImage)
+        fenetre.Close()
+    End Sub
+
 End Class
