@@ -893,7 +893,7 @@ Partial Public Class EBSD_Interface
                     'TRACES
                     If CB_include_traces_Selection_in_export_map.Checked = True Then
                         For i = 1 To unit_traces_compt_grains
-                            draw_traces(GrEul(unit_traces_list_grains(i - 1)).fi1, GrEul(unit_traces_list_grains(i - 1)).fi, GrEul(unit_traces_list_grains(i - 1)).fi2, GrPhase(unit_traces_list_grains(i - 1)) - 1, unit_traces_POS_grains(i - 1).X, unit_traces_POS_grains(i - 1).Y, GrSize(unit_traces_list_grains(i - 1)), g, padding_div_2, padding_div_2)
+                            If unit_traces_list_grains(i - 1) > 0 Then draw_traces(GrEul(unit_traces_list_grains(i - 1)).fi1, GrEul(unit_traces_list_grains(i - 1)).fi, GrEul(unit_traces_list_grains(i - 1)).fi2, GrPhase(unit_traces_list_grains(i - 1)) - 1, unit_traces_POS_grains(i - 1).X, unit_traces_POS_grains(i - 1).Y, unit_traces_SIZE_grains(i - 1), g, padding_div_2, padding_div_2)
                         Next
                         For i = 1 To unit_traces_compt_pixels
                             draw_traces(lo_EBSD.Phi1(unit_traces_list_pixels(i - 1).X, unit_traces_list_pixels(i - 1).Y), lo_EBSD.Phi0(unit_traces_list_pixels(i - 1).X, unit_traces_list_pixels(i - 1).Y), lo_EBSD.Phi2(unit_traces_list_pixels(i - 1).X, unit_traces_list_pixels(i - 1).Y), lo_EBSD.Phase(unit_traces_list_pixels(i - 1).X, unit_traces_list_pixels(i - 1).Y) - 1, unit_traces_POS_pixels(i - 1).X, unit_traces_POS_pixels(i - 1).Y, unit_traces_SIZE_pixels(i - 1), g, padding_div_2, padding_div_2)
