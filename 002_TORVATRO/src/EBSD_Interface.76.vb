@@ -36,9 +36,8 @@ Partial Public Class EBSD_Interface
                 ' the edge with the right neighbour (i + 1, j), and column 1 for the lower
                 ' neighbour (i, j + 1).
                 k = j * lo_EBSD.NbpixX + i
-                ' k does not grow steadily in this loop order. j runs fastest and steps k by
-                ' NbpixX, so the progress value jumps within each column.
-                If PGB Then active_PGB(k, lo_EBSD.nbpix, i_step, n_step)
+                ' j runs fastest, so the progress bar is given the column-major count i * NbpixY + j.
+                If PGB Then active_PGB(i * lo_EBSD.NbpixY + j, lo_EBSD.nbpix, i_step, n_step)
                 If CB_GB_only.Checked = True Then
                     ' The range is half-open: an angle equal to the minimum is drawn, one equal to
                     ' the maximum is not. Angles are compared in radians, hence the conversion
@@ -150,7 +149,7 @@ Partial Public Class EBSD_Interface
         For i = 0 To lo_EBSD.NbpixX - 1
             For j = 0 To lo_EBSD.NbpixY - 1
                 k = j * lo_EBSD.NbpixX + i
-                If PGB Then active_PGB(k, lo_EBSD.nbpix, i_step, n_step)
+                If PGB Then active_PGB(i * lo_EBSD.NbpixY + j, lo_EBSD.nbpix, i_step, n_step)
                 If CB_GB_only.Checked = True Then
                     If (lo_EBSD.ttheta(k, 0) >= seuil_min And lo_EBSD.ttheta(k, 0) < seuil_max) Then
                         If i + 1 < lo_EBSD.NbpixX Then
