@@ -112,6 +112,10 @@ Partial Public Class EBSD_Imports
             Do
 
                 sline = objReader.ReadLine()
+                If sline Is Nothing Then
+                    objReader.Close()
+                    Exit Sub
+                End If
                 ab = sline.Split(New Char() {" "c})
                 ' Here the first token must be exactly "#", unlike the first-character test in the
                 ' preview loop.
@@ -410,6 +414,7 @@ Partial Public Class EBSD_Imports
 
                         Catch ex As Exception
                             MsgBox("Error NbPhase", , "Error")
+                            NbPhase = 0
                             GoTo L100
                         End Try
 
@@ -539,6 +544,7 @@ Partial Public Class EBSD_Imports
                     ' An error on any column skips the remaining columns, the table checks and the
                     ' header-line count, and goes straight to closing the file.
                     MsgBox("Error NbPhase", , "Error")
+                    NbPhase = 0
                     GoTo L100
 
                 End Try
