@@ -353,6 +353,7 @@ Public Class Raman_Export_to_TXT
                         Dim listgr() As Integer
                         FileGet(66, igref_read)
                         FileGet(66, nbsdgrain_read)
+                        astr3 = ""
                         If nbsdgrain_read > 0 Then
                             ReDim listgr(0 To nbsdgrain_read - 1)
                             FileGet(66, listgr)
