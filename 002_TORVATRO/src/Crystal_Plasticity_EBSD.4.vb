@@ -335,8 +335,8 @@ Partial Public Class Crystal_Plasticity_EBSD
             Call listmap.Remove(Map_multislip_______)
 
 
-            ' Substring(0, 8) requires FileSansExt to hold at least 8 characters, or it throws.
-            Dim le_file As String = DirName_TORVATRO & "\" & "Multislip " & FileSansExt.Substring(0, 8) & ".png"
+            ' The PNG name takes at most the first 8 characters of FileSansExt.
+            Dim le_file As String = DirName_TORVATRO & "\" & "Multislip " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
             Map_multislip_______ = New MAP
             I_Step_G += 1
@@ -439,7 +439,7 @@ Partial Public Class Crystal_Plasticity_EBSD
             Call listmap.Remove(Map_Slip_System_____)
             ' The PNG name starts with "SS_ACT_" plus the rank and two spaces, followed by the
             ' first 8 characters of the file name.
-            le_file = DirName_TORVATRO & "\" + "SS_ACT_1  " + FileSansExt.Substring(0, 8) + ".png"
+            le_file = DirName_TORVATRO & "\" + "SS_ACT_1  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
             ' RB_degrade chooses whether the band contrast shading is drawn as "Transparent" or
             ' "No Variation".
             If RB_degrade.Checked Then
@@ -458,7 +458,7 @@ Partial Public Class Crystal_Plasticity_EBSD
             ' These conditions must match the counting at the top, so that I_Step_G ends equal to
             ' N_Step_G.
             If les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys > 2 And NUD_SS_following.Value >= 1 Then
-                le_file = DirName_TORVATRO & "\" + "SS_ACT_2  " + FileSansExt.Substring(0, 8) + ".png"
+                le_file = DirName_TORVATRO & "\" + "SS_ACT_2  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
                 Call listmap.Remove(Map_Slip_System____2)
                 Map_Slip_System____2 = New MAP
                 I_Step_G += 1
@@ -470,7 +470,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 EBSD_Interface.redraw(currentmap)
             End If
             If les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys > 3 And NUD_SS_following.Value >= 2 Then
-                le_file = DirName_TORVATRO & "\" + "SS_ACT_3  " + FileSansExt.Substring(0, 8) + ".png"
+                le_file = DirName_TORVATRO & "\" + "SS_ACT_3  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
                 Call listmap.Remove(Map_Slip_System____3)
                 Map_Slip_System____3 = New MAP
                 I_Step_G += 1
@@ -482,7 +482,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 EBSD_Interface.redraw(currentmap)
             End If
             If les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys > 4 And NUD_SS_following.Value >= 3 Then
-                le_file = DirName_TORVATRO & "\" + "SS_ACT_4  " + FileSansExt.Substring(0, 8) + ".png"
+                le_file = DirName_TORVATRO & "\" + "SS_ACT_4  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
                 Call listmap.Remove(Map_Slip_System____4)
                 Map_Slip_System____4 = New MAP
                 I_Step_G += 1
@@ -494,7 +494,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 EBSD_Interface.redraw(currentmap)
             End If
             If les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys > 5 And NUD_SS_following.Value >= 4 Then
-                le_file = DirName_TORVATRO & "\" + "SS_ACT_5  " + FileSansExt.Substring(0, 8) + ".png"
+                le_file = DirName_TORVATRO & "\" + "SS_ACT_5  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
                 Call listmap.Remove(Map_Slip_System____5)
                 Map_Slip_System____5 = New MAP
                 I_Step_G += 1
@@ -506,7 +506,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 EBSD_Interface.redraw(currentmap)
             End If
             If les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys > 6 And NUD_SS_following.Value >= 5 Then
-                le_file = DirName_TORVATRO & "\" + "SS_ACT_6  " + FileSansExt.Substring(0, 8) + ".png"
+                le_file = DirName_TORVATRO & "\" + "SS_ACT_6  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
                 Call listmap.Remove(Map_Slip_System____6)
                 Map_Slip_System____6 = New MAP
                 I_Step_G += 1
@@ -518,7 +518,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 EBSD_Interface.redraw(currentmap)
             End If
             If les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys > 7 And NUD_SS_following.Value >= 6 Then
-                le_file = DirName_TORVATRO & "\" + "SS_ACT_7  " + FileSansExt.Substring(0, 8) + ".png"
+                le_file = DirName_TORVATRO & "\" + "SS_ACT_7  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
                 Call listmap.Remove(Map_Slip_System____7)
                 Map_Slip_System____7 = New MAP
                 I_Step_G += 1
@@ -530,7 +530,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 EBSD_Interface.redraw(currentmap)
             End If
             If les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys > 8 And NUD_SS_following.Value >= 7 Then
-                le_file = DirName_TORVATRO & "\" + "SS_ACT_8  " + FileSansExt.Substring(0, 8) + ".png"
+                le_file = DirName_TORVATRO & "\" + "SS_ACT_8  " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
                 Call listmap.Remove(Map_Slip_System____8)
                 Map_Slip_System____8 = New MAP
                 I_Step_G += 1

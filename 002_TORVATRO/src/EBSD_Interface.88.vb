@@ -113,12 +113,12 @@ Partial Public Class EBSD_Interface
             listmap.Remove(lamap)
         Next
         map_aspect_ratio = New MAP
-        map_aspect_ratio.faitunemapmoyav(aspect_ratio, colorbar_aspect_ratio.name, lo_EBSD.ifois, DirName_TORVATRO & "\Aspect Ratio" & FileSansExt.Substring(0, 8) & ".png", True, 0, 0)
+        map_aspect_ratio.faitunemapmoyav(aspect_ratio, colorbar_aspect_ratio.name, lo_EBSD.ifois, DirName_TORVATRO & "\Aspect Ratio" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, 0, 0)
         map_aspect_ratio.titre = "Grain Aspect Ratio"
         map_aspect_ratio.COMMENTAIRE = "Ratio of the long to the short axis of the ellipse with the grain's second moments. " & COMMENTAIRE_grain_detection
         map_inclination = New MAP
         map_inclination.unite = "°"
-        map_inclination.faitunemapmoyav(angle_ratio, colorbar_aspect_ratio.name, lo_EBSD.ifois, DirName_TORVATRO & "\Inclination" & FileSansExt.Substring(0, 8) & ".png", True, 0, 0)
+        map_inclination.faitunemapmoyav(angle_ratio, colorbar_aspect_ratio.name, lo_EBSD.ifois, DirName_TORVATRO & "\Inclination" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, 0, 0)
         map_inclination.titre = "Grain Inclination"
         map_inclination.COMMENTAIRE = "Angle between X and the long axis of the grain's equivalent ellipse. " & COMMENTAIRE_grain_detection
         listmap.Add(map_aspect_ratio)

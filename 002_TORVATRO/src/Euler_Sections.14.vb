@@ -533,7 +533,7 @@ Partial Public Class Euler_Sections
                     ' The chosen file name is only a confirmation. Each file goes to DirName_TORVATRO
                     ' and is named from Val_Ang0, so two sections with the same Val_Ang0 write the
                     ' same file and the last one wins.
-                    SaveFileDialog_Euler.FileName = DirName_TORVATRO & "\" & FileSansExt.Substring(0, 8) & "_Euler_" & Euler_Section.Val_Ang0.ToString & ".png"
+                    SaveFileDialog_Euler.FileName = DirName_TORVATRO & "\" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_Euler_" & Euler_Section.Val_Ang0.ToString & ".png"
                     L_BMP_tmp.Save(SaveFileDialog_Euler.FileName, Imaging.ImageFormat.Png)
                 End If
             Next
@@ -546,7 +546,7 @@ Partial Public Class Euler_Sections
                 La_Section_Marque = 1220
                 L_BMP_tmp = New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
                 L_BMP_tmp = Trace_Figure_Papier(lo_ODF_Sections.Les_Sections.Item(0), False)
-                SaveFileDialog_Euler.FileName = DirName_TORVATRO & "\" & FileSansExt.Substring(0, 8) & "_Euler_RefSys.png"
+                SaveFileDialog_Euler.FileName = DirName_TORVATRO & "\" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_Euler_RefSys.png"
                 L_BMP_tmp.Save(SaveFileDialog_Euler.FileName, Imaging.ImageFormat.Png)
 
             End If

@@ -48,7 +48,7 @@ Partial Public Class Grain_Detection
         ' The old cells map is removed so the list holds only one.
         listmap.Remove(map_CELL)
         map_CELL = New MAP
-        map_CELL.faitunemapcell(lo_EBSD.ifois, DirName_TORVATRO & "\CELLS__MAP" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+        map_CELL.faitunemapcell(lo_EBSD.ifois, DirName_TORVATRO & "\CELLS__MAP" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
         map_CELL.titre = "Cells Map"
         map_CELL.COMMENTAIRE = "Each grain is colored randomly on the band contrast map. " & COMMENTAIRE_grain_detection

@@ -39,8 +39,8 @@ Partial Public Class Grain_Detection
     Public Sub redraw_grain_maps(PGB As Boolean)
         I_Step_G += 1 : listmap.Remove(map_GRAIN)
         map_GRAIN = New MAP
-        ' FileSansExt needs at least 8 characters or Substring throws.
-        map_GRAIN.faitunemapgrain(lo_EBSD.ifois, DirName_TORVATRO & "\" & "GRAINS_MAP" & FileSansExt.Substring(0, 8) & ".png", PGB, I_Step_G, N_Step_G)
+        ' The PNG name takes at most the first 8 characters of FileSansExt.
+        map_GRAIN.faitunemapgrain(lo_EBSD.ifois, DirName_TORVATRO & "\" & "GRAINS_MAP" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", PGB, I_Step_G, N_Step_G)
         map_GRAIN.titre = "Grains Map"
         map_GRAIN.COMMENTAIRE = "Each grain is colored randomly on the band contrast map. " & COMMENTAIRE_grain_detection
         listmap.Add(map_GRAIN)
@@ -51,7 +51,7 @@ Partial Public Class Grain_Detection
         I_Step_G += 1 : listmap.Remove(map_grsize)
         map_grsize = New MAP
         map_grsize.unite = "µm"
-        map_grsize.faitunemapgrainsize(lo_EBSD.ifois, colorbar_grainmap.name, DirName_TORVATRO & "\" & "Grain Size" & FileSansExt.Substring(0, 8) & ".png", PGB, I_Step_G, N_Step_G)
+        map_grsize.faitunemapgrainsize(lo_EBSD.ifois, colorbar_grainmap.name, DirName_TORVATRO & "\" & "Grain Size" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", PGB, I_Step_G, N_Step_G)
         map_grsize.titre = "Grains Sizes"
         map_grsize.COMMENTAIRE = "Each grain is colored according its size, i.e. the diameter of the equivalent circle to its surface. " & COMMENTAIRE_grain_detection
         listmap.Add(map_grsize)

@@ -516,9 +516,9 @@ Partial Public Class IPF
     Private Sub SaveAsImageToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveAsImageToolStripMenuItem.Click
         SaveFileDialog_IPF.Filter = "Png files (*.png)|*.png"
         SaveFileDialog_IPF.InitialDirectory = DirName_TORVATRO
-        ' Substring(0, 8) needs FileSansExt to have at least 8 characters. The name also needs a
-        ' marked figure, because La_Figure_Marque - 1 is used as an index.
-        SaveFileDialog_IPF.FileName = FileSansExt.Substring(0, 8) & "_IPF_" & Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1).Label_IPF & ".png"
+        ' The name takes at most the first 8 characters of FileSansExt. It needs a marked figure,
+        ' because La_Figure_Marque - 1 is used as an index.
+        SaveFileDialog_IPF.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_IPF_" & Lo_xipf_trace.Les_figure_pole_inverse(La_Figure_Marque - 1).Label_IPF & ".png"
 
         If SaveFileDialog_IPF.ShowDialog() = Windows.Forms.DialogResult.OK Then
             'Pour le mettre en Bitmap et pouvoir travailler dessus :
@@ -538,7 +538,7 @@ Partial Public Class IPF
     Private Sub Save_All_One_Image_Click(sender As System.Object, e As System.EventArgs) Handles Save_All_One_Image.Click
         SaveFileDialog_IPF.Filter = "Png files (*.png)|*.png"
         SaveFileDialog_IPF.InitialDirectory = DirName_TORVATRO
-        SaveFileDialog_IPF.FileName = FileSansExt.Substring(0, 8) & "_IPF_all.png"
+        SaveFileDialog_IPF.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_IPF_all.png"
 
         If SaveFileDialog_IPF.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
@@ -575,7 +575,7 @@ Partial Public Class IPF
 
         SaveFileDialog_IPF.Filter = "Png files (*.png)|*.png"
         SaveFileDialog_IPF.InitialDirectory = DirName_TORVATRO
-        SaveFileDialog_IPF.FileName = FileSansExt.Substring(0, 8) & "_IPF_XYZ.png"
+        SaveFileDialog_IPF.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_IPF_XYZ.png"
         Dim la_nouvellechaine As String
         Dim zoomfactor As Single = 5
 

@@ -334,9 +334,8 @@ Partial Public Class Indexation
         ' brightest point.
         lo_EBSD.BCMin = Minifromarray(lo_EBSD.BC)
         lo_EBSD.BCMax = Maxifromarray(lo_EBSD.BC)
-        ' Substring(0, 8) needs a file name of at least 8 characters without its extension, or it
-        ' throws.
-        map_BC.faitunemap_old(lo_EBSD.BC, "Gray", Color.White, lo_EBSD.BCMin, lo_EBSD.BCMax, lo_EBSD.ifois, DirName_TORVATRO + "\" + "BAND_CONTRAST " + ModulepublicDeclarations.FileSansExt.Substring(0, 8) + ".png", True, 0, 0)
+        ' The PNG name takes at most the first 8 characters of the file name without its extension.
+        map_BC.faitunemap_old(lo_EBSD.BC, "Gray", Color.White, lo_EBSD.BCMin, lo_EBSD.BCMax, lo_EBSD.ifois, DirName_TORVATRO + "\" + "BAND_CONTRAST " + ModulepublicDeclarations.FileSansExt.Substring(0, Math.Min(8, ModulepublicDeclarations.FileSansExt.Length)) + ".png", True, 0, 0)
         map_BC.titre = "Band Contrast"
         map_BC.limage.Save(mypath & "\testBC.bmp")
         ' The same band-contrast image fills all three boxes.

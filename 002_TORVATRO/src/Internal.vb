@@ -206,8 +206,8 @@ Public Class Internal
             map_GRAV_1 = New MAP()
             map_GRAV_1.unite = "°"
             ' Each map step raises I_Step_G before drawing so the shared progress bar advances.
-            ' FileSansExt needs at least 8 characters, or Substring throws.
-            I_Step_G += 1 : map_GRAV_1.faitunemapgrav(lacurvgrav1, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W1_REF____" & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            ' Each PNG name takes at most the first 8 characters of FileSansExt.
+            I_Step_G += 1 : map_GRAV_1.faitunemapgrav(lacurvgrav1, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W1_REF____" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_GRAV_1.titre = "Disorientation / Reference / x"
             map_GRAV_1.COMMENTAIRE = "Map of the disorientation with respect to the sample X-axis between the orientation of the reference point and the orientation of each of the other points composing the grains. " & COMMENTAIRE_grain_detection & " " & COMMENTAIRE_reference_point
@@ -216,7 +216,7 @@ Public Class Internal
             EBSD_Interface.redraw(currentmap)
             map_GRAV_2 = New MAP()
             map_GRAV_2.unite = "°"
-            I_Step_G += 1 : map_GRAV_2.faitunemapgrav(lacurvgrav2, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W2_REF____ " & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_GRAV_2.faitunemapgrav(lacurvgrav2, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W2_REF____ " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_GRAV_2.titre = "Disorientation / Reference / y"
             map_GRAV_2.COMMENTAIRE = "Map of the disorientation with respect to the sample Y-axis between the orientation of the reference point and the orientation of each of the other points composing the grains. " & COMMENTAIRE_grain_detection & " " & COMMENTAIRE_reference_point
@@ -226,7 +226,7 @@ Public Class Internal
 
             map_GRAV_3 = New MAP()
             map_GRAV_3.unite = "°"
-            I_Step_G += 1 : map_GRAV_3.faitunemapgrav(lacurvgrav3, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W3_REF____ " & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_GRAV_3.faitunemapgrav(lacurvgrav3, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W3_REF____ " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_GRAV_3.titre = "Disorientation / Reference / z"
             map_GRAV_3.COMMENTAIRE = "Map of the disorientation with respect to the sample Z-axis between the orientation of the reference point and the orientation of each of the other points composing the grains. " & COMMENTAIRE_grain_detection & " " & COMMENTAIRE_reference_point
@@ -237,7 +237,7 @@ Public Class Internal
             '------- disorientation
             map_GRAV_D = New MAP()
             map_GRAV_D.unite = "°"
-            I_Step_G += 1 : map_GRAV_D.faitunemapgrav(ladesograv, colorbar_desoint.name, 0, DirName_TORVATRO & "\DISOR_REF_ " & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_GRAV_D.faitunemapgrav(ladesograv, colorbar_desoint.name, 0, DirName_TORVATRO & "\DISOR_REF_ " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_GRAV_D.titre = "Disorientation / Reference Orientation"
             map_GRAV_D.COMMENTAIRE = "Map of the disorientation between the orientation of the reference point and the orientation of each of the other points composing the grains. " & COMMENTAIRE_grain_detection & " " & COMMENTAIRE_reference_point
@@ -252,7 +252,7 @@ Public Class Internal
             '------- disorientation moyenne
             map_avdesograv = New MAP()
             map_avdesograv.unite = "°"
-            I_Step_G += 1 : map_avdesograv.faitunemapgravAV(lo_EBSD.ifois, colorbar_desoint.name, DirName_TORVATRO & "\AV_GR_OR  " & FileSansExt.Substring(0, 8) & ".png", PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_avdesograv.faitunemapgravAV(lo_EBSD.ifois, colorbar_desoint.name, DirName_TORVATRO & "\AV_GR_OR  " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", PGB, I_Step_G, N_Step_G)
 
             map_avdesograv.titre = "< Disorientation / Reference Orientation > (per grain)"
             map_avdesograv.COMMENTAIRE = "Average disorientation per grain between the orientation of the reference point and each of the other point composing the grains." & vbCrLf & COMMENTAIRE_grain_detection & " " & COMMENTAIRE_reference_point
@@ -416,7 +416,7 @@ Public Class Internal
             '------- disorientation composantes
             map_AVER_1 = New MAP()
             map_AVER_1.unite = "°"
-            I_Step_G += 1 : map_AVER_1.faitunemapgrav(ladesoaver1, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W1_AVER_OR" & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_AVER_1.faitunemapgrav(ladesoaver1, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W1_AVER_OR" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_AVER_1.titre = "Disorientation / Average Grain Orientation / x"
             map_AVER_1.COMMENTAIRE = "Map of the disorientation with respect to the sample X-axis between the average orientation of the grain and the orientation of each point  composing the grains. " & COMMENTAIRE_grain_detection
@@ -425,7 +425,7 @@ Public Class Internal
             EBSD_Interface.redraw(currentmap)
             map_AVER_2 = New MAP()
             map_AVER_2.unite = "°"
-            I_Step_G += 1 : map_AVER_2.faitunemapgrav(ladesoaver2, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W2_AVER_OR" & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_AVER_2.faitunemapgrav(ladesoaver2, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W2_AVER_OR" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_AVER_2.titre = "Disorientation / Average Grain Orientation / y"
             map_AVER_2.COMMENTAIRE = "Map of the disorientation with respect to the sample Y-axis between the average orientation of the grain and the orientation of each point  composing the grains. " & COMMENTAIRE_grain_detection
@@ -435,7 +435,7 @@ Public Class Internal
             '------
             map_AVER_3 = New MAP()
             map_AVER_3.unite = "°"
-            I_Step_G += 1 : map_AVER_3.faitunemapgrav(ladesoaver3, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W3_AVER_OR" & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_AVER_3.faitunemapgrav(ladesoaver3, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W3_AVER_OR" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_AVER_3.titre = "Disorientation / Average Grain Orientation / z"
             map_AVER_3.COMMENTAIRE = "Map of the disorientation with respect to the sample Z-axis between the average orientation of the grain and the orientation of each point composing the grains. " & COMMENTAIRE_grain_detection
@@ -446,7 +446,7 @@ Public Class Internal
             '------- disorientation
             map_AVER = New MAP()
             map_AVER.unite = "°"
-            I_Step_G += 1 : map_AVER.faitunemapgrav(ladesoaver, colorbar_desoint.name, 0, DirName_TORVATRO & "\DISOR_AVER" & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_AVER.faitunemapgrav(ladesoaver, colorbar_desoint.name, 0, DirName_TORVATRO & "\DISOR_AVER" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
             map_AVER.titre = "Disorientation / Average Grain Orientation (GOS)"
             map_AVER.COMMENTAIRE = "Map of the disorientation between the average orientation of the grain and the orientation of each point composing the grains. " & COMMENTAIRE_grain_detection
             listmap.Add(map_AVER)
@@ -461,7 +461,7 @@ Public Class Internal
             map_avdesomoy = New MAP()
             map_avdesomoy.unite = "°"
             ' avdesoaver holds per-grain means in degrees at indices 1 to nbgrain.
-            I_Step_G += 1 : map_avdesomoy.faitunemapmoyav(avdesoaver, colorbar_desoint.name, lo_EBSD.ifois, DirName_TORVATRO & "\G.O.S.    " & FileSansExt.Substring(0, 8) & ".png", PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_avdesomoy.faitunemapmoyav(avdesoaver, colorbar_desoint.name, lo_EBSD.ifois, DirName_TORVATRO & "\G.O.S.    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", PGB, I_Step_G, N_Step_G)
             map_avdesomoy.titre = "< Disorientation / Average Grain Orientation (GOS) > (per grain)"
             map_avdesomoy.COMMENTAIRE = "Average per grain of the disorientation between the average orientation of the grain and the orientation of each point composing the grains. " & COMMENTAIRE_grain_detection
             listmap.Add(map_avdesomoy)
@@ -473,7 +473,7 @@ Public Class Internal
             If EBSD_Interface.CB_GOSoverD.Checked Then
                 map_gosoverd = New MAP()
                 map_gosoverd.unite = "° / µm"
-                I_Step_G += 1 : map_gosoverd.faitunemapmoyav(Gosoverd, colorbar_desoint.name, lo_EBSD.ifois, DirName_TORVATRO & "\G.O.S.ov_D" & FileSansExt.Substring(0, 8) & ".png", PGB, I_Step_G, N_Step_G)
+                I_Step_G += 1 : map_gosoverd.faitunemapmoyav(Gosoverd, colorbar_desoint.name, lo_EBSD.ifois, DirName_TORVATRO & "\G.O.S.ov_D" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", PGB, I_Step_G, N_Step_G)
                 map_gosoverd.titre = "Grain Orientation Spread (GOS) over Grain Size > (per grain)"
                 map_gosoverd.COMMENTAIRE = "Average per grain of the disorientation between the average orientation of the grain and the orientation of each composing the grains divided by the average grain diameter. " & COMMENTAIRE_grain_detection
                 listmap.Add(map_gosoverd)
@@ -608,7 +608,7 @@ Public Class Internal
                 mapout(irowMap, icolMap) = Color.FromArgb(255, CInt(bz(irowMap, icolMap)), CInt(by(irowMap, icolMap)), CInt(bx(irowMap, icolMap)))
             Next icolMap
         Next irowMap
-        temp = DirName_TORVATRO & "\F.S.D.    " & FileSansExt.Substring(0, 8) & ".png"
+        temp = DirName_TORVATRO & "\F.S.D.    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         listmap.Remove(map_FSD)
 
         map_FSD = New MAP()
@@ -760,7 +760,7 @@ Public Class Internal
             '------ composante 1
             map_CUST_1 = New MAP()
             map_CUST_1.unite = "°"
-            I_Step_G += 1 : map_CUST_1.faitunemapgrav(ladesocustom1, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W1_CUSTOM " & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_CUST_1.faitunemapgrav(ladesocustom1, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W1_CUSTOM " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_CUST_1.titre = "Disorientation / Custom Orientation / x"
             map_CUST_1.COMMENTAIRE = "Map of the disorientation with respect to the sample X-axis between the choosen custom orientation and the orientation of each point of the map."
@@ -770,7 +770,7 @@ Public Class Internal
             '------
             map_CUST_2 = New MAP()
             map_CUST_2.unite = "°"
-            I_Step_G += 1 : map_CUST_2.faitunemapgrav(ladesocustom2, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W2_CUSTOM " & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_CUST_2.faitunemapgrav(ladesocustom2, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W2_CUSTOM " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_CUST_2.titre = "Disorientation / Custom Orientation / y"
             map_CUST_2.COMMENTAIRE = "Map of the disorientation with respect to the sample Y-axis between the choosen custom orientation and the orientation of each point of the map."
@@ -780,7 +780,7 @@ Public Class Internal
             '------
             map_CUST_3 = New MAP()
             map_CUST_3.unite = "°"
-            I_Step_G += 1 : map_CUST_3.faitunemapgrav(ladesocustom3, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W3_CUSTOM " & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_CUST_3.faitunemapgrav(ladesocustom3, colorbar_desointcompo.name, 0, DirName_TORVATRO & "\W3_CUSTOM " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_CUST_3.titre = "Disorientation / Custom Orientation / z"
             map_CUST_3.COMMENTAIRE = "Map of the disorientation with respect to the sample Z-axis between the choosen custom orientation and the orientation of each point of the map."
@@ -791,7 +791,7 @@ Public Class Internal
             '------- deso
             map_Custom = New MAP()
             map_Custom.unite = "°"
-            I_Step_G += 1 : map_Custom.faitunemapgrav(ladesocustom, colorbar_desoint.name, 0, DirName_TORVATRO & "\DISOR_CUST" & FileSansExt.Substring(0, 8) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
+            I_Step_G += 1 : map_Custom.faitunemapgrav(ladesocustom, colorbar_desoint.name, 0, DirName_TORVATRO & "\DISOR_CUST" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", EBSD_Interface.CB_GB_Int.Checked, EBSD_Interface.btn_showGB_grainint.BackColor, PGB, I_Step_G, N_Step_G)
 
             map_Custom.titre = "Disorientation / Custom Orientation"
             map_Custom.COMMENTAIRE = "Map of the disorientation between the choosen custom orientation and the orientation of each point of the map."
@@ -985,7 +985,7 @@ next_pixel:
                 Catch ex As Exception
                 End Try
                 ' The phase number in the file name keeps one file per phase.
-                Dim nomsauve As String = DirName_TORVATRO & "\DISO_AX_P" & laphase.ToString & "_" & FileSansExt.Substring(0, 8) & ".png"
+                Dim nomsauve As String = DirName_TORVATRO & "\DISO_AX_P" & laphase.ToString & "_" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                 map_GRAV_AXES_IPF = New MAP()
                 I_Step_G += 1 : map_GRAV_AXES_IPF.faitunemapcolor(couleurIPFaxes, lo_EBSD.ifois, nomsauve, True, Color.FromArgb(255, 0, 0, 0), True, I_Step_G, N_Step_G)
 
@@ -998,7 +998,7 @@ next_pixel:
                     End If
                 Catch ex As Exception
                 End Try
-                Dim nomsauve As String = DirName_TORVATRO & "\AVER_AX_P" & laphase.ToString & "_" & FileSansExt.Substring(0, 8) & ".png"
+                Dim nomsauve As String = DirName_TORVATRO & "\AVER_AX_P" & laphase.ToString & "_" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                 map_AVER_AXES_IPF = New MAP()
                 I_Step_G += 1 : map_AVER_AXES_IPF.faitunemapcolor(couleurIPFaxes, lo_EBSD.ifois, nomsauve, True, Color.FromArgb(255, 0, 0, 0), True, I_Step_G, N_Step_G)
 
@@ -1011,7 +1011,7 @@ next_pixel:
                     End If
                 Catch ex As Exception
                 End Try
-                Dim nomsauve As String = DirName_TORVATRO & "\CUST_AX_P" & laphase.ToString & "_" & FileSansExt.Substring(0, 8) & ".png"
+                Dim nomsauve As String = DirName_TORVATRO & "\CUST_AX_P" & laphase.ToString & "_" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                 map_CUST_AXES_IPF = New MAP()
                 I_Step_G += 1 : map_CUST_AXES_IPF.faitunemapcolor(couleurIPFaxes, lo_EBSD.ifois, nomsauve, True, Color.FromArgb(255, 0, 0, 0), True, I_Step_G, N_Step_G)
 

@@ -14,9 +14,9 @@ Imports System.Runtime.InteropServices
 
 Partial Public Class MAP
     Sub plotlagnd_NEW(array() As Single, suffix As String, evol As String, typecolorbar As String, ByRef ValMin As Single, ByRef ValMax As Single, ByRef jdgcolor As Color, Optional PGB As Boolean = True, Optional i_step As Integer = 0, Optional n_step As Integer = 0)
-        ' Substring throws if the file name has fewer than 8 characters. nommap takes the 10
+        ' The PNG name takes at most the first 8 characters of the file name. nommap takes the 10
         ' characters after the directory separator.
-        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, 8) + ".png"
+        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
         nommap = pathmap.Substring(DirName_TORVATRO.Length + 1, 10)
         colorbartype = typecolorbar
         legendetype = evol

@@ -19,9 +19,8 @@ Partial Public Class MAP
         Dim matricetravail(,) As Single
         Dim onestep As Integer
 
-        ' Substring(0, 8) requires the file name without extension to be at least 8 characters
-        ' long, or it throws.
-        Dim suffixe As String = ModulepublicDeclarations.DirName_TORVATRO & "\" & suffix & " " & ModulepublicDeclarations.FileSansExt.Substring(0, 8) & ".png"
+        ' The PNG name takes at most the first 8 characters of the file name without extension.
+        Dim suffixe As String = ModulepublicDeclarations.DirName_TORVATRO & "\" & suffix & " " & ModulepublicDeclarations.FileSansExt.Substring(0, Math.Min(8, ModulepublicDeclarations.FileSansExt.Length)) & ".png"
 
         Me.pathmap = suffixe
         ' The name is the first 10 characters after the directory and its separator. With suffix

@@ -11,9 +11,9 @@ Partial Public Class MAP
     ''' </summary>
     Public Sub plot_les_maps_evpfft(ByVal array() As Single, suffix As String, evol As String, typecolorbar As String, ByRef ValMin As Single, ByRef ValMax As Single, Optional PGB As Boolean = True, Optional ByVal i_step As Integer = 0, Optional ByVal n_step As Integer = 0)
 
-        ' FileSansExt must have at least 8 characters, or Substring throws. The path is built here
-        ' but not written.
-        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, 8) + ".png"
+        ' The path takes at most the first 8 characters of FileSansExt. It is built here but not
+        ' written.
+        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
         ' Takes the 10 characters after the directory and its separator, so pathmap must be long
         ' enough.
         nommap = pathmap.Substring(DirName_TORVATRO.Length + 1, 10)

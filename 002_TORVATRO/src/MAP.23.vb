@@ -11,8 +11,8 @@ Partial Public Class MAP
     Sub plot_les_Cmaps(array() As Single, suffix As String, evol As String, typecolorbar As String, ByRef ValMin As Single, ByRef ValMax As Single, ByRef jdgcolor As Color, Optional PGB As Boolean = True, Optional i_step As Integer = 0, Optional n_step As Integer = 0)
 
 
-        ' FileSansExt needs at least 8 characters, or Substring throws.
-        Dim newfilename = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, 8) & ".png"
+        ' The PNG name takes at most the first 8 characters of FileSansExt.
+        Dim newfilename = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         pathmap = newfilename
         ' The name is the first 10 characters after the directory and its backslash, so suffix
         ' plus the file part must reach 10 characters.

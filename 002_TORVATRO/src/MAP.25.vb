@@ -2,9 +2,8 @@ Imports System.Runtime.InteropServices
 Partial Public Class MAP
 
     Public Sub plotlacarteUSERCUSTOM(array2() As Single, suffix As String, ValMin As Single, ValMax As Single, flagtypemap As String, ByRef jdgcolor As Color, tallaza_thickness As Integer, Optional ByVal PGB As Boolean = True, Optional ByVal i_step As Integer = 0, Optional ByVal n_step As Integer = 0)
-        ' FileSansExt must have at least 8 characters, and the path after the folder at least 12,
-        ' or Substring throws.
-        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, 8) + ".png"
+        ' The path after the folder must hold at least 12 characters, or Substring throws.
+        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
         nommap = pathmap.Substring(DirName_TORVATRO.Length + 1, 12)
         leMin = ValMin
         leMax = ValMax

@@ -9,9 +9,8 @@ Partial Public Class MAP
 
     Public Sub plotlacartePERGRAIN(ByVal array2() As Single, ByVal suffix As String, ByVal ValMin As Single, ByVal ValMax As Single, ByVal flagtypemap As String, ByRef jdgcolor As Color, Optional PGB As Boolean = True, Optional i_step As Integer = 0, Optional n_step As Integer = 0)
 
-        ' FileSansExt must have at least 8 characters or Substring throws; the PNG name is the
-        ' suffix, a space and those 8 characters.
-        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, 8) + ".png"
+        ' The PNG name is the suffix, a space and at most the first 8 characters of FileSansExt.
+        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
         ' Takes 12 characters after the directory separator, which covers the whole name only for
         ' a 3-character suffix (3 + 1 + 8), e.g. "GOS 12345678"; a suffix shorter than 3
         ' characters makes Substring throw.

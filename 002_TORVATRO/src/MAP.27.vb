@@ -18,9 +18,8 @@ Partial Public Class MAP
     Public Sub plotlacartedistancetoGB(ByVal array2() As Single, ByVal suffix As String, ByVal ValMin As Single, ByVal ValMax As Single, ByVal flagtypemap As String, ByRef jdgcolor As Drawing.Color, ByVal tallaza_thickness As Integer,
                     Optional ByVal PGB As Boolean = True, Optional ByVal i_step As Integer = 0, Optional ByVal n_step As Integer = 0)
 
-        ' FileSansExt.Substring(0, 8) throws if the file name without extension is shorter than 8
-        ' characters.
-        Dim nomfinal As String = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, 8) & ".png"
+        ' The PNG name takes at most the first 8 characters of the file name without extension.
+        Dim nomfinal As String = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         pathmap = nomfinal
         ' Takes 12 characters after the folder separator, so suffix must be at least 3 characters.
         ' For example "DGB" + " " + 8 name characters = 12.

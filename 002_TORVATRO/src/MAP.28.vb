@@ -14,9 +14,8 @@ Partial Public Class MAP
         Dim monimage_loc As Color
         Dim lacouleur As Color
 
-        ' FileSansExt needs at least 8 characters or Substring throws. The file is "<suffix>
-        ' <first 8 characters>.png" in DirName_TORVATRO.
-        pathmap1 = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, 8) & ".png"
+        ' The file is "<suffix> <first 8 characters, or fewer>.png" in DirName_TORVATRO.
+        pathmap1 = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         pathmap = pathmap1
         ' nommap is the first 10 characters of the file name after the separator. That name is
         ' always at least 13 characters long (8, a space and ".png"), so this cannot run short.

@@ -6,9 +6,8 @@ Partial Public Class MAP
 
     Public Sub plotlacarteDEFOMEG_cp(ByVal array2() As Single, ByVal suffix As String, ByVal ValMin As Single, ByVal ValMax As Single, ByVal flagtypemap As String, ByRef jdgcolor As Color, tallaza_thickness As Integer, Optional PGB As Boolean = True)
 
-        ' FileSansExt needs at least 8 characters, and the part after the directory needs at least
-        ' 10, or Substring throws.
-        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, 8) & ".png"
+        ' The part after the directory needs at least 10 characters, or Substring throws.
+        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         nommap = pathmap.Substring(DirName_TORVATRO.Length + 1, 10)
         leMin = ValMin
         leMax = ValMax
@@ -186,7 +185,7 @@ Partial Public Class MAP
     ''' </summary>
     Public Sub plotlacarteDEFOMEG_cp_posneg(ByVal array2() As Single, ByVal suffix As String, ByVal ValMin As Single, ByVal ValMax As Single, ByVal flagtypemap As String, ByRef jdgcolor As Color, tallaza_thickness As Integer, Optional PGB As Boolean = True)
 
-        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, 8) & ".png"
+        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         nommap = pathmap.Substring(DirName_TORVATRO.Length + 1, 10)
         leMin = ValMin
         leMax = ValMax

@@ -20,8 +20,8 @@ Partial Public Class MAP
         Dim lacouleur As Color
 
 
-        ' Substring throws if FileSansExt is shorter than 8 characters.
-        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, 8) & ".png"
+        ' The PNG name takes at most the first 8 characters of FileSansExt.
+        pathmap = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         ' This takes the 10 characters after the directory separator and throws if the rest of the
         ' path is shorter.
         nommap = pathmap.Substring(DirName_TORVATRO.Length + 1, 10)

@@ -20,8 +20,8 @@ Partial Public Class MAP
                               ByRef ValMin As Single, ByRef ValMax As Single, ByRef jdgcolor As Color, ByRef ikernel As Integer, Optional ByVal PGB As Boolean = True,
                               Optional ByVal i_step As Integer = 0, Optional ByVal n_step As Integer = 0)
         Dim lacouleur As Color
-        ' FileSansExt must have at least 8 characters, or Substring throws.
-        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, 8) + ".png"
+        ' The PNG name takes at most the first 8 characters of FileSansExt.
+        pathmap = DirName_TORVATRO + "\" + suffix + " " + FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) + ".png"
         ' nommap takes the first 10 characters after the directory separator. The file name always
         ' has at least 13, so this cannot overrun.
         nommap = pathmap.Substring(DirName_TORVATRO.Length + 1, 10)

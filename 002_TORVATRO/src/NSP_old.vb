@@ -246,11 +246,10 @@ Public Class NSP_old
 
         Panelim.Visible = True
 
-        ' FileSansExt must have at least 8 characters or Substring throws. Image.FromFile keeps
-        ' the PNG open while limage lives.
-        limage = Image.FromFile(DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, 8) & ".png")
+        ' Image.FromFile keeps the PNG open while limage lives.
+        limage = Image.FromFile(DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png")
 
-        Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, 8) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
+        Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
         PictureBox1.Width = PictureBox1.Image.Width
         PictureBox1.Height = PictureBox1.Image.Height
         ' The saved size is the floor for zoom out and the target of Resize.
@@ -298,7 +297,7 @@ Public Class NSP_old
         PictureBox1.Height += 50
         PictureBox1.Location = StartPointini
 
-        Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, 8) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
+        Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
     End Sub
 
     Private Sub ToolStripBtnResize_Click(sender As Object, e As EventArgs) Handles ToolStripBtnResize.Click
@@ -306,7 +305,7 @@ Public Class NSP_old
         PictureBox1.Height = saveH
         PictureBox1.Location = StartPointini
 
-        Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, 8) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
+        Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
 
     End Sub
 
@@ -319,7 +318,7 @@ Public Class NSP_old
             PictureBox1.Height = PictureBox1.Height - 50
             PictureBox1.Location = StartPointini
 
-            Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, 8) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
+            Public_Functions.AutosizeImage((DirName_TORVATRO & "\BAND_CONTRAST " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"), PictureBox1, PictureBoxSizeMode.Normal)
         End If
     End Sub
 

@@ -90,9 +90,9 @@ Partial Public Class PatternAnal
                 ' and lists no map.
                 Select Case TORVATRO_TYPE
                     Case "EBSD"
-                        ' Substring(0, 8) throws if FileSansExt has fewer than 8 characters. The
-                        ' same holds for every file name built in this method.
-                        titre_study = DirName_TORVATRO & "\RECT_" & (m + 1).ToString & "    " & FileSansExt.Substring(0, 8) & ".png"
+                        ' Every file name built in this method takes at most the first 8 characters
+                        ' of FileSansExt.
+                        titre_study = DirName_TORVATRO & "\RECT_" & (m + 1).ToString & "    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
                         ReDim Preserve map_BF_R(0 To m)
                         map_BF_R(m) = New MAP
@@ -109,7 +109,7 @@ Partial Public Class PatternAnal
                         EBSD_Interface.redraw(map_BF_R(m))
 
                     Case "PATX"
-                        titre_study = DirName_TORVATRO & "\RECT_" & (m + 1).ToString & "    " & FileSansExt.Substring(0, 8) & ".png"
+                        titre_study = DirName_TORVATRO & "\RECT_" & (m + 1).ToString & "    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
                         ReDim Preserve map_BF_R(0 To m)
                         map_BF_R(m) = New MAP
@@ -221,7 +221,7 @@ Partial Public Class PatternAnal
 
             Select Case TORVATRO_TYPE
                 Case "EBSD"
-                    titre_study2 = DirName_TORVATRO & "\F.S.D." & "    " & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\F.S.D." & "    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
                     'get rid of the previous
 
@@ -239,7 +239,7 @@ Partial Public Class PatternAnal
                     listmap.Add(map_FSD)
                     EBSD_Interface.redraw(map_FSD)
                 Case "PATX"
-                    titre_study2 = DirName_TORVATRO & "\F.S.D." & "    " & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\F.S.D." & "    " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                     listmap_patx.Remove(map_FSD)
 
                     map_FSD = New MAP
@@ -258,7 +258,7 @@ Partial Public Class PatternAnal
 
         'Circular Mask
         If ChK_Mask_Circulaire.Checked Then
-            titre_study1 = DirName_TORVATRO & "\CIRCULAR__" & FileSansExt.Substring(0, 8) & ".png"
+            titre_study1 = DirName_TORVATRO & "\CIRCULAR__" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
             ReDim ImageBase(pat_nbpixX - 1, pat_nbpixY - 1)
             Mean_intens = 0
             s_intens = 0
@@ -316,7 +316,7 @@ Partial Public Class PatternAnal
 
             'Annular Circular
             ReDim ImageBase(pat_nbpixX - 1, pat_nbpixY - 1)
-            titre_study1 = DirName_TORVATRO & "\ANNULAR___" & FileSansExt.Substring(0, 8) & ".png"
+            titre_study1 = DirName_TORVATRO & "\ANNULAR___" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
             Mean_intens = 0
             s_intens = 0
 
@@ -371,7 +371,7 @@ Partial Public Class PatternAnal
 
             'HAADF Mode PRoduce Z-contrast image
             ReDim ImageBase(pat_nbpixX - 1, pat_nbpixY - 1)
-            titre_study1 = DirName_TORVATRO & "\BF_HAAD   " & FileSansExt.Substring(0, 8) & ".png"
+            titre_study1 = DirName_TORVATRO & "\BF_HAAD   " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
             Mean_intens = 0
             s_intens = 0
 
@@ -499,7 +499,7 @@ Partial Public Class PatternAnal
                         Case "EBSD"
 
 
-                            titre_study2 = DirName_TORVATRO & "\SECTOR " & (k + 1).ToString & "  " & FileSansExt.Substring(0, 8) & ".png"
+                            titre_study2 = DirName_TORVATRO & "\SECTOR " & (k + 1).ToString & "  " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                             ' The array only grows for checked sectors. Slots of unchecked sectors
                             ' that lie below a later checked one stay Nothing, and trailing
                             ' unchecked sectors leave no slot at all.
@@ -516,7 +516,7 @@ Partial Public Class PatternAnal
                         Case "PATX"
 
 
-                            titre_study2 = DirName_TORVATRO & "\SECTOR " & (k + 1).ToString & "  " & FileSansExt.Substring(0, 8) & ".png"
+                            titre_study2 = DirName_TORVATRO & "\SECTOR " & (k + 1).ToString & "  " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                             ReDim Preserve map_BF_S(0 To k)
                             map_BF_S(k) = New MAP
 
@@ -630,7 +630,7 @@ Partial Public Class PatternAnal
 
             Select Case TORVATRO_TYPE
                 Case "EBSD"
-                    titre_study2 = DirName_TORVATRO & "\SECTOR_MIX" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECTOR_MIX" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
 
                     listmap.Remove(map_SECT_MIX)
@@ -645,7 +645,7 @@ Partial Public Class PatternAnal
                     listmap.Add(map_SECT_MIX)
                     EBSD_Interface.redraw(map_SECT_MIX)
                 Case "PATX"
-                    titre_study2 = DirName_TORVATRO & "\SECTOR_MIX" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECTOR_MIX" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                     listmap_patx.Remove(map_SECT_MIX)
 
 
@@ -689,7 +689,7 @@ Partial Public Class PatternAnal
 
             Select Case TORVATRO_TYPE
                 Case "EBSD"
-                    titre_study2 = DirName_TORVATRO & "\SECTOR_MAX" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECTOR_MAX" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
                     listmap.Remove(map_SECT_MAX)
 
@@ -703,7 +703,7 @@ Partial Public Class PatternAnal
                     listmap.Add(map_SECT_MAX)
                     EBSD_Interface.redraw(map_SECT_MAX)
                 Case "PATX"
-                    titre_study2 = DirName_TORVATRO & "\SECTOR_MAX" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECTOR_MAX" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                     listmap_patx.Remove(map_SECT_MAX)
 
                     map_SECT_MAX = New MAP
@@ -779,7 +779,7 @@ Partial Public Class PatternAnal
 
                 Dim sig_intens As Single = Sqrt((s_intens - nbmask * Mean_intens * Mean_intens) / (nbmask - 1))
 
-                titre_study1 = DirName_TORVATRO & "\SECTOR_" & (k + 1).ToString & "_Cust" & FileSansExt.Substring(0, 8) & ".png"
+                titre_study1 = DirName_TORVATRO & "\SECTOR_" & (k + 1).ToString & "_Cust" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
                 Select Case TORVATRO_TYPE
                     Case "EBSD"
@@ -844,7 +844,7 @@ Partial Public Class PatternAnal
 
             Select Case TORVATRO_TYPE
                 Case "EBSD"
-                    titre_study2 = DirName_TORVATRO & "\SECT_MIX_C" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECT_MIX_C" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                     listmap.Remove(map_SECT_MIX_C)
 
 
@@ -857,7 +857,7 @@ Partial Public Class PatternAnal
                     listmap.Add(map_SECT_MIX_C)
                     EBSD_Interface.redraw(map_SECT_MIX_C)
                 Case "PATX"
-                    titre_study2 = DirName_TORVATRO & "\SECT_MIX_C" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECT_MIX_C" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                     listmap_patx.Remove(map_SECT_MIX_C)
 
                     map_SECT_MIX_C = New MAP
@@ -901,7 +901,7 @@ Partial Public Class PatternAnal
 
             Select Case TORVATRO_TYPE
                 Case "EBSD"
-                    titre_study2 = DirName_TORVATRO & "\SECT_MAX_C" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECT_MAX_C" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
                     listmap.Remove(map_SECT_MAX_C)
 
@@ -915,7 +915,7 @@ Partial Public Class PatternAnal
                     listmap.Add(map_SECT_MAX_C)
                     EBSD_Interface.redraw(map_SECT_MAX_C)
                 Case "PATX"
-                    titre_study2 = DirName_TORVATRO & "\SECT_MAX_C" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\SECT_MAX_C" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                     listmap_patx.Remove(map_SECT_MAX_C)
 
                     map_SECT_MAX_C = New MAP
@@ -988,7 +988,7 @@ Partial Public Class PatternAnal
 
             Select Case TORVATRO_TYPE
                 Case "EBSD"
-                    titre_study2 = DirName_TORVATRO & "\CONICAL_MAX" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\CONICAL_MAX" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
 
                     listmap.Remove(map_SECT_CDF)
 
@@ -1002,7 +1002,7 @@ Partial Public Class PatternAnal
                     listmap.Add(map_SECT_CDF)
                     EBSD_Interface.redraw(map_SECT_CDF)
                 Case "PATX"
-                    titre_study2 = DirName_TORVATRO & "\CONICAL_MAX" & FileSansExt.Substring(0, 8) & ".png"
+                    titre_study2 = DirName_TORVATRO & "\CONICAL_MAX" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
                     listmap_patx.Remove(map_SECT_CDF)
 
 
@@ -1021,7 +1021,7 @@ Partial Public Class PatternAnal
         'Ray Integration Mask
         If CB_mask_ray.Checked Then
             Dim titre_band As String
-            titre_band = DirName_TORVATRO & "\BAND______" & FileSansExt.Substring(0, 8) & ".png"
+            titre_band = DirName_TORVATRO & "\BAND______" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
             ReDim ImageBase(pat_nbpixX - 1, pat_nbpixY - 1)
             Mean_intens = 0
             s_intens = 0

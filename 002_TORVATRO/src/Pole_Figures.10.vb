@@ -298,9 +298,8 @@ Partial Public Class Pole_Figures
     Private Sub toolstrip_btn_save_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles toolstrip_btn_save.Click
         SaveFileDialog_PF.Filter = "Png files (*.png)|*.png"
         SaveFileDialog_PF.InitialDirectory = DirName_TORVATRO
-        ' Substring(0, 8) needs a base name of at least 8 characters. A shorter one throws before
-        ' the dialog opens.
-        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, 8) _
+        ' The name takes at most the first 8 characters of the base name.
+        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) _
                                      & "_PF" _
                                      & Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1).hkl(0).ToString _
                                      & Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1).hkl(1).ToString _
@@ -324,7 +323,7 @@ Partial Public Class Pole_Figures
     Sub All_to_One()
         SaveFileDialog_PF.Filter = "Png files (*.png)|*.png"
         SaveFileDialog_PF.InitialDirectory = DirName_TORVATRO
-        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, 8) _
+        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) _
                                      & "_PF_all" & ".png"
 
         If SaveFileDialog_PF.ShowDialog() = DialogResult.OK Then
@@ -437,7 +436,7 @@ Partial Public Class Pole_Figures
 
         SaveFileDialog_PF.Filter = "Png files (*.png)|*.png"
         SaveFileDialog_PF.InitialDirectory = DirName_TORVATRO
-        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, 8) _
+        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) _
                                      & "_PFhkl" & ".png"
         If SaveFileDialog_PF.ShowDialog() = DialogResult.OK Then
 
@@ -513,7 +512,7 @@ Partial Public Class Pole_Figures
     Private Sub ToolStrip_Save_Txt_Click(sender As Object, e As EventArgs) Handles ToolStrip_Save_Txt.Click
         SaveFileDialog_PF.Filter = "Text files (*.txt)|*.txt"
         SaveFileDialog_PF.InitialDirectory = DirName_TORVATRO
-        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, 8) _
+        SaveFileDialog_PF.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) _
                                      & "_PF" _
                                      & Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1).hkl(0).ToString _
                                      & Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1).hkl(1).ToString _

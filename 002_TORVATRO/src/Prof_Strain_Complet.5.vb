@@ -38,11 +38,10 @@ Partial Public Class Prof_Strain_Complet
             Create_Image_fromChart(Chart1, l_image, coef)
             'Creation et sauvegarde de l'image
             SaveFileDialog_Prof.Filter = "Png files (*.png)|*.png"
-            ' The default name takes the first 8 characters of FileSansExt. A shorter name makes
-            ' Substring throw, and the empty Catch then ends the save with no file and no message.
+            ' The default name takes at most the first 8 characters of FileSansExt.
             SaveFileDialog_Prof.InitialDirectory = DirName_TORVATRO
             'l'index 0 correspond au fit
-            SaveFileDialog_Prof.FileName = FileSansExt.Substring(0, 8) & "_" & Chart1.ChartAreas(0).Name & ".png"
+            SaveFileDialog_Prof.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_" & Chart1.ChartAreas(0).Name & ".png"
             If (SaveFileDialog_Prof.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 l_image.Save(SaveFileDialog_Prof.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If

@@ -235,8 +235,8 @@ Partial Public Class Raman_Form
         map_raman(nb_map_raman - 1).COMMENTAIRE = "Comment: " & nommap
 
         map_raman(nb_map_raman - 1).nommap = "Mixing____"
-        ' FileSansExt must have at least 8 characters, or Substring throws.
-        map_raman(nb_map_raman - 1).faitunemapcolor_RAMAN(lescouleurs, 1, DirName_TORVATRO & "\Mixing____" & FileSansExt.Substring(0, 8) & ".png", False, Color.FromArgb(255, 0, 0, 0), True, 0, 0)
+        ' The PNG name takes at most the first 8 characters of FileSansExt.
+        map_raman(nb_map_raman - 1).faitunemapcolor_RAMAN(lescouleurs, 1, DirName_TORVATRO & "\Mixing____" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", False, Color.FromArgb(255, 0, 0, 0), True, 0, 0)
         ' Remove before Add keeps the map in the list only once.
         listmap_raman.Remove(map_raman(nb_map_raman - 1))
         listmap_raman.Add(map_raman(nb_map_raman - 1))

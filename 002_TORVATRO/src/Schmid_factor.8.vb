@@ -127,22 +127,21 @@ Partial Public Class Schmid_factor
                 ' The step counter is raised before each plot so the progress bar advances per
                 ' map. It is reset to 0 at the end.
                 I_Step_G += 1
-                ' Substring(0, 8) throws ArgumentOutOfRangeException if the file name is shorter
-                ' than 8 characters.
-                map_schmidfam.plotschmid(laschmid, schmidcol, "", CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FAMILY" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                ' The PNG name takes at most the first 8 characters of the file name.
+                map_schmidfam.plotschmid(laschmid, schmidcol, "", CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FAMILY" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                 I_Step_G += 1
-                map_schmid.plotschmid(laschmid, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FACTOR" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                map_schmid.plotschmid(laschmid, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FACTOR" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
             Else
                 I_Step_G += 1
-                map_schmid.plotschmid(laschmid, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FACTOR" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                map_schmid.plotschmid(laschmid, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FACTOR" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
             End If
 
             I_Step_G += 1
-            map_schmid_n.plotschmid_pd(laschmid_p, schmidcol, colorbar_schmid_pd.name, CB_colorbartype.SelectedItem, Color.Red, zemin_p, zemax_p, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_PLANE" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+            map_schmid_n.plotschmid_pd(laschmid_p, schmidcol, colorbar_schmid_pd.name, CB_colorbartype.SelectedItem, Color.Red, zemin_p, zemax_p, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_PLANE" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
             I_Step_G += 1
-            map_schmid_d.plotschmid_pd(laschmid_d, schmidcol, colorbar_schmid_pd.name, CB_colorbartype.SelectedItem, Color.Red, zemin_d, zemax_d, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_DIRECTION" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+            map_schmid_d.plotschmid_pd(laschmid_d, schmidcol, colorbar_schmid_pd.name, CB_colorbartype.SelectedItem, Color.Red, zemin_d, zemax_d, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_DIRECTION" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
             map_schmid_n.titre = "Schmid Factor / Plan normal"
             map_schmid_d.titre = "Schmid Factor / Direction"
@@ -172,7 +171,7 @@ Partial Public Class Schmid_factor
                     listmap.Remove(listmapss(isys))
                     listmapss(isys) = New MAP
                     I_Step_G += 1
-                    listmapss(isys).plotschmid(codess, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FACTOR" & FileSansExt.Substring(0, 8) & ".png", True, I_Step_G, N_Step_G)
+                    listmapss(isys).plotschmid(codess, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FACTOR" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     listmapss(isys).titre = "SF:" & SSlist(isys)
                     listmap.Add(listmapss(isys))
