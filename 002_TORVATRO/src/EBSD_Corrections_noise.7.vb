@@ -298,8 +298,7 @@ Partial Public Class EBSD_Corrections_noise
     End Sub
 
     Private Sub btn_show_unindexed_Click(sender As Object, e As EventArgs) Handles btn_show_unindexed.Click
-        ColorDialog1.ShowDialog()
-        btn_show_unindexed.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_show_unindexed.BackColor = ColorDialog1.Color
 
         ' Any exception while redrawing is swallowed, so the previous image stays on screen.
         Try

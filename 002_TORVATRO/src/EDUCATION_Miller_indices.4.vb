@@ -411,11 +411,9 @@ Partial Public Class EDUCATION_Miller_indices
     End Sub
 
     Private Sub btn_color_directions_Click(sender As Object, e As EventArgs) Handles btn_color_directions.Click
-        ' The dialog result is ignored. On Cancel, ColorDialog1.Color keeps its previous value and
-        ' that value is applied again. One dialog serves both colour buttons, so it opens with the
-        ' colour last chosen on either.
-        ColorDialog1.ShowDialog()
-        btn_color_directions.BackColor = ColorDialog1.Color
+        ' The colour is taken only on OK. One dialog serves both colour buttons, so it opens with
+        ' the colour last chosen on either.
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color_directions.BackColor = ColorDialog1.Color
 
         Try
             If draw_ok = False Then Exit Sub
@@ -426,10 +424,8 @@ Partial Public Class EDUCATION_Miller_indices
     End Sub
 
     Private Sub btn_color_planes_Click(sender As Object, e As EventArgs) Handles btn_color_planes.Click
-        ' Shares ColorDialog1 with the directions button, so a Cancel here can apply the colour
-        ' last picked for directions.
-        ColorDialog1.ShowDialog()
-        btn_color_planes.BackColor = ColorDialog1.Color
+        ' Shares ColorDialog1 with the directions button; the colour is taken only on OK.
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color_planes.BackColor = ColorDialog1.Color
 
         Try
             If draw_ok = False Then Exit Sub

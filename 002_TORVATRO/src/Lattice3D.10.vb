@@ -278,10 +278,7 @@ Partial Public Class Lattice3D
 
     Private Sub ComboBoxColoringProj_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxColoringProj.SelectedIndexChanged
         If ComboBoxColoringProj.SelectedItem = "Custom Color..." Then
-            ColorDialog1.ShowDialog()
-            ' Cancel leaves ColorDialog1.Color unchanged, and that earlier colour is copied all
-            ' the same.
-            lacouleur = System.Windows.Media.Color.FromArgb(ColorDialog1.Color.A, ColorDialog1.Color.R, ColorDialog1.Color.G, ColorDialog1.Color.B)
+            If ColorDialog1.ShowDialog() = DialogResult.OK Then lacouleur = System.Windows.Media.Color.FromArgb(ColorDialog1.Color.A, ColorDialog1.Color.R, ColorDialog1.Color.G, ColorDialog1.Color.B)
         End If
     End Sub
 

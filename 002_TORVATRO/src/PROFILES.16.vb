@@ -151,62 +151,52 @@ Partial Public Class PROFILES
 
         ' One ColorDialog serves all ten scan buttons, so it opens on the colour last picked for
         ' any of them.
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_1.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_1.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_9_Click(sender As Object, e As EventArgs) Handles btn_prof_9.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_9.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_9.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_8_Click(sender As Object, e As EventArgs) Handles btn_prof_8.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_8.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_8.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_7_Click(sender As Object, e As EventArgs) Handles btn_prof_7.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_7.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_7.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_6_Click(sender As Object, e As EventArgs) Handles btn_prof_6.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_6.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_6.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_5_Click(sender As Object, e As EventArgs) Handles btn_prof_5.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_5.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_5.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_4_Click(sender As Object, e As EventArgs) Handles btn_prof_4.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_4.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_4.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_3_Click(sender As Object, e As EventArgs) Handles btn_prof_3.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_3.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_3.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_2_Click(sender As Object, e As EventArgs) Handles btn_prof_2.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_2.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_2.BackColor = ColorDialog_Prof.Color
 
     End Sub
     Private Sub btn_prof_10_Click(sender As Object, e As EventArgs) Handles btn_prof_10.Click
 
-        ColorDialog_Prof.ShowDialog()
-        btn_prof_10.BackColor = ColorDialog_Prof.Color
+        If ColorDialog_Prof.ShowDialog() = DialogResult.OK Then btn_prof_10.BackColor = ColorDialog_Prof.Color
 
     End Sub
     

@@ -257,10 +257,7 @@ Partial Public Class Phase_Plan_Param
     End Sub
 
     Private Sub btn_color_planes_Click(sender As Object, e As EventArgs) Handles btn_color_planes.Click
-        ColorDialog1.ShowDialog()
-        ' On Cancel, ColorDialog keeps its previous Color, so the button keeps or gets back the
-        ' last chosen colour.
-        btn_color_planes.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color_planes.BackColor = ColorDialog1.Color
         Try
             Update_Plans()
             fit_fact_form = 2.1

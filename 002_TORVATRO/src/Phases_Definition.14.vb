@@ -589,12 +589,10 @@ Partial Public Class Phases_Definition
 
     Private Sub Btn_Couleur_Click(sender As Object, e As EventArgs) Handles Btn_Couleur.Click
 
-        ' The dialog result is not checked. After Cancel, ColorDialog1.Color keeps its last value,
-        ' which is applied again.
-        ColorDialog1.ShowDialog()
-
-        lacouleur = System.Windows.Media.Color.FromArgb(ColorDialog1.Color.A, ColorDialog1.Color.R, ColorDialog1.Color.G, ColorDialog1.Color.B)
-        Btn_Couleur.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then
+            lacouleur = System.Windows.Media.Color.FromArgb(ColorDialog1.Color.A, ColorDialog1.Color.R, ColorDialog1.Color.G, ColorDialog1.Color.B)
+            Btn_Couleur.BackColor = ColorDialog1.Color
+        End If
 
     End Sub
 

@@ -162,146 +162,114 @@ Partial Public Class Raman_Form
 
     Private Sub btn_prof_1_Click(sender As Object, e As EventArgs) Handles btn_prof_1.Click
 
-        ColorDialog_Raman.ShowDialog()
-
         ' The picked colour is kept in the button's BackColor, which ReadDroites later copies
         ' into Fit_Color(0). The chart is redrawn at once so the new colour shows.
-        btn_prof_1.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_1.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_2_Click(sender As Object, e As EventArgs) Handles btn_prof_2.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_2.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_2.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_3_Click(sender As Object, e As EventArgs) Handles btn_prof_3.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_3.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_3.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_4_Click(sender As Object, e As EventArgs) Handles btn_prof_4.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_4.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_4.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_5_Click(sender As Object, e As EventArgs) Handles btn_prof_5.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_5.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_5.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_6_Click(sender As Object, e As EventArgs) Handles btn_prof_6.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_6.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_6.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_7_Click(sender As Object, e As EventArgs) Handles btn_prof_7.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_7.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_7.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_8_Click(sender As Object, e As EventArgs) Handles btn_prof_8.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_8.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_8.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_9_Click(sender As Object, e As EventArgs) Handles btn_prof_9.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_9.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_9.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_10_Click(sender As Object, e As EventArgs) Handles btn_prof_10.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_10.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_10.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_11_Click(sender As Object, e As EventArgs) Handles btn_prof_11.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_11.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_11.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_12_Click(sender As Object, e As EventArgs) Handles btn_prof_12.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_12.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_12.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_13_Click(sender As Object, e As EventArgs) Handles btn_prof_13.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_13.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_13.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_14Click(sender As Object, e As EventArgs) Handles btn_prof_14.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_14.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_14.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_15_Click(sender As Object, e As EventArgs) Handles btn_prof_15.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_15.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_15.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub
 
     Private Sub btn_prof_16_Click(sender As Object, e As EventArgs) Handles btn_prof_16.Click
 
-        ColorDialog_Raman.ShowDialog()
-
-        btn_prof_16.BackColor = ColorDialog_Raman.Color
+        If ColorDialog_Raman.ShowDialog() = DialogResult.OK Then btn_prof_16.BackColor = ColorDialog_Raman.Color
         Draw_Curves(Chart1)
 
     End Sub

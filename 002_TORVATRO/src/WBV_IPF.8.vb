@@ -73,8 +73,7 @@ Partial Public Class WBV_IPF
         ' Only the "Custom Color..." entry stores a colour in lacouleur and redraws; other items
         ' cause no redraw here.
         If ComboBoxColoringProj.SelectedItem = "Custom Color..." Then
-            ColorDialog1.ShowDialog()
-            lacouleur = ColorDialog1.Color
+            If ColorDialog1.ShowDialog() = DialogResult.OK Then lacouleur = ColorDialog1.Color
             Try
                 vazytrace()
             Catch ex As Exception
@@ -182,8 +181,7 @@ Partial Public Class WBV_IPF
     '------------------- Choix des couleurs-------------------------------
     Private Sub btn_color_point_Click(sender As Object, e As EventArgs) Handles btn_color_point.Click
 
-        ColorDialog1.ShowDialog()
-        btn_color_point.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color_point.BackColor = ColorDialog1.Color
 
         Try
 
@@ -198,8 +196,7 @@ Partial Public Class WBV_IPF
 
     Private Sub btn_color_label_Click(sender As Object, e As EventArgs) Handles btn_color_label.Click
 
-        ColorDialog1.ShowDialog()
-        btn_color_label.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_color_label.BackColor = ColorDialog1.Color
 
         Try
 
