@@ -141,9 +141,9 @@ Partial Public Class CSL_Detection
                                     ' a match under any operator counts.
                                     For j = 0 To ordresym - 1
                                         direct = MULTVECtable(OrientReseau, lo_EBSD.LesMatSyms(lo_EBSD.Phase(pix_x, pix_y) - 1), j)
-                                        ' Acos gives 0 to PI. A dot product pushed past ±1 by
-                                        ' rounding gives NaN, which fails the test below.
-                                        axe_field = Acos(direct(0) * lo_EBSD.AxeDeso1(ind, 0) + direct(1) * lo_EBSD.AxeDeso2(ind, 0) + direct(2) * lo_EBSD.AxeDeso3(ind, 0))
+                                        ' Acos gives 0 to PI. The dot product is kept within ±1,
+                                        ' since rounding can push it past and Acos then gives NaN.
+                                        axe_field = Acos(Max(-1.0, Min(1.0, direct(0) * lo_EBSD.AxeDeso1(ind, 0) + direct(1) * lo_EBSD.AxeDeso2(ind, 0) + direct(2) * lo_EBSD.AxeDeso3(ind, 0))))
                                         If Abs(axe_field) < csl_axt(cp) * PI / 180 Then
 
                                             ' The first match claims the boundary and sets the
@@ -249,7 +249,7 @@ Partial Public Class CSL_Detection
                                     For j = 0 To ordresym - 1
                                         direct = MULTVECtable(OrientReseau, lo_EBSD.LesMatSyms(lo_EBSD.Phase(pix_x, pix_y) - 1), j)
                                         'produit scalaire
-                                        axe_field = Acos(direct(0) * lo_EBSD.AxeDeso1(ind, 1) + direct(1) * lo_EBSD.AxeDeso2(ind, 1) + direct(2) * lo_EBSD.AxeDeso3(ind, 1))
+                                        axe_field = Acos(Max(-1.0, Min(1.0, direct(0) * lo_EBSD.AxeDeso1(ind, 1) + direct(1) * lo_EBSD.AxeDeso2(ind, 1) + direct(2) * lo_EBSD.AxeDeso3(ind, 1))))
                                         If Abs(axe_field) < csl_axt(cp) * PI / 180 Then
                                             Select Case str_detect
                                                 Case "AXIS"

@@ -136,9 +136,9 @@ Partial Public Class EBSD_Interface
 
                                     ' Axe_ref and the stored axis are both unit length, so this is
                                     ' the angle between them. Only variants pointing the same way
-                                    ' within ax_tol match. A dot product just above 1 from
-                                    ' rounding gives NaN, which fails the test.
-                                    bound_ang = Math.Acos(Axe_ref(0) * lo_EBSD.AxeDeso1(index, 0) + Axe_ref(1) * lo_EBSD.AxeDeso2(index, 0) + Axe_ref(2) * lo_EBSD.AxeDeso3(index, 0))
+                                    ' within ax_tol match. The dot product is kept within ±1,
+                                    ' since rounding can push it past and Acos then gives NaN.
+                                    bound_ang = Math.Acos(Math.Max(-1.0, Math.Min(1.0, Axe_ref(0) * lo_EBSD.AxeDeso1(index, 0) + Axe_ref(1) * lo_EBSD.AxeDeso2(index, 0) + Axe_ref(2) * lo_EBSD.AxeDeso3(index, 0))))
 
                                     If Math.Abs(bound_ang) < ax_tol * Math.PI / 180 Then
 
@@ -174,7 +174,7 @@ Partial Public Class EBSD_Interface
                                 For nb1 = 0 To nbmat - 1
                                     Axe_ref = MULTVECtable(Grain0, lo_EBSD.LesMatSyms(lo_EBSD.Phase(i, j) - 1), nb1)
 
-                                    bound_ang = Math.Acos(Axe_ref(0) * lo_EBSD.AxeDeso1(index, 1) + Axe_ref(1) * lo_EBSD.AxeDeso2(index, 1) + Axe_ref(2) * lo_EBSD.AxeDeso3(index, 1))
+                                    bound_ang = Math.Acos(Math.Max(-1.0, Math.Min(1.0, Axe_ref(0) * lo_EBSD.AxeDeso1(index, 1) + Axe_ref(1) * lo_EBSD.AxeDeso2(index, 1) + Axe_ref(2) * lo_EBSD.AxeDeso3(index, 1))))
 
                                     If Math.Abs(bound_ang) < ax_tol * Math.PI / 180 Then
                                         flagboundparG(index) = True

@@ -2218,7 +2218,7 @@ Public Class Grain_Reconstruction
                         ' The flag becomes true on any operator within tolerance, and the loop
                         ' does not stop early. It was reset just before the loop, so each boundary
                         ' starts unflagged.
-                        If Math.Abs(CSng(Math.Acos(vsym(0) * lo_EBSD.AxeDeso1(ixy, 0) + vsym(1) * lo_EBSD.AxeDeso2(ixy, 0) + vsym(2) * lo_EBSD.AxeDeso3(ixy, 0)))) < EBSD_Interface.NUD_Twin_diso_axe_tol.Value * Math.PI / 180 Then
+                        If Math.Abs(CSng(Math.Acos(Math.Max(-1.0, Math.Min(1.0, vsym(0) * lo_EBSD.AxeDeso1(ixy, 0) + vsym(1) * lo_EBSD.AxeDeso2(ixy, 0) + vsym(2) * lo_EBSD.AxeDeso3(ixy, 0)))))) < EBSD_Interface.NUD_Twin_diso_axe_tol.Value * Math.PI / 180 Then
                             versbaset = True
                         End If
                     Next
@@ -2239,7 +2239,7 @@ Public Class Grain_Reconstruction
                     avantgrain = False
                     For isym As Integer = 0 To nbsym - 1
                         vsym = Public_Functions.MULTVECtable(v, lo_EBSD.LesMatSyms(lo_EBSD.Phase(ix, iy) - 1), isym)
-                        If Math.Abs(CSng(Math.Acos(vsym(0) * lo_EBSD.AxeDeso1(ixy, 1) + vsym(1) * lo_EBSD.AxeDeso2(ixy, 1) + vsym(2) * lo_EBSD.AxeDeso3(ixy, 1)))) < EBSD_Interface.NUD_Twin_diso_axe_tol.Value * Math.PI / 180 Then
+                        If Math.Abs(CSng(Math.Acos(Math.Max(-1.0, Math.Min(1.0, vsym(0) * lo_EBSD.AxeDeso1(ixy, 1) + vsym(1) * lo_EBSD.AxeDeso2(ixy, 1) + vsym(2) * lo_EBSD.AxeDeso3(ixy, 1)))))) < EBSD_Interface.NUD_Twin_diso_axe_tol.Value * Math.PI / 180 Then
                             avantgrain = True
                         End If
                     Next

@@ -237,9 +237,10 @@ Partial Public Class MAP
 
                         dirtol = CType(MULTVECtable(u, lo_EBSD.LesMatSyms(CType(lo_EBSD.Phase(pixx, pixy) - 1, Integer)), ksym), Single())
                         ' Both vectors are unit length here, so Acos of the dot product is the
-                        ' angle between the sought axis and the boundary's rotation axis. A dot
-                        ' product pushed past 1 by rounding gives NaN, which fails the test.
-                        If Math.Abs(CType(Math.Acos(dirtol(0) * lo_EBSD.AxeDeso1(ppixel, 0) + dirtol(1) * lo_EBSD.AxeDeso2(ppixel, 0) + dirtol(2) * lo_EBSD.AxeDeso3(ppixel, 0)), Single)) < ax_tol * Math.PI / 180 Then
+                        ' angle between the sought axis and the boundary's rotation axis. The dot
+                        ' product is kept within ±1, since rounding can push it past and Acos then
+                        ' gives NaN.
+                        If Math.Abs(CType(Math.Acos(Math.Max(-1.0, Math.Min(1.0, dirtol(0) * lo_EBSD.AxeDeso1(ppixel, 0) + dirtol(1) * lo_EBSD.AxeDeso2(ppixel, 0) + dirtol(2) * lo_EBSD.AxeDeso3(ppixel, 0)))), Single)) < ax_tol * Math.PI / 180 Then
                             trouvequelquechosetgau = True
                             flagboundparD(ppixel) = True
                             nbtotalboundpar += 1
@@ -281,7 +282,7 @@ Partial Public Class MAP
                     For ksym As Integer = 0 To nbsym - 1
 
                         dirtol = CType(MULTVECtable(u, lo_EBSD.LesMatSyms(CType(lo_EBSD.Phase(pixx, pixy) - 1, Integer)), ksym), Single())
-                        If Math.Abs(CType(Math.Acos(dirtol(0) * lo_EBSD.AxeDeso1(ppixel, 1) + dirtol(1) * lo_EBSD.AxeDeso2(ppixel, 1) + dirtol(2) * lo_EBSD.AxeDeso3(ppixel, 1)), Single)) < ax_tol * Math.PI / 180 Then
+                        If Math.Abs(CType(Math.Acos(Math.Max(-1.0, Math.Min(1.0, dirtol(0) * lo_EBSD.AxeDeso1(ppixel, 1) + dirtol(1) * lo_EBSD.AxeDeso2(ppixel, 1) + dirtol(2) * lo_EBSD.AxeDeso3(ppixel, 1)))), Single)) < ax_tol * Math.PI / 180 Then
                             flagboundparG(ppixel) = True
                             nbtotalboundpar += 1
                             trouvequelquechosetrem = True

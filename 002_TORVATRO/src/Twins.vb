@@ -105,9 +105,9 @@ Public Class Twins
                             Vecres = MULTVECtable(vec1, lo_EBSD.LesMatSyms(iphase), s)
                             ' Angle between one symmetry equivalent of the twin axis and the
                             ' misorientation axis, in [0, π]. An antiparallel axis gives an angle
-                            ' near π and does not match. A dot product that rounds past ±1 gives
-                            ' NaN, which fails the test.
-                            prod = Math.Acos(Vecres(0) * lo_EBSD.AxeDeso1(c, 0) + Vecres(1) * lo_EBSD.AxeDeso2(c, 0) + Vecres(2) * lo_EBSD.AxeDeso3(c, 0))
+                            ' near π and does not match. The dot product is kept within ±1, since
+                            ' rounding can push it past and Acos then gives NaN.
+                            prod = Math.Acos(Math.Max(-1.0, Math.Min(1.0, Vecres(0) * lo_EBSD.AxeDeso1(c, 0) + Vecres(1) * lo_EBSD.AxeDeso2(c, 0) + Vecres(2) * lo_EBSD.AxeDeso3(c, 0))))
                             If Math.Abs(prod) < EBSD_Interface.NUD_Twin_diso_axe_tol.Value * Math.PI / 180 Then
 
                                 founded1 = True 'trouve un element
@@ -134,7 +134,7 @@ Public Class Twins
 
                         For s = 0 To siz - 1
                             Vecres = MULTVECtable(vec1, lo_EBSD.LesMatSyms(iphase), s)
-                            prod = Math.Acos(Vecres(0) * lo_EBSD.AxeDeso1(c, 1) + Vecres(1) * lo_EBSD.AxeDeso2(c, 1) + Vecres(2) * lo_EBSD.AxeDeso3(c, 1))
+                            prod = Math.Acos(Math.Max(-1.0, Math.Min(1.0, Vecres(0) * lo_EBSD.AxeDeso1(c, 1) + Vecres(1) * lo_EBSD.AxeDeso2(c, 1) + Vecres(2) * lo_EBSD.AxeDeso3(c, 1))))
                             If Math.Abs(prod) < EBSD_Interface.NUD_Twin_diso_axe_tol.Value * Math.PI / 180 Then
                                 founded2 = True  'found
                             End If
