@@ -249,7 +249,6 @@ Partial Public Class EBSD_Interface
                 M_map_n = Nothing
             Next
             CreateMyListView()
-            FileClose(55)
             Finally
                 FileClose(55)
             End Try

@@ -184,16 +184,11 @@ Partial Public Class EBSD_Interface
                         End If
                     Next
 
-                    ' The count is checked before the ratio is compared. As a Single division it
-                    ' never throws: a count of 0 gives an infinity or NaN, and -1 gives zero. The
-                    ' strict > keeps the earlier window on a tie.
+                    ' Only a window whose count is above 0 can be taken. The strict > keeps the
+                    ' earlier window on a tie.
                     If Nb_desomoy(1) > 0 AndAlso deso_centralmoy > deso_moy(1) / Nb_desomoy(1) Then
-                        If Nb_desomoy(1) > 0 Then
-                            deso_centralmoy = deso_moy(1) / Nb_desomoy(1)
-                            Choix = 2
-                        Else
-                            deso_centralmoy = 1000
-                        End If
+                        deso_centralmoy = deso_moy(1) / Nb_desomoy(1)
+                        Choix = 2
 
                     End If
 
@@ -236,12 +231,8 @@ Partial Public Class EBSD_Interface
                     Next
 
                     If Nb_desomoy(2) > 0 AndAlso deso_centralmoy > deso_moy(2) / Nb_desomoy(2) Then
-                        If Nb_desomoy(2) > 0 Then
-                            deso_centralmoy = deso_moy(2) / Nb_desomoy(2)
-                            Choix = 3
-                        Else
-                            deso_centralmoy = 1000
-                        End If
+                        deso_centralmoy = deso_moy(2) / Nb_desomoy(2)
+                        Choix = 3
 
                     End If
 
@@ -284,12 +275,8 @@ Partial Public Class EBSD_Interface
                     Next
 
                     If Nb_desomoy(3) > 0 AndAlso deso_centralmoy > deso_moy(3) / Nb_desomoy(3) Then
-                        If Nb_desomoy(3) > 0 Then
-                            deso_centralmoy = deso_moy(3) / Nb_desomoy(3)
-                            Choix = 4
-                        Else
-                            deso_centralmoy = 1000
-                        End If
+                        deso_centralmoy = deso_moy(3) / Nb_desomoy(3)
+                        Choix = 4
                     End If
 
                     ' Choix stays 0 when no window had enough agreeing pairs, and the pixel is

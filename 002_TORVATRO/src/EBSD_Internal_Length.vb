@@ -1049,11 +1049,7 @@ Public Class EBSD_Internal_Length
 
             If flag_draw_zone = True Then
                 Dim moinsun As Boolean = False
-                If flag_source_image Then
-                    Call preview_zone_image(moinsun)
-                Else
-                    Call preview_zone(moinsun)
-                End If
+                Call preview_source(moinsun)
                 Call draw_zone_pd2(PD2)
             End If
         Catch ex As Exception
@@ -1065,11 +1061,7 @@ Public Class EBSD_Internal_Length
         Try
             If flag_draw_zone = True Then
                 Dim moinsun As Boolean = False
-                If flag_source_image Then
-                    Call preview_zone_image(moinsun)
-                Else
-                    Call preview_zone(moinsun)
-                End If
+                Call preview_source(moinsun)
                 Call draw_zone_pd2(PD2)
             End If
         Catch ex As Exception
@@ -1086,16 +1078,23 @@ Public Class EBSD_Internal_Length
 
             If flag_draw_zone = True Then
                 Dim moinsun As Boolean = False
-                If flag_source_image Then
-                    Call preview_zone_image(moinsun)
-                Else
-                    Call preview_zone(moinsun)
-                End If
+                Call preview_source(moinsun)
                 Call draw_zone_pd2(PD2)
             End If
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Takes the crop from the opened or generated image when one is the source, else from the map.
+    ''' </summary>
+    Private Sub preview_source(ByRef fullsize As Boolean)
+        If flag_source_image Then
+            preview_zone_image(fullsize)
+        Else
+            preview_zone(fullsize)
+        End If
     End Sub
 
     ''' <summary>
