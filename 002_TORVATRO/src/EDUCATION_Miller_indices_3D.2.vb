@@ -228,10 +228,10 @@ Partial Public Module EDUCATION_Miller_indices_3D
 
                 gamma = 1 / CSng(ll)  'FAIRE intervenir LaMbdaX, Lambda’Y ou Lambda’Z
                 For i = 0 To 11
-                    ' Solves y + (gamma/beta)·z = gamma along each edge. x plays no part, so the
+                    ' Solves y + (beta/gamma)·z = beta along each edge. x plays no part, so the
                     ' plane runs parallel to the X axis, which is the a direction. alp is not set
                     ' in this branch and stays 0.
-                    PPP_facematinit_ou_pas(i) = (((gamma) - (PPP_face(i).Y) - (gamma) * (PPP_face(i).Z) / (beta)) / ((gamma * PPP_normal(i).Z / (beta)) + PPP_normal(i).Y))
+                    PPP_facematinit_ou_pas(i) = (((beta) - (PPP_face(i).Y) - (beta) * (PPP_face(i).Z) / (gamma)) / ((beta * PPP_normal(i).Z / (gamma)) + PPP_normal(i).Y))
                 Next
             End If
             '-----------------------------------------------------------
@@ -428,6 +428,7 @@ fin_grossissement:
                     ' la_phase_courante.LesMatSyms and leaves only this one table, which other
                     ' code reading that phase will then see.
                     ReDim la_phase_courante.LesMatSyms(0)
+                    Dim pp111_ini As Point3D = pp111, pp222_ini As Point3D = pp222, pp333_ini As Point3D = pp333
                     la_phase_courante.LesMatSyms(0) = matrices_de_sym_and_negative(la_phase_courante)
 
                     Dim inr As Integer
@@ -448,15 +449,15 @@ fin_grossissement:
                             End If
                         End If
 
-                        ' pp111, pp222 and pp333 are overwritten in place, so matrix nn acts on
-                        ' the output of matrices 0 to nn-1, not on the first triangle.
-                        VeC(0) = CSng(pp111.X) : VeC(1) = CSng(pp111.Y) : VeC(2) = CSng(pp111.Z)
+                        ' pp111, pp222 and pp333 are overwritten in place, but matrix nn acts on
+                        ' the first triangle, kept in pp111_ini, pp222_ini and pp333_ini.
+                        VeC(0) = CSng(pp111_ini.X) : VeC(1) = CSng(pp111_ini.Y) : VeC(2) = CSng(pp111_ini.Z)
                         VeC1 = MULTVECtable(VeC, la_phase_courante.LesMatSyms(0), nn)
                         pp111.X = VeC1(0) : pp111.Y = VeC1(1) : pp111.Z = VeC1(2)
-                        VeC(0) = CSng(pp222.X) : VeC(1) = CSng(pp222.Y) : VeC(2) = CSng(pp222.Z)
+                        VeC(0) = CSng(pp222_ini.X) : VeC(1) = CSng(pp222_ini.Y) : VeC(2) = CSng(pp222_ini.Z)
                         VeC1 = MULTVECtable(VeC, la_phase_courante.LesMatSyms(0), nn)
                         pp222.X = VeC1(0) : pp222.Y = VeC1(1) : pp222.Z = VeC1(2)
-                        VeC(0) = CSng(pp333.X) : VeC(1) = CSng(pp333.Y) : VeC(2) = CSng(pp333.Z)
+                        VeC(0) = CSng(pp333_ini.X) : VeC(1) = CSng(pp333_ini.Y) : VeC(2) = CSng(pp333_ini.Z)
                         VeC1 = MULTVECtable(VeC, la_phase_courante.LesMatSyms(0), nn)
                         pp333.X = VeC1(0) : pp333.Y = VeC1(1) : pp333.Z = VeC1(2)
 
@@ -466,7 +467,7 @@ fin_grossissement:
                         ' new code to take the most external POINT to connect with the other two --- --------------------------------------------------------------- BUGCORRECTION 10 mars 2022
                         If (pp111.X >= Xmini And pp111.X <= Xmaxi And pp111.Y >= Ymini And pp111.Y <= Ymaxi And pp111.Z >= Zmini And pp111.Z <= Zmaxi) _
                             And (pp222.X >= Xmini And pp222.X <= Xmaxi And pp222.Y >= Ymini And pp222.Y <= Ymaxi And pp222.Z >= Zmini And pp222.Z <= Zmaxi) _
-                            And (pp333.X >= Xmini And pp111.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp111.Z >= Zmini And pp333.Z <= Zmaxi) Then
+                            And (pp333.X >= Xmini And pp333.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp333.Z >= Zmini And pp333.Z <= Zmaxi) Then
 
                             plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(pp111, pp222, pp333, couleur_in_media))
                         End If
@@ -476,10 +477,10 @@ fin_grossissement:
                     plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(pp111, pp222, pp333, couleur_in_media))
                 End If
 
-            Else ' More than three points in range has been found
+            ElseIf list_points_in_range.Count > 3 Then ' More than three points in range has been found
 
-                ' Any count other than three ends up here, and this branch reads four entries.
-                ' With fewer than four points, the indexing throws ArgumentOutOfRangeException.
+                ' Only counts above three end up here, and this branch reads four entries.
+                ' With fewer than three points, nothing is drawn.
                 ' Points after the fourth are not drawn, so a five- or six-sided section shows
                 ' only the quadrilateral of its first four points.
                 pp111 = list_points_in_range(0)
@@ -502,6 +503,7 @@ fin_grossissement:
                 'prg["pour afficher tout le dodécaèdre associe"]
                 If EDUCATION_Miller_indices.CB_plan_full_family.Checked Then
                     ReDim la_phase_courante.LesMatSyms(0)
+                    Dim pp111_ini As Point3D = pp111, pp222_ini As Point3D = pp222, pp333_ini As Point3D = pp333, pp444_ini As Point3D = pp444
                     la_phase_courante.LesMatSyms(0) = matrices_de_sym_and_negative(la_phase_courante)
 
                     Dim inr As Integer
@@ -521,16 +523,16 @@ fin_grossissement:
                             End If
                         End If
 
-                        VeC(0) = CSng(pp111.X) : VeC(1) = CSng(pp111.Y) : VeC(2) = CSng(pp111.Z)
+                        VeC(0) = CSng(pp111_ini.X) : VeC(1) = CSng(pp111_ini.Y) : VeC(2) = CSng(pp111_ini.Z)
                         VeC1 = MULTVECtable(VeC, la_phase_courante.LesMatSyms(0), nn)
                         pp111.X = VeC1(0) : pp111.Y = VeC1(1) : pp111.Z = VeC1(2)
-                        VeC(0) = CSng(pp222.X) : VeC(1) = CSng(pp222.Y) : VeC(2) = CSng(pp222.Z)
+                        VeC(0) = CSng(pp222_ini.X) : VeC(1) = CSng(pp222_ini.Y) : VeC(2) = CSng(pp222_ini.Z)
                         VeC1 = MULTVECtable(VeC, la_phase_courante.LesMatSyms(0), nn)
                         pp222.X = VeC1(0) : pp222.Y = VeC1(1) : pp222.Z = VeC1(2)
-                        VeC(0) = CSng(pp333.X) : VeC(1) = CSng(pp333.Y) : VeC(2) = CSng(pp333.Z)
+                        VeC(0) = CSng(pp333_ini.X) : VeC(1) = CSng(pp333_ini.Y) : VeC(2) = CSng(pp333_ini.Z)
                         VeC1 = MULTVECtable(VeC, la_phase_courante.LesMatSyms(0), nn)
                         pp333.X = VeC1(0) : pp333.Y = VeC1(1) : pp333.Z = VeC1(2)
-                        VeC(0) = CSng(pp444.X) : VeC(1) = CSng(pp444.Y) : VeC(2) = CSng(pp444.Z)
+                        VeC(0) = CSng(pp444_ini.X) : VeC(1) = CSng(pp444_ini.Y) : VeC(2) = CSng(pp444_ini.Z)
                         VeC1 = MULTVECtable(VeC, la_phase_courante.LesMatSyms(0), nn)
                         pp444.X = VeC1(0) : pp444.Y = VeC1(1) : pp444.Z = VeC1(2)
 
@@ -546,7 +548,7 @@ fin_grossissement:
                         ' on impose le decallage a la condition d'utiliser les 4 points car c["est toujours le cas]
                         If (pp111.X >= Xmini And pp111.X <= Xmaxi And pp111.Y >= Ymini And pp111.Y <= Ymaxi And pp111.Z >= Zmini And pp111.Z <= Zmaxi) _
                          And (pp222.X >= Xmini And pp222.X <= Xmaxi And pp222.Y >= Ymini And pp222.Y <= Ymaxi And pp222.Z >= Zmini And pp222.Z <= Zmaxi) _
-                         And (pp333.X >= Xmini And pp111.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp111.Z >= Zmini And pp333.Z <= Zmaxi) Then
+                         And (pp333.X >= Xmini And pp333.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp333.Z >= Zmini And pp333.Z <= Zmaxi) Then
                             plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(pp111, pp222, pp333, couleur_in_media))
                         End If
 
@@ -565,7 +567,7 @@ fin_grossissement:
                         If (OB > OC) And (OB > OA) Then
                             If (pp444.X >= Xmini And pp444.X <= Xmaxi And pp444.Y >= Ymini And pp444.Y <= Ymaxi And pp444.Z >= Zmini And pp444.Z <= Zmaxi) _
                             And (pp222.X >= Xmini And pp222.X <= Xmaxi And pp222.Y >= Ymini And pp222.Y <= Ymaxi And pp222.Z >= Zmini And pp222.Z <= Zmaxi) _
-                            And (pp333.X >= Xmini And pp111.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp111.Z >= Zmini And pp333.Z <= Zmaxi) Then
+                            And (pp333.X >= Xmini And pp333.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp333.Z >= Zmini And pp333.Z <= Zmaxi) Then
                                 plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(pp222, pp333, pp444, couleur_in_media))
                             End If
                         End If
@@ -573,7 +575,7 @@ fin_grossissement:
                         If (OC > OB) And (OC > OA) Then
                             If (pp444.X >= Xmini And pp444.X <= Xmaxi And pp444.Y >= Ymini And pp444.Y <= Ymaxi And pp444.Z >= Zmini And pp444.Z <= Zmaxi) _
                             And (pp111.X >= Xmini And pp111.X <= Xmaxi And pp111.Y >= Ymini And pp111.Y <= Ymaxi And pp111.Z >= Zmini And pp111.Z <= Zmaxi) _
-                            And (pp333.X >= Xmini And pp111.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp111.Z >= Zmini And pp333.Z <= Zmaxi) Then
+                            And (pp333.X >= Xmini And pp333.X <= Xmaxi And pp333.Y >= Ymini And pp333.Y <= Ymaxi And pp333.Z >= Zmini And pp333.Z <= Zmaxi) Then
                                 plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(pp111, pp333, pp444, couleur_in_media))
                             End If
                         End If
