@@ -132,12 +132,12 @@ Partial Public Module EDUCATION_Miller_indices_3D
             vec_diret(10).X = q12.X - q11.X : vec_diret(10).Y = q12.Y - q11.Y : vec_diret(10).Z = q12.Z - q11.Z
             vec_diret(11).X = q7.X - q12.X : vec_diret(11).Y = q7.Y - q12.Y : vec_diret(11).Z = q7.Z - q12.Z
 
-            vec_diret(0).X = q7.X - q1.X : vec_diret(0).Y = q7.Y - q1.Y : vec_diret(0).Z = q7.Z - q1.Z
-            vec_diret(1).X = q8.X - q2.X : vec_diret(1).Y = q8.Y - q2.Y : vec_diret(1).Z = q8.Z - q2.Z
-            vec_diret(2).X = q9.X - q3.X : vec_diret(2).Y = q9.Y - q3.Y : vec_diret(2).Z = q9.Z - q3.Z
-            vec_diret(3).X = q10.X - q4.X : vec_diret(3).Y = q10.Y - q4.Y : vec_diret(3).Z = q10.Z - q4.Z
-            vec_diret(4).X = q11.X - q5.X : vec_diret(4).Y = q11.Y - q5.Y : vec_diret(4).Z = q11.Z - q5.Z
-            vec_diret(5).X = q12.X - q6.X : vec_diret(5).Y = q12.Y - q6.Y : vec_diret(5).Z = q12.Z - q6.Z
+            vec_diret(12).X = q7.X - q1.X : vec_diret(12).Y = q7.Y - q1.Y : vec_diret(12).Z = q7.Z - q1.Z
+            vec_diret(13).X = q8.X - q2.X : vec_diret(13).Y = q8.Y - q2.Y : vec_diret(13).Z = q8.Z - q2.Z
+            vec_diret(14).X = q9.X - q3.X : vec_diret(14).Y = q9.Y - q3.Y : vec_diret(14).Z = q9.Z - q3.Z
+            vec_diret(15).X = q10.X - q4.X : vec_diret(15).Y = q10.Y - q4.Y : vec_diret(15).Z = q10.Z - q4.Z
+            vec_diret(16).X = q11.X - q5.X : vec_diret(16).Y = q11.Y - q5.Y : vec_diret(16).Z = q11.Z - q5.Z
+            vec_diret(17).X = q12.X - q6.X : vec_diret(17).Y = q12.Y - q6.Y : vec_diret(17).Z = q12.Z - q6.Z
 
             'recupperation des donnes (hkl) => (h, k, l)
             Dim temp1! = hh, temp2! = kk, temp3! = ll
@@ -166,7 +166,7 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 ainv = 1 / hh
                 binv = 1 / kk
                 cinv = 1 / ll
-                For s As Integer = 0 To 11
+                For s As Integer = 0 To 17
                     ' Solves x/ainv + y/binv + z/cinv = 1 for the parameter along line s, with
                     ' intercepts ainv = 1/hh and so on. A line parallel to the plane gives a zero
                     ' denominator and an infinite or NaN parameter, and such points fail the
@@ -185,8 +185,8 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 End If
                 binv = 1 / kk
                 cinv = 1 / ll
-                For s As Integer = 0 To 11
-                    mm(s) = (cinv - vec_incid(s).Y - cinv * vec_incid(s).Z / binv) / (cinv * vec_diret(s).Z / binv + vec_diret(s).Y)
+                For s As Integer = 0 To 17
+                    mm(s) = (binv - vec_incid(s).Y - binv * vec_incid(s).Z / cinv) / (binv * vec_diret(s).Z / cinv + vec_diret(s).Y)
                 Next
             End If
             If Math.Abs(hh) > 0 And kk = 0 And Math.Abs(ll) > 0 Then
@@ -198,7 +198,7 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 End If
                 ainv = 1 / hh
                 cinv = 1 / ll
-                For s As Integer = 0 To 11
+                For s As Integer = 0 To 17
                     mm(s) = (ainv - vec_incid(s).X - ainv * vec_incid(s).Z / cinv) / (ainv * vec_diret(s).Z / cinv + vec_diret(s).X)
                 Next
             End If
@@ -211,7 +211,7 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 End If
                 ainv = 1 / hh
                 binv = 1 / kk
-                For s As Integer = 0 To 11
+                For s As Integer = 0 To 17
                     mm(s) = (binv - vec_incid(s).Y - vec_incid(s).X * binv / ainv) / (binv * vec_diret(s).X / ainv + vec_diret(s).Y)
                 Next
             End If
@@ -356,9 +356,8 @@ Partial Public Module EDUCATION_Miller_indices_3D
 fin_recherche:
                 'remplir les listes
                 Dim v1p1p2, v1p1p3, v1p2p3 As Single
-                ' If no shift found three points, valable keeps the last try's list. Outside the
-                ' three-point case, a list with fewer than four points makes the Item calls below
-                ' throw ArgumentOutOfRangeException.
+                ' If no shift found three points, valable keeps the last try's list. With fewer
+                ' than three points nothing is drawn.
                 If valable.Count = 3 Then
                     ptA = valable.Item(0)
                     ptA -= p0
@@ -370,7 +369,12 @@ fin_recherche:
                     ptC -= p0
 
                     plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(ptA, ptB, ptC, nouvelle_coulor))
-                Else
+                ElseIf valable.Count > 4 Then
+                    valable = ordonne_polygone(valable, New Vector3D(hh, kk, ll))
+                    For i As Integer = 1 To valable.Count - 2
+                        plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(valable.Item(0) - p0, valable.Item(i) - p0, valable.Item(i + 1) - p0, nouvelle_coulor))
+                    Next
+                ElseIf valable.Count = 4 Then
                     'trier les 4 points correctement
                     'remplir les listes
                     plan_cryst(nb_plan_cryst - 1).Children.Add(CreateTriangleModel(valable.Item(0) - p0, valable.Item(1) - p0, valable.Item(2) - p0, nouvelle_coulor))
@@ -378,7 +382,7 @@ fin_recherche:
                     ' one is taken as the corner opposite point 3, so the second triangle joins
                     ' point 3 to the other two. For 0=(0,0), 1=(1,0), 2=(0,1), 3=(1,1) the values
                     ' are 2, 1, 1, giving triangle 1, 2, 3. On a tie for the largest no second
-                    ' triangle is added, and points after the fourth are not drawn.
+                    ' triangle is added.
                     v1p1p2 = System.Math.Pow(valable.Item(0).X - valable.Item(3).X, 2) + System.Math.Pow(valable.Item(0).Y - valable.Item(3).Y, 2) + System.Math.Pow(valable.Item(0).Z - valable.Item(3).Z, 2)
                     v1p1p3 = System.Math.Pow(valable.Item(1).X - valable.Item(3).X, 2) + System.Math.Pow(valable.Item(1).Y - valable.Item(3).Y, 2) + System.Math.Pow(valable.Item(1).Z - valable.Item(3).Z, 2)
                     v1p2p3 = System.Math.Pow(valable.Item(2).X - valable.Item(3).X, 2) + System.Math.Pow(valable.Item(2).Y - valable.Item(3).Y, 2) + System.Math.Pow(valable.Item(2).Z - valable.Item(3).Z, 2)
@@ -407,5 +411,13 @@ fin_recherche:
         plan_cryst(nb_plan_cryst - 1).Transform = myRotateTransform3D
 
     End Sub
+
+    ' Orders coplanar points by angle around their centroid in the plane of normal n.
+    Private Function ordonne_polygone(ByVal pts As Generic.List(Of Point3D), ByVal n As Vector3D) As Generic.List(Of Point3D)
+        Dim c As New Point3D(pts.Average(Function(p) p.X), pts.Average(Function(p) p.Y), pts.Average(Function(p) p.Z))
+        Dim u As Vector3D = pts(0) - c
+        Dim w As Vector3D = Vector3D.CrossProduct(n, u)
+        Return pts.OrderBy(Function(p) Math.Atan2(Vector3D.DotProduct(p - c, w), Vector3D.DotProduct(p - c, u))).ToList
+    End Function
 
 End Module
