@@ -11,6 +11,7 @@ Partial Public Class EVP_FFT
         Dim file As StreamReader
 
         file = New StreamReader(mypath & "\INI_FILE_TORVATRO_properties.ini")
+        Try
         nbmat = -1
 
         ' Each pass reads one line, and a header pass reads 12 more, so this counter limits only
@@ -21,6 +22,7 @@ Partial Public Class EVP_FFT
             ' The comparison is exact and runs before trimming, so the end marker must stand alone
             ' with no trailing space.
             If (line = "endoffile") Then Exit For
+            If (line = "") Then Continue For
 
             'Supprime les espaces de fins
             If (Mid(line, line.Length, 1) = " ") Then line = Mid(line, 1, line.Length - 1)
@@ -232,7 +234,9 @@ Partial Public Class EVP_FFT
 
             End If
         Next
+        Finally
         file.Close()
+        End Try
 
     End Sub
 
