@@ -96,6 +96,7 @@ Partial Public Class EVP_FFT
                 ' "cd.." is written to the console before the result files are read, and the reads
                 ' run on the UI thread.
                 If text.IndexOf("END OF SIMULATION") >= 0 Then 'EVPFFT is finished running
+                    btn_run_calculation.Enabled = True
                     MyProcess.StandardInput.WriteLine("cd..")
                     read_bin()
                     read_MacroStressStrain()
@@ -123,7 +124,7 @@ Partial Public Class EVP_FFT
                     ' The line arrives with vbCrLf prepended, which stays attached to the first
                     ' token and so does not shift the indices. The fourth and fifth
                     ' space-separated tokens are converted implicitly to Single. If a line has
-                    ' fewer tokens or they don't parse, the exception is swallowed below and the
+                    ' fewer tokens or they don't parse, the exception is reported below and the
                     ' slot just grown keeps 0.
                     iteration_nb(i_iter - 1) = words(3)
                     iterationval(i_iter - 1) = words(4)
@@ -136,9 +137,10 @@ Partial Public Class EVP_FFT
 
             End If
         Catch ex As Exception
-
+            If Not outputtextbox.InvokeRequired Then
+                outputtextbox.AppendText(vbCrLf & "Error: " & ex.Message)
+            End If
         End Try
-        btn_run_calculation.Enabled = True
     End Sub
 
     ''' <summary>
