@@ -27,6 +27,7 @@ Partial Public Class EVP_FFT
         ' Starts at -1 so that the first record gets index 0. After the loop, ionde is the index
         ' of the last record read.
         Dim ionde As Integer = -1
+        Try
         Do Until reader.EndOfStream
             ionde = ionde + 1
             ReDim Preserve MACRO_STRAIN(5, ionde)
@@ -60,7 +61,9 @@ Partial Public Class EVP_FFT
             MACRO_STRESS(4, ionde) = words(1)
             MACRO_STRESS(5, ionde) = words(2)
         Loop
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         'Graphe dans CHart_stress_strain
         Chart_stress_strain.Visible = True
@@ -100,9 +103,9 @@ Partial Public Class EVP_FFT
         For i = 0 To 5
             ' Despite the names, Y holds strain and X holds stress. DataBindXY takes Y as the x
             ' values, so strain goes on the horizontal axis, as the axis titles say.
-            Dim Y As Single() = New Single(ionde - 1) {}
-            Dim X As Single() = New Single(ionde - 1) {}
-            For j = 0 To ionde - 1
+            Dim Y As Single() = New Single(ionde) {}
+            Dim X As Single() = New Single(ionde) {}
+            For j = 0 To ionde
                 Y(j) = MACRO_STRAIN(i, j)
                 X(j) = MACRO_STRESS(i, j)
             Next
@@ -138,6 +141,7 @@ Partial Public Class EVP_FFT
 
         Dim fichier = mypath + "\evpfft\Outputs\Output_" + txt_nb_step + ".vtk"
         Dim reader As New StreamReader(fichier)
+        Try
         'Lecture du fichier vtk
         Dim ligne As String
         ' Skips the four header lines that come before the dimensions line.
@@ -360,10 +364,12 @@ Partial Public Class EVP_FFT
                 ' Each off-diagonal term is counted twice because it appears twice in the
                 ' symmetric tensor. For pure shear with SIG12 = 100 and the rest 0, this gives
                 ' sqrt(1.5*2*10000) = 173.2.
-                SIGMA_VM(pixel) = Math.Sqrt((3.0 / 2) * (map_FDM_SIG11.lesdonneesdelamap(i, j) ^ 2 + map_FDM_SIG22.lesdonneesdelamap(i, j) ^ 2 + map_FDM_SIG33.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_SIG32.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_SIG31.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_SIG12.lesdonneesdelamap(i, j) ^ 2))
+                Dim sm As Double = (map_FDM_SIG11.lesdonneesdelamap(i, j) + map_FDM_SIG22.lesdonneesdelamap(i, j) + map_FDM_SIG33.lesdonneesdelamap(i, j)) / 3.0
+                SIGMA_VM(pixel) = Math.Sqrt((3.0 / 2) * ((map_FDM_SIG11.lesdonneesdelamap(i, j) - sm) ^ 2 + (map_FDM_SIG22.lesdonneesdelamap(i, j) - sm) ^ 2 + (map_FDM_SIG33.lesdonneesdelamap(i, j) - sm) ^ 2 + 2 * map_FDM_SIG32.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_SIG31.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_SIG12.lesdonneesdelamap(i, j) ^ 2))
                 ' Same pattern with a factor of 2/3. For EPS12 = 0.01 and the rest 0, this gives
                 ' sqrt(2/3*2*0.0001) = 0.01155.
-                EPSIL_VM(pixel) = Math.Sqrt((2.0 / 3) * (map_FDM_EPS11.lesdonneesdelamap(i, j) ^ 2 + map_FDM_EPS22.lesdonneesdelamap(i, j) ^ 2 + map_FDM_EPS33.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_EPS32.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_EPS31.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_EPS12.lesdonneesdelamap(i, j) ^ 2))
+                Dim em As Double = (map_FDM_EPS11.lesdonneesdelamap(i, j) + map_FDM_EPS22.lesdonneesdelamap(i, j) + map_FDM_EPS33.lesdonneesdelamap(i, j)) / 3.0
+                EPSIL_VM(pixel) = Math.Sqrt((2.0 / 3) * ((map_FDM_EPS11.lesdonneesdelamap(i, j) - em) ^ 2 + (map_FDM_EPS22.lesdonneesdelamap(i, j) - em) ^ 2 + (map_FDM_EPS33.lesdonneesdelamap(i, j) - em) ^ 2 + 2 * map_FDM_EPS32.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_EPS31.lesdonneesdelamap(i, j) ^ 2 + 2 * map_FDM_EPS12.lesdonneesdelamap(i, j) ^ 2))
 
 
             Next
@@ -383,7 +389,9 @@ Partial Public Class EVP_FFT
         fin_PGB()
 
 
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
         EBSD_Interface.CreateMyListView()
         ' Redraws SIG12 after the list view is rebuilt, so it is the map left on display.
         EBSD_Interface.redraw(map_FDM_SIG12)
