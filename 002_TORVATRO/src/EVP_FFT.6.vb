@@ -41,6 +41,7 @@ Partial Public Class EVP_FFT
         ' collide with other files open through the same VB file functions.
         Dim FileNumber = FreeFile()
         FileOpen(FileNumber, path, OpenMode.Binary)
+        Try
 
         ' Each previous map is taken out of listmap before its field is replaced. Reloading a step
         ' then replaces the earlier maps rather than adding a second copy of each.
@@ -322,9 +323,11 @@ Partial Public Class EVP_FFT
 
         fin_PGB()
 
-        ' The file is closed only after the last read, because every read depends on the position
-        ' left by the one before it.
-        FileClose(FileNumber)
+        ' On success the file is closed only after the last read, because every read depends on
+        ' the position left by the one before it.
+        Finally
+            FileClose(FileNumber)
+        End Try
         ' The list view is rebuilt after all the new maps have been read, so it shows this step's
         ' maps.
         EBSD_Interface.CreateMyListView()
