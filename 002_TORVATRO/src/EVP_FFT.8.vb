@@ -191,7 +191,7 @@ Partial Public Class EVP_FFT
             For i = 0 To nbpixX_new - 1
                 If lemaskphase(i, j) = 1 Then
                     oldnbphase += 1
-                    Phase_unique(oldnbphase - 1) = lo_EBSD.Phase(i, j)
+                    Phase_unique(oldnbphase - 1) = phas_new(i, j)
                 End If
             Next
         Next
@@ -227,7 +227,7 @@ Partial Public Class EVP_FFT
         lo_EBSD_EVPFTT.Nbphase = unique_phases
         ' fait_new_map wraps the angle arrays in place, so phi1_new, phi0_new and phi2_new hold
         ' wrapped values after this call.
-        fait_new_map(nbpixX_new, nbpixY_new, phi1_new, phi0_new, phi2_new, phas_new, 1)
+        fait_new_map(nbpixX_new, nbpixY_new, phi1_new, phi0_new, phi2_new, phas_new, 1).Dispose()
 
 
         Save_un_dataset_h5(lo_EBSD_EVPFTT, True)
