@@ -499,6 +499,9 @@ Partial Public Class EVP_FFT
                     ' Either answer leaves the method at once, so no video is produced for an
                     ' undrawable quantity.
                     Dim MSGBOX As New MessageBox(Message, False, False, "echec")
+                    FileClose(flnb1)
+                    N_Step_G = 0
+                    I_Step_G = 0
                     Select Case MSGBOX.ShowDialog
                         Case DialogResult.Yes, DialogResult.No
                             Exit Sub
