@@ -268,7 +268,7 @@ Partial Public Class Euler_Section
                 With Une_Section_Etude
                     .Ang1_Limit = Phi1_Limit
                     .Ang2_Limit = Phi0_Limit
-                    .Pas_Ang1 = Pas_Phi2
+                    .Pas_Ang1 = Pas_Phi1
                     .Pas_Ang2 = Pas_Phi0
                     .Pas_Ang0 = -1
                     .Val_Ang0 = 0
@@ -504,7 +504,7 @@ Partial Public Class Euler_Section
                 With Une_Section_Etude
                     .Ang1_Limit = Phi1_Limit
                     .Ang2_Limit = Phi0_Limit
-                    .Pas_Ang1 = Pas_Phi2
+                    .Pas_Ang1 = Pas_Phi1
                     .Pas_Ang2 = Pas_Phi0
                     .Pas_Ang0 = -1
                     .Val_Ang0 = 0
@@ -725,7 +725,7 @@ Partial Public Class Euler_Section
                 With Une_Section_Etude
                     .Ang1_Limit = Phi1_Limit
                     .Ang2_Limit = Phi0_Limit
-                    .Pas_Ang1 = Pas_Phi2
+                    .Pas_Ang1 = Pas_Phi1
                     .Pas_Ang2 = Pas_Phi0
                     .Pas_Ang0 = -1
                     .Val_Ang0 = 0
