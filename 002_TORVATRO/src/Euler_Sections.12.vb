@@ -13,7 +13,7 @@ Partial Public Class Euler_Sections
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
         ' The live graph is updated only when its form exists and has a window handle. Otherwise
         ' only the status strip changes on mouse move.
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -21,7 +21,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_69_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_69.MouseMove
         Dim ii As Integer = 69
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -29,7 +29,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_70_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_70.MouseMove
         Dim ii As Integer = 70
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -37,7 +37,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_71_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_71.MouseMove
         Dim ii As Integer = 71
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -45,7 +45,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_72_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_72.MouseMove
         Dim ii As Integer = 72
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -53,7 +53,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_73_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_73.MouseMove
         Dim ii As Integer = 73
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -61,7 +61,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_74_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_74.MouseMove
         Dim ii As Integer = 74
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -69,7 +69,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_75_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_75.MouseMove
         Dim ii As Integer = 75
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -77,7 +77,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_76_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_76.MouseMove
         Dim ii As Integer = 76
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -85,7 +85,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_77_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_77.MouseMove
         Dim ii As Integer = 77
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -93,7 +93,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_78_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_78.MouseMove
         Dim ii As Integer = 78
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -101,7 +101,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_79_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_79.MouseMove
         Dim ii As Integer = 79
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -109,7 +109,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_80_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_80.MouseMove
         Dim ii As Integer = 80
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -117,7 +117,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_81_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_81.MouseMove
         Dim ii As Integer = 81
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -125,7 +125,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_82_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_82.MouseMove
         Dim ii As Integer = 82
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -133,7 +133,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_83_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_83.MouseMove
         Dim ii As Integer = 83
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -141,7 +141,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_84_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_84.MouseMove
         Dim ii As Integer = 84
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -149,7 +149,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_85_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_85.MouseMove
         Dim ii As Integer = 85
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -157,7 +157,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_86_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_86.MouseMove
         Dim ii As Integer = 86
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -165,7 +165,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_87_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_87.MouseMove
         Dim ii As Integer = 87
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -173,7 +173,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_88_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_88.MouseMove
         Dim ii As Integer = 88
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -181,7 +181,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_89_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_89.MouseMove
         Dim ii As Integer = 89
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -189,7 +189,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_90_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_90.MouseMove
         Dim ii As Integer = 90
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -197,7 +197,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_91_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_91.MouseMove
         Dim ii As Integer = 91
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -205,7 +205,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_92_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_92.MouseMove
         Dim ii As Integer = 92
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -213,7 +213,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_93_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_93.MouseMove
         Dim ii As Integer = 93
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -221,7 +221,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_94_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_94.MouseMove
         Dim ii As Integer = 94
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -229,7 +229,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_95_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_95.MouseMove
         Dim ii As Integer = 95
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -237,7 +237,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_96_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_96.MouseMove
         Dim ii As Integer = 96
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -245,7 +245,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_97_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_97.MouseMove
         Dim ii As Integer = 97
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -253,7 +253,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_98_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_98.MouseMove
         Dim ii As Integer = 98
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -261,7 +261,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_99_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_99.MouseMove
         Dim ii As Integer = 99
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -269,7 +269,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_100_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_100.MouseMove
         Dim ii As Integer = 100
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -277,7 +277,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_101_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_101.MouseMove
         Dim ii As Integer = 101
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -285,7 +285,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_102_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_102.MouseMove
         Dim ii As Integer = 102
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -293,7 +293,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_103_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_103.MouseMove
         Dim ii As Integer = 103
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -301,7 +301,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_104_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_104.MouseMove
         Dim ii As Integer = 104
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -309,7 +309,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_105_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_105.MouseMove
         Dim ii As Integer = 105
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -317,7 +317,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_106_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_106.MouseMove
         Dim ii As Integer = 106
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -325,7 +325,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_107_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_107.MouseMove
         Dim ii As Integer = 107
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -333,7 +333,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_108_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_108.MouseMove
         Dim ii As Integer = 108
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -341,7 +341,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_109_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_109.MouseMove
         Dim ii As Integer = 109
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -349,7 +349,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_110_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_110.MouseMove
         Dim ii As Integer = 110
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -357,7 +357,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_111_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_111.MouseMove
         Dim ii As Integer = 111
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -365,7 +365,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_112_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_112.MouseMove
         Dim ii As Integer = 112
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -373,7 +373,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_113_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_113.MouseMove
         Dim ii As Integer = 113
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -381,7 +381,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_114_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_114.MouseMove
         Dim ii As Integer = 114
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -389,7 +389,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_115_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_115.MouseMove
         Dim ii As Integer = 115
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -397,7 +397,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_116_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_116.MouseMove
         Dim ii As Integer = 116
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -405,7 +405,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_117_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_117.MouseMove
         Dim ii As Integer = 117
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -413,7 +413,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_118_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_118.MouseMove
         Dim ii As Integer = 118
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -421,7 +421,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_119_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_119.MouseMove
         Dim ii As Integer = 119
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -429,7 +429,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_120_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_120.MouseMove
         Dim ii As Integer = 120
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -437,7 +437,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_121_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_121.MouseMove
         Dim ii As Integer = 121
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
@@ -445,7 +445,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_122_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_ODF_122.MouseMove
         Dim ii As Integer = 122
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, ii - 1)
         End If
     End Sub
