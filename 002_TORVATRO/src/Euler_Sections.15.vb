@@ -446,7 +446,7 @@ Partial Public Class Euler_Sections
                 ' This selects the third entry of the section-type list.
                 ComboBoxType_Sections.SelectedItem = ComboBoxType_Sections.Items(2)
                 NUD_ODFangstep.Value = 5
-                For i As Integer = 1 To ListView_ODF_Sections.Items.Count - 1
+                For i As Integer = 1 To ListView_ODF_Sections.Items.Count
                     ListView_ODF_Sections.Items(i - 1).Checked = True
                 Next
                 NUD_odfmaxphi1.Value = 90
