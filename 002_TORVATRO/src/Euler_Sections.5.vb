@@ -57,10 +57,9 @@ Partial Public Class Euler_Sections
                 Next i_Phi2
 
                 'Calcul du maximum et minimum de la stabilité
-                Dim dmax As Single = 0.0F
-                ' dmax starts at 0 and dmin at 1e8. If no value exceeds 0, ODF_Max stays 0 and
-                ' Phi1MaxVal, Phi0MaxVal and Phi2MaxVal keep their earlier values. The minimum
-                ' positions behave the same way when no value is below 1e8.
+                Dim dmax As Single = Single.MinValue
+                ' dmax starts at the lowest Single and dmin at 1e8. The minimum positions keep
+                ' their earlier values when no value is below 1e8.
                 Dim dmin As Single = 100000000.0F
 
                 For i_Phi2 As Integer = 1 To .Nb_Phi2
