@@ -336,7 +336,7 @@ Partial Public Class Euler_Sections
             If TORVATRO_TYPE = "ORLI" Then
 
             End If
-            RB_DirProj.Checked = False
+            RB_DirProj.Checked = (les_spaces_groupes(i - 1).SYM = "C1")
             NUD_directSize.Value = 4
 
             ' This overrides the per-source default chosen above. Every source starts on its first
@@ -410,6 +410,7 @@ Partial Public Class Euler_Sections
                         .Ang0_Limit = lo_ODF_Sections.Phi0_Limit
                         .Ang1_Limit = lo_ODF_Sections.Phi1_Limit
                         .Ang2_Limit = lo_ODF_Sections.Phi2_Limit
+                        .Val_Ang0 = (i - 1) * lo_ODF_Sections.Pas_Phi0
                         lo_ODF_Sections.Les_Sections.Add(une_section)
 
                     End With
@@ -490,7 +491,9 @@ Partial Public Class Euler_Sections
             .Items.Add("sum")
             .Items(nb_sections).Checked = False
             ' The column is sized to the widest label, "360°", plus 20 for the checkbox.
-            .Columns(0).Width = 20 + CInt(.CreateGraphics().MeasureString("360°", .Font).Width)
+            Using g As System.Drawing.Graphics = .CreateGraphics()
+                .Columns(0).Width = 20 + CInt(g.MeasureString("360°", .Font).Width)
+            End Using
         End With
 
     End Sub
