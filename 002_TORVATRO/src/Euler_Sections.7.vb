@@ -136,10 +136,13 @@ Partial Public Class Euler_Sections
                     FlowLayoutPanel1.Controls(i).Visible = True
                     FlowLayoutPanel1.Controls(i).Size = sz
                     Dim bmp1 As New Bitmap(FlowLayoutPanel1.Controls(i).Width * 1, FlowLayoutPanel1.Controls(i).Height * 1, Drawing.Imaging.PixelFormat.Format32bppArgb)
+                    If lo_ODF_Sections.Les_Sections(i).Le_graphics IsNot Nothing Then lo_ODF_Sections.Les_Sections(i).Le_graphics.Dispose()
                     lo_ODF_Sections.Les_Sections(i).Le_graphics = Graphics.FromImage(bmp1)
                     ' The ARGB bitmap starts transparent, so it is filled with the control's
                     ' background before the section is drawn on it.
-                    lo_ODF_Sections.Les_Sections(i).Le_graphics.FillRectangle(New SolidBrush(FlowLayoutPanel1.Controls(i).BackColor), lo_ODF_Sections.Les_Sections(i).Le_graphics.VisibleClipBounds)
+                    Using fond_brush As New SolidBrush(FlowLayoutPanel1.Controls(i).BackColor)
+                        lo_ODF_Sections.Les_Sections(i).Le_graphics.FillRectangle(fond_brush, lo_ODF_Sections.Les_Sections(i).Le_graphics.VisibleClipBounds)
+                    End Using
                     lo_ODF_Sections.Les_Sections(i).Plot_section(CB_Cylindrical_Sections.Checked)
                     AutosizeImagePF(bmp1, FlowLayoutPanel1.Controls(i), PictureBoxSizeMode.Normal)
                 End If
@@ -158,6 +161,7 @@ Partial Public Class Euler_Sections
                 FlowLayoutPanel1.Controls(nb_affiche).Size = sz
 
                 Dim bmp2 As New Bitmap(FlowLayoutPanel1.Controls(nb_affiche).Width * 1, FlowLayoutPanel1.Controls(nb_affiche).Height * 1, Drawing.Imaging.PixelFormat.Format32bppArgb)
+                If lo_ODF_Sections.Les_Sections(0).Le_graphics IsNot Nothing Then lo_ODF_Sections.Les_Sections(0).Le_graphics.Dispose()
                 lo_ODF_Sections.Les_Sections(0).Le_graphics = Graphics.FromImage(bmp2) ' on utilise la premiere coupe pour tracer uniquement le repere sans la texture
                 lo_ODF_Sections.Les_Sections(0).Plot_Reference(CB_Cylindrical_Sections.Checked)
                 AutosizeImagePF(bmp2, FlowLayoutPanel1.Controls(nb_affiche), PictureBoxSizeMode.Normal)
