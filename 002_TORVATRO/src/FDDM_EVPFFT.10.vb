@@ -5,6 +5,7 @@ Partial Public Class FDDM_EVPFFT
 
     Private Sub ListView1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListView1.SelectedIndexChanged
         ' The focused row's index selects the system within the phase's parameter arrays.
+        If ListView1.FocusedItem Is Nothing Then Exit Sub
         Dim valu_ As Integer = ListView1.FocusedItem.Index
         ' The phase selector is one-based and the material array is zero-based, so phase 1 reads
         ' material(0).
@@ -35,7 +36,7 @@ Partial Public Class FDDM_EVPFFT
         If OpenFileDialogPlasticity.ShowDialog() = DialogResult.OK Then
             Dim file As String = Path.GetFullPath(OpenFileDialogPlasticity.FileNames(0))
 
-            Dim TR As New StreamReader(file)
+            Using TR As New StreamReader(file)
 
             TR.ReadLine() ' !PSX file format key XXX
             TR.ReadLine() ' !type crystallography?ori angles?
@@ -65,6 +66,8 @@ Partial Public Class FDDM_EVPFFT
                 NUD_gamma0.Value = CType(str(3), Single) 'NUD_gamma0
                 If CInt(str(5)) = 1 Then 'CB_isectwx
                     CB_isectwx.Checked = True
+                Else
+                    CB_isectwx.Checked = False
                 End If
                 str = TR.ReadLine.Split(New Char() {";", vbTab, " ", ":", "/", ","}, StringSplitOptions.RemoveEmptyEntries)
                 NUD_strength.Value = CType(str(0), Single)
@@ -98,7 +101,7 @@ Partial Public Class FDDM_EVPFFT
                 If it = Li Then CB_Ideal.SelectedItem = it
             Next
 
-            TR.Close()
+            End Using
 
             apply_material()
         End If
