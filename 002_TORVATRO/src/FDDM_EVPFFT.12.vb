@@ -19,7 +19,7 @@ Partial Public Class FDDM_EVPFFT
 
             ' Multiselect is off, so the first entry is the only one.
             Dim filestream As String = Path.GetFullPath(Me.OpenFileDialogElasticity.FileNames(0))
-            Dim MyStreamReaderStiffness As New StreamReader(filestream)
+            Using MyStreamReaderStiffness As New StreamReader(filestream)
             Dim Records() As String
 
             ' Separators are semicolon, tab, space, colon, slash and comma, and empty pieces are
@@ -103,6 +103,7 @@ Partial Public Class FDDM_EVPFFT
 
 
             MyStreamReaderStiffness.Close()
+            End Using
 
 
             ' Runs only after every field is filled from the file and the reader is closed.
