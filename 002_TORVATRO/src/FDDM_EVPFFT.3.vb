@@ -340,6 +340,7 @@ Partial Public Class FDDM_EVPFFT
                     MyProcess.StandardInput.WriteLine("cd..")
                     read_bin()
                     read_MacroStressStrain()
+                    btn_run_calculation.Enabled = True
                 End If
 
                 ' Each PROGRESS line starts a new step, so the convergence curve restarts from its
@@ -369,7 +370,6 @@ Partial Public Class FDDM_EVPFFT
         Catch ex As Exception
 
         End Try
-        btn_run_calculation.Enabled = True
 
     End Sub
     Private Sub graph_iteration(lesX() As Single, lesY() As Single)
@@ -411,10 +411,11 @@ Partial Public Class FDDM_EVPFFT
         Dim path As String = mypath + "\evpfft\Outputs\MacroStressStrain.txt"
 
         Dim reader As StreamReader = New StreamReader(path)
+        Dim i As Integer = -1
+        Try
         ' The first line is a header and is skipped.
         reader.ReadLine()
         Dim words() As String
-        Dim i As Integer = -1
         'We keep reading until EOF
         Do While reader.EndOfStream = False
             i += 1
@@ -442,7 +443,9 @@ Partial Public Class FDDM_EVPFFT
             MACRO_STRESS(5, i) = words(2)
         Loop
 
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         Chart_stress_strain.Visible = True
         Chart_stress_strain.Series.Clear()
@@ -482,10 +485,10 @@ Partial Public Class FDDM_EVPFFT
 
         'datafill
         For g = 0 To 5
-            Dim lesX(i - 1) As Single
-            Dim lesY(i - 1) As Single
+            Dim lesX(i) As Single
+            Dim lesY(i) As Single
             Dim ick As Integer
-            For ick = 0 To i - 1
+            For ick = 0 To i
                 lesX(ick) = MACRO_STRAIN(g, ick)
                 lesY(ick) = MACRO_STRESS(g, ick)
             Next
