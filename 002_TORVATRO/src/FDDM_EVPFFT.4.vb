@@ -46,6 +46,7 @@ Partial Public Class FDDM_EVPFFT
         ' or removing a call changes which data lands in which map.
         Dim handle As Integer = FreeFile()
         FileOpen(handle, filepath, OpenMode.Binary, OpenAccess.Default)
+        Try
 
 
         ' Each old map is taken out of listmap before its field is pointed at a new instance. Once
@@ -278,14 +279,16 @@ Partial Public Class FDDM_EVPFFT
         read_and_plot_map_bin(map_FDM_RhoSS, "FDM_RhoSSD", "SSD Density FDDM EVPFFT", "pos", handle, dimxspecimen, dimyspecimen, True)
         EBSD_Interface.redraw(map_FDM_RhoSS)
 
-        ' Both counters go back to zero once all 42 maps are read, before the progress display is
+        Finally
+        ' Both counters go back to zero once the reads end or one fails, before the progress display is
         ' finished.
         N_Step_G = 0 : I_Step_G = 0
         fin_PGB()
 
-        ' The file stays open for the whole sequence of reads and is closed only after the last
-        ' map.
+        ' The file stays open for the whole sequence of reads and is closed after the last
+        ' map or when a read fails.
         FileClose(handle)
+        End Try
 
         ' The list view is rebuilt only after every map has been recreated, so it shows the maps
         ' from this load.
