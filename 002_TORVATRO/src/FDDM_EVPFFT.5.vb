@@ -204,9 +204,9 @@ Partial Public Class FDDM_EVPFFT
         If RB_Video_Sigma_vM.Checked = True Then whatmap = "FDM_SIG_VM"
         If RB_Video_Sigma_ij.Checked = True Then
             todo = NUD_Video_Sigma_i.Value.ToString & NUD_Video_Sigma_j.Value.ToString
-            ' Stress is built with the smaller index first, so i = 2 and j = 1 gives FDM__SIG12,
+            ' Stress is built in the order the maps use (12, 31, 32), so i = 2 and j = 1 gives FDM__SIG12,
             ' the same map as i = 1 and j = 2.
-            If NUD_Video_Sigma_i.Value > NUD_Video_Sigma_j.Value Then
+            If todo = "21" OrElse todo = "13" OrElse todo = "23" Then
                 todo = NUD_Video_Sigma_j.Value.ToString & NUD_Video_Sigma_i.Value.ToString
             End If
             whatmap = "FDM__SIG" & todo
@@ -214,8 +214,8 @@ Partial Public Class FDDM_EVPFFT
         If RB_Video_Epsilon_vM.Checked = True Then whatmap = "FDM_EPS_VM"
         If RB_Video_Epsilon_ij.Checked = True Then
             todo = NUD_Video_Epsilon_i.Value.ToString & NUD_Video_Epsilon_j.Value.ToString
-            ' The same smaller-index-first ordering is used for the strain components.
-            If NUD_Video_Epsilon_i.Value > NUD_Video_Epsilon_j.Value Then
+            ' The same ordering is used for the strain components.
+            If todo = "21" OrElse todo = "13" OrElse todo = "23" Then
                 todo = NUD_Video_Epsilon_j.Value.ToString & NUD_Video_Epsilon_i.Value.ToString
             End If
             whatmap = "FDM__EPS" & todo
