@@ -481,6 +481,10 @@ Partial Public Class FDDM_EVPFFT
                     Dim rep As System.Windows.Forms.DialogResult
                     Dim MessBox As New MessageBox(mytext, False, False, "echec")
                     rep = MessBox.ShowDialog
+                    FileClose(FileNum)
+                    N_Step_G = 0
+                    I_Step_G = 0
+                    fin_PGB()
                     Exit Sub
             End Select
 
