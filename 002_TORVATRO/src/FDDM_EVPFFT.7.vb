@@ -201,7 +201,7 @@ Partial Public Class FDDM_EVPFFT
         fichier.WriteLine(NUD_nbitermax.Value.ToString + "               itmax ")
 
         Dim icheck = 0
-        If CB_initial_stress.Checked = True Then icheck = 0
+        If CB_initial_stress.Checked = True Then icheck = 1
 
         fichier.WriteLine(icheck.ToString + "               IRECOVER read grain states from STRESS.IN  (1) or not (0)? ")
         fichier.WriteLine(icheck.ToString + "               ISAVE write grain states In STRESS.OUT (1) Or Not (0)? ")
@@ -416,8 +416,8 @@ Partial Public Class FDDM_EVPFFT
         chaine3 = "0"
         If CB_constitutive_onoff.Checked = True Then
             chaine3 = "1"
-            fichier.WriteLine(chaine3)
         End If
+        fichier.WriteLine(chaine3)
         fichier.Close()
     End Sub
 
