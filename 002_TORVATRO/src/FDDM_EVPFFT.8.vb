@@ -31,7 +31,7 @@ Partial Public Class FDDM_EVPFFT
     ''' empty line or reaching the end of the file first makes Mid or line.Length throw.
     ''' </summary>
     Private Sub readpropini()
-        Dim sr As StreamReader = New StreamReader(mypath & "\INI_FILE_TORVATRO_properties.ini")
+        Using sr As StreamReader = New StreamReader(mypath & "\INI_FILE_TORVATRO_properties.ini")
         Dim numline As Integer
         Dim line As String
         ' Stays -1 when no header is found, and initval then adds nothing.
@@ -265,19 +265,18 @@ Partial Public Class FDDM_EVPFFT
                 PE(2, 5, nbmat) = CSng(str5(17))
             End If
         Next numline
-        sr.Close()
+        End Using
     End Sub
 
 
     Private Sub btn_refresh_Click(sender As Object, e As EventArgs) Handles btn_refresh.Click
         'system refresh
         init_CBox_list_materials_properties(CB_Material)
-        ' Items(0) requires the list filled by init_CBox_list_materials_properties to be
-        ' non-empty, otherwise this throws.
-        CB_Material.SelectedItem = CB_Material.Items(0)
         ' readpropini must run before initval, which builds the list from nbmat and listmat.
         readpropini()
         initval()
+        ' The first item is selected only when initval has filled the list.
+        If CB_Material.Items.Count > 0 Then CB_Material.SelectedItem = CB_Material.Items(0)
     End Sub
 
     ''' <summary>
