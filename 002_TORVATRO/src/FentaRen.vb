@@ -79,7 +79,7 @@ Public Class FentaRen
 
             spath = MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(OpenFileDialog1.FileName, 3).fullpath
             Dim res() As String
-            Dim sr As New StreamReader(spath)
+            Using sr As New StreamReader(spath)
 
             ' This skips the single header line.
             sr.ReadLine()
@@ -105,6 +105,7 @@ Public Class FentaRen
                     Next
                 Next
             Next
+            End Using
         Else
             ' On cancel, f_de_g keeps whatever an earlier run loaded, and calcul_lankford still
             ' runs on it.
@@ -168,6 +169,8 @@ Public Class FentaRen
                 For thetaa As Single = thetamin To thetamax Step itheta
                     For psi As Single = psimin To psimax Step ipsi
                         cpt += 1
+                        snum = 0
+                        sden = 0
                         Dim phi_rad As Single = phi * Math.PI / 180
                         Dim theta_rad As Single = thetaa * Math.PI / 180
                         Dim psi_rad As Single = psi * Math.PI / 180
