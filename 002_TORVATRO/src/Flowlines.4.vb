@@ -8,6 +8,8 @@ Partial Public Class Flowlines
             ' This rejects a draft larger than the roll radius before the Acos calls below.
             If ((rollrayon + (ExitThick - EntryThick)) / rollrayon) < 0 Then
                 MsgBox("The entry thickness can not be greater than the roll radius !", MsgBoxStyle.Exclamation, "Rolling SELBEVEL")
+                flagwrite_roll = False
+                flagwrite_roll_add = False
                 Exit Sub
             End If
             'compute geometrical and kinetical parameters of roll passing
@@ -44,7 +46,7 @@ Partial Public Class Flowlines
 
             ' This is the Hitchcock flattened radius, computed from the force per unit width.
             ' Equal entry and exit thickness gives a zero last divisor.
-            rayondef = rollrayon * (1 + 16 * (1 - Math.Pow(nuroll, 2)) / Math.PI / Eroll * ForceLam / largeurbande / (EntryThick - ExitThick))
+            rayondef = rollrayon * (1 + 16 * (1 - Math.Pow(nuroll, 2)) / Math.PI / Eroll * ForceLam / (EntryThick - ExitThick))
 
             ' This is one refinement pass. Angle, neutral point and force are recomputed with the
             ' flattened radius, then the radius once more from that force. angleattaque, thetan
@@ -55,7 +57,7 @@ Partial Public Class Flowlines
 
             ForceLam = d1 * rayondef * ((Math.PI / 2 / arhs * Math.Atan(arhs * angleattaque)) - (((Math.PI * angleattaque) / 4)) + mfrot * (((1 / 2) * Math.Log(EntryThick / ExitThick)) - (Math.Log(hn / EntryThick))))
 
-            rayondef = rollrayon * (1 + 16 * (1 - Math.Pow(nuroll, 2)) / Math.PI / Eroll * ForceLam / largeurbande / (EntryThick - ExitThick))
+            rayondef = rollrayon * (1 + 16 * (1 - Math.Pow(nuroll, 2)) / Math.PI / Eroll * ForceLam / (EntryThick - ExitThick))
 
             CoupleLam = 2 * rollrayon * rayondef * mfrot * d1 * ((angleattaque / 2) - thetan)
             xneutre = dielongueur - rayondef * Math.Sin(thetan)
@@ -64,9 +66,9 @@ Partial Public Class Flowlines
             ' lengths in mm, the force comes out in N, and its label shows kN.
             ForceLam = ForceLam * largeurbande '(N)
             CoupleLam = CoupleLam * largeurbande / 1000 '(kN.mm)
-            ' kN.mm equals N.m, so torque times the angular speed velup / rayondef gives watts.
-            ' That angular speed uses the flattened radius, not rollrayon.
-            puissanceLam = CoupleLam * velup / rayondef
+            ' kN.mm equals N.m, so torque times the angular speed velup / rollrayon gives watts.
+            ' That angular speed uses rollrayon, the radius velup was built from.
+            puissanceLam = CoupleLam * velup / rollrayon
             'Affiche les valeurs obtenues dans l'onglet Parametre du rouleau
             lbl_Glissement.Text = Math.Round(glissement, 3)
             lbl_BEnV.Text = Math.Round(VEnB, 1)
@@ -352,12 +354,12 @@ Partial Public Class Flowlines
                            angle, axe_x, axe_y, axe_z, "Rolling", CB_opposite_roll.Checked)
             End If
 
-
-            ' Export flags are cleared after each pass, so a later recalculation, such as one
-            ' triggered by typing in a speed box, does not write the file again.
-            flagwrite_roll = False
-            flagwrite_roll_add = False
         End If
+
+        ' Export flags are cleared after each pass, so a later recalculation, such as one
+        ' triggered by typing in a speed box, does not write the file again.
+        flagwrite_roll = False
+        flagwrite_roll_add = False
 
 
     End Sub
@@ -372,7 +374,9 @@ Partial Public Class Flowlines
     End Sub
 
     Private Sub Browse_Click(sender As Object, e As EventArgs)
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
         workingdir = FolderBrowserDialog1.SelectedPath
         outfull = FolderBrowserDialog1.SelectedPath() & "\" & outputfile
         TB_file.Text = outfull
