@@ -43,7 +43,7 @@ Partial Public Class Flowlines
         totincr = 500
 
         ' A zero in any of these would divide by zero in the flow-line formulas, so nothing is
-        ' redrawn and the charts keep their previous curves; the write flags are then left as set.
+        ' redrawn and the charts keep their previous curves; the write flags are still cleared.
         If L <> 0 AndAlso H <> 0 AndAlso m <> 0 AndAlso k <> 0 AndAlso n <> 0 AndAlso totincr > 1 Then
 
             ' Skips drawing while the charts have no chart area, since ChartAreas(0) is indexed
@@ -54,7 +54,7 @@ Partial Public Class Flowlines
                 lbl_cc.Text = System.Math.Round(H, 1).ToString + " mm"
                 lbl_xo_ecae.Text = System.Math.Round(nud_entrypos_ecae.Value * L / 100, 1).ToString + " mm"
 
-                ' These arrays are sized once at 500 and reused by the selected-flowline pass
+                ' These arrays are sized at 500 here and resized for the selected-flowline pass
                 ' below.
                 ReDim ph2(totincr - 1)
                 ReDim cc2(totincr - 1)
@@ -226,8 +226,8 @@ Partial Public Class Flowlines
                 listeme = New List(Of Single(,))
                 listevol = New List(Of Single)
 
-                ' The guard above only tested the fixed 500, and the arrays sized at 500 are
-                ' reused here, so this count must stay between 1 and 500.
+                ' The guard above only tested the fixed 500, so this count must be at least 1;
+                ' the arrays are resized to it below.
                 totincr = nud_nbinc_ecae.Value
                 ph = L * nud_entrypos_ecae.Value / 100
                 lf = (L - ph) / (totincr)
@@ -235,6 +235,17 @@ Partial Public Class Flowlines
                 ReDim cc2(totincr - 1)
                 ReDim ph2(totincr - 1)
                 ReDim len2(totincr - 1)
+                ReDim Ldec(totincr - 1)
+                ReDim axx(totincr - 1)
+                ReDim bxx(totincr - 1)
+                ReDim cxx(totincr - 1)
+                ReDim dxx(totincr - 1)
+                ReDim negx1(totincr - 1)
+                ReDim exx(totincr - 1)
+                ReDim exy(totincr - 1)
+                ReDim eyx(totincr - 1)
+                ReDim eyy(totincr - 1)
+                ReDim alpha(totincr - 1)
 
                 'new X (exit) values
                 Sref = Math.Sqrt(25)
@@ -431,11 +442,11 @@ Partial Public Class Flowlines
                 If flagwrite_ecae = True Then
                     write_vel_file(listeme, listevol, flagwrite_ecae_add, rotangle, RAx, RAy, RAz, "ECAE", CB_opposite_ecae.Checked)
                 End If
-                flagwrite_ecae = False
-                flagwrite_ecae_add = False
 
             End If
         End If
+        flagwrite_ecae = False
+        flagwrite_ecae_add = False
 
     End Sub
 
