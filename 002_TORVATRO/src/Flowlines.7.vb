@@ -13,6 +13,11 @@ Partial Public Class Flowlines
     Private Sub write_vel_file(ByVal LL As List(Of Single(,)), ByVal dt As List(Of Single), ByVal IsAddFile As Boolean, rotangle As Single, Axe_X As Single, Axe_Y As Single, Axe_Z As Single, flowlinetype As String, IsOpposite As Boolean)
         Dim Mr(2, 2) As Single
         Dim max, eq As Single
+        ' The request is taken here, so a write that fails is not repeated by a later value change.
+        flagwrite_roll = False
+        flagwrite_roll_add = False
+        flagwrite_ecae = False
+        flagwrite_ecae_add = False
         ' eq is never negative, so -1 is replaced by the first increment; with an empty LL, max
         ' stays -1 and a file with a count of 0 is written.
         max = -1
@@ -33,7 +38,7 @@ Partial Public Class Flowlines
             temp(1, 2) = (LL(i)(1, 2) + LL(i)(2, 1)) / 2
             temp(2, 1) = temp(1, 2)
             L.Add(temp)
-            eq = Math.Sqrt(((2 / 3) * L(i)(0, 0) ^ 2) + (L(i)(1, 1) ^ 2) + (L(i)(2, 2) ^ 2) + (2 * L(i)(0, 1) ^ 2) + (2 * L(i)(0, 2) ^ 2) + (2 * L(i)(1, 2) ^ 2))
+            eq = Math.Sqrt((2 / 3) * ((L(i)(0, 0) ^ 2) + (L(i)(1, 1) ^ 2) + (L(i)(2, 2) ^ 2) + (2 * L(i)(0, 1) ^ 2) + (2 * L(i)(0, 2) ^ 2) + (2 * L(i)(1, 2) ^ 2)))
             If max < eq Then
                 max = eq
             End If
@@ -42,7 +47,7 @@ Partial Public Class Flowlines
 
         Dim Start As Integer = 0
         For i As Integer = 0 To size - 1
-            eq = Math.Sqrt(((2 / 3) * L(i)(0, 0) ^ 2) + (L(i)(1, 1) ^ 2) + (L(i)(2, 2) ^ 2) + (2 * L(i)(0, 1) ^ 2) + (2 * L(i)(0, 2) ^ 2) + (2 * L(i)(1, 2) ^ 2))
+            eq = Math.Sqrt((2 / 3) * ((L(i)(0, 0) ^ 2) + (L(i)(1, 1) ^ 2) + (L(i)(2, 2) ^ 2) + (2 * L(i)(0, 1) ^ 2) + (2 * L(i)(0, 2) ^ 2) + (2 * L(i)(1, 2) ^ 2)))
             ' Keeps increments above max/1000, e.g. max = 5 gives a threshold of 0.005. Start
             ' counts the kept ones, and L2 holds them in their original order.
             If eq > max / 1000 Then
@@ -93,7 +98,7 @@ Partial Public Class Flowlines
             OpenFileDialog1.Filter = "Velocity Gradient files (*.vel)|*.vel"
             If OpenFileDialog1.ShowDialog = DialogResult.OK Then
                 Dim newtext As String = ""
-                Dim oldfile As New StreamReader(OpenFileDialog1.FileName)
+                Using oldfile As New StreamReader(OpenFileDialog1.FileName)
                 Dim Line As String = oldfile.ReadLine
                 ' The first line of the existing file keeps its text and gets "+ type N incr."
                 ' appended.
@@ -129,6 +134,7 @@ Partial Public Class Flowlines
                                 "     " & L2(i)(1, 0).ToString() & "     " & L2(i)(1, 1).ToString() & "     " & L2(i)(1, 2).ToString() & _
                                 "     " & L2(i)(2, 0).ToString() & "     " & L2(i)(2, 1).ToString() & "     " & L2(i)(2, 2).ToString() & "     0.00000" & vbNewLine
                 Next
+                End Using
                 Dim newfile As New StreamWriter(OpenFileDialog1.FileName)
                 newfile.WriteLine(newtext)
                 newfile.Close()
@@ -197,7 +203,9 @@ Partial Public Class Flowlines
             draw_wire_altan()
 
         Catch ex As Exception
-
+            flagwrite_wire = False
+            flagwrite_wire_add = False
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -208,7 +216,9 @@ Partial Public Class Flowlines
             draw_wire_altan()
 
         Catch ex As Exception
-
+            flagwrite_wire = False
+            flagwrite_wire_add = False
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -388,7 +398,7 @@ Partial Public Class Flowlines
                 Sx = r_s(i) - r_s(i - 1)
                 Sy = x1(i) - x1(i - 1)
             Else
-                Sx = r_s(i) - Pourcentage
+                Sx = 0
                 Sy = 0
             End If
             length(i) = Math.Sqrt(Sx * Sx + Sy * Sy)
