@@ -29,9 +29,11 @@ Public Class Frm_Acquisition
         Delta_temps = NUD_Time.Value
         Canaux_Physiques_input = CmB_Physical_Channel.Text
         currentDeviceName = CmB_Devices.SelectedItem
-        If currentDevice = "USB-9219" Then Jauge_def = True
-        Spce = Spce_text(0, CmB_Separator.SelectedIndex)
-        ide_Spce = CmB_Separator.SelectedIndex
+        Jauge_def = (CStr(CmB_Devices.SelectedItem) = "USB-9219")
+        If CmB_Separator.SelectedIndex >= 0 Then
+            Spce = Spce_text(0, CmB_Separator.SelectedIndex)
+            ide_Spce = CmB_Separator.SelectedIndex
+        End If
         Tension_init_force = NuD_U0_Force.Value
         Tension_init_deplacement = NuD_U0_deplacement.Value
 
@@ -93,7 +95,7 @@ Public Class Frm_Acquisition
     Private Sub Txt_KeyPress(sender As Object, e As KeyPressEventArgs) Handles minimumValueNumeric.KeyPress, maximumValueNumeric.KeyPress,
         Time_Numeric_old.KeyPress, samplesPerChanNumeric.KeyPress, rateNumeric.KeyPress, Btn_OK.KeyPress
         Dim key_temp As String = e.KeyChar.ToString
-        Traction.TestSeparateur(e.KeyChar.ToString)
+        Traction.TestSeparateur(key_temp)
         e.KeyChar = key_temp
     End Sub
 
