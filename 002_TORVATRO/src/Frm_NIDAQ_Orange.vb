@@ -43,9 +43,7 @@ Public Class Frm_NIDAQ_Orange
         Device_ID = Mid(Canaux_Physiques_Out_X, 1, 4)
         currentDeviceName = CmB_Devices.SelectedItem
 
-        If currentDevice = "USB-9219" Then
-            Jauge_def = True
-        End If
+        Jauge_def = (currentDeviceName = "USB-9219")
 
         ' All shared settings must be assigned before the ini file is written, or stale values are
         ' saved.
@@ -104,7 +102,7 @@ Public Class Frm_NIDAQ_Orange
     Private Sub Txt_KeyPress(sender As Object, e As KeyPressEventArgs) Handles NUD_Time.KeyPress
 
         Dim Test_Sep As String = e.KeyChar.ToString
-        Traction.TestSeparateur(e.KeyChar.ToString)
+        Traction.TestSeparateur(Test_Sep)
         e.KeyChar = Test_Sep
 
     End Sub
@@ -114,12 +112,14 @@ Public Class Frm_NIDAQ_Orange
         Dim Y_Channel As String = CmB_Physical_Out_Channel_Y.SelectedItem
         Dim Input_Channel As String = CmB_Physical_Input_Channel.SelectedItem
         ' Eight lines, line0 to line7, are grouped as one channel; DigitalDataTableEnable must
-        ' keep exactly eight entries to match. Device_ID is not refreshed from the combo boxes in
+        ' keep exactly eight entries to match. The device is taken from the X channel selected in
         ' this handler.
-        Dim Digital_E_Channel As String = Device_ID & "/port0/line0:" & 7
+        Dim Digital_E_Channel As String = Mid(X_Channel, 1, 4) & "/port0/line0:" & 7
 
         Dim Minimum_Voltage As Double = NUD_Mini_Output_Voltage.Value
         Dim Maximum_Voltage As Double = NUD_Maxi_Output_Voltage.Value
+        Dim Minimum_Input_Voltage As Double = NUD_Minimum_Value.Value
+        Dim Maximum_Input_Voltage As Double = NUD_Maximum_Value.Value
         Dim X_Voltage As Double = NUD_Test_NI_X_volt.Value
         Dim Y_Voltage As Double = NUD_Test_NI_Y_volt.Value
 
@@ -145,7 +145,7 @@ Public Class Frm_NIDAQ_Orange
             ' Create  a new task
             voltageReadTask = New NationalInstruments.DAQmx.Task()
             ' Create a virtual channels
-            voltageReadTask.AIChannels.CreateVoltageChannel(Input_Channel, "ai0Channel", CType(-1, AITerminalConfiguration), Minimum_Voltage, Maximum_Voltage, AIVoltageUnits.Volts)
+            voltageReadTask.AIChannels.CreateVoltageChannel(Input_Channel, "ai0Channel", CType(-1, AITerminalConfiguration), Minimum_Input_Voltage, Maximum_Input_Voltage, AIVoltageUnits.Volts)
             ' The test run overwrites the shared sampleRate and samplesPerChan even if the form is
             ' later cancelled.
             samplesPerChan = NUD_Sample_per_Channel.Value
