@@ -194,24 +194,24 @@ Partial Public Class Grain_Detection
                 For j = 0 To lo_EBSD.NbpixY - 1
 
                     If igrain(i, j) > 0 Then
-                        ' At the map edge an out-of-range index throws, and the catch skips the
-                        ' rest of that pixel's neighbours.
+                        ' At the map edge each neighbour outside the map is skipped on its own, so
+                        ' the remaining neighbours of that pixel are still checked.
                         Try
-                            If igrain(i - 1, j) = 0 Then
+                            If i > 0 AndAlso igrain(i - 1, j) = 0 Then
                                 igrain(i - 1, j) = igrain(i, j)
                                 ' The count must follow every new pixel, because the writer below
                                 ' stops a grain's record once it reaches this count.
                                 NbPixInGrain(igrain(i, j)) += 1
                             End If
-                            If igrain(i + 1, j) = 0 Then
+                            If i < lo_EBSD.NbpixX - 1 AndAlso igrain(i + 1, j) = 0 Then
                                 igrain(i + 1, j) = igrain(i, j)
                                 NbPixInGrain(igrain(i, j)) += 1
                             End If
-                            If igrain(i, j - 1) = 0 Then
+                            If j > 0 AndAlso igrain(i, j - 1) = 0 Then
                                 igrain(i, j - 1) = igrain(i, j)
                                 NbPixInGrain(igrain(i, j)) += 1
                             End If
-                            If igrain(i, j + 1) = 0 Then
+                            If j < lo_EBSD.NbpixY - 1 AndAlso igrain(i, j + 1) = 0 Then
                                 igrain(i, j + 1) = igrain(i, j)
                                 NbPixInGrain(igrain(i, j)) += 1
                             End If
