@@ -72,7 +72,7 @@ Partial Public Class Grain_Detection
             Dim bc0 As Single = 0!
             Dim bs0 As Single = 0!
             Dim mad0 As Single = 10000000.0!
-            For p = 1 To nbpixingr - 1
+            For p = 0 To nbpixingr - 1
 
                 gr1 = Int(ptingr(p) Mod lo_EBSD.NbpixX)
                 gr2 = Int(ptingr(p) / CDbl(lo_EBSD.NbpixX))
@@ -235,7 +235,7 @@ Label0:
                             Next
                         End If
                         ' If nothing qualified, the search repeats with a wider window.
-                        If det = 0 Then
+                        If det = 0 AndAlso cmp0 < Math.Max(lo_EBSD.NbpixX, lo_EBSD.NbpixY) Then
                             GoTo Label0
                         End If
                     Catch ex As Exception
@@ -261,7 +261,7 @@ Label0:
                         Dim bcbs0 As Single = -100000.0!
                         Dim det As Integer = 0
                         Dim cmp0 As Integer = 0
-                        While det = 0
+                        While det = 0 AndAlso cmp0 < Math.Max(lo_EBSD.NbpixX, lo_EBSD.NbpixY)
                             cmp0 += Int(Sqrt(surface(co) / lo_EBSD.stepX / lo_EBSD.stepX)) / 10 + 1
                             Dim minA As Integer = Math.Max(0, Int(XG(co) / lo_EBSD.stepX) - cmp0)
                             Dim maxA As Integer = Math.Min(Int(XG(co) / lo_EBSD.stepX + cmp0), lo_EBSD.NbpixX - 1)
@@ -288,7 +288,7 @@ Label0:
                         Dim bcbs0 As Single = -100000.0!
                         Dim det As Integer = 0
                         Dim cmp0 As Integer = 0
-                        While det = 0
+                        While det = 0 AndAlso cmp0 < Math.Max(lo_EBSD.NbpixX, lo_EBSD.NbpixY)
                             ' The window widens by a fixed 15 pixels per pass.
                             cmp0 += 15
                             For x = Math.Max(0, Int(XG(co) / lo_EBSD.stepX) - cmp0) To Math.Min(Int(XG(co) / lo_EBSD.stepX + cmp0), lo_EBSD.NbpixX - 1)
