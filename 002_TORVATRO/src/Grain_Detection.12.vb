@@ -262,6 +262,7 @@ Partial Public Class Grain_Detection
 
         '!  ARRMAT is the prepared descriptor array used by least.
         least(ARRMAT, 1.0E5, 4, NPOIN, ABC, SDEV, IERR)
+        SIGM = SDEV
 
         If (IERR >= 0) Then
             a = ABC(1)
@@ -512,6 +513,9 @@ Partial Public Class Grain_Detection
                 Next
             Next
         Next
+        If Math.Abs(Array(NORDER, NORDER)) < (0.0000000001) Then
+            GoTo 30101
+        End If
         XX(NORDER) = (Array(NORDER, NORDER + 1)) / (Array(NORDER, NORDER))
         For K = NORDER To 2 Step -1
             ipiv = K - 1
