@@ -185,11 +185,11 @@ Partial Public Class Grain_Detection
                         GX = ix * lo_EBSD.stepX * lo_EBSD.surfpix
                         GY = iy * lo_EBSD.stepY * lo_EBSD.surfpix
 
-                        ' Sentinels outside the map, so the first walked pixel replaces them.
-                        XminGrain(IndexCell) = lo_EBSD.NbpixX * 2
-                        XmaxGrain(IndexCell) = -1
-                        YminGrain(IndexCell) = lo_EBSD.NbpixY * 2
-                        YmaxGrain(IndexCell) = -1
+                        ' Bounds start at the seed, and walked pixels widen them.
+                        XminGrain(IndexCell) = ix
+                        XmaxGrain(IndexCell) = ix
+                        YminGrain(IndexCell) = iy
+                        YmaxGrain(IndexCell) = iy
                         IcellCorner = 1
                         n_point = 0
                         ifirst = 0
@@ -212,7 +212,7 @@ Partial Public Class Grain_Detection
                                         startc = 0
                                     End If
                                 Else
-                                    PtsXY(1) = iy * lo_EBSD.NbpixX + ix
+                                    PtsXY(0) = iy * lo_EBSD.NbpixX + ix
                                 End If
 
                                 lignesoudeLeft = False
@@ -277,10 +277,10 @@ Partial Public Class Grain_Detection
                                     GY = 0
 
 
-                                    pointc = Int(PtsXY(1) Mod lo_EBSD.NbpixX)
-                                    iend = Int(PtsXY(1) / lo_EBSD.NbpixX)
+                                    pointc = Int(PtsXY(0) Mod lo_EBSD.NbpixX)
+                                    iend = Int(PtsXY(0) / lo_EBSD.NbpixX)
 
-                                    ' Parent grain and phase are taken from the pixel in slot 1.
+                                    ' Parent grain and phase are taken from the pixel in slot 0.
                                     cell_in_grain(IndexCell) = igrain(pointc, iend)
                                     If lo_EBSD.Phase(pointc, iend) = 0 Then
                                         ifirst = 0
@@ -303,8 +303,9 @@ Partial Public Class Grain_Detection
                                         NbPixInGrain(IndexCell) = colonne
                                         FilePut(44, IndexCell)
                                         If colonne = lo_EBSD.nbpix - nbpixnonindex - 1 Then
-                                            FilePut(44, NbPixInGrain(IndexCell) + 1)
-                                            For i = 0 To NbPixInGrain(IndexCell)
+                                            NbPixInGrain(IndexCell) = colonne + 1
+                                            FilePut(44, NbPixInGrain(IndexCell))
+                                            For i = 0 To NbPixInGrain(IndexCell) - 1
                                                 FilePut(44, PtsXY(i))
                                             Next
                                         Else
@@ -452,8 +453,10 @@ benjump:
 
         PtsXY = Nothing
 
-        AvEllipticity /= nbpixinc
-        AvEllAngle /= nbpixinc
+        If nbpixinc > 0 Then
+            AvEllipticity /= nbpixinc
+            AvEllAngle /= nbpixinc
+        End If
         FileClose(44)
         ' Trims to IndexCell, so valid cells are 1..IndexCell and index 0 is unused.
         ReDim Preserve surface_cell(IndexCell)
