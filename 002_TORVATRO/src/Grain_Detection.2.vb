@@ -89,12 +89,11 @@ Partial Public Class Grain_Detection
                         XG00 = ix * lo_EBSD.stepX * lo_EBSD.surfpix
                         YG00 = iy * lo_EBSD.stepY * lo_EBSD.surfpix
 
-                        ' Bounds start outside the image (2 * NbpixX and -1), so the first filled
-                        ' pixel sets both.
-                        XminGrain(grainnumber) = lo_EBSD.NbpixX * 2
-                        XmaxGrain(grainnumber) = -1
-                        YminGrain(grainnumber) = lo_EBSD.NbpixY * 2
-                        YmaxGrain(grainnumber) = -1
+                        ' Bounds start at the seed pixel, and each filled pixel widens them.
+                        XminGrain(grainnumber) = ix
+                        XmaxGrain(grainnumber) = ix
+                        YminGrain(grainnumber) = iy
+                        YmaxGrain(grainnumber) = iy
                         qqmoy0 = EulToQuat(lo_EBSD.Phi1(ix, iy), lo_EBSD.Phi0(ix, iy), lo_EBSD.Phi2(ix, iy))
                         ' Quaternion components are summed here and normalised when the grain is
                         ' closed, giving the mean orientation.
@@ -213,10 +212,9 @@ Partial Public Class Grain_Detection
                                     qmoy3 = 0
                                     XG00 = 0
                                     YG00 = 0
-                                    ' The grain phase is read from jj(1), the first pixel queued
-                                    ' after the seed.
-                                    ii = Int(jj(1) Mod lo_EBSD.NbpixX)
-                                    ij = Int(jj(1) / lo_EBSD.NbpixX)
+                                    ' The grain phase is read from the seed pixel.
+                                    ii = ix
+                                    ij = iy
                                     GrPhase(grainnumber) = lo_EBSD.Phase(ii, ij)
                                     ' Queue reads start at jj(1), so slot 0 is free; putting the
                                     ' seed there makes the written list hold every pixel of the
@@ -334,6 +332,7 @@ Partial Public Class Grain_Detection
                                         semia = 0
                                         semib = 0
                                         xce = 0
+                                        ecc = 0
                                         ang = 0
                                         ierr = 120
                                     End If
@@ -518,8 +517,10 @@ Partial Public Class Grain_Detection
         Next iy
         jj = Nothing
         ' The means are taken over accepted fits only, not over all grains.
-        AvEllipticity /= iel
-        AvEllAngle /= iel
+        If iel > 0 Then
+            AvEllipticity /= iel
+            AvEllAngle /= iel
+        End If
         ' NbNbg gets one slot per grain number, 0 to nbgrain.
         ReDim NbNbg(nbgrain)
         FileClose(44)
