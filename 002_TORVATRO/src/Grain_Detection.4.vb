@@ -24,7 +24,7 @@ Partial Public Class Grain_Detection
         nyEBSD1 = lo_EBSD.NbpixY
         npix = lo_EBSD.nbpix
         xstepEBSD1 = lo_EBSD.stepX * lo_EBSD.surfpix
-        ystepEBSD1 = lo_EBSD.stepX * lo_EBSD.surfpix
+        ystepEBSD1 = lo_EBSD.stepY * lo_EBSD.surfpix
 
 
         ' File number 44 is closed first in case it is still open, since FileOpen raises an error
@@ -159,11 +159,11 @@ Partial Public Class Grain_Detection
                     xg1 = ix * xstepEBSD1
                     yg1 = iy * ystepEBSD1
 
-                    ' These start outside the map so the first grown pixel always replaces them.
-                    XminGrain(j) = nxEBSD1 * 2
-                    XmaxGrain(j) = -1
-                    YminGrain(j) = nyEBSD1 * 2
-                    YmaxGrain(j) = -1
+                    ' These start at the seed pixel, and each grown pixel widens them.
+                    XminGrain(j) = ix
+                    XmaxGrain(j) = ix
+                    YminGrain(j) = iy
+                    YmaxGrain(j) = iy
 
                     size1 = 1
 
@@ -195,9 +195,9 @@ Partial Public Class Grain_Detection
 
                                 Else
                                     ' On the first pass i still holds the seed index from the row
-                                    ' scan, and k stays 0. Growth from the seed writes its first
-                                    ' pixel into slot 1, overwriting this entry.
-                                    iiig(1) = iy * nxEBSD1 + ix
+                                    ' scan, and k stays 0. The seed is kept in slot 0, and growth
+                                    ' from it writes its first pixel into slot 1.
+                                    iiig(0) = iy * nxEBSD1 + ix
 
                                 End If
 
@@ -261,8 +261,8 @@ Partial Public Class Grain_Detection
                                     xg1 = 0
                                     yg1 = 0
 
-                                    ix1 = Int(iiig(1) Mod nxEBSD1)
-                                    iy1 = Int(iiig(1) / nxEBSD1)
+                                    ix1 = Int(iiig(0) Mod nxEBSD1)
+                                    iy1 = Int(iiig(0) / nxEBSD1)
 
                                     If lo_EBSD.Phase(ix1, iy1) = 0 Then phasetemp = 0
                                     GrPhase(j) = CInt(lo_EBSD.Phase(ix1, iy1))
@@ -319,7 +319,7 @@ Partial Public Class Grain_Detection
                                         ix1 = Int(vec Mod nxEBSD1)
                                         iy1 = Int(vec / nxEBSD1)
 
-                                        vecp = iig(i)
+                                        vecp = iig(vec)
 
                                         ' A pixel counts as a boundary point when any of its eight
                                         ' neighbours in iig carries a grain number other than
@@ -387,6 +387,7 @@ Partial Public Class Grain_Detection
                                         yEllip = 0
                                         angEllip = 0
                                         AngE = 0
+                                        aa1 = 0
                                         err = 120
                                     End If
 
@@ -564,9 +565,11 @@ label1:
         iiig = Nothing
 
 
-        ' If no fit was counted, this is 0 / 0, which gives NaN.
-        AvEllipticity = AvEllipticity / countEll
-        AvEllAngle = AvEllAngle / countEll
+        ' If no fit was counted, the averages stay 0.
+        If countEll > 0 Then
+            AvEllipticity = AvEllipticity / countEll
+            AvEllAngle = AvEllAngle / countEll
+        End If
 
 
         ReDim NbNbg(0 To nbgrain)
