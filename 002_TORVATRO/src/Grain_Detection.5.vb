@@ -186,12 +186,11 @@ Partial Public Class Grain_Detection
                     Xcentro = ij1 * lo_EBSD.stepX * lo_EBSD.surfpix
                     Ycentro = ij2 * lo_EBSD.stepY * lo_EBSD.surfpix
 
-                    ' The minima start beyond the map and the maxima at -1, so the first pixel
-                    ' added overwrites both.
-                    XminGrain(numGr) = (lo_EBSD.NbpixX * (2))
-                    XmaxGrain(numGr) = (-1)
-                    YminGrain(numGr) = (lo_EBSD.NbpixY * 2)
-                    YmaxGrain(numGr) = (-1)
+                    ' The bounds start at the seed pixel, and each pixel added widens them.
+                    XminGrain(numGr) = ij1
+                    XmaxGrain(numGr) = ij1
+                    YminGrain(numGr) = ij2
+                    YmaxGrain(numGr) = ij2
 
                     lis = 1
                     nbquat = 0
@@ -210,6 +209,8 @@ Partial Public Class Grain_Detection
 
                                 If grainlistj Is Nothing Then
                                     ReDim grainlistj(lo_EBSD.nbpix - 1)
+                                    ij = 0
+                                ElseIf lil > nbquat Then
                                     ij = 0
                                 Else
                                     ij = grainlistj(lil)
@@ -502,8 +503,10 @@ laend:
             Next
         Next
         Erase grainlistj
-        AvEllipticity = AvEllipticity / ikla
-        AvEllAngle = AvEllAngle / ikla
+        If ikla > 0 Then
+            AvEllipticity = AvEllipticity / ikla
+            AvEllAngle = AvEllAngle / ikla
+        End If
         ReDim NbNbg(nbgrain)
 
 
