@@ -253,12 +253,11 @@ Partial Public Class Grain_Detection
                     ' rest.
                     XGsum = i * lo_EBSD.stepX * lo_EBSD.surfpix
                     YGsum = j * lo_EBSD.stepY * lo_EBSD.surfpix
-                    ' The start values lie outside any pixel index, so the first recorded pixel
-                    ' replaces them.
-                    XminGrain(NumEll) = lo_EBSD.NbpixX * 2
-                    XmaxGrain(NumEll) = -1
-                    YminGrain(NumEll) = lo_EBSD.NbpixY * 2
-                    YmaxGrain(NumEll) = -1
+                    ' The box starts at the seed pixel, and each recorded pixel widens it.
+                    XminGrain(NumEll) = i
+                    XmaxGrain(NumEll) = i
+                    YminGrain(NumEll) = j
+                    YmaxGrain(NumEll) = j
                     firstpix = 1
                     pos = 0
                     type1 = 0
@@ -279,10 +278,9 @@ Partial Public Class Grain_Detection
                                     ic = 0
                                 End If
                             Else
-                                ' On this first pass the seed is read through ic. Slot 1 is
-                                ' overwritten once a pixel is added, and the seed is put in slot 0
-                                ' when the grain closes.
-                                PixList(1) = j * lo_EBSD.NbpixX + i
+                                ' On this first pass the seed is read through ic and kept in
+                                ' slot 0; slot 1 stays empty until a pixel is added.
+                                PixList(0) = j * lo_EBSD.NbpixX + i
                             End If
                             gauche = False
                             droite = False
@@ -324,8 +322,8 @@ Partial Public Class Grain_Detection
                                 GrEul(NumEll) = MatToEul(MatGG)
                                 XGsum = 0
                                 YGsum = 0
-                                jx = Int(PixList(1) Mod lo_EBSD.NbpixX)
-                                jy = Int(PixList(1) / lo_EBSD.NbpixX)
+                                jx = Int(PixList(0) Mod lo_EBSD.NbpixX)
+                                jy = Int(PixList(0) / lo_EBSD.NbpixX)
                                 If lo_EBSD.Phase(jx, jy) = 0 Then
                                     type1 = 0
                                 End If
@@ -523,8 +521,9 @@ Partial Public Class Grain_Detection
                                     If igrain(jx2, jy) <> 0 Then Exit For
                                     jpix = jy * lo_EBSD.NbpixX + jx2
                                     ' The link to the pixel on the left is stored in that pixel's
-                                    ' slot, hence jpix - 1.
-                                    If Not (lo_EBSD.ttheta(jpix - 1, 0) <= GrTolAng) Then Exit For
+                                    ' slot, hence jpix - 1; for column 0 it is the last column of
+                                    ' the same row.
+                                    If Not (lo_EBSD.ttheta(If(jx2 = 0, jpix + lo_EBSD.NbpixX, jpix) - 1, 0) <= GrTolAng) Then Exit For
                                     igrain(jx2, jy) = igrain(jx, jy)
                                     pos = pos + 1
                                     surface(NumEll) = surface(NumEll) + lo_EBSD.surfpix
@@ -608,8 +607,10 @@ loop1:
 
         PixList = Nothing
         ' NumEllf counts only the grains whose fit was added to the sums.
-        AvEllipticity = AvEllipticity / NumEllf
-        AvEllAngle = AvEllAngle / NumEllf
+        If NumEllf > 0 Then
+            AvEllipticity = AvEllipticity / NumEllf
+            AvEllAngle = AvEllAngle / NumEllf
+        End If
 
         ReDim NbNbg(nbgrain)
         FileClose(44)
