@@ -135,10 +135,10 @@ Partial Public Class Grain_Detection
                         YMoy = brondy * lo_EBSD.stepY * lo_EBSD.surfpix
 
 
-                        ' The sentinels lie outside the map, so the first added pixel replaces
-                        ' both bounds. Bounds are in pixel indices, not map units.
-                        XminGrain(nbgr) = lo_EBSD.NbpixX * 2 : XmaxGrain(nbgr) = -1
-                        YminGrain(nbgr) = lo_EBSD.NbpixY * 2 : YmaxGrain(nbgr) = -1
+                        ' The bounds start at the seed pixel and each added pixel widens
+                        ' them. Bounds are in pixel indices, not map units.
+                        XminGrain(nbgr) = brondx : XmaxGrain(nbgr) = brondx
+                        YminGrain(nbgr) = brondy : YmaxGrain(nbgr) = brondy
 
                         ' Mean orientation is the sum of every pixel's quaternion, normalised once
                         ' the grain is complete.
@@ -228,8 +228,8 @@ Partial Public Class Grain_Detection
 
                                     XMoy = 0.0
                                     YMoy = 0.0
-                                    XX = Int(pixingr(1) Mod lo_EBSD.NbpixX)
-                                    YY = Int(pixingr(1) / lo_EBSD.NbpixX)
+                                    XX = brondx
+                                    YY = brondy
                                     GrPhase(nbgr) = CInt(lo_EBSD.Phase(XX, YY))
                                     ' Slot 0 was never filled during the walk, because q is raised
                                     ' before every store. Putting the seed there makes it lead the
@@ -346,7 +346,7 @@ Partial Public Class Grain_Detection
                                     If nbptempo > 4 Then
                                         fitell(XcoordTempo, YcoordTempo, XG(nbgr), YG(nbgr), nbptempo, 1, 0, 0, GrandAxe, plusPetitAxe, AxeRatio, Elliptic, EllAngle, FitRes, errel, nbgr)
                                     Else
-                                        GrandAxe = 0.0 : plusPetitAxe = 0.0 : AxeRatio = 0.0 : EllAngle = 0.0 : errel = 120
+                                        GrandAxe = 0.0 : plusPetitAxe = 0.0 : AxeRatio = 0.0 : EllAngle = 0.0 : Elliptic = 0.0 : errel = 120
                                     End If
                                     ' The stored angle is turned by 90 degrees: 30 becomes 120 and
                                     ' 150 becomes 60. A NaN angle passes neither test and leaves
