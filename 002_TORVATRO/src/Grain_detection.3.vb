@@ -142,8 +142,10 @@ Partial Public Class Grain_Detection
             For p = 1 To lo_EBSD.Nbphase
                 ' Diameter of the mean grain area, not the mean of the diameters. For example, 600
                 ' area units over 6 grains gives 2 * Sqrt(100 / π) ≈ 11.28.
-                AverageGrainSizeSurf_phase(p) = 2 * Math.Sqrt(sndAvgrainsizePhase(p) / nbgrainhase(p) / Math.PI)
-                AverageGrainSize_phase(p) = AvgrainsizePhase(p) / nbgrainhase(p)
+                If nbgrainhase(p) > 0 Then
+                    AverageGrainSizeSurf_phase(p) = 2 * Math.Sqrt(sndAvgrainsizePhase(p) / nbgrainhase(p) / Math.PI)
+                    AverageGrainSize_phase(p) = AvgrainsizePhase(p) / nbgrainhase(p)
+                End If
             Next
             ' Only the indexed fraction of the map is shared among grains. For example, 10000
             ' pixels at indexrate 80 leave 8000 pixels.
@@ -281,8 +283,10 @@ Partial Public Class Grain_Detection
 
             Dim p As Integer
             For p = 1 To lo_EBSD.Nbphase
-                AverageGrainSizeSurf_phase(p) = 2 * Math.Sqrt(sndAvgrainsizePhase(p) / nbgrainhase(p) / Math.PI)
-                AverageGrainSize_phase(p) = AvgrainsizePhase(p) / nbgrainhase(p)
+                If nbgrainhase(p) > 0 Then
+                    AverageGrainSizeSurf_phase(p) = 2 * Math.Sqrt(sndAvgrainsizePhase(p) / nbgrainhase(p) / Math.PI)
+                    AverageGrainSize_phase(p) = AvgrainsizePhase(p) / nbgrainhase(p)
+                End If
             Next
             AverageGrainSizeSurf = 2 * Math.Sqrt(lo_EBSD.nbpix * indexrate / 100 * lo_EBSD.surfpix / nbgrain / Math.PI)
             AverageGrainSize = MoySizeS / nbgrain
