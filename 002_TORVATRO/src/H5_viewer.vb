@@ -40,7 +40,7 @@ Public Class H5_viewer
         ' nodes set in the designer.
         treeView.Nodes.Clear()
         Dim fileId As Long
-        fileId = HDF5Compat.H5FOpenUTF8(filePath, 1UL, 0L)
+        fileId = HDF5Compat.H5FOpenUTF8(filePath, H5F.ACC_RDONLY, 0L)
         If fileId >= 0 Then
             ' The root node is labelled with the file name, not the HDF5 root, but traversal
             ' starts from the file id. The click handler strips this label back out of the node
@@ -91,10 +91,10 @@ Public Class H5_viewer
         If selectedNode.ForeColor = Color.GreenYellow Then
             Dim fullPath As String = GetFullPathFromNode(selectedNode)
             ' Example: node path "/run1\grp\ds" becomes "run1\grp\ds", then "\grp\ds", then
-            ' "/grp/ds". Replace removes every occurrence of the file name, not only the leading
-            ' one.
+            ' "/grp/ds". Only the leading file name is removed; later occurrences in group or
+            ' dataset names are kept.
             fullPath = fullPath.Substring(1, fullPath.Length - 1)
-            fullPath = fullPath.Replace(H5TORVATRO_File_Info.filename_sans_ext, "")
+            fullPath = fullPath.Substring(H5TORVATRO_File_Info.filename_sans_ext.Length)
             fullPath = fullPath.Replace("\", "/")
             ReadDatasetAndDisplay(fullPath, filePath, DataGridView1)
         End If
@@ -108,7 +108,7 @@ Public Class H5_viewer
 
     Private Sub ReadDatasetAndDisplay(datasetPath As String, filePath As String, dataGridView As DataGridView)
         Dim fileId As Long
-        fileId = HDF5Compat.H5FOpenUTF8(filePath, 1UL, 0L)
+        fileId = HDF5Compat.H5FOpenUTF8(filePath, H5F.ACC_RDONLY, 0L)
         If fileId >= 0 Then
             ' Open dataset
             Dim datasetId As Long = H5D.open(fileId, datasetPath, H5P.DEFAULT)
@@ -127,6 +127,10 @@ Public Class H5_viewer
                     DataGridView1(0, 0).Value = hdf5_read_string_H5T_STRING(fileId, datasetPath)
                     ' Resize columns
                     DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
+                    H5T.close(datatypeId)
+                    H5D.close(datasetId)
+                    H5S.close(dataspaceId)
+                    H5_CloseAllObjects(fileId)
                     Exit Sub
                 End If
                 ' A 1-D dataset shows a single value in one cell. Type classes other than INTEGER
@@ -165,8 +169,12 @@ Public Class H5_viewer
                 End If
                 ' Resize columns
                 DataGridView1.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
+                H5T.close(datatypeId)
+                H5D.close(datasetId)
+                H5S.close(dataspaceId)
 
             End If
+            H5_CloseAllObjects(fileId)
 
         End If
     End Sub
@@ -176,7 +184,7 @@ Public Class H5_viewer
     ''' </summary>
     Public Sub ReadDatasetAndDisplay_main(datasetPath As String, filePath As String, lelabel As Label)
         Dim fileId As Long
-        fileId = HDF5Compat.H5FOpenUTF8(filePath, 1UL, 0L)
+        fileId = HDF5Compat.H5FOpenUTF8(filePath, H5F.ACC_RDONLY, 0L)
         If fileId >= 0 Then
             ' Open dataset
             Dim datasetId As Long = H5D.open(fileId, datasetPath, H5P.DEFAULT)
@@ -191,8 +199,6 @@ Public Class H5_viewer
                     lelabel.Text = hdf5_read_string_H5T_STRING(fileId, datasetPath)
                 End If
                 If dims.Length = 1 Then
-                    DataGridView1.RowCount = 1
-                    DataGridView1.ColumnCount = 1
                     Select Case typeClass
                         Case H5T.class_t.INTEGER
                             lelabel.Text = hdf5_read_integer_H5T_NATIVE_INT(fileId, datasetPath).ToString()
