@@ -53,7 +53,7 @@ Partial Public Class HR_EBSD
         TAB_Config_Euler_Acq.unit = "deg"
         TAB_Config_Euler_Acq.phi1 = lo_EBSD.DataRotation_EUL1
         TAB_Config_Euler_Acq.phi = lo_EBSD.DataRotation_EUL2
-        TAB_Config_Euler_Acq.phi2 = lo_EBSD.DataRotation_EUL2
+        TAB_Config_Euler_Acq.phi2 = lo_EBSD.DataRotation_EUL3
         TAB_Config_Euler_Det.unit = "deg"
         TAB_Config_Euler_Det.phi1 = lo_EBSD.DetectorOrientationE1
         TAB_Config_Euler_Det.phi = lo_EBSD.DetectorOrientationE2
@@ -342,7 +342,7 @@ Partial Public Class HR_EBSD
 
         Else
             Btn_TAB_Config_LoadCali.BackColor = Color_ATEXblue
-            Btn_TAB_Sol_LoadCali.ForeColor = Color_ATEXwhite
+            Btn_TAB_Config_LoadCali.ForeColor = Color_ATEXwhite
             Btn_TAB_Config_LoadCali.Text = "Load Calibration File" & vbCrLf &
                                                "*.cali.torvatro"
 
