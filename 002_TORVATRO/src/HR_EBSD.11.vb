@@ -133,10 +133,10 @@ Partial Public Class HR_EBSD
     Private Sub TAB_Config___Estimate_ProjGeom_Variations(avrg_projgeom() As Single, map_nx As Integer, map_ny As Integer, matpass_CSd_to_CSm As Single(,), ByRef pc_x() As Single, ByRef pc_y() As Single, ByRef pc_z() As Single, stepX As Single, stepY As Single, pixel_size As Single)
 
         Dim counter As Integer = 0
-        ' Integer division by 2 goes through Single, so an odd width gives a half-pixel centre.
-        ' For example, map_nx 5 gives 2.5.
-        Dim cenx As Single = map_nx / 2
-        Dim ceny As Single = map_ny / 2
+        ' Division by 2 goes through Single, so an even width gives a half-pixel centre.
+        ' For example, map_nx 4 gives 2.5 with pixels numbered from 1.
+        Dim cenx As Single = (map_nx + 1) / 2
+        Dim ceny As Single = (map_ny + 1) / 2
 
         Dim point_center() As Single = {0, 0, 0}
         Dim point_stage As Single() = New Single(2) {}
@@ -148,8 +148,8 @@ Partial Public Class HR_EBSD
         ReDim pc_z(map_nx * map_ny - 1)
 
         For j As Integer = 0 To map_ny - 1
-            ' Pixels are numbered from 1 here. With map_ny 4 the offsets are -1, 0, 1 and 2 steps,
-            ' not symmetric about zero.
+            ' Pixels are numbered from 1 here. With map_ny 4 the offsets are -1.5, -0.5, 0.5 and
+            ' 1.5 steps, symmetric about zero.
             Dim yy As Single = j + 1
             point_center(1) = (yy - ceny) * stepY
             For i As Integer = 0 To map_nx - 1
