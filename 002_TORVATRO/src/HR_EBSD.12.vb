@@ -7,6 +7,8 @@ Partial Public Class HR_EBSD
 
 #Region "Fields and interfaces"
 
+    Private Viewport_Config_AmbiantLight As AmbientLight
+
 #End Region
 
 
@@ -466,7 +468,13 @@ Partial Public Class HR_EBSD
         Model3DGroup_Screen_Ensemble.Transform = TfrmGrp_Detector
 
         ' A single light instance is shared by all four groups.
+        If Viewport_Config_AmbiantLight IsNot Nothing Then
+            Model3DGroup_CSm.Children.Remove(Viewport_Config_AmbiantLight)
+            Model3DGroup_Beam.Children.Remove(Viewport_Config_AmbiantLight)
+        End If
+
         Dim AmbiantLight1 As New AmbientLight(System.Windows.Media.Brushes.GhostWhite.Color)
+        Viewport_Config_AmbiantLight = AmbiantLight1
 
         Model3DGroup_CSm.Children.Add(AmbiantLight1)
         Model3DGroup_Sample_Ensemble.Children.Add(AmbiantLight1)
