@@ -10,9 +10,10 @@ Partial Public Class HR_EBSD
     ''' shown per block.
     ''' </summary>
     Private Sub TAB_Config___SEMconfig_File___RefreshList(ByRef err As Boolean, Optional show_msg As Boolean = True)
+        Dim config_file As StreamReader = Nothing
         Try
             ' read the config file
-            Dim config_file As New StreamReader(Path_Folder_ATEXexe & Fich_INIconfig)
+            config_file = New StreamReader(Path_Folder_ATEXexe & Fich_INIconfig)
             ' err only becomes False when "endoffile" is reached with every block before it valid.
             err = True
             Dim ligne As String = ""
@@ -297,6 +298,7 @@ Partial Public Class HR_EBSD
             End If
 
         Catch ex As Exception
+            If config_file IsNot Nothing Then config_file.Close()
             If show_msg = True Then
                 MsgBox___Fail_OK("An Error occured While importing your SEM configurations. Please check your """ & Fich_INIconfig & """ in the directory where TORVATRO Is installed.")
             End If
@@ -423,10 +425,11 @@ Partial Public Class HR_EBSD
     ''' </summary>
     Private Sub TAB_Config___SEMconfig_File___ReadConfig(ByRef err As Boolean, ByVal selected_config As String, Optional show_msg As Boolean = True)
         err = True
+        Dim config_file As StreamReader = Nothing
 
         Try
             ' read the config file and get the parameters of the selected config
-            Dim config_file As New StreamReader(Path_Folder_ATEXexe & Fich_INIconfig)
+            config_file = New StreamReader(Path_Folder_ATEXexe & Fich_INIconfig)
             Dim line_param As String
             'read header
             config_file.ReadLine()
@@ -506,12 +509,13 @@ Partial Public Class HR_EBSD
                     TAB_Config_CS3_Euler.phi = args(15)
                     TAB_Config_CS3_Euler.phi2 = args(16)
 
+                    err = False
                     stop_read = True
                 End If
             End While
             config_file.Close()
-            err = False
         Catch ex As Exception
+            If config_file IsNot Nothing Then config_file.Close()
             If show_msg = True Then
                 MsgBox___Fail_OK("An error occured while reading your SEM configurations. Please check your """ & Fich_INIconfig & """ in the directory where TORVATRO Is installed.")
             End If
