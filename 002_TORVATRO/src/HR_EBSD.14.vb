@@ -46,7 +46,9 @@ Partial Public Class HR_EBSD
                 PB_TAB_Pattern_Map.Refresh()
                 ' Adding 0.5 puts the cross in the centre of the map pixel instead of on its
                 ' corner.
-                Call Graphics___draw_Cross(PB_TAB_Pattern_Map.CreateGraphics, PB_TAB_Pattern_Map_Ratio, TAB_Pattern_Display_PixX + 0.5, TAB_Pattern_Display_PixY + 0.5, PB_TAB_Pattern_Map_Cross)
+                Using map_graphics As Graphics = PB_TAB_Pattern_Map.CreateGraphics
+                    Call Graphics___draw_Cross(map_graphics, PB_TAB_Pattern_Map_Ratio, TAB_Pattern_Display_PixX + 0.5, TAB_Pattern_Display_PixY + 0.5, PB_TAB_Pattern_Map_Cross)
+                End Using
             Case "pc_and_mask"
 
                 If TAB_Pattern_Draw_Mask_All Then
@@ -261,9 +263,11 @@ Partial Public Class HR_EBSD
         If EventsOn Then
             Dim My_OpenFileDialog_Info = Directory___OpenFileDialog(OpenFileDialog_HR_EBSD, KIKU_File_Info.folder, "Select a background image", Nothing, BkgdImg_Allowed_Extensions)
             If My_OpenFileDialog_Info.fullpath IsNot Nothing Then
+                Dim prev_ImgBkgd_Sng1D = TAB_Pattern_ImgBkgd_Sng1D
                 If My_OpenFileDialog_Info.extension_avec_pt <> Ext_BKGD Then
                     Call Img___Read_File_to_Sng1D(My_OpenFileDialog_Info, TAB_Pattern_ImgBkgd_Sng1D, img_W, img_H, img_PixOct)
                     If Not img_W = Kiku_W Or Not img_H = Kiku_H Or Not img_PixOct = Kiku_PixOct Then
+                        TAB_Pattern_ImgBkgd_Sng1D = prev_ImgBkgd_Sng1D
                         Call MsgBox___Fail_OK("The loaded image has not the same size or bit-depth than the patterns.")
                         Exit Sub
                     End If
@@ -271,6 +275,7 @@ Partial Public Class HR_EBSD
                     TAB_Pattern_ImgBkgd_Sng1D = BKGD___Read_and_Return_Sng1D(My_OpenFileDialog_Info.fullpath, 0, 0)
                     ' Nothing means the BKGD read failed.
                     If TAB_Pattern_ImgBkgd_Sng1D Is Nothing Then
+                        TAB_Pattern_ImgBkgd_Sng1D = prev_ImgBkgd_Sng1D
                         Exit Sub
                     End If
                 End If
