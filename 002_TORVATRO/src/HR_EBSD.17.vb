@@ -183,7 +183,7 @@ Partial Public Class HR_EBSD
                             yd = Polygon(i).Y
                             Ri_2 = (CSng(Math.Sqrt((xd - Xi_X) ^ 2 + (yd - Xi_Y) ^ 2))) ^ 2
                             Ri_4 = (Ri_2) ^ 2
-                            Ri_6 = (Ri_4) ^ 2
+                            Ri_6 = Ri_4 * Ri_2
                             ' Brown-Conrady model applied in pattern pixels around the distortion
                             ' centre Xi. The radial term scales the offset from Xi, the tangential
                             ' terms use P1 and P2, and P3 scales the tangential part by (1 + P3 *
@@ -208,31 +208,42 @@ Partial Public Class HR_EBSD
                                     Polygon_(i).X = CInt(Polygon(i).X)
                                     Polygon_(i).Y = CInt(Polygon(i).Y)
                                 Next i
-                                G.DrawLines(New Pen(TAB_DIC_PlotSR_Color, Width), Polygon_)
+                                Using SR_Pen As New Pen(TAB_DIC_PlotSR_Color, Width)
+                                    G.DrawLines(SR_Pen, Polygon_)
+                                End Using
                                 For i = 0 To NbPts
                                     Polygon_(i).X = CInt(Polygon(i + NbPts + 1).X)
                                     Polygon_(i).Y = CInt(Polygon(i + NbPts + 1).Y)
                                 Next i
-                                G.DrawLines(New Pen(TAB_DIC_PlotSR_Color, Width), Polygon_)
+                                Using SR_Pen As New Pen(TAB_DIC_PlotSR_Color, Width)
+                                    G.DrawLines(SR_Pen, Polygon_)
+                                End Using
                                 If (TAB_DIC_PlotSR_Fill) Then
                                     Dim T_Color As Color = Color.FromArgb(32, TAB_DIC_PlotSR_Color.R, TAB_DIC_PlotSR_Color.G, TAB_DIC_PlotSR_Color.B)
                                     ' The whole 722-point array is filled. With the default
                                     ' alternate fill mode the inner ring cancels the outer one,
                                     ' which leaves the hole empty. Alpha 32 of 255 keeps the
                                     ' pattern visible under the fill.
-                                    G.FillPolygon(New SolidBrush(T_Color), Polygon)
+                                    Using SR_Brush As New SolidBrush(T_Color)
+                                        G.FillPolygon(SR_Brush, Polygon)
+                                    End Using
                                 End If
                             Case Else
-                                G.DrawPolygon(New Pen(TAB_DIC_PlotSR_Color, Width), Polygon)
+                                Using SR_Pen As New Pen(TAB_DIC_PlotSR_Color, Width)
+                                    G.DrawPolygon(SR_Pen, Polygon)
+                                End Using
                                 If (TAB_DIC_PlotSR_Fill) Then
                                     Dim T_Color As Color = Color.FromArgb(32, TAB_DIC_PlotSR_Color.R, TAB_DIC_PlotSR_Color.G, TAB_DIC_PlotSR_Color.B)
-                                    G.FillPolygon(New SolidBrush(T_Color), Polygon)
+                                    Using SR_Brush As New SolidBrush(T_Color)
+                                        G.FillPolygon(SR_Brush, Polygon)
+                                    End Using
                                 End If
                         End Select
                 End Select
             End If
         End If
 
+        G.Dispose()
     End Sub
 
 
