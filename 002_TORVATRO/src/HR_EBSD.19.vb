@@ -25,6 +25,8 @@ Partial Public Class HR_EBSD
         Dim direct_start_search As Integer
         Dim i_search_suivant As Integer
         Dim grainTerminee As Boolean
+        Dim direct_first_step As Integer
+        Dim nb_directions_tested As Integer
 
         ' Total used for the progress fraction, so the bar reaches pc_tmp2 of pc_tmp2 after the
         ' last grain.
@@ -72,6 +74,12 @@ Partial Public Class HR_EBSD
 
 sortir_recherche_initial_point:
 
+            ' No pixel carries this grain id: an empty outline keeps the list in id order.
+            If is_in_grain = False Then
+                grain_polygon_list.Add(New Point() {})
+                Continue For
+            End If
+
             ' Boucle principale pour suivre le pourtour du grain
             ReDim Preserve grain_polygon(pix_count + 2)
             ' With pix_count at -1, the ReDim just above makes slots 0 and 1, which are filled by
@@ -99,15 +107,17 @@ sortir_recherche_initial_point:
             direct_prec_pourtours = -1
             is_in_grain = False
             ' Each pass finds the next border pixel from the current one (i_suivant, j_suivant).
-            ' The loop ends only once a step lands back on the start pixel.
+            ' The loop ends once the trace would leave the start pixel again by its first step, or
+            ' when the start pixel has no neighbour in the grain.
             Do While grainTerminee = False
                 'According to the direction to go next
                 i_search_suivant = direct_start_search
+                nb_directions_tested = 0
                 ' Directions are tested in increasing order from direct_start_search, wrapping 7
                 ' to 0. The codes are: 0 left (-1, 0), 1 left-down (-1, -1), 2 down (0, -1), 3
                 ' down-right (+1, -1), 4 right (+1, 0), 5 right-up (+1, +1), 6 up (0, +1), 7
-                ' up-left (-1, +1). The loop exits only when a neighbour with this grain id is
-                ' found.
+                ' up-left (-1, +1). The loop exits when a neighbour with this grain id is found,
+                ' or once all 8 neighbours have been tried.
                 Do While is_in_grain = False '8 directions
 
                     ' Each case checks the map bounds as soon as a coordinate is computed and
@@ -166,6 +176,21 @@ sortir_recherche_initial_point:
 ' the next direction is tried.
 sequence_to_start_to_search_next_edge:
 
+                    nb_directions_tested = nb_directions_tested + 1
+                    If nb_directions_tested = 8 Then
+                        ' The start pixel is alone: its outline is closed by its bottom-right and
+                        ' top-right corners.
+                        ReDim Preserve grain_polygon(pix_count + 2)
+                        pix_count = pix_count + 1
+                        grain_polygon(pix_count).X = i_initialpoint + 1
+                        grain_polygon(pix_count).Y = j_initialpoint
+                        pix_count = pix_count + 1
+                        grain_polygon(pix_count).X = i_initialpoint + 1
+                        grain_polygon(pix_count).Y = j_initialpoint + 1
+                        grainTerminee = True
+                        Exit Do
+                    End If
+
                     i_search_suivant = i_search_suivant + 1
                     ' Wraps 7 back to 0, so all 8 neighbours can be tried from any start
                     ' direction.
@@ -174,11 +199,15 @@ sequence_to_start_to_search_next_edge:
                 Loop
 
                 'close the loop around
-                If i_currentpoint = i_initialpoint And j_currentpoint = j_initialpoint Then
-                    ' Only the flag is set here. The corner selection below still runs for this
-                    ' closing step, so the corners leading back to the start pixel are appended
-                    ' before the loop ends.
+                If direct_prec_pourtours = -1 Then
+                    ' Remember the first step out of the start pixel.
+                    direct_first_step = i_search_suivant
+                ElseIf i_suivant = i_initialpoint And j_suivant = j_initialpoint And i_search_suivant = direct_first_step Then
+                    ' The trace would leave the start pixel again by its first step. The corners
+                    ' leading back to the start pixel were appended on the step before, so this
+                    ' step appends none.
                     grainTerminee = True
+                    Exit Do
                 End If
 
                 ' Determiner la direction des segments de pourtours (arrondir pour avoir des angles francs) 0 à 7 : Corresponding to the number of the side where was the intersection
@@ -883,7 +912,7 @@ sequence_to_start_to_search_next_edge:
                 End Select
 
             Loop
-            ' Added only after the trace has returned to the start pixel. The array's length is
+            ' Added only after the trace has ended. The array's length is
             ' pix_count + 1.
             grain_polygon_list.Add(grain_polygon)
         Next grain_id
