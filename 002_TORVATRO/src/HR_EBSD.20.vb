@@ -21,6 +21,11 @@ Partial Public Class HR_EBSD
 
             ' Fonts are indexed 1..Map_NbGrain and are only created here, so later calls without
             ' initialization reuse them.
+            If TAB_Map_PlotRef_Text_Font IsNot Nothing Then
+                For Each oldFont As Font In TAB_Map_PlotRef_Text_Font
+                    If oldFont IsNot Nothing Then oldFont.Dispose()
+                Next
+            End If
             ReDim TAB_Map_PlotRef_Text_Font(Map_NbGrain)
             Dim CrossSize(Map_NbGrain), FontSize As Single
             ' Grains of uniform size, or a single grain, share one font size of 9*max/avg, clamped
@@ -82,6 +87,7 @@ Partial Public Class HR_EBSD
                 TAB_Map_PlotRef_Custom_Color(i) = TAB_Map_PlotRef_Default_Color(i)
             End If
         Next
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -193,7 +199,7 @@ Partial Public Class HR_EBSD
             Case "BLC"
                 vpx1 = Math.Max(0, Int(X - sz.Width - decX))
                 vpy2 = Math.Min(Int(Y + sz.Height + decY), Map_NbpixY - 1)
-                moyNb = Math.Max(1, (X - vpx1 + 1) * (vpy2 - Y + 1))
+                moyNb = Math.Max(1, (Math.Min(vpx1 + tw, Map_NbpixX - 1) - vpx1 + 1) * (th + 1))
                 For i = Math.Max(vpx1, 0) To Math.Min(vpx1 + tw, Map_NbpixX - 1)
                     For j = vpy2 - th To vpy2
                         couleur2 = CurrentMap.lescouleurdelamap(i, j)
@@ -203,7 +209,7 @@ Partial Public Class HR_EBSD
             Case "BRC"
                 vpx2 = Math.Min(Int(X + sz.Width + decX), Map_NbpixX - 1)
                 vpy2 = Math.Min(Int(Y + sz.Height + decY), Map_NbpixY - 1)
-                moyNb = Math.Max(1, (vpx2 - X + 1) * (vpy2 - Y + 1))
+                moyNb = Math.Max(1, (tw + 1) * (th + 1))
                 For i = vpx2 - tw To vpx2
                     For j = vpy2 - th To vpy2
                         couleur2 = CurrentMap.lescouleurdelamap(i, j)
