@@ -34,6 +34,7 @@ Partial Public Class HR_EBSD
 
         ' Reference markers are skipped while a grain-list or free-shape selection is in progress.
         If Not (TAB_Map_Area_GrainList_SelectionEnCours Or TAB_Map_Area_FreeShape_SelectionEnCours) Then Call TAB_Map___PlotRefs___CUST_or_UNIQ()
+        G.Dispose()
 
     End Sub
     Private Sub TAB_Map___Update_GUI___ListView()
