@@ -65,7 +65,7 @@ Partial Public Class HR_EBSD
         Dim previous As Integer
         If EventsOn = False Then Exit Sub
         previous = TAB_Map_Refs_Uniq_X
-        If Kiku_ID(TAB_Map_Refs_Uniq_Y * Map_NbpixX + TAB_Map_Refs_Uniq_X) = 0 Then
+        If Kiku_ID(TAB_Map_Refs_Uniq_Y * Map_NbpixX + CInt(NUD_TAB_Map_Refs_Uniq_X.Value)) = 0 Then
             Call MsgBox___OK("Impossible to set this reference. There is no pattern at this location.")
 
             ' Events are switched off so that putting the old value back does not run this handler
@@ -85,7 +85,7 @@ Partial Public Class HR_EBSD
         Dim previous As Integer
         If EventsOn = False Then Exit Sub
         previous = TAB_Map_Refs_Uniq_Y
-        If Kiku_ID(TAB_Map_Refs_Uniq_Y * Map_NbpixX + TAB_Map_Refs_Uniq_X) = 0 Then
+        If Kiku_ID(CInt(NUD_TAB_Map_Refs_Uniq_Y.Value) * Map_NbpixX + TAB_Map_Refs_Uniq_X) = 0 Then
             Call MsgBox___OK("Impossible to set this reference. There is no pattern at this location.")
 
             ' Events are switched off so that putting the old value back does not run this handler
@@ -213,17 +213,14 @@ Partial Public Class HR_EBSD
             Case "ALL"
                 ''Check enough space on hard disk before exporting (including potential raw image)
                 Dim tablo As System.IO.DriveInfo() = System.IO.DriveInfo.GetDrives()
-                ' The first three characters give the drive root, such as "C:\", which is the form
-                ' DriveInfo.ToString returns. If no drive matches, ldx stays 0.
-                Dim folder As String = save_folder.Substring(0, 3)
-
-                Dim ldx As Integer
+                ' The drive is the one with the longest root that starts the save folder, such as
+                ' "C:\" or a mount point. A folder on no listed drive (a share without a drive
+                ' letter) is not checked.
+                Dim ldx As Integer = -1
                 For i As Integer = 0 To tablo.Length - 1
-                    If folder = tablo(i).ToString Then ldx = i
+                    If save_folder.StartsWith(tablo(i).Name, StringComparison.OrdinalIgnoreCase) AndAlso (ldx < 0 OrElse tablo(i).Name.Length > tablo(ldx).Name.Length) Then ldx = i
                 Next
-                ' The index found in DriveInfo.GetDrives is reused on
-                ' My.Computer.FileSystem.Drives, so both must list the drives in the same order.
-                Dim FAS As String = My.Computer.FileSystem.Drives(ldx).AvailableFreeSpace.ToString
+                Dim FAS As Double = If(ldx < 0, Double.MaxValue, tablo(ldx).AvailableFreeSpace)
                 ' The highest pattern ID is taken as the pattern count, as it is for the progress
                 ' total in Save_All. Each pattern needs W*H*bytes-per-pixel bytes plus 7, with 5%
                 ' margin: 1000 patterns of 480x480 at 2 bytes need 1000*(7+460800)*1.05, about 484
@@ -299,12 +296,12 @@ Partial Public Class HR_EBSD
                     cy = TAB_Map_Refs_Uniq_Y
                     exp_patt_name = "Unique_Ref"
                 Case "AUTO"
-                    cx = Grain_Ref_Custom(gid).X
-                    cy = Grain_Ref_Custom(gid).Y
-                    exp_patt_name = "Grain" & gid.ToString
-                Case "CUST"
                     cx = Grain_Ref_Default(gid).X
                     cy = Grain_Ref_Default(gid).Y
+                    exp_patt_name = "Grain" & gid.ToString
+                Case "CUST"
+                    cx = Grain_Ref_Custom(gid).X
+                    cy = Grain_Ref_Custom(gid).Y
                     exp_patt_name = "Grain" & gid.ToString
             End Select
             ' Row-major index into the pattern offsets and per-pixel geometry arrays.
