@@ -254,6 +254,9 @@ Partial Public Class HR_EBSD
 
         imagelist.ImageSize = New Size(thumbX, thumbY)
 
+        ' The ListView items and thumbnails below are built in the order after this sort.
+        listmap = listmap.OrderBy(Function(x) x.nommap).ToList()        '' On trie ListMap par ordre alphabetique
+
         ReDim item(listmap.Count - 1)
 
         For i As Integer = 0 To listmap.Count - 1
@@ -264,8 +267,6 @@ Partial Public Class HR_EBSD
         Next
 
         TAB_Map_ListView.LargeImageList = imagelist
-        ' The ListView items and thumbnails above were built in the order before this sort.
-        listmap = listmap.OrderBy(Function(x) x.nommap).ToList()        '' On trie ListMap par ordre alphabetique
 
     End Sub
 
@@ -310,6 +311,8 @@ Partial Public Class HR_EBSD
                 NewPoiintArray(i).Y = Grain_PolygonList(only_this_grainID - 1)(i).Y * PB_TAB_Map_Ratio
             Next
             g.FillPolygon(HatchBrush, NewPoiintArray)
+            HatchBrush.Dispose()
+            g.Dispose()
             Exit Sub
         End If
 
@@ -325,8 +328,10 @@ Partial Public Class HR_EBSD
                 Next
                 g.FillPolygon(HatchBrush, NewPoiintArray)
             End If
+            HatchBrush.Dispose()
 
         Next iGrain
+        g.Dispose()
     End Sub
 
     Private Sub TAB_Map___AnalyzedArea___Trace_la_Region_Rectangulaire()
@@ -342,11 +347,22 @@ Partial Public Class HR_EBSD
         Y1 = TAB_Map_Area_Rect_Y1 * PB_TAB_Map_Ratio
         Y2 = (TAB_Map_Area_Rect_Y2 + 1) * PB_TAB_Map_Ratio
 
-        g.DrawLine(New Drawing.Pen(Drawing.Brushes.OrangeRed, 3), New Point(X1, Y1), New Point(X1, Y2))
-        g.DrawLine(New Drawing.Pen(Drawing.Brushes.DodgerBlue, 3), New Point(X2, Y1), New Point(X2, Y2))
-        g.DrawLine(New Drawing.Pen(Drawing.Brushes.YellowGreen, 3), New Point(X1, Y1), New Point(X2, Y1))
-        g.DrawLine(New Drawing.Pen(Drawing.Brushes.Yellow, 3), New Point(X1, Y2), New Point(X2, Y2))
-        g.FillRectangle(New Drawing.SolidBrush(Color.FromArgb(64, 38, 46, 54)), New Rectangle(X1, Y1, X2 - X1 + 1, Y2 - Y1 + 1))
+        Using p1 As New Drawing.Pen(Drawing.Brushes.OrangeRed, 3)
+            g.DrawLine(p1, New Point(X1, Y1), New Point(X1, Y2))
+        End Using
+        Using p2 As New Drawing.Pen(Drawing.Brushes.DodgerBlue, 3)
+            g.DrawLine(p2, New Point(X2, Y1), New Point(X2, Y2))
+        End Using
+        Using p3 As New Drawing.Pen(Drawing.Brushes.YellowGreen, 3)
+            g.DrawLine(p3, New Point(X1, Y1), New Point(X2, Y1))
+        End Using
+        Using p4 As New Drawing.Pen(Drawing.Brushes.Yellow, 3)
+            g.DrawLine(p4, New Point(X1, Y2), New Point(X2, Y2))
+        End Using
+        Using b As New Drawing.SolidBrush(Color.FromArgb(64, 38, 46, 54))
+            g.FillRectangle(b, New Rectangle(X1, Y1, X2 - X1 + 1, Y2 - Y1 + 1))
+        End Using
+        g.Dispose()
     End Sub
 
     Private Sub TAB_Map___AnalyzedArea___Trace_la_Region_Freeshape(Optional index_green As Integer = -1, Optional plot_dot_only As Boolean = False)
@@ -369,8 +385,12 @@ Partial Public Class HR_EBSD
             ' The outline needs at least two vertices. The dots below are drawn even for a single
             ' vertex.
             If (plot_dot_only = False) And (NbPts >= 2) Then
-                g.DrawPolygon(New Drawing.Pen(Drawing.Brushes.DodgerBlue, 2), NewPoiintArray)
-                g.FillPolygon(New Drawing.SolidBrush(Color.FromArgb(96, Color.DodgerBlue)), NewPoiintArray)
+                Using p As New Drawing.Pen(Drawing.Brushes.DodgerBlue, 2)
+                    g.DrawPolygon(p, NewPoiintArray)
+                End Using
+                Using b As New Drawing.SolidBrush(Color.FromArgb(96, Color.DodgerBlue))
+                    g.FillPolygon(b, NewPoiintArray)
+                End Using
             End If
 
 
@@ -384,6 +404,7 @@ Partial Public Class HR_EBSD
             End If
 
         End If
+        g.Dispose()
     End Sub
 
     Private Sub TAB_Map___AnalyzedArea___Ajoute_le_Sommet_au_Freeshape(le_pt As Point)
@@ -545,6 +566,7 @@ Partial Public Class HR_EBSD
                 PB_TAB_Map_Refs_Cross.color = TAB_Map_Refs_Uniq_Color
                 Graphics___draw_Cross(g, PB_TAB_Map_Ratio, TAB_Map_Refs_Uniq_X + 0.5, TAB_Map_Refs_Uniq_Y + 0.5, PB_TAB_Map_Refs_Cross)
         End Select
+        g.Dispose()
     End Sub
 
 #End Region
