@@ -12,7 +12,7 @@ Partial Public Class HR_EBSD
 
 
 #Region "SOLVE - Initialise GUI and variables"
-    Private Sub TAB_Sol___Initialise_GV(Optional err As Boolean = True)
+    Private Sub TAB_Sol___Initialise_GV(Optional ByRef err As Boolean = True)
         'TAB SOL - INITIALISE GUI AND GLOBAL VARIABLES
 
         TAB_Sol_Cmp_Framework = "FINITE_ROTATIONS"
