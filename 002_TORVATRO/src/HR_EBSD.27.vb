@@ -106,7 +106,7 @@ Partial Public Class HR_EBSD
         Dim S12 As Integer = t2(2)
         Dim MS12 As Integer = t2(3)
 
-        Dim M21, S21, MS21 As Integer
+        Dim H21, M21, S21, MS21 As Integer
         ' The fraction wraps at 60. For example, 40 + 30 gives 10.
         If MS11 + MS12 < 60 Then
             S21 = S12
@@ -118,24 +118,26 @@ Partial Public Class HR_EBSD
         Harr(3) = MS21
 
         ' Seconds wrap at 60. For example, 50 + 20 gives 10.
-        If S11 + S12 < 60 Then
+        If S11 + S21 < 60 Then
             M21 = M12
-            S21 = S11 + S12
+            S21 = S11 + S21
         Else
             M21 = M12 + 1
-            S21 = (S11 + S12) Mod 60
+            S21 = (S11 + S21) Mod 60
         End If
         Harr(2) = S21
 
-        If S11 + S12 < 24 Then
-            M21 = M11 + M12
+        If M11 + M21 < 60 Then
+            H21 = H12
+            M21 = M11 + M21
         Else
             ' Minutes wrap at 60 in this branch. For example, 45 + 30 gives 15.
-            M21 = (M11 + M12) Mod 60
+            H21 = H12 + 1
+            M21 = (M11 + M21) Mod 60
         End If
         Harr(1) = M21
 
-        Harr(1) = M21
+        Harr(0) = H11 + H21
 
         Return Harr
 
