@@ -315,7 +315,7 @@ Partial Public Class HR_EBSD
                 TAB_Res_Plot_Eij_____CSc = False
                 CB_TAB_Res_Plot_Eij_____CSc.Visible = False
                 'Sij 
-                TAB_Res_Plot_Sij_____CS1 = False
+                TAB_Res_Plot_Sij_____CS1 = True
                 TAB_Res_Plot_Sij_____CSc = False
                 CB_TAB_Res_Plot_Sij_____CSc.Visible = False
                 'GND_**** CBs
