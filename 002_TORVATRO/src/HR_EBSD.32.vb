@@ -78,15 +78,9 @@ Partial Public Class HR_EBSD
         If IndexingDerived_IsInitialized = False Then Call Mappings___Initialize_GV___GrainID_and_IndexingDerived()
 
         '====================================================================================
-        'On calcule le masque d'exclusion selon les filtres
-        '--------------------------------------------------
-        Call TAB_Res___set_Exclusion_Mask(Pix_Exclu)
-
-        '====================================================================================
         'On s'assure que les champs suivants existent
         '--------------------------------------------
         Call Mappings___precmp_GND_Indexation()
-        Call Mappings___precmp_GND_HREBSD()
 
         '====================================================================================
         'Deso
@@ -110,6 +104,12 @@ Partial Public Class HR_EBSD
         ReDim Map___SVM__________.lesdonneesdelamap(Map_NbpixX - 1, Map_NbpixY - 1)
         Map___SVM__________.unite = "GPa"
         Call Mappings___cmp_Von_Mises_Stress(Map___SVM__________.lesdonneesdelamap, Map___S11_______CS1.lesdonneesdelamap, Map___S12_______CS1.lesdonneesdelamap, Map___S13_______CS1.lesdonneesdelamap, Map___S22_______CS1.lesdonneesdelamap, Map___S23_______CS1.lesdonneesdelamap, Map___S33_______CS1.lesdonneesdelamap)
+
+        '====================================================================================
+        'On calcule le masque d'exclusion selon les filtres
+        '--------------------------------------------------
+        Call TAB_Res___set_Exclusion_Mask(Pix_Exclu)
+        Call Mappings___precmp_GND_HREBSD()
 
         '====================================================================================
         'Strain Energy density
