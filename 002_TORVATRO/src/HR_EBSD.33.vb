@@ -167,11 +167,11 @@ Partial Public Class HR_EBSD
             Map___W32_______CS1.leMin = TAB_Res_Wij_____Min
             Map___W32_______CS1.leMax = TAB_Res_Wij_____Max
             Map___W13_______CS1.colorbartype = cbtype
-            Map___W32_______CS1.legendetype = letype
+            Map___W13_______CS1.legendetype = letype
             Map___W13_______CS1.leMin = TAB_Res_Wij_____Min
             Map___W13_______CS1.leMax = TAB_Res_Wij_____Max
             Map___W21_______CS1.colorbartype = cbtype
-            Map___W32_______CS1.legendetype = letype
+            Map___W21_______CS1.legendetype = letype
             Map___W21_______CS1.leMin = TAB_Res_Wij_____Min
             Map___W21_______CS1.leMax = TAB_Res_Wij_____Max
             ' Each plotted map is followed by exactly one counter increment and one bar update.
