@@ -155,9 +155,8 @@ Partial Public Class HR_EBSD
                     ' The band is centred on the edge shared by source columns x1 and x1+1, at
                     ' output column (x1+1)*rsz_factor, and covers tl1 columns on each side. With
                     ' factor 4 and tl1 2, x1 = 0 paints columns 2 to 5. For the first and last
-                    ' column boundaries the band stays inside the buffer only while tl1 <=
-                    ' rsz_factor.
-                    For x2 As Integer = x1 * rsz_factor + rsz_factor - tl1 To x1 * rsz_factor + rsz_factor - 1 + tl1
+                    ' column boundaries the band is clipped to the columns of the buffer.
+                    For x2 As Integer = Math.Max(0, x1 * rsz_factor + rsz_factor - tl1) To Math.Min(rsz_nx - 1, x1 * rsz_factor + rsz_factor - 1 + tl1)
                         For y2 As Integer = y1 * rsz_factor To y1 * rsz_factor + rsz_factor - 1
 
                             ' This uses the same offset rule as the colour pass: 4 bytes per pixel
@@ -176,7 +175,7 @@ Partial Public Class HR_EBSD
                 ' (y1+1)*rsz_factor.
                 If Pix_GrainID(x1, y1 + 1) <> Pix_GrainID(x1, y1) Then
                     For x2 As Integer = x1 * rsz_factor To x1 * rsz_factor + rsz_factor - 1
-                        For y2 As Integer = y1 * rsz_factor + rsz_factor - tl1 To y1 * rsz_factor + rsz_factor - 1 + tl1
+                        For y2 As Integer = Math.Max(0, y1 * rsz_factor + rsz_factor - tl1) To Math.Min(rsz_ny - 1, y1 * rsz_factor + rsz_factor - 1 + tl1)
 
                             indice = (x2 + y2 * rsz_nx) * 4
                             Bytes(indice) = b_TALLAZA
@@ -586,6 +585,7 @@ Partial Public Class HR_EBSD
                 GND13_kappa(x1, y1) = 0
                 GND23_kappa(x1, y1) = 0
                 GND33_kappa(x1, y1) = 0
+                GNDno_kappa(x1, y1) = 0
 
                 If exclu(x1, y1) = True Then Continue For
                 If grainID(x1, y1) < 1 Then Continue For
