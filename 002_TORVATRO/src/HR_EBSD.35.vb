@@ -48,9 +48,8 @@ Partial Public Class HR_EBSD
                         ' Forward differences need the pixel at i+1 and at j+1. The last column
                         ' and last row therefore stay at 0, as do excluded pixels and grain 0.
                         If j + 1 <= Map_NbpixY - 1 And i + 1 <= Map_NbpixX - 1 Then
-                            ' Only the x neighbour is checked against the grain ID; the y
-                            ' neighbour is used whatever its grain.
-                            If grainID(i, j) = grainID(i + 1, j) Then
+                            ' Both the x and the y neighbour are checked against the grain ID.
+                            If grainID(i, j) = grainID(i + 1, j) And grainID(i, j) = grainID(i, j + 1) Then
                                 ' For example, E12 going from 0.001 to 0.003 with a step of 0.5
                                 ' gives 0.004 per unit length.
                                 kapdaD0d1_voisD1 = (E12(i + 1, j) - E12(i, j)) / Map_StepX
