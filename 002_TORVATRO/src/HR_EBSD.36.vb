@@ -11,6 +11,7 @@ Partial Public Class HR_EBSD
         ' A path of Nothing ends the handler before any check, computation or file write.
         If SaveFileInfo.fullpath Is Nothing Then Exit Sub
 
+        Dim writer As IO.StreamWriter = Nothing
         Try
 
 
@@ -78,7 +79,7 @@ Partial Public Class HR_EBSD
             debut_PGB("Exporting results", 0, 0)
             ' The path is rebuilt from the folder and the name without extension, so the file
             ' always ends in ".txt".
-            Dim writer As New IO.StreamWriter(SaveFileInfo.folder & SaveFileInfo.filename_sans_ext & ".txt")
+            writer = New IO.StreamWriter(SaveFileInfo.folder & SaveFileInfo.filename_sans_ext & ".txt")
 
             writer.WriteLine(header)
             ' Starts at -1 so that the first pixel gets index 0, matching the linear indices
@@ -286,6 +287,7 @@ Partial Public Class HR_EBSD
 
         Catch ex As Exception
             ' Any exception raised in the block ends here with a single generic message.
+            If writer IsNot Nothing Then writer.Close()
             MsgBox___Fail_OK("EXPORT RESULTS: An error occured.")
         End Try
 
