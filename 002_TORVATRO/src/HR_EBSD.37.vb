@@ -353,10 +353,15 @@ Partial Public Class HR_EBSD
             Next
         Next
 
+        Dim sauv_UserName = lo_EBSD.UserName
+        Dim sauv_Project_label = lo_EBSD.Project_label
         lo_EBSD.UserName = NomUTILISATEUR & " " & NomUTILISATEUR2
         lo_EBSD.Project_label = "RE INDEXED DATA"
 
         Call Save_un_dataset_h5(lo_EBSD, True)
+
+        lo_EBSD.UserName = sauv_UserName
+        lo_EBSD.Project_label = sauv_Project_label
 
         For x As Integer = 0 To Map_NbpixX - 1
             For y As Integer = 0 To Map_NbpixY - 1
@@ -534,6 +539,7 @@ ERROR_report_dir:
         Do While (success = False) And (car <= car_max)
             If IO.File.Exists(word_file_info.fullpath) Then
                 Try
+                    RPT_WordApp = Nothing
                     RPT_WordApp = CreateObject("Word.Application")
                     RPT_WordApp.Visible = True
                     RPT_WordDoc = RPT_WordApp.Documents.Open(word_file_info.fullpath)
@@ -541,8 +547,15 @@ ERROR_report_dir:
                     success = True
                     err = False
                 Catch ex As Exception
+                    Try
+                        If RPT_WordApp IsNot Nothing Then RPT_WordApp.Quit()
+                    Catch
+                    End Try
+                    RPT_WordApp = Nothing
                     car = car + 1
                 End Try
+            Else
+                car = car + 1
             End If
         Loop
 
