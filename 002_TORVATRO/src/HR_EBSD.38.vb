@@ -44,6 +44,7 @@ Partial Public Class HR_EBSD
     ''' indices start at 1.
     ''' </summary>
     Private Sub RPT___SaveClipboard_TABLE(lamap As MAP, lasize As Integer, map_only As Boolean, row As Integer, col As Integer)
+        Dim Pic_inserted As Boolean = False
 
         '---------------------------------------------
         'FR: Permet de copier dans le presse papier l'image associé à une map
@@ -65,6 +66,7 @@ Partial Public Class HR_EBSD
             'Highest quality
             EBSD_Interface.savemapasclipboard2(lamap, False, map_only, Unknow_phase, False).Save(Path_Folder_tmp + "tempimage", Imaging.ImageFormat.Png)
             REPORT_resize_map_largeur(RPT_tlb.Cell(row, col).Range.InlineShapes.AddPicture(Path_Folder_tmp + "tempimage"), lasize)
+            Pic_inserted = True
 
             'Export image? 
             If Not Unknow_phase And TAB_Exp_RPT_Img = True Then
@@ -79,12 +81,12 @@ Partial Public Class HR_EBSD
             End If
 
         Catch ex As Exception
-            ' The fallback repeats the same steps through "tempimage1". A second failure is not
-            ' caught and leaves the method.
+            ' The fallback repeats the steps through "tempimage1", inserting the picture only if it
+            ' is not already in the cell. A second failure is not caught and leaves the method.
             Unknow_phase = False
             If lamap.titre = "blank" Then Unknow_phase = True
             EBSD_Interface.savemapasclipboard2(lamap, False, map_only, Unknow_phase, False).Save(Path_Folder_tmp + "tempimage1", Imaging.ImageFormat.Png)
-            REPORT_resize_map_largeur(RPT_tlb.Cell(row, col).Range.InlineShapes.AddPicture(Path_Folder_tmp + "tempimage1"), lasize)
+            If Not Pic_inserted Then REPORT_resize_map_largeur(RPT_tlb.Cell(row, col).Range.InlineShapes.AddPicture(Path_Folder_tmp + "tempimage1"), lasize)
 
             'Export image? 
             If Not Unknow_phase And TAB_Exp_RPT_Img = True Then
@@ -104,6 +106,7 @@ Partial Public Class HR_EBSD
     ''' RPT_DirName_image under nommap.
     ''' </summary>
     Private Sub RPT___SaveClipboard(lamap As MAP, lasize As Integer, map_only As Boolean)
+        Dim Pic_inserted As Boolean = False
 
         '---------------------------------------------
         'FR: Permet de copier dans le presse papier l'image associé à une map
@@ -123,6 +126,7 @@ Partial Public Class HR_EBSD
             'Highest quality
             EBSD_Interface.savemapasclipboard2(lamap, False, map_only, Unknow_phase, False).Save(Path_Folder_tmp + "tempimage", Imaging.ImageFormat.Png)
             REPORT_resize_map_largeur(ModulepublicDeclarations.paraimage.Range.InlineShapes.AddPicture(Path_Folder_tmp + "tempimage"), lasize)
+            Pic_inserted = True
 
             'Export image? 
             If Not Unknow_phase And TAB_Exp_RPT_Img = True Then
@@ -132,12 +136,12 @@ Partial Public Class HR_EBSD
             End If
 
         Catch ex As Exception
-            ' The fallback repeats the same steps through "tempimage1". A second failure is not
-            ' caught and leaves the method.
+            ' The fallback repeats the steps through "tempimage1", inserting the picture only if it
+            ' is not already in the report. A second failure is not caught and leaves the method.
             Unknow_phase = False
             If lamap.titre = "blank" Then Unknow_phase = True
             EBSD_Interface.savemapasclipboard2(lamap, False, map_only, Unknow_phase, False).Save(Path_Folder_tmp + "tempimage1", Imaging.ImageFormat.Png)
-            REPORT_resize_map_largeur(ModulepublicDeclarations.paraimage.Range.InlineShapes.AddPicture(Path_Folder_tmp + "tempimage1"), lasize)
+            If Not Pic_inserted Then REPORT_resize_map_largeur(ModulepublicDeclarations.paraimage.Range.InlineShapes.AddPicture(Path_Folder_tmp + "tempimage1"), lasize)
 
             'Export image? 
             If Not Unknow_phase And TAB_Exp_RPT_Img = True Then
@@ -249,7 +253,7 @@ Partial Public Class HR_EBSD
         Map___W21_IG____CS1.nommap = "W21_IG_CS1"
         '
         '*[Map Internal Disorientation Subpixel Registration]*
-        Map___Deso_IG______.titre = "Initial guess of rotation " + _omega + _21_sub + " (/Z) in sample frame (CS1)"
+        Map___Deso_IG______.titre = "Initial guess: Internal Disorientation Angle"
         '
         Map___Deso_IG______.nommap = "DIS_IG____"
 
