@@ -184,7 +184,7 @@ Partial Public Class HR_EBSD
         ' This array must exist before the call below, which writes the IG disorientation into it
         ' pixel by pixel.
         Map___Deso_IG______.lesdonneesdelamap = New Single(0 To Map_NbpixX - 1, 0 To Map_NbpixY - 1) {}
-        Map___Deso_________.unite = ""
+        Map___Deso_IG______.unite = ""
         Mappings___cmp_Disor_and_Axes_from_Wij_RAD(Map___Deso_IG______.lesdonneesdelamap, Map___W32_IG____CSd.lesdonneesdelamap, Map___W13_IG____CSd.lesdonneesdelamap, Map___W21_IG____CSd.lesdonneesdelamap)
 
 
