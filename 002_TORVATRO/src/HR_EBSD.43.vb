@@ -84,7 +84,7 @@ Partial Public Class HR_EBSD
         If TAB_Config_AvrgProjGeom_Unit = "Ratio" Then
             PCx = TAB_Config_PCX * Kiku_W
             PCy = TAB_Config_PCY * Kiku_H
-            LaDist = TAB_Config_DD * Kiku_W
+            LaDist *= Kiku_W
         End If
 
         ' The order is row before column: PCy, then PCx, then distance.
