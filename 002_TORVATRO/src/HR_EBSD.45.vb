@@ -972,6 +972,8 @@ Partial Public Class HR_EBSD
                                     TAB_Sol_Material_List_Names(id) = "TORVATRO_GaN_293"
                                 Case "Silicon (298K)"
                                     TAB_Sol_Material_List_Names(id) = "TORVATRO_Silicon_293"
+                                Case Else
+                                    TAB_Sol_Material_List_Names(id) = MatID_PrevAnalysis
                             End Select
 
                             MatID_PrevAnalysis = TAB_Sol_Material_List_Names(id)
