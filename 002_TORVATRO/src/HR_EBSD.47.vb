@@ -15,6 +15,7 @@ Partial Public Class HR_EBSD
         ' leaving.
         Dim Id As Integer = FreeFile()
         FileOpen(Id, fullpath, OpenMode.Binary)
+        Try
 
         StrRead = ""
         ' The header is read one character at a time and compared case-sensitively.
@@ -377,7 +378,9 @@ Partial Public Class HR_EBSD
         Map___S33_______CSc.unite = "GPa"
 
 finfinfin:
-        FileClose(Id)
+        Finally
+            FileClose(Id)
+        End Try
 
         ' Reached only after every required section was read; any early Return leaves err True.
         err = False
