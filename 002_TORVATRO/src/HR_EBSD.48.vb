@@ -79,12 +79,14 @@ Partial Public Class HR_EBSD
             ' Scale from pattern pixels to box pixels, taking the tighter axis so the whole
             ' pattern fits. For example, a 400x300 box and a 200x100 pattern give Min(2, 3) = 2.
             Dim Ratio As Single = Min(my_picturebox.Size.Width / Kiku_W, my_picturebox.Size.Height / Kiku_H)
-            Dim my_TextPos As New GraphStr_TextRelativPosParameters With {.disposition = "CENTRE",
-                    .font = New Font("Candara", CSng(Kiku_H * 0.05), FontStyle.Bold),
-                    .color = Color_ATEXwhite}
-            ' Drawn through CreateGraphics, so the text is not kept in the image and is lost on
-            ' the next repaint.
-            Graphics___draw_Text(my_picturebox.CreateGraphics, Ratio, "No Pattern", Kiku_W / 2.0, Kiku_H / 2.0, my_TextPos)
+            Using textFont As New Font("Candara", CSng(Kiku_H * 0.05), FontStyle.Bold), g As System.Drawing.Graphics = my_picturebox.CreateGraphics
+                Dim my_TextPos As New GraphStr_TextRelativPosParameters With {.disposition = "CENTRE",
+                        .font = textFont,
+                        .color = Color_ATEXwhite}
+                ' Drawn through CreateGraphics, so the text is not kept in the image and is lost on
+                ' the next repaint.
+                Graphics___draw_Text(g, Ratio, "No Pattern", Kiku_W / 2.0, Kiku_H / 2.0, my_TextPos)
+            End Using
         End If
     End Sub
 
@@ -172,9 +174,9 @@ the_end:
         ' Per-point geometry is used only when both flags are set, and it is returned without unit
         ' conversion.
         If TAB_Sol_VaryingProjGeom And TAB_Sol_CaliFile_Loaded Then
-            pc_x = TAB_Config_PCx_Local(Kiku_LePix)
-            pc_y = TAB_Config_PCy_Local(Kiku_LePix)
-            dd = TAB_Config_DD__Local(Kiku_LePix)
+            pc_x = TAB_Config_PCx_Local(lepix)
+            pc_y = TAB_Config_PCy_Local(lepix)
+            dd = TAB_Config_DD__Local(lepix)
         Else
             pc_x = TAB_Config_PCX
             pc_y = TAB_Config_PCY
