@@ -264,6 +264,7 @@ Partial Public Class HR_EBSD
                 Call TAB_Sol___Initialise_GV(err)
                 If err = True Then
                     Num_Msg = 0
+                    GoTo Proc_Failed
                 End If
 
                 '___#Tabs
