@@ -95,26 +95,17 @@ Partial Public Class HR_EBSD
             Grain_SizeAvg = avg_and_dev_tmp(0)
             Grain_SizeDev = avg_and_dev_tmp(1)
             Grain_SizeAmp = Grain_SizeMax - Grain_SizeMin
-            Dim cpt As Integer = 0
-            ' Int of an integer leaves it unchanged, so 5 grains give imaxmed = 4.
-            Dim imaxmed As Integer = Int(Map_NbGrain - 1)
-            Grain_SizeMed = Grain_SizeMin
-            ' Grain_SizeMed starts at the minimum and moves to each grain size that is not below
-            ' its current value. The loop stops once that has happened imaxmed times, or when the
-            ' grains run out.
-            For K_Grain As Integer = 1 To Map_NbGrain
-                If (Grain_Size(K_Grain) >= Grain_SizeMed) Then
-                    cpt += 1
-                    Grain_SizeMed = Grain_Size(K_Grain)
-                End If
-                If (cpt = imaxmed) Then Exit For
-            Next K_Grain
+            ' Middle value of the grain sizes sorted in slots 1 to Map_NbGrain (mean of the two
+            ' middle values for an even count).
+            Dim sorted_size As Single() = Grain_Size.Clone()
+            Array.Sort(sorted_size, 1, Map_NbGrain)
+            Grain_SizeMed = (sorted_size((Map_NbGrain + 1) \ 2) + sorted_size(Map_NbGrain \ 2 + 1)) / 2
         End If
 
 
         ReDim Grain_NbPix(0 To Map_NbGrain)
         For K_Grain As Integer = 1 To Map_NbGrain
-            Dim cpt As Integer = -1
+            Dim cpt As Integer = 0
             For ix As Integer = 0 To Map_NbpixX - 1
                 For iy As Integer = 0 To Map_NbpixY - 1
                     ' Every grain rescans the full map, so the cost grows as the number of grains
@@ -141,8 +132,7 @@ Partial Public Class HR_EBSD
         Select Case analysis_type
 
             ' New, resumed or aborted analyses unlock every setting.
-            ' Btn_TAB_Sol_Material_RefreshList is not set in this case and keeps whatever state it
-            ' had before.
+            ' Btn_TAB_Sol_Material_RefreshList is enabled in this case as well.
             Case Is = "FROM_SCRATCH___", "FROM_PREVIOUS__", "RESUME_ANALYSIS", "ABORTEDANALYSIS"
 
                 'Configuration->General ParColor (3 ElementPanel) :
@@ -263,6 +253,7 @@ Partial Public Class HR_EBSD
                 CB_TAB_Sol_Material_TractionFree.Enabled = True 'VB.NET
                 NUD_TAB_Sol_Material_PhaseID.Enabled = True 'VB.NET
                 CBox_TAB_Sol_Material_Name.Enabled = True 'VB.NET
+                Btn_TAB_Sol_Material_RefreshList.Enabled = True
 
                 'Solution->Computation:
                 NUD_TAB_Sol_Cmp_NbCoresUsed.Enabled = True 'VB.NET
