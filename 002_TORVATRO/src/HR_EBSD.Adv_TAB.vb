@@ -399,7 +399,7 @@ Partial Public Class HR_EBSD
         NUD_TAB_Adv_FMT_PH__Max.Value = CDec(TAB_Adv_FMT_PH__Max)
 
         NUD_TAB_Adv_FMT_SF__Min.Value = CDec(TAB_Adv_FMT_SF__Min)
-        NUD_TAB_Adv_FMT_SF__Max.Value = CDec(TAB_Adv_FMT_SF__Min)
+        NUD_TAB_Adv_FMT_SF__Max.Value = CDec(TAB_Adv_FMT_SF__Max)
 
         ' These repeat the rZ assignments from the angle block with the same stored values.
         NUD_TAB_Adv_FMT_rZ__Min.Value = CDec(TAB_Adv_FMT_rZ__Min)
