@@ -392,12 +392,15 @@ do_Stress:
 
         If (TAB_Res_Convert_Sij = True) Then
 
-            ' Only the Sij minimum, Shydro minimum, SeqVM maximum and the von Mises exclusion
-            ' threshold go through the stress conversion here.
+            ' Every stress minimum and maximum and the von Mises exclusion threshold go through
+            ' the stress conversion here.
             TAB_Res___Convert_Stress(TAB_Res_Sij_____Min, TAB_Res_Unit_Sij)
+            TAB_Res___Convert_Stress(TAB_Res_SeqVM___Min, TAB_Res_Unit_Sij)
             TAB_Res___Convert_Stress(TAB_Res_Shydro__Min, TAB_Res_Unit_Sij)
 
+            TAB_Res___Convert_Stress(TAB_Res_Sij_____Max, TAB_Res_Unit_Sij)
             TAB_Res___Convert_Stress(TAB_Res_SeqVM___Max, TAB_Res_Unit_Sij)
+            TAB_Res___Convert_Stress(TAB_Res_Shydro__Max, TAB_Res_Unit_Sij)
 
             TAB_Res___Convert_Stress(TAB_Res_PlotOpt_Exclu_Svm__Thr, TAB_Res_Unit_Sij)
 
@@ -518,7 +521,7 @@ End_Sij_Radio:
         ' A refresh limited to stress stops before the energy controls.
         If do_only = "STRESS" Then EventsOn = True : Exit Sub
 
-        NUD_TAB_Res_Energy__Min.Value = CDec(TAB_Res_Energy__Max)
+        NUD_TAB_Res_Energy__Min.Value = CDec(TAB_Res_Energy__Min)
         NUD_TAB_Res_Energy__Max.Value = CDec(TAB_Res_Energy__Max)
 
 ' Entry point for do_only = "GND". The energy controls above are skipped on this path.
