@@ -427,10 +427,12 @@ Partial Public Class HR_EBSD
         EventsOn = False
         Dim ResMode As String = "RESUME_ANALYSIS"
         Dim FreshInitIsNOTok As Boolean
+        Dim PGB_IsShown As Boolean = False
         Try
             ' The indeterminate progress display covers only initialisation and tab setup. It is
             ' closed before any dialog is shown.
             debut_PGB_indet("Resuming computation")
+            PGB_IsShown = True
             HR_EBSD___Initialise_GV(ResMode, FreshInitIsNOTok, Nothing)
             If FreshInitIsNOTok = True Then
                 BraveVo_HREBSD_Reset()
@@ -451,6 +453,7 @@ Partial Public Class HR_EBSD
             End If
             affiche_les_bons_boutons()
             fin_PGB_indet()
+            PGB_IsShown = False
             ' A new result file location is asked for before the cores are relaunched.
             MsgBox___OK("Please define where the *.hrem.torvatro result file has to be saved.")
             SavedHREM_Info = Nothing
@@ -463,6 +466,7 @@ Partial Public Class HR_EBSD
                     Dim CancelProcess As Boolean = MsgBox___YesNo("Do you want to cancel?")
                     If CancelProcess = True Then
                         BraveVo_HREBSD_Reset()
+                        EventsOn = True
                         Exit Sub
                     End If
                 Else
@@ -524,7 +528,11 @@ Partial Public Class HR_EBSD
             End If
             EventsOn = True
         Catch ex As Exception
+            If PGB_IsShown = True Then
+                fin_PGB_indet()
+            End If
             BraveVo_HREBSD_Reset()
+            EventsOn = True
             MsgBox___Fail_OK("Unable to resume the computation...You can restart the analysis using identical settings by importing the *.hrem.torvatro file saved when launching the computation.")
         End Try
     End Sub
