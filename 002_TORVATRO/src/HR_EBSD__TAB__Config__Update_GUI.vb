@@ -422,6 +422,7 @@ Partial Public Class HR_EBSD
         Dim g As Graphics
         g = PB_TAB_Pattern_Map.CreateGraphics
         Call Graphics___draw_Cross(g, PB_TAB_Pattern_Map_Ratio, TAB_Pattern_Display_PixX, TAB_Pattern_Display_PixY, PB_TAB_Pattern_Map_Cross)
+        g.Dispose()
 
         EventsOn = True
 
