@@ -150,7 +150,7 @@ Partial Public Class IMAGES_Analyses
                     ' Mean intercept length in µm, from Nl per mm. For example, 40 /mm gives 25
                     ' µm. An Nl of 0 yields Infinity here, not an exception.
                     DataGridView_PoleFig.Rows(3).Cells(0).Value = Math.Round(1000 / .A_l_moyen, 2)
-                    DataGridView_PoleFig.Rows(4).Cells(0).Value = Math.Round(.indice_G_moyen)
+                    DataGridView_PoleFig.Rows(4).Cells(0).Value = Math.Round(.indice_G_moyen, 2)
                 End If
             End With
 
@@ -290,7 +290,7 @@ Partial Public Class IMAGES_Analyses
                 Y_debut = CInt(y_center - r * 0.85) + compteur_y
                 ' Positions in row or column 0, or outside the image, are skipped, but the whole
                 ' line length still goes into Lg_Lignes.
-                If X_debut > 0 AndAlso X_debut < NbPiX_X AndAlso Y_debut > 0 AndAlso Y_debut < NbPix_Y Then
+                If X_debut > 0 AndAlso X_debut < NbPiX_X AndAlso Y_debut > 0 AndAlso Y_debut < NbPix_Y - 1 Then
                     G = X_debut + Y_debut * NbPiX_X
                     ' A crossing is counted where a non-zero pixel is followed, one row down, by a
                     ' pixel exactly 0. So only dark boundary pixels (0) count, and a boundary
@@ -319,7 +319,7 @@ Partial Public Class IMAGES_Analyses
             For compteur_x As Integer = 0 To nblignes - 1 - 1
                 X_debut = CInt(x_center - r * 0.85) + compteur_x
                 Y_debut = y_center + r
-                If X_debut > 0 AndAlso X_debut < NbPiX_X AndAlso Y_debut > 0 AndAlso Y_debut < NbPix_Y Then
+                If X_debut > 0 AndAlso X_debut < NbPiX_X - 1 AndAlso Y_debut > 0 AndAlso Y_debut < NbPix_Y Then
                     G = X_debut + Y_debut * NbPiX_X
                     ' Same rule as the vertical line, but the next pixel is one column to the
                     ' right (G + 1).
@@ -342,7 +342,7 @@ Partial Public Class IMAGES_Analyses
             For d = 0 To nblignes - 1 - 1
                 X_debut = CInt(x_center - r * 0.87) + d
                 Y_debut = CInt(y_center - r * 0.87) + d
-                If X_debut > 0 AndAlso X_debut < NbPiX_X AndAlso Y_debut > 0 AndAlso Y_debut < NbPix_Y Then
+                If X_debut > 0 AndAlso X_debut < NbPiX_X - 1 AndAlso Y_debut > 0 AndAlso Y_debut < NbPix_Y - 1 Then
                     G = X_debut + Y_debut * NbPiX_X
                     ' The 45° line steps one pixel right and one down at a time, so the next pixel
                     ' along it is G + 1 + NbPiX_X.
