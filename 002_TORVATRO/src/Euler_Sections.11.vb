@@ -23,7 +23,7 @@ Partial Public Class Euler_Sections
 
         ' The graph is fed only while instantgraph is set and its window handle exists. A graph
         ' form that has been created but never shown, or has been closed, receives nothing.
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             ' The graph side takes a 0-based section index, always ii - 1. For example, Pict_ODF_1
             ' sends 0 and Pict_ODF_12 sends 11. The raw pixel pair is sent as two values rather
             ' than as the PointF given to the status bar.
@@ -42,7 +42,7 @@ Partial Public Class Euler_Sections
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
 
 
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             ' The third argument here must be one less than ii above. Copying a handler without
             ' updating both values makes two picture boxes report the same section.
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 1)
@@ -54,7 +54,7 @@ Partial Public Class Euler_Sections
         Dim ii As Integer = 3
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
 
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 2)
 
         End If
@@ -63,7 +63,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_4_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_4.MouseMove
         Dim ii As Integer = 4
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 3)
 
         End If
@@ -73,7 +73,7 @@ Partial Public Class Euler_Sections
         Dim ii As Integer = 5
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
 
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 4)
 
         End If
@@ -82,7 +82,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_6_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_6.MouseMove
         Dim ii As Integer = 6
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 5)
 
         End If
@@ -91,7 +91,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_7_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_7.MouseMove
         Dim ii As Integer = 7
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 6)
 
         End If
@@ -100,7 +100,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_8_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_8.MouseMove
         Dim ii As Integer = 8
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 7)
 
         End If
@@ -109,7 +109,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_9_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_9.MouseMove
         Dim ii As Integer = 9
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 8)
 
         End If
@@ -118,7 +118,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_10_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_10.MouseMove
         Dim ii As Integer = 10
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 9)
 
         End If
@@ -127,7 +127,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_11_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_11.MouseMove
         Dim ii As Integer = 11
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 10)
 
         End If
@@ -136,7 +136,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_12_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_12.MouseMove
         Dim ii As Integer = 12
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 11)
 
         End If
@@ -145,7 +145,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_13_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_13.MouseMove
         Dim ii As Integer = 13
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 12)
 
         End If
@@ -154,7 +154,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_14_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_14.MouseMove
         Dim ii As Integer = 14
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 13)
 
         End If
@@ -163,7 +163,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_15_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_15.MouseMove
         Dim ii As Integer = 15
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 14)
 
         End If
@@ -172,7 +172,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_16_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_16.MouseMove
         Dim ii As Integer = 16
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 15)
 
         End If
@@ -182,7 +182,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_17_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_17.MouseMove
         Dim ii As Integer = 17
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 16)
 
         End If
@@ -191,7 +191,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_18_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_18.MouseMove
         Dim ii As Integer = 18
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 17)
 
         End If
@@ -200,7 +200,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_19_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_19.MouseMove
         Dim ii As Integer = 19
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 18)
 
         End If
@@ -210,7 +210,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_20_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_20.MouseMove
         Dim ii As Integer = 20
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 19)
 
         End If
@@ -219,7 +219,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_21_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_21.MouseMove
         Dim ii As Integer = 21
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 20)
 
         End If
@@ -228,7 +228,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_22_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_22.MouseMove
         Dim ii As Integer = 22
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 21)
 
         End If
@@ -237,7 +237,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_23_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_23.MouseMove
         Dim ii As Integer = 23
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 22)
 
         End If
@@ -247,7 +247,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_24_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_24.MouseMove
         Dim ii As Integer = 24
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 23)
 
         End If
@@ -257,7 +257,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_25_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_25.MouseMove
         Dim ii As Integer = 25
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 24)
 
         End If
@@ -266,7 +266,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_26_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_26.MouseMove
         Dim ii As Integer = 26
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 25)
 
         End If
@@ -275,7 +275,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_27_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_27.MouseMove
         Dim ii As Integer = 27
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 26)
 
         End If
@@ -284,7 +284,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_28_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_28.MouseMove
         Dim ii As Integer = 28
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 27)
 
         End If
@@ -293,7 +293,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_29_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_29.MouseMove
         Dim ii As Integer = 29
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 28)
 
         End If
@@ -302,7 +302,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_30_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_30.MouseMove
         Dim ii As Integer = 30
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 29)
 
         End If
@@ -311,7 +311,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_31_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_31.MouseMove
         Dim ii As Integer = 31
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 30)
 
         End If
@@ -320,7 +320,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_32_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_32.MouseMove
         Dim ii As Integer = 32
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 31)
 
         End If
@@ -330,7 +330,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_33_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_33.MouseMove
         Dim ii As Integer = 33
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 32)
 
         End If
@@ -339,7 +339,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_34_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_34.MouseMove
         Dim ii As Integer = 34
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 33)
 
         End If
@@ -348,7 +348,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_35_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_35.MouseMove
         Dim ii As Integer = 35
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 34)
 
         End If
@@ -361,7 +361,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_36_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_36.MouseMove
         Dim ii As Integer = 36
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 35)
 
         End If
@@ -371,7 +371,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_37_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_37.MouseMove
         Dim ii As Integer = 37
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 36)
 
         End If
@@ -380,7 +380,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_38_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_38.MouseMove
         Dim ii As Integer = 38
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 37)
 
         End If
@@ -389,7 +389,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_39_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_39.MouseMove
         Dim ii As Integer = 39
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 38)
 
         End If
@@ -398,7 +398,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_40_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_40.MouseMove
         Dim ii As Integer = 40
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 39)
 
         End If
@@ -407,7 +407,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_41_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_41.MouseMove
         Dim ii As Integer = 41
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 40)
 
         End If
@@ -416,7 +416,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_42_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_42.MouseMove
         Dim ii As Integer = 42
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 41)
 
         End If
@@ -426,7 +426,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_43_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_43.MouseMove
         Dim ii As Integer = 43
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 42)
 
         End If
@@ -435,7 +435,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_44_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_44.MouseMove
         Dim ii As Integer = 44
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 43)
 
         End If
@@ -444,7 +444,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_45_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_45.MouseMove
         Dim ii As Integer = 45
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 44)
 
         End If
@@ -453,7 +453,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_46_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_46.MouseMove
         Dim ii As Integer = 46
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 45)
 
         End If
@@ -462,7 +462,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_47_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_47.MouseMove
         Dim ii As Integer = 47
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 46)
 
         End If
@@ -472,7 +472,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_48_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_48.MouseMove
         Dim ii As Integer = 48
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 47)
 
         End If
@@ -481,7 +481,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_49_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_49.MouseMove
         Dim ii As Integer = 49
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 48)
 
         End If
@@ -490,7 +490,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_50_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_50.MouseMove
         Dim ii As Integer = 50
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 49)
 
         End If
@@ -500,7 +500,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_51_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_51.MouseMove
         Dim ii As Integer = 51
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 50)
 
         End If
@@ -510,7 +510,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_52_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_52.MouseMove
         Dim ii As Integer = 52
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 51)
 
         End If
@@ -520,7 +520,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_53_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_53.MouseMove
         Dim ii As Integer = 53
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 52)
 
         End If
@@ -529,7 +529,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_54_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_54.MouseMove
         Dim ii As Integer = 54
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 53)
 
         End If
@@ -538,7 +538,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_55_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_55.MouseMove
         Dim ii As Integer = 55
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 54)
 
         End If
@@ -547,7 +547,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_56_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_56.MouseMove
         Dim ii As Integer = 56
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 55)
 
         End If
@@ -556,7 +556,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_57_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_57.MouseMove
         Dim ii As Integer = 57
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 56)
 
         End If
@@ -566,7 +566,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_58_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_58.MouseMove
         Dim ii As Integer = 58
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 57)
 
         End If
@@ -575,7 +575,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_59_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_59.MouseMove
         Dim ii As Integer = 59
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 58)
 
         End If
@@ -584,7 +584,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_60_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_60.MouseMove
         Dim ii As Integer = 60
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 59)
 
         End If
@@ -593,7 +593,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_61_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_61.MouseMove
         Dim ii As Integer = 61
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 60)
 
         End If
@@ -602,7 +602,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_62_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_62.MouseMove
         Dim ii As Integer = 62
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 61)
 
         End If
@@ -612,7 +612,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_63_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_63.MouseMove
         Dim ii As Integer = 63
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 62)
 
         End If
@@ -622,7 +622,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_64_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_64.MouseMove
         Dim ii As Integer = 64
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 63)
 
         End If
@@ -631,7 +631,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_65_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_65.MouseMove
         Dim ii As Integer = 65
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 64)
 
         End If
@@ -640,7 +640,7 @@ Partial Public Class Euler_Sections
     Private Sub Pict_ODF_66_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_ODF_66.MouseMove
         Dim ii As Integer = 66
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 65)
 
         End If
@@ -656,7 +656,7 @@ Partial Public Class Euler_Sections
         Dim ii As Integer = 67
         Remplit_StatusStrip(ii, New PointF(e.X, e.Y))
         ' Index 66 is the highest value this class ever passes to the graph.
-        If Not instantgraph Is Nothing And instantgraph.IsHandleCreated Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso My.Forms.m_instantgraph.IsHandleCreated Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 66)
 
         End If
