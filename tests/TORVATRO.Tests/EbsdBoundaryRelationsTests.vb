@@ -184,4 +184,16 @@ Public Class EbsdBoundaryRelationsTests
     End Sub
     ' --- end issue 58, group G6 ---
 
+    ' Grain detection on a map of bcc only, whose fcc phase 1 has no grain: that phase's average
+    ' grain sizes are 0 (0 grains gave 0 / 0, NaN).
+    <Fact>
+    Public Sub AverageGrainSizesOfAPhaseWithoutGrainsAreZero()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Carte(dossier, Function(x, y) If(x < 8, "2 37 52 71", "2 0 0 0"))
+                Call New TORVATRO.Grain_Detection().detectgr(False, False, False, False)
+                Assert.Equal({0.0F, 0.0F}, {TORVATRO.ModulepublicDeclarations.AverageGrainSize_phase(1), TORVATRO.ModulepublicDeclarations.AverageGrainSizeSurf_phase(1)})
+            End Sub)
+    End Sub
+
 End Class

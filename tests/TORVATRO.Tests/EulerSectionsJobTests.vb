@@ -173,4 +173,91 @@ Public Class EulerSectionsJobTests
         Assert.Equal(Math.PI, angles.fi, 5)
     End Sub
 
+    ' Issue 60: the mean section of the fixed-Phi2 cuts counted its Phi1 points with the Phi2 step;
+    ' a finer Phi2 step ran it past the end of fgt.
+    <Fact>
+    Public Sub MeanSectionAtFixedPhi2CountsPhi1WithItsOwnStep()
+        Dim coupes As New TORVATRO.Euler_Section With {.Type = 2, .Pas_Phi1 = 10, .Pas_Phi0 = 10, .Pas_Phi2 = 5,
+            .Phi1_Limit = 90, .Phi0_Limit = 90, .Phi2_Limit = 90, .Nb_Phi1 = 10, .Nb_Phi0 = 10, .Nb_Phi2 = 19}
+        ReDim coupes.fgt(10, 10, 19)
+        For k = 1 To 19
+            coupes.fgt(3, 4, k) = k
+        Next
+        coupes.Prepare_Sections()
+        Dim moyenne = coupes.Les_Sections.Last()
+        Assert.Equal(10, moyenne.Nb_Ang1)
+        Assert.Equal(10.0F, moyenne.F_de_G(3, 4))
+    End Sub
+
+    ' Issue 60: moving over a section while the profile window was never opened must not create
+    ' that window unseen.
+    <Fact>
+    Public Sub MovingOverASectionDoesNotCreateTheProfileWindow()
+        Dim path = Ouvre_Liste(229)
+        Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim graphe = formes.GetType().GetField("m_instantgraph")
+        Try
+            CType(Fenetre("ORIENTATION_LIST").Controls.Find("btn_Sections", True).Single(), Button).PerformClick()
+            Application.DoEvents()
+            graphe.SetValue(formes, Nothing)
+            Dim bouge = GetType(Control).GetMethod("OnMouseMove", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For Each nom In {"Pict_ODF_1", "Pict_ODF_68"}
+                bouge.Invoke(Fenetre("Euler_Sections").Controls.Find(nom, True).Single(), {New MouseEventArgs(MouseButtons.None, 0, 30, 20, 0)})
+            Next
+            Assert.Null(graphe.GetValue(formes))
+        Finally
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    ' A profile whose first pixel lies within one grid step of the section origin, where the
+    ' intensity is 0, is sampled (the first sample matched the zero start values and the routine
+    ' left with no profile), and the chart's X axis reaches the last kept sample.
+    <Fact>
+    Public Sub ProfileStartingAtTheSectionOriginIsSampledToItsLastPoint()
+        Dim fautes As New List(Of String)
+        Dim garde As ThreadExceptionEventHandler = Sub(s, e) fautes.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, garde
+        Dim path = Ouvre_Liste(229)
+        Try
+            CType(Fenetre("ORIENTATION_LIST").Controls.Find("btn_Sections", True).Single(), Button).PerformClick()
+            Application.DoEvents()
+            Dim sections = Fenetre("Euler_Sections")
+            Dim premiere = CType(sections.Controls.Find("Pict_ODF_1", True).Single(), PictureBox)
+            CType(sections.Controls.Find("ToolStrip2", True).Single(), ToolStrip).Items("ToolStrip_InstantPlot").PerformClick()
+            Application.DoEvents()
+            Dim cylindre = CType(sections.Controls.Find("CB_Cylindrical_Sections", True).Single(), CheckBox).Checked
+            Dim section = TORVATRO.ModulepublicDeclarations.lo_ODF_Sections.Les_Sections(0)
+            ' An empty section: the intensity is 0 everywhere, at the origin too.
+            Array.Clear(section.F_de_G, 0, section.F_de_G.Length)
+            Dim depart As Drawing.Point = Nothing
+            For x = 1 To premiere.Width - 1
+                For y = 1 To premiere.Height - 1
+                    Dim a1, a2, intens As Single
+                    section.Get_Status_Info(cylindre, x, y, a1, a2, intens)
+                    If a1 > -0.9 AndAlso a2 > -0.9 AndAlso Math.Abs(a1) < section.Pas_Ang1 AndAlso Math.Abs(a2) < section.Pas_Ang1 AndAlso Math.Round(intens, 2) = 0 Then depart = New Drawing.Point(x, y)
+                Next
+            Next
+            Assert.NotEqual(New Drawing.Point(0, 0), depart)
+            Dim clic = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            clic.Invoke(premiere, {New MouseEventArgs(MouseButtons.Left, 1, depart.X, depart.Y, 0)})
+            clic.Invoke(premiere, {New MouseEventArgs(MouseButtons.Left, 1, depart.X + 150, depart.Y, 0)})
+            Dim profil = Fenetre("instantgraph")
+            Dim table = CType(profil.Controls.Find("DataGridView1", True).Single(), DataGridView)
+            Assert.NotNull(table.Rows(0).Cells(2).Value)
+            Dim graphe = CType(profil.Controls.Find("Chart1", True).Single(), DataVisualization.Charting.Chart)
+            Assert.Equal(table.RowCount, CInt(graphe.ChartAreas(0).AxisX.Maximum))
+        Finally
+            RemoveHandler Application.ThreadException, garde
+            For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                f.Close()
+            Next
+            IO.File.Delete(path)
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
 End Class

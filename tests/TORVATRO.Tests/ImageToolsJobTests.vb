@@ -233,5 +233,31 @@ Partial Public Class ImageToolsJobTests
         Assert.Equal("TabPage1", onglets.SelectedTab.Name)
         PasDeFaute()
     End Sub
+
+    ' ECAE flow lines: the selected flowline of 100 increments is plotted with its own 100 points,
+    ' not with the 500 points the nine main lines leave in the arrays.
+    <Fact>
+    Public Sub Ligne_ECAE_choisie_de_cent_increments()
+        Dim f = Ouvre("btn_flowlines_Click", "Flowlines")
+        Ctrl(Of NumericUpDown)(f, "nud_nbinc_ecae").Value = 100
+        Application.DoEvents()
+        PasDeFaute()
+        Dim graphe = Ctrl(Of DataVisualization.Charting.Chart)(f, "Chart08")
+        Assert.Equal(100, graphe.Series(0).Points.Count)
+    End Sub
+
+    ' Rolling: the flattened roll radius comes from the force per unit width, so the same pass on a
+    ' strip 1 mm or 25 mm wide gives the same radius, larger than the 40 mm of the 80 mm roll.
+    <Fact>
+    Public Sub Rayon_aplati_du_laminage_independant_de_la_largeur()
+        Dim f = Ouvre("btn_flowlines_Click", "Flowlines")
+        Ctrl(Of TextBox)(f, "TB_LargeTole").Text = "1"
+        Dim etroit = Ctrl(Of Label)(f, "lbl_rayondef").Text
+        Ctrl(Of TextBox)(f, "TB_LargeTole").Text = "25"
+        Application.DoEvents()
+        PasDeFaute()
+        Assert.True(CDbl(etroit) > 40, etroit)
+        Assert.Equal(etroit, Ctrl(Of Label)(f, "lbl_rayondef").Text)
+    End Sub
 End Class
 ' --- end issue 54 ---
