@@ -19,8 +19,7 @@ Partial Public Module EDUCATION_Miller_indices_3D
         Dim dist As Single = X_tole / minlatt * laphase.latt_a / 1.5
         dist /= 10
         ' From here dist is the raw size control value. It stays the radius only until an element
-        ' with a positive radius scales it. An element with no radius then keeps the previous
-        ' atom's scaled dist, not this value.
+        ' with a positive radius scales it. An element with no radius is drawn with this value.
         dist = EDUCATION_Miller_indices.NUD_Taille_Atome.Value
 
         ' These defaults stand when no item, or an item not listed below, is selected. Every
@@ -76,6 +75,8 @@ Partial Public Module EDUCATION_Miller_indices_3D
                 ' The size control is scaled by the element radius over 120, then divided by 1.5.
                 ' With size 1.5, a radius of 120 gives 1 and a radius of 60 gives 0.5.
                 dist = EDUCATION_Miller_indices.NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(kk) - 1).Atomic_Radius / 120 / 1.5
+            Else
+                dist = EDUCATION_Miller_indices.NUD_Taille_Atome.Value
             End If
 
             'Creation d'une image contenant la couleur de l'atome
