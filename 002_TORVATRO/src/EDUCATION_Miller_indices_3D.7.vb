@@ -104,9 +104,9 @@ Public Module EDUCATION_Miller_indices_3D
                 Dim Modelgroup1 As New Model3DGroup
 
                 ' The size scales with the tabulated radius against 120. A radius of 120 with a
-                ' spinner value of 1 gives 1 / 1.5 ≈ 0.667. A radius of 0 or less keeps the size
-                ' left by the previous element, or the spinner value.
-                If Tableau_periodique.les_atomes(Atoms_Selected(Vh) - 1).Atomic_Radius > 0 Then taille_atome = CSng(EDUCATION_Miller_indices.NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(Vh) - 1).Atomic_Radius / 120 / 1.5)
+                ' spinner value of 1 gives 1 / 1.5 ≈ 0.667. A radius of 0 or less gives the spinner
+                ' value.
+                If Tableau_periodique.les_atomes(Atoms_Selected(Vh) - 1).Atomic_Radius > 0 Then taille_atome = CSng(EDUCATION_Miller_indices.NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(Vh) - 1).Atomic_Radius / 120 / 1.5) Else taille_atome = CSng(EDUCATION_Miller_indices.NUD_Taille_Atome.Value)
                 Vplan(Vh) = 0
                 posi(Vh) = 360
 

@@ -180,9 +180,11 @@ Partial Public Class Lattice3D
 
             ' Atoms_Selected is one-based into les_atomes. The radius scales with atomic radius
             ' over 120; for example, size 1 and radius 60 give 0.5. An atom with no positive
-            ' radius keeps the previous atom's radius.
+            ' radius gets the size value.
             If Tableau_periodique.les_atomes(Atoms_Selected(numero_atome) - 1).Atomic_Radius > 0 Then
                 Rayon = NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(numero_atome) - 1).Atomic_Radius / 120
+            Else
+                Rayon = NUD_Taille_Atome.Value
             End If
 
 

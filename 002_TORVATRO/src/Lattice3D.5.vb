@@ -43,9 +43,9 @@ Partial Public Class Lattice3D
         vect_Latt_c.Z = PP(6).Z - PP(0).Z
         For i = 0 To la_phase_courante.NbAtome - 1
             ' Size scales with atomic radius relative to 120: radius 120 draws at the spin-box
-            ' value, 180 at 1.5 times it. An element with no positive radius keeps the previous
-            ' atom's size, or the spin-box value for the first atom.
-            If Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius > 0 Then Atom_dist = NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius / 120
+            ' value, 180 at 1.5 times it. An element with no positive radius gets the spin-box
+            ' value.
+            If Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius > 0 Then Atom_dist = NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius / 120 Else Atom_dist = NUD_Taille_Atome.Value
             For j = 0 To la_phase_courante.wyckoff_multi(i) - 1
                 Dim X1(8) As Single
                 With la_phase_courante

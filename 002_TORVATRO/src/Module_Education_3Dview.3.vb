@@ -139,9 +139,11 @@ Partial Module Module_Education_3Dview
 
             ' Atoms_Selected holds 1-based element numbers, hence the - 1. The radius is the size
             ' value times the atomic radius over 120, so size 1 with radius 60 gives 0.5. When the
-            ' radius is 0 or less, the previous atom's value is kept.
+            ' radius is 0 or less, the size value is used.
             If Tableau_periodique.les_atomes(Atoms_Selected(a) - 1).Atomic_Radius > 0 Then
                 Atome_Rayon_base = ((Module_Education.NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(a) - 1).Atomic_Radius) / 120)
+            Else
+                Atome_Rayon_base = Module_Education.NUD_Taille_Atome.Value
             End If
 
             AngleI(a) = 0.0
@@ -336,9 +338,11 @@ Partial Module Module_Education_3Dview
         For a = 0 To la_phase_courante.NbAtome - 1
 
             ' Atoms_Selected holds 1-based element numbers. When the radius is 0 or less, the
-            ' previous atom's value is kept.
+            ' size value is used.
             If Tableau_periodique.les_atomes(Atoms_Selected(a) - 1).Atomic_Radius > 0 Then
                 Atome_Rayon_base = ((Module_Education.NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(a) - 1).Atomic_Radius) / 120)
+            Else
+                Atome_Rayon_base = Module_Education.NUD_Taille_Atome.Value
             End If
 
             AngleI(a) = 0.0

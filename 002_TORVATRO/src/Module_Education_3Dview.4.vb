@@ -61,12 +61,14 @@ Partial Module Module_Education_3Dview
         Bc.Z = PP(6).Z - PP(0).Z
 
         For i As Integer = 0 To la_phase_courante.NbAtome - 1
-            ' Atoms_Selected holds 1-based indexes into les_atomes. x is not reset for each atom,
-            ' so an atom with no positive radius keeps the previous atom's size.
+            ' Atoms_Selected holds 1-based indexes into les_atomes. An atom with no positive
+            ' radius gets the size setting.
             If Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius > 0 Then
                 ' Example: size setting 1 and radius 60 give a sphere of 0.5. Radius 120 gives
                 ' exactly the setting.
                 x = Module_Education.NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius / 120
+            Else
+                x = Module_Education.NUD_Taille_Atome.Value
             End If
 
             ' Atom_Coord_X, Atom_Coord_Y and Atom_Coord_Z need at least wyckoff_multi(i) columns

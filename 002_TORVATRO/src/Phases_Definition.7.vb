@@ -106,9 +106,11 @@ Partial Public Class Phases_Definition
 
         For k = 0 To la_phase_courante.NbAtome - 1
             ' Atoms_Selected holds 1-based indexes into les_atomes. An element radius of 120 keeps
-            ' the spin box size. A radius of 0 keeps the size used for the previous atom.
+            ' the spin box size. A radius of 0 gives the spin box size.
             If Tableau_periodique.les_atomes(Atoms_Selected(k) - 1).Atomic_Radius > 0 Then
                 rayon_atome = CDbl(NUD_Taille_Atome.Value) * Tableau_periodique.les_atomes(Atoms_Selected(k) - 1).Atomic_Radius / 120
+            Else
+                rayon_atome = CType(NUD_Taille_Atome.Value, Single)
             End If
 
             longitude_ini_tab(k) = 0

@@ -70,9 +70,8 @@ Partial Public Class Phases_Definition
         For j As Integer = 0 To la_phase_courante.NbAtome - 1
             ' Scales the spinner value by the element radius over 120, so spinner 1 with radius 60
             ' gives 0.5. Atoms_Selected holds 1-based indices, hence the -1. An element with no
-            ' positive radius keeps the size of the previous atom, or the bare spinner value for
-            ' the first one.
-            If Tableau_periodique.les_atomes(Atoms_Selected(j) - 1).Atomic_Radius > 0 Then Ratio_Atome = NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(j) - 1).Atomic_Radius / 120
+            ' positive radius gets the bare spinner value.
+            If Tableau_periodique.les_atomes(Atoms_Selected(j) - 1).Atomic_Radius > 0 Then Ratio_Atome = NUD_Taille_Atome.Value * Tableau_periodique.les_atomes(Atoms_Selected(j) - 1).Atomic_Radius / 120 Else Ratio_Atome = NUD_Taille_Atome.Value
 
             ' The second index of the Atom_Coord arrays runs to wyckoff_multi(j) - 1, so each row
             ' must hold at least that many positions.

@@ -886,9 +886,10 @@ Module Trace_une_maille_en_3D
                 If My.Forms.Tableau_periodique.les_atomes(Atoms_Selected(o) - 1).Atomic_Radius > 0 Then
                     ' The radius is the size spinner scaled by the atomic radius. A spinner value
                     ' of 1 with a radius of 120 gives 1 × 120 / 120 / 1.5 ≈ 0.667. If the atomic
-                    ' radius is 0 or less, A0 keeps the value from the previous atom type, or the
-                    ' bare spinner value for the first type.
+                    ' radius is 0 or less, A0 is the bare spinner value.
                     A0 = phases_test.NUD_Taille_Atome.Value * My.Forms.Tableau_periodique.les_atomes(Atoms_Selected(o) - 1).Atomic_Radius / 120 / 1.5
+                Else
+                    A0 = phases_test.NUD_Taille_Atome.Value
                 End If
                 angle_min(o) = 0
                 angle_max(o) = 360
@@ -1101,9 +1102,11 @@ atome_suivant:
 
             'Taille de l'atome selon son rayon atomique
             If My.Forms.Tableau_periodique.les_atomes(Atoms_Selected(o) - 1).Atomic_Radius > 0 Then
-                ' Same carry-over as in trace_atomes_Tric: a non-positive atomic radius keeps the
-                ' previous A0.
+                ' As in trace_atomes_Tric: a non-positive atomic radius gives the bare spinner
+                ' value.
                 A0 = phases_test.NUD_Taille_Atome.Value * My.Forms.Tableau_periodique.les_atomes(Atoms_Selected(o) - 1).Atomic_Radius / 120 / 1.5
+            Else
+                A0 = phases_test.NUD_Taille_Atome.Value
             End If
             'Pour gerer la transparence du materiau 3D
             Dim img = New System.Drawing.Bitmap(1, 1, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
