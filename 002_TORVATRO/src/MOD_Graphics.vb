@@ -108,8 +108,11 @@ Module MOD_Graphics
             xT = x_out - decal_font_descent
             yT = y_out - decal_font_descent
 
-            g.DrawString(my_text, my_font, New SolidBrush(text_parameters.color), New PointF(xT, yT))
+            Using brush As New SolidBrush(text_parameters.color)
+                g.DrawString(my_text, my_font, brush, New PointF(xT, yT))
+            End Using
             g.Flush()
+            my_font.Dispose()
         End If
     End Sub
 

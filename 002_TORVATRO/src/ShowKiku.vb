@@ -493,6 +493,7 @@ Public Class ShowKiku
         ' The text goes through CreateGraphics, so it is not part of the image and is lost on the
         ' next repaint of the box.
         Graphics___draw_Text(g, kiku_font_size, "No Pattern", Kiku_W / 2, Kiku_H / 2, NoPattern_TextParam)
+        g.Dispose()
     End Sub
 
 #Region "GUI"
