@@ -301,16 +301,15 @@ Partial Public Class import_patterns
     Private Function check_space_on_harddisk() As Boolean
         Dim available_space As String
         Dim sDrive() As IO.DriveInfo = IO.DriveInfo.GetDrives()
-        ' The first three characters, such as "C:\", are compared with the DriveInfo names. If
-        ' nothing matches, idx stays 0 and the first drive listed is measured.
-        Dim name_of_the_hd_to_save As String = TORVATRO_File_Info.fullpath.Substring(0, 3)
-        Dim idx As Integer
+        ' The drive is the one with the longest root that starts the file's path, such as "C:\"
+        ' or a mount point. A path on no listed drive (a share without a drive letter) is not
+        ' checked.
+        Dim idx As Integer = -1
         For i As Integer = 0 To sDrive.Length - 1
-            If name_of_the_hd_to_save = sDrive(i).ToString Then
-                idx = i
-            End If
+            If TORVATRO_File_Info.fullpath.StartsWith(sDrive(i).Name, StringComparison.OrdinalIgnoreCase) AndAlso (idx < 0 OrElse sDrive(i).Name.Length > sDrive(idx).Name.Length) Then idx = i
         Next
-        available_space = My.Computer.FileSystem.Drives(idx).AvailableFreeSpace.ToString
+        If idx < 0 Then Return True
+        available_space = sDrive(idx).AvailableFreeSpace.ToString
         Dim type_kikou As Integer = 2
         ' The needed bytes are estimated as nbpix * (7 + 2 * nbpix), plus a 25 % margin. Example:
         ' 10000 patterns need 10000 * 20007 * 1.25 = 250,087,500 bytes.
@@ -322,14 +321,12 @@ Partial Public Class import_patterns
     End Function
     Private Function free_space_on_harddisk() As Decimal
         Dim sDrive() As IO.DriveInfo = IO.DriveInfo.GetDrives()
-        Dim name_of_the_hd_to_save As String = TORVATRO_File_Info.fullpath.Substring(0, 3)
-        Dim idx As Integer
+        Dim idx As Integer = -1
         For i As Integer = 0 To sDrive.Length - 1
-            If name_of_the_hd_to_save = sDrive(i).ToString Then
-                idx = i
-            End If
+            If TORVATRO_File_Info.fullpath.StartsWith(sDrive(i).Name, StringComparison.OrdinalIgnoreCase) AndAlso (idx < 0 OrElse sDrive(i).Name.Length > sDrive(idx).Name.Length) Then idx = i
         Next
-        Dim dec_bin As Decimal = My.Computer.FileSystem.Drives(idx).AvailableFreeSpace
+        If idx < 0 Then Return Decimal.MaxValue
+        Dim dec_bin As Decimal = sDrive(idx).AvailableFreeSpace
         ' 1024 * 1024 * 1024 = 1,073,741,824, which still fits in Integer. Example: 53,687,091,200
         ' free bytes give 50.
         Dim dec_gb As Double = dec_bin / (1024 * 1024 * 1024)
