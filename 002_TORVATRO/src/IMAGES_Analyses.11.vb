@@ -309,7 +309,7 @@ Partial Public Class IMAGES_Analyses
                             i = imin + k
                             j = jmin
                             'un intercept doit avoir un matériau à gauche qu'on vérifie à partir du pixel précédent et un noir à droite repéré par le pixel suivant
-                            If i > 0 AndAlso i < NbPiX_X AndAlso j > 0 AndAlso j < NbPix_Y Then
+                            If i > 0 AndAlso i < NbPiX_X - 1 AndAlso j > 0 AndAlso j < NbPix_Y Then
                                 indice = i + j * NbPiX_X
                                 ' The neighbour is the next pixel to the right, so only
                                 ' material-to-black steps from left to right count.
@@ -377,7 +377,7 @@ Partial Public Class IMAGES_Analyses
                             'un intercept doit avoir un matériau à gauche qu'on vérifie à partir du pixel précédent
                             'et un noir à droite repéré par le pixel suivant
                             'le pixel de droite est à la diagonale du pixel de gauche
-                            If i > 0 AndAlso i < NbPiX_X AndAlso j > 0 AndAlso j < NbPix_Y Then
+                            If i > 0 AndAlso i < NbPiX_X - 1 AndAlso j > 0 AndAlso j < NbPix_Y - 1 Then
                                 ' + 1 + NbPiX_X is the pixel one right and one down, the next
                                 ' pixel along this line.
                                 indice = i + j * NbPiX_X
@@ -438,7 +438,7 @@ Partial Public Class IMAGES_Analyses
                             i = gauche
                             j = haut + k
                             'un intercept doit avoir un matériau à gauche qu'on vérifie à partir du pixel précédent et un noir à droite repéré par le pixel suivant
-                            If i > 0 AndAlso i < NbPiX_X AndAlso j > 0 AndAlso j < NbPix_Y Then
+                            If i > 0 AndAlso i < NbPiX_X AndAlso j > 0 AndAlso j < NbPix_Y - 1 Then
                                 indice = i + j * NbPiX_X
                                 ' + NbPiX_X is the pixel below, so the count is of
                                 ' material-to-black steps from top to bottom.

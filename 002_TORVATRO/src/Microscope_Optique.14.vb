@@ -124,9 +124,7 @@ Partial Public Class Microscope_Optique
                     ' Grain diameter in micrometres is the inverse of Nl: 47.06 /mm gives 1000 /
                     ' 47.06 = 21.25 µm.
                     DataGridView_PoleFig.Rows(3).Cells(0).Value = Math.Round((1000.0F / .A_l_moyen), 2)
-                    ' Heyn's G is rounded to a whole number here, while the other columns keep two
-                    ' decimals.
-                    DataGridView_PoleFig.Rows(4).Cells(0).Value = Math.Round(.indice_G_moyen)
+                    DataGridView_PoleFig.Rows(4).Cells(0).Value = Math.Round(.indice_G_moyen, 2)
                 End If
             End With
 
@@ -283,7 +281,7 @@ Partial Public Class Microscope_Optique
             For ii As Integer = 0 To Lg - 1 - 1
                 px = CInt(X_center - R * 0.85) + ii
                 py = CInt(Y_center + R) 'py de depart
-                If px > 0 AndAlso px < NbPiX_X AndAlso py > 0 AndAlso py < NbPix_Y Then
+                If px > 0 AndAlso px < NbPiX_X - 1 AndAlso py > 0 AndAlso py < NbPix_Y Then
                     px_py = px + py * NbPiX_X
                     ' On the horizontal line the next pixel is the one to its right (+1).
                     If (Array_Image(px_py) >= 1 And Array_Image(px_py + 1) = 0) Then
@@ -303,7 +301,7 @@ Partial Public Class Microscope_Optique
             For ii As Integer = 0 To Lg - 1 - 1
                 px = CInt(X_center - R * 0.87) + ii
                 py = CInt(Y_center - R * 0.87) + ii 'py de depart
-                If px > 0 AndAlso px < NbPiX_X AndAlso py > 0 AndAlso py < NbPix_Y - 1 Then
+                If px > 0 AndAlso px < NbPiX_X - 1 AndAlso py > 0 AndAlso py < NbPix_Y - 1 Then
                     px_py = px + py * NbPiX_X
                     ' Along the falling diagonal the next pixel is one column right and one row
                     ' down (+1 + NbPiX_X), which is why py must stay below NbPix_Y - 1 here.
