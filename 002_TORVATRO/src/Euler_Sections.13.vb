@@ -22,7 +22,7 @@ Partial Public Class Euler_Sections
         Dim Val_Ang0_ref_old As Single
         Dim Val_Ang1_ref_old As Single
         Dim Val_Ang2_ref_old As Single
-        Dim Measure_old As Single
+        Dim Measure_old As Single = Single.NaN
         Dim Nbreal As Integer
         Dim sens As Integer
         Dim maxint As Single = -1000
@@ -36,8 +36,8 @@ Partial Public Class Euler_Sections
         Dim lastlevelintensity As Single
         ' The 3-point font draws the small "o" markers. Its measured size also centres the
         ' numbered labels.
-        Dim Drawing_FontL As New Font(lo_ODF_Sections.Les_Sections(num_fig).Ecriture_FontName, 3, FontStyle.Regular)
-        Dim Drawing_Font As New Font(lo_ODF_Sections.Les_Sections(num_fig).Ecriture_FontName, 8, FontStyle.Regular) ' we initialize the font to write the number of the discret point
+        Using Drawing_FontL As New Font(lo_ODF_Sections.Les_Sections(num_fig).Ecriture_FontName, 3, FontStyle.Regular)
+        Using Drawing_Font As New Font(lo_ODF_Sections.Les_Sections(num_fig).Ecriture_FontName, 8, FontStyle.Regular) ' we initialize the font to write the number of the discret point
         Dim Pas As Single = lo_ODF_Sections.Les_Sections(num_fig).Pas_Ang1
         Dim Type As Integer = lo_ODF_Sections.Type
 
@@ -95,7 +95,7 @@ Partial Public Class Euler_Sections
                     End If
 
                     ' let's make the section file
-                    Dim g1 As Graphics = FlowLayoutPanel1.Controls(num_fig).CreateGraphics()
+                    Using g1 As Graphics = FlowLayoutPanel1.Controls(num_fig).CreateGraphics()
                     ' Refresh repaints the section before drawing, erasing the preview line and
                     ' earlier markers. Marks drawn through CreateGraphics are lost on the next
                     ' repaint.
@@ -324,9 +324,8 @@ Partial Public Class Euler_Sections
                             .Chart1.Series(0).Points.ElementAt(.Chart1.Series(0).Points.Count - 1).Color = Color.Black
                         End If
 
-                        ' j is still 0 here only when the first sample matched the
-                        ' zero-initialised previous values. The routine then stops with nbclick
-                        ' left at 2, so the next click wraps to 0 and is ignored.
+                        ' Measure_old starts as NaN, so the first sample is always kept and j is
+                        ' at least 1 here.
                         If j = 0 Then
                             Exit Sub
                         End If
@@ -383,7 +382,7 @@ Partial Public Class Euler_Sections
 
                     .Chart1.ChartAreas(0).AxisX.Title = "Points"
                     .Chart1.ChartAreas(0).AxisY.Title = "Intensity"
-                    .Chart1.ChartAreas(0).AxisX.Maximum = j - 1
+                    .Chart1.ChartAreas(0).AxisX.Maximum = j
                     .Chart1.ChartAreas(0).AxisX.Minimum = 1
 
 
@@ -456,6 +455,7 @@ Partial Public Class Euler_Sections
                     .DataGridView1.Columns(1).Width = 50
                     .DataGridView1.Columns(2).Width = 50
                     instantgraph.Focus()
+                    End Using
                 Case 0
                     Exit Sub
             End Select
@@ -474,6 +474,8 @@ Partial Public Class Euler_Sections
             .Chart1.Visible = True
 
         End With
+        End Using
+        End Using
     End Sub
     ''' <summary>
     ''' Redraws the rubber-band line or circle from the stored start point to the cursor.
@@ -484,7 +486,7 @@ Partial Public Class Euler_Sections
         If ix1 > 0 And iy1 > 0 Then
             ix2 = xx
             iy2 = yy
-            Dim g1 As Graphics = FlowLayoutPanel1.Controls(num_fig).CreateGraphics()
+            Using g1 As Graphics = FlowLayoutPanel1.Controls(num_fig).CreateGraphics()
             FlowLayoutPanel1.Controls(num_fig).Refresh()
 
             Dim Rect As Rectangle
@@ -512,6 +514,7 @@ Partial Public Class Euler_Sections
                     g1.DrawEllipse(Pens.GhostWhite, Rect)
                 End If
             End If
+            End Using
         End If
     End Sub
 
