@@ -274,6 +274,7 @@ Partial Public Class Euler_Sections
 
 
             Dim L_BMP_tmp As New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
+            L_BMP_tmp.Dispose()
             If La_Section_Marque = 1220 Then
 
 
@@ -282,6 +283,7 @@ Partial Public Class Euler_Sections
                 L_BMP_tmp = Trace_Figure_Papier(lo_ODF_Sections.Les_Sections.Item(La_Section_Marque - 1), False)
             End If
             L_BMP_tmp.Save(SaveFileDialog_Euler.FileName, Imaging.ImageFormat.Png)
+            L_BMP_tmp.Dispose()
         End If
         ' Redraws the on-screen sections whether the dialog was confirmed or cancelled.
         Trace_Figure()
@@ -331,6 +333,7 @@ Partial Public Class Euler_Sections
 
 
         Dim L_BMP_tmp As New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
+        L_BMP_tmp.Dispose()
         If La_Section_Marque = 1220 Then
 
 
@@ -447,11 +450,13 @@ Partial Public Class Euler_Sections
                     index_section += 1
 
                     L_BMP_tmp = New System.Drawing.Bitmap(Euler_section.Ang1_Limit * Facteur, Euler_section.Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
+                    L_BMP_tmp.Dispose()
                     L_BMP_tmp = Trace_Figure_Papier(Euler_section, False)
                     ' Tiles fill row by row, with the 1-based count n at column (n - 1) Mod
                     ' NbeX_Section and row Int((n - 1) / NbeX_Section). With 3 columns, the 5th
                     ' visible section lands at column 1, row 1.
                     draw_tmp.DrawImage(L_BMP_tmp, New Rectangle(((index_section - 1) Mod NbeX_Section) * L_BMP_tmp.Width, Int((index_section - 1) / NbeX_Section) * L_BMP_tmp.Height, L_BMP_tmp.Width, L_BMP_tmp.Height))
+                    L_BMP_tmp.Dispose()
 
                 End If
             Next
@@ -459,15 +464,21 @@ Partial Public Class Euler_Sections
 
             If lo_ODF_Sections.Les_Sections.Item(0).Affiche_Repere Then
                 L_BMP_tmp = New System.Drawing.Bitmap(lo_ODF_Sections.Les_Sections.Item(0).Ang1_Limit * Facteur, lo_ODF_Sections.Les_Sections.Item(0).Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
+                L_BMP_tmp.Dispose()
                 'minus 1 car on ajoute le repère "maison" au tableau des sections
+                Dim Marque_Sauv As Integer = La_Section_Marque
                 La_Section_Marque = 1220
                 L_BMP_tmp = Trace_Figure_Papier(lo_ODF_Sections.Les_Sections.Item(0), False)
+                La_Section_Marque = Marque_Sauv
                 index_section += 1
                 ' The reference frame takes the next tile after the last visible section, so the
                 ' grid needs a free cell for it.
                 draw_tmp.DrawImage(L_BMP_tmp, New Rectangle(((index_section - 1) Mod NbeX_Section) * L_BMP_tmp.Width, Int((index_section - 1) / NbeX_Section) * L_BMP_tmp.Height, L_BMP_tmp.Width, L_BMP_tmp.Height))
+                L_BMP_tmp.Dispose()
             End If
+            draw_tmp.Dispose()
             L_BMP_tmp_2.Save(SaveFileDialog_Euler.FileName, Imaging.ImageFormat.Png)
+            L_BMP_tmp_2.Dispose()
         End If
 
         Trace_Figure()
@@ -529,12 +540,14 @@ Partial Public Class Euler_Sections
                 index_section += 1
                 If lo_ODF_Sections.Les_Sections.Item(index_section).Affiche_section Then
                     L_BMP_tmp = New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
+                    L_BMP_tmp.Dispose()
                     L_BMP_tmp = Trace_Figure_Papier(Euler_Section, False)
                     ' The chosen file name is only a confirmation. Each file goes to DirName_TORVATRO
                     ' and is named from Val_Ang0, so two sections with the same Val_Ang0 write the
                     ' same file and the last one wins.
                     SaveFileDialog_Euler.FileName = DirName_TORVATRO & "\" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_Euler_" & Euler_Section.Val_Ang0.ToString & ".png"
                     L_BMP_tmp.Save(SaveFileDialog_Euler.FileName, Imaging.ImageFormat.Png)
+                    L_BMP_tmp.Dispose()
                 End If
             Next
 
@@ -543,11 +556,15 @@ Partial Public Class Euler_Sections
             If lo_ODF_Sections.Les_Sections.Item(0).Affiche_Repere Then
                 ' Same marker as in the single save, so section 0 is drawn as the reference frame
                 ' and saved as "_Euler_RefSys".
+                Dim Marque_Sauv As Integer = La_Section_Marque
                 La_Section_Marque = 1220
                 L_BMP_tmp = New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
+                L_BMP_tmp.Dispose()
                 L_BMP_tmp = Trace_Figure_Papier(lo_ODF_Sections.Les_Sections.Item(0), False)
+                La_Section_Marque = Marque_Sauv
                 SaveFileDialog_Euler.FileName = DirName_TORVATRO & "\" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_Euler_RefSys.png"
                 L_BMP_tmp.Save(SaveFileDialog_Euler.FileName, Imaging.ImageFormat.Png)
+                L_BMP_tmp.Dispose()
 
             End If
         End If
@@ -638,20 +655,27 @@ Partial Public Class Euler_Sections
                 If Euler_section.Affiche_section Then
                     index_Section += 1
                     L_BMP_tmp = New System.Drawing.Bitmap(Euler_section.Ang1_Limit * Facteur, Euler_section.Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
+                    L_BMP_tmp.Dispose()
                     L_BMP_tmp = Trace_Figure_Papier(Euler_section, True)
                     draw_tmp.DrawImage(L_BMP_tmp, New Rectangle(((index_Section - 1) Mod NbeX_Section) * L_BMP_tmp.Width, Int((index_Section - 1) / NbeX_Section) * L_BMP_tmp.Height, L_BMP_tmp.Width, L_BMP_tmp.Height))
+                    L_BMP_tmp.Dispose()
                 End If
             Next
 
             If lo_ODF_Sections.Les_Sections.Item(0).Affiche_Repere Then
                 L_BMP_tmp = New System.Drawing.Bitmap(lo_ODF_Sections.Les_Sections.Item(0).Ang1_Limit * Facteur, lo_ODF_Sections.Les_Sections.Item(0).Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
+                L_BMP_tmp.Dispose()
                 'minus 1 car on ajoute le repère "maison" au tableau des sections
+                Dim Marque_Sauv As Integer = La_Section_Marque
                 La_Section_Marque = 1220
                 L_BMP_tmp = Trace_Figure_Papier(lo_ODF_Sections.Les_Sections.Item(0), True)
+                La_Section_Marque = Marque_Sauv
                 index_Section += 1
                 draw_tmp.DrawImage(L_BMP_tmp, New Rectangle(((index_Section - 1) Mod NbeX_Section) * L_BMP_tmp.Width, Int((index_Section - 1) / NbeX_Section) * L_BMP_tmp.Height, L_BMP_tmp.Width, L_BMP_tmp.Height))
+                L_BMP_tmp.Dispose()
             End If
 
+        draw_tmp.Dispose()
         Clipboard.SetImage(L_BMP_tmp_2)
 
         Trace_Figure()
