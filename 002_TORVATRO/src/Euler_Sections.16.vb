@@ -177,6 +177,7 @@ Partial Public Class Euler_Sections
                     Ed.DrawImage(bmp1, New Rectangle(((i_sect_modul - 1) Mod nb_im_X) * bmp1.Width, Int((i_sect_modul - 1) / nb_im_X) * bmp1.Height, bmp1.Width, bmp1.Height))
                     La_Section_Marque = 1
                 End If
+                Ed.Dispose()
                 listofimages.Add(local_Bitmap)
             End If
             If CB_add_images_in_h5.Checked = True Then
@@ -356,6 +357,7 @@ Partial Public Class Euler_Sections
                     i_sect_modul = i_sect_modul + 1
 
                     Ed.DrawImage(bmp1, New Rectangle(((i_sect_modul - 1) Mod nb_im_X) * bmp1.Width, Int((i_sect_modul - 1) / nb_im_X) * bmp1.Height, bmp1.Width, bmp1.Height))
+                    La_Section_Marque = 1
                 End If
                 ' The on-screen figure is redrawn after the print tiles have been built. The deck
                 ' gets a single slide image: the composite.
