@@ -270,9 +270,9 @@ Partial Public Class EVP_FFT
         End If
         If RB_Video_Sigma_ij.Checked Then
             v_string = NUD_Video_Sigma_i.Value.ToString + NUD_Video_Sigma_j.Value.ToString
-            ' Stress components are always named with the smaller index first. i=3, j=1 gives
-            ' "FDM__SIG13", the same as i=1, j=3.
-            If NUD_Video_Sigma_i.Value > NUD_Video_Sigma_j.Value Then
+            ' Stress components are named in the order the maps use (12, 31, 32). i=1, j=3 gives
+            ' "FDM__SIG31", the same as i=3, j=1.
+            If v_string = "21" OrElse v_string = "13" OrElse v_string = "23" Then
                 v_string = NUD_Video_Sigma_j.Value.ToString + NUD_Video_Sigma_i.Value.ToString
             End If
             title = "FDM__SIG" + v_string
@@ -282,9 +282,8 @@ Partial Public Class EVP_FFT
         End If
         If RB_Video_Epsilon_ij.Checked Then
             v_string = NUD_Video_Epsilon_i.Value.ToString + NUD_Video_Epsilon_j.Value.ToString
-            ' Strain indices are put in ascending order the same way, so i=2, j=1 gives
-            ' "FDM__EPS12".
-            If NUD_Video_Epsilon_i.Value > NUD_Video_Epsilon_j.Value Then
+            ' Strain indices are put in the same order, so i=2, j=1 gives "FDM__EPS12".
+            If v_string = "21" OrElse v_string = "13" OrElse v_string = "23" Then
                 v_string = NUD_Video_Epsilon_j.Value.ToString + NUD_Video_Epsilon_i.Value.ToString
             End If
             title = "FDM__EPS" + v_string
