@@ -355,7 +355,7 @@ Partial Public Class FDDM_EVPFFT
                     ReDim Preserve iterationval(i_iter - 1)
                     ' The fourth and fifth whitespace-separated tokens are taken as the iteration
                     ' number and its convergence value. They are converted to Single implicitly,
-                    ' so a line with fewer tokens or a non-numeric token throws and is ignored by
+                    ' so a line with fewer tokens or a non-numeric token throws and is reported by
                     ' the Catch.
                     Dim words() = text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
                     iteration_nb(i_iter - 1) = words(3)
@@ -368,7 +368,9 @@ Partial Public Class FDDM_EVPFFT
                 End If
             End If
         Catch ex As Exception
-
+            If Not outputtextbox.InvokeRequired Then
+                outputtextbox.AppendText(vbCrLf & "Error: " & ex.Message)
+            End If
         End Try
 
     End Sub
