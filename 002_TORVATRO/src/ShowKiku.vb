@@ -610,6 +610,7 @@ Public Class ShowKiku
                 ' A folder of Nothing is taken as no file chosen, and nothing changes.
                 If Not .folder Is Nothing Then
                     bool_error = False
+                    Dim prev_BkgdImage_Sng1D = BkgdImage_Sng1D
 
                     '--- Check if it is a IMG ---
                     If .extension_avec_pt <> GV_EBSD.Ext_BKGD Then
@@ -628,6 +629,8 @@ Public Class ShowKiku
                         ' flag stays unchanged.
                         If BkgdImage_Sng1D Is Nothing Then bool_error = True
                     End If
+                    ' A failed load keeps the background loaded before.
+                    If bool_error Then BkgdImage_Sng1D = prev_BkgdImage_Sng1D
 
                     If Not bool_error Then
                         '--- Update: PARAMETER ---
