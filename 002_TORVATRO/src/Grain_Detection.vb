@@ -119,9 +119,11 @@ Partial Public Class Grain_Detection
 
         Next
         For iphase = 1 To lo_EBSD.Nbphase
-            ' A phase with no grains gives 0/0 here, which yields NaN rather than an exception.
-            AverageGrainSizesurf_phase(iphase) = 2 * Math.Sqrt(surfacepix_ph(iphase) / nbgrainhase(iphase) / Math.PI)
-            AverageGrainSize_phase(iphase) = AverageGrainSize_ph(iphase) / nbgrainhase(iphase)
+            ' A phase with no grains keeps 0.
+            If nbgrainhase(iphase) > 0 Then
+                AverageGrainSizesurf_phase(iphase) = 2 * Math.Sqrt(surfacepix_ph(iphase) / nbgrainhase(iphase) / Math.PI)
+                AverageGrainSize_phase(iphase) = AverageGrainSize_ph(iphase) / nbgrainhase(iphase)
+            End If
         Next
         AverageGrainSizesurf = 2 * Math.Sqrt(lo_EBSD.nbpix * lo_EBSD.surfpix / nbgrain / Math.PI)
         AverageGrainSize = ValDivide / nbgrain 'à remettre si l'on met en eval d'angle de dispersion
