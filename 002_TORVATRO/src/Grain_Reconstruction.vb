@@ -380,13 +380,13 @@ Public Class Grain_Reconstruction
             Next
         Next
 
-        ' Every grain that recorded the same operator index is linked to every other such grain,
-        ' adjacent or not. k grains add k(k - 1)/2 edges, for example 4950 for 100 grains.
+        ' Grains that recorded the same operator index are linked only when they are neighbours,
+        ' since the operator index alone does not identify a parent.
         For Each kvVariant In grains_par_variant
             Dim lst As List(Of Integer) = kvVariant.Value.ToList()
             For i1 As Integer = 0 To lst.Count - 2
                 For i2 As Integer = i1 + 1 To lst.Count - 1
-                    ajouteArete(lst(i1), lst(i2))
+                    If grain_neighbors(lst(i1) - 1).Contains(lst(i2)) Then ajouteArete(lst(i1), lst(i2))
                 Next
             Next
         Next
@@ -470,11 +470,11 @@ Public Class Grain_Reconstruction
         ' Pixels of grain 0 or of ungrouped grains keep an all-zero matrix.
         Dim carte_parents(nbx - 1, nby - 1, 2, 2) As Single
         Dim parent_du_grain As New Dictionary(Of Integer, (Single(,), Single, Single, Single))()
-        ' Group ig is paired with entry ig of parents_reconstruits, so both lists must keep the
-        ' same length and order.
-        For ig As Integer = 0 To groupes.Count - 1
+        ' Each entry of parents_reconstruits carries its group number in Item1, so groups whose
+        ' reconstruction failed are skipped.
+        For ig As Integer = 0 To parents_reconstruits.Count - 1
             Dim p = parents_reconstruits(ig)
-            For Each idEnf In groupes(ig)
+            For Each idEnf In groupes(p.Item1 - 1)
                 parent_du_grain(idEnf) = (p.Item2, p.Item3, p.Item4, p.Item5)
             Next
         Next
@@ -984,9 +984,9 @@ Public Class Grain_Reconstruction
         Dim nby As Integer = lo_EBSD.NbpixY
         Dim carte_parents(nbx - 1, nby - 1, 2, 2) As Single
         Dim parent_du_grain As New Dictionary(Of Integer, (Single(,), Single, Single, Single))
-        For ig As Integer = 0 To groupes_finaux.Count - 1
+        For ig As Integer = 0 To parents_reconstruits.Count - 1
             Dim p = parents_reconstruits(ig)
-            For Each idEnf In groupes_finaux(ig)
+            For Each idEnf In groupes_finaux(p.Item1 - 1)
                 parent_du_grain(idEnf) = (p.Item2, p.Item3, p.Item4, p.Item5)
             Next
         Next
@@ -1326,10 +1326,8 @@ Public Class Grain_Reconstruction
         ' carte des parents et angles d'Euler
         Dim carte_parents(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1, 2, 2) As Single
         Dim parent_du_grain As New Dictionary(Of Integer, (Single(,), Single, Single, Single))
-        For Each groupeP In groupes
-            Dim numero As Integer = groupes.IndexOf(groupeP) + 1
-            Dim p = parents(numero - 1)
-            For Each idEnf In groupeP
+        For Each p In parents
+            For Each idEnf In groupes(p.Item1 - 1)
                 parent_du_grain(idEnf) = (p.Item2, p.Item3, p.Item4, p.Item5)
             Next
         Next
@@ -1605,7 +1603,7 @@ Public Class Grain_Reconstruction
             phi2 = Math.Atan2(-r12, r11)
         ElseIf Math.Abs(PhiAngle) < 0.000000001 Then
             phi1 = 0
-            phi2 = Math.Atan2(r21, r11)
+            phi2 = Math.Atan2(r12, r11)
         Else
             ' Atan2 returns values in (-π, π], so phi1 and phi2 can be negative. They are not
             ' wrapped into [0, 2π).
@@ -2005,10 +2003,10 @@ Public Class Grain_Reconstruction
                     ' nbboun counts right and bottom boundaries whose ttheta exceeds
                     ' NUD_MinBoundAngle, converted from degrees to radians, between two indexed
                     ' pixels. Each boundary is counted from its left or upper pixel.
-                    If ix + 1 < lo_EBSD.NbpixX - 1 AndAlso lo_EBSD.ttheta(ixy, 0) > EBSD_Interface.NUD_MinBoundAngle.Value * Math.PI / 180 AndAlso lo_EBSD.Phase(ix + 1, iy) > 0 Then
+                    If ix + 1 < lo_EBSD.NbpixX AndAlso lo_EBSD.ttheta(ixy, 0) > EBSD_Interface.NUD_MinBoundAngle.Value * Math.PI / 180 AndAlso lo_EBSD.Phase(ix + 1, iy) > 0 Then
                         nbboun += 1
                     End If
-                    If iy + 1 < lo_EBSD.NbpixY - 1 AndAlso lo_EBSD.ttheta(ixy, 1) > EBSD_Interface.NUD_MinBoundAngle.Value * Math.PI / 180 AndAlso lo_EBSD.Phase(ix, iy + 1) > 0 Then
+                    If iy + 1 < lo_EBSD.NbpixY AndAlso lo_EBSD.ttheta(ixy, 1) > EBSD_Interface.NUD_MinBoundAngle.Value * Math.PI / 180 AndAlso lo_EBSD.Phase(ix, iy + 1) > 0 Then
                         nbboun += 1
                     End If
                 End If
@@ -2079,7 +2077,7 @@ Public Class Grain_Reconstruction
         If EBSD_Interface.PictureBox1.BackgroundImage.Width > 3000 Then layer_scale = 2
         If EBSD_Interface.PictureBox1.BackgroundImage.Width > 4000 Then layer_scale = 1
 
-        ReDim layer_TALLAZA_OR(0)
+        ReDim Preserve layer_TALLAZA_OR(0)
 
         ' Only OR 0 is drawn, named after GR_csl_nickname(0) and drawn with tolerance
         ' Gr_csl_plane_tol(0).
@@ -2090,6 +2088,7 @@ Public Class Grain_Reconstruction
 
             'on enleve le layer du tableau des layers s'il existe
             listlayer.Remove(layer_TALLAZA_OR(i))
+            layer_TALLAZA_OR(i)?.libere()
             layer_TALLAZA_OR(i) = New LAYER
             layer_TALLAZA_OR(i).nommap = "O.R. " & tallaza_name
             ' Removing the name before adding it keeps a single entry per layer name.
@@ -2304,7 +2303,7 @@ Public Class Grain_Reconstruction
         Dim u1g = {1.0, 1.0, 1.0}
         Dim l1a = {1.0, 1.0, 0.0}
         Dim l2g = {1.0, -1.0, 0.0}
-        Dim n2g = {1.0, 1.0, 1.0}
+        Dim n2g = {1.0, -1.0, 1.0}
 
         Dim u1g_rot = MatVecMul(Rgamma, u1g)
         Dim l1a_rot = MatVecMul(Ralpha, l1a)
