@@ -237,7 +237,7 @@ Partial Public Class Grain_Detection
                                 End If
                             Else
                                 'First pixel
-                                PixInGrain(1) = j * lo_EBSD.NbpixX + i
+                                PixInGrain(0) = j * lo_EBSD.NbpixX + i
                             End If
 
                             'Test wether the grain extends to a contiguous pixel
@@ -301,9 +301,9 @@ Partial Public Class Grain_Detection
                                 GrEul(NbGs) = MatToEul(matQ)
                                 XGsum = 0
                                 YGsum = 0
-                                ' The phase is taken from the pixel stored in slot 1.
-                                m = Int(PixInGrain(1) Mod lo_EBSD.NbpixX)
-                                nbgim = CInt(Int(PixInGrain(1) / lo_EBSD.NbpixX))
+                                ' The phase is taken from the seed, stored in slot 0.
+                                m = Int(PixInGrain(0) Mod lo_EBSD.NbpixX)
+                                nbgim = CInt(Int(PixInGrain(0) / lo_EBSD.NbpixX))
                                 If lo_EBSD.Phase(m, nbgim) = 0 Then
                                     k = 0
                                 End If
@@ -322,10 +322,11 @@ Partial Public Class Grain_Detection
                                     NbPixInGrain(NbGs) = plk
                                     FilePut(44, NbGs)
                                     ' When the stop comes from the count limit, slot plk is filled
-                                    ' as well, so plk + 1 pixels are written.
+                                    ' as well, so plk + 1 pixels are written and counted.
                                     If plk = lo_EBSD.nbpix - nbpixnonindex - 1 Then
-                                        FilePut(44, NbPixInGrain(NbGs) + 1)
-                                        For ipiki As Integer = 0 To NbPixInGrain(NbGs)
+                                        NbPixInGrain(NbGs) = plk + 1
+                                        FilePut(44, NbPixInGrain(NbGs))
+                                        For ipiki As Integer = 0 To NbPixInGrain(NbGs) - 1
                                             FilePut(44, PixInGrain(ipiki))
                                         Next
                                     Else
