@@ -430,6 +430,7 @@ Partial Public Class IMAGES_Analyses
 
       ' REMONTEE.
 
+      If Math.Abs(Array(NORDER, NORDER)) < (0.0000000001) Then GoTo 10
       XX(NORDER) = Array(NORDER, NORDER + 1) / Array(NORDER, NORDER)
       For I = 2 To NORDER
         JMAX = NORDER + 1 - I

@@ -455,6 +455,7 @@ angle_negatif:
                 Next J
             Next I
         Next K
+        If (Abs(Array(NORDER, NORDER)) < 1.0E-10) Then GoTo 1
         XX(NORDER) = Array(NORDER, NORDER + 1) / Array(NORDER, NORDER)
         For I = 2 To NORDER
             N1 = NORDER + 1 - I
