@@ -273,8 +273,7 @@ Partial Public Class Euler_Sections
 
 
 
-            Dim L_BMP_tmp As New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
-            L_BMP_tmp.Dispose()
+            Dim L_BMP_tmp As System.Drawing.Bitmap
             If La_Section_Marque = 1220 Then
 
 
@@ -332,8 +331,7 @@ Partial Public Class Euler_Sections
 
 
 
-        Dim L_BMP_tmp As New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
-        L_BMP_tmp.Dispose()
+        Dim L_BMP_tmp As System.Drawing.Bitmap
         If La_Section_Marque = 1220 Then
 
 
@@ -449,8 +447,6 @@ Partial Public Class Euler_Sections
                 If Euler_section.Affiche_section Then
                     index_section += 1
 
-                    L_BMP_tmp = New System.Drawing.Bitmap(Euler_section.Ang1_Limit * Facteur, Euler_section.Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
-                    L_BMP_tmp.Dispose()
                     L_BMP_tmp = Trace_Figure_Papier(Euler_section, False)
                     ' Tiles fill row by row, with the 1-based count n at column (n - 1) Mod
                     ' NbeX_Section and row Int((n - 1) / NbeX_Section). With 3 columns, the 5th
@@ -463,8 +459,6 @@ Partial Public Class Euler_Sections
 
 
             If lo_ODF_Sections.Les_Sections.Item(0).Affiche_Repere Then
-                L_BMP_tmp = New System.Drawing.Bitmap(lo_ODF_Sections.Les_Sections.Item(0).Ang1_Limit * Facteur, lo_ODF_Sections.Les_Sections.Item(0).Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
-                L_BMP_tmp.Dispose()
                 'minus 1 car on ajoute le repère "maison" au tableau des sections
                 Dim Marque_Sauv As Integer = La_Section_Marque
                 La_Section_Marque = 1220
@@ -539,8 +533,6 @@ Partial Public Class Euler_Sections
             For Each Euler_Section As Une_Euler_Section In lo_ODF_Sections.Les_Sections
                 index_section += 1
                 If lo_ODF_Sections.Les_Sections.Item(index_section).Affiche_section Then
-                    L_BMP_tmp = New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
-                    L_BMP_tmp.Dispose()
                     L_BMP_tmp = Trace_Figure_Papier(Euler_Section, False)
                     ' The chosen file name is only a confirmation. Each file goes to DirName_TORVATRO
                     ' and is named from Val_Ang0, so two sections with the same Val_Ang0 write the
@@ -558,8 +550,6 @@ Partial Public Class Euler_Sections
                 ' and saved as "_Euler_RefSys".
                 Dim Marque_Sauv As Integer = La_Section_Marque
                 La_Section_Marque = 1220
-                L_BMP_tmp = New System.Drawing.Bitmap(Dimension_Save.Width, Dimension_Save.Height, PixelFormat.Format32bppArgb)
-                L_BMP_tmp.Dispose()
                 L_BMP_tmp = Trace_Figure_Papier(lo_ODF_Sections.Les_Sections.Item(0), False)
                 La_Section_Marque = Marque_Sauv
                 SaveFileDialog_Euler.FileName = DirName_TORVATRO & "\" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_Euler_RefSys.png"
@@ -654,8 +644,6 @@ Partial Public Class Euler_Sections
             For Each Euler_section As Une_Euler_Section In lo_ODF_Sections.Les_Sections
                 If Euler_section.Affiche_section Then
                     index_Section += 1
-                    L_BMP_tmp = New System.Drawing.Bitmap(Euler_section.Ang1_Limit * Facteur, Euler_section.Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
-                    L_BMP_tmp.Dispose()
                     L_BMP_tmp = Trace_Figure_Papier(Euler_section, True)
                     draw_tmp.DrawImage(L_BMP_tmp, New Rectangle(((index_Section - 1) Mod NbeX_Section) * L_BMP_tmp.Width, Int((index_Section - 1) / NbeX_Section) * L_BMP_tmp.Height, L_BMP_tmp.Width, L_BMP_tmp.Height))
                     L_BMP_tmp.Dispose()
@@ -663,8 +651,6 @@ Partial Public Class Euler_Sections
             Next
 
             If lo_ODF_Sections.Les_Sections.Item(0).Affiche_Repere Then
-                L_BMP_tmp = New System.Drawing.Bitmap(lo_ODF_Sections.Les_Sections.Item(0).Ang1_Limit * Facteur, lo_ODF_Sections.Les_Sections.Item(0).Ang2_Limit * Facteur, PixelFormat.Format32bppArgb)
-                L_BMP_tmp.Dispose()
                 'minus 1 car on ajoute le repère "maison" au tableau des sections
                 Dim Marque_Sauv As Integer = La_Section_Marque
                 La_Section_Marque = 1220
