@@ -286,9 +286,6 @@ Partial Public Class Grain_Detection
                                         ifirst = 0
                                     End If
                                     GrPhase(IndexCell) = lo_EBSD.Phase(pointc, iend) ' le groupe contient la phase de chaque grain
-                                    ' The seed is stored in slot 0 here, because slot 1 may have
-                                    ' been overwritten by the first walked pixel.
-                                    PtsXY(0) = (iy * lo_EBSD.NbpixX) + ix
 
 
                                     ReDim GX_stand(lo_EBSD.nbpix - 1)

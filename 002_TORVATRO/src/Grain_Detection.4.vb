@@ -270,7 +270,6 @@ Partial Public Class Grain_Detection
 
                                     ' Slot 0 holds the seed and slots 1..ig hold the grown pixels,
                                     ' so the list written to file starts with the seed.
-                                    iiig(0) = iy * nxEBSD1 + ix
 
                                     ' Fresh zeroed coordinate buffers for each grain's boundary
                                     ' points.

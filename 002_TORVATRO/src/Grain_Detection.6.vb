@@ -310,10 +310,6 @@ Partial Public Class Grain_Detection
 
                                 GrPhase(NbGs) = lo_EBSD.Phase(m, nbgim)
 
-                                ' The seed is stored in slot 0, so the written list starts at slot
-                                ' 0.
-                                PixInGrain(0) = j * lo_EBSD.NbpixX + i
-
                                 If plk >= 0 Then
 
                                     ' Stopping on an empty slot leaves plk one past the last

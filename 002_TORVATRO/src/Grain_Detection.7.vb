@@ -328,7 +328,6 @@ Partial Public Class Grain_Detection
                                     type1 = 0
                                 End If
                                 GrPhase(NumEll) = CInt(lo_EBSD.Phase(jx, jy))
-                                PixList(0) = j * lo_EBSD.NbpixX + i
                                 Xarray = Nothing
                                 Yarray = Nothing
                                 ReDim Xarray(lo_EBSD.nbpix - 1)
