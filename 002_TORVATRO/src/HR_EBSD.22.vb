@@ -212,15 +212,9 @@ Partial Public Class HR_EBSD
                 Call TAB_Map_ExportPatt___Save_Ref(save_folder)
             Case "ALL"
                 ''Check enough space on hard disk before exporting (including potential raw image)
-                Dim tablo As System.IO.DriveInfo() = System.IO.DriveInfo.GetDrives()
-                ' The drive is the one with the longest root that starts the save folder, such as
-                ' "C:\" or a mount point. A folder on no listed drive (a share without a drive
-                ' letter) is not checked.
-                Dim ldx As Integer = -1
-                For i As Integer = 0 To tablo.Length - 1
-                    If save_folder.StartsWith(tablo(i).Name, StringComparison.OrdinalIgnoreCase) AndAlso (ldx < 0 OrElse tablo(i).Name.Length > tablo(ldx).Name.Length) Then ldx = i
-                Next
-                Dim FAS As Double = If(ldx < 0, Double.MaxValue, tablo(ldx).AvailableFreeSpace)
+                ' A folder on no listed drive (a share without a drive letter) is not checked.
+                Dim drive As System.IO.DriveInfo = Directory___Drive_of(save_folder)
+                Dim FAS As Double = If(drive Is Nothing, Double.MaxValue, drive.AvailableFreeSpace)
                 ' The highest pattern ID is taken as the pattern count, as it is for the progress
                 ' total in Save_All. Each pattern needs W*H*bytes-per-pixel bytes plus 7, with 5%
                 ' margin: 1000 patterns of 480x480 at 2 bytes need 1000*(7+460800)*1.05, about 484

@@ -489,4 +489,16 @@ Public Module MOD_File_and_Directory
         Return str
     End Function
 
+    ''' <summary>
+    ''' The listed drive with the longest root that starts the path, such as "C:\" or a mount point,
+    ''' or Nothing for a path on no listed drive (a share without a drive letter).
+    ''' </summary>
+    Function Directory___Drive_of(ByVal full_path As String) As System.IO.DriveInfo
+        Dim drive As System.IO.DriveInfo = Nothing
+        For Each d As System.IO.DriveInfo In System.IO.DriveInfo.GetDrives()
+            If full_path.StartsWith(d.Name, StringComparison.OrdinalIgnoreCase) AndAlso (drive Is Nothing OrElse d.Name.Length > drive.Name.Length) Then drive = d
+        Next
+        Return drive
+    End Function
+
 End Module

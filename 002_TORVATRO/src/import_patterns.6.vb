@@ -300,16 +300,10 @@ Partial Public Class import_patterns
 #Region "read_entete_kikounet"
     Private Function check_space_on_harddisk() As Boolean
         Dim available_space As String
-        Dim sDrive() As IO.DriveInfo = IO.DriveInfo.GetDrives()
-        ' The drive is the one with the longest root that starts the file's path, such as "C:\"
-        ' or a mount point. A path on no listed drive (a share without a drive letter) is not
-        ' checked.
-        Dim idx As Integer = -1
-        For i As Integer = 0 To sDrive.Length - 1
-            If TORVATRO_File_Info.fullpath.StartsWith(sDrive(i).Name, StringComparison.OrdinalIgnoreCase) AndAlso (idx < 0 OrElse sDrive(i).Name.Length > sDrive(idx).Name.Length) Then idx = i
-        Next
-        If idx < 0 Then Return True
-        available_space = sDrive(idx).AvailableFreeSpace.ToString
+        ' A path on no listed drive (a share without a drive letter) is not checked.
+        Dim drive As IO.DriveInfo = Directory___Drive_of(TORVATRO_File_Info.fullpath)
+        If drive Is Nothing Then Return True
+        available_space = drive.AvailableFreeSpace.ToString
         Dim type_kikou As Integer = 2
         ' The needed bytes are estimated as nbpix * (7 + 2 * nbpix), plus a 25 % margin. Example:
         ' 10000 patterns need 10000 * 20007 * 1.25 = 250,087,500 bytes.
@@ -320,13 +314,9 @@ Partial Public Class import_patterns
         Return True
     End Function
     Private Function free_space_on_harddisk() As Decimal
-        Dim sDrive() As IO.DriveInfo = IO.DriveInfo.GetDrives()
-        Dim idx As Integer = -1
-        For i As Integer = 0 To sDrive.Length - 1
-            If TORVATRO_File_Info.fullpath.StartsWith(sDrive(i).Name, StringComparison.OrdinalIgnoreCase) AndAlso (idx < 0 OrElse sDrive(i).Name.Length > sDrive(idx).Name.Length) Then idx = i
-        Next
-        If idx < 0 Then Return Decimal.MaxValue
-        Dim dec_bin As Decimal = sDrive(idx).AvailableFreeSpace
+        Dim drive As IO.DriveInfo = Directory___Drive_of(TORVATRO_File_Info.fullpath)
+        If drive Is Nothing Then Return Decimal.MaxValue
+        Dim dec_bin As Decimal = drive.AvailableFreeSpace
         ' 1024 * 1024 * 1024 = 1,073,741,824, which still fits in Integer. Example: 53,687,091,200
         ' free bytes give 50.
         Dim dec_gb As Double = dec_bin / (1024 * 1024 * 1024)
