@@ -153,7 +153,6 @@ Partial Public Class HR_EBSD
             str = str & vbTab & Ref_w1.ToString & vbTab & Ref_w2.ToString & vbTab & Ref_w3.ToString
             oFile.WriteLine(str & vbTab & "'Reference X,Y (start 0), phase number, Phi1, Phi, Phi2, 0, 0, 0 [rad]")
 
-            list_of_pts = New List(Of Point)
             list_of_pts = list_of_list_of_pts_per_ref(r)
             Dim nb_pts As Integer = list_of_pts.Count
             oFile.WriteLine(nb_pts.ToString & vbTab & "'Number of associated points followed by their X, Y, phi1, phi, phi2, W1, W2, W3 in CS1 according to indexing  [rad]")
