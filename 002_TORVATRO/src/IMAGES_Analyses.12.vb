@@ -67,7 +67,7 @@ Partial Public Class IMAGES_Analyses
         ElseIf msgBoxForm = System.Windows.Forms.DialogResult.No Then
           Exit Sub
         ElseIf msgBoxForm = System.Windows.Forms.DialogResult.Cancel Then
-
+          Exit Sub
         End If
 
       Else
