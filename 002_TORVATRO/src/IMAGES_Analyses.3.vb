@@ -189,7 +189,7 @@ Partial Public Class IMAGES_Analyses
         'test si le fichier microscope.ini existe
         If Directory___Check_if_File_Exist(mypath + "\" + "INI_FILE_TORVATRO_Optical_Microscope.ini") = True Then
 
-            Dim The_File As New System.IO.StreamReader(mypath + "\" + "INI_FILE_TORVATRO_Optical_Microscope.ini")
+            Using The_File As New System.IO.StreamReader(mypath + "\" + "INI_FILE_TORVATRO_Optical_Microscope.ini")
 
             ' The first line of the ini file is a header and is skipped. The second line holds the
             ' microscope count, then the default microscope numbered from 1.
@@ -261,7 +261,7 @@ Partial Public Class IMAGES_Analyses
                 Next
             Next t
 
-            The_File.Close()
+            End Using
         Else
             ' These built-in defaults are used only when the ini file is absent. A file that
             ' exists but is malformed is still parsed.
