@@ -322,8 +322,8 @@ Partial Public Class IMAGES_Analyses
         If RdB_Seuillage_Sauvola.Checked = True Then
             Dim sauvola As New Accord.Imaging.Filters.SauvolaThreshold()
             sauvola.Radius = CInt(NUD_Sauvola_Radius.Value)
-            sauvola.K = CDbl(NUD_Sauvola_R.Value)
-            sauvola.R = CDbl(NUD_Sauvola_K.Value)
+            sauvola.K = CDbl(NUD_Sauvola_K.Value)
+            sauvola.R = CDbl(NUD_Sauvola_R.Value)
 
             Image_actuelle = sauvola.Apply(im1)
             redraw(Image_actuelle)
@@ -572,7 +572,7 @@ Partial Public Class IMAGES_Analyses
 #Region "Fast Analyse"
 
     Private Sub ToolStripBtn_Grains_Click(sender As Object, e As EventArgs) Handles ToolStripBtn_Grains.Click
-        ' Any failure during labelling is swallowed, leaving the image, the count and the label
+        ' Any failure during labelling is shown in a message box, leaving the image, the count and the label
         ' array as they were. Formats other than 8bpp, 24bpp and 32bpp are skipped silently.
         Try
 
@@ -593,7 +593,7 @@ Partial Public Class IMAGES_Analyses
                 array_labels_grains = CType(conc.BlobCounter.ObjectLabels.Clone, Integer())
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
