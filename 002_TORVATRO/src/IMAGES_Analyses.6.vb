@@ -44,7 +44,9 @@ Partial Public Class IMAGES_Analyses
             ' The source is centred on the cursor in control coordinates. Any part outside the
             ' image keeps the clear colour.
             gr.DrawImage(Me.PictureBox1.BackgroundImage, New Rectangle(0, 0, Width_pic_zoom_between_zoom_factor, Heigh_pic_zoom_between_zoom_factor), New Rectangle(e.X - halfWidthOfZoomBox, e.Y - halfHeightOfZoomBox, Width_pic_zoom_between_zoom_factor, Heigh_pic_zoom_between_zoom_factor), GraphicsUnit.Pixel)
+            Dim old_zoom As Image = pic_zoom.BackgroundImage
             pic_zoom.BackgroundImage = im_zoom
+            If old_zoom IsNot Nothing Then old_zoom.Dispose()
             ' Four ticks leave a gap at the centre, so the pixel under the cursor stays visible.
             gr.DrawLine(Pens.GreenYellow, halfWidthOfZoomBox + 1, halfHeightOfZoomBox - 4, halfWidthOfZoomBox + 1, halfHeightOfZoomBox - 1)
             gr.DrawLine(Pens.GreenYellow, halfWidthOfZoomBox + 1, halfHeightOfZoomBox + 6, halfWidthOfZoomBox + 1, halfHeightOfZoomBox + 3)
@@ -121,6 +123,8 @@ Partial Public Class IMAGES_Analyses
 
 
             'only show result on the panel
+            Dim lengthPos As Integer = Lbl_Panel_Image.Text.IndexOf(", Length: ")
+            If lengthPos >= 0 Then Lbl_Panel_Image.Text = Lbl_Panel_Image.Text.Substring(0, lengthPos)
             Lbl_Panel_Image.Text += ", Length: " + LongueurMesure.ToString
             ' Refresh erases the previous overlay. CreateGraphics drawings vanish on the next
             ' repaint.
@@ -131,6 +135,7 @@ Partial Public Class IMAGES_Analyses
             Dis_MaxX = image_origine.Width / divideBy
             Dis_MaxY = image_origine.Height / divideBy
             Draw_Mesure_Bar(g, Dis_MaxX, Dis_MaxY, False)
+            g.Dispose()
         End If
 
 
@@ -148,6 +153,8 @@ Partial Public Class IMAGES_Analyses
             ' Create rectangle.
             Dim myRectangle As New Rectangle(Math.Min(x1, x2), Math.Min(y1, y2), Math.Abs(x2 - x1), Math.Abs(y2 - y1))
             g.DrawRectangle(myPen, myRectangle)
+            myPen.Dispose()
+            g.Dispose()
 
         End If
 
@@ -194,6 +201,8 @@ Partial Public Class IMAGES_Analyses
             PictureBox1.Refresh()
             Dim g As Graphics = PictureBox1.CreateGraphics()
             g.DrawLine(penred, x1, y1, e.Location.X, e.Location.Y)
+            penred.Dispose()
+            g.Dispose()
 
         End If
 
