@@ -27,7 +27,8 @@ Partial Public Class IMAGES_Analyses
             End If
             ' List rows are offset by one from Les_Images entries.
             i = e.ItemIndex - 1
-            NUD_Microscope_Pix_Size_X.Value = lo_OPTI.Les_Images(i).Objectif.Taille_Pixel_X
+            If i < 0 Then Exit Sub
+            If ToolStripBtnSuper.Checked = False Then NUD_Microscope_Pix_Size_X.Value = lo_OPTI.Les_Images(i).Objectif.Taille_Pixel_X
             ' In overlay mode only image_super and the display change. Current_Image and the
             ' other measurement controls stay on the previously selected image.
             If ToolStripBtnSuper.Checked = True Then
@@ -62,7 +63,9 @@ Partial Public Class IMAGES_Analyses
                         g.Dispose()
 
 
+                        Dim ancienne_super As Image = PictureBox1.Image
                         PictureBox1.Image = thumb_super
+                        If ancienne_super IsNot Nothing Then ancienne_super.Dispose()
 
                         ' The track bar value is the overlay opacity. With Maximum 100, Value
                         ' 25 gives (1 - 0.25) * 255 = 191.25, which is passed on as alpha 191.
@@ -419,7 +422,7 @@ Partial Public Class IMAGES_Analyses
 
         ' grain boundaries
         For pix As Long = 0 To Nb_Pix - 1 - Nb_Px_X
-            If pix Mod (Nb_Px_X - 1) <= Nb_Px_X - 2 Then
+            If pix Mod Nb_Px_X <= Nb_Px_X - 2 Then
                 If Map_Num(pix) <> Map_Num(pix + 1) Then
                     Image_Map(pix) = 1
                     Image_Map(pix + 1) = 1
@@ -503,7 +506,7 @@ Partial Public Class IMAGES_Analyses
         ' grain boundaries of the middle section
         Z = Nb_Z / 2
         For pix = 0 To Nb_Pix - 1 - Nb_Px_X
-            If pix Mod (Nb_Px_X - 1) <= Nb_Px_X - 2 Then
+            If pix Mod Nb_Px_X <= Nb_Px_X - 2 Then
                 If Map_Num(Z, pix) <> Map_Num(Z, pix + 1) Then
                     Image_Map(pix) = 1
                     Image_Map(pix + 1) = 1
@@ -573,6 +576,7 @@ Partial Public Class IMAGES_Analyses
 
             ' nucleation of new grains on free pixels
             For Nouveau = 0 To 15 * Math.Exp(-Increment / 10) - 1
+                If Grain >= Nb_Grains - 1 Then Exit For
                 Grain += 1
                 Cherche = True
                 ' The draw repeats until it hits a free pixel, so at least one free pixel must
@@ -622,7 +626,7 @@ Partial Public Class IMAGES_Analyses
 
         ' grain boundaries
         For pix = 0 To Nb_Pix - 1 - Nb_Px_X
-            If pix Mod (Nb_Px_X - 1) <= Nb_Px_X - 2 Then
+            If pix Mod Nb_Px_X <= Nb_Px_X - 2 Then
                 If Map_Num(pix) <> Map_Num(pix + 1) Then
                     Image_Map(pix) = 1
                     Image_Map(pix + 1) = 1
