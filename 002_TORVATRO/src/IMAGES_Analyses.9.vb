@@ -368,6 +368,8 @@ Partial Public Class IMAGES_Analyses
             Dim graffeur As Graphics = PictureBox1.CreateGraphics()
             pen_graff = New System.Drawing.Pen(Color.DodgerBlue, 3)
             graffeur.DrawEllipse(pen_graff, CInt((Center_Ellipse_X - Ellipse_half_Width / 2) / divideBy), CInt((Center_Ellipse_Y - Ellipse_half_Width / 2) / divideBy), CInt(Ellipse_half_Width / divideBy), CInt(Ellipse_half_Width / divideBy))
+            pen_graff.Dispose()
+            graffeur.Dispose()
 
         End If
 
@@ -492,6 +494,8 @@ Partial Public Class IMAGES_Analyses
             End If
         Next
 
+        pen_graff.Dispose()
+        pen_graff_bords.Dispose()
         graffeur.Dispose()
 
     End Sub
@@ -638,7 +642,9 @@ Partial Public Class IMAGES_Analyses
                 End If
             End If
         Catch ex As Exception
-
+            PictureBox1.Visible = True
+            Dim rr_mail = New MessageBox(ex.Message, False, False, "echec")
+            rr_mail.ShowDialog()
         End Try
 
     End Sub
