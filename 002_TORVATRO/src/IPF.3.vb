@@ -48,9 +48,12 @@ Partial Public Class IPF
                     ' Settings are read before the limits are fixed. Fixe_les_Limites then sets
                     ' the axis labels and limits and may clear Texturex_Succes.
                     Read_Plot_Param_IPF(il)
+                    Texturex_Succes = True
                     Fixe_les_Limites(il)
 
                     If (Texturex_Succes = False) Then
+                        Cursor = Cursors.Default
+                        fin_PGB()         'barre de progression
                         Me.Close()
                         Exit Sub
                     End If
@@ -65,7 +68,9 @@ Partial Public Class IPF
                     ' The bitmap is filled with the control's back colour before plotting, so
                     ' uncovered areas show that colour rather than the new bitmap's initial
                     ' transparent pixels.
-                    Lo_xipf_trace.Les_figure_pole_inverse(il).Le_graphics.FillRectangle(New SolidBrush(Me.FlowLayoutPanel1.Controls(il).BackColor), Lo_xipf_trace.Les_figure_pole_inverse(il).Le_graphics.VisibleClipBounds)
+                    Using le_brush As New SolidBrush(Me.FlowLayoutPanel1.Controls(il).BackColor)
+                        Lo_xipf_trace.Les_figure_pole_inverse(il).Le_graphics.FillRectangle(le_brush, Lo_xipf_trace.Les_figure_pole_inverse(il).Le_graphics.VisibleClipBounds)
+                    End Using
                     Lo_xipf_trace.Les_figure_pole_inverse(il).plot_Graphics()
 
                     AutosizeImagePF(m_b, CType(Me.FlowLayoutPanel1.Controls(il), PictureBox), PictureBoxSizeMode.Normal)
@@ -82,6 +87,8 @@ Partial Public Class IPF
                 ' progress bar are always restored.
                 Cursor = Cursors.Default
                 fin_PGB()         'barre de progression
+                Dim le_message As New MessageBox(ex.Message, False, False, "echec")
+                le_message.ShowDialog()
             End Try
 
         End If
@@ -473,6 +480,10 @@ Partial Public Class IPF
                     ' projection is also forced on.
                     Texturex_Succes = True
                     Me.RB_DirProj.Checked = True
+                    .Plot_Direct = True
+                    .Color_Channel = Me.CB_colorchannel.SelectedItem.ToString
+                    .Taille_Projection_Directe = CSng(Me.NUD_directSize.Value)
+                    .nbpointstep = CInt(Me.NUD_DirtProj_StepSize.Value)
 
                     .Khi_Limit = 90.0
                     .Phi_Limit = 360.0
