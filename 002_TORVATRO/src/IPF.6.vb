@@ -263,8 +263,10 @@ Partial Public Class IPF
                     ' L_Comp01 and row k \ L_Comp01, so with 3 columns the 5th figure (k = 4)
                     ' lands at column 1, row 1.
                     G1.DrawImage(La_Figure_Bit_A_Imprimer, New Rectangle(((compt02 - 1) Mod L_Comp01) * La_Figure_Bit_A_Imprimer.Width, CInt(Int((compt02 - 1) / L_Comp01) * La_Figure_Bit_A_Imprimer.Height), La_Figure_Bit_A_Imprimer.Width, La_Figure_Bit_A_Imprimer.Height))
+                    La_Figure_Bit_A_Imprimer.Dispose()
 
                 Next
+                G1.Dispose()
                 ' Each orientation set gives one composite bitmap, which becomes one video frame.
                 Lo_List_Of_Images_to_Save.Add(Figure_Bit)
             End If
@@ -361,11 +363,12 @@ Partial Public Class IPF
                 For Each La_Figure_Pole_Inverse In Lo_xipf_trace.Les_figure_pole_inverse
                     compt02 += 1
 
-                    La_Figure_Bit_A_Imprimer = New Bitmap(la_taille_IPF_Print.Width, la_taille_IPF_Print.Height, Imaging.PixelFormat.Format32bppArgb)
                     La_Figure_Bit_A_Imprimer = Me.Trace_Figure_papier(La_Figure_Pole_Inverse)
                     G1.DrawImage(La_Figure_Bit_A_Imprimer, New Rectangle((compt02 - 1) * La_Figure_Bit_A_Imprimer.Width, 0, La_Figure_Bit_A_Imprimer.Width, La_Figure_Bit_A_Imprimer.Height))
+                    La_Figure_Bit_A_Imprimer.Dispose()
 
                 Next
+                G1.Dispose()
 
                 Lo_List_Of_Images_to_Save.Add(Figure_Bit)
 
