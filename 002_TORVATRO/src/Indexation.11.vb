@@ -40,9 +40,10 @@ Partial Public Class Indexation
         Dim nb_pas_X_map As Integer = (NUD_Xmap_max.Value - NUD_Xmap_min.Value) \ pas_mapX + 1
         Dim nb_pas_Y_map As Integer = (NUD_Ymap_max.Value - NUD_Ymap_min.Value) \ pas_mapY + 1
         Dim numero_kiku_scan As Integer
-        ' Opened before the loops and closed only at L30. L30 is reached both at the normal end
-        ' and on abort.
+        ' Opened before the loops and closed in the Finally after L30. L30 is reached both at the
+        ' normal end and on abort.
         Dim cliche_brut As StreamWriter = New StreamWriter(mypath + "\calibrationX.txt")
+        Try
         Dim PCX(nb_pas_X_map - 1, nb_pas_Y_map - 1), PCY(nb_pas_X_map - 1, nb_pas_Y_map - 1), DD(nb_pas_X_map - 1, nb_pas_Y_map - 1) As Single
 
         ' The user's ranges are saved here because each grid point overwrites the resolution and
@@ -62,15 +63,17 @@ Partial Public Class Indexation
         PB_calibration_map.Refresh()
         ' Display pixels per map pixel. Example: image width 500 over area_NbpixX 250 gives 2.
         Dim fact_zoom As Single = PB_calibration_map.Image.Width / param_scan.area_NbpixX
-        rect.Width = Microsoft.VisualBasic.Int(pas_mapX / fact_zoom)
-        rect.Height = Microsoft.VisualBasic.Int(pas_mapY / fact_zoom)
+        rect.Width = Microsoft.VisualBasic.Int(pas_mapX * fact_zoom)
+        rect.Height = Microsoft.VisualBasic.Int(pas_mapY * fact_zoom)
         For i = 0 To nb_pas_X_map - 1
-            ' Centre = (index + min - 1) * step * zoom, shifted by half the marker so the disc is
+            ' Centre = (index * step + min - 1) * zoom, shifted by half the marker so the disc is
             ' centred on the point.
-            rect.X = i * pas_mapX * fact_zoom + (NUD_Xmap_min.Value - 1) * pas_mapX * fact_zoom - rect.Width / 2
+            rect.X = i * pas_mapX * fact_zoom + (NUD_Xmap_min.Value - 1) * fact_zoom - rect.Width / 2
             For j = 0 To nb_pas_Y_map - 1
-                rect.Y = j * pas_mapY * fact_zoom + (NUD_Ymap_min.Value - 1) * pas_mapY * fact_zoom - rect.Height / 2
-                g.FillPie(New SolidBrush(Color.FromArgb(128, 33, 144, 255)), rect, 0.0, 360.0)
+                rect.Y = j * pas_mapY * fact_zoom + (NUD_Ymap_min.Value - 1) * fact_zoom - rect.Height / 2
+                Using pinceau As New SolidBrush(Color.FromArgb(128, 33, 144, 255))
+                    g.FillPie(pinceau, rect, 0.0, 360.0)
+                End Using
                 g.DrawLine(Pens.DodgerBlue, New Point(rect.X + rect.Width / 2, rect.Y), New Point(rect.X + rect.Width / 2, rect.Y + rect.Height))
                 g.DrawLine(Pens.DodgerBlue, New Point(rect.X, rect.Y + rect.Height / 2), New Point(rect.X + rect.Width, rect.Y + rect.Height / 2))
             Next
@@ -81,12 +84,12 @@ Partial Public Class Indexation
         For xi = 0 To nb_pas_X_map - 1
             For yj = 0 To nb_pas_Y_map - 1
                 ij = ij + 1
-                rect.X = xi * pas_mapX * fact_zoom + (NUD_Xmap_min.Value - 1) * pas_mapX * fact_zoom - rect.Width / 2
-                rect.Y = yj * pas_mapY * fact_zoom + (NUD_Ymap_min.Value - 1) * pas_mapY * fact_zoom - rect.Height / 2
-                g.FillPie(New SolidBrush(Color.GreenYellow), rect, 0.0, 360.0)
+                rect.X = xi * pas_mapX * fact_zoom + (NUD_Xmap_min.Value - 1) * fact_zoom - rect.Width / 2
+                rect.Y = yj * pas_mapY * fact_zoom + (NUD_Ymap_min.Value - 1) * fact_zoom - rect.Height / 2
+                g.FillPie(Brushes.GreenYellow, rect, 0.0, 360.0)
                 ' Row-major pattern number: row * area_NbpixX + column, with map min taken as
                 ' 1-based. Example: area_NbpixX 200, row 3, column 5 gives 605.
-                numero_kiku_scan = (yj + NUD_Ymap_min.Value - 1) * pas_mapY * param_scan.area_NbpixX + (xi + NUD_Xmap_min.Value - 1) * pas_mapX
+                numero_kiku_scan = (yj * pas_mapY + NUD_Ymap_min.Value - 1) * param_scan.area_NbpixX + (xi * pas_mapX + NUD_Xmap_min.Value - 1)
 
 
                 lbl_totalprog.Text = "Progress: " & ij.ToString & " / " & (nb_pas_X_map * nb_pas_Y_map).ToString
@@ -123,8 +126,10 @@ Partial Public Class Indexation
                         ' fixed bitmap in DirName.
                         Dim bmp As Bitmap = CType(Image.FromFile(param_scan.Calibration_patterns_File_Name(Nud_Num_Pattern_Calib.Value - 1)), Bitmap)
                         kiku_corr = get_data_from_bmp(bmp)
+                        bmp.Dispose()
                         bmp = CType(Image.FromFile(DirName + "\Background calibration pattern.bmp"), Bitmap)
                         BdF_ref = get_data_from_bmp(bmp)
+                        bmp.Dispose()
                 End Select
 
                 Dim meankiku As Double = 0
@@ -315,6 +320,7 @@ Partial Public Class Indexation
                     For phas = 0 To nb - 1
 
                         posi_dd += 1
+                        g1.Dispose()
                         g1 = PB_Pattern_Calib.CreateGraphics
                         posi_pcx = -1
                         For proj_dd = dd_min_tempo To dd_max_tempo Step dd_step_tempo
@@ -349,7 +355,9 @@ Partial Public Class Indexation
                                         texture_map.Y = proj_pcy * PB_Pattern_Calib.Height / Hauteur
                                         texture_map.Width = pcX_step_tempo * PB_Pattern_Calib.Width / Largeur
                                         texture_map.Height = pcY_step_tempo * PB_Pattern_Calib.Height / Hauteur
-                                        g1.FillRectangle(New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B)), texture_map)
+                                        Using pinceau As New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B))
+                                            g1.FillRectangle(pinceau, texture_map)
+                                        End Using
                                     End If
 
 
@@ -459,7 +467,9 @@ Partial Public Class Indexation
                 ' point each.
                 For gng = 1 To 20
 
+                    g1.Dispose()
                     g1 = PB_Pattern_Calib.CreateGraphics
+                    Array.Clear(resu_pre_calib, 0, resu_pre_calib.Length)
                     posi_pcx = -1
 
                     For proj_dd = dd_min_tempo To dd_max_tempo Step dd_step_tempo
@@ -494,7 +504,9 @@ Partial Public Class Indexation
                                     texture_map.Y = proj_pcy * PB_Pattern_Calib.Height / Hauteur
                                     texture_map.Width = pcX_step_tempo * PB_Pattern_Calib.Width / Largeur
                                     texture_map.Height = pcY_step_tempo * PB_Pattern_Calib.Height / Hauteur
-                                    g1.FillRectangle(New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B)), texture_map)
+                                    Using pinceau As New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B))
+                                        g1.FillRectangle(pinceau, texture_map)
+                                    End Using
                                 End If
 
                                 If abort Then GoTo L30
@@ -692,6 +704,7 @@ Partial Public Class Indexation
                 g1.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(aaa + kount / 3, bbb), New Point(aaa + kount, bbb))
                 g1.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(aaa, bbb - kount), New Point(aaa, bbb + kount))
                 g1.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(aaa - kount, bbb), New Point(aaa + kount, bbb))
+                g1.Dispose()
 
 
                 Label_temps.Text = el.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / el.Elapsed.TotalSeconds, 2).ToString
@@ -718,9 +731,12 @@ Partial Public Class Indexation
                 cliche_brut.WriteLine(xi * pas_mapX & " " & yj * pas_mapY & " " & PCX(xi, yj).ToString & " " & PCY(xi, yj).ToString & " " & DD(xi, yj).ToString)
             Next
         Next
-' The only exit path that closes the writer.
+' The Finally below closes the writer on every exit path.
 L30:
-        cliche_brut.Close()
+        Finally
+            cliche_brut.Close()
+            g.Dispose()
+        End Try
     End Sub
 
 
