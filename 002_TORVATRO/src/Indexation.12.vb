@@ -27,8 +27,10 @@ Partial Public Class Indexation
 
         bmp = Image.FromFile(param_scan.Calibration_patterns_File_Name(Nud_Num_Pattern_Calib.Value - 1))
         kikuX = get_data_from_bmp(bmp)
+        bmp.Dispose()
         bmp = Image.FromFile(DirName & "\" & "Background calibration pattern.bmp")
         BackgroundX = get_data_from_bmp(bmp)
+        bmp.Dispose()
 
         Dim mean_kiku As Double = 0.0
         Dim mean_background As Double = 0.0
@@ -167,10 +169,13 @@ Partial Public Class Indexation
         ' The number of refinement passes is fixed at 20, with no early exit after convergence.
         For iterations_calibration = 1 To 20
 
+            Array.Clear(NbBS_sommets, 0, NbBS_sommets.Length)
+
             ua = -1
             For u1 = 0 To stop_nbphase - 1
                 ua += 1
 
+                gS.Dispose()
                 gS = PB_Pattern_Calib.CreateGraphics
                 ux = -1
 
@@ -203,7 +208,9 @@ Partial Public Class Indexation
                             Dim MyColor As Color = jetcolorbar(3, 10, Les_resultats.BS(0, 0))
                             ' Maps the centre from pattern pixels to picture-box pixels. PCX 240
                             ' on a 480-wide pattern in a 320-wide box lands at 160.
-                            gS.DrawString(Les_resultats.BS(0, 0).ToString, New Font("Arial", 8, FontStyle.Bold), New SolidBrush(MyColor), New Point(PCX * PB_Pattern_Calib.Width / Largeur, PCY * PB_Pattern_Calib.Height / Hauteur))
+                            Using MyFont As New Font("Arial", 8, FontStyle.Bold), MyBrush As New SolidBrush(MyColor)
+                                gS.DrawString(Les_resultats.BS(0, 0).ToString, MyFont, MyBrush, New Point(PCX * PB_Pattern_Calib.Width / Largeur, PCY * PB_Pattern_Calib.Height / Hauteur))
+                            End Using
 
                             Label_pcX.Text = "PC. X = " & PCX.ToString
                             Label_pcY.Text = "PC. Y = " & PCY.ToString
@@ -308,47 +315,47 @@ Partial Public Class Indexation
 
             Next
 
-            ' After the phase loop, ua holds the last phase, so convergence is judged on that
-            ' phase alone. If its distance moved by more than 0.1 since the last pass, the window
+            ' Convergence is judged on the phase holding the best distance, num_serie_max.
+            ' If its distance moved by more than 0.1 since the last pass, the window
             ' is recentred at half width with half the step. For example, 16..20 with a best of
             ' 18.5 becomes 17.5..19.5 by 0.25.
-            If Math.Abs(tab_res_calib(ua).Z - num_resultats(ua).Z) > 0.1 Then
-                Dim min_DD As Single = num_resultats(ua).Z - (Fin_DD - Debut_DD) / 4
-                Dim max_DD As Single = num_resultats(ua).Z + (Fin_DD - Debut_DD) / 4
+            If Math.Abs(tab_res_calib(num_serie_max).Z - num_resultats(num_serie_max).Z) > 0.1 Then
+                Dim min_DD As Single = num_resultats(num_serie_max).Z - (Fin_DD - Debut_DD) / 4
+                Dim max_DD As Single = num_resultats(num_serie_max).Z + (Fin_DD - Debut_DD) / 4
                 Debut_DD = min_DD
                 Fin_DD = max_DD
                 Step_DD /= 2
             Else
-                Fin_DD = num_resultats(ua).Z
-                Debut_DD = num_resultats(ua).Z
+                Fin_DD = num_resultats(num_serie_max).Z
+                Debut_DD = num_resultats(num_serie_max).Z
                 ' With equal bounds and a step of 1000, the For loop runs exactly once, so this
                 ' axis stays fixed at the converged value.
                 Step_DD = 1000
 
             End If
 
-            If Math.Abs(tab_res_calib(ua).X - num_resultats(ua).X) > 0.1 Then
+            If Math.Abs(tab_res_calib(num_serie_max).X - num_resultats(num_serie_max).X) > 0.1 Then
 
-                Dim min_pcx As Single = num_resultats(ua).X - (Fin_PCX - Debut_PCX) / 4
-                Dim max_pcx As Single = num_resultats(ua).X + (Fin_PCX - Debut_PCX) / 4
+                Dim min_pcx As Single = num_resultats(num_serie_max).X - (Fin_PCX - Debut_PCX) / 4
+                Dim max_pcx As Single = num_resultats(num_serie_max).X + (Fin_PCX - Debut_PCX) / 4
                 Debut_PCX = min_pcx
                 Fin_PCX = max_pcx
                 Step_PCX /= 2
             Else
-                Fin_PCX = num_resultats(ua).X
-                Debut_PCX = num_resultats(ua).X
+                Fin_PCX = num_resultats(num_serie_max).X
+                Debut_PCX = num_resultats(num_serie_max).X
                 Step_PCX = 1000
             End If
-            If Math.Abs(tab_res_calib(ua).Y - num_resultats(ua).Y) > 0.1 Then
+            If Math.Abs(tab_res_calib(num_serie_max).Y - num_resultats(num_serie_max).Y) > 0.1 Then
 
-                Dim min_pcy As Single = num_resultats(ua).Y - (Fin_PCY - Debut_PCY) / 4
-                Dim max_pcy As Single = num_resultats(ua).Y + (Fin_PCY - Debut_PCY) / 4
+                Dim min_pcy As Single = num_resultats(num_serie_max).Y - (Fin_PCY - Debut_PCY) / 4
+                Dim max_pcy As Single = num_resultats(num_serie_max).Y + (Fin_PCY - Debut_PCY) / 4
                 Debut_PCY = min_pcy
                 Fin_PCY = max_pcy
                 Step_PCY /= 2
             Else
-                Fin_PCY = num_resultats(ua).Y
-                Debut_PCY = num_resultats(ua).Y
+                Fin_PCY = num_resultats(num_serie_max).Y
+                Debut_PCY = num_resultats(num_serie_max).Y
                 Step_PCY = 1000
             End If
 
@@ -427,6 +434,7 @@ Partial Public Class Indexation
 
         gS.DrawLine(New Pen(Brushes.GhostWhite, 1), New Point(xm, ym - taille_lines), New Point(xm, ym + taille_lines)) ' Top, Bottom
         gS.DrawLine(New Pen(Brushes.GhostWhite, 1), New Point(xm - taille_lines, ym), New Point(xm + taille_lines, ym)) 'Left, Right
+        gS.Dispose()
 
         Label_temps.Text = sw.Elapsed.TotalSeconds & " secondes" & " - " & Math.Round(500 / sw.Elapsed.TotalSeconds, 2).ToString
         sw.Stop()
