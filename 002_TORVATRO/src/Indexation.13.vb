@@ -79,10 +79,10 @@ Partial Public Class Indexation
         '' Calibration_settings_Resolution_X doit etre entier et doit rester un multiple de area_NbpixX (puissance de 2)
         Dim Coef_sous_echants_calib, nb_pixel_kiku_small_calib_X, nb_pixel_kiku_small_calib_Y As Integer
 
-        ' Coef_sous_echants_calib must be at least 1. It becomes 0 when Taille_cliche_desire is
-        ' larger than Calibration_settings_Resolution_X, and the divisions and loop steps below
+        ' Coef_sous_echants_calib must be at least 1. It is held at 1 when Taille_cliche_desire is
+        ' larger than Calibration_settings_Resolution_X, since the divisions and loop steps below
         ' need it nonzero. For example, 640 / 120 gives Int(5.33) = 5.
-        Coef_sous_echants_calib = Int(param_scan.Calibration_settings_Resolution_X / Taille_cliche_desire)
+        Coef_sous_echants_calib = Math.Max(1, Int(param_scan.Calibration_settings_Resolution_X / Taille_cliche_desire))
         ''1/k du cliche original 
         nb_pixel_kiku_small_calib_X = Int(param_scan.Calibration_settings_Resolution_X / Coef_sous_echants_calib)
         nb_pixel_kiku_small_calib_Y = Int(param_scan.Calibration_settings_Resolution_Y / Coef_sous_echants_calib)
@@ -133,9 +133,13 @@ Partial Public Class Indexation
         Maxi = Maxifromarray1Ddouble(kiku_solide)
         Mini = Minifromarray1Ddouble(kiku_solide)
         For ii = 0 To (param_scan.Calibration_settings_Resolution_X * param_scan.Calibration_settings_Resolution_Y - 1)
-            ' Rescales to 0..255. A uniform image gives Maxi = Mini, and every value becomes 0/0,
-            ' which is NaN.
-            kiku_solide(ii) = (kiku_solide(ii) - Mini) / (Maxi - Mini) * (2 ^ 8 - 1)
+            ' Rescales to 0..255. A uniform image gives Maxi = Mini, and every value is set to 0
+            ' instead of 0/0.
+            If Maxi > Mini Then
+                kiku_solide(ii) = (kiku_solide(ii) - Mini) / (Maxi - Mini) * (2 ^ 8 - 1)
+            Else
+                kiku_solide(ii) = 0
+            End If
         Next
         ' These are array references, so kiku_brut and kiku_corr_sav share one array with
         ' kiku_solide.
@@ -171,7 +175,9 @@ Partial Public Class Indexation
             ' The phase in the results is 1-based and 0 means not indexed, so the drawing gets
             ' phase - 1.
             If Les_resultats.phase(PosXimage, PosYimage) > 0 Then
-                Trace_Kikuchi_graphics(PB_kiku_corr.CreateGraphics(), Les_resultats.phase(PosXimage, PosYimage) - 1, Les_resultats.Phi1(PosXimage, PosYimage), Les_resultats.Phi0(PosXimage, PosYimage), Les_resultats.Phi2(PosXimage, PosYimage), PB_kiku_corr)
+                Using g_kiku As Graphics = PB_kiku_corr.CreateGraphics()
+                    Trace_Kikuchi_graphics(g_kiku, Les_resultats.phase(PosXimage, PosYimage) - 1, Les_resultats.Phi1(PosXimage, PosYimage), Les_resultats.Phi0(PosXimage, PosYimage), Les_resultats.Phi2(PosXimage, PosYimage), PB_kiku_corr)
+                End Using
             End If
         End If
         ' The second figure is 500 divided by the elapsed seconds, so 2 s shows 250.
