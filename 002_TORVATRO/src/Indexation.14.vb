@@ -472,15 +472,17 @@ Partial Public Class Indexation
             Next
 
             If cb_show_all_results.Checked = True AndAlso Les_resultats.phase(XX, YY) > 0 Then
-                Trace_Kikuchi_graphics(PB_kiku_corr.CreateGraphics, Les_resultats.phase(XX, YY) - 1, fi1, fi, fi2, PB_kiku_corr)
+                Using g_kiku As Graphics = PB_kiku_corr.CreateGraphics
+                    Trace_Kikuchi_graphics(g_kiku, Les_resultats.phase(XX, YY) - 1, fi1, fi, fi2, PB_kiku_corr)
+                End Using
             End If
 
             Trace_Carto(XXX, YYY, Les_resultats.phase(XX, YY), Les_resultats.Phi1(XX, YY), Les_resultats.Phi0(XX, YY), Les_resultats.Phi2(XX, YY), Les_resultats)
 
             If Les_resultats.phase(XX, YY) = 0 Then p += 1
-            ' p is 0 or 1 here, so the rate is 100% or, e.g. for pattern 250, 1 - 1/250 = 99.6%.
-            ' Pattern number 0 divides by zero and shows NaN or -Infinity.
-            lbl_indexation_rate.Text = "Indexation Rate: " + Math.Round((1 - p / numero_fichier) * 100, 2).ToString + "%"
+            ' p is 0 or 1 here, so the rate for this one pattern is 100% or 0%.
+            ' The rate counts the single pattern indexed, whatever its number.
+            lbl_indexation_rate.Text = "Indexation Rate: " + Math.Round((1 - p / 1) * 100, 2).ToString + "%"
 
 
             Select Case FILETYPE
@@ -491,7 +493,7 @@ Partial Public Class Indexation
 
             End Select
             zeStopwatch.Stop()
-            Label_temps.Text = zeStopwatch.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / zeStopwatch.Elapsed.TotalSeconds, 2).ToString
+            Label_temps.Text = zeStopwatch.Elapsed.TotalSeconds & " secondes - " & Math.Round(1 / zeStopwatch.Elapsed.TotalSeconds, 2).ToString
 
             '==========================================
             '    fin boucle indexation
@@ -575,7 +577,7 @@ Partial Public Class Indexation
 
         ' rept transfo radon inverse 
         For ty = 0 To Nb_Bandes - 1
-            ' Each detected band adds its Radon value to every pixel alike. Nb_Bandes must not
+            ' Each detected band adds its Radon value to the pixels on its line. Nb_Bandes must not
             ' exceed the number of detected bands.
             Dim num_theta, num_rho As Integer
             num_theta = les_bandes_detectees(ty).Ind_theta
@@ -589,7 +591,9 @@ Partial Public Class Indexation
                     rx = x - Largeur / 2
 
                     position = x + y * Largeur
-                    H_1D(position) = H_1D(position) + Hough_trans_2D(num_theta, num_rho)
+                    If Math.Abs(rx * Hough_sin(num_theta) + ry * Hough_cos(num_theta) + xx0 - num_rho) < 0.5 Then
+                        H_1D(position) = H_1D(position) + Hough_trans_2D(num_theta, num_rho)
+                    End If
                 Next
             Next
         Next
