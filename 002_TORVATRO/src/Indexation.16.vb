@@ -72,6 +72,8 @@ Partial Public Class Indexation
 
         If NbPhases = 0 Then
             MsgBox("Please first load at least one phase")
+            NUD_Nb_bande.Enabled = True
+            CB_torvatro_kiku_file.Enabled = True
             Exit Sub
         End If
 
@@ -180,6 +182,7 @@ Partial Public Class Indexation
         Dim Hauteur_PC As Single
 
         Dim le_compt As Integer
+        Dim nb_pix_traites As Integer = 0
 
 
 
@@ -374,7 +377,14 @@ Partial Public Class Indexation
 
                 ' Abort is checked once per pixel, after the pattern is prepared and before
                 ' the Radon transform.
-                If abort = True Then Exit Sub
+                If abort = True Then
+                    IndexFile.Close()
+                    param_scan.Calibration_settings_Resolution_X = sav_calib_reso_X
+                    param_scan.Calibration_settings_Resolution_Y = sav_calib_reso_Y
+                    NUD_Nb_bande.Enabled = True
+                    CB_torvatro_kiku_file.Enabled = True
+                    Exit Sub
+                End If
 
 
                 ' The Hough arrays are reallocated for each pixel, so each transform starts
@@ -573,7 +583,9 @@ Partial Public Class Indexation
                 If cb_show_all_results.Checked = True Then
 
                     If Les_resultats.phase(pic_indexX, pic_indexy) > 0 Then
-                        Trace_Kikuchi_graphics(PB_kiku_corr.CreateGraphics, Les_resultats.phase(pic_indexX, pic_indexy) - 1, E1, E2, E3, PB_kiku_corr)
+                        Using g_kiku As Graphics = PB_kiku_corr.CreateGraphics
+                            Trace_Kikuchi_graphics(g_kiku, Les_resultats.phase(pic_indexX, pic_indexy) - 1, E1, E2, E3, PB_kiku_corr)
+                        End Using
                     End If
                 End If
 
@@ -582,12 +594,11 @@ Partial Public Class Indexation
                                             Les_resultats.Phi0(pic_indexX, pic_indexy),
                                             Les_resultats.Phi2(pic_indexX, pic_indexy), Les_resultats)
 
-                ' The count of unindexed pixels is divided by Compt_File, the linear index of
-                ' the current pixel. With 5 unindexed pixels at index 100, the label shows
-                ' 95%. At index 0 the division is by zero, which gives NaN or infinity rather
-                ' than an exception.
+                ' The count of unindexed pixels is divided by the number of pixels processed
+                ' so far. With 5 unindexed pixels out of 100, the label shows 95%.
                 If Les_resultats.phase(pic_indexX, pic_indexy) = 0 Then le_compt = le_compt + 1
-                lbl_indexation_rate.Text = "Indexation Rate: " & Math.Round((1 - le_compt / Compt_File) * 100, 2).ToString & "%"
+                nb_pix_traites = nb_pix_traites + 1
+                lbl_indexation_rate.Text = "Indexation Rate: " & Math.Round((1 - le_compt / nb_pix_traites) * 100, 2).ToString & "%"
 
                 Select Case FILETYPE
 
@@ -603,13 +614,13 @@ Partial Public Class Indexation
 
             Next
 
-            Label_temps.Text = MyTimer.Elapsed.TotalSeconds & " secondes - " & Math.Round((500) / MyTimer.Elapsed.TotalSeconds, 2).ToString
+            Label_temps.Text = MyTimer.Elapsed.TotalSeconds & " secondes - " & Math.Round((nb_pix_traites) / MyTimer.Elapsed.TotalSeconds, 2).ToString
 
         Next
 
         MyTimer.Stop()
 
-        Label_temps.Text = MyTimer.Elapsed.TotalSeconds & " secondes - " & Math.Round((500) / MyTimer.Elapsed.TotalSeconds, 2).ToString
+        Label_temps.Text = MyTimer.Elapsed.TotalSeconds & " secondes - " & Math.Round((nb_pix_traites) / MyTimer.Elapsed.TotalSeconds, 2).ToString
 
         Dim fichier As Integer
 
