@@ -420,13 +420,13 @@ Partial Public Class Indexation
             DirName = Path.GetDirectoryName(OpenFileDialog_BDF.FileName)
             datafilefull = Path.GetFullPath(OpenFileDialog_BDF.FileName)
 
-            ' Takes the last three characters, so "kiku.torvatro" gives "tex" and ".dat" gives "dat".
+            ' Takes the last three characters, so "kiku.torvatro" gives "tro" and ".dat" gives "dat".
             ' A ".bmp" leaves FILETYPE as it was.
             FileExtension = Mid(datafilefull, Len(datafilefull) - 2, 4)
             ' Lower-casing lets ".DAT" match as well.
             FileExtension = StrConv(FileExtension, VbStrConv.Lowercase)
             FileSansExt = Path.GetFileNameWithoutExtension(OpenFileDialog_BDF.FileName)
-            If FileExtension = "tex" Then
+            If FileExtension = "tro" Then
                 FILETYPE = "TORVATRO"
             End If
             If FileExtension = "dat" Then
@@ -453,6 +453,7 @@ Partial Public Class Indexation
                     Dim lOut As System.Drawing.Image
                     lOut = New Bitmap(PB_calibration_map.Width, PB_calibration_map.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
                     PB_calibration_map.DrawToBitmap(lOut, New System.Drawing.Rectangle(0, 0, lOut.Width, lOut.Height))
+                    lOut.Dispose()
 
             End Select
 
@@ -482,9 +483,9 @@ Partial Public Class Indexation
             NUD_Xmap_max.Value = param_scan.area_NbpixX
             NUD_Xmap_stp.Minimum = 1
             NUD_Xmap_stp.Maximum = param_scan.area_NbpixX
-            ' For 250 pixels this gives 12. Below 20 pixels it gives 0, which is under the Minimum
-            ' of 1, so the assignment throws.
-            NUD_Xmap_stp.Value = Int(param_scan.area_NbpixX / 20)
+            ' For 250 pixels this gives 12. Below 20 pixels it would give 0, so it is raised to the
+            ' Minimum of 1.
+            NUD_Xmap_stp.Value = Math.Max(1, Int(param_scan.area_NbpixX / 20))
             NUD_Ymap_min.Minimum = 1
             NUD_Ymap_min.Maximum = param_scan.area_NbpixY
             NUD_Ymap_min.Value = 1
@@ -493,7 +494,7 @@ Partial Public Class Indexation
             NUD_Ymap_max.Value = param_scan.area_NbpixY
             NUD_Ymap_stp.Minimum = 1
             NUD_Ymap_stp.Maximum = param_scan.area_NbpixY
-            NUD_Ymap_stp.Value = Int(param_scan.area_NbpixY / 20)
+            NUD_Ymap_stp.Value = Math.Max(1, Int(param_scan.area_NbpixY / 20))
 
         End If
     End Sub
@@ -513,6 +514,7 @@ Partial Public Class Indexation
             End If
         End If
 
+        If lemax = 0 Then Exit Sub
         PanFgPGB.Location = New Drawing.Point(Math.Round(Math.Round(PanBgPGB.Width * (i + 1) / lemax) - PanFgPGB.Width / 2), 2)
         ' Past halfway the bar is drawn to the left of the marker with the remaining width.
         ' Application.DoEvents repaints mid-loop and can also run other queued event handlers.
