@@ -95,8 +95,8 @@ Partial Public Class Indexation
         NUD_Xmap_stp.Minimum = 1
         NUD_Xmap_stp.Maximum = param_scan.area_NbpixX
         ' Step defaults to a twentieth of the map width: 200 pixels gives 10. Below 20 pixels Int
-        ' gives 0, which is under the Minimum of 1 set above.
-        NUD_Xmap_stp.Value = Int(param_scan.area_NbpixX / 20)
+        ' would give 0, so it is held at the Minimum of 1 set above.
+        NUD_Xmap_stp.Value = Max(1, Int(param_scan.area_NbpixX / 20))
 
         NUD_Ymap_min.Minimum = 1
         NUD_Ymap_min.Maximum = param_scan.area_NbpixY
@@ -106,7 +106,7 @@ Partial Public Class Indexation
         NUD_Ymap_max.Value = param_scan.area_NbpixY
         NUD_Ymap_stp.Minimum = 1
         NUD_Ymap_stp.Maximum = param_scan.area_NbpixY
-        NUD_Ymap_stp.Value = Int(param_scan.area_NbpixY / 20)
+        NUD_Ymap_stp.Value = Max(1, Int(param_scan.area_NbpixY / 20))
         ' Clears only the phases chosen for indexing. The list read from the ini file is kept.
         NbPhases = 0 ' Pas de phase
         les_phases = Nothing
