@@ -142,7 +142,9 @@ Partial Public Class Indexation
 
                 If cb_show_all_results.Checked Then
                     If Les_resultats.phase(lpx, lpy) > 0 Then
-                        Trace_Kikuchi_graphics(PB_kiku_corr.CreateGraphics, Les_resultats.phase(lpx, lpy) - 1, Les_resultats.Phi1(lpx, lpy), Les_resultats.Phi0(lpx, lpy), Les_resultats.Phi2(lpx, lpy), PB_kiku_corr)
+                        Using lagr As Graphics = PB_kiku_corr.CreateGraphics
+                            Trace_Kikuchi_graphics(lagr, Les_resultats.phase(lpx, lpy) - 1, Les_resultats.Phi1(lpx, lpy), Les_resultats.Phi0(lpx, lpy), Les_resultats.Phi2(lpx, lpy), PB_kiku_corr)
+                        End Using
                     End If
 
                 End If
@@ -355,7 +357,9 @@ Partial Public Class Indexation
                 luminosite = 255 * les_phases(laphase).plans(nb).Struct_Fact
                 ' Line colour follows the structure factor on a 0 to 1 jet scale.
                 Dim lacouleurtttt1 As Color = Public_Functions.jetcolorbar(0, 1, les_phases(laphase).plans(nb).Struct_Fact)
-                myg.DrawLine(New Pen(New SolidBrush(lacouleurtttt1), 3), x2 * leFact + offsetX, y2 * leFact + offsetY, x3 * leFact + offsetX, y3 * leFact + offsetY)
+                Using lepen As New Pen(lacouleurtttt1, 3)
+                    myg.DrawLine(lepen, x2 * leFact + offsetX, y2 * leFact + offsetY, x3 * leFact + offsetX, y3 * leFact + offsetY)
+                End Using
 
             Next
         Next
@@ -408,7 +412,10 @@ Partial Public Class Indexation
         lerect.X = lerect.Width * Index_X
         lerect.Y = lerect.Width * Index_Y
 
-        myg.FillRectangle(New SolidBrush(lacouleur), lerect)
+        Using lebrush As New SolidBrush(lacouleur)
+            myg.FillRectangle(lebrush, lerect)
+        End Using
+        myg.Dispose()
         Dim myg1 As Graphics = PB_phase_map.CreateGraphics
 
 
@@ -434,7 +441,10 @@ Partial Public Class Indexation
         Else
             lacouleur = Color.FromArgb(128, lacouleur.R, lacouleur.G, lacouleur.B)
         End If
-        myg1.FillRectangle(New SolidBrush(lacouleur), lerect)
+        Using lebrush As New SolidBrush(lacouleur)
+            myg1.FillRectangle(lebrush, lerect)
+        End Using
+        myg1.Dispose()
         Dim myg2 As Graphics = PB_BC.CreateGraphics
         If (PB_BC.Width / param_scan.area_NbpixX) > (PB_BC.Height / param_scan.area_NbpixY) Then
             lerect.Width = PB_BC.Height / param_scan.area_NbpixY
@@ -456,7 +466,10 @@ Partial Public Class Indexation
             choix = Int((lesres.BS(Index_X, Index_Y) - LeminBC) / (lesBC - LeminBC) * 255)
         End If
         lacouleur = Color.FromArgb(255, choix, choix, choix)
-        myg2.FillRectangle(New SolidBrush(lacouleur), lerect)
+        Using lebrush As New SolidBrush(lacouleur)
+            myg2.FillRectangle(lebrush, lerect)
+        End Using
+        myg2.Dispose()
 
         Dim myg3 As Graphics = PB_MAD.CreateGraphics
         If (PB_MAD.Width / param_scan.area_NbpixX) > (PB_MAD.Height / param_scan.area_NbpixY) Then
@@ -478,7 +491,10 @@ Partial Public Class Indexation
             choix = Int((lesres.MAD(Index_X, Index_Y) - LeminBC) / (lesBC - LeminBC) * 255)
         End If
         lacouleur = Color.FromArgb(255, choix, choix, choix)
-        myg3.FillRectangle(New SolidBrush(lacouleur), lerect)
+        Using lebrush As New SolidBrush(lacouleur)
+            myg3.FillRectangle(lebrush, lerect)
+        End Using
+        myg3.Dispose()
 
     End Sub
 
