@@ -92,12 +92,14 @@ Partial Public Class Indexation
                 aHoughPeak.Height = aHoughPeak.Width
                 aHoughPeak.X = CInt(latheta * coeff_trace_ho + CentreX_pix - aHoughPeak.Width / 2)
                 aHoughPeak.Y = CInt(larho * coeff_trace_ho + CentreY_pix - aHoughPeak.Width / 2)
-                graph_ho_filt.FillEllipse(New Drawing.SolidBrush(Drawing.Color.FromArgb(64, couleur_bande(ic))), aHoughPeak)
-                graph_ho_filt.DrawEllipse(New Drawing.Pen(Drawing.Color.FromArgb(128, couleur_bande(ic)), 2), aHoughPeak)
+                Using br_pic As New Drawing.SolidBrush(Drawing.Color.FromArgb(64, couleur_bande(ic))), pn_pic As New Drawing.Pen(Drawing.Color.FromArgb(128, couleur_bande(ic)), 2)
+                    graph_ho_filt.FillEllipse(br_pic, aHoughPeak)
+                    graph_ho_filt.DrawEllipse(pn_pic, aHoughPeak)
 
-                'hough
-                graph_ho.FillEllipse(New Drawing.SolidBrush(Drawing.Color.FromArgb(64, couleur_bande(ic))), aHoughPeak)
-                graph_ho.DrawEllipse(New Drawing.Pen(Drawing.Color.FromArgb(128, couleur_bande(ic)), 2), aHoughPeak)
+                    'hough
+                    graph_ho.FillEllipse(br_pic, aHoughPeak)
+                    graph_ho.DrawEllipse(pn_pic, aHoughPeak)
+                End Using
 
             End If
 
@@ -120,7 +122,9 @@ Partial Public Class Indexation
                 d = -1000
                 x2 = x1
                 y2 = 1000
-                grapH.DrawLine(New Drawing.Pen(New Drawing.SolidBrush(Color.FromArgb(96, couleur_bande(ic))), lalarg * coeff_trace_AC), c * coeff_trace_AC + CentreX_pix, d * coeff_trace_AC + CentreY_pix, x2 * coeff_trace_AC + CentreX_pix, y2 * coeff_trace_AC + CentreY_pix)
+                Using br_bd As New Drawing.SolidBrush(Color.FromArgb(96, couleur_bande(ic))), pn_bd As New Drawing.Pen(br_bd, lalarg * coeff_trace_AC)
+                    grapH.DrawLine(pn_bd, c * coeff_trace_AC + CentreX_pix, d * coeff_trace_AC + CentreY_pix, x2 * coeff_trace_AC + CentreX_pix, y2 * coeff_trace_AC + CentreY_pix)
+                End Using
             Else
                 'pour theta non nul
                 a = Math.Tan(lathetapix + Math.PI / 2)
@@ -128,7 +132,9 @@ Partial Public Class Indexation
                 d = a * c + y1 - a * x1
                 x2 = 1000
                 y2 = a * x2 + y1 - a * x1
-                grapH.DrawLine(New Drawing.Pen(New Drawing.SolidBrush(Color.FromArgb(96, couleur_bande(ic))), lalarg * coeff_trace_AC), c * coeff_trace_AC + CentreX_pix, d * coeff_trace_AC + CentreY_pix, x2 * coeff_trace_AC + CentreX_pix, y2 * coeff_trace_AC + CentreY_pix)
+                Using br_bd As New Drawing.SolidBrush(Color.FromArgb(96, couleur_bande(ic))), pn_bd As New Drawing.Pen(br_bd, lalarg * coeff_trace_AC)
+                    grapH.DrawLine(pn_bd, c * coeff_trace_AC + CentreX_pix, d * coeff_trace_AC + CentreY_pix, x2 * coeff_trace_AC + CentreX_pix, y2 * coeff_trace_AC + CentreY_pix)
+                End Using
             End If
 
             crayon_rouge.Color = Drawing.Color.FromArgb(255, couleur_bande(ic))
@@ -184,6 +190,10 @@ Partial Public Class Indexation
 
 
         Next
+        crayon_rouge.Dispose()
+        grapH.Dispose()
+        graph_ho.Dispose()
+        graph_ho_filt.Dispose()
     End Sub
     Private Sub Rempli_TV_Data()
 
@@ -406,9 +416,7 @@ Partial Public Class Indexation
                 Dim ii As Integer
                 For i = 0 To les_phases_lues(ind).NbAtome - 1
                     .Nodes.Add((i + 1).ToString + ": " + les_phases_lues(ind).NomAtome(i))
-                    For ii = 0 To les_phases_lues(ind).NbAtome - 1
-                        .Nodes(i).Nodes.Add("X/Y/Z: " & les_phases_lues(ind).Coord_X(i) & " / " & les_phases_lues(ind).Coord_Y(i) & " / " & les_phases_lues(ind).Coord_Z(i))
-                    Next
+                    .Nodes(i).Nodes.Add("X/Y/Z: " & les_phases_lues(ind).Coord_X(i) & " / " & les_phases_lues(ind).Coord_Y(i) & " / " & les_phases_lues(ind).Coord_Z(i))
                 Next
             End With
 
@@ -470,8 +478,11 @@ Partial Public Class Indexation
             Quat = fais_la_calibration(lepix_courant_calibration)
         Else
             MsgBox("Please first load at least one phase")
+            NUD_Nb_bande.Value = 9
+            Exit Sub
         End If
         NUD_Nb_bande.Value = 9
+        If abort Then Exit Sub
 
         Dim laCali As structure_calibration
 
@@ -531,7 +542,10 @@ Partial Public Class Indexation
             the_rect.Y = axe_min_y * PB_Pattern_Calib.Width / Largeur
             the_rect.Width = (axe_max_X - axe_min_X) * PB_Pattern_Calib.Width / Largeur
             the_rect.Height = (axe_max_y - axe_min_y) * PB_Pattern_Calib.Width / Largeur
-            grap.DrawRectangle(New Drawing.Pen(Brushes.GreenYellow, 1), the_rect)
+            Using pn_env As New Drawing.Pen(Brushes.GreenYellow, 1)
+                grap.DrawRectangle(pn_env, the_rect)
+            End Using
+            grap.Dispose()
 
         Else
 
