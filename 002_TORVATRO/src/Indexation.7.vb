@@ -160,6 +160,7 @@ Partial Public Class Indexation
             For Phases = 0 To Fin_For - 1
 
                 indice_kiku += 1
+                Graphic_Calibre.Dispose()
                 Graphic_Calibre = PB_Pattern_Calib.CreateGraphics
                 indice_dd = -1
                 For DD_Calib As Single = DD_min To DD_MAX Step Step_DD_value
@@ -201,7 +202,9 @@ Partial Public Class Indexation
                                 LocRectdd_pcx.Y = PCy_calib * PB_Pattern_Calib.Height / Declaration_indexation.Hauteur
                                 LocRectdd_pcx.Width = Step_Pcx_value * PB_Pattern_Calib.Width / Declaration_indexation.Largeur
                                 LocRectdd_pcx.Height = Step_Pcy_value * PB_Pattern_Calib.Height / Declaration_indexation.Hauteur
-                                Graphic_Calibre.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(96, la_color.R, la_color.G, la_color.B)), LocRectdd_pcx)
+                                Using la_brosse As New SolidBrush(System.Drawing.Color.FromArgb(96, la_color.R, la_color.G, la_color.B))
+                                    Graphic_Calibre.FillRectangle(la_brosse, LocRectdd_pcx)
+                                End Using
                             End If
                             Label_pcX.Text = "PC. X = " & Pcx_calib.ToString
                             Label_pcY.Text = "PC. Y = " & PCy_calib.ToString
@@ -212,7 +215,7 @@ Partial Public Class Indexation
                             Les_possibles_extr_1Kiku_2Phases(indice_kiku, indice_dd, indice_pcx, indice_pcy) = Les_resultats.BS(0, 0) 'store BS in dim[phase, iteration_kiku_DD, iteration_kiku_Pcx, iteration_kiku_PCY]
                             ' Aborting returns the function's default structure, with every
                             ' field left at its default value.
-                            If abort = True Then Exit Function
+                            If abort = True Then Graphic_Calibre.Dispose() : init_tab_calibration() : Exit Function
                         Next
                     Next
                 Next
@@ -250,7 +253,7 @@ Partial Public Class Indexation
                             Else
                                 Les_possibles_extr_1Kiku_2Phases(indice_kiku, indice_dd, indice_pcx, indice_pcy) = 0
                             End If
-                            If abort = True Then Exit Function
+                            If abort = True Then Graphic_Calibre.Dispose() : init_tab_calibration() : Exit Function
                         Next
                     Next
                     ' The PC of a DD slice is the mean of its winning points. Example: winners
@@ -306,7 +309,9 @@ Partial Public Class Indexation
         ' A fixed 20 passes. There is no early exit once all three parameters have settled;
         ' they simply keep scanning a single point.
         Do
+            Graphic_Calibre.Dispose()
             Graphic_Calibre = PB_Pattern_Calib.CreateGraphics
+            Array.Clear(Les_possibles_extr_1Kiku_2Phases, 0, Les_possibles_extr_1Kiku_2Phases.Length)
             indice_dd = -1
             For DD_Calib As Single = DD_min To DD_MAX Step Step_DD_value
                 indice_dd += 1
@@ -337,9 +342,11 @@ Partial Public Class Indexation
                             LocRectdd_pcx.Y = PCy_calib * PB_Pattern_Calib.Height / Declaration_indexation.Hauteur
                             LocRectdd_pcx.Width = Step_Pcx_value * PB_Pattern_Calib.Width / Declaration_indexation.Largeur
                             LocRectdd_pcx.Height = Step_Pcy_value * PB_Pattern_Calib.Height / Declaration_indexation.Hauteur
-                            Graphic_Calibre.FillRectangle(New SolidBrush(System.Drawing.Color.FromArgb(96, la_color.R, la_color.G, la_color.B)), LocRectdd_pcx)
+                            Using la_brosse As New SolidBrush(System.Drawing.Color.FromArgb(96, la_color.R, la_color.G, la_color.B))
+                                Graphic_Calibre.FillRectangle(la_brosse, LocRectdd_pcx)
+                            End Using
                         End If
-                        If abort = True Then Exit Function
+                        If abort = True Then Graphic_Calibre.Dispose() : init_tab_calibration() : Exit Function
                         Label_pcX.Text = "PC. X = " & Math.Round(Pcx_calib, 2).ToString
                         Label_pcY.Text = "PC. Y = " & Math.Round(PCy_calib, 2).ToString
                         Label_DD.Text = "DD = " & Math.Round(DD_Calib, 2).ToString
@@ -380,7 +387,7 @@ Partial Public Class Indexation
                         Else
                             Les_possibles_extr_1Kiku_2Phases(indice_kiku, indice_dd, indice_pcx, indice_pcy) = 0
                         End If
-                        If abort = True Then Exit Function
+                        If abort = True Then Graphic_Calibre.Dispose() : init_tab_calibration() : Exit Function
                     Next
                 Next
                 If NbPointsXY(indice_kiku, indice_dd) > 0 Then
@@ -527,14 +534,17 @@ Partial Public Class Indexation
         ' gap around the centre that the thin full-length lines cross.
         Dim PCX_plot_w As Integer = les_extr_1Kiku_2Phases(Fast_max).X * PB_Pattern_Calib.Width / Declaration_indexation.Largeur
         Dim PCy_plot_w As Integer = les_extr_1Kiku_2Phases(Fast_max).Y * PB_Pattern_Calib.Height / Declaration_indexation.Hauteur
-        Graphic_Calibre.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(PCX_plot_w, PCy_plot_w - ray), New Point(PCX_plot_w, PCy_plot_w - (ray / 3)))
-        Graphic_Calibre.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(PCX_plot_w, PCy_plot_w + (ray / 3)), New Point(PCX_plot_w, PCy_plot_w + ray))
+        Using la_plume_3 As New Pen(Brushes.GreenYellow, 3), la_plume_1 As New Pen(Brushes.GreenYellow, 1)
+            Graphic_Calibre.DrawLine(la_plume_3, New Point(PCX_plot_w, PCy_plot_w - ray), New Point(PCX_plot_w, PCy_plot_w - (ray / 3)))
+            Graphic_Calibre.DrawLine(la_plume_3, New Point(PCX_plot_w, PCy_plot_w + (ray / 3)), New Point(PCX_plot_w, PCy_plot_w + ray))
 
-        Graphic_Calibre.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(PCX_plot_w - ray, PCy_plot_w), New Point(PCX_plot_w - (ray / 3), PCy_plot_w))
-        Graphic_Calibre.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(PCX_plot_w + (ray / 3), PCy_plot_w), New Point(PCX_plot_w + ray, PCy_plot_w))
+            Graphic_Calibre.DrawLine(la_plume_3, New Point(PCX_plot_w - ray, PCy_plot_w), New Point(PCX_plot_w - (ray / 3), PCy_plot_w))
+            Graphic_Calibre.DrawLine(la_plume_3, New Point(PCX_plot_w + (ray / 3), PCy_plot_w), New Point(PCX_plot_w + ray, PCy_plot_w))
 
-        Graphic_Calibre.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(PCX_plot_w, PCy_plot_w - ray), New Point(PCX_plot_w, PCy_plot_w + ray))
-        Graphic_Calibre.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(PCX_plot_w - ray, PCy_plot_w), New Point(PCX_plot_w + ray, PCy_plot_w))
+            Graphic_Calibre.DrawLine(la_plume_1, New Point(PCX_plot_w, PCy_plot_w - ray), New Point(PCX_plot_w, PCy_plot_w + ray))
+            Graphic_Calibre.DrawLine(la_plume_1, New Point(PCX_plot_w - ray, PCy_plot_w), New Point(PCX_plot_w + ray, PCy_plot_w))
+        End Using
+        Graphic_Calibre.Dispose()
 
         Label_temps.Text = Stopwatch.Elapsed.TotalSeconds & " secondes" & " - " & Math.Round(500 / Stopwatch.Elapsed.TotalSeconds, 2).ToString
         Stopwatch.Stop()
