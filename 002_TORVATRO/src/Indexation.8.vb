@@ -11,7 +11,7 @@ Partial Public Class Indexation
     ''' Calibrates the detector on one reference pattern. A first pass over the whole grid picks the
     ''' best phase when there are several. Then 20 rounds refine detector distance (DD) and pattern
     ''' centre (PC) for that phase, shrinking the grid around the best point each time. Abort jumps
-    ''' to the end and skips the closing progress and table updates.
+    ''' to the closing progress and table updates.
     ''' </summary>
     Private Sub calibration_normale()
         Dim i, imin, imax As Single
@@ -182,6 +182,7 @@ Partial Public Class Indexation
             For l_gros_gagnant = 0 To l_Nb_gros_gagnant - 1
                 ' k1 moves in step with l_gros_gagnant and indexes the phase in Res_HB.
                 k1 += 1
+                g2.Dispose()
                 g2 = PB_Pattern_Calib.CreateGraphics()
                 k2 = -1
 
@@ -223,7 +224,9 @@ Partial Public Class Indexation
                                 PointF_ImageResult.Width = jmin * PB_Pattern_Calib.Width / Largeur
                                 PointF_ImageResult.Height = p * PB_Pattern_Calib.Height / Hauteur
                                 ' Alpha 96 keeps the pattern visible under the score overlay.
-                                g2.FillRectangle(New SolidBrush(Color.FromArgb(96, l_color.R, l_color.G, l_color.B)), PointF_ImageResult)
+                                Using l_brush As New SolidBrush(Color.FromArgb(96, l_color.R, l_color.G, l_color.B))
+                                    g2.FillRectangle(l_brush, PointF_ImageResult)
+                                End Using
                             End If
                             Label_pcX.Text = "PC. X = " & i.ToString
                             Label_pcY.Text = "PC. Y = " & j.ToString
@@ -329,7 +332,9 @@ Partial Public Class Indexation
         Do
             Dim PointF_ImageResult As RectangleF
 
+            g2.Dispose()
             g2 = PB_Pattern_Calib.CreateGraphics()
+            Array.Clear(Res_HB, 0, Res_HB.Length)
 
 
             k2 = -1
@@ -359,7 +364,9 @@ Partial Public Class Indexation
                             PointF_ImageResult.Y = j * PB_Pattern_Calib.Height / Hauteur
                             PointF_ImageResult.Width = jmin * PB_Pattern_Calib.Width / Largeur
                             PointF_ImageResult.Height = p * PB_Pattern_Calib.Height / Hauteur
-                            g2.FillRectangle(New SolidBrush(Color.FromArgb(96, l_color.R, l_color.G, l_color.B)), PointF_ImageResult)
+                            Using l_brush As New SolidBrush(Color.FromArgb(96, l_color.R, l_color.G, l_color.B))
+                                g2.FillRectangle(l_brush, PointF_ImageResult)
+                            End Using
                         End If
 
 
@@ -381,8 +388,8 @@ Partial Public Class Indexation
             Chart1.Series.Add(1)
             Chart1.Series.Add(2)
 
-            ' Res_HB is not cleared between rounds, so this maximum also sees values left from
-            ' earlier passes.
+            ' Res_HB is cleared at the start of each round, so this maximum sees only values from
+            ' the current pass.
             gros_gagnant_1phase_BS = Maxifromarray4Dsingle(Res_HB)
 
             ReDim resultats_vecteurs(NbPhases - 1, Nb_dd - 1)
@@ -560,20 +567,23 @@ Partial Public Class Indexation
         l_pos_mrksy = gros_gagnant_vecteur(l_gros_gagnant_BS).Y * PB_Pattern_Calib.Height / Hauteur
         ' The thick arms leave a gap of CrossSize / 3 around the centre, and the thin lines below
         ' pass through it.
-        g2.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(l_pos_mrksx, l_pos_mrksy - CrossSize), New Point(l_pos_mrksx, l_pos_mrksy - CrossSize / 3))
-        g2.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(l_pos_mrksx, l_pos_mrksy + CrossSize / 3), New Point(l_pos_mrksx, l_pos_mrksy + CrossSize))
-        g2.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(l_pos_mrksx - CrossSize, l_pos_mrksy), New Point(l_pos_mrksx - CrossSize / 3, l_pos_mrksy))
-        g2.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(l_pos_mrksx + CrossSize / 3, l_pos_mrksy), New Point(l_pos_mrksx + CrossSize, l_pos_mrksy))
+        Using la_plume_3 As New Pen(Brushes.GreenYellow, 3), la_plume_1 As New Pen(Brushes.GreenYellow, 1)
+            g2.DrawLine(la_plume_3, New Point(l_pos_mrksx, l_pos_mrksy - CrossSize), New Point(l_pos_mrksx, l_pos_mrksy - CrossSize / 3))
+            g2.DrawLine(la_plume_3, New Point(l_pos_mrksx, l_pos_mrksy + CrossSize / 3), New Point(l_pos_mrksx, l_pos_mrksy + CrossSize))
+            g2.DrawLine(la_plume_3, New Point(l_pos_mrksx - CrossSize, l_pos_mrksy), New Point(l_pos_mrksx - CrossSize / 3, l_pos_mrksy))
+            g2.DrawLine(la_plume_3, New Point(l_pos_mrksx + CrossSize / 3, l_pos_mrksy), New Point(l_pos_mrksx + CrossSize, l_pos_mrksy))
 
-        g2.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(l_pos_mrksx, l_pos_mrksy - CrossSize), New Point(l_pos_mrksx, l_pos_mrksy + CrossSize))
-        g2.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(l_pos_mrksx - CrossSize, l_pos_mrksy), New Point(l_pos_mrksx + CrossSize, l_pos_mrksy))
+            g2.DrawLine(la_plume_1, New Point(l_pos_mrksx, l_pos_mrksy - CrossSize), New Point(l_pos_mrksx, l_pos_mrksy + CrossSize))
+            g2.DrawLine(la_plume_1, New Point(l_pos_mrksx - CrossSize, l_pos_mrksy), New Point(l_pos_mrksx + CrossSize, l_pos_mrksy))
+        End Using
 
         Label_temps.Text = stw.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / stw.Elapsed.TotalSeconds, 2).ToString
         stw.Stop()
         Label_temps.Text = stw.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / stw.Elapsed.TotalSeconds, 2).ToString
+here_100:
         fin_PGB_indexation()
         init_tab_calibration()
-here_100:
+        If g2 IsNot Nothing Then g2.Dispose()
     End Sub
 
 End Class
