@@ -170,6 +170,7 @@ Partial Public Class Indexation
         ' Rough pass: one full grid per phase, with scores stored in that phase's slice.
         For K = 0 To DD_arrivee_keep - 1
             id_phase += +1
+            aire_rectangle.Dispose()
             aire_rectangle = PB_Pattern_Calib.CreateGraphics()
             id_DD = -1
 
@@ -208,7 +209,9 @@ Partial Public Class Indexation
                             coin.Width = pas_pcx * PB_Pattern_Calib.Width / Largeur
                             coin.Height = pas_pcy * PB_Pattern_Calib.Height / Hauteur
                             ' Alpha 96 of 255 leaves the pattern visible under the score cells.
-                            aire_rectangle.FillRectangle(New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B)), coin)
+                            Using pinceau As New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B))
+                                aire_rectangle.FillRectangle(pinceau, coin)
+                            End Using
 
                         End If
 
@@ -221,8 +224,8 @@ Partial Public Class Indexation
                         Application.DoEvents()
                         le_resultat_err(id_phase, id_DD, id_pcx, id_pcy) = Les_resultats.BS(0, 0)
                         If abort Then
-                            ' Leaving here skips closing the progress bar and restoring the
-                            ' default window, so the spin boxes keep the narrowed values.
+                            ' Leaving here skips the remaining passes. The progress bar is still
+                            ' closed and the default window restored at Fin_calib.
                             GoTo Fin_calib
 
                         End If
@@ -325,7 +328,9 @@ HHH:
         ' Always runs 20 passes. Collapsed axes make later passes cheap rather than ending the
         ' loop.
         Do
+            aire_rectangle.Dispose()
             aire_rectangle = PB_Pattern_Calib.CreateGraphics()
+            Dim max_passe As Single = Single.MinValue
 
             id_DD = -1
             For DD = DD_depart To DD_arrivee Step pas_DD
@@ -351,13 +356,16 @@ HHH:
                         Vazy_Indexation(dim_max_phase, NUD_Ang_Seuil.Value * Math.PI / 180, 0, 0, NUD_Seuil_Rho.Value, NUD_Seuil_Theta.Value * Math.PI / 180, NUD_Nb_Bande_Lim.Value)
                         Dim couleur As Color
                         couleur = jetcolorbar(3, 10, Les_resultats.BS(0, 0))
+                        If Les_resultats.BS(0, 0) > max_passe Then max_passe = Les_resultats.BS(0, 0)
                         If pas_pcx < 1000 And pas_pcy < 1000 Then
                             Dim coin As RectangleF
                             coin.X = PCX * PB_Pattern_Calib.Width / Largeur
                             coin.Y = PCY * PB_Pattern_Calib.Height / Hauteur
                             coin.Width = pas_pcx * PB_Pattern_Calib.Width / Largeur
                             coin.Height = pas_pcy * PB_Pattern_Calib.Height / Hauteur
-                            aire_rectangle.FillRectangle(New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B)), coin)
+                            Using pinceau As New SolidBrush(Color.FromArgb(96, couleur.R, couleur.G, couleur.B))
+                                aire_rectangle.FillRectangle(pinceau, coin)
+                            End Using
                         End If
 
                         If abort Then
@@ -384,7 +392,7 @@ HHH:
             Chart1.Series.Add(0)
             Chart1.Series.Add(1)
             Chart1.Series.Add(2)
-            max_globale = Maxifromarray4Dsingle(le_resultat_err)
+            max_globale = max_passe
 
             ' ReDim clears the counts and sums from the previous pass.
             ReDim vect_pc(NbPhases - 1, nb_DD - 1)
@@ -562,16 +570,20 @@ HHH:
         yyy = vect_grand_max(dim_max_phase).Y * PB_Pattern_Calib.Height / Hauteur
 
 
-        aire_rectangle.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(xxx, yyy - dim_spot), New Point(xxx, yyy - dim_spot / 3))
-        aire_rectangle.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(xxx, yyy + dim_spot / 3), New Point(xxx, yyy + dim_spot))
-        aire_rectangle.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(xxx - dim_spot, yyy), New Point(xxx - dim_spot / 3, yyy))
-        aire_rectangle.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(xxx + dim_spot / 3, yyy), New Point(xxx + dim_spot, yyy))
-        aire_rectangle.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(xxx, yyy - dim_spot), New Point(xxx, yyy + dim_spot))
-        aire_rectangle.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(xxx - dim_spot, yyy), New Point(xxx + dim_spot, yyy))
+        Using la_plume_3 As New Pen(Brushes.GreenYellow, 3), la_plume_1 As New Pen(Brushes.GreenYellow, 1)
+            aire_rectangle.DrawLine(la_plume_3, New Point(xxx, yyy - dim_spot), New Point(xxx, yyy - dim_spot / 3))
+            aire_rectangle.DrawLine(la_plume_3, New Point(xxx, yyy + dim_spot / 3), New Point(xxx, yyy + dim_spot))
+            aire_rectangle.DrawLine(la_plume_3, New Point(xxx - dim_spot, yyy), New Point(xxx - dim_spot / 3, yyy))
+            aire_rectangle.DrawLine(la_plume_3, New Point(xxx + dim_spot / 3, yyy), New Point(xxx + dim_spot, yyy))
+            aire_rectangle.DrawLine(la_plume_1, New Point(xxx, yyy - dim_spot), New Point(xxx, yyy + dim_spot))
+            aire_rectangle.DrawLine(la_plume_1, New Point(xxx - dim_spot, yyy), New Point(xxx + dim_spot, yyy))
+        End Using
         Label_temps.Text = chrono.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / chrono.Elapsed.TotalSeconds, 2).ToString
         chrono.Stop()
         Label_temps.Text = chrono.Elapsed.TotalSeconds & " secondes - " & Math.Round(500 / chrono.Elapsed.TotalSeconds, 2).ToString
 
+Fin_calib:
+        aire_rectangle.Dispose()
         fin_PGB_indexation()
 
         ' Restores the default window for the next run: full image at step 10, DD 16..20 at step
@@ -586,7 +598,6 @@ HHH:
         NUD_PCX_step.Value = 10
         NUD_PCY_step.Value = 10
 
-Fin_calib:
     End Sub
 
 End Class
