@@ -81,8 +81,8 @@ Partial Public Module Indexation_Module
                         With .famille(j)
 
                             .nbysm = 4
-                            If .h = 0 And .k = 0 Then .nbysm = 1 : Continue For
-                            If .l = 0 Then .nbysm = 2 : Continue For
+                            If .h = 0 And .k = 0 Or .h = 0 And .l = 0 Or .k = 0 And .l = 0 Then .nbysm = 1 : Continue For
+                            If .h = 0 Or .k = 0 Or .l = 0 Then .nbysm = 2 : Continue For
 
 
                         End With
