@@ -119,6 +119,7 @@ Partial Module Indexation_Module
                         pairplans(n).ind2 = pairplans(j).ind2
                     End If
                 Next j
+                n = n + 1
                 ReDim Preserve pairplans(n - 1)
             End With
 
@@ -197,13 +198,13 @@ Partial Module Indexation_Module
                             Ilb = CSng(Math.Sqrt(tH2 * tH2 + tk2 * tk2 + tl2 * tl2))
                             Dim Ilc As Single = CSng(Math.Sqrt(tH3 * tH3 + tk3 * tk3 + tl3 * tl3))
                             ' ang_1 is the angle opposite plane 1 (between planes 2 and 3); ang_2
-                            ' is opposite plane 2 and ang_3 opposite plane 3. The cosine is capped
-                            ' at 0.999999 so Acos cannot see values above 1. Parallel planes
+                            ' is opposite plane 2 and ang_3 opposite plane 3. The cosine is held
+                            ' within ±0.999999 so Acos cannot see values beyond ±1. Parallel planes
                             ' therefore give about 0.0014 rad, not 0. Results are rounded to 5
                             ' decimals.
-                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb)))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb))))), 5))
                             ' Same folding into [0, π/2] as for the pairs.
                             If .triplet_plans(.nb_triplet_plan - 1).ang_1 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_1)
                             If .triplet_plans(.nb_triplet_plan - 1).ang_2 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_2)
@@ -238,9 +239,9 @@ Partial Module Indexation_Module
                             Ila = CSng(Math.Sqrt(tH1 * tH1 + tk1 * tk1 + tl1 * tl1))
                             Ilb = CSng(Math.Sqrt(tH2 * tH2 + tk2 * tk2 + tl2 * tl2))
                             Dim Ilc As Single = CSng(Math.Sqrt(tH3 * tH3 + tk3 * tk3 + tl3 * tl3))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb)))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb))))), 5))
                             If .triplet_plans(.nb_triplet_plan - 1).ang_1 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_1)
                             If .triplet_plans(.nb_triplet_plan - 1).ang_2 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_2)
                             If .triplet_plans(.nb_triplet_plan - 1).ang_3 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_3)
@@ -273,9 +274,9 @@ Partial Module Indexation_Module
                             Ila = CSng(Math.Sqrt(tH1 * tH1 + tk1 * tk1 + tl1 * tl1))
                             Ilb = CSng(Math.Sqrt(tH2 * tH2 + tk2 * tk2 + tl2 * tl2))
                             Dim Ilc As Single = CSng(Math.Sqrt(tH3 * tH3 + tk3 * tk3 + tl3 * tl3))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb)))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb))))), 5))
                             If .triplet_plans(.nb_triplet_plan - 1).ang_1 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_1)
                             If .triplet_plans(.nb_triplet_plan - 1).ang_2 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_2)
                             If .triplet_plans(.nb_triplet_plan - 1).ang_3 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_3)
@@ -307,9 +308,9 @@ Partial Module Indexation_Module
                             Ila = CSng(Math.Sqrt(tH1 * tH1 + tk1 * tk1 + tl1 * tl1))
                             Ilb = CSng(Math.Sqrt(tH2 * tH2 + tk2 * tk2 + tl2 * tl2))
                             Dim Ilc As Single = CSng(Math.Sqrt(tH3 * tH3 + tk3 * tk3 + tl3 * tl3))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc)))), 5))
-                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb)))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH2 * tH3 + tk2 * tk3 + tl2 * tl3) / Ilb / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH3 + tk1 * tk3 + tl1 * tl3) / Ila / Ilc))))), 5))
+                            .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.Round(CDbl(Math.Acos(Math.Max(-0.999999, Math.Min(0.999999, CDbl((tH1 * tH2 + tk1 * tk2 + tl1 * tl2) / Ila / Ilb))))), 5))
                             If .triplet_plans(.nb_triplet_plan - 1).ang_1 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_1 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_1)
                             If .triplet_plans(.nb_triplet_plan - 1).ang_2 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_2 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_2)
                             If .triplet_plans(.nb_triplet_plan - 1).ang_3 > Math.PI / 2 Then .triplet_plans(.nb_triplet_plan - 1).ang_3 = CSng(Math.PI - .triplet_plans(.nb_triplet_plan - 1).ang_3)
