@@ -87,6 +87,7 @@ Partial Public Module Indexation_Module
             FileOpen(33, mypath & "\" & Nom_Fich, OpenMode.Binary)
         Catch ex As Exception
             MsgBox(" Erreur creation fichier 'TORVATRO_Radon.bin'")
+            Exit Sub
         End Try
         ' The header holds NB_Theta, Nb_Rho, Largeur, Hauteur and a fifth field, in that order.
         ' Lecture_Radon_binaire reads the same order.
@@ -108,6 +109,7 @@ Partial Public Module Indexation_Module
             FileOpen(34, mypath & "\" & Nom_Fich, OpenMode.Binary)
         Catch ex As Exception
             MsgBox(" Erreur lecture fichier 'TORVATRO_Radon.bin'")
+            Exit Sub
         End Try
         ' The header values overwrite the module-level dimensions, and all following allocation
         ' uses the file's sizes.
