@@ -223,10 +223,11 @@ Partial Public Module Indexation_Module
         ReDim somme_centre_gravite_intensite(nb_triplet_bande - 1)
         ReDim Solutions_Avec_LambdaSol(nb_triplet_bande - 1)
         ' For each band triplet and solution: slot 0 is the matched-band count, 1 to 3 are the
-        ' Euler angles, 4 is the mean theta deviation and 5 is the mean rho deviation. Rows allow
-        ' up to NMAX_INFO_SOL_OK + 1 = 2001 solutions.
+        ' Euler angles, 4 is the mean theta deviation and 5 is the mean rho deviation. Rows start
+        ' with room for NMAX_INFO_SOL_OK + 1 = 2001 solutions and grow when needed.
         ReDim contenu_paquet_i(nb_triplet_bande - 1, NMAX_INFO_SOL_OK, 6)
-        ' Holds at most 2501 accepted variants (indices 0 to 2500) for one band triplet.
+        ' Starts with 2501 slots (indices 0 to 2500) for one band triplet and grows when more
+        ' variants are accepted.
         ReDim Solutions_Paquet(2500)
 
         For I_deb = 0 To nb_triplet_bande - 1
@@ -282,6 +283,7 @@ Partial Public Module Indexation_Module
                                             ' matches another zero.
                                             If Math.Sign(Normale_bande) = Math.Sign(Dist_pos_plan) Then
                                                 K_triplet_sol += 1
+                                                If K_triplet_sol > Solutions_Paquet.GetUpperBound(0) Then ReDim Preserve Solutions_Paquet(2 * K_triplet_sol)
 
                                                 Solutions_Paquet(K_triplet_sol).h1 = Vect_h_k_sol.x
                                                 Solutions_Paquet(K_triplet_sol).k1 = Vect_h_k_sol.y
@@ -420,6 +422,9 @@ Partial Public Module Indexation_Module
             Dim Bon_Accord_max, Der_Sol As Integer
             Dim Les_solutions_rho_tht() As bande
 
+            If Compteur_Sol > contenu_paquet_i.GetUpperBound(1) Then
+                contenu_paquet_i = Agrandit_Paquet(contenu_paquet_i, Compteur_Sol)
+            End If
             For I_Solution = 0 To Compteur_Sol
                 num_sol2(I_Solution) = 0
                 ' Predicts the bands for this orientation and scores it. A detected band counts
@@ -554,7 +559,7 @@ Partial Public Module Indexation_Module
                 Do
                     ' Gathers every solution, from any band triplet, whose matched-band count
                     ' equals the best one. Counts are stored as Single, hence the 0.0001
-                    ' tolerance. All 2001 rows per triplet are scanned, including rows never
+                    ' tolerance. All rows per triplet are scanned, including rows never
                     ' filled, which hold 0 in slot 0.
                     If Math.Abs(contenu_paquet_i(I1, K1, 0) - Big_accord_final) < 0.0001 Then
                         K_qtb += 1
@@ -564,7 +569,7 @@ Partial Public Module Indexation_Module
                         moy_rho = moy_rho + contenu_paquet_i(I1, K1, 5)
                     End If
                     K1 += 1
-                Loop While K1 <= NMAX_INFO_SOL_OK
+                Loop While K1 <= contenu_paquet_i.GetUpperBound(1)
             Next
 
             ' K_qtb starts at -1, so this needs at least two solutions tied at the best count. A
@@ -572,11 +577,11 @@ Partial Public Module Indexation_Module
             If K_qtb > 0 Then
 
                 ' Converts the theta term to degrees.
-                moy_theta = moy_theta / K_qtb * 180 / Math.PI
+                moy_theta = moy_theta / (K_qtb + 1) * 180 / Math.PI
                 ' Turns the mean rho deviation into an angle: rho / Largeur *
                 ' EBSD_detector_Width_mm / Le_DD, then atan, then degrees. For example, 10 / 640 *
                 ' 32 / 16 = 0.03125, and atan gives about 1.79 degrees.
-                moy_rho = Math.Atan(moy_rho / K_qtb / Largeur * param_scan.EBSD_detector_Width_mm / Le_DD) * 180 / Math.PI
+                moy_rho = Math.Atan(moy_rho / (K_qtb + 1) / Largeur * param_scan.EBSD_detector_Width_mm / Le_DD) * 180 / Math.PI
 
                 ' Averages the tied orientations as quaternions using the phase's crystal system,
                 ' then returns Euler angles.
@@ -634,5 +639,17 @@ Partial Public Module Indexation_Module
 
         la_phase = Nothing
     End Sub
+
+    Private Function Agrandit_Paquet(ByVal tab(,,) As Single, ByVal n_max As Integer) As Single(,,)
+        Dim nouveau(tab.GetUpperBound(0), n_max, tab.GetUpperBound(2)) As Single
+        For i As Integer = 0 To tab.GetUpperBound(0)
+            For j As Integer = 0 To tab.GetUpperBound(1)
+                For k As Integer = 0 To tab.GetUpperBound(2)
+                    nouveau(i, j, k) = tab(i, j, k)
+                Next
+            Next
+        Next
+        Return nouveau
+    End Function
 
 End Module
