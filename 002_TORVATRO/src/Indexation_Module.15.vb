@@ -240,12 +240,12 @@ Partial Public Module Indexation_Module
                     Dim bb As Single
                     Dim x0 As Single
                     Dim y0 As Single
-                    aa = CSng((vy - uy) / (vx - ux))
-                    bb = uy - (aa * ux)
+                    aa = -CSng((ux * (vx - ux) + uy * (vy - uy)) /
+                               ((vx - ux) * (vx - ux) + (vy - uy) * (vy - uy)))
                     ' (x0, y0) is the foot of the perpendicular from the origin onto the line
                     ' through u and v.
-                    x0 = CSng(bb * (uy - vy) / (vx - ux + aa * (vy - uy)))
-                    y0 = aa * x0 + bb
+                    x0 = ux + aa * (vx - ux)
+                    y0 = uy + aa * (vy - uy)
 
                     SPA_Theo(Compteur).theta = Math.Atan2(y0, x0)
                     If (SPA_Theo(Compteur).theta < 0) Then _
