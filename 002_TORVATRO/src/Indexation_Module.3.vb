@@ -81,9 +81,11 @@ Partial Public Module Indexation_Module
                         End Try
                         ' The voltage is taken in kV (multiplied by 1000), and 0.000979 per kV is
                         ' the relativistic correction. Example: 20 kV gives 12.26 / Sqrt(20000 *
-                        ' 1.01958) * 10 ≈ 0.8585. This runs even when the voltage line failed; a
-                        ' voltage of 0 then divides by zero.
-                        acq.Acquisition_settings_Lambda = 12.26 / Math.Sqrt(1000 * acq.Microscope_Accelerating_voltage * (1 + 0.000979 * acq.Microscope_Accelerating_voltage)) * 10
+                        ' 1.01958) * 10 ≈ 0.8585. It is skipped when the voltage is not positive,
+                        ' so Lambda then keeps its previous value.
+                        If acq.Microscope_Accelerating_voltage > 0 Then
+                            acq.Acquisition_settings_Lambda = 12.26 / Math.Sqrt(1000 * acq.Microscope_Accelerating_voltage * (1 + 0.000979 * acq.Microscope_Accelerating_voltage)) * 10
+                        End If
                     Case "[Signal voltages]"
                         Try
                             array_string = reader.ReadLine.Split({","c, ";"c, " "c, vbTab}, StringSplitOptions.RemoveEmptyEntries)
