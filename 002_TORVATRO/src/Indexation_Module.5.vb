@@ -67,13 +67,13 @@ Partial Public Module Indexation_Module
                 point = -1
                 For Ligne = 0 To Hauteur - 1
 
-                    ' CInt rounds halves to even, so with an odd Hauteur two rows can share a
-                    ' coordinate.
-                    Ycourant = CInt(Ligne - Hauteur / 2.0)
+                    ' Math.Floor keeps one coordinate per row, including when Hauteur is
+                    ' odd.
+                    Ycourant = CInt(Math.Floor(Ligne - Hauteur / 2.0))
 
                     For Colonne = 0 To Largeur - 1
 
-                        Xcourant = CInt(Colonne - Largeur / 2.0)
+                        Xcourant = CInt(Math.Floor(Colonne - Largeur / 2.0))
                         Abscisse_Dichotomy = Largeur / 2.0
                         ' A pixel lies on line (Theta, rho) when its projection x·cos + y·sin,
                         ' shifted by Ymilieu so that rho indices stay non-negative, is within 0.25
@@ -101,7 +101,7 @@ Partial Public Module Indexation_Module
         point = -1
         For Theta = 0 To NB_Theta - 1
             For rho = 0 To Nb_Rho - 1
-                For point = 0 To NB_Indices_Hough_2D(Theta, rho) Step 1
+                For point = 0 To NB_Indices_Hough_2D(Theta, rho) - 1 Step 1
                     ' Flat layout is Theta-major: each (Theta, rho) pair owns Nb_Indice_Max*2
                     ' slots, holding column then row for each pixel.
                     Indices_Hough_1D_1D(Theta * (Nb_Rho * Nb_Indice_Max * 2) + rho * (Nb_Indice_Max * 2) + point * 2 + 0) = Indices_Hough_2D(Theta, rho, point, 0)
