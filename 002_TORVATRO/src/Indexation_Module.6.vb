@@ -92,6 +92,7 @@ Partial Public Module Indexation_Module
         Const_Elt_Filename = mypath & "\INI_FILE_TORVATRO_atom_scat.ini"
 
         le_file = New StreamReader(Const_Elt_Filename)
+        Try
 
         Num_elt = le_file.ReadLine
         buff = Num_elt.Split(New Char() {","c, ";"c, " "c, ControlChars.Tab},
@@ -137,7 +138,9 @@ Partial Public Module Indexation_Module
         Loop
 
         nb_nums = ecran
-        le_file.Close()
+        Finally
+            le_file.Close()
+        End Try
         '-------------------------------------------------------------------------------------------
         'Initialisations
 
@@ -479,8 +482,8 @@ Partial Public Module Indexation_Module
                 Next
 
                 lr = ii
-                If ii = 1 Then lr = 2
-                If ii = 18 Then lr = 17
+                If ii = 0 Then lr = 1
+                If ii = 17 Then lr = 16
 
 
                 Facteur_Cromer_2 = 0
