@@ -93,6 +93,7 @@ Partial Public Module Indexation_Module
 
         'Fichier de definition des parametres de diffusion atomiques
         Flux_lect_atomscat = New StreamReader(mypath & "\INI_FILE_TORVATRO_atom_scat.ini")  ' Fichier des parametres diffusion
+        Try
 
         'On lit la 1ere ligne pour avoir le nbr de sinus/theta seuil
         ligne_lue = Flux_lect_atomscat.ReadLine()
@@ -146,7 +147,9 @@ Partial Public Module Indexation_Module
             Tableau_VecStructureFacteur(idx, 16) = CSng(ligne_lue1(18))
             idx = idx + 1
         Loop
-        Flux_lect_atomscat.Close()
+        Finally
+            Flux_lect_atomscat.Close()
+        End Try
         nb_spt_lus = idx
 
 
@@ -909,10 +912,10 @@ Partial Public Module Indexation_Module
 
                 ' Initialisation pour le calcul de l'intensite du spot
                 e = c
-                ' e is the upper end of the interpolation segment e−1..e. When c is 1, segment 1–2
+                ' e is the upper end of the interpolation segment e−1..e. When c is 0, segment 0–1
                 ' is used, and values above the last threshold are extrapolated from segment
                 ' 15–16.
-                If (c = 1) Then e = 2
+                If (c = 0) Then e = 1
                 If (c = 17) Then e = 16
 
 
