@@ -50,6 +50,7 @@ Partial Module Indexation_Module
         'lecture des facteurs de diffusion atomique
         Dim fic As StreamReader
         fic = New StreamReader(mypath + "\INI_FILE_TORVATRO_atom_scat_2.ini")
+        Try
         ' Commas are separators, so coefficients cannot use a comma as decimal mark. The first
         ' line must contain "Element"; a mismatch is only reported and reading goes on.
         Lestemp = fic.ReadLine.Split(New Char() {","c, ";"c, " "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
@@ -59,6 +60,7 @@ Partial Module Indexation_Module
         nb = 0
         Do While fic.EndOfStream = False
             Lestemp = fic.ReadLine.Split(New Char() {","c, ";"c, " "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
+            If Lestemp.Length = 0 Then Continue Do
 
             ' Each line holds an element name and nine coefficients; at most 211 elements fit.
             Atom_Scatt(nb) = Lestemp(0)
@@ -67,7 +69,9 @@ Partial Module Indexation_Module
             Next
             nb += 1
         Loop
-        fic.Close()
+        Finally
+            fic.Close()
+        End Try
         Nb_Atom_Scatt = nb
 
         Try
@@ -424,6 +428,7 @@ Partial Module Indexation_Module
                     Reflect(nb, 2) = Reflect(tel, 2)
                     Reflect(nb, 3) = Reflect(tel, 3)
                     La_Phase.famille(nb).Struct_Fact = La_Phase.famille(tel).Struct_Fact
+                    La_Phase.famille(nb).nbysm = La_Phase.famille(tel).nbysm
 
                 End If
             Next
