@@ -64,7 +64,9 @@ Partial Public Module Indexation_Module
                             param_scan.Microscope_Tilt_angle = CSng(Words(2))
                         Catch ex As Exception
                         End Try
-                        param_scan.Acquisition_settings_Lambda = CSng(12.26 / Math.Sqrt(1000 * param_scan.Microscope_Accelerating_voltage * (1 + 0.000979 * param_scan.Microscope_Accelerating_voltage)) * 10)
+                        If (param_scan.Microscope_Accelerating_voltage > 0) Then
+                            param_scan.Acquisition_settings_Lambda = CSng(12.26 / Math.Sqrt(1000 * param_scan.Microscope_Accelerating_voltage * (1 + 0.000979 * param_scan.Microscope_Accelerating_voltage)) * 10)
+                        End If
 
                     Case "[Signal voltages]"
                         Try
