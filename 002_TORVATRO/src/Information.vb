@@ -25,6 +25,9 @@ Public Class Information
         JTEX_Information.avec_retour = retour
         JTEX_Information.text = Texte
         JTEX_Information.titre = titre
+        Me.Text = titre
+        TextBox1.Text = Texte
+        btn_OK.Visible = retour
         Show()
     End Sub
 
