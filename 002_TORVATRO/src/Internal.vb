@@ -1091,6 +1091,8 @@ next_pixel:
                 ' Despite the names, irowMap runs over x columns and icolMap over y rows. i is the
                 ' row-major index, i + 1 the right neighbour and i + NbpixX the one below.
                 i = icolMap * lo_EBSD.NbpixX + irowMap
+                v11 = 0
+                v22 = 0
                 ' The last column has no right neighbour and the last row none below. Those ac
                 ' entries keep their default 0.
                 If (irowMap + 1 <= lo_EBSD.NbpixX - 1) Then
@@ -1152,8 +1154,8 @@ next_pixel:
             ' Automatic scale: limits are the minimum and maximum of an array times ratio. A range
             ' of −0.2 to 0.5 with ratio 0.5 gives −0.1 to 0.25.
             Dim ratio As Single = CSng(EBSD_Interface.NUD_GND_colorbar_factor.Value)
-            map_a11_cc.plotlagnd_NEW(ac13, "GND a11 cc", "", colorbar_GNDaij.name, Minifromarray1D(ac11) * ratio, Maxifromarray1D(ac11) * ratio, EBSD_Interface.btn_tallaza_color_GND.BackColor, True, 0, 0)
-            map_a22_cc.plotlagnd_NEW(ac22, "GND a22 cc", "", colorbar_GNDaij.name, Minifromarray1D(ac12) * ratio, Maxifromarray1D(ac12) * ratio, EBSD_Interface.btn_tallaza_color_GND.BackColor, True, 0, 0)
+            map_a11_cc.plotlagnd_NEW(ac11, "GND a11 cc", "", colorbar_GNDaij.name, Minifromarray1D(ac11) * ratio, Maxifromarray1D(ac11) * ratio, EBSD_Interface.btn_tallaza_color_GND.BackColor, True, 0, 0)
+            map_a22_cc.plotlagnd_NEW(ac12, "GND a22 cc", "", colorbar_GNDaij.name, Minifromarray1D(ac12) * ratio, Maxifromarray1D(ac12) * ratio, EBSD_Interface.btn_tallaza_color_GND.BackColor, True, 0, 0)
             map_a12_cc.plotlagnd_NEW(ac13, "GND a12 cc", "", colorbar_GNDaij.name, Minifromarray1D(ac13) * ratio, Maxifromarray1D(ac13) * ratio, EBSD_Interface.btn_tallaza_color_GND.BackColor, True, 0, 0)
             map_a21_cc.plotlagnd_NEW(ac22, "GND a21 cc", "", colorbar_GNDaij.name, Minifromarray1D(ac22) * ratio, Maxifromarray1D(ac22) * ratio, EBSD_Interface.btn_tallaza_color_GND.BackColor, True, 0, 0)
             map_a13_cc.plotlagnd_NEW(ac21, "GND a13 cc", "", colorbar_GNDaij.name, Minifromarray1D(ac21) * ratio, Maxifromarray1D(ac21) * ratio, EBSD_Interface.btn_tallaza_color_GND.BackColor, True, 0, 0)
