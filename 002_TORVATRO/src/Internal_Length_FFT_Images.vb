@@ -1339,6 +1339,7 @@ Public Class Internal_Length_FFT_Images
             ' The file is read again in each branch below.
             temp_image = DirectCast(Drawing.Image.FromFile(OpenFileDialog1.FileNames(0)), Drawing.Bitmap)
             extension = StrConv(IO.Path.GetExtension(OpenFileDialog1.FileNames(0)), VbStrConv.Lowercase)
+            temp_image.Dispose()
 
             Select Case extension
 
@@ -1377,6 +1378,7 @@ Public Class Internal_Length_FFT_Images
                     Dim path_vector(BmpData.Stride * temp_map1.Height - 1) As Byte
 
                     System.Runtime.InteropServices.Marshal.Copy(pNative, path_vector, 0, path_vector.Length)
+                    temp_map1.UnlockBits(BmpData)
 
                     Dim temp_tif_Xbits As Integer
                     ' Bytes per pixel, estimated from the locked buffer size. Int truncates stride
@@ -1390,6 +1392,7 @@ Public Class Internal_Length_FFT_Images
                     hauteur_image = temp_map1.Height
                     largeur = temp_map1.Width
                     hauteur = temp_map1.Height
+                    temp_map1.Dispose()
 
                     ReDim image_to_test(largeur - 1, hauteur - 1)
                     ReDim image_to_test_ini(largeur - 1, hauteur - 1)
@@ -1410,16 +1413,18 @@ Public Class Internal_Length_FFT_Images
 
                     Dim temp_map1 As Bitmap = DirectCast(Bitmap.FromFile(file_image_name, True), Bitmap)
                     Dim rect As New Rectangle(0, 0, temp_map1.Width, temp_map1.Height)
-                    Dim BmpData As System.Drawing.Imaging.BitmapData = temp_map1.LockBits(rect, Drawing.Imaging.ImageLockMode.ReadWrite, temp_map1.PixelFormat)
+                    Dim BmpData As System.Drawing.Imaging.BitmapData = temp_map1.LockBits(rect, Drawing.Imaging.ImageLockMode.ReadWrite, Drawing.Imaging.PixelFormat.Format24bppRgb)
                     Dim pNative As IntPtr = BmpData.Scan0
                     Dim path_vector(BmpData.Stride * temp_map1.Height - 1) As Byte
 
                     System.Runtime.InteropServices.Marshal.Copy(pNative, path_vector, 0, path_vector.Length)
+                    temp_map1.UnlockBits(BmpData)
 
                     largeur_image = temp_map1.Width
                     hauteur_image = temp_map1.Height
                     largeur = temp_map1.Width
                     hauteur = temp_map1.Height
+                    temp_map1.Dispose()
 
                     ReDim image_to_test(largeur - 1, hauteur - 1)
                     ReDim image_to_test_ini(largeur - 1, hauteur - 1)
@@ -1430,7 +1435,7 @@ Public Class Internal_Length_FFT_Images
 
                             ' Takes the first byte of each 3-byte pixel, which is blue in the GDI+
                             ' 24-bit layout.
-                            index = (y * largeur + x) * 3
+                            index = y * BmpData.Stride + x * 3
                             image_to_test(x, y) = path_vector(index)
                             image_to_test_ini(x, y) = path_vector(index)
 
@@ -1500,7 +1505,7 @@ Public Class Internal_Length_FFT_Images
         Dim temp_largeur_hauteur_Min As Integer
         Dim r As Integer
 
-        temp_largeur_hauteur_Min = Math.Min(largeur, hauteur)
+        temp_largeur_hauteur_Min = Math.Min(largeur_image, hauteur_image)
 
         r = 1
 
@@ -1613,10 +1618,10 @@ Public Class Internal_Length_FFT_Images
         NUD_Y_PD2.Minimum = 0
         ' Maximum is set before Value because NumericUpDown rejects a Value above its Maximum.
         ' These limits keep the area inside the image.
-        NUD_X_PD2.Maximum = largeur - PD2
-        NUD_Y_PD2.Maximum = hauteur - PD2
-        NUD_X_PD2.Value = (largeur - PD2) \ 2
-        NUD_Y_PD2.Value = (hauteur - PD2) \ 2
+        NUD_X_PD2.Maximum = largeur_image - PD2
+        NUD_Y_PD2.Maximum = hauteur_image - PD2
+        NUD_X_PD2.Value = (largeur_image - PD2) \ 2
+        NUD_Y_PD2.Value = (hauteur_image - PD2) \ 2
 
         flag_draw_zone = True
 
@@ -1647,16 +1652,19 @@ Public Class Internal_Length_FFT_Images
                 Case "1024 x 1024"
                     PD2 = 1024
 
+                Case "2048 x 2048"
+                    PD2 = 2048
+
             End Select
 
             NUD_X_PD2.Minimum = 0
             NUD_Y_PD2.Minimum = 0
-            ' These bounds come from lo_EBSD, not from largeur and hauteur. Any exception here is
+            ' These bounds come from the full image size. Any exception here is
             ' swallowed.
-            NUD_X_PD2.Maximum = lo_EBSD.NbpixX - PD2
-            NUD_Y_PD2.Maximum = lo_EBSD.NbpixY - PD2
-            NUD_X_PD2.Value = (lo_EBSD.NbpixX - PD2) \ 2
-            NUD_Y_PD2.Value = (lo_EBSD.NbpixY - PD2) \ 2
+            NUD_X_PD2.Maximum = largeur_image - PD2
+            NUD_Y_PD2.Maximum = hauteur_image - PD2
+            NUD_X_PD2.Value = (largeur_image - PD2) \ 2
+            NUD_Y_PD2.Value = (hauteur_image - PD2) \ 2
 
             If flag_draw_zone Then
                 preview_zone_image(False)
@@ -1811,10 +1819,12 @@ Public Class Internal_Length_FFT_Images
             rect.Y = NUD_Y_PD2.Value * temp_ind
             rect.Width = pd2 * temp_ind
             rect.Height = rect.Width
-            g.DrawRectangle(New Pen(Brushes.GreenYellow, 3), rect)
+            Dim rectPen As New Pen(Brushes.GreenYellow, 3)
+            g.DrawRectangle(rectPen, rect)
 
             ' Alpha 196 of 255 darkens the four bands outside the area by about 77%.
             alpha_loc = 196
+            Dim shadeBrush As New SolidBrush(Drawing.Color.FromArgb(alpha_loc, 38, 46, 54))
 
             'elimination des zones
 
@@ -1824,7 +1834,7 @@ Public Class Internal_Length_FFT_Images
             rectA.Y = 0
             rectA.Width = largeur_image * temp_ind
             rectA.Height = NUD_Y_PD2.Value * temp_ind
-            g.FillRectangle(New SolidBrush(Drawing.Color.FromArgb(alpha_loc, 38, 46, 54)), rectA)
+            g.FillRectangle(shadeBrush, rectA)
 
             Dim rectB As Rectangle
 
@@ -1833,7 +1843,7 @@ Public Class Internal_Length_FFT_Images
             rectB.Width = largeur_image * temp_ind
             ' The +1 covers rounding at the bottom edge of the band.
             rectB.Height = (hauteur_image - NUD_Y_PD2.Value) * temp_ind - rect.Height + 1
-            g.FillRectangle(New SolidBrush(Drawing.Color.FromArgb(alpha_loc, 38, 46, 54)), rectB)
+            g.FillRectangle(shadeBrush, rectB)
 
             Dim rectC As Rectangle
 
@@ -1841,7 +1851,7 @@ Public Class Internal_Length_FFT_Images
             rectC.Y = NUD_Y_PD2.Value * temp_ind
             rectC.Width = NUD_X_PD2.Value * temp_ind
             rectC.Height = rect.Height
-            g.FillRectangle(New SolidBrush(Drawing.Color.FromArgb(alpha_loc, 38, 46, 54)), rectC)
+            g.FillRectangle(shadeBrush, rectC)
 
             Dim rectD As Rectangle
 
@@ -1849,7 +1859,7 @@ Public Class Internal_Length_FFT_Images
             rectD.Y = NUD_Y_PD2.Value * temp_ind
             rectD.Width = (largeur_image - NUD_X_PD2.Value) * temp_ind - rect.Width
             rectD.Height = rect.Height
-            g.FillRectangle(New SolidBrush(Drawing.Color.FromArgb(alpha_loc, 38, 46, 54)), rectD)
+            g.FillRectangle(shadeBrush, rectD)
 
 
 
@@ -1860,12 +1870,19 @@ Public Class Internal_Length_FFT_Images
             screen_loc_pd2y = rect.Y
 
             ' The crosshair marks the top-left corner of the selected area.
-            g.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(screen_loc_pd2x - 10, screen_loc_pd2y), New Point(screen_loc_pd2x + 10, screen_loc_pd2y))
-            g.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(screen_loc_pd2x, screen_loc_pd2y - 10), New Point(screen_loc_pd2x, screen_loc_pd2y + 10))
+            Dim crossPen As New Pen(Brushes.DodgerBlue, 3)
+            g.DrawLine(crossPen, New Point(screen_loc_pd2x - 10, screen_loc_pd2y), New Point(screen_loc_pd2x + 10, screen_loc_pd2y))
+            g.DrawLine(crossPen, New Point(screen_loc_pd2x, screen_loc_pd2y - 10), New Point(screen_loc_pd2x, screen_loc_pd2y + 10))
 
             Dim drawFont As System.Drawing.Font = New System.Drawing.Font("Arial", 10, FontStyle.Bold)
             Dim drawBrush As New System.Drawing.SolidBrush(Color.GreenYellow)
             g.DrawString(" Selected Area", drawFont, drawBrush, New System.Drawing.Point(screen_loc_pd2x + 10, screen_loc_pd2y - 20))
+            drawBrush.Dispose()
+            drawFont.Dispose()
+            crossPen.Dispose()
+            shadeBrush.Dispose()
+            rectPen.Dispose()
+            g.Dispose()
 
 
         Catch ex As Exception
@@ -1977,8 +1994,8 @@ Public Class Internal_Length_FFT_Images
                 Exit Sub
             End If
 
-            ' The saved pixels come from PB_IMAGE, scaled to largeur × hauteur.
-            temp_image = DirectCast(PB_IMAGE.Image, System.Drawing.Bitmap)
+            ' The saved pixels come from PB_image_zone, scaled to largeur × hauteur.
+            temp_image = DirectCast(PB_image_zone.Image, System.Drawing.Bitmap)
             temp_image_enlarge = New Bitmap(largeur, hauteur)
 
             Using g As Graphics = Graphics.FromImage(temp_image_enlarge)
