@@ -136,8 +136,8 @@ Partial Public Class Jalrotec
                         For p = 0 To f.Nb_Niveaux - 1
                             ' Even steps from 1.1*Min, scaled by Norme. Min=10, Max=110, 5 levels
                             ' gives 11, 33.25, 55.5, 77.75, 100 before division. With one level
-                            ' the step divides by zero and the level becomes NaN.
-                            f.Levels(p) = f.Intens_Min * 1.1 + (f.Intens_Max * 0.9 - f.Intens_Min) / (f.Nb_Niveaux - 1) * p
+                            ' the only level is 1.1*Min.
+                            f.Levels(p) = f.Intens_Min * 1.1 + (f.Intens_Max * 0.9 - f.Intens_Min) / Math.Max(f.Nb_Niveaux - 1, 1) * p
                             f.Levels(p) = f.Levels(p) / f.Norme
                         Next p
                     Else
@@ -145,8 +145,9 @@ Partial Public Class Jalrotec
                             f.Couleurs(p) = .Couleurs(p)
                         Next p
                         ' Levels come from the text boxes through implicit conversion, so
-                        ' non-numeric text throws. Case Else fills exactly twelve; any level above
+                        ' non-numeric text stops the plotting with a message. Case Else fills exactly twelve; any level above
                         ' twelve stays 0 from the ReDim.
+                        Try
                         Select Case f.Nb_Niveaux
                             Case 1
                                 f.Levels(0) = TextBox1.Text
@@ -239,6 +240,10 @@ Partial Public Class Jalrotec
                                 f.Levels(10) = TextBox11.Text
                                 f.Levels(11) = TextBox12.Text
                         End Select
+                        Catch ex As InvalidCastException
+                            MsgBox("Invalid contour level value: " + ex.Message)
+                            Exit For
+                        End Try
                     End If
                     f.Affiche_Wulf = .Affiche_Wulf
                     f.Wulf_Pas = .Wulf_Pas
@@ -341,7 +346,11 @@ Partial Public Class Jalrotec
         btn_start_analysis.Enabled = False
 
         ''on charge les données
-        If lbl_PF.Text = "Load Data File" Then
+        ' The level boxes that the plots read must hold numbers, or the run would stop half way
+        ' with an exception; any other text stops it here with a message.
+        Dim niveaux_faux As Boolean = {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7, TextBox8, TextBox9, TextBox10, TextBox11, TextBox12}.Take(CInt(Math.Max(NUD_nblevel.Value, Lo_PF_Param_Screen.Nb_Niveaux))).Any(Function(t) Not IsNumeric(t.Text))
+        If niveaux_faux Then MsgBox("Invalid contour level value.")
+        If lbl_PF.Text = "Load Data File" OrElse niveaux_faux Then
             btn_start_analysis.Text = "Start the Analysis"
             btn_start_analysis.BackColor = Color.GreenYellow
             btn_start_analysis.Enabled = True
@@ -391,6 +400,7 @@ Partial Public Class Jalrotec
             Dim result_message As DialogResult = (New MessageBox("Do you agree with the results ?", True, True, "succes") With {.StartPosition = FormStartPosition.Manual, .Location = New Point(0, 0), .AutoSize = False, .MinimizeBox = True}).ShowDialog
             If result_message = DialogResult.Yes Then
             ElseIf result_message = DialogResult.No Then
+                fin_PGB()
                 btn_start_analysis.Text = "Start the Analysis"
                 btn_start_analysis.BackColor = Color.GreenYellow
                 btn_start_analysis.Enabled = True
@@ -414,10 +424,18 @@ Partial Public Class Jalrotec
         ''on ferme le diagramme de progression 
         fin_PGB()
 
-        ' Both branches end in CREATION_DES_SORTIES, which closes the Lankford progress bar before
-        ' opening its own.
+        ' Both branches normally end in CREATION_DES_SORTIES, which closes the Lankford progress bar before
+        ' opening its own. A busy solver stops the run before anything is read.
         If CB_lankford.Checked Then
             debut_PGB("Calculating Lankford", I_Step_G, N_Step_G)
+            If CheckIfRunning("sc") = True Then
+                VPSC_lankford()
+                fin_PGB()
+                btn_start_analysis.Text = "Start the Analysis"
+                btn_start_analysis.BackColor = Color.GreenYellow
+                btn_start_analysis.Enabled = True
+                Exit Sub
+            End If
             VPSC_lankford()
             read_lankford()
             VPSC_yieldsurface()
@@ -442,12 +460,12 @@ Partial Public Class Jalrotec
         fin_PGB()
         debut_PGB("Plotting Results And Report", I_Step_G, N_Step_G)
         If CB_lankford.Checked Then
-            ' Any exception while writing is reported as the file being open, and the run goes on
+            ' Any exception while writing is reported with its message, and the run goes on
             ' to the images.
             Try
                 write_sortie_lankfordr02()
             Catch ex As Exception
-                MsgBox("the csv file is already opened")
+                MsgBox("The Lankford csv file could not be written: " + ex.Message)
             End Try
         End If
 
@@ -494,7 +512,7 @@ Partial Public Class Jalrotec
 #Region "VPSC"
     ''' <summary>
     ''' Runs the Lankford simulation unless another "sc" process is found. In that case both answers
-    ''' return with nothing computed, while ANALYSE still goes on to read and plot.
+    ''' return with nothing computed, and ANALYSE stops the run.
     ''' </summary>
     Private Sub VPSC_lankford()
 
@@ -549,6 +567,7 @@ Partial Public Class Jalrotec
         Dim texte As String
         Dim retr(15) As Char
         FileOpen(66, lefichier, OpenMode.Binary)
+        Try
         texte = ""
         ' The 8-character header can never equal the 9-character "ENDOFFILE", so the loop is
         ' entered unless the file is at its end.
@@ -585,7 +604,9 @@ Partial Public Class Jalrotec
         deletefichier(mypath + "\vpsc\texin.dat")
         writesmt(mypath + "\vpsc\texin.dat")
         ' File 66 stays open through writesmt and is closed only afterwards.
-        FileClose(66)
+        Finally
+            FileClose(66)
+        End Try
 
     End Sub
     ''' <summary>
