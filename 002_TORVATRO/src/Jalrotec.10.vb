@@ -48,6 +48,8 @@ Partial Public Class Jalrotec
             End If
         Next MY_PF
         FdP.Save(FichPath_FDP_RAW, Drawing.Imaging.ImageFormat.Png)
+        g.Dispose()
+        FdP.Dispose()
 
         FdP = New Bitmap(la_taille_FdP_Print.Width * nb_x, la_taille_FdP_Print.Height * nb_y, Imaging.PixelFormat.Format32bppArgb)
         g = Graphics.FromImage(FdP)
@@ -61,6 +63,8 @@ Partial Public Class Jalrotec
             End If
         Next MY_PF
         FdP.Save(FichPath_FDP_COR, Drawing.Imaging.ImageFormat.Png)
+        g.Dispose()
+        FdP.Dispose()
 
         FdP = New Bitmap(la_taille_FdP_Print.Width * nb_x, la_taille_FdP_Print.Height * nb_y, Imaging.PixelFormat.Format32bppArgb)
         g = Graphics.FromImage(FdP)
@@ -74,6 +78,8 @@ Partial Public Class Jalrotec
             End If
         Next MY_PF
         FdP.Save(FichPath_FDP_REC, Drawing.Imaging.ImageFormat.Png)
+        g.Dispose()
+        FdP.Dispose()
 
         'Creer l'image de reference ODF pour le rapport
 
@@ -86,7 +92,14 @@ Partial Public Class Jalrotec
 
         ' Every slot takes its size from the first section, so Les_Sections needs at least one
         ' entry, and all sections are expected to share its angle limits.
-        FdP = New Bitmap(lo_ODF_Sections_JALROTEC.Les_Sections.Item(0).Ang1_Limit * fact_Eul_p * nb_x_ODF, lo_ODF_Sections_JALROTEC.Les_Sections.Item(0).Ang2_Limit * fact_Eul_p * nb_y_ODF, Imaging.PixelFormat.Format32bppArgb)
+        Dim sec0 = lo_ODF_Sections_JALROTEC.Les_Sections.Item(0)
+        Dim slot_W As Single = sec0.Ang1_Limit * fact_Eul_p
+        Dim slot_H As Single = sec0.Ang2_Limit * fact_Eul_p
+        If CB_Cylindrical_Sections.Checked AndAlso (sec0.Ang1_Limit <= 90 OrElse sec0.Ang1_Limit > 180) Then
+            slot_W = CInt(sec0.Ang2_Limit * 1.5 * fact_Eul_p)
+            slot_H = slot_W
+        End If
+        FdP = New Bitmap(slot_W * nb_x_ODF, slot_H * nb_y_ODF, Imaging.PixelFormat.Format32bppArgb)
 
         g = Graphics.FromImage(FdP)
 
@@ -115,6 +128,8 @@ Partial Public Class Jalrotec
         La_Section_Marque = 1
 
         FdP.Save(FichPath_EULER_S, Drawing.Imaging.ImageFormat.Png)
+        g.Dispose()
+        FdP.Dispose()
 
         FdP = New Bitmap(la_taille_FdP_Print.Width * nb_x, la_taille_FdP_Print.Height * nb_y, Imaging.PixelFormat.Format32bppArgb)
         g = Graphics.FromImage(FdP)
@@ -182,6 +197,9 @@ Partial Public Class Jalrotec
         myChart.Series(0).CustomProperties = "DrawingStyle= Cylinder"
 
         myChart.SaveImage(FichPath_GRPAH_C, Drawing.Imaging.ImageFormat.Png)
+        g.Dispose()
+        FdP.Dispose()
+        myChart.Dispose()
 
     End Sub
 
