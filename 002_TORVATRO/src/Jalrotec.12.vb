@@ -8,7 +8,7 @@ Partial Public Class Jalrotec
     ''' </summary>
     Private Sub read_profile(ByVal lefichier As String)
         Dim a As String = ""
-        Dim myStream As New IO.StreamReader(lefichier)
+        Using myStream As New IO.StreamReader(lefichier)
 
         a = myStream.ReadLine
         ' Mid is 1-based, so this drops the first character of the first line and shows the rest.
@@ -197,9 +197,9 @@ Partial Public Class Jalrotec
 
         With Lo_PF_Param_Screen
             ' Both arrays are sized from Nb_Niveaux, but the loops below always fill indices 0 to
-            ' 11. Nb_Niveaux must therefore be at least 12, or the loops run past the end.
-            ReDim .Levels(.Nb_Niveaux - 1)
-            ReDim .Couleurs(.Nb_Niveaux - 1)
+            ' 11, so each array holds at least twelve entries.
+            ReDim .Levels(Math.Max(.Nb_Niveaux, 12) - 1)
+            ReDim .Couleurs(Math.Max(.Nb_Niveaux, 12) - 1)
             a = myStream.ReadLine
             b = a.Split(New [Char]() {" "c}, StringSplitOptions.RemoveEmptyEntries) ' Using character array.
             For i1 = 0 To 11
@@ -358,27 +358,27 @@ Partial Public Class Jalrotec
         read_CB(CB_Fond_Domain, myStream.ReadLine)
         read_CB(CB_ShowCompo_Only_EUL, myStream.ReadLine)
         a = myStream.ReadLine
-        If InStr(a, "Rand_Number") < 3 Then
+        If InStr(a, "Rand_Number") > 0 AndAlso InStr(a, "Rand_Number") < 3 Then
             RB_random.Checked = True
             read_NUD(NUD_random, myStream.ReadLine)
             read_NUD(NUD_Regul, myStream.ReadLine)
         End If
-        If InStr(a, "Fixed_Number") < 3 Then
+        If InStr(a, "Fixed_Number") > 0 AndAlso InStr(a, "Fixed_Number") < 3 Then
             RB_nbor.Checked = True
             read_NUD(NUD_NbOr, myStream.ReadLine)
             read_NUD(NUD_Regul, myStream.ReadLine)
         End If
-        If InStr(a, "Regular_Grid") < 3 Then
+        If InStr(a, "Regular_Grid") > 0 AndAlso InStr(a, "Regular_Grid") < 3 Then
             RB_Regul.Checked = True
             read_NUD(NUD_NbOr, myStream.ReadLine)
             read_NUD(NUD_Regul, myStream.ReadLine)
         End If
-        If InStr(a, "Rand_Angle") < 3 Then
+        If InStr(a, "Rand_Angle") > 0 AndAlso InStr(a, "Rand_Angle") < 3 Then
             RB_AngRes.Checked = True
             read_NUD(NUD_NbOr, myStream.ReadLine)
             read_NUD(NUD_AngRes, myStream.ReadLine)
         End If
-        If InStr(a, "Const_Weigth") < 3 Then
+        If InStr(a, "Const_Weigth") > 0 AndAlso InStr(a, "Const_Weigth") < 3 Then
             RB_PoidsCst.Checked = True
             read_NUD(NUD_PC_nbor, myStream.ReadLine)
             read_NUD(NUD_PoidsCst, myStream.ReadLine)
@@ -407,6 +407,7 @@ Partial Public Class Jalrotec
         actualise_Panel_levels(NUD_maxlevel.Value, NUD_minlevel.Value)
 
         myStream.Close()
+        End Using
     End Sub
 
 End Class
