@@ -7,8 +7,8 @@ Partial Public Class Jalrotec
 
     ''' <summary>
     ''' File layout: a title line shown in lbl_components, a line whose first space-separated token
-    ''' is the component count, then that many components read by Read_text. The list is cleared
-    ''' before reading, and FILE_COMPO changes only after every component has been read.
+    ''' is the component count, then that many components read by Read_text. The list is replaced
+    ''' and FILE_COMPO changes only after every component has been read.
     ''' </summary>
     Private Sub read_component_file(lefichier As String)
 
@@ -19,18 +19,25 @@ Partial Public Class Jalrotec
         Dim lu As StreamReader
 
         lu = New StreamReader(lefichier)
-        lbl_components.Text = lu.ReadLine
-        texte = lu.ReadLine()
-        symbolestr = texte.Split(" ")
-        ' A non-numeric first token makes this conversion throw.
-        Ncompos = symbolestr(0)
-        lo_Components_JALROTEC.Clear()
-        For i = 0 To Ncompos - 1
-            oneaxe = New Texture_Component()
-            oneaxe.Read_text(lu, "JALROTEC")
-            lo_Components_JALROTEC.Add(oneaxe)
-        Next i
-        lu.Close()
+        Try
+            lbl_components.Text = lu.ReadLine
+            texte = lu.ReadLine()
+            symbolestr = texte.Split(" ")
+            ' A non-numeric first token makes this conversion throw.
+            Ncompos = symbolestr(0)
+            Dim lus As New List(Of Texture_Component)
+            For i = 0 To Ncompos - 1
+                oneaxe = New Texture_Component()
+                oneaxe.Read_text(lu, "JALROTEC")
+                lus.Add(oneaxe)
+            Next i
+            lo_Components_JALROTEC.Clear()
+            For Each unaxe As Texture_Component In lus
+                lo_Components_JALROTEC.Add(unaxe)
+            Next
+        Finally
+            lu.Close()
+        End Try
         FILE_COMPO = MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(lefichier, 4)
 
     End Sub
@@ -218,7 +225,7 @@ Partial Public Class Jalrotec
 
         With la_Texture_Discretised
             ' The progress display opens before the calculation and is closed by fin_PGB after the
-            ' Taywin file is written.
+            ' Taywin file is written or when writing fails.
             Public_Functions.debut_PGB("ODF discretisation in progress", 0, 0)
             .Calcul_Texture()
         End With
@@ -333,7 +340,8 @@ Partial Public Class Jalrotec
 
         Catch ex As Exception
             ' This one message covers the H5 save and all three text files.
-            MsgBox("Error in writing the ODF discretisation file.")
+            fin_PGB()
+            MsgBox("Error in writing the ODF discretisation file." & vbCrLf & ex.Message)
         End Try
     End Sub
 
@@ -375,7 +383,9 @@ Partial Public Class Jalrotec
             ListView_ODF_Sections.Items.Add((NUD_ODFangstep.Value * (Isection - 1)).ToString("0.#") + "°")
         Next 'Isection
         ' The width fits the widest label, "360°", plus 20 pixels.
-        ListView_ODF_Sections.Columns(0).Width = 20 + CInt(ListView_ODF_Sections.CreateGraphics().MeasureString("360°", ListView_ODF_Sections.Font).Width)
+        Using g As System.Drawing.Graphics = ListView_ODF_Sections.CreateGraphics()
+            ListView_ODF_Sections.Columns(0).Width = 20 + CInt(g.MeasureString("360°", ListView_ODF_Sections.Font).Width)
+        End Using
     End Sub
 
     ''' <summary>
