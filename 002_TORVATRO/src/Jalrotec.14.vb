@@ -57,9 +57,9 @@ Partial Public Class Jalrotec
                             ' and levels 1 to 12.
                             levels(k) = levels(k - 1) + (Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1)
                         Next k
-                        ' Shows the computed linear step. A step outside the control's range
-                        ' throws and ends in the Catch.
-                        NUD_Increment.Value = (Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1)
+                        ' Shows the computed linear step, capped at the control's Maximum
+                        ' because a NumericUpDown throws when Value is set out of range.
+                        NUD_Increment.Value = Math.Min((Intens_Max - Intens_Min) / (NUD_nblevel.Value - 1), NUD_Increment.Maximum)
                         NUD_Increment.Enabled = False
                     Case "Sqrt(2)"
                         For k = 2 To NUD_nblevel.Value
