@@ -41,10 +41,12 @@ Partial Public Class Jalrotec
 
             ' The selected file is mirrored as components.dat in mypath. Any old copy is deleted
             ' first because CopyFile refuses to overwrite an existing file.
-            If My.Computer.FileSystem.FileExists(mypath + "\components.dat") Then
-                System.IO.File.Delete(mypath + "\components.dat")
+            If Not String.Equals(Nom_Fichier_Compo, mypath + "\components.dat", StringComparison.OrdinalIgnoreCase) Then
+                If My.Computer.FileSystem.FileExists(mypath + "\components.dat") Then
+                    System.IO.File.Delete(mypath + "\components.dat")
+                End If
+                FileIO.FileSystem.CopyFile(Nom_Fichier_Compo, mypath + "\components.dat")
             End If
-            FileIO.FileSystem.CopyFile(Nom_Fichier_Compo, mypath + "\components.dat")
         End If
 
     End Sub
