@@ -55,7 +55,7 @@ Partial Public Class Jalrotec
     Private Sub AppendOutputText(ByVal [text] As String)
         Dim ex As Exception
         Dim d As AppendOutputTextDelegate
-        ' Any exception here is discarded, including a failed read of texout.dat, and the later
+        ' Any exception here is reported to the user, including a failed read of texout.dat, and the later
         ' steps do not run.
         Try
             ' Data events arrive on a worker thread, so the call is sent to the UI thread before
@@ -76,6 +76,11 @@ Partial Public Class Jalrotec
                 VPSC_yieldsurface()
             End If
         Catch ex
+            ' Only a failure after "finished" is shown; the form load also writes here.
+            If text.IndexOf("finished") >= 0 Then
+                Dim result As DialogResult
+                result = (New MessageBox("The lankford calculation failed: " & ex.Message, False, False, "echec")).ShowDialog()
+            End If
         End Try
     End Sub
     Private Sub AppendOutputText2(ByVal [text] As String)
@@ -193,6 +198,7 @@ Partial Public Class Jalrotec
         Dim tag1 As Boolean = True
         Dim tag2 As Boolean = True
 
+        Try
         ' The first line is a header and is skipped.
         monstring = monstream.ReadLine
         Dim I_a As Integer = -1
@@ -231,7 +237,9 @@ Partial Public Class Jalrotec
 
 
         End While
-        monstream.Close()
+        Finally
+            monstream.Close()
+        End Try
 
     End Sub
     Private Sub read_yieldsurface()
@@ -242,6 +250,7 @@ Partial Public Class Jalrotec
         Dim TAYLFACT_temp() As Single
         Dim tag1 As Boolean = True
 
+        Try
         monstring = monstream.ReadLine
         Dim I_a As Integer = -1
 
@@ -269,7 +278,9 @@ Partial Public Class Jalrotec
             TAYLFACT_temp(I_a) = tableau(6)
 
         End While
-        monstream.Close()
+        Finally
+            monstream.Close()
+        End Try
 
 
         ' ReDim without Preserve drops the results of the previous run.
@@ -279,25 +290,25 @@ Partial Public Class Jalrotec
         ' Piecewise interpolation over Taylorfact_mvalue(0..6) and Taylorfact_random(0..6), so
         ' both need seven entries. The bracket bounds are fixed here and not read from
         ' Taylorfact_mvalue. Example: m = 0.12 with breakpoints 0.1 and 0.15 gives a fraction of
-        ' 0.4. That fraction of Taylorfact_random(1) − Taylorfact_random(2) is added to
+        ' 0.4. That fraction of Taylorfact_random(2) − Taylorfact_random(1) is added to
         ' Taylorfact_random(1). Below 0.049 no branch matches and the reference stays 0.
         If mvalue_user >= 0.049 And mvalue_user < 0.1 Then
-            Taylorfact_reference = Taylorfact_random(0) + ((Taylorfact_random(0) - Taylorfact_random(1)) * (mvalue_user - Taylorfact_mvalue(0)) / (Taylorfact_mvalue(1) - Taylorfact_mvalue(0)))
+            Taylorfact_reference = Taylorfact_random(0) + ((Taylorfact_random(1) - Taylorfact_random(0)) * (mvalue_user - Taylorfact_mvalue(0)) / (Taylorfact_mvalue(1) - Taylorfact_mvalue(0)))
         End If
         If mvalue_user >= 0.1 And mvalue_user < 0.15 Then
-            Taylorfact_reference = Taylorfact_random(1) + ((Taylorfact_random(1) - Taylorfact_random(2)) * (mvalue_user - Taylorfact_mvalue(1)) / (Taylorfact_mvalue(2) - Taylorfact_mvalue(1)))
+            Taylorfact_reference = Taylorfact_random(1) + ((Taylorfact_random(2) - Taylorfact_random(1)) * (mvalue_user - Taylorfact_mvalue(1)) / (Taylorfact_mvalue(2) - Taylorfact_mvalue(1)))
         End If
         If mvalue_user >= 0.15 And mvalue_user < 0.2 Then
-            Taylorfact_reference = Taylorfact_random(2) + ((Taylorfact_random(2) - Taylorfact_random(3)) * (mvalue_user - Taylorfact_mvalue(2)) / (Taylorfact_mvalue(3) - Taylorfact_mvalue(2)))
+            Taylorfact_reference = Taylorfact_random(2) + ((Taylorfact_random(3) - Taylorfact_random(2)) * (mvalue_user - Taylorfact_mvalue(2)) / (Taylorfact_mvalue(3) - Taylorfact_mvalue(2)))
         End If
         If mvalue_user >= 0.2 And mvalue_user < 0.25 Then
-            Taylorfact_reference = Taylorfact_random(3) + ((Taylorfact_random(3) - Taylorfact_random(4)) * (mvalue_user - Taylorfact_mvalue(3)) / (Taylorfact_mvalue(4) - Taylorfact_mvalue(3)))
+            Taylorfact_reference = Taylorfact_random(3) + ((Taylorfact_random(4) - Taylorfact_random(3)) * (mvalue_user - Taylorfact_mvalue(3)) / (Taylorfact_mvalue(4) - Taylorfact_mvalue(3)))
         End If
         If mvalue_user >= 0.25 And mvalue_user < 0.3 Then
-            Taylorfact_reference = Taylorfact_random(4) + ((Taylorfact_random(4) - Taylorfact_random(5)) * (mvalue_user - Taylorfact_mvalue(4)) / (Taylorfact_mvalue(5) - Taylorfact_mvalue(4)))
+            Taylorfact_reference = Taylorfact_random(4) + ((Taylorfact_random(5) - Taylorfact_random(4)) * (mvalue_user - Taylorfact_mvalue(4)) / (Taylorfact_mvalue(5) - Taylorfact_mvalue(4)))
         End If
         If mvalue_user >= 0.3 And mvalue_user < 0.35 Then
-            Taylorfact_reference = Taylorfact_random(5) + ((Taylorfact_random(5) - Taylorfact_random(6)) * (mvalue_user - Taylorfact_mvalue(5)) / (Taylorfact_mvalue(6) - Taylorfact_mvalue(5)))
+            Taylorfact_reference = Taylorfact_random(5) + ((Taylorfact_random(6) - Taylorfact_random(5)) * (mvalue_user - Taylorfact_mvalue(5)) / (Taylorfact_mvalue(6) - Taylorfact_mvalue(5)))
         End If
         If mvalue_user >= 0.35 Then
             Taylorfact_reference = Taylorfact_random(6)
