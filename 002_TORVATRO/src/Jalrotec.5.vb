@@ -6,7 +6,7 @@ Partial Public Class Jalrotec
 
     Private Sub writeCTL(ByVal type As String)
         ' Each call overwrites sc.ctl in the vpsc folder under mypath.
-        Dim sw As New StreamWriter(mypath & "\vpsc\sc.ctl")
+        Using sw As New StreamWriter(mypath & "\vpsc\sc.ctl")
         Dim nbincrem As Integer
 
         Dim rate_sensitivity As Single
@@ -128,6 +128,7 @@ Partial Public Class Jalrotec
         sw.WriteLine("1 1 1 1 -1 0")
         sw.Close()
         sw.Dispose()
+        End Using
 
     End Sub
 
@@ -135,7 +136,7 @@ Partial Public Class Jalrotec
     ''' The layout matches writeCTL apart from one extra line before the hardening parameters.
     ''' </summary>
     Private Sub writeCTL_new(ByVal type As String)
-        Dim sw As New StreamWriter(mypath & "\vpsc\sc.ctl")
+        Using sw As New StreamWriter(mypath & "\vpsc\sc.ctl")
         Dim nbincrem As Integer
 
         Dim rate_sensitivity As Single
@@ -239,6 +240,7 @@ Partial Public Class Jalrotec
         sw.WriteLine("1 1 1 1 -1 0")
         sw.Close()
         sw.Dispose()
+        End Using
 
     End Sub
 
