@@ -299,8 +299,9 @@ calculcouleur1:
 
         ' Requires at least one section; an empty list throws here.
         lo_ODF_Sections_JALROTEC.Les_Sections(0).Affiche_Repere = True
-        Dim li_section As Integer
+        Dim li_section As Integer = -1
         For Each section In lo_ODF_Sections_JALROTEC.Les_Sections
+            li_section += 1
             With section
                 ' Sections with a negative step are skipped and keep whatever settings they
                 ' already had.
