@@ -29,9 +29,9 @@ Partial Public Class Jalrotec
                 For i = 0 To Lo_pf.Nb_Niveaux - 1
                     ' Levels start at 1.1 * Intens_Min and rise in steps of (0.9 * Intens_Max -
                     ' Intens_Min) / (Nb_Niveaux - 1). With Min 1, Max 10 and four levels this
-                    ' gives 1.1, 3.77, 6.43 and 9.1 before scaling by Norme. Nb_Niveaux must be at
-                    ' least 2.
-                    Lo_pf.Levels(i) = (Lo_pf.Intens_Min * 1.1 + (Lo_pf.Intens_Max * 0.9 - Lo_pf.Intens_Min) / (Lo_pf.Nb_Niveaux - 1) * i)
+                    ' gives 1.1, 3.77, 6.43 and 9.1 before scaling by Norme. With one level the
+                    ' only level is 1.1 * Intens_Min.
+                    Lo_pf.Levels(i) = (Lo_pf.Intens_Min * 1.1 + (Lo_pf.Intens_Max * 0.9 - Lo_pf.Intens_Min) / Math.Max(Lo_pf.Nb_Niveaux - 1, 1) * i)
                     Lo_pf.Levels(i) = Lo_pf.Levels(i) / Lo_pf.Norme
                 Next
             End If
@@ -86,9 +86,9 @@ Partial Public Class Jalrotec
                             ' The last column has no right neighbour, so it interpolates toward
                             ' column 1 to close the 360 degree ring.
                             If I_collone < Lo_pf.Nbe_Cases Then
-                                Profil(j, i) = Lo_pf.intensite_reg(j, I_collone) + (Lo_pf.intensite_reg(j, I_collone + 1) - Lo_pf.intensite_reg(j, I_collone)) / I_delta_K * (Angle_rot - (i - 1) * I_delta_K)
+                                Profil(j, i) = Lo_pf.intensite_reg(j, I_collone) + (Lo_pf.intensite_reg(j, I_collone + 1) - Lo_pf.intensite_reg(j, I_collone)) / I_delta_K * CSng(Math.IEEERemainder(Angle_rot - (I_collone - 1) * I_delta_K, 360))
                             Else
-                                Profil(j, i) = Lo_pf.intensite_reg(j, I_collone) + (Lo_pf.intensite_reg(j, 1) - Lo_pf.intensite_reg(j, I_collone)) / I_delta_K * (Angle_rot)
+                                Profil(j, i) = Lo_pf.intensite_reg(j, I_collone) + (Lo_pf.intensite_reg(j, 1) - Lo_pf.intensite_reg(j, I_collone)) / I_delta_K * (Angle_rot - (I_collone - 1) * I_delta_K)
                             End If
 
                         Next
@@ -145,7 +145,7 @@ Partial Public Class Jalrotec
         Dim I_ele As Integer
         vol_sum = data_table.Rows.Count
         ' Each table row holds one 3x3 matrix in row order, stored as slice i of the third index.
-        ReDim gO_ANORT(2, 2, vol_sum)
+        ReDim gO_ANORT(2, 2, vol_sum - 1)
         For i = 0 To vol_sum - 1
             gO_ANORT(0, 0, i) = data_table.Rows(i).Item(0)
             gO_ANORT(0, 1, i) = data_table.Rows(i).Item(1)
