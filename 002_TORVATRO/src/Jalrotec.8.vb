@@ -90,7 +90,7 @@ Partial Public Class Jalrotec
         dt_g = SymMatLoad(lo_ODF_Sections_JALROTEC.l_ODF.la_phase.SystemCrist)
 
         Nbplans_hkl = dt_g.Rows.Count
-        ReDim matrices_KS_g(2, 2, Nbplans_hkl)
+        ReDim matrices_KS_g(2, 2, Nbplans_hkl - 1)
         ' Each row holds one 3×3 matrix in row-major order: columns 0-2 give row 0, 3-5 row 1, 6-8
         ' row 2.
         For II = 0 To Nbplans_hkl - 1
@@ -293,7 +293,7 @@ Partial Public Class Jalrotec
         dt_g = SymMatLoad(lo_ODF_Sections_JALROTEC.l_ODF.la_phase.SystemCrist)
 
         Nbplans_hkl = dt_g.Rows.Count
-        ReDim matrices_KS_g(2, 2, Nbplans_hkl)
+        ReDim matrices_KS_g(2, 2, Nbplans_hkl - 1)
         For II = 0 To Nbplans_hkl - 1
             matrices_KS_g(0, 0, II) = dt_g.Rows(II)(0)
             matrices_KS_g(0, 1, II) = dt_g.Rows(II)(1)
@@ -319,6 +319,8 @@ Partial Public Class Jalrotec
         For Each COMP In lo_Components_Box_JALROTEC  '###lo_Components_JALROTEC###  ''' attention aux deux LISTE différentes
             ' Emptied per component so variants of earlier components are not tested again.
             tmp_List1.Clear()
+            ' The variant copies made below start from zero volume.
+            COMP.Volume = 0.0
             k = k + 1          'Global compteur de Composante
 
             active_PGB(k, Nb_Comp, I_Step_G, N_Step_G)
@@ -330,35 +332,41 @@ Partial Public Class Jalrotec
                     Nbpts = 360.0F / lo_ODF_Sections_JALROTEC.Pas_Phi1 + 1
                 Case "Monoclinic / X"
                     tmp_List1.Add(COMP)
-                    COMP.Euler(0) = 360.0F - COMP.Euler(0)
-                    COMP.Euler(1) = 90.0F - COMP.Euler(1)
-                    tmp_List1.Add(COMP)
+                    o = COMP.DeepClone
+                    o.Euler(0) = 360.0F - COMP.Euler(0)
+                    o.Euler(1) = 180.0F - COMP.Euler(1)
+                    tmp_List1.Add(o)
                     Nbpts = 180.0F / lo_ODF_Sections_JALROTEC.Pas_Phi1 + 1
                 Case "Monoclinic / Y"
                     tmp_List1.Add(COMP)
-                    COMP.Euler(0) = 180.0F - COMP.Euler(0)
-                    COMP.Euler(1) = 90.0F - COMP.Euler(1)
-                    tmp_List1.Add(COMP)
+                    o = COMP.DeepClone
+                    o.Euler(0) = 180.0F - COMP.Euler(0)
+                    o.Euler(1) = 180.0F - COMP.Euler(1)
+                    tmp_List1.Add(o)
                     Nbpts = 180.0F / lo_ODF_Sections_JALROTEC.Pas_Phi1 + 1
                 Case "Monoclinic / Z"
                     tmp_List1.Add(COMP)
-                    COMP.Euler(0) = 180.0F + (COMP.Euler(0) Mod 360.0F)
-                    tmp_List1.Add(COMP)
+                    o = COMP.DeepClone
+                    o.Euler(0) = 180.0F + (COMP.Euler(0) Mod 360.0F)
+                    tmp_List1.Add(o)
                     Nbpts = 180.0F / lo_ODF_Sections_JALROTEC.Pas_Phi1 + 1
                 Case "Orthorhombic", "ORTH", "Orth"
                     tmp_List1.Add(COMP)
-                    ' The original angles are kept because COMP.Euler is overwritten in place for
-                    ' each variant.
+                    ' The original angles are kept in tmpx and tmpy; each variant is a copy of
+                    ' COMP.
                     tmpx = COMP.Euler(0)
                     tmpy = COMP.Euler(1)
-                    COMP.Euler(0) = 360.0F - tmpx
-                    COMP.Euler(1) = 180.0F - tmpy
-                    tmp_List1.Add(COMP)
-                    COMP.Euler(0) = 180.0F - tmpx
-                    COMP.Euler(1) = 180.0F - tmpy
-                    tmp_List1.Add(COMP)
-                    COMP.Euler(0) = 180.0F + (tmpx Mod 360.0F)
-                    tmp_List1.Add(COMP)
+                    o = COMP.DeepClone
+                    o.Euler(0) = 360.0F - tmpx
+                    o.Euler(1) = 180.0F - tmpy
+                    tmp_List1.Add(o)
+                    o = COMP.DeepClone
+                    o.Euler(0) = 180.0F - tmpx
+                    o.Euler(1) = 180.0F - tmpy
+                    tmp_List1.Add(o)
+                    o = COMP.DeepClone
+                    o.Euler(0) = 180.0F + (tmpx Mod 360.0F)
+                    tmp_List1.Add(o)
                     Nbpts = 360.0F / lo_ODF_Sections_JALROTEC.Pas_Phi1 + 1
                 Case Else
                     tmp_List1.Add(COMP)
@@ -399,7 +407,8 @@ Partial Public Class Jalrotec
                 Next
             Next
             'Pourcentage du composant
-            For hh = 0 To tmp_List1.Count - 1
+            ' Entry 0 is COMP itself, whose volume is already counted.
+            For hh = 1 To tmp_List1.Count - 1
                 COMP.Volume += tmp_List1(hh).Volume
             Next
             COMP.Volume = COMP.Volume / som * 100
