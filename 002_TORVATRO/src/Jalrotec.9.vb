@@ -83,7 +83,7 @@ Partial Public Class Jalrotec
         List_Symm = SymMatLoad(lo_ODF_Sections_Box_JALROTEC.l_ODF.la_phase.SystemCrist)
 
         count_Symm = List_Symm.Rows.Count
-        ReDim Mat_Symm(2, 2, count_Symm)
+        ReDim Mat_Symm(2, 2, count_Symm - 1)
         For l_symm = 0 To count_Symm - 1
             Mat_Symm(0, 0, l_symm) = CSng(List_Symm.Rows(l_symm).Item(0))
             Mat_Symm(0, 1, l_symm) = CSng(List_Symm.Rows(l_symm).Item(1))
@@ -350,10 +350,10 @@ Partial Public Class Jalrotec
             Dim MSg As New MessageBox("An error occured during opening 'Components_Values.csv' it is maybe used by an other process. " +
                                       "qAn alternativ name will be used : 'Components_Values.csv'.", False, False, "info")
             Dim dlg_result As System.Windows.Forms.DialogResult = MSg.ShowDialog()
-            ' Yes switches to the alternate path, and No abandons the report.
+            ' Yes switches to the alternate path, and any other answer abandons the report.
             If dlg_result = System.Windows.Forms.DialogResult.Yes Then
                 sw = New StreamWriter(FichPath_CSV_BIS)
-            ElseIf dlg_result = System.Windows.Forms.DialogResult.No Then
+            Else
                 Exit Sub
             End If
         End Try
