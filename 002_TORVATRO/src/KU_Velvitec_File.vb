@@ -166,8 +166,9 @@ Public Class KU_Velvitec_File
         Dim nombre_chaines_courtes As Integer
         Dim tablines() As String
         Dim chaine(1000) As String
+        Dim ifile As Integer
         Try
-            Dim ifile As Integer = FreeFile()
+            ifile = FreeFile()
             Try
                 ' If the open fails, only the file name is shown. The next LineInput then throws,
                 ' and the outer Catch shows the generic message.
@@ -286,6 +287,7 @@ Public Class KU_Velvitec_File
                     ifig = ifig + 2
                     icase = 1
                 End If
+                If ifig >= nextline Then Exit While
                 If tablines(ifig).Length <= 2 Then
                     ifig = ifig + 1
                     icase = icase + 1
@@ -321,6 +323,7 @@ Public Class KU_Velvitec_File
 
         Catch ex As Exception
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TORVATRO")
+            FileClose(ifile)
         End Try
         ' The line buffer is replaced by a one-element array so the file text is not held after
         ' the read.
@@ -416,6 +419,7 @@ Public Class KU_Velvitec_File
             End If
         Catch ex As Exception
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TORVATRO")
+            FileClose(ifile)
         End Try
     End Sub
     ''' <summary>
@@ -556,6 +560,7 @@ Public Class KU_Velvitec_File
             NBpolefigure = -1
         Catch ex As Exception
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TORVATRO")
+            FileClose(ifile)
         End Try
         Return
     End Sub
@@ -909,8 +914,8 @@ Public Class KU_Velvitec_File
                                         Creel(ii, jj, jk - 1) = datastring(2)
                                         data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(2)
                                         jk = jk + 1
-                                        Creel(ii, jj, jk - 1) = datastring(4)
-                                        data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(4)
+                                        Creel(ii, jj, jk - 1) = datastring(3)
+                                        data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(3)
                                         jk = 1
                                         data_chaine = LineInput(ifile)
                                         datastring = data_chaine.Split({" "c, "="c}, StringSplitOptions.RemoveEmptyEntries)
@@ -926,11 +931,11 @@ Public Class KU_Velvitec_File
                                         Creel(ii, jj, jk - 1) = datastring(2)
                                         data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(2)
                                         jk = jk + 1
+                                        Creel(ii, jj, jk - 1) = datastring(3)
+                                        data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(3)
+                                        jk = jk + 1
                                         Creel(ii, jj, jk - 1) = datastring(4)
                                         data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(4)
-                                        jk = jk + 1
-                                        Creel(ii, jj, jk - 1) = datastring(5)
-                                        data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(5)
                                         jk = 1
                                         data_chaine = LineInput(ifile)
                                         datastring = data_chaine.Split({" "c, "="c}, StringSplitOptions.RemoveEmptyEntries)
@@ -949,14 +954,14 @@ Public Class KU_Velvitec_File
                                         Creel(ii, jj, jk - 1) = datastring(2)
                                         data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(2)
                                         jk = jk + 1
+                                        Creel(ii, jj, jk - 1) = datastring(3)
+                                        data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(3)
+                                        jk = jk + 1
                                         Creel(ii, jj, jk - 1) = datastring(4)
                                         data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(4)
                                         jk = jk + 1
                                         Creel(ii, jj, jk - 1) = datastring(5)
                                         data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(5)
-                                        jk = jk + 1
-                                        Creel(ii, jj, jk - 1) = datastring(6)
-                                        data_CLMN_R(ii - 1 + (jk - 1) * (Lmax + 1) + jj * (Lmax + 1) * (Lmax + 1)) = datastring(6)
                                         jk = 1
                                         data_chaine = LineInput(ifile)
                                         datastring = data_chaine.Split({" "c, "="c}, StringSplitOptions.RemoveEmptyEntries)
@@ -1162,7 +1167,7 @@ Public Class KU_Velvitec_File
                         test_ent = 1
                         ' Odd l start at 7, each with Int(l / 6) values: 1 for l = 7 to 11, 2 for
                         ' 13 to 17, up to 6 for 37 to 41.
-                        For ii = 7 To data_Lmaxpair Step 2
+                        For ii = 7 To data_Lmaximpair Step 2
                             For jj = 0 To ii Step test_ent
                                 Select Case Int(ii / 6)
                                     Case 1
@@ -1630,6 +1635,7 @@ Fin_Lecture:
             NBpolefigure = -1
         Catch ex As Exception
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "TORVATRO")
+            FileClose(ifile)
         End Try
 #End Region
     End Sub
