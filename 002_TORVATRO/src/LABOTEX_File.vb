@@ -25,7 +25,7 @@ Public Class LABOTEX_File
     Private tet2(nbe_fig_max), tet(nbe_fig_max) As Single
     Private bdf_inf2(nbe_fig_max, nbe_cour_max, nbe_cases_max), bdf_sup2(nbe_fig_max, nbe_cour_max, nbe_cases_max) As Single
     Private tet2bdf_inf(nbe_fig_max), tet2bdf_sup(nbe_fig_max) As Single
-    Private intensite(nbe_fig_max, 90, nbe_cases_max) As Single
+    Private intensite(nbe_fig_max, 90, nbe_cases_max + 7) As Single
     Private Title(20), ttt As String
     Private caract(99), test_caract(3) As Char
 
@@ -63,6 +63,7 @@ Public Class LABOTEX_File
                 FileOpen(FileNum, Nom_Fichier, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
                 MsgBox(Nom_Fichier)
+                Exit Sub
             End Try
 
             Ligne = LineInput(FileNum)
@@ -138,16 +139,18 @@ Public Class LABOTEX_File
                     Next
                 Next
             Next
-            For j = 1 To nbe_cour(NBpolefigure)
-                For h = 1 To Nbe_cases(NBpolefigure)
-                    khi2(NBpolefigure, j, h) = (j - 1) * pasKhi(NBpolefigure)
-                    Phix2(NBpolefigure, j, h) = (h - 1) * pasphi(NBpolefigure)
+            For k = 1 To NBpolefigure
+                For j = 1 To nbe_cour(k)
+                    For h = 1 To Nbe_cases(k)
+                        khi2(k, j, h) = (j - 1) * pasKhi(k)
+                        Phix2(k, j, h) = (h - 1) * pasphi(k)
+                    Next
                 Next
             Next
         Catch ex As Exception
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
         End Try
-        ' This is always reached, because every exception is caught above.
+        ' This is always reached once the file is opened, because every exception is caught above.
         FileClose(FileNum)
     End Sub
 
@@ -268,7 +271,7 @@ Public Class LABOTEX_File
         Dim khi_final As Single
         Dim hh As Single
         Dim NB_CAS, NB_COURBE As Single
-        Dim intensitecor(12, 90, 180) As Single
+        Dim intensitecor(12, 90, 180 + 7) As Single
         Try
             FileNum = FreeFile()
 
@@ -276,6 +279,7 @@ Public Class LABOTEX_File
                 FileOpen(FileNum, Nom_Fichier, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
                 MsgBox(Nom_Fichier)
+                Exit Sub
             End Try
 
             Ligne = LineInput(FileNum)
