@@ -133,9 +133,13 @@ Partial Public Class Lattice3D
         ' stream to stay open while the Bitmap is in use.
         Dim imga As System.Drawing.Bitmap = New System.Drawing.Bitmap(cap)
         Dim Namef3d As String
-        Dim fi02c, fi01c, fi2c As Single
+        Dim fi02c As Single = CSng(Math.Round((fi1 * 180 / Math.PI), 1))
+        Dim fi01c As Single = CSng(Math.Round((fi0 * 180 / Math.PI), 1))
+        Dim fi2c As Single = CSng(Math.Round((fi2 * 180 / Math.PI), 1))
         Namef3d = fi02c.ToString & "_" & fi01c.ToString & "_" & fi2c.ToString & "_3D.png"
         imga.Save(DirName_TORVATRO & "\" & Namef3d, System.Drawing.Imaging.ImageFormat.Png)
+        imga.Dispose()
+        cap.Dispose()
         lbl_info.Text = "The file: " & Namef3d & " is in your data directory"
         Me.Cursor = Cursors.Default
 
@@ -226,6 +230,8 @@ Partial Public Class Lattice3D
         ' overwrites the same file. ToString follows the current culture's decimal separator.
         Namef3d = Math.Round((fi1 * 180 / Math.PI), 1).ToString & "_" & Math.Round((fi0 * 180 / Math.PI), 1).ToString & "_" & Math.Round((fi2 * 180 / Math.PI), 1).ToString & "_3D.png"
         imga.Save(DirName_TORVATRO & "\" & Namef3d, System.Drawing.Imaging.ImageFormat.Png)
+        imga.Dispose()
+        cap.Dispose()
         lbl_info.Text = "The file: " & Namef3d & " has been saved  in your data directory"
         Me.Cursor = Cursors.Default
     End Sub
