@@ -19,7 +19,7 @@ Partial Public Class Lattice3D
         N = Mat.GetLength(0)
         M = Mat.GetLength(1)
 
-        If Not Vect.GetLength(0) = N Then
+        If Not Vect.GetLength(0) = M Then
             MsgBox("Matrix * vector product not possible")
         End If
 
@@ -147,10 +147,10 @@ Partial Public Class Lattice3D
                 Begin_Angle(atm) = 0
                 End_Angle(atm) = Begin_Angle(atm) + la_phase_courante.Occupancy(atm) * 360
 
-
+                If la_phase_courante.Occupancy(atm) >= 1 Then Last_index(atm) = -1
                 For k = 0 To Last_index(atm)
-                    Begin_Angle(atm) += End_Angle(atm)
-                    End_Angle(atm) = Begin_Angle(atm) + la_phase_courante.Occupancy(Map_atoms_Multiple(atm, k)) * 360
+                    Begin_Angle(atm) += la_phase_courante.Occupancy(Map_atoms_Multiple(atm, k)) * 360
+                    End_Angle(atm) = Begin_Angle(atm) + la_phase_courante.Occupancy(atm) * 360
                 Next
             Next
         Else
@@ -187,9 +187,6 @@ Partial Public Class Lattice3D
                 Rayon = NUD_Taille_Atome.Value
             End If
 
-
-            Begin_Angle(numero_atome) = 0
-            End_Angle(numero_atome) = 360
 
             For k = 0 To la_phase_courante.wyckoff_multi(numero_atome) - 1
                 ' A negative fractional coordinate is shifted by one, so -0.25 becomes 0.75. The
