@@ -29,27 +29,27 @@ Partial Public Class Lattice3D
         ' outside the cube, and WPF treats that side as the front. Swapping two vertices of a
         ' triangle turns its front inward.
         If CB_showface.Checked = True Then
-            cube.Children.Add(CreateTriangleModel(pD, pC, pG, lacouleur))
-            cube.Children.Add(CreateTriangleModel(pD, pG, ph, lacouleur))
+            cube.Children.Add(CreateTriangleModel(pD, pC, pG, couleur))
+            cube.Children.Add(CreateTriangleModel(pD, pG, ph, couleur))
 
-            cube.Children.Add(CreateTriangleModel(pC, pB, pF, lacouleur))
-            cube.Children.Add(CreateTriangleModel(pC, pF, pG, lacouleur))
+            cube.Children.Add(CreateTriangleModel(pC, pB, pF, couleur))
+            cube.Children.Add(CreateTriangleModel(pC, pF, pG, couleur))
 
-            cube.Children.Add(CreateTriangleModel(pB, pA, pE, lacouleur))
-            cube.Children.Add(CreateTriangleModel(pB, pE, pF, lacouleur))
+            cube.Children.Add(CreateTriangleModel(pB, pA, pE, couleur))
+            cube.Children.Add(CreateTriangleModel(pB, pE, pF, couleur))
 
-            cube.Children.Add(CreateTriangleModel(pA, pD, ph, lacouleur))
-            cube.Children.Add(CreateTriangleModel(pA, ph, pE, lacouleur))
+            cube.Children.Add(CreateTriangleModel(pA, pD, ph, couleur))
+            cube.Children.Add(CreateTriangleModel(pA, ph, pE, couleur))
 
-            cube.Children.Add(CreateTriangleModel(ph, pG, pF, lacouleur))
-            cube.Children.Add(CreateTriangleModel(ph, pF, pE, lacouleur))
+            cube.Children.Add(CreateTriangleModel(ph, pG, pF, couleur))
+            cube.Children.Add(CreateTriangleModel(ph, pF, pE, couleur))
 
-            cube.Children.Add(CreateTriangleModel(pC, pD, pA, lacouleur))
-            cube.Children.Add(CreateTriangleModel(pC, pA, pB, lacouleur))
+            cube.Children.Add(CreateTriangleModel(pC, pD, pA, couleur))
+            cube.Children.Add(CreateTriangleModel(pC, pA, pB, couleur))
 
         End If
         If CB_showarrete.Checked = True Then
-            Dim s As Integer
+            Dim s As Single
             Dim Ar_gr As New Model3DGroup
             Dim Ar_col As New System.Windows.Media.Color
             Ar_col = Nothing
