@@ -41,23 +41,23 @@ Partial Public Class Lattice3D
         ' because WPF shows only the counterclockwise side of a triangle unless a back material is
         ' set.
         If CB_showface.Checked = True Then
-            cube.Children.Add(CreateTriangleModel(d, c, g, lacouleur))
-            cube.Children.Add(CreateTriangleModel(d, g, h, lacouleur))
+            cube.Children.Add(CreateTriangleModel(d, c, g, couleur))
+            cube.Children.Add(CreateTriangleModel(d, g, h, couleur))
 
-            cube.Children.Add(CreateTriangleModel(c, b, f, lacouleur))
-            cube.Children.Add(CreateTriangleModel(c, f, g, lacouleur))
+            cube.Children.Add(CreateTriangleModel(c, b, f, couleur))
+            cube.Children.Add(CreateTriangleModel(c, f, g, couleur))
 
-            cube.Children.Add(CreateTriangleModel(b, a, e, lacouleur))
-            cube.Children.Add(CreateTriangleModel(b, e, f, lacouleur))
+            cube.Children.Add(CreateTriangleModel(b, a, e, couleur))
+            cube.Children.Add(CreateTriangleModel(b, e, f, couleur))
 
-            cube.Children.Add(CreateTriangleModel(a, d, h, lacouleur))
-            cube.Children.Add(CreateTriangleModel(a, h, e, lacouleur))
+            cube.Children.Add(CreateTriangleModel(a, d, h, couleur))
+            cube.Children.Add(CreateTriangleModel(a, h, e, couleur))
 
-            cube.Children.Add(CreateTriangleModel(h, g, f, lacouleur))
-            cube.Children.Add(CreateTriangleModel(h, f, e, lacouleur))
+            cube.Children.Add(CreateTriangleModel(h, g, f, couleur))
+            cube.Children.Add(CreateTriangleModel(h, f, e, couleur))
 
-            cube.Children.Add(CreateTriangleModel(c, d, a, lacouleur))
-            cube.Children.Add(CreateTriangleModel(c, a, b, lacouleur))
+            cube.Children.Add(CreateTriangleModel(c, d, a, couleur))
+            cube.Children.Add(CreateTriangleModel(c, a, b, couleur))
         End If
         If CB_showarrete.Checked = True Then
             Dim groupe As New Model3DGroup
