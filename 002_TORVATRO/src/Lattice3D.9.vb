@@ -53,29 +53,29 @@ Partial Public Class Lattice3D
         ' children, so each call adds to whatever cube already holds.
         If CB_showface.Checked Then
             ' Add the triangles.
-            cube.Children.Add(CreateTriangleModel(e, d, j, lacouleur))
-            cube.Children.Add(CreateTriangleModel(e, j, k, lacouleur))
-            cube.Children.Add(CreateTriangleModel(d, c, i, lacouleur))
-            cube.Children.Add(CreateTriangleModel(d, i, j, lacouleur))
-            cube.Children.Add(CreateTriangleModel(c, b, h, lacouleur))
-            cube.Children.Add(CreateTriangleModel(c, h, i, lacouleur))
-            cube.Children.Add(CreateTriangleModel(b, a, g, lacouleur))
-            cube.Children.Add(CreateTriangleModel(b, g, h, lacouleur))
-            cube.Children.Add(CreateTriangleModel(a, f, l, lacouleur))
-            cube.Children.Add(CreateTriangleModel(a, l, g, lacouleur))
-            cube.Children.Add(CreateTriangleModel(f, e, k, lacouleur))
-            cube.Children.Add(CreateTriangleModel(f, k, l, lacouleur))
+            cube.Children.Add(CreateTriangleModel(e, d, j, couleur))
+            cube.Children.Add(CreateTriangleModel(e, j, k, couleur))
+            cube.Children.Add(CreateTriangleModel(d, c, i, couleur))
+            cube.Children.Add(CreateTriangleModel(d, i, j, couleur))
+            cube.Children.Add(CreateTriangleModel(c, b, h, couleur))
+            cube.Children.Add(CreateTriangleModel(c, h, i, couleur))
+            cube.Children.Add(CreateTriangleModel(b, a, g, couleur))
+            cube.Children.Add(CreateTriangleModel(b, g, h, couleur))
+            cube.Children.Add(CreateTriangleModel(a, f, l, couleur))
+            cube.Children.Add(CreateTriangleModel(a, l, g, couleur))
+            cube.Children.Add(CreateTriangleModel(f, e, k, couleur))
+            cube.Children.Add(CreateTriangleModel(f, k, l, couleur))
 
             ' The two hexagonal caps are fans of four triangles each, the bottom one from a and
             ' the top one from g.
-            cube.Children.Add(CreateTriangleModel(a, f, e, lacouleur))
-            cube.Children.Add(CreateTriangleModel(a, e, d, lacouleur))
-            cube.Children.Add(CreateTriangleModel(a, d, b, lacouleur))
-            cube.Children.Add(CreateTriangleModel(b, d, c, lacouleur))
-            cube.Children.Add(CreateTriangleModel(g, l, k, lacouleur))
-            cube.Children.Add(CreateTriangleModel(g, k, j, lacouleur))
-            cube.Children.Add(CreateTriangleModel(g, j, h, lacouleur))
-            cube.Children.Add(CreateTriangleModel(h, j, i, lacouleur))
+            cube.Children.Add(CreateTriangleModel(a, f, e, couleur))
+            cube.Children.Add(CreateTriangleModel(a, e, d, couleur))
+            cube.Children.Add(CreateTriangleModel(a, d, b, couleur))
+            cube.Children.Add(CreateTriangleModel(b, d, c, couleur))
+            cube.Children.Add(CreateTriangleModel(g, l, k, couleur))
+            cube.Children.Add(CreateTriangleModel(g, k, j, couleur))
+            cube.Children.Add(CreateTriangleModel(g, j, h, couleur))
+            cube.Children.Add(CreateTriangleModel(h, j, i, couleur))
         End If
 
 
@@ -96,10 +96,9 @@ Partial Public Class Lattice3D
             ' whatever A0 or C0 are.
             Dim rA As Single = 0.2
             Dim rB As Single = 0.2
-            Dim h1 As Integer
-            ' h1 is an Integer, so assigning A0 or C0 rounds to a whole number, halves to even: C0
-            ' = 1.6 gives 2 and C0 = 2.5 gives 2. Tube lengths match the cell edges only for
-            ' whole-number A0 and C0.
+            Dim h1 As Single
+            ' h1 is a Single, so assigning A0 or C0 keeps their exact value and tube lengths match
+            ' the cell edges.
             h1 = A0
             ' Step 15 over 0 To 360 inclusive runs 25 times, and the last slice, 360° to 375°,
             ' covers the first again. Each pass adds 18 tubes of 2 triangles, 900 triangles in
