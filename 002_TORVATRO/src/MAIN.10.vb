@@ -8,7 +8,7 @@ Partial Public Class MAIN
 
 
     Private Sub btn_help_support_MouseLeave(sender As Object, e As EventArgs) Handles btn_help_support.MouseLeave
-        flaghover = True
+        flaghover = False
     End Sub
 
 
