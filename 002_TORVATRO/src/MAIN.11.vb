@@ -374,8 +374,8 @@ Partial Public Class MAIN
         Try
 
             ' Each item of les_controles is cast to FlowLayoutPanel. The first item of another
-            ' type throws, and the empty Catch ends this whole pass, so only FlowLayoutPanels
-            ' ahead of any other control are written.
+            ' type throws, and the Catch ends this whole pass with a message, so only
+            ' FlowLayoutPanels ahead of any other control are written.
             For Each flow As FlowLayoutPanel In les_controles
                 For Each p As Windows.Forms.Panel In flow.Controls
                     fichier_ini.WriteLine("'" & p.Name)
@@ -394,7 +394,7 @@ Partial Public Class MAIN
                                 fichier_write.WriteLine("ini.WriteLine(" & """" & ctrls.Name & " " & """" & " & " & ctrls.Name & ".checked.ToString)")
                             Case "System.Windows.Forms.ComboBox" : Dim cmb As New ComboBox : cmb = ctrls
                                 ' There is no per-control Try in this pass. A ComboBox with no
-                                ' selected item throws here and ends the rest of the pass, with no
+                                ' selected item throws here and ends the rest of the pass, with a
                                 ' message.
                                 fichier_ini.WriteLine(ctrls.Name + ".selecteditem = " & """" & cmb.SelectedItem.ToString & """")
                                 fichier_read.WriteLine("case " & """" & ctrls.Name & """" & " :" & ctrls.Name & ".selecteditem = words(1)")
@@ -432,7 +432,7 @@ Partial Public Class MAIN
                 Next
             Next
         Catch ex As Exception
-
+            MsgBox("erreur dans flow panel : " & ex.Message)
         End Try
 
         ' The closing Case Else, End Select and Loop are written after both passes even when a
