@@ -17,6 +17,7 @@ Partial Public Class MAIN
         ' The file is opened read-only, and file_id is used for every read. H5_CloseAllObjects at
         ' the end closes it.
         file_id = HDF.PInvoke.H5F.open(lefile, HDF.PInvoke.H5F.ACC_RDONLY)
+        Try
         ' Any field whose read fails below keeps the value it has in a new EBSD object, unless its
         ' Catch sets one.
         Dim etoy As New EBSD
@@ -131,12 +132,12 @@ Partial Public Class MAIN
 
         End Try
         Try
-            etoy.DataRotation_EUL1 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(file_id, theproject & "/EBSD/Header/Specimen Orientation Euler", 1) * 180 / Math.PI
+            etoy.DataRotation_EUL2 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(file_id, theproject & "/EBSD/Header/Specimen Orientation Euler", 1) * 180 / Math.PI
         Catch ex As Exception
 
         End Try
         Try
-            etoy.DataRotation_EUL1 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(file_id, theproject & "/EBSD/Header/Specimen Orientation Euler", 2) * 180 / Math.PI
+            etoy.DataRotation_EUL3 = H5Pinvoke_va_chercher_un_single_dans_un_tableau_en_colonne(file_id, theproject & "/EBSD/Header/Specimen Orientation Euler", 2) * 180 / Math.PI
         Catch ex As Exception
 
         End Try
@@ -609,10 +610,17 @@ Partial Public Class MAIN
         etoy.Nbphase = numplt
 
 
-        Dim label As String = H5Pinvoke_va_chercher_un_string(file_id, theproject & "/EBSD/Header/Specimen Label")
+        Dim label As String = ""
+        Try
+            label = H5Pinvoke_va_chercher_un_string(file_id, theproject & "/EBSD/Header/Specimen Label")
+        Catch ex As Exception
+            label = ""
+        End Try
 
+        Finally
         'terminer la lecture des infos /EBSD
         h5_function_viewer.H5_CloseAllObjects(file_id)
+        End Try
 
     End Sub
 
