@@ -40,16 +40,17 @@ Partial Public Class MAIN
         KIKU_File_Info = Extract_OpenDialogInfo_from_fullpath(datafilefull_TORVATRO.Substring(0, datafilefull_TORVATRO.Length - 14) + ".kiku.torvatro", 5)
 
         ' Pads the name to at least 8 characters so the later Length - 5 cuts stay valid, for
-        ' example "ab.ebsd" becomes "ab.ebsd_".
+        ' example "ab.ebsd" becomes "ab_.ebsd".
         While FileSansExt.Length() < 8
-            FileSansExt = FileSansExt + "_"
+            FileSansExt = FileSansExt.Insert(If(FileSansExt.Length >= 5, FileSansExt.Length - 5, FileSansExt.Length), New String("_"c, 8 - FileSansExt.Length))
         End While
 
         'ouverteure du fichier en lecture seulement et gestion des erreurs
 
+        Dim ebsd_section_read As Boolean = False
         Try
             ' FileOpen throws if file number 66 is still open from an earlier call, so it is
-            ' closed first. The Exit Sub paths and the Catch message path leave it open.
+            ' closed first.
             FileClose(66)
             FileOpen(66, lefile, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
 
@@ -152,13 +153,14 @@ Partial Public Class MAIN
                         End If
 
 
-                    ' This type is not loaded. Exit Sub returns before fin_update, so the cleanup
-                    ' and panel setup below are skipped.
+                    ' This type is not loaded. Exit Sub returns before fin_update, so the file is
+                    ' closed here and the panel setup below is skipped.
                     Case "X_2D"
                         Dim testdata As DialogResult = New MessageBox("Please re-import your raw data", False, False, "info").ShowDialog()
                         If testdata = DialogResult.Yes Then
                         ElseIf testdata = DialogResult.No Then
                         End If
+                        FileClose(66)
                         Exit Sub
 
                     Case "X2DX"
@@ -169,6 +171,7 @@ Partial Public Class MAIN
                         ElseIf testdata = DialogResult.No Then
                         End If
 
+                        FileClose(66)
                         Exit Sub
 
                     Case "PALI"
@@ -228,6 +231,7 @@ Partial Public Class MAIN
 
                     Case "EBSD"
                         TORVATRO_TYPE = "EBSD"
+                        ebsd_section_read = True
                         N_Step_G = 15
                         I_Step_G = 1
                         debut_PGB("Reading Data", I_Step_G, N_Step_G)
@@ -293,6 +297,7 @@ Partial Public Class MAIN
                     ' This lets the post-load block and the Catch retry treat it like EBSD.
                     Case "EBS3"
                         TORVATRO_TYPE = "EBSD"
+                        ebsd_section_read = True
                         N_Step_G = 15
                         I_Step_G = 1
                         debut_PGB("Reading Data", I_Step_G, N_Step_G)
@@ -342,10 +347,10 @@ Partial Public Class MAIN
 
                         End If
 
-                    ' Does not set TORVATRO_TYPE. During the retry it stays "EBSD_old", which matches
-                    ' no case in the post-load Select. Unlike EBSD, the window is closed even in
-                    ' batch mode.
+                    ' Sets TORVATRO_TYPE to "EBSD" so the post-load Select runs the EBSD block. Unlike
+                    ' EBSD, the window is closed even in batch mode.
                     Case "EBSD_old"
+                        TORVATRO_TYPE = "EBSD"
                         N_Step_G = 15
                         I_Step_G = 1
                         debut_PGB("Reading Data", I_Step_G, N_Step_G)
@@ -551,11 +556,11 @@ fin_update:
 
         Catch ex As Exception
             ' Reached when any read throws. An EBSD or EBS3 failure is retried once through the
-            ' old EBSD reader. The nested call runs with TORVATRO_TYPE "EBSD_old", so a second failure
+            ' old EBSD reader. The nested call reads no EBSD or EBS3 section, so a second failure
             ' falls through to the message and does not recurse again. TORVATRO_TYPE goes back to
             ' "EBSD" after the retry.
             Dim bb As Boolean = True
-            If TORVATRO_TYPE = "EBSD" Then
+            If TORVATRO_TYPE = "EBSD" And ebsd_section_read Then
                 FileClose(66)
                 TORVATRO_TYPE = "EBSD_old"
                 OPEN_TORVATRO_FILE(lefile, TORVATRO_TYPE)
@@ -571,6 +576,7 @@ fin_update:
             End If
             ' Only failures not handled above show the incompatibility message.
             If bb Then
+                FileClose(66)
                 Dim testdata As DialogResult = New MessageBox("The TORVATRO file is not compatible with the current version of TORVATRO" & vbCrLf & "You need to re-import your data with this version", False, False, "info").ShowDialog()
                 If testdata = DialogResult.Yes Then
                 ElseIf testdata = DialogResult.No Then
