@@ -82,7 +82,7 @@ Partial Public Class Indexation
             NUD_Xmap_stp.Maximum = Param_scan.area_NbpixX
             ' The default step gives about 20 samples across; a 400 px wide map gives a step of
             ' 20.
-            NUD_Xmap_stp.Value = Int(Param_scan.area_NbpixX / 20)
+            NUD_Xmap_stp.Value = Max(1, Int(Param_scan.area_NbpixX / 20))
 
             NUD_Ymap_min.Minimum = 1
             NUD_Ymap_min.Maximum = Param_scan.area_NbpixY
@@ -94,7 +94,7 @@ Partial Public Class Indexation
 
             NUD_Ymap_stp.Minimum = 1
             NUD_Ymap_stp.Maximum = Param_scan.area_NbpixY
-            NUD_Ymap_stp.Value = Int(Param_scan.area_NbpixY / 20)
+            NUD_Ymap_stp.Value = Max(1, Int(Param_scan.area_NbpixY / 20))
         End If
     End Sub
 
@@ -139,7 +139,7 @@ Partial Public Class Indexation
                 Positionpixok = Positionpixok + 4
                 Positionpixok = Positionpixok + lo_EBSD.KIKU_coormap.Length * 2 * 4
                 Positionpixok = Positionpixok + 62
-                FileGet(55, buffer_kiku_list_one_byte, (Positionpixok + 1))
+                FileGet(55, buffer_kiku_list_one_byte, Positionpixok)
                 Dim octetun As Single
                 Dim nocctet As Integer
                 ' Two bytes per sample, low byte first: bytes 2 and 1 give 2 + 256*1 = 258.
@@ -207,7 +207,7 @@ Partial Public Class Indexation
                 Call Image_to_PB_background(limageFSD_NB, PB_phase_map, PictureBoxSizeMode.AutoSize)
         End Select
 
-        lbl_mapsize.Text = "Map Size: " + Param_scan.area_NbpixX.ToString + " x " + Param_scan.area_NbpixY.ToString + " [px] | " + (Param_scan.area_height * Param_scan.area_step_size).ToString + " x " + (Param_scan.area_width * Param_scan.area_step_size).ToString + " [µm]"
+        lbl_mapsize.Text = "Map Size: " + Param_scan.area_NbpixX.ToString + " x " + Param_scan.area_NbpixY.ToString + " [px] | " + (Param_scan.area_width * Param_scan.area_step_size).ToString + " x " + (Param_scan.area_height * Param_scan.area_step_size).ToString + " [µm]"
 
     End Sub
 
@@ -222,8 +222,8 @@ Partial Public Class Indexation
         ' Create graphics context and assosiate it with the image bitmap
         Dim graph As Graphics = Graphics.FromImage(bmp)
         ' This 2 px ghost-white pen outlines the scan area.
-        Dim green_pen As New Pen(New SolidBrush(Color.GhostWhite), 2)
-        Dim yellow_pen As New Pen(New SolidBrush(Color.GreenYellow), 1)
+        Dim green_pen As New Pen(Color.GhostWhite, 2)
+        Dim yellow_pen As New Pen(Color.GreenYellow, 1)
         yellow_pen.DashStyle = Drawing2D.DashStyle.Dot
         Dim r As Rectangle
         ' These are starting values for the running min and max. With no calibration points they
@@ -291,21 +291,29 @@ Partial Public Class Indexation
         ' to its full length, and a thin line spans the whole cross, so the centre stays thin.
         ipas = 15
 
+        Dim gy_pen3 As New Pen(Brushes.GreenYellow, 3)
+        Dim gy_pen1 As New Pen(Brushes.GreenYellow, 1)
+        Dim gw_pen3 As New Pen(Brushes.GhostWhite, 3)
+        Dim gw_pen1 As New Pen(Brushes.GhostWhite, 1)
+        Dim label_font As New Font("Arial", 10, FontStyle.Regular)
+        Dim gy_brush As New SolidBrush(Color.GreenYellow)
+        Dim gw_brush As New SolidBrush(Color.GhostWhite)
+
         For p = 0 To Param_scan.Calibration_patterns_position_X.Length - 1
             ' Draw crosses using Lines
             actualX = Param_scan.Calibration_patterns_position_X(p) + centremapx - minixcalib
             actualY = Param_scan.Calibration_patterns_position_Y(p) + centremapy - miniycalib
 
-            graph.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(actualX, actualY - ipas), New Point(actualX, actualY - ipas / 3))
-            graph.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(actualX, actualY + ipas / 3), New Point(actualX, actualY + ipas))
-            graph.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(actualX - ipas, actualY), New Point(actualX - ipas / 3, actualY))
-            graph.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(actualX + ipas / 3, actualY), New Point(actualX + ipas, actualY))
+            graph.DrawLine(gy_pen3, New Point(actualX, actualY - ipas), New Point(actualX, actualY - ipas / 3))
+            graph.DrawLine(gy_pen3, New Point(actualX, actualY + ipas / 3), New Point(actualX, actualY + ipas))
+            graph.DrawLine(gy_pen3, New Point(actualX - ipas, actualY), New Point(actualX - ipas / 3, actualY))
+            graph.DrawLine(gy_pen3, New Point(actualX + ipas / 3, actualY), New Point(actualX + ipas, actualY))
 
-            graph.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(actualX, actualY - ipas), New Point(actualX, actualY + ipas))
-            graph.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(actualX - ipas, actualY), New Point(actualX + ipas, actualY))
+            graph.DrawLine(gy_pen1, New Point(actualX, actualY - ipas), New Point(actualX, actualY + ipas))
+            graph.DrawLine(gy_pen1, New Point(actualX - ipas, actualY), New Point(actualX + ipas, actualY))
 
             ' Labels count from 1 and sit above and left of the cross.
-            graph.DrawString((p + 1).ToString, New Font("Arial", 10, FontStyle.Regular), New SolidBrush(Color.GreenYellow), New Point(actualX - ipas * 1.1, actualY - ipas * 1.4))
+            graph.DrawString((p + 1).ToString, label_font, gy_brush, New Point(actualX - ipas * 1.1, actualY - ipas * 1.4))
         Next
 
         ' Acquisition positions use the same transform as the calibration points, drawn in ghost
@@ -315,16 +323,27 @@ Partial Public Class Indexation
             actualX = Param_scan.Acquisition_patterns_position_X(p) + centremapx - minixcalib
             actualY = Param_scan.Acquisition_patterns_position_Y(p) + centremapy - miniycalib
 
-            graph.DrawLine(New Pen(Brushes.GhostWhite, 3), New Point(actualX, actualY - ipas), New Point(actualX, actualY - ipas / 3))
-            graph.DrawLine(New Pen(Brushes.GhostWhite, 3), New Point(actualX, actualY + ipas / 3), New Point(actualX, actualY + ipas))
-            graph.DrawLine(New Pen(Brushes.GhostWhite, 3), New Point(actualX - ipas, actualY), New Point(actualX - ipas / 3, actualY))
-            graph.DrawLine(New Pen(Brushes.GhostWhite, 3), New Point(actualX + ipas / 3, actualY), New Point(actualX + ipas, actualY))
+            graph.DrawLine(gw_pen3, New Point(actualX, actualY - ipas), New Point(actualX, actualY - ipas / 3))
+            graph.DrawLine(gw_pen3, New Point(actualX, actualY + ipas / 3), New Point(actualX, actualY + ipas))
+            graph.DrawLine(gw_pen3, New Point(actualX - ipas, actualY), New Point(actualX - ipas / 3, actualY))
+            graph.DrawLine(gw_pen3, New Point(actualX + ipas / 3, actualY), New Point(actualX + ipas, actualY))
 
-            graph.DrawLine(New Pen(Brushes.GhostWhite, 1), New Point(actualX, actualY - ipas), New Point(actualX, actualY + ipas))
-            graph.DrawLine(New Pen(Brushes.GhostWhite, 1), New Point(actualX - ipas, actualY), New Point(actualX + ipas, actualY))
+            graph.DrawLine(gw_pen1, New Point(actualX, actualY - ipas), New Point(actualX, actualY + ipas))
+            graph.DrawLine(gw_pen1, New Point(actualX - ipas, actualY), New Point(actualX + ipas, actualY))
 
-            graph.DrawString((p + 1).ToString, New Font("Arial", 10, FontStyle.Regular), New SolidBrush(Color.GhostWhite), New Point(actualX - ipas * 1.1, actualY - ipas * 1.4))
+            graph.DrawString((p + 1).ToString, label_font, gw_brush, New Point(actualX - ipas * 1.1, actualY - ipas * 1.4))
         Next
+
+        gy_pen3.Dispose()
+        gy_pen1.Dispose()
+        gw_pen3.Dispose()
+        gw_pen1.Dispose()
+        label_font.Dispose()
+        gy_brush.Dispose()
+        gw_brush.Dispose()
+        green_pen.Dispose()
+        yellow_pen.Dispose()
+        graph.Dispose()
 
     End Sub
 
