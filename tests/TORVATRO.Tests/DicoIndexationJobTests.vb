@@ -223,4 +223,104 @@ Public Class DicoIndexationJobTests
         End Try
     End Sub
     ' ---- end of issue 48 block ----
+
+    ' Indexation.6 mend: a phase chosen in the Indexation window lists each atom once, with its
+    ' own X/Y/Z under it.
+    <Fact>
+    Public Sub IndexationPhaseTreeGivesEachAtomOneCoordinateLine()
+        TORVATRO.Declaration_indexation.les_phases_lues = {New TORVATRO.Structure_Phase With {.Nom = "FeC", .NbAtome = 2,
+            .NomAtome = {"Fe", "C"}, .Coord_X = {0, 0.5F}, .Coord_Y = {0, 0.5F}, .Coord_Z = {0, 0.5F}}}
+        Using f As New TORVATRO.Indexation
+            Dim choix As Windows.Forms.ComboBox = Membre(f, "CmB_Phases_lues")
+            choix.Items.Add("FeC")
+            choix.SelectedIndex = 0
+            Dim atomes = CType(Membre(f, "TV_phases"), Windows.Forms.TreeView).Nodes(4).Nodes.Cast(Of Windows.Forms.TreeNode)
+            Assert.Equal({"X/Y/Z: 0 / 0 / 0", "X/Y/Z: 0.5 / 0.5 / 0.5"}, atomes.SelectMany(Function(n) n.Nodes.Cast(Of Windows.Forms.TreeNode)).Select(Function(n) n.Text))
+        End Using
+    End Sub
+
+    ' Indexation.6 mend: calibrating before any phase is chosen only says so; the map's
+    ' calibration file is left as it was.
+    <Fact>
+    Public Sub IndexationCalibrationWithoutAPhaseKeepsTheCalibrationFile()
+        Dim dir = KikuchiPatternsTests.Carte(2, 1)
+        TORVATRO.ModulepublicDeclarations.datafilefull_KIKU = Path.Combine(dir, "map.kiku.torvatro")
+        Dim info = TORVATRO.ModulepublicDeclarations.TORVATRO_File_Info
+        Dim cali = info.folder & info.filename_sans_ext & TORVATRO.GV_EBSD.Ext_CALI
+        File.WriteAllText(cali, "good")
+        TORVATRO.Declaration_indexation.NbPhases = 0
+        Dim t = KikuchiPatternsTests.Repond_Oui(New Queue(Of String))
+        Try
+            Using f As New TORVATRO.Indexation
+                Appelle(f, "Btn_Load_Pattern_Calib_Click", f, EventArgs.Empty)
+            End Using
+            Assert.Equal("good", File.ReadAllText(cali))
+        Finally
+            t.Stop()
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' Its progress bar, told of a loop of no steps.
+    <Fact>
+    Public Sub IndexationProgressBarTakesAMaximumOfZero()
+        Using f As New TORVATRO.Indexation
+            f.active_PGB_indexation(0, 0)
+        End Using
+    End Sub
+
+    ' "Calibration on map" stopped by a fault (here no map drawn) still lets go of calibrationX.txt.
+    <Fact>
+    Public Sub MapCalibrationStoppedByAFaultReleasesItsFile()
+        Dim dir = KikuchiPatternsTests.Carte(2, 1)
+        TORVATRO.ModulepublicDeclarations.mypath = dir
+        Try
+            Using f As New TORVATRO.Indexation
+                Assert.ThrowsAny(Of Exception)(Sub() Appelle(f, "calibration_3"))
+            End Using
+            File.Open(Path.Combine(dir, "calibrationX.txt"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' The indexing window's families of a primitive (hexagonal) phase of maximum index 1: its 43
+    ' rows are made, and keep their Cartesian components (k = √3/2 for (0 1 -1 0)).
+    <Fact>
+    Public Sub IndexingFamiliesOfAPrimitivePhaseOfMaximumIndex1KeepTheirCartesianComponents()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Drawing.Color.OrangeRed, 200).ToArray()
+        Dim lire = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml")
+        Dim ti As TORVATRO.Structure_Phase = lire.Invoke(Nothing, {TORVATRO.ModulepublicDeclarations.mypath & "\phases\TORVATRO_Ti_alpha.xml", 3})
+        ti.Motif = "P" : ti.max_indices_reflecteurs = 1 : ti.seuil_dhkl = 0.9 : ti.seuil_fact_struct = 0.05
+        TORVATRO.Declaration_indexation.les_phases = {ti} : TORVATRO.Declaration_indexation.les_phases_lues = {ti}
+        TORVATRO.Declaration_indexation.NbPhases = 1
+        TORVATRO.Indexation_Module.Generation_Familles_newHEXA(3)
+        Assert.Contains(ti.famille, Function(p) Math.Abs(p.k - Math.Round(p.k)) > 0.1)
+    End Sub
+
+    ' Plane triplets of families (1 0 0), (0 1 0) and the parallel (2 0 0): the pair of parallel
+    ' planes, the last one kept, makes triplets with (0 1 0).
+    <Fact>
+    Public Sub PlaneTripletsKeepTheLastPairOfPlanes()
+        Dim id As Single() = {1, 0, 0, 0, 1, 0, 0, 0, 1}
+        Dim phase As New TORVATRO.Structure_Phase With {.Nb_Famille = 3, .famille = {
+            New TORVATRO.Declaration_indexation.plan_famille With {.h = 1, .nbysm = 1, .LesMatSyms = id},
+            New TORVATRO.Declaration_indexation.plan_famille With {.k = 1, .nbysm = 1, .LesMatSyms = id},
+            New TORVATRO.Declaration_indexation.plan_famille With {.h = 2, .nbysm = 1, .LesMatSyms = id}}}
+        TORVATRO.Declaration_indexation.les_phases = {phase} : TORVATRO.Declaration_indexation.NbPhases = 1
+        TORVATRO.Indexation_Module.construit_triplets_plans()
+        Assert.True(phase.nb_triplet_plan > 0)
+    End Sub
+
+    ' The Hough lines of an odd-sized (5 x 5) pattern: with one coordinate per row, a line at
+    ' 89.5° holds one row of 5 pixels.
+    <Fact>
+    Public Sub HoughLinesOfAnOddSizedPatternHoldOneRowEach()
+        TORVATRO.Declaration_indexation.Largeur = 5 : TORVATRO.Declaration_indexation.Hauteur = 5
+        TORVATRO.Declaration_indexation.Radon_Step_theta = 1 : TORVATRO.Declaration_indexation.Radon_Step_rho = 1
+        TORVATRO.Indexation_Module.Pre_Radon_FORTRAN()
+        Dim n = TORVATRO.Declaration_indexation.NB_Indices_Hough_2D
+        Assert.Equal(5, Enumerable.Range(0, TORVATRO.Declaration_indexation.Nb_Rho).Max(Function(r) n(89, r)))
+    End Sub
 End Class

@@ -435,4 +435,57 @@ Public Class EbsdJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+
+    ' A timer answering No to the program's modal boxes, and MAIN opening the old TORVATRO file f.
+    Private Shared Sub OuvreAncien(f As String)
+        Dim t As New Windows.Forms.Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each w In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(x) x.Modal).ToArray()
+                                   w.DialogResult = Windows.Forms.DialogResult.No
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            Call New TORVATRO.MAIN().OPEN_TORVATRO_FILE(f)
+        Finally
+            t.Stop()
+            For Each w In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+                w.Close()
+            Next
+        End Try
+    End Sub
+
+    ' An "EBSD" section the new reader can't read is read again by MAIN's old reader: the map must
+    ' then get its map-sized arrays as an "EBSD" map does (the type stayed "EBSD_old", none were made).
+    <Fact>
+    Public Sub EbsdSectionReadAgainByTheOldReaderGetsItsMapArrays()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim f = IO.Path.Combine(dir, "carte.ebsd.torvatro")
+            WriteOldMap(f, "EBSD_old", {2.866F, 2.866F, 2.866F, 90, 90, 90})
+            File.WriteAllBytes(f, Text.Encoding.ASCII.GetBytes("ATEXFILE" & Space(18) & "EBSD").Concat(File.ReadAllBytes(f)).Concat(Text.Encoding.ASCII.GetBytes(Space(22) & "ENDOFFILE")).ToArray())
+            OuvreAncien(f)
+            Assert.Equal(2, TORVATRO.ModulepublicDeclarations.lo_EBSD.NbpixX)
+            Assert.NotNull(TORVATRO.ModulepublicDeclarations.lo_EBSD.PCX)
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' An orientation list that fails to read, opened after an EBSD map, is not read again as an
+    ' old EBSD map (the map in memory was thrown away for an empty one).
+    <Fact>
+    Public Sub UnreadableOrientationListLeavesTheLoadedMap()
+        Dim f = IO.Path.GetTempFileName()
+        File.WriteAllBytes(f, Text.Encoding.ASCII.GetBytes("ATEXFILE" & Space(18) & "ORLI").Concat(BitConverter.GetBytes(1000)).ToArray())
+        Dim map As New TORVATRO.EBSD
+        TORVATRO.ModulepublicDeclarations.lo_EBSD = map
+        TORVATRO.ModulepublicDeclarations.TORVATRO_TYPE = "EBSD"
+        Try
+            OuvreAncien(f)
+            Assert.Same(map, TORVATRO.ModulepublicDeclarations.lo_EBSD)
+        Finally
+            File.Delete(f)
+        End Try
+    End Sub
 End Class

@@ -130,4 +130,43 @@ Public Class ImageToolsFaultsTests
                 Assert.Equal({1.5F, 0.7F}, {objectif.Taille_Pixel_X, objectif.Taille_Pixel_Y})
             End Sub)
     End Sub
+
+    ' Sauvola with the window's K = 0.2 and R = 128 on a grey 100 field with one dark pixel of 70:
+    ' the dark pixel turns black, and the field 5 px beside it stays white.
+    <Fact>
+    Public Sub Sauvola_takes_K_and_R_from_their_own_boxes()
+        Avec_Image(64, 48, Function(x, y) If(x = 32 AndAlso y = 24, 70, 100),
+            Sub(f)
+                Clique(f, "Btn_menu_Treatement")
+                Coche(f, "RdB_Seuillage_Sauvola") : Clique(f, "Btn_Apply_Seuillage")
+                Dim b = CType(f.GetType().GetField("image_actuelle", Tous).GetValue(f), Bitmap)
+                Assert.Equal({0, 255}, {CInt(b.GetPixel(32, 24).R), CInt(b.GetPixel(37, 24).R)})
+            End Sub)
+    End Sub
+
+    ' Johnson-Mehl with 20 grains on a 60 x 60 map: nucleation stops at the 20 grains asked for.
+    <Fact>
+    Public Sub Johnson_Mehl_with_fewer_grains_than_nuclei_drawn()
+        Avec_Image(64, 48, Function(x, y) 100,
+            Sub(f)
+                Clique(f, "Btn_menu_Miscellaneous")
+                Coche(f, "RdB_Genere_Johnson_Mehl")
+                Ctrl(Of NumericUpDown)(f, "NUD_Genere_NbPix_X").Value = 60
+                Ctrl(Of NumericUpDown)(f, "NUD_Genere_NbPix_Y").Value = 60
+                Ctrl(Of NumericUpDown)(f, "NUD_Genere_Nb_Grains").Value = 20
+                Clique(f, "Btn_Genere")
+                Assert.Equal(60, CType(f.GetType().GetField("image_actuelle", Tous).GetValue(f), Bitmap).Width)
+            End Sub)
+    End Sub
+
+    ' A dark image (level 40) added to the list gets a dark thumbnail, not a white one.
+    <Fact>
+    Public Sub Listed_image_thumbnail_keeps_its_grey_level()
+        Avec_Image(64, 48, Function(x, y) 40,
+            Sub(f)
+                Clique(f, "Btn_Add_to_List")
+                Dim vignette = CType(Ctrl(Of ListView)(f, "ListView1").LargeImageList.Images(1), Bitmap)
+                Assert.InRange(CInt(vignette.GetPixel(vignette.Width \ 2, vignette.Height \ 2).R), 0, 127)
+            End Sub)
+    End Sub
 End Class

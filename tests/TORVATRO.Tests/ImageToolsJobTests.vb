@@ -259,5 +259,34 @@ Partial Public Class ImageToolsJobTests
         Assert.True(CDbl(etroit) > 40, etroit)
         Assert.Equal(etroit, Ctrl(Of Label)(f, "lbl_rayondef").Text)
     End Sub
+    ' Issue 62: in a 256 px image the 64 x 64 area picked from the size list is centred in the
+    ' image; toggling the absolute value then offers every size up to the image's again.
+    <Fact>
+    Public Sub Longueur_interne_zone_choisie_dans_la_liste_des_tailles()
+        Dim f = Ouvre("btn_Internal_length_FFT_Click", "Internal_Length_FFT_Images")
+        aChoisir = Image("zone.bmp", 256, 256, Function(x, y) (x + y) Mod 256)
+        Clique(f, "btn_open")
+        Ctrl(Of ComboBox)(f, "CB_Size").SelectedItem = "64 x 64"
+        Assert.Equal(96D, Ctrl(Of NumericUpDown)(f, "NUD_X_PD2").Value)
+        Ctrl(Of CheckBox)(f, "CB_absolute_value").Checked = False
+        Assert.Equal(4, Ctrl(Of ComboBox)(f, "CB_Size").Items.Count)
+        PasDeFaute()
+    End Sub
+
+    ' Issue 62: a JPEG 250 px wide (rows padded to 752 bytes), dark left half, bright right half,
+    ' is read unsheared: row 200 is still dark at x 10 and bright at x 240.
+    <Fact>
+    Public Sub Longueur_interne_d_un_JPEG_de_largeur_non_multiple_de_quatre()
+        Dim f = Ouvre("btn_Internal_length_FFT_Click", "Internal_Length_FFT_Images")
+        aChoisir = Path.Combine(dossier, "moitie.jpg")
+        Using b As New Drawing.Bitmap(Image("moitie.bmp", 250, 256, Function(x, y) If(x < 125, 30, 220)))
+            b.Save(aChoisir, Drawing.Imaging.ImageFormat.Jpeg)
+        End Using
+        Clique(f, "btn_open")
+        PasDeFaute()
+        Dim lu = CType(f.GetType().GetField("image_to_test_ini", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Single(,))
+        Assert.InRange(lu(10, 200), 0, 80)
+        Assert.InRange(lu(240, 200), 170, 255)
+    End Sub
 End Class
 ' --- end issue 54 ---

@@ -273,4 +273,38 @@ Public Class Issue9RestTests
         Next
     End Sub
 
+    ' Jalrotec's Lankford outputs: an m of 0.125 lies halfway between the Taylor table's rows for
+    ' 0.1 and 0.15, so the reference factor is their mean and a factor equal to it gives 1.
+    <Fact>
+    Public Sub JalrotecReferenceTaylorFactor_LiesBetweenItsBracketingRows()
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(dossier, "vpsc"))
+        TORVATRO.ModulepublicDeclarations.mypath = dossier
+        File.WriteAllLines(Path.Combine(dossier, "vpsc", "texout.dat"), {"head"}.Concat(Enumerable.Repeat("1 1 1 1 0 0 2.81134725", 33)).Concat({"0 0 0 0 0"}))
+        Using jal As New TORVATRO.Jalrotec()
+            Pose(jal, "Taylorfact_mvalue", New Single() {0.05F, 0.1F, 0.15F, 0.2F, 0.25F, 0.3F, 0.35F})
+            Pose(jal, "Taylorfact_random", New Single() {2.9198055F, 2.8529167F, 2.7697778F, 2.728889F, 2.666861F, 2.5572777F, 2.32125F})
+            Pose(jal, "mvalue_user", 0.125F)
+            Pose(jal, "LANK_LANK", New Single() {1.0F})
+            Appelle(jal, "read_yieldsurface")
+            Assert.Equal(1.0, CType(Lit(jal, "TAYLFACT"), Single())(0), 4)
+        End Using
+        Directory.Delete(dossier, True)
+    End Sub
+
+    ' A Jalrotec components file that ends inside its first component: the read fails, the file
+    ' is closed again and the components already loaded stay.
+    <Fact>
+    Public Sub JalrotecTruncatedComponentsFile_IsClosedAndKeepsTheList()
+        Dim f = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".dat")
+        File.WriteAllLines(f, {"Components", "1", "=====", "S"})
+        Using jal As New TORVATRO.Jalrotec()
+            jal.lo_Components_JALROTEC.Add(New TORVATRO.Texture_Component())
+            Assert.ThrowsAny(Of Exception)(Sub() Appelle(jal, "read_component_file", f))
+            Assert.Equal(1, jal.lo_Components_JALROTEC.Count)
+            File.Open(f, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
+        End Using
+        File.Delete(f)
+    End Sub
+
 End Class

@@ -213,4 +213,36 @@ Public Class PoleFigureIpfJobTests
         End Using
     End Sub
 
+    ' A grid found wrong and then put right computes again: the window stays open.
+    <Fact>
+    Public Sub InversePoleFiguresRecalculatedAfterTheGridIsPutRight()
+        Dim ouverte = False
+        Dim fautes = Dans_La_Fenetre(229, 2.866F, 2.866F, 90, "btn_IPFs", "IPF",
+            Sub(figures)
+                Dim grille = Controle(Of DataGridView)(figures, "DataGridView_IPF")
+                Dim exe = Controle(Of ToolStrip)(figures, "ToolStrip2").Items("ToolStripBtn_EXE")
+                grille.Rows(0).Cells(0).Value = "x"
+                exe.PerformClick()
+                grille.Rows(0).Cells(0).Value = 1
+                exe.PerformClick()
+                ouverte = Not figures.IsDisposed
+            End Sub)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.True(ouverte)
+    End Sub
+
+    ' Up and to the left of the centre of a half-circle figure, the status reads azimuth 135°.
+    <Fact>
+    Public Sub StatusOfAHalfCircleFigureReadsTheAzimuthLeftOfTheCentre()
+        Using image As New Drawing.Bitmap(400, 400), g = Drawing.Graphics.FromImage(image)
+            Dim ipf As New TORVATRO.Inverse_Pole_Figure With {.Le_graphics = g, .Khi_Limit = 90, .Phi_Limit = 180,
+                .PasKhi = 5, .PasPhi = 5, .Levels = {1.0F}, .Nb_Niveaux = 1}
+            Dim phi, khi, intens As Single
+            ipf.Get_Status_Info(0, 0, phi, khi, intens)
+            Dim lit = Function(n As String) CSng(ipf.GetType().GetField(n, Tous).GetValue(ipf))
+            ipf.Get_Status_Info(lit("xm") - lit("rayon") / 2, lit("ym") - lit("rayon") / 2, phi, khi, intens)
+            Assert.InRange(phi, 134.0F, 136.0F)
+        End Using
+    End Sub
+
 End Class
