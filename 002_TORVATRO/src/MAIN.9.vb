@@ -487,7 +487,7 @@ Partial Public Class MAIN
     End Sub
 
     Private Sub btn_Importdata_MouseLeave(sender As Object, e As EventArgs) Handles btn_Importdata.MouseLeave
-        flaghover = True
+        flaghover = False
     End Sub
 
     Private Sub btn_tools_MouseHover(sender As Object, e As EventArgs) Handles btn_tools.MouseHover
@@ -495,7 +495,7 @@ Partial Public Class MAIN
     End Sub
 
     Private Sub btn_tools_MouseLeave(sender As Object, e As EventArgs) Handles btn_tools.MouseLeave
-        flaghover = True
+        flaghover = False
     End Sub
 
     Private Sub btn_simulations_MouseHover(sender As Object, e As EventArgs) Handles btn_simulations.MouseHover
@@ -503,7 +503,7 @@ Partial Public Class MAIN
     End Sub
 
     Private Sub btn_simulations_MouseLeave(sender As Object, e As EventArgs) Handles btn_simulations.MouseLeave
-        flaghover = True
+        flaghover = False
     End Sub
 
     Private Sub btn_help_support_MouseHover(sender As Object, e As EventArgs) Handles btn_help_support.MouseHover
