@@ -27,12 +27,12 @@ Partial Public Class Indexation
             Call debut_PGB_indexation("Opening data")
             DirName = System.IO.Path.GetDirectoryName(OpenFileDialog_BDF.FileName)
             datafilefull = System.IO.Path.GetFullPath(OpenFileDialog_BDF.FileName)
-            ' Only the last three characters are kept, so "kiku.torvatro" yields "tex" and ".dat"
+            ' Only the last three characters are kept, so "kiku.torvatro" yields "tro" and ".dat"
             ' yields "dat". Other extensions set no FILETYPE, so it keeps its earlier value.
             FileExtension = Mid(datafilefull, Len(datafilefull) - 2, 4)
             FileExtension = StrConv(FileExtension, vbLowerCase)
             ModulepublicDeclarations.FileSansExt = Path.GetFileNameWithoutExtension(OpenFileDialog_BDF.FileName)
-            If FileExtension = "tex" Then FILETYPE = "TORVATRO"
+            If FileExtension = "tro" Then FILETYPE = "TORVATRO"
             If FileExtension = "dat" Then FILETYPE = "NORDIF"
             lbl_data1.Text = datafilefull
             PB_calibration_map.Image = Nothing
