@@ -120,6 +120,7 @@ Partial Public Class IMAGES_Analyses
         divideByH = NbPix_Y / Me.PictureBox1.Height
         divideBy = Max(divideByW, divideByH)
 
+        Try
         With instantgraph
             ' Clicks cycle through 1, 2, then back to the start: 1 stores the start point, and 2
             ' samples and plots. A completed plot resets nbclick to 0 below. If the routine leaves
@@ -189,7 +190,7 @@ Partial Public Class IMAGES_Analyses
                     End Select
 
 
-                    Dim graphic As Graphics = PictureBox1.CreateGraphics
+                    Using graphic As Graphics = PictureBox1.CreateGraphics, brush_label As New SolidBrush(Btn_Instant_plot_FontColor.BackColor), brush_dot As New SolidBrush(Btn_Instant_plot_Color.BackColor)
                     Dim dot_size As SizeF
 
                     Dim x_step_initxial_count, y_step_initial_count, tabcount(2) As Single
@@ -317,13 +318,13 @@ Partial Public Class IMAGES_Analyses
                         ' drawn straight onto the control surface, so it is lost when the box
                         ' repaints.
                         If p = 0 Then
-                            graphic.DrawString("1", Font2, New SolidBrush(Btn_Instant_plot_FontColor.BackColor), New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
+                            graphic.DrawString("1", Font2, brush_label, New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
                         ElseIf p = CInt((Line_profile_count - 1) / 3) Then
-                            graphic.DrawString("2", Font2, New SolidBrush(Btn_Instant_plot_FontColor.BackColor), New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
+                            graphic.DrawString("2", Font2, brush_label, New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
                         ElseIf p = CInt((Line_profile_count - 1) * 2 / 3) Then
-                            graphic.DrawString("3", Font2, New SolidBrush(Btn_Instant_plot_FontColor.BackColor), New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
+                            graphic.DrawString("3", Font2, brush_label, New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
                         ElseIf Type_Chart <> "Free Line" Then
-                            graphic.DrawString(".", Font1, New SolidBrush(Btn_Instant_plot_Color.BackColor), New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
+                            graphic.DrawString(".", Font1, brush_dot, New Point((tabcount(0) / divideBy - (dot_size.Width / 2)), (tabcount(1) / divideBy - (dot_size.Height / 2))))
                         End If
 
 
@@ -384,7 +385,7 @@ Partial Public Class IMAGES_Analyses
                     Calcul_EcartType = calcecartype(y, point_number - 1)
                     .Chart1.ChartAreas(0).AxisX.Title = "Points"
                     .Chart1.ChartAreas(0).AxisY.Title = "Intensity"
-                    .Chart1.ChartAreas(0).AxisX.Maximum = point_number - 1
+                    .Chart1.ChartAreas(0).AxisX.Maximum = point_number
                     .Chart1.ChartAreas(0).AxisX.Minimum = 1
                     ' This leaves ten percent headroom above the highest sample. Example: a
                     ' maximum of 200 gives an axis top of 220. A near-zero maximum falls back to 1
@@ -463,6 +464,7 @@ Partial Public Class IMAGES_Analyses
                     .DataGridView1.Columns(1).Width = 50
                     .DataGridView1.Columns(2).Width = 50
                     instantgraph.Focus()
+                    End Using
 
                 Case 0
                     Exit Sub
@@ -488,6 +490,10 @@ Partial Public Class IMAGES_Analyses
             .Chart1.Visible = True
 
         End With
+        Finally
+            Font1.Dispose()
+            Font2.Dispose()
+        End Try
 
     End Sub
 
@@ -500,8 +506,9 @@ Partial Public Class IMAGES_Analyses
 
         If image_actuelle Is Nothing Then Exit Sub
 
-        ' Any exception is swallowed. The thumbnail list is then not rebuilt, and the array may
-        ' already have grown.
+        ' Any exception restores the earlier catalogue and is reported to the user.
+        Dim images_avant = lo_OPTI.Les_Images
+        Dim courante_avant = lo_OPTI.Current_Image
         Try
             With lo_OPTI
 
@@ -577,7 +584,9 @@ Partial Public Class IMAGES_Analyses
 
             CreateMyListView()
         Catch ex As Exception
-
+            lo_OPTI.Les_Images = images_avant
+            lo_OPTI.Current_Image = courante_avant
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Add to maps", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
@@ -604,13 +613,14 @@ Partial Public Class IMAGES_Analyses
                 Next
 
                 ReDim Preserve .Les_Images(nbfilm)
+                If .Current_Image > nbfilm Then .Current_Image = Max(nbfilm, 0)
 
             End With
 
             CreateMyListView()
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, "Remove from maps", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -657,7 +667,7 @@ Partial Public Class IMAGES_Analyses
 
                 Dim toimage2 As New Accord.Imaging.Converters.ArrayToImage(opti_image.Nbpix_X, opti_image.Nbpix_Y)
 
-                toimage2.Max = 255
+                toimage2.Max = 65535
                 toimage2.Min = 0
                 toimage2.Convert(opti_image.L_Image, bmp)
 
@@ -691,20 +701,20 @@ Partial Public Class IMAGES_Analyses
         For i = 0 To OpenFileDialogMicroscope.FileNames.Count - 1
 
             ' Image.FromFile keeps the file open for as long as the bitmap lives.
+            Dim image_precedente As IDisposable = image_origine
             image_origine = System.Drawing.Image.FromFile(OpenFileDialogMicroscope.FileNames(i))
 
             ' Both fields now refer to the same Bitmap object.
             image_actuelle = image_origine
 
-            ' Add_to_maps runs before the status and the pixel counts are updated below. Each file
-            ' is therefore catalogued under the status left by the previous step; from the second
-            ' file of a batch on, that status is "Original ". The thumbnails are also sized from
-            ' the counts the previous step left.
-            Add_to_maps()
-            redraw(image_actuelle)
-
+            ' The pixel counts and the status are set before Add_to_maps, so each file is
+            ' catalogued as a new original and its thumbnails are sized from its own counts.
             NbPiX_X = image_actuelle.Width
             NbPix_Y = image_actuelle.Height
+            ToolStripStatusPhase.Text = "Original "
+            Add_to_maps()
+            redraw(image_actuelle)
+            If image_precedente IsNot Nothing Then image_precedente.Dispose()
 
             ToolStripStatusPhase.Text = "Original "
             PictBox_Image_Micro.Visible = False
