@@ -132,7 +132,7 @@ Partial Public Class IMAGES_Analyses
 
         Next
         ' The count label is placed at the last pair computed, at point 718, which is 359°.
-        g.DrawString(nb_inter.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(xp / divideBy, yp / divideBy))
+        g.DrawString(nb_inter.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(xp / divideBy, yp / divideBy))
 
         With lo_OPTI.Les_Images(lo_OPTI.Current_Image).Intercepts_Abrams
             ' Example: rayon 300 and Taille_Pixel_X 1 give Lg_Lignes ≈ 1885. Then 40 intercepts
@@ -171,7 +171,7 @@ Partial Public Class IMAGES_Analyses
             End If
 
         Next
-        g.DrawString(nb_inter.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(xp / divideBy, yp / divideBy))
+        g.DrawString(nb_inter.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(xp / divideBy, yp / divideBy))
         With lo_OPTI.Les_Images(lo_OPTI.Current_Image).Intercepts_Abrams
             .Lg_Lignes(1) = 2 * Math.PI * rayon * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
             .Nb_intersect(1) = nb_inter
@@ -206,9 +206,11 @@ Partial Public Class IMAGES_Analyses
             End If
 
         Next
-        g.DrawString(nb_inter.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(xp / divideBy, yp / divideBy))
+        g.DrawString(nb_inter.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(xp / divideBy, yp / divideBy))
         ' Drawings made through CreateGraphics are not kept. The next repaint of PictureBox1
         ' erases the circles and marks, while the stored results remain.
+        stylo.Dispose()
+        stylo_intersept.Dispose()
         g.Dispose()
         With lo_OPTI.Les_Images(lo_OPTI.Current_Image).Intercepts_Abrams
             .Lg_Lignes(2) = 2 * Math.PI * rayon * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
@@ -319,7 +321,7 @@ Partial Public Class IMAGES_Analyses
                                 End If
                             End If
                         Next
-                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(i / divideBy, j / divideBy))
+                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(i / divideBy, j / divideBy))
                         With lo_OPTI.Les_Images(lo_OPTI.Current_Image).Intercepts_Snyder_0
                             ' Every horizontal line is credited with the full DIAMETRE, whatever
                             ' part of it lies outside the image.
@@ -388,7 +390,7 @@ Partial Public Class IMAGES_Analyses
                                 End If
                             End If
                         Next
-                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(i / divideBy, j / divideBy))
+                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(i / divideBy, j / divideBy))
                         With lo_OPTI.Les_Images(lo_OPTI.Current_Image).Intercepts_Snyder_45
                             ' The length is that of the drawn segment, so lines near the corners
                             ' are short. Example: 224 pixels across at 45° gives 224 * √2 ≈ 317
@@ -448,7 +450,7 @@ Partial Public Class IMAGES_Analyses
                                 End If
                             End If
                         Next
-                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(i / divideBy, j / divideBy))
+                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(i / divideBy, j / divideBy))
                         With lo_OPTI.Les_Images(lo_OPTI.Current_Image).Intercepts_Snyder_90
                             ' Vertical lengths also use Taille_Pixel_X.
                             .Lg_Lignes(ii) = DIAMETRE * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
@@ -503,7 +505,7 @@ Partial Public Class IMAGES_Analyses
                             'et distant donc de 1 pixel + 1 ligne (un peu suppérieure) => 1 pixel = NbPix_X
                             j = jmin - (i - imin)
 
-                            If i > 0 AndAlso i < NbPiX_X AndAlso j > 0 AndAlso j < NbPix_Y Then
+                            If i > 0 AndAlso i < NbPiX_X - 1 AndAlso j > 0 AndAlso j < NbPix_Y Then
                                 ' + 1 - NbPiX_X is the pixel one right and one up, the next pixel
                                 ' along this rising line.
                                 indice = i + j * NbPiX_X
@@ -514,7 +516,7 @@ Partial Public Class IMAGES_Analyses
                                 End If
                             End If
                         Next
-                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(i / divideBy, j / divideBy))
+                        g.DrawString(nb_intersepts_horizontaux.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(i / divideBy, j / divideBy))
                         With lo_OPTI.Les_Images(lo_OPTI.Current_Image).Intercepts_Snyder_135
                             .Lg_Lignes(ii) = Math.Sqrt((imax - imin) ^ 2 + (jmax - jmin) ^ 2) * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
                             .Nb_intersect(ii) = nb_intersepts_horizontaux
@@ -538,6 +540,8 @@ Partial Public Class IMAGES_Analyses
                 End With
 
         End Select
+        stylo_carte.Dispose()
+        stylo_intersept.Dispose()
         g.Dispose()
     End Sub
 
@@ -603,12 +607,14 @@ Partial Public Class IMAGES_Analyses
         ' Each Yes on the error dialog retries the export, up to five retries. Any other answer,
         ' or a sixth failure, closes the document without saving and ends the loop.
         Dim essais As Integer = 0
+        Dim reussi As Boolean = False
         Do
             Try
                 ' The PDF is named after FileSansExt in DirName_TORVATRO, and Substring(0, Length)
                 ' keeps the whole name.
                 fichier_pdf_report = DirName_TORVATRO & "\" & FileSansExt.Substring(0, FileSansExt.Length) & ".pdf"
                 word_doc.ExportAsFixedFormat(fichier_pdf_report, Microsoft.Office.Interop.Word.WdExportFormat.wdExportFormatPDF)
+                reussi = True
                 word_doc.Close(SaveChanges:=False)
             Catch ex As Exception
                 If essais < 5 Then
@@ -630,6 +636,7 @@ Partial Public Class IMAGES_Analyses
             End Try
             Exit Do
         Loop
+        If Not reussi Then Exit Sub
         Dim message_succes As String = "The calculation Is successfully over" & vbCrLf & "Do you want To open the report ?"
         Dim vibration_end As Boolean = True
         Dim quesion_end As Boolean = True
