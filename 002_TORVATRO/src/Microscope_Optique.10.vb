@@ -46,7 +46,9 @@ Partial Public Class Microscope_Optique
             g.DrawImage(PictureBox1.BackgroundImage, New Rectangle(0, 0, zoomW, zoomH), New Rectangle(e.X - zoomX, e.Y - zoomY, zoomW, zoomH), GraphicsUnit.Pixel)
             ' The crosshair drawn after this still shows, because it goes into the same bitmap and
             ' pic_zoom.Refresh repaints it.
+            Dim old_zoom As Image = pic_zoom.BackgroundImage
             pic_zoom.BackgroundImage = newImg
+            If old_zoom IsNot Nothing Then old_zoom.Dispose()
             ' Four short ticks leave the centre pixel uncovered.
             g.DrawLine(Pens.GreenYellow, zoomX + 1, zoomY - 4, zoomX + 1, zoomY - 1)
             g.DrawLine(Pens.GreenYellow, zoomX + 1, zoomY + 6, zoomX + 1, zoomY + 3)
@@ -116,6 +118,7 @@ Partial Public Class Microscope_Optique
 
             'Add measure result to the panel label
             With Lbl_Panel_Image
+                If .Text.IndexOf(", Length: ") >= 0 Then .Text = .Text.Substring(0, .Text.IndexOf(", Length: "))
                 .Text = .Text & ", Length: " & LongueurMesure.ToString
             End With
             PictureBox1.Refresh()
@@ -126,6 +129,7 @@ Partial Public Class Microscope_Optique
             nbpix_x = image_origine.Width / divideBy
             nbpix_y = image_origine.Height / divideBy
             Draw_Mesure_Bar(g, nbpix_x, nbpix_y, False)
+            g.Dispose()
         End If
 
         If ToolStripBT_Crop.Checked = True AndAlso nbclick = 1 Then
@@ -139,6 +143,8 @@ Partial Public Class Microscope_Optique
             x2 = e.Location.X
             y2 = e.Location.Y
             g.DrawRectangle(myPen, Math.Min(x1, x2), Math.Min(y1, y2), Math.Abs(x2 - x1), Math.Abs(y2 - y1))
+            myPen.Dispose()
+            g.Dispose()
         End If
 
         If ToolStripButton_Edit_Trait.Checked = True AndAlso nbclick = 1 Then
@@ -177,6 +183,8 @@ Partial Public Class Microscope_Optique
             Dim g As Graphics
             g = PictureBox1.CreateGraphics
             g.DrawLine(myPen, x1, y1, e.Location.X, e.Location.Y)
+            myPen.Dispose()
+            g.Dispose()
         End If
     End Sub
 

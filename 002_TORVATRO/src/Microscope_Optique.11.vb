@@ -275,14 +275,14 @@ Partial Public Class Microscope_Optique
                     instantgraph.DataGridView1.Columns(1).HeaderText = "Y"
                     instantgraph.DataGridView1.Columns(2).HeaderText = "Int."
                     If numero_valeur = 0 Then Exit Sub
-                    instantgraph.DataGridView1.RowCount = numero_valeur - 1
+                    instantgraph.DataGridView1.RowCount = numero_valeur
                     statistics_on_center_double = calcecartype(Val_drawline, (numero_valeur - 1))
 
                     'esthetics
                     instantgraph.Chart1.ChartAreas(0).AxisX.Title = "Points"
                     instantgraph.Chart1.ChartAreas(0).AxisY.Title = "Intensity"
 
-                    instantgraph.Chart1.ChartAreas(0).AxisX.Maximum = numero_valeur - 1
+                    instantgraph.Chart1.ChartAreas(0).AxisX.Maximum = numero_valeur
                     instantgraph.Chart1.ChartAreas(0).AxisX.Minimum = 1
                     ' Gives the Y axis 10% headroom. For example, a maximum of 200 gives 220.
                     ' Profiles with a maximum at or below 0.01 get a fixed axis top of 1.
@@ -473,6 +473,7 @@ Partial Public Class Microscope_Optique
                         End If
                     Next
                     ReDim Preserve .Les_Images(j)
+                    If .Current_Image > j Then .Current_Image = Math.Max(j, 0)
                 End With
                 CreateMyListView()
             Catch ex As Exception
@@ -517,7 +518,7 @@ Partial Public Class Microscope_Optique
             For Each tr_img In .Les_Images 'trouve te numero
                 nbimage = nbimage + 1
                 Dim brr = New Accord.Imaging.Converters.ArrayToImage(tr_img.Nbpix_X, tr_img.Nbpix_Y)
-                brr.Max = 255
+                brr.Max = 65535
                 brr.Min = 0
                 Dim dd As New Bitmap(10, 10)
                 brr.Convert(tr_img.L_Image, dd)

@@ -391,7 +391,7 @@ Partial Public Class Microscope_Optique
         ' wide. Stopping one row before the end keeps i + Nb_Px_X in range, and the last row is
         ' only marked as the lower neighbour.
         For i = 0 To NbPix - 1 - Nb_Px_X
-            If i Mod (Nb_Px_X - 1) <= Nb_Px_X - 2 Then
+            If i Mod Nb_Px_X <= Nb_Px_X - 2 Then
                 If lab_grains(i) <> lab_grains(i + 1) Then
                     Tab_Resultat(i) = 1
                     Tab_Resultat(i + 1) = 1
@@ -475,7 +475,7 @@ Partial Public Class Microscope_Optique
 
         k = Nb_Px_Z / 2
         For i = 0 To NbPix - 1 - Nb_Px_X
-            If i Mod (Nb_Px_X - 1) <= Nb_Px_X - 2 Then
+            If i Mod Nb_Px_X <= Nb_Px_X - 2 Then
                 If lab_grains(k, i) <> lab_grains(k, i + 1) Then
                     Tab_Resultat(i) = 1
                     Tab_Resultat(i + 1) = 1
@@ -544,9 +544,10 @@ Partial Public Class Microscope_Optique
             Application.DoEvents()
 
             ' Adds floor(15 * exp(-t / 10)) nuclei at increment t: 15 at t = 0, 5 at t = 10, 2 at
-            ' t = 20 and none from t = 28. Over the whole run that is 138 nuclei, so Nb_Grains
-            ' must be at least 138 to size Tab_germes, theta, speed and liste_grains.
+            ' t = 20 and none from t = 28, up to 138 nuclei in all; nucleation stops once Nb_Grains
+            ' nuclei exist, the size of Tab_germes, theta, speed and liste_grains.
             For g = 0 To 15 * Math.Exp(-L_Increment / 10) - 1
+                If L_Nb_germes >= Nb_Grains - 1 Then Exit For
                 L_Nb_germes = L_Nb_germes + 1
                 not_all_set = True
                 'creation nuclei on yet free grid point only
@@ -606,7 +607,7 @@ Partial Public Class Microscope_Optique
         End While
 
         For i = 0 To NbPix - 1 - Nb_Px_X
-            If i Mod (Nb_Px_X - 1) <= Nb_Px_X - 2 Then
+            If i Mod Nb_Px_X <= Nb_Px_X - 2 Then
                 If lab_grains(i) <> lab_grains(i + 1) Then
                     Tab_Resultat(i) = 1
                     Tab_Resultat(i + 1) = 1

@@ -308,6 +308,8 @@ Partial Public Class Microscope_Optique
             ' Image coordinates are divided by divideBy to reach PictureBox coordinates. The
             ' drawing comes after Refresh so it lies on top, and it is lost at the next repaint.
             pb_graphics.DrawEllipse(Feuille_transparente_Circle, CInt((X_Centre_Roi - Diametre_Cercle / 2) / divideBy), CInt((Y_Centre_Roi - Diametre_Cercle / 2) / divideBy), CInt(Diametre_Cercle / divideBy), CInt(Diametre_Cercle / divideBy))
+            Feuille_transparente_Circle.Dispose()
+            pb_graphics.Dispose()
         End If
 
         ' Scale factor that spreads the area of removed pixels (boundary pixels and grains at or
@@ -417,6 +419,8 @@ Partial Public Class Microscope_Optique
                     pb_graphics.DrawEllipse(Feuille_transparente_Circle_0, CInt(gi / divideBy), CInt(gj / divideBy), CInt(Rawim_W), CInt(Rawim_H))
                 End If
             Next
+            Feuille_transparente_Circle_1.Dispose()
+            Feuille_transparente_Circle_0.Dispose()
             pb_graphics.Dispose()
         End If
 
@@ -518,7 +522,9 @@ Partial Public Class Microscope_Optique
 
 
         Catch ex As Exception
-
+            PictureBox1.Visible = True
+            Dim rr_mail = New MessageBox(ex.Message, False, False, "echec")
+            rr_mail.ShowDialog()
         End Try
 
     End Sub

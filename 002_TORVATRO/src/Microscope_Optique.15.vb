@@ -126,7 +126,7 @@ Partial Public Class Microscope_Optique
                 Next
                 ' The count label is drawn at the last sample, just before 360°, even if that
                 ' point lay outside the image.
-                G.DrawString(nb_intersect_cr_ext.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(X1 / divideBy, Y1 / divideBy))
+                G.DrawString(nb_intersect_cr_ext.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(X1 / divideBy, Y1 / divideBy))
 
                 '------------------------
                 'REMPLISSAGE DU TABLEAU
@@ -193,7 +193,7 @@ Partial Public Class Microscope_Optique
 
 
             Next
-            G.DrawString(nb_intersect_cr_ext2.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(X1 / divideBy, Y1 / divideBy))
+            G.DrawString(nb_intersect_cr_ext2.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(X1 / divideBy, Y1 / divideBy))
 
             '------------------------
             'REMPLISSAGE DU TABLEAU
@@ -256,12 +256,14 @@ Partial Public Class Microscope_Optique
 
 
             Next
-            G.DrawString(nb_intersect_cr_ext3.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(X1 / divideBy, Y1 / divideBy))
+            G.DrawString(nb_intersect_cr_ext3.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(X1 / divideBy, Y1 / divideBy))
 
 
 
             '------------
             'REMPLISSAGE DU TABLEAU
+            monpen.Dispose()
+            monpen_pts_vertes.Dispose()
             G.Dispose()
 
             ' The length is the full circumference times Taille_Pixel_X, however many samples were
@@ -413,7 +415,7 @@ Partial Public Class Microscope_Optique
                                 End If
 
                             Next
-                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(X_int / divideBy, Y_int / divideBy))
+                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(X_int / divideBy, Y_int / divideBy))
 
                             '------------
                             'REMPLISSAGE DU TABLEAU
@@ -504,7 +506,7 @@ Partial Public Class Microscope_Optique
                                 End If
 
                             Next
-                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(X_int / divideBy, Y_int / divideBy))
+                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(X_int / divideBy, Y_int / divideBy))
 
                             '------------
                             'REMPLISSAGE DU TABLEAU
@@ -582,7 +584,7 @@ Partial Public Class Microscope_Optique
                                 End If
 
                             Next
-                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(X_int / divideBy, Y_int / divideBy))
+                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(X_int / divideBy, Y_int / divideBy))
 
                             '------------
                             'REMPLISSAGE DU TABLEAU
@@ -663,7 +665,7 @@ Partial Public Class Microscope_Optique
                                 End If
 
                             Next
-                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(X_int / divideBy, Y_int / divideBy))
+                            G.DrawString(Nb_inter_x.ToString, FS_Intersepts, Brushes.DodgerBlue, New Point(X_int / divideBy, Y_int / divideBy))
 
                             '------------
                             'REMPLISSAGE DU TABLEAU
@@ -697,6 +699,8 @@ Partial Public Class Microscope_Optique
 
 
             End Select
+            monpen.Dispose()
+            monpen_pts_vertes.Dispose()
             G.Dispose()
 
         End If
@@ -816,6 +820,7 @@ Partial Public Class Microscope_Optique
         Dim reponse As DialogResult
         ' Boucle jusqu'à ce que le rapport soit correctement sauvegardé ou que l'utilisateur décide d'arrêter
         Dim i As Int32 = 0
+        Dim reussi As Boolean = False
 
         While True
 1234:
@@ -827,6 +832,7 @@ Partial Public Class Microscope_Optique
 
                 'Sauvegarde et fermeture du document
                 word_doc.ExportAsFixedFormat(fichier_pdf_report, 17)
+                reussi = True
                 word_doc.Close(False)
 
             Catch ex As Exception
@@ -850,6 +856,7 @@ Partial Public Class Microscope_Optique
 
             Exit While
         End While
+        If Not reussi Then Exit Sub
 
         ' Le rapport a été sauvegardé avec succès, demander à l'utilisateur s'il souhaite lire le rapport
         reponse = New MessageBox("The calculation Is successfully over" & vbCrLf &

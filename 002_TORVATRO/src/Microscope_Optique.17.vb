@@ -134,7 +134,7 @@ Partial Public Class Microscope_Optique
             {2, 9, 24, 192, 24, 9, 2},
             {2, 9, 24, 24, 24, 9, 2},
             {2, 9, 9, 9, 9, 9, 2},
-            {1, 1, 1, 1, 1, 1, 1}}
+            {2, 2, 2, 2, 2, 2, 2}}
 
     Public Kernel_LowPass_7x7_Medium(,) As Integer =
            {{1, 1, 1, 1, 1, 1, 1},

@@ -306,8 +306,8 @@ Partial Public Class Microscope_Optique
             Dim my_Sauvola As New Accord.Imaging.Filters.SauvolaThreshold
 
             my_Sauvola.Radius = Convert.ToInt32(NUD_Sauvola_Radius.Value)
-            my_Sauvola.K = Convert.ToDouble(NUD_Sauvola_R.Value)
-            my_Sauvola.R = Convert.ToDouble(NUD_Sauvola_K.Value)
+            my_Sauvola.K = Convert.ToDouble(NUD_Sauvola_K.Value)
+            my_Sauvola.R = Convert.ToDouble(NUD_Sauvola_R.Value)
 
             image_actuelle = my_Sauvola.Apply(incoming_image)
             redraw(image_actuelle)
@@ -576,8 +576,8 @@ Partial Public Class Microscope_Optique
         Dim incoming_image As Bitmap
 
 
-        ' Any exception is swallowed. The previous count, label map and image stay unchanged, with
-        ' nothing logged.
+        ' Any exception is shown in a message box. The previous count, label map and image stay
+        ' unchanged.
         Try
             incoming_image = image_actuelle
 
@@ -603,7 +603,7 @@ Partial Public Class Microscope_Optique
                 array_labels_grains = my_label.BlobCounter.ObjectLabels.Clone
             End If
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 
