@@ -558,17 +558,18 @@ Partial Public Class IPF
             Compteur = 0
             For Each laxipf_trace As Inverse_Pole_Figure In Lo_xipf_trace.Les_figure_pole_inverse
                 Compteur += 1
-                La_Figure = New Bitmap(la_taille_IPF_Print.Width, la_taille_IPF_Print.Height, Imaging.PixelFormat.Format32bppArgb)
                 La_Figure = Trace_Figure_papier(laxipf_trace)
 
                 ' Each figure is placed at its 0-based position times its own width. This lines up
                 ' only when Trace_Figure_papier returns la_taille_IPF_Print sized images.
                 gr.DrawImage(La_Figure, New Rectangle((Compteur - 1) * La_Figure.Width, 0, La_Figure.Width, La_Figure.Height))
-
+                La_Figure.Dispose()
             Next
+            gr.Dispose()
 
 
             total_Bitmap.Save(SaveFileDialog_IPF.FileName, Imaging.ImageFormat.Png)
+            total_Bitmap.Dispose()
         End If
     End Sub
     Private Sub Save_All_Images_Click(sender As System.Object, e As System.EventArgs) Handles Save_All_Images.Click
@@ -589,10 +590,11 @@ Partial Public Class IPF
                 Dim Rep_Image As Bitmap = Trace_Figure_papier(laxipf_trace)
 
 
-                ' Drops the last 10 characters of the chosen name and appends _IPF_ and the figure
+                ' Drops the extension and any _IPF_XYZ suffix of the chosen name and appends _IPF_ and the figure
                 ' label. Figures that share a label write to the same file, so the later one
                 ' overwrites the earlier.
-                la_nouvellechaine = Mid(SaveFileDialog_IPF.FileName, 1, (Len(SaveFileDialog_IPF.FileName) - 10))
+                la_nouvellechaine = IO.Path.ChangeExtension(SaveFileDialog_IPF.FileName, Nothing)
+                If la_nouvellechaine.EndsWith("_IPF_XYZ") Then la_nouvellechaine = la_nouvellechaine.Substring(0, la_nouvellechaine.Length - 8)
                 la_nouvellechaine &= "_IPF_" & laxipf_trace.Label_IPF & ".png"
 
                 Rep_Image.Save(la_nouvellechaine, Imaging.ImageFormat.Png)
