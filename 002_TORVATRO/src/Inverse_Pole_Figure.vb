@@ -460,8 +460,8 @@ Public Class Inverse_Pole_Figure
             ' Atan2 returns (−180, 180], so after +180 and −270 the right-hand axis maps to 0 and
             ' the top to 90.
             Phi += 180
-            If Phi < 0 Then Phi = 360 + Phi
             Phi -= 270
+            If Phi < 0 Then Phi = 360 + Phi
 
             ' Only the upper bounds are clamped. The cell indices below are 1-based, so Khi 12
             ' with PasKhi 5 reads ring 3.
@@ -947,6 +947,7 @@ Public Class Inverse_Pole_Figure
                         End If
                     Next
                 Next
+                La_Brush.Dispose()
             Next
         End If
 
@@ -1283,8 +1284,9 @@ Public Class Inverse_Pole_Figure
                                         MonRectangle.Width = CInt(une_composante.Spread * 2 * rayon / 250)
 
                                         le_col = Drawing.Color.FromArgb(64, la_dest.Color.R, la_dest.Color.G, la_dest.Color.B)
-                                        Le_graphics.FillEllipse(New Global.System.Drawing.SolidBrush(le_col),
-                                                             MonRectangle)
+                                        Using spread_brush As New Global.System.Drawing.SolidBrush(le_col)
+                                            Le_graphics.FillEllipse(spread_brush, MonRectangle)
+                                        End Using
                                     End If
                                 End If
                             Next
@@ -1541,8 +1543,9 @@ Public Class Inverse_Pole_Figure
 
 
                                                 le_col = Drawing.Color.FromArgb(64, la_dest.Color.R, la_dest.Color.G, la_dest.Color.B)
-                                                Le_graphics.FillEllipse(New Global.System.Drawing.SolidBrush(le_col),
-                                                                        MonRectangle)
+                                                Using spread_brush As New Global.System.Drawing.SolidBrush(le_col)
+                                                    Le_graphics.FillEllipse(spread_brush, MonRectangle)
+                                                End Using
                                             End If
 
                                         End If
@@ -1736,6 +1739,8 @@ Public Class Inverse_Pole_Figure
 
 
                             If Affiche_Composantes_Points Then
+                                MonRectangle.Width = CInt(Composantes_Taille)
+                                MonRectangle.Height = CInt(Composantes_Taille)
                                 MonRectangle.X = Int(monpoint.X - Composantes_Taille / 2)
 
                                 MonRectangle.Y = Int(monpoint.Y - Composantes_Taille / 2)
@@ -1761,8 +1766,9 @@ Public Class Inverse_Pole_Figure
                                 MonRectangle.Height = CInt(une_composante.Spread * 2 * rayon / 250)
                                 MonRectangle.Width = CInt(une_composante.Spread * 2 * rayon / 250)
 
-                                Le_graphics.FillEllipse(New Global.System.Drawing.SolidBrush(Drawing.Color.FromArgb(64, la_dest.Color.R, la_dest.Color.G, la_dest.Color.B)),
-                                                     MonRectangle)
+                                Using spread_brush As New Global.System.Drawing.SolidBrush(Drawing.Color.FromArgb(64, la_dest.Color.R, la_dest.Color.G, la_dest.Color.B))
+                                    Le_graphics.FillEllipse(spread_brush, MonRectangle)
+                                End Using
                             End If
                         End If
                     Next
@@ -1952,7 +1958,7 @@ Public Class Inverse_Pole_Figure
                 ' The centre is the mean of the four corners. Example: 1, 2, 3 and 4 give 2.5.
                 val_centre = 0.25 * (fdX + fdX_1 + fdX1 + fX1)
 
-                phimoins = (j - 1) * PasPhi_rad
+                phimoins = (j - 1) * PasPhi_rad + PasPhi_rad / 2
                 phi_3 = phimoins
                 phi_4 = phimoins + PasPhi_rad
                 phiplus = phi_4
@@ -2564,6 +2570,7 @@ Public Class Inverse_Pole_Figure
 
                 pen_back.Width = corr - Repere_Pen.Width
                 Le_graphics.DrawArc(pen_back, rect_axe_X, -Rayon_arc, Rayon_arc)
+                pen_back.Dispose()
 
             End If
 
