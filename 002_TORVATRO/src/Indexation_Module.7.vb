@@ -10,7 +10,7 @@ Partial Module Indexation_Module
     ''' </summary>
     Public Sub Generation_Familles_newHEXA(ByVal indice_max As Integer, Optional ByVal virecolineaire As Boolean = False)
 
-        Dim Gesthkl(,) As Integer
+        Dim Gesthkl(,) As Double
         Dim Gesthklpoint As Long
 
         Dim GestVectpoint(,) As Integer
@@ -59,7 +59,7 @@ Partial Module Indexation_Module
         ' 4n³ rows (four sign forms each). The 3n² triples with one zero give 6n² rows (two forms
         ' each). The 3n triples with two zeros give 3n rows. For n = 3 that is 108 + 54 + 9 = 171
         ' rows, and an upper bound of 171 leaves one spare.
-        ReDim Gesthkl(4 * indice_max ^ 3 + 6 * (indice_max ^ 2) + 3 * indice_max, 3)
+        ReDim Gesthkl(Max(4 * indice_max ^ 3 + 6 * (indice_max ^ 2) + 3 * indice_max, 42), 3)
         ' (n + 1)³ - 1 triples are stored, since the zero triple is skipped. For n = 3 that uses
         ' rows 0 to 62 out of 0 to 64.
         ReDim GestVectpoint((indice_max + 1) ^ 3, 3)
@@ -184,8 +184,7 @@ Partial Module Indexation_Module
                 Dim hexak As Single
                 Dim hexal As Single
                 ' The hexagonal list always has 43 rows, whatever max_indices_reflecteurs is.
-                ' Gesthkl must already hold 43 rows: indice_max = 1 gives only 14, while
-                ' indice_max = 2 gives 63.
+                ' Gesthkl is sized above to hold at least 43 rows.
                 tmpfamillehauteur = 43
                 Dim veckn(tmpfamillehauteur - 1, 3) As Integer
                 condfull = -1
@@ -412,7 +411,6 @@ Partial Module Indexation_Module
                 veckn(condfull, 1) = -veckn(condfull - 3, 1)
                 veckn(condfull, 2) = -veckn(condfull - 3, 2)
                 veckn(condfull, 3) = veckn(condfull - 1, 3)
-                ReDim GestVectpoint(tmpfamillehauteur - 1, 3)
                 condfull = 0
                 ' Only columns 0, 1 and 3 are read; the i column serves only to build the rows
                 ' above.
@@ -651,7 +649,7 @@ Partial Module Indexation_Module
                 End While
 
                 interii = tmpchar
-                If tmpchar = 1 Then interii = 2
+                If tmpchar = 0 Then interii = 1
                 If tmpchar = 17 Then interii = 16
 
 
