@@ -770,7 +770,7 @@ Partial Public Class ECCI_Diffraction_Condition
                 Next
                 d_index = counter
 
-                If d_index = 1 Then d_index = 2
+                If d_index = 0 Then d_index = 1
                 If d_index = 17 Then d_index = 16
                 x_struct = 0
                 y_struct = 0

@@ -394,11 +394,11 @@ Partial Public Module Indexation_Module
                 j += 1
                 k = -1
                 For imY As Integer = 0 To Hauteur - 1
-                    ' "/" is floating division; the result is rounded when stored in the Integer,
-                    ' which matters only for odd sizes.
-                    Y = imY - Hauteur / 2
+                    ' "/" is floating division; Math.Floor keeps one coordinate per row when the
+                    ' size is odd.
+                    Y = Math.Floor(imY - Hauteur / 2)
                     For imX As Integer = 0 To Largeur - 1
-                        X = imX - Largeur / 2
+                        X = Math.Floor(imX - Largeur / 2)
                         Х_im = imX + imY * Largeur
                         ' A pixel joins line (i, R) when its signed distance from the centre, plus
                         ' Offset_Rho, lies within 0.25 of R, so each line is a band half a pixel

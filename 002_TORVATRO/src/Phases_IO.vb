@@ -289,6 +289,7 @@ Partial Module Phases_IO
                 Dim atom_scat(50, 17) As Single
 
                 fich_ini_atom_scat = New IO.StreamReader(mypath & "\INI_FILE_TORVATRO_atom_scat.ini")
+                Try
                 'premiere ligne : les valeurs de sin(teta)/lambda
                 linein_atom_scat = fich_ini_atom_scat.ReadLine().Split(New Char() {","c, ";"c, " "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
                 ' The first two fields of this line are skipped so that the 17 values line up with
@@ -340,7 +341,9 @@ Partial Module Phases_IO
                     atom_scatering_factors_atom_scat(j_atom_scat, 16) = CSng(linein_atom_scat(18))
                     j_atom_scat += 1
                 End While
-                fich_ini_atom_scat.Close()
+                Finally
+                    fich_ini_atom_scat.Close()
+                End Try
 
                 'nb total d'atomes lues dans le fichier atom_scat.ini
                 ntotal_atom_scatering_factors_atom_scat_from_the_file = j_atom_scat

@@ -225,7 +225,7 @@ Partial Public Class TEM_Condition_2_Ondes
         Next
         ' j0 is the upper grid point. The form factor is linearly interpolated between sGAB(j0 -
         ' 1) and sGAB(j0).
-        j0 = i0 : If i0 = 1 Then j0 = 2
+        j0 = i0 : If i0 = 0 Then j0 = 1
         If i0 = 17 Then j0 = 16
         struc_fact = 0 : struc_factR = 0
 

@@ -486,8 +486,8 @@ Partial Public Class TEM_Condition_2_Ondes
                     If ouChercheie <= TRxi_ray(partk) Then Exit For            'on cherche l'indice de TRxi_ray qui est juste plus grand OuChercheli
                 Next
                 fe_dq = partk
-                If partk = 1 Then
-                    fe_dq = 2
+                If partk = 0 Then
+                    fe_dq = 1
                 End If
                 If partk = 17 Then
                     fe_dq = 16
