@@ -482,7 +482,7 @@ Partial Public Class Indexation
             If Les_resultats.phase(XX, YY) = 0 Then p += 1
             ' p is 0 or 1 here, so the rate for this one pattern is 100% or 0%.
             ' The rate counts the single pattern indexed, whatever its number.
-            lbl_indexation_rate.Text = "Indexation Rate: " + Math.Round((1 - p / 1) * 100, 2).ToString + "%"
+            lbl_indexation_rate.Text = "Indexation Rate: " + Math.Round((1 - p) * 100, 2).ToString + "%"
 
 
             Select Case FILETYPE
