@@ -88,7 +88,6 @@ Partial Public Class IPF
             Texturex_Succes = False
             Exit Sub
         End If
-        Texturex_Succes = True
         ' Items are removed from the end so the indices still to be removed stay valid.
         For i = Lo_xipf_trace.Les_figure_pole_inverse.Count To 1 Step -1
             Lo_xipf_trace.Les_figure_pole_inverse.RemoveAt(i - 1)

@@ -48,7 +48,6 @@ Partial Public Class IPF
                     ' Settings are read before the limits are fixed. Fixe_les_Limites then sets
                     ' the axis labels and limits and may clear Texturex_Succes.
                     Read_Plot_Param_IPF(il)
-                    Texturex_Succes = True
                     Fixe_les_Limites(il)
 
                     If (Texturex_Succes = False) Then
@@ -356,10 +355,12 @@ Partial Public Class IPF
     End Sub
 
     ''' <summary>
-    ''' Sets the angular limits and axis labels from the symmetry of the sample phase. Unsupported
-    ''' symmetries clear Texturex_Succes, which makes Trace_Figure close the form.
+    ''' Sets the angular limits and axis labels from the symmetry of the sample phase. Each call
+    ''' first sets Texturex_Succes; unsupported symmetries clear it, which makes Trace_Figure close
+    ''' the form.
     ''' </summary>
     Private Sub Fixe_les_Limites(ByVal lafig As Integer)    'defines the pole coordinate limits and the lables of the axes. based on axis rotation for symmetry from cubi and strandard orientations.
+        Texturex_Succes = True
         With Lo_xipf_trace.Les_figure_pole_inverse(lafig)
 
             Try
@@ -476,8 +477,7 @@ Partial Public Class IPF
 
                 Case "C1"   'monoclinic classe 2 centered
 
-                    ' This is the only case that sets Texturex_Succes back to True. Direct
-                    ' projection is also forced on.
+                    ' Direct projection is forced on.
                     Texturex_Succes = True
                     Me.RB_DirProj.Checked = True
                     .Plot_Direct = True
