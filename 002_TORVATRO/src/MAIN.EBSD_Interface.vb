@@ -124,11 +124,11 @@ Partial Public Class EBSD_Interface
 
         Dim nbsubx As Integer
         Dim nbsuby As Integer
-        ' One column is added past the integer quotient. With 100 pixels and f=3 this gives 34,
-        ' matching samples at 0,3,...,99. With 99 pixels it also gives 34, but samples stop at 96
+        ' The count is the number of sampled positions. With 100 pixels and f=3 this gives 34,
+        ' matching samples at 0,3,...,99. With 99 pixels it gives 33, matching samples at 0,...,96
         ' (index 32). A binning value of 0 throws here before any loop runs.
-        nbsubx = (lo_EBSD.NbpixX) \ f_binning + 1
-        nbsuby = (lo_EBSD.NbpixY) \ f_binning_Y + 1
+        nbsubx = (lo_EBSD.NbpixX - 1) \ f_binning + 1
+        nbsuby = (lo_EBSD.NbpixY - 1) \ f_binning_Y + 1
 
         lo_subset.NbpixX = nbsubx
         lo_subset.NbpixY = nbsuby
@@ -167,6 +167,29 @@ Partial Public Class EBSD_Interface
         Dim i, j, nx, ny As Integer
         Dim flag(,) As Integer
         ReDim flag(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+
+        If lo_EBSD.BEAMX IsNot Nothing AndAlso lo_EBSD.BEAMX.GetLength(0) <> lo_EBSD.Phi1.GetLength(0) Then
+
+            ReDim lo_EBSD.BAND(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.BEAMX(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.BEAMY(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.DD(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.PCX(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.PCY(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.PQ(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.X(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.Y(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.FSDTopo(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.FSDcolorR(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.FSDcolorG(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.FSDcolorB(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.FSD(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.SQ(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.IQPQ(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.MEC(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+            ReDim lo_EBSD.IndFit(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1)
+
+        End If
 
         ' Here j runs over X and i over Y. nx and ny are the block indices in the subset.
         For j = 0 To lo_EBSD.NbpixX - 1 Step f_binning
@@ -300,29 +323,6 @@ Partial Public Class EBSD_Interface
             Next
         Next
 
-        If lo_EBSD.BEAMX IsNot Nothing AndAlso lo_EBSD.BEAMX.GetLength(0) <> lo_EBSD.Phi1.GetLength(0) Then
-
-            ReDim lo_EBSD.BAND(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.BEAMX(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.BEAMY(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.DD(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.PCX(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.PCY(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.PQ(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.X(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.Y(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.FSDTopo(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.FSDcolorR(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.FSDcolorG(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.FSDcolorB(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.FSD(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.SQ(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.IQPQ(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.MEC(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-            ReDim lo_EBSD.IndFit(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixX - 1)
-
-        End If
-
         ' Kikuchi pattern settings are carried over only when flagkiku is set.
         If flagkiku Then
             lo_subset.Constructeur_cliches = lo_EBSD.Constructeur_cliches
@@ -334,7 +334,7 @@ Partial Public Class EBSD_Interface
 
         fin_PGB()
 
-        lo_EBSD.Project_label = "Partitioning Binning " + f_binning.ToString() + "x" + f_binning_Y.ToString()
+        lo_subset.Project_label = "Partitioning Binning " + f_binning.ToString() + "x" + f_binning_Y.ToString()
         I_Step_G += 1
         If flagkiku Then
             Save_un_dataset_h5(lo_subset, True)
@@ -431,14 +431,15 @@ Partial Public Class EBSD_Interface
                             format = System.Drawing.Imaging.ImageFormat.Bmp
                     End Select
 
-                    ' Any failure, including no image in PB_FDP, is discarded without a message.
+                    ' Any failure, including no image in PB_FDP, is reported in a message.
                     PB_FDP.Image.Save(saveFileDialog.FileName, format)
 
                 End If
             End Using
 
         Catch ex As Exception
-
+            Dim apc = New MessageBox(ex.Message, False, False, "info")
+            apc.ShowDialog()
         End Try
     End Sub
 
