@@ -109,14 +109,14 @@ Partial Public Class MAP
                     RGBValuesFinal(pointfinal + 3) = 255
                     lescouleurdelamap(iXF, iYF) = Color.FromArgb(255, CInt(lo_EBSD.BS(iXF, iYF)), CInt(lo_EBSD.BS(iXF, iYF)), CInt(lo_EBSD.BS(iXF, iYF)))
                 Case "M. A. D."
-                    ' The value is scaled by MADMax. For MADMin = 0, MADMax = 2 and MAD = 1 this
-                    ' gives 127.499995, which CByte rounds to 127. A zero MADMax makes CByte
+                    ' The value is scaled by the MAD range. For MADMin = 0, MADMax = 2 and MAD = 1
+                    ' this gives 127.499995, which CByte rounds to 127. A zero range makes CByte
                     ' throw.
-                    RGBValuesFinal(pointfinal) = CByte((lo_EBSD.MAD(iXF, iYF) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                    RGBValuesFinal(pointfinal + 1) = CByte((lo_EBSD.MAD(iXF, iYF) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                    RGBValuesFinal(pointfinal + 2) = CByte((lo_EBSD.MAD(iXF, iYF) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
+                    RGBValuesFinal(pointfinal) = CByte((lo_EBSD.MAD(iXF, iYF) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                    RGBValuesFinal(pointfinal + 1) = CByte((lo_EBSD.MAD(iXF, iYF) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                    RGBValuesFinal(pointfinal + 2) = CByte((lo_EBSD.MAD(iXF, iYF) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                     RGBValuesFinal(pointfinal + 3) = 255
-                    lescouleurdelamap(iXF, iYF) = Color.FromArgb(255, CInt(lo_EBSD.MAD(iXF, iYF)), CInt(lo_EBSD.MAD(iXF, iYF)), CInt(lo_EBSD.MAD(iXF, iYF)))
+                    lescouleurdelamap(iXF, iYF) = Color.FromArgb(255, CInt(RGBValuesFinal(pointfinal + 2)), CInt(RGBValuesFinal(pointfinal + 1)), CInt(RGBValuesFinal(pointfinal)))
                 Case "I. P. F."
                     RGBValuesFinal(pointfinal) = couleurIPF(iXF, iYF).B
                     RGBValuesFinal(pointfinal + 1) = couleurIPF(iXF, iYF).G
@@ -183,31 +183,9 @@ Partial Public Class MAP
             ' There are six boundary classes, drawn in index order after the background is
             ' complete, so lines always sit on top of it.
             For icol As Integer = 0 To 5
-                Select Case icol
-                    Case 0
-                        epaisseur = CInt(EBSD_Interface.NUD_Th_1.Value)
-                        ' An unticked class jumps to bidule, so it skips the range drawing but
-                        ' still runs the border frame below with its own thickness.
-                        If EBSD_Interface.CB_colorbound1.Checked = False Then GoTo bidule
-                    Case 1
-                        epaisseur = CInt(EBSD_Interface.NUD_Th_2.Value)
-                        If EBSD_Interface.CB_colorbound2.Checked = False Then GoTo bidule
-                    Case 2
-                        epaisseur = CInt(EBSD_Interface.NUD_Th_3.Value)
-                        If EBSD_Interface.CB_colorbound3.Checked = False Then GoTo bidule
-                    Case 3
-                        epaisseur = CInt(EBSD_Interface.NUD_Th_4.Value)
-                        If EBSD_Interface.CB_colorbound4.Checked = False Then GoTo bidule
-                    Case 4
-                        epaisseur = CInt(EBSD_Interface.NUD_Th_5.Value)
-                        If EBSD_Interface.CB_colorbound5.Checked = False Then GoTo bidule
-                    Case 5
-                        epaisseur = CInt(EBSD_Interface.NUD_Th_6.Value)
-                        If EBSD_Interface.CB_colorbound6.Checked = False Then GoTo bidule
-                End Select
                 ' Cells whose ttheta is above 998 get the phase-boundary colour instead of a range
                 ' colour. This block sits inside the class loop, so it repaints once for each
-                ' ticked class.
+                ' class.
                 If EBSD_Interface.CB_colorbound_phase.Checked = True Then 'Color bound between misoriented area and non-indexed phase
                     Dim lacouleurbound_phase As Color = EBSD_Interface.btn_color_phase.BackColor
                     ' Only the last output column of each source cell qualifies, so the line lies
@@ -244,6 +222,28 @@ Partial Public Class MAP
                     End If
                 End If
 
+                Select Case icol
+                    Case 0
+                        epaisseur = CInt(EBSD_Interface.NUD_Th_1.Value)
+                        ' An unticked class jumps to bidule, so it skips the range drawing but
+                        ' still runs the border frame below with its own thickness.
+                        If EBSD_Interface.CB_colorbound1.Checked = False Then GoTo bidule
+                    Case 1
+                        epaisseur = CInt(EBSD_Interface.NUD_Th_2.Value)
+                        If EBSD_Interface.CB_colorbound2.Checked = False Then GoTo bidule
+                    Case 2
+                        epaisseur = CInt(EBSD_Interface.NUD_Th_3.Value)
+                        If EBSD_Interface.CB_colorbound3.Checked = False Then GoTo bidule
+                    Case 3
+                        epaisseur = CInt(EBSD_Interface.NUD_Th_4.Value)
+                        If EBSD_Interface.CB_colorbound4.Checked = False Then GoTo bidule
+                    Case 4
+                        epaisseur = CInt(EBSD_Interface.NUD_Th_5.Value)
+                        If EBSD_Interface.CB_colorbound5.Checked = False Then GoTo bidule
+                    Case 5
+                        epaisseur = CInt(EBSD_Interface.NUD_Th_6.Value)
+                        If EBSD_Interface.CB_colorbound6.Checked = False Then GoTo bidule
+                End Select
                 lacouleur = lacouleurbound(icol)
 
                 ang1 = colorboundminangle(icol)
