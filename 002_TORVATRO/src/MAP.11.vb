@@ -211,7 +211,7 @@ Partial Public Class MAP
                         Case "M. A. D."
                             If lideal(indexlo_EBSD_Init) < 999 Then
                                 If (ladesominideal(indexlo_EBSD_Init) >= minbound) And (ladesominideal(indexlo_EBSD_Init) <= PRM_comp_misor(lideal(indexlo_EBSD_Init)) * Math.PI / 180) Then
-                                    Dim maderror As Single = lo_EBSD.MAD(offsetlinex, offsetliney) + 1
+                                    Dim maderror As Single = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
 
                                     Dim Gg As Single = newpixelcolor.G
                                     Dim Rr As Single = newpixelcolor.R
@@ -230,17 +230,17 @@ Partial Public Class MAP
                                     bytearray(position + 3) = 255
                                 Else
                                     ' The MAD background is scaled as (MAD - MADMin) * 255 /
-                                    ' MADMax. Example: MADMin 0.2, MADMax 2, MAD 1.1 gives about
-                                    ' 115.
-                                    bytearray(position) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                    bytearray(position + 1) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                    bytearray(position + 2) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                                    ' (MADMax - MADMin). Example: MADMin 0.2, MADMax 2, MAD 1.1 gives
+                                    ' about 127.
+                                    bytearray(position) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                    bytearray(position + 1) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                    bytearray(position + 2) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                     bytearray(position + 3) = 255
                                 End If
                             Else
-                                bytearray(position) = lo_EBSD.MAD(offsetlinex, offsetliney)
-                                bytearray(position + 1) = lo_EBSD.MAD(offsetlinex, offsetliney)
-                                bytearray(position + 2) = lo_EBSD.MAD(offsetlinex, offsetliney)
+                                bytearray(position) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                bytearray(position + 1) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                bytearray(position + 2) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 bytearray(position + 3) = 255
                             End If
 
@@ -314,9 +314,9 @@ Partial Public Class MAP
                                 bytearray(position + 3) = 255
 
                             Case "M. A. D."
-                                bytearray(position) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                bytearray(position + 1) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                bytearray(position + 2) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                                bytearray(position) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                bytearray(position + 1) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                bytearray(position + 2) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 bytearray(position + 3) = 255
 
                         End Select
@@ -352,9 +352,9 @@ Partial Public Class MAP
                                 bytearray(position + 3) = 255
 
                             Case "M. A. D."
-                                bytearray(position) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                bytearray(position + 1) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                bytearray(position + 2) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                                bytearray(position) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                bytearray(position + 1) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                bytearray(position + 2) = (lo_EBSD.MAD(offsetlinex, offsetliney) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 bytearray(position + 3) = 255
 
                         End Select
