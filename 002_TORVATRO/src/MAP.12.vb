@@ -156,7 +156,7 @@ Partial Public Class MAP
                     Case Is = "M. A. D."
                         If lideal(adresse1d) < 999 Then
                             If ladesominideal(adresse1d) >= minbound And ladesominideal(adresse1d) <= PRM_comp_misor(lideal(adresse1d)) Then
-                                Dim luminosity As Single = lo_EBSD.MAD(iy2, ix2) + 1
+                                Dim luminosity As Single = (lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 Dim Saturation As Single = CInt(couleurajoutee.A) / 255.0F
                                 Dim NewR As Integer = CInt(couleurajoutee.B * Saturation + luminosity * (1 - Saturation))
                                 Dim NewG As Integer = CInt(couleurajoutee.G * Saturation + luminosity * (1 - Saturation))
@@ -167,19 +167,18 @@ Partial Public Class MAP
                                 If NewB > 255 Then pixelvalues(icompteur + 2) = couleurajoutee.R Else pixelvalues(icompteur + 2) = NewB
                                 pixelvalues(icompteur + 3) = 255
                             Else
-                                ' Background MAD is shifted by MADMin and divided by MADMax. With
-                                ' MADMin 0 and MADMax 2, a MAD of 1 gives 127.
-                                pixelvalues(icompteur) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                                pixelvalues(icompteur + 1) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                                pixelvalues(icompteur + 2) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
+                                ' Background MAD is shifted by MADMin and divided by the MAD range.
+                                ' With MADMin 0 and MADMax 2, a MAD of 1 gives 127.
+                                pixelvalues(icompteur) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                                pixelvalues(icompteur + 1) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                                pixelvalues(icompteur + 2) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                                 pixelvalues(icompteur + 3) = 255
                             End If
                         Else
-                            ' Pixels with no slip system get the raw MAD value, not the scaled
-                            ' one.
-                            pixelvalues(icompteur) = lo_EBSD.MAD(iy2, ix2)
-                            pixelvalues(icompteur + 1) = lo_EBSD.MAD(iy2, ix2)
-                            pixelvalues(icompteur + 2) = lo_EBSD.MAD(iy2, ix2)
+                            ' Pixels with no slip system get the same scaled MAD value.
+                            pixelvalues(icompteur) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                            pixelvalues(icompteur + 1) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                            pixelvalues(icompteur + 2) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                             pixelvalues(icompteur + 3) = 255
                         End If
 
@@ -232,9 +231,9 @@ Partial Public Class MAP
                             pixelvalues(icompteur + 2) = lo_EBSD.BS(iy2, ix2)
                             pixelvalues(icompteur + 3) = 255
                         Case Is = "M. A. D."
-                            pixelvalues(icompteur) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                            pixelvalues(icompteur + 1) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                            pixelvalues(icompteur + 2) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
+                            pixelvalues(icompteur) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                            pixelvalues(icompteur + 1) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                            pixelvalues(icompteur + 2) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                             pixelvalues(icompteur + 3) = 255
                     End Select
                 End If
@@ -260,9 +259,9 @@ Partial Public Class MAP
                             pixelvalues(icompteur + 2) = lo_EBSD.BS(iy2, ix2)
                             pixelvalues(icompteur + 3) = 255
                         Case Is = "M. A. D."
-                            pixelvalues(icompteur) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                            pixelvalues(icompteur + 1) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                            pixelvalues(icompteur + 2) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
+                            pixelvalues(icompteur) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                            pixelvalues(icompteur + 1) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                            pixelvalues(icompteur + 2) = CByte((lo_EBSD.MAD(iy2, ix2) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                             pixelvalues(icompteur + 3) = 255
                     End Select
                 End If
@@ -290,14 +289,14 @@ Partial Public Class MAP
             End If
 
             ' Runs after the phase 0 step, so for any pixel whose phase differs from the selected
-            ' one, this grey wins. Alpha is set to the same level, so low band contrast also gives
-            ' low opacity. With BCMin 20, BCMax 220 and BC 120, the level is 128.
+            ' one, this grey wins, fully opaque. With BCMin 20, BCMax 220 and BC 120, the level is
+            ' 128.
             If Not lo_EBSD.Phase(iy2, ix2) = Crystal_Plasticity_EBSD.NUD_cryst_plast_phase.Value Then
                 Dim PRM_Neutral As Integer = Math.Min(Math.Max(CInt((lo_EBSD.BC(iy2, ix2) - lo_EBSD.BCMin) / (lo_EBSD.BCMax - lo_EBSD.BCMin) * 255), 0), 255)
                 pixelvalues(icompteur) = PRM_Neutral
                 pixelvalues(icompteur + 1) = PRM_Neutral
                 pixelvalues(icompteur + 2) = PRM_Neutral
-                pixelvalues(icompteur + 3) = PRM_Neutral
+                pixelvalues(icompteur + 3) = 255
             End If
 
             ' Rebuilt from the final bytes, B, G, R, A reversed into A, R, G, B, so the colour
