@@ -61,11 +61,11 @@ Partial Public Class MAP
             tab_colors(iigrain) = degradecolorbarideal(0, 1,
             0.75, cell_new_color, 2)
         Next iigrain
-        ' cell_in_grain gives the 0-based grain of each 0-based cell. Every cell of a grain starts
-        ' from that grain's shade.
+        ' cell_in_grain gives the 0-based grain of each 0-based cell. The cells of a grain take
+        ' that grain's shade, each one 10 lighter per channel than the one before.
         For iigrain As Integer = 0 To nbgrain - 1
+            Dim c As Integer = 0
             For icell As Integer = 0 To nbcell - 1
-                Dim c As Integer = 0
 
                 If cell_in_grain(icell) = iigrain Then
                     c += 1
@@ -139,6 +139,7 @@ Partial Public Class MAP
                         bytes(o + 1) = phasecol.G
                         bytes(o + 2) = phasecol.R
                         bytes(o + 3) = 255
+                        lescouleurdelamap(iii, jjj) = Color.FromArgb(255, phasecol.R, phasecol.G, phasecol.B)
                         Continue For
                     End If
                 End If
@@ -174,19 +175,19 @@ Partial Public Class MAP
                         p3 = Math.Round(rb * (aa) + rr * (1 - aa))
 
                         If p1 > 255 Then
-                            bytes(o + 0) = cc.B
+                            bytes(o + 0) = 255
                         Else
                             bytes(o + 0) = CByte(p1)
                         End If
 
                         If p2 > 255 Then
-                            bytes(o + 1) = cc.G
+                            bytes(o + 1) = 255
                         Else
                             bytes(o + 1) = CByte(p2)
                         End If
 
                         If p3 > 255 Then
-                            bytes(o + 2) = cc.R
+                            bytes(o + 2) = 255
                         Else
                             bytes(o + 2) = CByte(p3)
                         End If
@@ -408,8 +409,8 @@ Partial Public Class MAP
                         bytes(o + 1) = phasecol.G
                         bytes(o + 2) = phasecol.R
                         bytes(o + 3) = 255
-                        ' Unlike the plain Continue For in the cell map, jumping to fin_pixel
-                        ' still records the highlight colour in lescouleurdelamap.
+                        ' Jumping to fin_pixel still records the highlight colour in
+                        ' lescouleurdelamap.
                         GoTo fin_pixel
                     End If
                 End If
@@ -452,19 +453,19 @@ Partial Public Class MAP
                         p3 = Math.Round(rb * (aa) + rr * (1 - aa))
 
                         If p1 > 255 Then
-                            bytes(o + 0) = cc.B
+                            bytes(o + 0) = 255
                         Else
                             bytes(o + 0) = CByte(p1)
                         End If
 
                         If p2 > 255 Then
-                            bytes(o + 1) = cc.G
+                            bytes(o + 1) = 255
                         Else
                             bytes(o + 1) = CByte(p2)
                         End If
 
                         If p3 > 255 Then
-                            bytes(o + 2) = cc.R
+                            bytes(o + 2) = 255
                         Else
                             bytes(o + 2) = CByte(p3)
                         End If
