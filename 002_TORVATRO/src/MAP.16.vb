@@ -127,13 +127,14 @@ Partial Public Class MAP
                 If EBSD_Interface.CB_show_phase_grain.Checked = True Then
                     ' These tests run in priority order. This phase colour wins over the
                     ' grain-size phase colour, which wins over the single-phase filter. Each match
-                    ' skips the blend and leaves lescouleurdelamap unchanged for this cell.
+                    ' skips the blend.
                     Dim lacouleursparticulieredelaphasedesgrains As Color = EBSD_Interface.btn_show_phase_grain.BackColor
                     If lo_EBSD.Phase(j, k) = CSng(EBSD_Interface.NUD_show_phase_grain.Value) Then
                         Bytes(ifoisx) = lacouleursparticulieredelaphasedesgrains.B
                         Bytes(ifoisx + 1) = lacouleursparticulieredelaphasedesgrains.G
                         Bytes(ifoisx + 2) = lacouleursparticulieredelaphasedesgrains.R
                         Bytes(ifoisx + 3) = 255
+                        lescouleurdelamap(j, k) = Color.FromArgb(255, lacouleursparticulieredelaphasedesgrains.R, lacouleursparticulieredelaphasedesgrains.G, lacouleursparticulieredelaphasedesgrains.B)
                         Continue For 'pas besoin de continuer à tester car déjà traité
                     End If
                 End If
@@ -145,6 +146,7 @@ Partial Public Class MAP
                         Bytes(ifoisx + 1) = lacouleursparticulieredelaphaseavecgrainsize.G
                         Bytes(ifoisx + 2) = lacouleursparticulieredelaphaseavecgrainsize.R
                         Bytes(ifoisx + 3) = 255
+                        lescouleurdelamap(j, k) = Color.FromArgb(255, lacouleursparticulieredelaphaseavecgrainsize.R, lacouleursparticulieredelaphaseavecgrainsize.G, lacouleursparticulieredelaphaseavecgrainsize.B)
                         Continue For 'pas besoin de continuer à tester car déjà traité
                     End If
                 End If
@@ -175,20 +177,20 @@ Partial Public Class MAP
                     Dim b_calc = CInt(b1 * o + o1 * (1 - o))
                     Dim g_calc = CInt(g1 * o + o1 * (1 - o))
                     Dim r_calc = CInt(r1 * o + o1 * (1 - o))
-                    ' A channel can reach 256 when BC is 255 and the colour is not opaque. lecolor
-                    ' is never assigned, so such a channel is written as 0.
+                    ' A channel can reach 256 when BC is 255 and the colour is not opaque. Such a
+                    ' channel is written as 255.
                     If b_calc > 255 Then
-                        Bytes(ifoisx) = lecolor.B 'bleu
+                        Bytes(ifoisx) = 255 'bleu
                     Else
                         Bytes(ifoisx) = CInt(b_calc) 'bleu
                     End If
                     If g_calc > 255 Then
-                        Bytes(ifoisx + 1) = lecolor.G 'vert
+                        Bytes(ifoisx + 1) = 255 'vert
                     Else
                         Bytes(ifoisx + 1) = CInt(g_calc) 'vert
                     End If
                     If r_calc > 255 Then
-                        Bytes(ifoisx + 2) = lecolor.R 'rouge
+                        Bytes(ifoisx + 2) = 255 'rouge
                     Else
                         Bytes(ifoisx + 2) = CInt(r_calc) 'rouge
                     End If
@@ -319,15 +321,17 @@ Partial Public Class MAP
         Dim rnd As Random = New Random()
 
         Dim ifoisy As Integer
-        avdesograv(0) = leMax
-        ' This runs after slot 0 is overwritten, so the minimum includes that value.
-        leMin = Minifromarray1D(avdesograv)
+        Dim avdesograv0 = avdesograv(0)
+        avdesograv(0) = Maxifromarray1D(avdesograv)
+        ' Slot 0 holds the maximum only while the minimum is taken, then it is restored.
+        leMin = Minifromarray1D(avdesograv) * 180 / Math.PI
+        avdesograv(0) = avdesograv0
         scale_couleurs = Get_Colorbars_Structure(300, 100, ModulepublicDeclarations.colorbar_desoint.name, ModulepublicDeclarations.colorbar_desoint.Reverse, ModulepublicDeclarations.colorbar_desoint.custom_color1, ModulepublicDeclarations.colorbar_desoint.custom_color2, ModulepublicDeclarations.colorbar_desoint.mono_color, ModulepublicDeclarations.colorbar_desoint.progression_type).couleurs
         scale_intervals = Get_Colorbars_Structure(300, 100, ModulepublicDeclarations.colorbar_desoint.name, ModulepublicDeclarations.colorbar_desoint.Reverse, ModulepublicDeclarations.colorbar_desoint.custom_color1, ModulepublicDeclarations.colorbar_desoint.custom_color2, ModulepublicDeclarations.colorbar_desoint.mono_color, ModulepublicDeclarations.colorbar_desoint.progression_type).intervals
         progression_type = ModulepublicDeclarations.colorbar_desoint.progression_type
         ' One colour per grain, read from avdesograv at index i + 1 and stored at i.
         For i = 0 To nbgrain - 1
-            lescouleurs_randoms(i) = Map_colorbar(leMin, leMax, avdesograv(i + 1), scale_couleurs, scale_intervals, ModulepublicDeclarations.colorbar_desoint.progression_type)
+            lescouleurs_randoms(i) = Map_colorbar(leMin, leMax, CSng(avdesograv(i + 1) * 180 / Math.PI), scale_couleurs, scale_intervals, ModulepublicDeclarations.colorbar_desoint.progression_type)
         Next
         If PGB = True Then debut_PGB("Plotting Map " & nommap, i_step, n_step)
         For I = 0 To (lalargeur2 * lalongueur2) - 1 Step 1
@@ -376,6 +380,7 @@ Partial Public Class MAP
                         Bytes(ifoisx + 1) = lacouleursparticulieredelaphasedesgrains.G
                         Bytes(ifoisx + 2) = lacouleursparticulieredelaphasedesgrains.R
                         Bytes(ifoisx + 3) = 255
+                        lescouleurdelamap(j, k) = Color.FromArgb(255, lacouleursparticulieredelaphasedesgrains.R, lacouleursparticulieredelaphasedesgrains.G, lacouleursparticulieredelaphasedesgrains.B)
                         Continue For 'pas besoin de continuer à tester car déjà traité
                     End If
                 End If
@@ -391,8 +396,7 @@ Partial Public Class MAP
                 End If
 
 
-                ' Same blend as the first map. A channel above 255 is written from the unassigned
-                ' lecolor, which gives 0.
+                ' Same blend as the first map. A channel above 255 is written as 255.
                 If igrain(j, k) > 0 Then
                     Dim r1, g1, b1, r, g, b, o1, o As Single
                     o1 = lo_EBSD.BC(j, k) + 1
@@ -404,17 +408,17 @@ Partial Public Class MAP
                     Dim g_calc = CInt(g1 * o + o1 * (1 - o))
                     Dim r_calc = CInt(r1 * o + o1 * (1 - o))
                     If b_calc > 255 Then
-                        Bytes(ifoisx) = lecolor.B 'bleu
+                        Bytes(ifoisx) = 255 'bleu
                     Else
                         Bytes(ifoisx) = CInt(b_calc) 'bleu
                     End If
                     If g_calc > 255 Then
-                        Bytes(ifoisx + 1) = lecolor.G 'vert
+                        Bytes(ifoisx + 1) = 255 'vert
                     Else
                         Bytes(ifoisx + 1) = CInt(g_calc) 'vert
                     End If
                     If r_calc > 255 Then
-                        Bytes(ifoisx + 2) = lecolor.R 'rouge
+                        Bytes(ifoisx + 2) = 255 'rouge
                     Else
                         Bytes(ifoisx + 2) = CInt(r_calc) 'rouge
                     End If
