@@ -135,7 +135,8 @@ Partial Public Class MAP
                         rgbValues(i4 + 2) = cl.R
                         rgbValues(i4 + 3) = 255
                         ' Highlighted-phase pixels skip the rest of the loop, so lescouleurdelamap
-                        ' is not set for them.
+                        ' is set here.
+                        lescouleurdelamap(icolg, irowg) = Color.FromArgb(255, cl.R, cl.G, cl.B)
                         Continue For
 
                     End If
@@ -173,19 +174,19 @@ Partial Public Class MAP
                         newB = b * gain + mcoul * (1 - gain)
 
                         If newR > 255 Then
-                            rgbValues(i4) = lacouleur.B
+                            rgbValues(i4) = 255
                         Else
                             rgbValues(i4) = newR
                         End If
 
                         If newG > 255 Then
-                            rgbValues(i4 + 1) = lacouleur.G
+                            rgbValues(i4 + 1) = 255
                         Else
                             rgbValues(i4 + 1) = newG
                         End If
 
                         If newB > 255 Then
-                            rgbValues(i4 + 2) = lacouleur.R
+                            rgbValues(i4 + 2) = 255
                         Else
                             rgbValues(i4 + 2) = newB
                         End If
