@@ -111,6 +111,7 @@ Partial Public Class MAP
                     ' j_seuil 2, i_seuil 3.
                     idx = CInt(Int(kkx / k))
                     idy = CInt(Int(kkx Mod k))
+                    If idx Mod lo_EBSD.ifois <> 0 Or idy Mod lo_EBSD.ifois <> 0 Then Continue For
 
                     Dim j_seuil As Integer = CInt(Int(idx / lo_EBSD.ifois))
                     Dim i_seuil As Integer = CInt(Int(idy / lo_EBSD.ifois))
@@ -128,8 +129,8 @@ Partial Public Class MAP
 
                     ' The first pass reads the raw values from array3. Later passes read and write
                     ' array4 in place, so neighbours earlier in scan order already carry this
-                    ' pass's value. The loop runs over output pixels, so each scan pixel is
-                    ' recomputed ifois squared times per pass.
+                    ' pass's value. Only the first output pixel of each scan pixel is used, so
+                    ' each scan pixel is computed once per pass.
                     If lav0 = 1 Then
 
                         ' Border pixels use a fixed reduced kernel with no grain test. All their
@@ -411,7 +412,7 @@ nextt1:
                 le_bord_inferieur = anglemin
                 leMin = le_bord_inferieur * 180 / Math.PI
                 leMax = le_bord_superieur * 180 / Math.PI
-            Case "GRAV_CC"
+            Case "GRAV_C"
 
                 le_bord_superieur = anglemax
                 le_bord_inferieur = anglemin
@@ -508,13 +509,14 @@ nextt1:
                 If EBSD_Interface.CB_show_phase_grain.Checked Then
                     Dim colPh As Color = EBSD_Interface.btn_show_phase_grain.BackColor
                     ' The phase highlight and the grain-0 black both leave through Continue For
-                    ' before the line that sets lescouleurdelamap, so those entries are not set
-                    ' for these pixels.
+                    ' before the line that sets lescouleurdelamap. The highlight sets its entry
+                    ' first; the grain-0 entries are not set.
                     If lo_EBSD.Phase(i_seuil, j_seuil) = CSng(EBSD_Interface.NUD_show_phase_grain.Value) Then
                         dataD(longb) = colPh.B
                         dataD(longb + 1) = colPh.G
                         dataD(longb + 2) = colPh.R
                         dataD(longb + 3) = 255
+                        lescouleurdelamap(i_seuil, j_seuil) = Color.FromArgb(255, colPh.R, colPh.G, colPh.B)
                         Continue For
                     End If
                 End If
@@ -563,11 +565,11 @@ nextt1:
                                     dataD(longb + 3) = 255
                                 Case "M. A. D."
 
-                                    ' MAD is rescaled to a grey level, e.g. MAD 1.0 with MADMin
-                                    ' 0.2 and MADMax 2.0 gives about 102.
-                                    dataD(longb) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / lo_EBSD.MADMax)
-                                    dataD(longb + 1) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / lo_EBSD.MADMax)
-                                    dataD(longb + 2) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / lo_EBSD.MADMax)
+                                    ' MAD is rescaled to a grey level over its range, e.g. MAD
+                                    ' 1.0 with MADMin 0.2 and MADMax 2.0 gives about 113.
+                                    dataD(longb) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                                    dataD(longb + 1) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                                    dataD(longb + 2) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                                     dataD(longb + 3) = 255
                                 Case "Custom Color..."
                                     dataD(longb) = lacouleurduBGint.B
@@ -601,9 +603,9 @@ nextt1:
                                     dataD(longb + 2) = CByte(lo_EBSD.BS(i_seuil, j_seuil))
                                     dataD(longb + 3) = 255
                                 Case "M. A. D."
-                                    dataD(longb) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / lo_EBSD.MADMax)
-                                    dataD(longb + 1) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / lo_EBSD.MADMax)
-                                    dataD(longb + 2) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / lo_EBSD.MADMax)
+                                    dataD(longb) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                                    dataD(longb + 1) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                                    dataD(longb + 2) = CByte((lo_EBSD.MAD(i_seuil, j_seuil) - lo_EBSD.MADMin) * (255 - 0.00001) / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                                     dataD(longb + 3) = 255
                                 Case "Custom Color..."
                                     dataD(longb) = lacouleurduBGint.B
@@ -658,7 +660,7 @@ nextt1:
 
             Case "DIS_GR",
                  "DISOR_",
-                 "Custom_",
+                 "Custom",
                  "DIS_AV"
 
                 If tallaza Then
