@@ -108,8 +108,9 @@ Partial Public Class MAP
                         rgbValues(iprecedent + 1) = twin_color.G
                         rgbValues(iprecedent + 2) = twin_color.R
                         rgbValues(iprecedent + 3) = 255
-                        ' Continue For ends this pixel here, so lescouleurdelamap is not written
-                        ' on this path.
+                        ' Continue For ends this pixel here, so lescouleurdelamap is written
+                        ' first.
+                        lescouleurdelamap(ipixX, ipixY) = Color.FromArgb(255, twin_color.R, twin_color.G, twin_color.B)
                         Continue For
                     End If
                 End If
@@ -242,16 +243,16 @@ Partial Public Class MAP
                     rgbValues(iprecedent + 3) = 255
                     lescouleurdelamap(ipixX, ipixY) = Color.FromArgb(255, Math.Round(TORVATRO.lo_EBSD.BS(ipixX, ipixY)), Math.Round(TORVATRO.lo_EBSD.BS(ipixX, ipixY)), Math.Round(TORVATRO.lo_EBSD.BS(ipixX, ipixY)))
                 Case "M. A. D."
-                    ' Scales MAD to 0..255. For example, with MADMin = 0 and MADMax = 2, MAD = 1
-                    ' gives 127.499995, which rounds to 127. The 254.99999 factor keeps MAD =
-                    ' MADMax at 255 when MADMin is 0.
-                    rgbValues(iprecedent) = Math.Round((TORVATRO.lo_EBSD.MAD(ipixX, ipixY) - TORVATRO.lo_EBSD.MADMin) * 254.99999 / TORVATRO.lo_EBSD.MADMax)
-                    rgbValues(iprecedent + 1) = Math.Round((TORVATRO.lo_EBSD.MAD(ipixX, ipixY) - TORVATRO.lo_EBSD.MADMin) * 254.99999 / TORVATRO.lo_EBSD.MADMax)
-                    rgbValues(iprecedent + 2) = Math.Round((TORVATRO.lo_EBSD.MAD(ipixX, ipixY) - TORVATRO.lo_EBSD.MADMin) * 254.99999 / TORVATRO.lo_EBSD.MADMax)
+                    ' Scales MAD over its range to 0..255. For example, with MADMin = 0 and MADMax
+                    ' = 2, MAD = 1 gives 127.499995, which rounds to 127. The 254.99999 factor
+                    ' keeps MAD = MADMax at 255.
+                    Dim le_mad As Integer = Math.Round((TORVATRO.lo_EBSD.MAD(ipixX, ipixY) - TORVATRO.lo_EBSD.MADMin) * 254.99999 / (TORVATRO.lo_EBSD.MADMax - TORVATRO.lo_EBSD.MADMin))
+                    rgbValues(iprecedent) = le_mad
+                    rgbValues(iprecedent + 1) = le_mad
+                    rgbValues(iprecedent + 2) = le_mad
                     rgbValues(iprecedent + 3) = 255
-                    ' The export colour uses the rounded raw MAD, not the scaled value written to
-                    ' the bitmap.
-                    lescouleurdelamap(ipixX, ipixY) = Color.FromArgb(255, Math.Round(TORVATRO.lo_EBSD.MAD(ipixX, ipixY)), Math.Round(TORVATRO.lo_EBSD.MAD(ipixX, ipixY)), Math.Round(TORVATRO.lo_EBSD.MAD(ipixX, ipixY)))
+                    ' The export colour uses the same scaled value written to the bitmap.
+                    lescouleurdelamap(ipixX, ipixY) = Color.FromArgb(255, le_mad, le_mad, le_mad)
                 Case "I. P. F."
                     rgbValues(iprecedent) = TORVATRO.couleurIPF(ipixX, ipixY).B
                     rgbValues(iprecedent + 1) = TORVATRO.couleurIPF(ipixX, ipixY).G
@@ -292,6 +293,7 @@ Partial Public Class MAP
                         rgbValues(iprecedent + 1) = twin_color.G
                         rgbValues(iprecedent + 2) = twin_color.R
                         rgbValues(iprecedent + 3) = 255
+                        lescouleurdelamap(ipixX, ipixY) = Color.FromArgb(255, twin_color.R, twin_color.G, twin_color.B)
                         Continue For
                     End If
                 End If
