@@ -107,24 +107,25 @@ Partial Public Class MAP
         If suffix = "GND a32   " Then ModulepublicDeclarations.gnd32_smooth = New Single(lo_EBSD.nbpix - 1) {}
         If suffix = "GND a33   " Then ModulepublicDeclarations.gnd33_smooth = New Single(lo_EBSD.nbpix - 1) {}
         If suffix = "GND norm  " Then ModulepublicDeclarations.normgnd_smooth = New Single(lo_EBSD.nbpix - 1) {}
-        ReDim ModulepublicDeclarations.gnd31_smooth(lo_EBSD.nbpix - 1)
-        ReDim ModulepublicDeclarations.gnd32_smooth(lo_EBSD.nbpix - 1)
+        ' In 2D, a31 and a32 are never plotted, so their smoothed arrays are kept at zero.
+        If Not EBSD_Interface.CB_GND_3D.Checked Then ReDim ModulepublicDeclarations.gnd31_smooth(lo_EBSD.nbpix - 1)
+        If Not EBSD_Interface.CB_GND_3D.Checked Then ReDim ModulepublicDeclarations.gnd32_smooth(lo_EBSD.nbpix - 1)
 
         ' Smoothing runs only when the level is between 1 and one less than the smaller grid
         ' dimension. Any other value leaves arraybis unsmoothed.
         If smoothlevel > 0 And smoothlevel < Math.Min(lo_EBSD.NbpixX, lo_EBSD.NbpixY) Then
 
             For k = 1 To smoothlevel ' 1 smooth, 2 smooth , etc
-                ' The loop walks the interpolated image, so each raw pixel is visited ifois*ifois
-                ' times per pass. On pass 1 every visit recomputes from the untouched input and
-                ' gives the same result. On later passes arraybis is updated in place, so a pixel
-                ' is re-smoothed on every visit and uses neighbours already updated earlier in the
-                ' same pass.
+                ' The loop walks the interpolated image, but each raw pixel is smoothed only once
+                ' per pass, on its first visit. On pass 1 it is computed from the untouched input.
+                ' On later passes arraybis is updated in place, so a pixel uses neighbours already
+                ' updated earlier in the same pass.
                 For k3 = 0 To ((nbpix_y_ifois) * (nbpix_x_ifois) - 1)
                     j = Int(k3 / (nbpix_x_ifois)) ' indice en y sur la lo_EBSD finale
                     i = Int(k3 Mod (nbpix_x_ifois)) ' indice en x sur la lo_EBSD finale
                     n = Int(j / ifois) ' indice en y sur la lo_EBSD non interpolée
                     m = Int(i / ifois) ' indice en x sur la lo_EBSD non interpolée
+                    If (i Mod ifois) <> 0 Or (j Mod ifois) <> 0 Then Continue For
                     indice7 = (n) * lo_EBSD.NbpixX + m
                     ' Neighbour indices: indice is north, indice2 south, indice3 west, indice4
                     ' east, indice5 north-east, indice6 north-west, indice8 south-east, indice9
@@ -400,6 +401,7 @@ Partial Public Class MAP
                             tamp(k2 + 1) = laphasecolor.G
                             tamp(k2 + 2) = laphasecolor.R
                             tamp(k2 + 3) = 255
+                            couleur = Color.FromArgb(255, laphasecolor.R, laphasecolor.G, laphasecolor.B)
                             GoTo fin
                         End If
                     End If
