@@ -239,6 +239,10 @@ Partial Public Class MAP
 
                     'nijL = 2 ou plus
 
+                    ' Later passes read array2 itself, so each map point is smoothed once per pass,
+                    ' from the first image pixel of its block only.
+                    If (i Mod lo_EBSD.ifois) <> 0 Or (j Mod lo_EBSD.ifois) <> 0 Then Continue For
+
                     If jjj = 0 And ijj = 0 Then
 
                         array2(nij) = array2(nij) * p5 + array2(j_plus_largmedian) * p6 + array2(i_plus_largmedian) * p8 + array2(i_plus_largmedian_jplus_largmedian) * p9
