@@ -92,10 +92,10 @@ Partial Public Class MAP
         ' of 0 leaves the data as it is.
         If niterations > 0 And niterations < Math.Min(lo_EBSD.NbpixX, lo_EBSD.NbpixY) Then
             For Boucleniterations = 1 To niterations
-                For k2 = 0 To newNbpixY * newNbpixX - 1
+                For k2 = 0 To Hauteur * Largeur - 1
 
-                    j = Int(k2 / newNbpixX)
-                    i = Int(k2 Mod newNbpixX)
+                    j = Int(k2 / Largeur) * lo_EBSD.ifois
+                    i = Int(k2 Mod Largeur) * lo_EBSD.ifois
 
                     ' col holds the y index and row the x index of the data point. Example: with
                     ' ifois = 3, image pixel (i 7, j 4) reads point row 2, col 1.
@@ -317,7 +317,6 @@ Partial Public Class MAP
                     lescouleurdelamap(row, col) = Color.FromArgb(Couleur_non_indexed.A, Couleur_non_indexed.R, Couleur_non_indexed.G, Couleur_non_indexed.B)
                 End If
             End If
-            lescouleurdelamap(row, col) = LaCouleur
         Next
 
         ' Boundaries are drawn into the same buffer after the colours, so they cover the map
