@@ -115,7 +115,7 @@ Partial Public Class MAP
                     rgbaValues(index1) = Val_Gray
                     rgbaValues(index1 + 1) = Val_Gray
                     rgbaValues(index1 + 2) = Val_Gray
-                    rgbaValues(index1 + 3) = Val_Gray
+                    rgbaValues(index1 + 3) = 255
 
                 Else
 
