@@ -93,11 +93,10 @@ Partial Public Class MAP
         If (smooth_half > 0 And smooth_half < Min(nb_pix_X, nb_pix_Y)) Then
 
             For i_passe = 1 To smooth_half
-                ' This walks bitmap pixels, not grid cells. Each cell is therefore visited
-                ' iscale*iscale times per pass.
-                For k = 0 To Largeur_bitmap * Hauteur_bitmap - 1
-                    j = Int(k / Largeur_bitmap)
-                    h = Int(k Mod Largeur_bitmap)
+                ' This walks grid cells, so each cell is visited once per pass.
+                For k = 0 To nb_pix_X * nb_pix_Y - 1
+                    j = Int(k / nb_pix_X) * iscale
+                    h = Int(k Mod nb_pix_X) * iscale
                     ' Integer division maps bitmap coordinates back to the grid. For example, with
                     ' iscale 3, bitmap column 7 falls in grid column 2.
                     l = Int(j / iscale)
@@ -147,9 +146,10 @@ Partial Public Class MAP
                                 MAPIMG(m2) = coef1 * array(m7) + coef2 * array(m1) + coef3 * array(m6) + coef4 * array(m4) + coef5 * array(m2) + coef6 * array(m5) + coef7 * array(m9) + coef8 * array(m3) + coef9 * array(m8)
                                 tt = coef1 + coef2 + coef3 + coef4 + coef5 + coef6 + coef7 + coef8 + coef9
                             End If
-                            ' Interior cells are divided here and then skip the division and store
-                            ' at the end of the loop.
+                            ' Non-corner cells are divided and stored here and then skip the division
+                            ' and store at the end of the loop.
                             MAPIMG(m2) = MAPIMG(m2) / tt
+                            lesdonneesdelamap(m, l) = MAPIMG(m2)
                             coef1 = 0.5
                             coef2 = 1.0
                             coef3 = 0.5
@@ -163,8 +163,7 @@ Partial Public Class MAP
                         End If
                     Else
                         ' From the second pass on, MAPIMG is read and written in place. A cell
-                        ' therefore sees neighbours that were already updated in the same pass,
-                        ' and it is re-smoothed on every repeat visit.
+                        ' therefore sees neighbours that were already updated in the same pass.
                         If m = 0 And l = 0 Then 'pixel coin en haut a gauche
                             MAPIMG(m2) = coef5 * MAPIMG(m2) + coef6 * MAPIMG(m5) + coef8 * MAPIMG(m3) + coef9 * MAPIMG(m8)
                             tt = coef5 + coef6 + coef8 + coef9
