@@ -136,6 +136,7 @@ Partial Public Class MAP
 
                     ii = Int(ipix / xmax)
                     Dim jj As Integer = ipix Mod xmax
+                    If ii Mod iscale <> 0 Or jj Mod iscale <> 0 Then Continue For
                     yy = Int(ii / iscale)
                     xx = Int(jj / iscale)
                     indice2 = yy * nb_pix_X + xx
@@ -218,10 +219,10 @@ Partial Public Class MAP
                             End If
 
                             ' Only corners leave the first pass through the divide further down.
-                            ' Every other point is divided here and Continue For skips the divide
-                            ' and the copy into lesdonneesdelamap, so after a single pass only the
-                            ' four corners of lesdonneesdelamap hold smoothed values.
+                            ' Every other point is divided and copied into lesdonneesdelamap here,
+                            ' and Continue For skips the divide and copy further down.
                             arrayraman(indice2) = arrayraman(indice2) / somme
+                            lesdonneesdelamap(xx, yy) = arrayraman(indice2)
 
                             anni = 0.5
                             amoi = 1
@@ -240,8 +241,8 @@ Partial Public Class MAP
 
                         ' From the second pass on, arrayraman is read and written in place.
                         ' Neighbours already visited in this pass contribute their new values.
-                        ' Each map point is recomputed once per output pixel of its iscale by
-                        ' iscale block, each time from the value the previous visit left.
+                        ' Each map point is recomputed once per pass, at the first output pixel
+                        ' of its iscale by iscale block.
                         If xx = 0 And yy = 0 Then
                             ' bord superieur droit
                             arrayraman(indice2) = arrayraman(indice2) * apoi + arrayraman(ind4) * appi + arrayraman(ind2) * ampi + arrayraman(ind7) * apmi
@@ -444,19 +445,21 @@ Partial Public Class MAP
 
 
             coeff = coeff + 4
-            ' Every output pixel replaces the scale chosen in the Select Case with black to the
-            ' colour of cluster array(indice2). Map_colorbar below therefore always receives this
-            ' two-colour scale, and the public fields keep the one from the last pixel.
-            ReDim scale_couleurs(1)
-            ReDim scale_intervals(1)
+            ' For "Clusters", every output pixel replaces the scale chosen in the Select Case with
+            ' black to the colour of cluster array(indice2), and the public fields keep the one
+            ' from the last pixel.
+            If quellecolorbar = "Clusters" Then
+                ReDim scale_couleurs(1)
+                ReDim scale_intervals(1)
 
-            scale_couleurs(0) = Color.FromArgb(255, 0, 0, 0)
-            ' A Single used as an index is rounded to Integer, so every value in array must round
-            ' to a valid index of labels_clusters_couleurs, whatever colour bar is selected.
-            scale_couleurs(1) = labels_clusters_couleurs(array(indice2))
+                scale_couleurs(0) = Color.FromArgb(255, 0, 0, 0)
+                ' A Single used as an index is rounded to Integer, so every value in array must
+                ' round to a valid index of labels_clusters_couleurs.
+                scale_couleurs(1) = labels_clusters_couleurs(array(indice2))
 
-            scale_intervals(0) = 0
-            scale_intervals(1) = 1
+                scale_intervals(0) = 0
+                scale_intervals(1) = 1
+            End If
             If quellecolorbar = "Clusters" Then
                 ' With quality or contribution maps ticked, cluster maps are shaded by arrayqual
                 ' over leMin to leMax. Otherwise each point takes its plain cluster colour.
