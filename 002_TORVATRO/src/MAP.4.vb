@@ -346,8 +346,7 @@ Partial Public Class MAP
                         i_ = Int(ix / multi)
                         compteur = compteur + 4
 
-                        ' A zero maxscale would make the division below meaningless, so the whole
-                        ' map is drawn black.
+                        ' A zero maxscale draws the whole map black.
                         If maxscale = 0 Then
                             byte2 = 0
                         Else
@@ -355,7 +354,7 @@ Partial Public Class MAP
                                 ' Worked value: minscale 0, maxscale 100, value 50 and lacouleur.B
                                 ' 255 give 127.49..., stored as 127. A lower blue component in
                                 ' lacouleur darkens the whole scale in proportion.
-                                byte2 = CInt(((array(i_, j_) - minscale) * 254.99999 / maxscale) * lacouleur.B / 255)
+                                byte2 = CInt(((array(i_, j_) - minscale) * 254.99999 / (maxscale - minscale)) * lacouleur.B / 255)
                             Catch ex As Exception
                                 byte2 = 0
                             End Try
@@ -535,6 +534,8 @@ Partial Public Class MAP
         'autocalibre postprocess angle
         For ix = 0 To lo_EBSD.NbpixX - 1
             For jy = 0 To lo_EBSD.NbpixY - 1
+                i = ix
+                j = jy
                 ' For the point (i, j), Phi1 and Phi2 are wrapped into 0 to 2π and Phi0 into 0 to
                 ' π. For example, a Phi1 of 7 becomes 7 − 2π ≈ 0.717.
                 Do While lo_EBSD.Phi1(i, j) > (2 * Math.PI)
