@@ -82,9 +82,9 @@ Partial Public Class MAP
                     lescouleurdelamap(compteur2, compteur1) = Color.FromArgb(255, lo_EBSD.BS(compteur2, compteur1), lo_EBSD.BS(compteur2, compteur1), lo_EBSD.BS(compteur2, compteur1))
 
                 Case "M. A. D."
-                    newData(compteur) = (lo_EBSD.MAD(compteur2, compteur1) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                    newData(compteur + 1) = (lo_EBSD.MAD(compteur2, compteur1) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                    newData(compteur + 2) = (lo_EBSD.MAD(compteur2, compteur1) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                    newData(compteur) = (lo_EBSD.MAD(compteur2, compteur1) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    newData(compteur + 1) = (lo_EBSD.MAD(compteur2, compteur1) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    newData(compteur + 2) = (lo_EBSD.MAD(compteur2, compteur1) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                     newData(compteur + 3) = 255
                     lescouleurdelamap(compteur2, compteur1) = Color.FromArgb(255, newData(compteur + 2), newData(compteur + 1), newData(compteur))
 
