@@ -95,12 +95,12 @@ Partial Public Class MAP
 
                 Case "M. A. D."
 
-                    rgbValues(no) = (lo_EBSD.MAD(nw, nh) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                    rgbValues(no + 1) = (lo_EBSD.MAD(nw, nh) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                    rgbValues(no + 2) = (lo_EBSD.MAD(nw, nh) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                    rgbValues(no) = (lo_EBSD.MAD(nw, nh) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    rgbValues(no + 1) = (lo_EBSD.MAD(nw, nh) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    rgbValues(no + 2) = (lo_EBSD.MAD(nw, nh) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                     rgbValues(no + 3) = 255
 
-                    lescouleurdelamap(nw, nh) = Color.FromArgb(255, lo_EBSD.MAD(nw, nh), lo_EBSD.MAD(nw, nh), lo_EBSD.MAD(nw, nh))
+                    lescouleurdelamap(nw, nh) = Color.FromArgb(255, rgbValues(no + 2), rgbValues(no + 1), rgbValues(no))
 
                 Case "I. P. F."
                     rgbValues(no) = couleurIPF(nw, nh).B
