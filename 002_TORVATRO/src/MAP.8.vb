@@ -174,11 +174,11 @@ Partial Public Class MAP
                 Case "M. A. D."
                     ' Assigning to a Byte rounds the value and throws when it falls outside 0 to
                     ' 255.
-                    octetmym(kg) = (lo_EBSD.MAD(imoyen, jmoyen) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax)
-                    octetmym(kg + 1) = (lo_EBSD.MAD(imoyen, jmoyen) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax)
-                    octetmym(kg + 2) = (lo_EBSD.MAD(imoyen, jmoyen) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax)
+                    octetmym(kg) = (lo_EBSD.MAD(imoyen, jmoyen) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    octetmym(kg + 1) = (lo_EBSD.MAD(imoyen, jmoyen) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    octetmym(kg + 2) = (lo_EBSD.MAD(imoyen, jmoyen) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                     octetmym(kg + 3) = 255
-                    lescouleurdelamap(imoyen, jmoyen) = Color.FromArgb(255, lo_EBSD.MAD(imoyen, jmoyen), lo_EBSD.MAD(imoyen, jmoyen), lo_EBSD.MAD(imoyen, jmoyen))
+                    lescouleurdelamap(imoyen, jmoyen) = Color.FromArgb(255, octetmym(kg + 2), octetmym(kg + 1), octetmym(kg))
 
                 Case "I. P. F."
                     octetmym(kg) = couleurIPF(imoyen, jmoyen).B
@@ -389,15 +389,16 @@ Partial Public Class MAP
             Dim laiterefois(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1, 48) As Single
             Dim laiterefois2(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1, 48) As Single
             Dim laiterefois3(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1, 48) As Single
-            ' Both loops stop one short of the last row and column, so the j + 1 and i + 1
-            ' neighbours used for k = 1 and k = 2 stay in range.
-            For i = 0 To lo_EBSD.NbpixY - 1 - 1
-                For j = 0 To lo_EBSD.NbpixX - 1 - 1
+            ' Both loops cover every row and column. The k = 1 and k = 2 steps are skipped when
+            ' their j + 1 or i + 1 neighbour lies outside the scan.
+            For i = 0 To lo_EBSD.NbpixY - 1
+                For j = 0 To lo_EBSD.NbpixX - 1
 
                     If lecouple_bound(j, i, 0) > 0 And lecouple_bound(j, i, 1) > 0 Then
                         ' k = 0 is the current pixel, k = 1 is the next column, k = 2 is the next
                         ' row. These fill laiterefois, laiterefois2 and laiterefois3.
                         For k = 0 To 2
+                            If (k = 1 And j + 1 > lo_EBSD.NbpixX - 1) Or (k = 2 And i + 1 > lo_EBSD.NbpixY - 1) Then Continue For
 
                             Dim vecteurtemp(2) As Single
                             Dim vecteurtemp2(2) As Single
