@@ -88,11 +88,11 @@ Partial Public Class MAP
                     brutes(index + 3) = 255
                     lescouleurdelamap(a, j) = System.Drawing.Color.FromArgb(255, CInt(lo_EBSD.BS(a, j)), CInt(lo_EBSD.BS(a, j)), CInt(lo_EBSD.BS(a, j)))
                 Case "M. A. D."
-                    brutes(index) = CByte((lo_EBSD.MAD(a, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                    brutes(index + 1) = CByte((lo_EBSD.MAD(a, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
-                    brutes(index + 2) = CByte((lo_EBSD.MAD(a, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax)
+                    brutes(index) = CByte((lo_EBSD.MAD(a, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                    brutes(index + 1) = CByte((lo_EBSD.MAD(a, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
+                    brutes(index + 2) = CByte((lo_EBSD.MAD(a, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin))
                     brutes(index + 3) = 255
-                    lescouleurdelamap(a, j) = System.Drawing.Color.FromArgb(255, CInt(lo_EBSD.MAD(a, j)), CInt(lo_EBSD.MAD(a, j)), CInt(lo_EBSD.MAD(a, j)))
+                    lescouleurdelamap(a, j) = System.Drawing.Color.FromArgb(255, CInt(brutes(index)), CInt(brutes(index)), CInt(brutes(index)))
                 Case "I. P. F."
                     brutes(index) = couleurIPF(a, j).B 'should use blue
                     brutes(index + 1) = couleurIPF(a, j).G 'should use green
