@@ -81,6 +81,7 @@ Partial Public Class MAP
         ' per pixel. This lets each loop step a single running index by 4 instead of tracking
         ' rows.
         Dim ligneRGB((limage2.Height * datafullscreen.Stride) - 1) As Byte
+        Try
         ' The buffer starts as a copy of the locked pixels, so any byte the chosen scale does not
         ' write keeps its original value.
         System.Runtime.InteropServices.Marshal.Copy(ptr, ligneRGB, 0, ligneRGB.Length)
@@ -414,6 +415,11 @@ Partial Public Class MAP
         ' The buffer must be copied back before UnlockBits, because ptr is only valid while the
         ' bits are locked.
         Marshal.Copy(ligneRGB, 0, ptr, ligneRGB.Length)
+        Catch
+            limage2.UnlockBits(datafullscreen)
+            limage2.Dispose()
+            Throw
+        End Try
 
         limage2.UnlockBits(datafullscreen)
         datafullscreen = Nothing
