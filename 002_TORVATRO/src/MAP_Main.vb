@@ -102,11 +102,11 @@ Partial Public Class MAP
                     OctetsImage(ll + 3) = 255
                     lescouleurdelamap(ii1, jj1) = Color.FromArgb(255, lo_EBSD.BS(ii1, jj1), lo_EBSD.BS(ii1, jj1), lo_EBSD.BS(ii1, jj1))
                 Case "M. A. D."
-                    OctetsImage(ll) = (lo_EBSD.MAD(ii1, jj1) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                    OctetsImage(ll + 1) = (lo_EBSD.MAD(ii1, jj1) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                    OctetsImage(ll + 2) = (lo_EBSD.MAD(ii1, jj1) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                    OctetsImage(ll) = (lo_EBSD.MAD(ii1, jj1) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    OctetsImage(ll + 1) = (lo_EBSD.MAD(ii1, jj1) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                    OctetsImage(ll + 2) = (lo_EBSD.MAD(ii1, jj1) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                     OctetsImage(ll + 3) = 255
-                    lescouleurdelamap(ii1, jj1) = Color.FromArgb(255, lo_EBSD.MAD(ii1, jj1), lo_EBSD.MAD(ii1, jj1), lo_EBSD.MAD(ii1, jj1))
+                    lescouleurdelamap(ii1, jj1) = Color.FromArgb(255, OctetsImage(ll + 2), OctetsImage(ll + 1), OctetsImage(ll))
 
                 Case "I. P. F."
                     OctetsImage(ll) = couleurIPF(ii1, jj1).B
