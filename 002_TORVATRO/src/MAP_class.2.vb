@@ -203,7 +203,7 @@ Partial Public Class MAP
                     Case "M. A. D."
                         If lideal(lindice) < 999 Then
                             If array(lindice) >= minscale Then
-                                Dim lum As Single = lo_EBSD.MAD(X_map, Y_map) + 1
+                                Dim lum As Single = (lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)
 
                                 Dim g As Single = lacouleur2.G
                                 Dim r As Single = lacouleur2.R
@@ -232,17 +232,17 @@ Partial Public Class MAP
 
                             Else
                                 ' Rescales MAD to a grey level. With MADMin = 0.5, MADMax = 2 and
-                                ' MAD = 1.5, this gives 1 × 254.99999 / 2 ≈ 127.5, which rounds to
-                                ' 127.
-                                rgbValues_coul(lindicebitmap) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
-                                rgbValues_coul(lindicebitmap + 1) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
-                                rgbValues_coul(lindicebitmap + 2) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
+                                ' MAD = 1.5, this gives 1 × 254.99999 / 1.5 ≈ 170, which rounds to
+                                ' 170.
+                                rgbValues_coul(lindicebitmap) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                                rgbValues_coul(lindicebitmap + 1) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                                rgbValues_coul(lindicebitmap + 2) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
                                 rgbValues_coul(lindicebitmap + 3) = 255
                             End If
                         Else
-                            rgbValues_coul(lindicebitmap) = lo_EBSD.MAD(X_map, Y_map)
-                            rgbValues_coul(lindicebitmap + 1) = lo_EBSD.MAD(X_map, Y_map)
-                            rgbValues_coul(lindicebitmap + 2) = lo_EBSD.MAD(X_map, Y_map)
+                            rgbValues_coul(lindicebitmap) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                            rgbValues_coul(lindicebitmap + 1) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                            rgbValues_coul(lindicebitmap + 2) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
                             rgbValues_coul(lindicebitmap + 3) = 255
                         End If
 
@@ -278,9 +278,9 @@ Partial Public Class MAP
 
                             Case "M. A. D."
 
-                                rgbValues_coul(lindicebitmap) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
-                                rgbValues_coul(lindicebitmap + 1) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
-                                rgbValues_coul(lindicebitmap + 2) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
+                                rgbValues_coul(lindicebitmap) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                                rgbValues_coul(lindicebitmap + 1) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                                rgbValues_coul(lindicebitmap + 2) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
                                 rgbValues_coul(lindicebitmap + 3) = 255
 
                         End Select
@@ -315,9 +315,9 @@ Partial Public Class MAP
 
                             Case "M. A. D."
 
-                                rgbValues_coul(lindicebitmap) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
-                                rgbValues_coul(lindicebitmap + 1) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
-                                rgbValues_coul(lindicebitmap + 2) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / lo_EBSD.MADMax))
+                                rgbValues_coul(lindicebitmap) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                                rgbValues_coul(lindicebitmap + 1) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
+                                rgbValues_coul(lindicebitmap + 2) = Math.Round(((lo_EBSD.MAD(X_map, Y_map) - lo_EBSD.MADMin) * (254.99999) / (lo_EBSD.MADMax - lo_EBSD.MADMin)))
                                 rgbValues_coul(lindicebitmap + 3) = 255
                         End Select
                     End If
