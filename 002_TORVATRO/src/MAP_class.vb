@@ -138,11 +138,11 @@ Partial Public Class MAP
                     ImageBytes(i + 3) = CType(255, Byte)
                     lescouleurdelamap(pixx, pixy) = Color.FromArgb(255, CType(lo_EBSD.BS(pixx, pixy), Integer), CType(lo_EBSD.BS(pixx, pixy), Integer), CType(lo_EBSD.BS(pixx, pixy), Integer))
                 Case "M. A. D."
-                    ImageBytes(i) = CType(CType(lo_EBSD.MAD(pixx, pixy) - lo_EBSD.MADMin, Single) * 254.99999 / lo_EBSD.MADMax, Byte)
-                    ImageBytes(i + 1) = CType(CType(lo_EBSD.MAD(pixx, pixy) - lo_EBSD.MADMin, Single) * 254.99999 / lo_EBSD.MADMax, Byte)
-                    ImageBytes(i + 2) = CType(CType(lo_EBSD.MAD(pixx, pixy) - lo_EBSD.MADMin, Single) * 254.99999 / lo_EBSD.MADMax, Byte)
+                    ImageBytes(i) = CType(CType(lo_EBSD.MAD(pixx, pixy) - lo_EBSD.MADMin, Single) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin), Byte)
+                    ImageBytes(i + 1) = CType(CType(lo_EBSD.MAD(pixx, pixy) - lo_EBSD.MADMin, Single) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin), Byte)
+                    ImageBytes(i + 2) = CType(CType(lo_EBSD.MAD(pixx, pixy) - lo_EBSD.MADMin, Single) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin), Byte)
                     ImageBytes(i + 3) = CType(255, Byte)
-                    lescouleurdelamap(pixx, pixy) = Color.FromArgb(255, CType(lo_EBSD.MAD(pixx, pixy), Integer), CType(lo_EBSD.MAD(pixx, pixy), Integer), CType(lo_EBSD.MAD(pixx, pixy), Integer))
+                    lescouleurdelamap(pixx, pixy) = Color.FromArgb(255, CType(ImageBytes(i + 2), Integer), CType(ImageBytes(i + 1), Integer), CType(ImageBytes(i), Integer))
                 Case "I. P. F."
                     ImageBytes(i) = CType(couleurIPF(pixx, pixy).B, Byte)
                     ImageBytes(i + 1) = CType(couleurIPF(pixx, pixy).G, Byte)
@@ -330,7 +330,6 @@ Partial Public Class MAP
         Next q
 
 
-        nbtotalboundpar = nbtotalboundpar / ifois / ifois
 
         ' If no edge falls in that range, the Single division by zero gives a non-numeric
         ' percentage instead of failing. The title is set on map_BOUNDPAR, not on this instance.
