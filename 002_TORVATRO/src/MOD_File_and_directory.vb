@@ -422,7 +422,9 @@ Public Module MOD_File_and_Directory
     End Function
 
     Function Directory___Get_Folder_from_Fullpath(ByVal fullpath As String) As String
-        Return Path.GetDirectoryName(fullpath) + "\"
+        Dim folder As String = Path.GetDirectoryName(fullpath)
+        If folder Is Nothing OrElse Not folder.EndsWith("\") Then folder = folder + "\"
+        Return folder
     End Function
 
     Function Directory___Get_Filename_from_Fullpath(ByVal fullpath As String, Optional ByVal with_extension As Boolean = True) As String
