@@ -135,6 +135,7 @@ Module MOD_Image
 
         Dim num_lecture As Integer
         num_lecture = FreeFile()
+        If System.IO.File.Exists(Nom_TIFF) Then System.IO.File.Delete(Nom_TIFF)
         FileOpen(num_lecture, Nom_TIFF, OpenMode.Binary, OpenAccess.Write)
         With Elem_Fichier_TIFF
             .Nb_Bit_Pixel = pixoct * 8
@@ -153,10 +154,11 @@ Module MOD_Image
 
     End Sub
     ''' <summary>
-    ''' Parses the TIFF header and IFD and returns the raw pixel bytes in file order. Byte order is
-    ''' only recorded in TIFF_endian; Img___Read_File_to_Sng1D swaps the pixel bytes when it sees
-    ''' "BIG ENDIAN". Strings such as the description, software and artist are not read: only their
-    ''' length (Data_Count) and file offset are stored.
+    ''' Parses the TIFF header and IFD and returns the raw pixel bytes in file order. Header fields
+    ''' are read in the file's byte order; for the pixels it is only recorded in TIFF_endian, and
+    ''' Img___Read_File_to_Sng1D swaps the pixel bytes when it sees "BIG ENDIAN". Strings such as
+    ''' the description, software and artist are not read: only their length (Data_Count) and file
+    ''' offset are stored.
     ''' </summary>
     Public Function Img___Read_TIFF(ByVal lefichier As String) As Fichier_TIFF
         '***************************
@@ -220,6 +222,8 @@ Module MOD_Image
         ' offset of the first IFD. The three reads above only move the cursor; this explicit
         ' position does not depend on them.
         FileGet(num_lecture, Offset_First_IFD, 5)
+        Dim big_endian As Boolean = (Elem_Fichier_TIFF.TIFF_endian = "BIG ENDIAN")
+        If big_endian Then Offset_First_IFD = TIFF___Swap_Int(Offset_First_IFD)
         ' Both dialog answers are ignored, so reading always continues. Offset 9 is the pixel
         ' start used if no strip-offset tag (273) is found later.
         If Offset_First_IFD < 8 Then
@@ -235,7 +239,8 @@ Module MOD_Image
         End If
 
         '       lectures des tags
-        FileGet(num_lecture, Elem_Fichier_TIFF.Nb_Tag, Offset_First_IFD + 1)
+        If Offset_First_IFD >= 8 Then FileGet(num_lecture, Elem_Fichier_TIFF.Nb_Tag, Offset_First_IFD + 1)
+        If big_endian Then Elem_Fichier_TIFF.Nb_Tag = TIFF___Swap_Short(Elem_Fichier_TIFF.Nb_Tag)
         Elem_Fichier_TIFF.Tag_Text = "# Tags : " & CStr(Elem_Fichier_TIFF.Nb_Tag) & vbCr & vbLf
         Dim pos_fleche As Integer
         pos_fleche = 0
@@ -248,6 +253,11 @@ Module MOD_Image
             FileGet(num_lecture, Elem_Fichier_TIFF.Tag_Id, Offset_First_IFD + 2 + 1 + (ii - 1) * 12 + pos_fleche)
             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Type, Offset_First_IFD + 4 + 1 + (ii - 1) * 12 + pos_fleche)
             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Count, Offset_First_IFD + 6 + 1 + (ii - 1) * 12 + pos_fleche)
+            If big_endian Then
+                Elem_Fichier_TIFF.Tag_Id = TIFF___Swap_Short(Elem_Fichier_TIFF.Tag_Id)
+                Elem_Fichier_TIFF.Data_Type = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Type)
+                Elem_Fichier_TIFF.Data_Count = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Count)
+            End If
             ' Tag_Id is read as a signed Short, so tag numbers above 32767 come back negative.
             ' Adding 65536 recovers the unsigned number, for example -32104 becomes 33432. Without
             ' this, the cases 33432, 36864 To 36880, 37120 and 51122 could never match.
@@ -289,6 +299,7 @@ Module MOD_Image
                     Select Case Elem_Fichier_TIFF.Data_Type
                         Case 3
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                             If Elem_Fichier_TIFF.Data_Value_short < 0 Then
                                 Elem_Fichier_TIFF.Data_Value = Elem_Fichier_TIFF.Data_Value_short + 65536
                             Else
@@ -296,6 +307,7 @@ Module MOD_Image
                             End If
                         Case 4
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     End Select
                     Elem_Fichier_TIFF.NbpixX_CCD = Elem_Fichier_TIFF.Data_Value
                     ' Data_Count is the number of characters. The value field holds the file
@@ -309,6 +321,7 @@ Module MOD_Image
                     Select Case Elem_Fichier_TIFF.Data_Type
                         Case 3
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                             If Elem_Fichier_TIFF.Data_Value_short < 0 Then
                                 Elem_Fichier_TIFF.Data_Value = Elem_Fichier_TIFF.Data_Value_short + 65536
                             Else
@@ -316,6 +329,7 @@ Module MOD_Image
                             End If
                         Case 4
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     End Select
                     Elem_Fichier_TIFF.NbpixY_CCD = Elem_Fichier_TIFF.Data_Value
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# Pixels Y: " & Elem_Fichier_TIFF.NbpixY_CCD.ToString & vbCr & vbLf
@@ -326,6 +340,7 @@ Module MOD_Image
                     '**************************************
                     'Data_Type = 3 (WORD , 2 octets) donc donnees a 2 octets
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Nb_Bit_Pixel = Elem_Fichier_TIFF.Data_Value_short
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# bits/pixel: " & Elem_Fichier_TIFF.Nb_Bit_Pixel.ToString & vbCr & vbLf
                     ' bits / 8 is a Double and is rounded to even when stored in the Integer
@@ -339,6 +354,7 @@ Module MOD_Image
                     '**************************************
                     'tiff donnees non compressees : data compression := 1
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# data compression: " & Elem_Fichier_TIFF.Data_Value_short.ToString & vbCr & vbLf
                 Case 262
                     '**************************************
@@ -346,6 +362,7 @@ Module MOD_Image
                     '**************************************
                     'Photometric Interpretation  = 1 (black minimale ) : 4 affichage donnees monochromes
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# Photometric Interpretationn: " & Elem_Fichier_TIFF.Data_Value_short.ToString & vbCr & vbLf
 
                 Case 266
@@ -366,6 +383,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Description_Image_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Description_Image_Offset = Elem_Fichier_TIFF.Data_Value
 
 
@@ -375,6 +393,7 @@ Module MOD_Image
                     '**************************************
                     'Strip Offset, Data Type = 4 (LONG , 4 octets), .Data_Value(i) represente le Offset: position de l octet ou commence l'image (pour donnees non compressees)
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Offset = Elem_Fichier_TIFF.Data_Value
 
                 Case 274
@@ -424,6 +443,7 @@ Module MOD_Image
                 Case 296
                     '   Resolution Unit
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# Resolution Unit  = 1 (none), = 2 (inch), = 3 (cm)): " & Elem_Fichier_TIFF.Data_Value_short.ToString & vbCr & vbLf
                 Case 305
                     '**************************************
@@ -431,6 +451,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Nom_Logiciel_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Nom_Logiciel_Offset = Elem_Fichier_TIFF.Data_Value
 
                 Case 306
@@ -445,6 +466,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Nom_Artiste_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Nom_Artiste_Offset = Elem_Fichier_TIFF.Data_Value
 
                 Case 320
@@ -462,6 +484,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Nom_Copyright_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Nom_Copyright_Offset = Elem_Fichier_TIFF.Data_Value
 
                 Case 36864 To 36880
@@ -610,6 +633,8 @@ Module MOD_Image
 
         Dim Offset_First_IFD As Integer
         FileGet(num_lecture, Offset_First_IFD, 5)
+        Dim big_endian As Boolean = (Elem_Fichier_TIFF.TIFF_endian = "BIG ENDIAN")
+        If big_endian Then Offset_First_IFD = TIFF___Swap_Int(Offset_First_IFD)
         If Offset_First_IFD < 8 Then
             Dim msg As String
             msg = "The header of the *.tiff file is smaler than expected, continue with default settings."
@@ -623,7 +648,8 @@ Module MOD_Image
         End If
 
         '       lectures des tags
-        FileGet(num_lecture, Elem_Fichier_TIFF.Nb_Tag, Offset_First_IFD + 1)
+        If Offset_First_IFD >= 8 Then FileGet(num_lecture, Elem_Fichier_TIFF.Nb_Tag, Offset_First_IFD + 1)
+        If big_endian Then Elem_Fichier_TIFF.Nb_Tag = TIFF___Swap_Short(Elem_Fichier_TIFF.Nb_Tag)
         Elem_Fichier_TIFF.Tag_Text = "# Tags : " & CStr(Elem_Fichier_TIFF.Nb_Tag) & vbCr & vbLf
         Dim pos_fleche As Integer
         pos_fleche = 0
@@ -634,6 +660,11 @@ Module MOD_Image
             FileGet(num_lecture, Elem_Fichier_TIFF.Tag_Id, Offset_First_IFD + 2 + 1 + (ii - 1) * 12 + pos_fleche)
             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Type, Offset_First_IFD + 4 + 1 + (ii - 1) * 12 + pos_fleche)
             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Count, Offset_First_IFD + 6 + 1 + (ii - 1) * 12 + pos_fleche)
+            If big_endian Then
+                Elem_Fichier_TIFF.Tag_Id = TIFF___Swap_Short(Elem_Fichier_TIFF.Tag_Id)
+                Elem_Fichier_TIFF.Data_Type = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Type)
+                Elem_Fichier_TIFF.Data_Count = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Count)
+            End If
             If Elem_Fichier_TIFF.Tag_Id < 0 Then
                 Elem_Fichier_TIFF.Tag_Id_I4 = Elem_Fichier_TIFF.Tag_Id + 65536
             Else
@@ -669,6 +700,7 @@ Module MOD_Image
                     Select Case Elem_Fichier_TIFF.Data_Type
                         Case 3
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                             If Elem_Fichier_TIFF.Data_Value_short < 0 Then
                                 Elem_Fichier_TIFF.Data_Value = Elem_Fichier_TIFF.Data_Value_short + 65536
                             Else
@@ -676,6 +708,7 @@ Module MOD_Image
                             End If
                         Case 4
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     End Select
                     Elem_Fichier_TIFF.NbpixX_CCD = Elem_Fichier_TIFF.Data_Value
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# Pixels X: " & Elem_Fichier_TIFF.NbpixX_CCD.ToString & vbCr & vbLf
@@ -687,6 +720,7 @@ Module MOD_Image
                     Select Case Elem_Fichier_TIFF.Data_Type
                         Case 3
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                             If Elem_Fichier_TIFF.Data_Value_short < 0 Then
                                 Elem_Fichier_TIFF.Data_Value = Elem_Fichier_TIFF.Data_Value_short + 65536
                             Else
@@ -694,6 +728,7 @@ Module MOD_Image
                             End If
                         Case 4
                             FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                            If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     End Select
                     Elem_Fichier_TIFF.NbpixY_CCD = Elem_Fichier_TIFF.Data_Value
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# Pixels Y: " & Elem_Fichier_TIFF.NbpixY_CCD.ToString & vbCr & vbLf
@@ -704,6 +739,7 @@ Module MOD_Image
                     '**************************************
                     'Data_Type = 3 (WORD , 2 octets) donc donnees a 2 octets
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Nb_Bit_Pixel = Elem_Fichier_TIFF.Data_Value_short
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# bits/pixel: " & Elem_Fichier_TIFF.Nb_Bit_Pixel.ToString & vbCr & vbLf
                     ' Rounded to even as in Img___Read_TIFF: 12 bits gives 2 bytes, 4 bits gives
@@ -716,6 +752,7 @@ Module MOD_Image
                     '**************************************
                     'tiff donnees non compressees : data compression := 1
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# data compression: " & Elem_Fichier_TIFF.Data_Value_short.ToString & vbCr & vbLf
                 Case 262
                     '**************************************
@@ -723,6 +760,7 @@ Module MOD_Image
                     '**************************************
                     'Photometric Interpretation  = 1 (black minimale ) : 4 affichage donnees monochromes
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# Photometric Interpretationn: " & Elem_Fichier_TIFF.Data_Value_short.ToString & vbCr & vbLf
 
                 Case 266
@@ -743,6 +781,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Description_Image_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Description_Image_Offset = Elem_Fichier_TIFF.Data_Value
 
 
@@ -752,6 +791,7 @@ Module MOD_Image
                     '**************************************
                     'Strip Offset, Data Type = 4 (LONG , 4 octets), .Data_Value(i) represente le Offset: position de l octet ou commence l'image (pour donnees non compressees)
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Offset = Elem_Fichier_TIFF.Data_Value
 
                 Case 274
@@ -798,6 +838,7 @@ Module MOD_Image
                 Case 296
                     '   Resolution Unit
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value_short, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value_short = TIFF___Swap_Short(Elem_Fichier_TIFF.Data_Value_short)
                     Elem_Fichier_TIFF.Tag_Text = Elem_Fichier_TIFF.Tag_Text & "# Resolution Unit  = 1 (none), = 2 (inch), = 3 (cm)): " & Elem_Fichier_TIFF.Data_Value_short.ToString & vbCr & vbLf
                 Case 305
                     '**************************************
@@ -805,6 +846,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Nom_Logiciel_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Nom_Logiciel_Offset = Elem_Fichier_TIFF.Data_Value
 
                 Case 306
@@ -819,6 +861,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Nom_Artiste_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Nom_Artiste_Offset = Elem_Fichier_TIFF.Data_Value
                     ' ' nom de l'operateur
 
@@ -837,6 +880,7 @@ Module MOD_Image
                     '**************************************
                     Elem_Fichier_TIFF.Nom_Copyright_NbCar = Elem_Fichier_TIFF.Data_Count
                     FileGet(num_lecture, Elem_Fichier_TIFF.Data_Value, Offset_First_IFD + 8 + 2 + 1 + (ii - 1) * 12)
+                    If big_endian Then Elem_Fichier_TIFF.Data_Value = TIFF___Swap_Int(Elem_Fichier_TIFF.Data_Value)
                     Elem_Fichier_TIFF.Nom_Copyright_Offset = Elem_Fichier_TIFF.Data_Value
 
                 Case 36864 To 36880
@@ -884,6 +928,24 @@ Module MOD_Image
         Return Elem_Fichier_TIFF
 
 
+    End Function
+
+    ''' <summary>
+    ''' Reverses the byte order of a 16-bit value read from a big-endian file.
+    ''' </summary>
+    Private Function TIFF___Swap_Short(ByVal v As Short) As Short
+        Dim b() As Byte = BitConverter.GetBytes(v)
+        Array.Reverse(b)
+        Return BitConverter.ToInt16(b, 0)
+    End Function
+
+    ''' <summary>
+    ''' Reverses the byte order of a 32-bit value read from a big-endian file.
+    ''' </summary>
+    Private Function TIFF___Swap_Int(ByVal v As Integer) As Integer
+        Dim b() As Byte = BitConverter.GetBytes(v)
+        Array.Reverse(b)
+        Return BitConverter.ToInt32(b, 0)
     End Function
 
     ' 3/ Fonction pour lire un fichier TIFF en tableau de bytes
@@ -946,7 +1008,8 @@ Module MOD_Image
 
             ' Déterminer le nombre de bits par pixel
             img1.Nb_Bit_Pixel = Image.GetPixelFormatSize(bmp.PixelFormat)
-            img1.Nb_Oct_Pixel = img1.Nb_Bit_Pixel \ 8
+            ' Intensite_lu below holds one grey byte per pixel whatever the source depth.
+            img1.Nb_Oct_Pixel = 1
             ' Créer un BitmapData pour accéder aux données de l'image
             Dim rect As New Rectangle(0, 0, bmp.Width, bmp.Height)
             Dim bmpData As BitmapData = bmp.LockBits(rect, Drawing.Imaging.ImageLockMode.ReadOnly, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
@@ -1046,6 +1109,7 @@ Module MOD_Image
         Dim N_file As Integer
         N_file = FreeFile()
 
+        If System.IO.File.Exists(fullpath) Then System.IO.File.Delete(fullpath)
         FileOpen(N_file, fullpath, OpenMode.Binary)
         FilePut(N_file, le_kiku.les_bytes)
         If le_kiku.calib_present Then
@@ -1061,6 +1125,7 @@ Module MOD_Image
         Dim N_file As Integer
         N_file = FreeFile()
 
+        If System.IO.File.Exists(fullpath) Then System.IO.File.Delete(fullpath)
         FileOpen(N_file, fullpath, OpenMode.Binary)
         FilePut(N_file, les_bytes)
         ' All three values must be non-zero for any to be written. Example: (120.5, 80, 0) appends
@@ -1185,7 +1250,16 @@ Module MOD_Image
                     '3) Lecture de l'image
                     ReDim Elem_Fichier_BMP.intens(Elem_Fichier_BMP.X_pixel * Elem_Fichier_BMP.Y_pixel - 1)
                     ReDim img_tmp(Elem_Fichier_BMP.X_pixel * Elem_Fichier_BMP.Y_pixel - 1)
-                    FileGet(num_lecture, img_tmp)
+                    ' Each row is padded to a multiple of 4 bytes; only the first X_pixel bytes are pixels.
+                    Dim Padding As Integer
+                    If Elem_Fichier_BMP.X_pixel Mod 4 = 0 Then Padding = 0 Else Padding = 4 - Elem_Fichier_BMP.X_pixel Mod 4
+                    Dim iml() As Byte
+                    ReDim iml((Elem_Fichier_BMP.X_pixel + Padding) * Elem_Fichier_BMP.Y_pixel - 1)
+                    Seek(num_lecture, Elem_Fichier_BMP.offset + 1)
+                    FileGet(num_lecture, iml)
+                    For j = 0 To Elem_Fichier_BMP.Y_pixel - 1
+                        Array.Copy(iml, j * (Elem_Fichier_BMP.X_pixel + Padding), img_tmp, j * Elem_Fichier_BMP.X_pixel, Elem_Fichier_BMP.X_pixel)
+                    Next j
 
                 Case Is = 24
                     Dim Padding As Integer
@@ -1212,6 +1286,7 @@ Module MOD_Image
                 Case Is = 32
                     Dim iml() As Byte
                     ReDim iml(Elem_Fichier_BMP.X_pixel * 4 * Elem_Fichier_BMP.Y_pixel - 1)
+                    ReDim img_tmp(Elem_Fichier_BMP.X_pixel * Elem_Fichier_BMP.Y_pixel * 1 - 1)
                     ReDim Elem_Fichier_BMP.intens(Elem_Fichier_BMP.X_pixel * Elem_Fichier_BMP.Y_pixel * 1 - 1) 'prendre ici comme hypothese 3 octets par pixels (r,v,b : 4eme octet a priori = sao 
 
                     FileGet(num_lecture, iml)
@@ -1220,10 +1295,10 @@ Module MOD_Image
                     For j = 0 To Elem_Fichier_BMP.Y_pixel - 1
                         For i = 0 To Elem_Fichier_BMP.X_pixel * 4 - 1 Step 4
                             i_dst = i_dst + 1
-                            i_src = (Elem_Fichier_BMP.Y_pixel - 1 - j) * (Elem_Fichier_BMP.X_pixel * 4) + i
+                            i_src = j * (Elem_Fichier_BMP.X_pixel * 4) + i
                             ' CInt makes the sum Integer, since three bytes can reach 765 and
                             ' would not fit in a Byte.
-                            Elem_Fichier_BMP.intens(i_dst) = (CInt(iml(i_src + 0)) + iml(i_src + 1) + iml(i_src + 2)) / 3
+                            img_tmp(i_dst) = (CInt(iml(i_src + 0)) + iml(i_src + 1) + iml(i_src + 2)) / 3
                         Next i
                     Next j
 
@@ -1370,7 +1445,11 @@ Module MOD_Image
                     Next
                 ElseIf img1.nb_pixel = 8 Then
                     ' 8 bits/pixel (palette ou niveaux de gris)
-                    Array.Copy(data, img1.intens, Math.Min(data.Length, img1.intens.Length))
+                    Dim rowSize As Integer = ((img1.X_pixel + 3) \ 4) * 4
+                    For y As Integer = 0 To Math.Abs(img1.Y_pixel) - 1
+                        If y * rowSize >= data.Length Then Exit For
+                        Array.Copy(data, y * rowSize, img1.intens, y * img1.X_pixel, Math.Min(img1.X_pixel, data.Length - y * rowSize))
+                    Next
                 Else
                     Throw New NotSupportedException("Format BMP non supporté : " & img1.nb_pixel & " bits/pixel")
                 End If
@@ -1411,14 +1490,14 @@ Module MOD_Image
         ' samples, 1 byte is assumed, otherwise 2. Example: 100 frames of 512 x 512 is 26,214,400
         ' samples. A 30,000,000-byte file gives 24,000,000 (1 byte); a 55,000,000-byte file gives
         ' 44,000,000 (2 bytes).
-        If filesize * 0.8 < H5_entete.Nb_kiku * H5_entete.NX_kiku * H5_entete.NY_kiku Then
+        If filesize * 0.8 < CLng(H5_entete.Nb_kiku) * H5_entete.NX_kiku * H5_entete.NY_kiku Then
             H5_entete.pix_oct = 1
         Else
             H5_entete.pix_oct = 2
         End If
 
         ' Bytes in the file not taken up by pixel data under the guessed pixel size.
-        H5_entete.shift_kiku = filesize - (H5_entete.Nb_kiku * H5_entete.NX_kiku * H5_entete.NY_kiku * H5_entete.pix_oct)
+        H5_entete.shift_kiku = filesize - (CLng(H5_entete.Nb_kiku) * H5_entete.NX_kiku * H5_entete.NY_kiku * H5_entete.pix_oct)
 
         H5F.close(fileID)
         H5.Close()
@@ -1467,7 +1546,8 @@ Module MOD_Image
             img_BMP = LireBMP(fullpath)
             W = img_BMP.X_pixel
             H = img_BMP.Y_pixel
-            pixoct = img_BMP.nb_pixel
+            ' LireBMP returns one grey byte per pixel.
+            pixoct = 1
             img_sng1D = Pattern___Convert_Xbits_to_Sng1D(img_BMP.intens, pixoct)
         Else
             Exit Sub
@@ -1722,12 +1802,13 @@ Module MOD_Image
 
         ' 1- bin the image
         Dim img_ss_bin = ImgProcessing___Binning_Sng2D(img_sng_2D, W, H, binning)
+        If img_ss_bin Is img_sng_2D Then img_ss_bin = CType(img_sng_2D.Clone(), Single(,))
         ' 2- Gaussian filtering with proper gassian kernel
         Dim nx = img_ss_bin.GetLength(0)
         Dim ny = img_ss_bin.GetLength(1)
         ' Example: a 250 x 250 binned image gives CInt(12.5) = 12 (rounded to even), which the cap
-        ' reduces to 10. A binned side below 10 pixels gives radius 0.
-        Dim radimg = System.Math.Min(CInt(System.Math.Min(img_ss_bin.GetLength(0), img_ss_bin.GetLength(1)) * 0.05), 10) 'max radius=10
+        ' reduces to 10. A binned side of 10 pixels or fewer is raised to radius 1.
+        Dim radimg = System.Math.Max(System.Math.Min(CInt(System.Math.Min(img_ss_bin.GetLength(0), img_ss_bin.GetLength(1)) * 0.05), 10), 1) 'max radius=10
 
         ImgProcessing___GaussianFiltering___apply_Sng2D(img_ss_bin, nx, ny, radimg, "STD")
 
@@ -1948,7 +2029,7 @@ Module MOD_Image
                 For y = bord To bord + H - 1
                     For x = 0 To bord - 1
                         img_pad(x, y) = img_pad(W2bord - x, y) 'OK
-                        img_pad(W_pad - 1 - x, y) = img_pad(W - 1 - bord + x, y) 'OK
+                        img_pad(W_pad - 1 - x, y) = img_pad(W - 1 + x, y) 'OK
                     Next
                 Next
 
@@ -1956,7 +2037,7 @@ Module MOD_Image
                 For x = bord To bord + W - 1
                     For y = 0 To bord - 1
                         img_pad(x, y) = img_pad(x, W2bord - y) 'OK
-                        img_pad(x, H_pad - 1 - y) = img_pad(x, H - 1 - bord + y)
+                        img_pad(x, H_pad - 1 - y) = img_pad(x, H - 1 + y)
                     Next
                 Next
 
@@ -1967,7 +2048,7 @@ Module MOD_Image
                         img_pad(x, y) = img_pad(W2bord - 1 - x, W2bord - 1 - y)
                         img_pad(W + bord + x, y) = img_pad(W + W2bord - 1 - x, W2bord - 1 - y)
                         img_pad(x, H + bord + y) = img_pad(W2bord - x, H + bord - 1 - y)
-                        img_pad(W + bord + x, H + bord + y) = img_pad(W + x, H + x)
+                        img_pad(W + bord + x, H + bord + y) = img_pad(W + bord - 1 - x, H + bord - 1 - y)
                     Next
                 Next
 
@@ -2052,7 +2133,7 @@ Module MOD_Image
                 For y = bord To bord + H - 1
                     For x = 0 To bord - 1
                         img_pad(x, y) = img_pad(W2bord - x, y) 'OK
-                        img_pad(W_pad - 1 - x, y) = img_pad(W - 1 - bord + x, y) 'OK
+                        img_pad(W_pad - 1 - x, y) = img_pad(W - 1 + x, y) 'OK
                     Next
                 Next
 
@@ -2060,7 +2141,7 @@ Module MOD_Image
                 For x = bord To bord + W - 1
                     For y = 0 To bord - 1
                         img_pad(x, y) = img_pad(x, W2bord - y) 'OK
-                        img_pad(x, H_pad - 1 - y) = img_pad(x, H - 1 - bord + y)
+                        img_pad(x, H_pad - 1 - y) = img_pad(x, H - 1 + y)
                     Next
                 Next
 
@@ -2071,7 +2152,7 @@ Module MOD_Image
                         img_pad(x, y) = img_pad(W2bord - 1 - x, W2bord - 1 - y)
                         img_pad(W + bord + x, y) = img_pad(W + W2bord - 1 - x, W2bord - 1 - y)
                         img_pad(x, H + bord + y) = img_pad(W2bord - x, H + bord - 1 - y)
-                        img_pad(W + bord + x, H + bord + y) = img_pad(W + x, H + x)
+                        img_pad(W + bord + x, H + bord + y) = img_pad(W + bord - 1 - x, H + bord - 1 - y)
                     Next
                 Next
 
