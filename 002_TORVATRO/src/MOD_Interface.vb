@@ -108,6 +108,7 @@ Module MOD_Interface
 
         '**Idée proposée dans http://stackoverflow.com/questions/12118770/streching-a-picturebox-to-the-size-of-the-picture
         'Si l'image imgOrg contient pas d'image, et que l'image dans le picbox est mis à 'nothing', la sub ne sert à rien
+        Dim imgFromBox As Boolean = (imgOrg Is Nothing)
         If imgOrg Is Nothing Then imgOrg = picBox.Image '<- Déjà ajouté. Doit fonctionner OK.
         ' picBox.Image is an Image while imgOrg is a Bitmap. That implicit narrowing needs Option
         ' Strict Off and throws InvalidCastException for an Image that is not a Bitmap.
@@ -126,10 +127,10 @@ Module MOD_Interface
         If ratio <= 0.0# Then Exit Sub
 
         'Defini the bitmap dimensions
-        Dim newimg_W As Integer = imgOrg.Width * ratio
+        Dim newimg_W As Integer = Math.Max(1, CInt(imgOrg.Width * ratio))
         ' Double to Integer rounds to nearest with halves to even, so 333 x 0.5 = 166.5 becomes
         ' 166. Each side must come out at least 1, because Bitmap rejects a zero size.
-        Dim newimg_H As Integer = imgOrg.Height * ratio
+        Dim newimg_H As Integer = Math.Max(1, CInt(imgOrg.Height * ratio))
         ' newBitmap has the same size as the destination rectangle drawn below, so the whole
         ' source is scaled into it with no margin.
         Dim newBitmap As New Drawing.Bitmap(newimg_W, newimg_H)
@@ -142,11 +143,12 @@ Module MOD_Interface
 
         'all right, draw the image onto the new bitmap
         'This line crops the old image onto the new bitmap, cropping out areas which do not fit.
-        imge.DrawImage(imgOrg, New Drawing.Rectangle(0, 0, imgOrg.Width * ratio, imgOrg.Height * ratio), New Drawing.Rectangle(0, 0, imgOrg.Width, imgOrg.Height), Drawing.GraphicsUnit.Pixel)
+        imge.DrawImage(imgOrg, New Drawing.Rectangle(0, 0, newimg_W, newimg_H), New Drawing.Rectangle(0, 0, imgOrg.Width, imgOrg.Height), Drawing.GraphicsUnit.Pixel)
         '*************************************
 
         '*** ???   We can use the image in the picture box either as an image or as a background image
         picBox.Image = newBitmap
+        If imgFromBox Then imgOrg.Dispose()
         picBox.Update()
 
         'And we can use "disposables" to release the drawing format
