@@ -39,10 +39,10 @@ end_of_interpolation_4pts:
         Dim ix As Integer = Math.Floor(sub_X)
         Dim iy As Integer = Math.Floor(sub_Y)
         Dim dx As Single = sub_X - ix
-        Dim dy As Single = -(sub_Y - iy)
+        Dim dy As Single = 1 - (sub_Y - iy)
 
         Dim result As Single
-        If dy < 0.001 And dx <= 0.001 Then
+        If 1 - dy < 0.001 And dx <= 0.001 Then
             result = img(ix, iy)
             GoTo end_of_interpolation_3pts
         End If
@@ -69,7 +69,7 @@ end_of_interpolation_4pts:
         If Math.Abs(pp - mm) - Math.Abs(mp - pm) < 0 Then
             result = (1 - dy - dx) * pp + dx * mp + dy * pm
         Else
-            result = (dx - dy) * mp + (1 - dx) * pp + dy * pm
+            result = (dx - dy) * mp + (1 - dx) * pp + dy * mm
         End If
 
 end_of_interpolation_3pts:
