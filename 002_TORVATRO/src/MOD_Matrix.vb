@@ -295,6 +295,12 @@ Module MOD_Matrix
 
         Dim ub = n_row - 1
 
+        If ub <> 2 Then
+            Dim D(ub, ub) As Double
+            Array.Copy(M, D, M.Length)
+            Return CSng(MatrixDET_Gauss(D))
+        End If
+
         MatrixDET_Sng = 0
         LP_Sum = 0
 
@@ -360,6 +366,8 @@ Module MOD_Matrix
 
         Dim ub = n_row - 1
 
+        If ub <> 2 Then Return MatrixDET_Gauss(M)
+
         MatrixDET_Dbl = 0.0#
         LP_Sum = 0.0#
 
@@ -398,6 +406,36 @@ Module MOD_Matrix
         Next
 
         Return LP_Sum
+    End Function
+
+    Private Function MatrixDET_Gauss(ByVal M(,) As Double) As Double
+        ' Determinant of a square matrix of any size by elimination with partial pivoting, on a copy.
+        Dim n As Integer = M.GetLength(0)
+        Dim a(,) As Double = CType(M.Clone(), Double(,))
+        Dim det As Double = 1.0#
+        For k As Integer = 0 To n - 1
+            Dim p As Integer = k
+            For i As Integer = k + 1 To n - 1
+                If Math.Abs(a(i, k)) > Math.Abs(a(p, k)) Then p = i
+            Next
+            If a(p, k) = 0 Then Return 0.0#
+            If p <> k Then
+                For j As Integer = k To n - 1
+                    Dim t As Double = a(k, j)
+                    a(k, j) = a(p, j)
+                    a(p, j) = t
+                Next
+                det = -det
+            End If
+            det *= a(k, k)
+            For i As Integer = k + 1 To n - 1
+                Dim f As Double = a(i, k) / a(k, k)
+                For j As Integer = k To n - 1
+                    a(i, j) -= f * a(k, j)
+                Next
+            Next
+        Next
+        Return det
     End Function
 
     '*******************************************************************************************
