@@ -115,9 +115,12 @@ Module MOD_Pattern
         Dim tmpfile As Integer = FreeFile()
         FileOpen(tmpfile, datafilefull_KIKU, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
 
-        'Do not forget to add 1 (byte) when reading a bin file to be consistent with the IO Get file index format
-        FileGet(tmpfile, img_bytes_1D, leshift + 1)
-        FileClose(tmpfile)
+        Try
+            'Do not forget to add 1 (byte) when reading a bin file to be consistent with the IO Get file index format
+            FileGet(tmpfile, img_bytes_1D, leshift + 1)
+        Finally
+            FileClose(tmpfile)
+        End Try
 
         Return img_bytes_1D
     End Function
