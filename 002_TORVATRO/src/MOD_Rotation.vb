@@ -56,7 +56,7 @@ Module MOD_Rotation
             ' special case g31 = +1
             w(2) = 0.0
             ' gamma
-            w(0) = -w(2) + Math.Atan2(g(0, 1), g(0, 2))
+            w(0) = -w(2) + Math.Atan2(-g(0, 1), -g(0, 2))
             ' alpha-gamma
             w(1) = -Math.PI / 2.0
             ' beta -pi/2
@@ -256,11 +256,35 @@ Module MOD_Rotation
         axis_angle.unit = unit
         Dim cosfi As Double = 0.5 * (g(0, 0) + g(1, 1) + g(2, 2) - 1.0)
         ' theta close to 0
-        If Math.Abs(cosfi) > 1.0 - 0.0000001 Then
+        If cosfi > 1.0 - 0.0000001 Then
             axis_angle.angle = 0.0
             axis_angle.ux = 1.0
             axis_angle.uy = 0.0
             axis_angle.uz = 0.0
+        ElseIf cosfi < -1.0 + 0.0000001 Then
+            ' theta close to pi: g = 2*u*u^T - I, so the axis comes from the diagonal
+            Dim ax As Double = Math.Sqrt(Math.Max(0.0, (g(0, 0) + 1.0) / 2.0))
+            Dim ay As Double = Math.Sqrt(Math.Max(0.0, (g(1, 1) + 1.0) / 2.0))
+            Dim az As Double = Math.Sqrt(Math.Max(0.0, (g(2, 2) + 1.0) / 2.0))
+            If ax >= ay And ax >= az Then
+                If g(0, 1) + g(1, 0) < 0 Then ay = -ay
+                If g(0, 2) + g(2, 0) < 0 Then az = -az
+            ElseIf ay >= az Then
+                If g(0, 1) + g(1, 0) < 0 Then ax = -ax
+                If g(1, 2) + g(2, 1) < 0 Then az = -az
+            Else
+                If g(0, 2) + g(2, 0) < 0 Then ax = -ax
+                If g(1, 2) + g(2, 1) < 0 Then ay = -ay
+            End If
+            Dim na As Double = 1.0 / Math.Sqrt(ax * ax + ay * ay + az * az)
+            axis_angle.ux = ax * na
+            axis_angle.uy = ay * na
+            axis_angle.uz = az * na
+            If unit = "deg" Then
+                axis_angle.angle = 180.0
+            Else
+                axis_angle.angle = Math.PI
+            End If
         Else
             ' theta general case
             Dim angle As Double = Math.Acos(cosfi)
