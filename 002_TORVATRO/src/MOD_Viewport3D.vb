@@ -118,8 +118,10 @@ Module MOD_Viewport3D
         geomodel3d_img.Geometry = meshgeometry3d_img
 
         'renseignement du media des textures --> generation du meshgeometry3d 
+        Dim hBmp As IntPtr = my_bitmap.GetHbitmap()
         Dim bitmapSource As ImageSource = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(
-        my_bitmap.GetHbitmap(), IntPtr.Zero, System.Windows.Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        hBmp, IntPtr.Zero, System.Windows.Int32Rect.Empty, BitmapSizeOptions.FromEmptyOptions())
+        DeleteObject(hBmp)
         Dim imagebrush_img As New ImageBrush(bitmapSource)
         'la qualite de la visualisation
         '--- .mode vignettes meilleures performances et detail mais pa net si zoom
