@@ -16,9 +16,9 @@ Module MOD_Power
         If value <> 0 Then
             Dim pow As Single
             pow = System.Math.Log(System.Math.Abs(value)) / System.Math.Log(10)
-            ' Int floors. When pow > 0 the correction term is 0, e.g. 47865 gives pow 4.68 and
+            ' Int floors, e.g. 47865 gives pow 4.68 and
             ' result 4.
-            Pow10___Sng = Int(pow) - Int((System.Math.Sign(pow) - 1) / 2)
+            Pow10___Sng = Int(pow)
         End If
 
     End Function
@@ -36,7 +36,9 @@ Module MOD_Power
         Dim Sup, inf As Integer
 
         'on teste le cas ou pow2<<value
-        If Pow2___Is_a_Power_of_2(value) = True Then
+        If value <= 0 Then
+            '--- pas de puissance de 2 pour une valeur nulle ou negative
+        ElseIf Pow2___Is_a_Power_of_2(value) = True Then
             '--- la valeur entre est deja une puissance 2
             Pow2___Find_Nearest = value
         Else
