@@ -7,7 +7,7 @@ Partial Public Class MAP
 
         Dim ConvTmp As Byte
         Dim couleur2 As System.Drawing.Color
-        Dim couleur3 As System.Drawing.Color
+        Dim couleur3 As System.Drawing.Color = System.Drawing.Color.White
 
         pathmap = nomcarto
         ' Skips DirName_TORVATRO plus one character and keeps the next 10. nomcarto must be at least
@@ -128,7 +128,7 @@ Partial Public Class MAP
                 ' When a phase is picked (value above 0), indexed pixels of every other phase show
                 ' grey band contrast instead of a grain colour.
                 If EBSD_Interface.NUD_phase_grains.Value > 0 AndAlso lo_EBSD.Phase(i_orig, i) <> EBSD_Interface.NUD_phase_grains.Value Then
-                    ConvTmp = lo_EBSD.BC(i_orig, i)
+                    ConvTmp = Math.Max(0, Math.Min(255, lo_EBSD.BC(i_orig, i)))
                     Octet(compteurpix) = ConvTmp    'b
                     Octet(compteurpix + 1) = ConvTmp    'g
                     Octet(compteurpix + 2) = ConvTmp    'r
@@ -260,7 +260,7 @@ FINTRAITEMENTPIXEL:
 
         Dim ConvTmp As Byte
         Dim couleur2 As System.Drawing.Color
-        Dim couleur3 As System.Drawing.Color
+        Dim couleur3 As System.Drawing.Color = System.Drawing.Color.White
 
         pathmap = nomcarto
         nommap = nomcarto.Substring(DirName_TORVATRO.Length + 1, 10)
@@ -363,7 +363,7 @@ FINTRAITEMENTPIXEL:
                 End If
 
                 If EBSD_Interface.NUD_phase_grains.Value > 0 AndAlso Phase(i_orig, i) <> EBSD_Interface.NUD_phase_grains.Value Then
-                    ConvTmp = BC(i_orig, i)
+                    ConvTmp = Math.Max(0, Math.Min(255, BC(i_orig, i)))
                     Octet(compteurpix) = ConvTmp    'b
                     Octet(compteurpix + 1) = ConvTmp    'g
                     Octet(compteurpix + 2) = ConvTmp    'r
@@ -484,7 +484,7 @@ FINTRAITEMENTPIXEL:
 
         Dim ConvTmp As Byte
         Dim couleur2 As System.Drawing.Color
-        Dim couleur3 As System.Drawing.Color
+        Dim couleur3 As System.Drawing.Color = System.Drawing.Color.White
 
         pathmap = nomcarto
         nommap = nomcarto.Substring(DirName_TORVATRO.Length + 1, 10)
@@ -604,7 +604,7 @@ FINTRAITEMENTPIXEL:
                 End If
 
                 If EBSD_Interface.NUD_phase_grains.Value > 0 AndAlso lo_EBSD.Phase(i_orig, i) <> EBSD_Interface.NUD_phase_grains.Value Then
-                    ConvTmp = lo_EBSD.BC(i_orig, i)
+                    ConvTmp = Math.Max(0, Math.Min(255, lo_EBSD.BC(i_orig, i)))
                     Octet(compteurpix) = ConvTmp    'b
                     Octet(compteurpix + 1) = ConvTmp    'g
                     Octet(compteurpix + 2) = ConvTmp    'r
