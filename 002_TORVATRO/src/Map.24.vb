@@ -213,7 +213,7 @@ Partial Public Class MAP
                         If lideal(b) < 999 Then
                             If array(b) >= minscale Then
                                 Dim v As Single
-                                v = (lo_EBSD.MAD(i, j) + 1)
+                                v = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 Dim alpha As Single = actualcolor.A / 255.0F
                                 Dim B2 As Integer = Round(actualcolor.B * alpha + (v) * (1 - alpha))
                                 Dim G2 As Integer = Round(actualcolor.G * alpha + (v) * (1 - alpha))
@@ -236,16 +236,16 @@ Partial Public Class MAP
                                 p(l + 3) = 255
                             Else
                                 ' MAD is rescaled to 0..255 from MADMin and MADMax. With MADMin =
-                                ' 0.2, MADMax = 2.0 and MAD = 1.1, the grey level is about 115.
-                                p(l) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                p(l + 1) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                p(l + 2) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                                ' 0.2, MADMax = 2.0 and MAD = 1.1, the grey level is about 127.
+                                p(l) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                p(l + 1) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                p(l + 2) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 p(l + 3) = 255
                             End If
                         Else
-                            p(l) = lo_EBSD.MAD(i, j)
-                            p(l + 1) = lo_EBSD.MAD(i, j)
-                            p(l + 2) = lo_EBSD.MAD(i, j)
+                            p(l) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                            p(l + 1) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                            p(l + 2) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                             p(l + 3) = 255
                         End If
                 End Select
@@ -273,9 +273,9 @@ Partial Public Class MAP
                                 p(l + 2) = lo_EBSD.BS(i, j)
                                 p(l + 3) = 255
                             Case "M. A. D."
-                                p(l) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                p(l + 1) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                p(l + 2) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                                p(l) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                p(l + 1) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                p(l + 2) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 p(l + 3) = 255
                         End Select
                     End If
@@ -300,9 +300,9 @@ Partial Public Class MAP
                                 p(l + 2) = lo_EBSD.BS(i, j)
                                 p(l + 3) = 255
                             Case "M. A. D."
-                                p(l) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                p(l + 1) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
-                                p(l + 2) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / lo_EBSD.MADMax
+                                p(l) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                p(l + 1) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
+                                p(l + 2) = (lo_EBSD.MAD(i, j) - lo_EBSD.MADMin) * 254.99999 / (lo_EBSD.MADMax - lo_EBSD.MADMin)
                                 p(l + 3) = 255
                         End Select
                     End If
