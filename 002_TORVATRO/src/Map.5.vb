@@ -115,15 +115,15 @@ Partial Public Class MAP
                         intx = Int(ix / multi)
 
                         imod += 4
-                        ' A zero maxscale would divide by zero, so those pixels are drawn black.
+                        ' Pixels are drawn black when maxscale is zero.
                         If maxscale = 0 Then
                             lacoul = 0
                         Else
                             Try
-                                ' The value is scaled by maxscale, not by the range, and then
+                                ' The value is scaled by the range from minscale to maxscale, and then
                                 ' dimmed by lacouleur.B. For example, min 0, max 10, value 5 and B
                                 ' 255 give 127.
-                                lacoul = (((array(intx, inty) - minscale) * 254.99999) / maxscale) * lacouleur.B / 255
+                                lacoul = (((array(intx, inty) - minscale) * 254.99999) / (maxscale - minscale)) * lacouleur.B / 255
                             Catch ex As Exception
                                 lacoul = 0
                             End Try
@@ -344,9 +344,9 @@ Partial Public Class MAP
         End If
 
 
-        ' And binds tighter than Or. The bar is closed on the last step when PGB is set, and
-        ' always when n_step is 0, even if PGB is False.
-        If PGB And n_step = i_step Or n_step = 0 Then fin_PGB()
+        ' And binds tighter than Or. The bar is closed only when PGB is set, on the last step
+        ' or when n_step is 0.
+        If PGB And (n_step = i_step Or n_step = 0) Then fin_PGB()
 
         Marshal.Copy(rgbvalues, 0, ptr, rgbvalues.Length)
         premaptag.UnlockBits(bmpData)
@@ -452,7 +452,7 @@ Partial Public Class MAP
         End If
 
 
-        If PGB And n_step = i_step Or n_step = 0 Then fin_PGB()
+        If PGB And (n_step = i_step Or n_step = 0) Then fin_PGB()
 
         Marshal.Copy(rgbvalues, 0, ptr, rgbvalues.Length)
         premaptag.UnlockBits(bmpData)
