@@ -47,7 +47,7 @@ Public Class Map_Calculator
 
     Private Sub btn_sqrt_Click(sender As Object, e As EventArgs) Handles btn_sqrt.Click
         ' The square root is written as a power of 1/2.
-        TB_function.Paste(" ()^(1/2) ")
+        TB_function.Paste(" ()^(0.5) ")
     End Sub
 
     Private Sub tbn_carre_Click(sender As Object, e As EventArgs) Handles tbn_carre.Click
@@ -214,9 +214,20 @@ Public Class Map_Calculator
 
         If CB_Custom_Scale_calculator.Checked Then
             ' The custom bounds are converted with the current culture, not the invariant one used
-            ' for the formula. Text that is not a number throws here.
-            Plot_max = CSng(TB_max.Text)
-            Plot_min = CSng(TB_min.Text)
+            ' for the formula. Text that is not a number ends the run with a message.
+            Try
+                Plot_max = CSng(TB_max.Text)
+                Plot_min = CSng(TB_min.Text)
+            Catch ex3 As InvalidCastException
+                Call New MessageBox("The scale boundaries are not correct, please check them", False, False, "info").ShowDialog()
+
+                'RAZ progress
+                N_Step_G = 0
+                I_Step_G = 0
+
+                Call fin_PGB()
+                Exit Sub
+            End Try
         Else
             'Use mean+-2*ecarttype of the map as scale boundaries
             'Calculct mean and standard deviation of the map
@@ -262,8 +273,8 @@ Public Class Map_Calculator
 
 
     ''' <summary>
-    ''' Rewrites one Log10{x} as Log(x)/Log(10). For example " 2* Log10{a} " becomes " 2*
-    ''' Log(a)/Log(10) ". Only the first occurrence is rewritten, and only when it starts after
+    ''' Rewrites each Log10{x} as Log(x)/Log(10). For example " 2* Log10{a} " becomes " 2*
+    ''' Log(a)/Log(10) ". Every occurrence is rewritten, each only when it starts after
     ''' position 0. The log button pastes it with a leading space. The content may hold parentheses
     ''' but no "}".
     ''' </summary>
@@ -271,7 +282,7 @@ Public Class Map_Calculator
         Dim result As String
 
         'detect if we have a Log10{..}, have to change it to Log(..)/Log(10)
-        Dim index_log10 = entree.IndexOf("Log10")
+        Dim index_log10 = entree.IndexOf("Log10{")
 
         If index_log10 > 0 Then
             Dim index_acc1 = entree.IndexOf("{", index_log10)
@@ -281,7 +292,7 @@ Public Class Map_Calculator
             Dim apres As String = entree.Substring(Math.Min(index_acc2 + 1, entree.Length), entree.Length - index_acc2 - 1)
             Dim contenu As String = entree.Substring(index_acc1 + 1, index_acc2 - index_acc1 - 1)
             Dim contenu_modifie = "Log(" + contenu + ")" + "/" + "Log(10)"
-            result = avant + contenu_modifie + apres
+            result = avant + contenu_modifie + replace_log10(apres)
         Else
             result = entree
         End If
