@@ -117,11 +117,11 @@ Partial Public Class MAP
             For indic = 1 To ikernel ' Utilisation de l'indicateur en tant que boucle for  ikernel
 
                 ' Boucle pour parcourir chaque pixel de la map
-                For il = 0 To size_image_height * size_image_width - 1  ' Remplir le champ expansé avec les données d'entrée pour la bonne orientation
-                    iy_png = Int(il / size_image_width)
-                    ix_png = Int(il Mod size_image_width)
-                    iy = Int(iy_png / lo_EBSD.ifois)
-                    ix = Int(ix_png / lo_EBSD.ifois)
+                For il = 0 To nby * nbx - 1  ' Remplir le champ expansé avec les données d'entrée pour la bonne orientation
+                    iy_png = Int(il / nbx)
+                    ix_png = Int(il Mod nbx)
+                    iy = iy_png
+                    ix = ix_png
                     ' Neighbour indices in the flat row-major array: nix is up-left, ix2 up, iz
                     ' up-right, ir left, is1 right, nb_noeudX down-left, iy2 down and niy
                     ' down-right.
