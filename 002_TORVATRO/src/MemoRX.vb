@@ -60,6 +60,7 @@ Public Class MemoRX
     ReDim les_substances(nb_substance - 1)
 
     Dim lefichier2 As New System.IO.StreamReader(fichier)
+    Try
     Dim tmp_laligne() As String
     ' Replaces the designer's list, so the combo only ever offers the names found in the file.
     CB_Substance.Items.Clear()
@@ -117,7 +118,9 @@ Public Class MemoRX
 
     Next
 
-    lefichier2.Close()
+    Finally
+      lefichier2.Close()
+    End Try
   End Sub
 
 
