@@ -255,7 +255,9 @@ sortie_fichier_deja_ouvert_ailleurs:
                     RAVE = Sqrt(RMIN * RMAJ)
                     '         ................................
                     '         ANGLE=prependicular to for which B=0
-                    DET = -C / (A - B + 1 / (EPSS * EPSS) - 1 / (EPSX * EPSX))
+                    ' With no cross term and A <= B the major axis lies along x: the denominator is 0,
+                    ' and the angle is the limit for a vanishing cross term, Atan(infinity) = 90 degrees.
+                    If (C = 0.0 AndAlso A <= B) Then DET = Single.PositiveInfinity Else DET = -C / (A - B + 1 / (EPSS * EPSS) - 1 / (EPSX * EPSX))
                     TET = DET
                     ANG = Atan(TET) * RADTODEG
                     ' Atan gives -90..90 degrees. The ±90 shift for a swap and the final +90
@@ -683,6 +685,7 @@ angle_negatif:
 
     Private Sub ListView1_Click(sender As Object, e As EventArgs) Handles ListView1.Click
         ' Item 0 leads to acquisition and any other item leads to treatment.
+        If ListView1.SelectedIndices.Count = 0 Then Exit Sub
         If ListView1.SelectedIndices.Item(0) <> 0 Then
             Fait_le_lien_Btn_Tab(Btn_menu_Treatement)
             Tab_Control_OPTI.SelectTab(TAB_Treatment)
