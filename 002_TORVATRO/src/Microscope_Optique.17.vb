@@ -163,7 +163,7 @@ Partial Public Class Microscope_Optique
         ' accept a repeated call.
         CameraStop()
         lo_OPTI = Nothing
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             instantgraph.Close()
         End If
         Me.Close()
