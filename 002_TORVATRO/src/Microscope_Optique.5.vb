@@ -35,6 +35,8 @@ Partial Public Class Microscope_Optique
 
     Private Sub init()
 
+        Dim nom_microscope As String = Nothing
+
         Histogram1.Visible = False
         'binning
         Binning_X = 1
@@ -77,7 +79,7 @@ Partial Public Class Microscope_Optique
             TB_User_Name.Text = lo_OPTI.Nom_Auteur
             TB_Company.Text = lo_OPTI.Compagny
             TB_SampleName.Text = lo_OPTI.Nom_Echantillon
-            CB_Microscope.SelectedItem = lo_OPTI.Microscope.Nom
+            nom_microscope = lo_OPTI.Microscope.Nom
             If lo_OPTI.Les_Images IsNot Nothing Then
                 ' Opening a file always starts on the first image.
                 lo_OPTI.Current_Image = 0
@@ -185,6 +187,7 @@ Partial Public Class Microscope_Optique
 
         ' The microscope list is filled last, after the form fields are set.
         Read_Microscope_ini()
+        If nom_microscope IsNot Nothing AndAlso CB_Microscope.Items.Contains(nom_microscope) Then CB_Microscope.SelectedItem = nom_microscope
 
     End Sub
 
@@ -200,6 +203,7 @@ Partial Public Class Microscope_Optique
 
         If Directory___Check_if_File_Exist(mypath & "\INI_FILE_TORVATRO_Optical_Microscope.ini") Then
             Dim monreadmicroscope As New StreamReader(mypath & "\INI_FILE_TORVATRO_Optical_Microscope.ini")
+            Try
 
             ' The first line of the file is skipped. The second holds the microscope count,
             ' optionally followed by the default selection.
@@ -267,7 +271,9 @@ Partial Public Class Microscope_Optique
 
             Next i
 
-            monreadmicroscope.Close()
+            Finally
+                monreadmicroscope.Close()
+            End Try
 
             For i = 0 To nb_microscope - 1
                 CB_Microscope.Items.Add(liste_microscope(i).Nom)
