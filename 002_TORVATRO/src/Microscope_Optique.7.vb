@@ -114,14 +114,15 @@ Partial Public Class Microscope_Optique
 
                     For i As Integer = 0 To videoDevice.VideoCapabilities.Length - 1
                         ' Keeps the mode with the largest width x height. When areas are equal, a
-                        ' later mode replaces the chosen one if its frame rate is below max_fps.
-                        ' max_fps is only set when a larger area is found.
+                        ' later mode replaces the chosen one if its frame rate is above max_fps.
+                        ' max_fps always follows the chosen mode.
                         If max_res < videoDevice.VideoCapabilities(i).FrameSize.Width * videoDevice.VideoCapabilities(i).FrameSize.Height Then
                             max_res = videoDevice.VideoCapabilities(i).FrameSize.Width * videoDevice.VideoCapabilities(i).FrameSize.Height
                             max_fps = videoDevice.VideoCapabilities(i).AverageFrameRate
                             max_res_index = i
                         ElseIf max_res = videoDevice.VideoCapabilities(i).FrameSize.Width * videoDevice.VideoCapabilities(i).FrameSize.Height Then
-                            If max_fps > videoDevice.VideoCapabilities(i).AverageFrameRate Then
+                            If max_fps < videoDevice.VideoCapabilities(i).AverageFrameRate Then
+                                max_fps = videoDevice.VideoCapabilities(i).AverageFrameRate
                                 max_res_index = i
                             End If
                         End If
@@ -189,7 +190,7 @@ Partial Public Class Microscope_Optique
     Private Sub Btn_Start_Cam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_Start_Cam.Click
         PictureBox1.Visible = False
         VideoSourcePlayer1.Visible = True
-        CameraStart()
+        CameraStart(True)
     End Sub
     Private Sub btn_stop_cam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_stop_cam.Click
         CameraStop()
@@ -261,13 +262,19 @@ Partial Public Class Microscope_Optique
                 img = gammaFilter.Apply(img)
 
                 Dim saturationFilter As SaturationCorrection = New SaturationCorrection(Convert.ToSingle(NUD_Saturation.Value))
+                Dim prev As Bitmap = img
                 img = saturationFilter.Apply(img)
+                prev.Dispose()
 
 
                 Dim ContrastFilter As ContrastCorrection = New ContrastCorrection(Convert.ToInt32(NUD_contrast.Value))
+                prev = img
                 img = ContrastFilter.Apply(img)
+                prev.Dispose()
                 Dim BrightnessFilter As BrightnessCorrection = New BrightnessCorrection(Convert.ToInt32(NUD_brightness.Value))
+                prev = img
                 img = BrightnessFilter.Apply(img)
+                prev.Dispose()
             Catch ex As Exception
 
             End Try
@@ -279,9 +286,9 @@ Partial Public Class Microscope_Optique
     Private Sub Seuillage()
 
     End Sub
-    Private Sub CameraStart()
-        ' Any failure is swallowed, and Camera_Running stays False if the exception comes before
-        ' the player starts.
+    Private Sub CameraStart(Optional ByVal montre_erreur As Boolean = False)
+        ' Any failure is reported (only when the user clicked Start), and Camera_Running stays
+        ' False if the exception comes before the player starts.
         Try
             If videoDevice IsNot Nothing Then
 
@@ -311,8 +318,8 @@ Partial Public Class Microscope_Optique
                 ''''''''image size mode
                 videoDevice.VideoResolution = videoDevice.VideoCapabilities(CmB_Modes_Video.SelectedIndex)
                 videoDevice.ProvideSnapshots = True
-                ' The snapshot mode is replaced only if the device already has one set.
-                If videoDevice.SnapshotResolution IsNot Nothing Then
+                ' The snapshot mode is applied when the device offers snapshot modes.
+                If videoDevice.SnapshotCapabilities.Length > 0 Then
                     videoDevice.SnapshotResolution = videoDevice.SnapshotCapabilities(CmB_Mode_SnatShot.SelectedIndex)
                 End If
 
@@ -323,6 +330,11 @@ Partial Public Class Microscope_Optique
                 Camera_Running = True
             End If
         Catch ex As Exception
+            If montre_erreur Then System.Windows.Forms.MessageBox.Show(ex.Message)
+            If Camera_Running = False Then
+                VideoSourcePlayer1.Visible = False
+                PictureBox1.Visible = True
+            End If
 
         End Try
 
@@ -402,6 +414,7 @@ Partial Public Class Microscope_Optique
                 ' no images.
                 FileExtension_TORVATRO = Mid(datafilefull_TORVATRO, Len(datafilefull_TORVATRO) - 3, 4)
                 FileSansExt = Path.GetFileNameWithoutExtension(OpenFileDialogMicroscope.FileName)
+                If FileSansExt.EndsWith(".opti", StringComparison.OrdinalIgnoreCase) Then FileSansExt = Path.GetFileNameWithoutExtension(FileSansExt)
 
                 If lo_OPTI.Les_Images.Count > 0 Then
                     lo_OPTI.Current_Image = 0
@@ -540,9 +553,13 @@ Partial Public Class Microscope_Optique
         x_pos = X0
         ' Scans right along row Y0 from X0 to the first value not above 0.5, which becomes the
         ' starting pixel.
-        Do While Tablo(Y0 * NbpixX + x_pos) > 0.5
+        Do While x_pos < NbpixX AndAlso Tablo(Y0 * NbpixX + x_pos) > 0.5
             x_pos = x_pos + 1
         Loop
+        If x_pos >= NbpixX Then
+            Tablo = CType(Suivi_vect.Clone, Double())
+            Exit Sub
+        End If
         y_pos = Y0
 
         Suivi_vect(y_pos * NbpixX + x_pos) = 1
@@ -573,7 +590,7 @@ Partial Public Class Microscope_Optique
 
             ' droite
             c1 = y_pos * NbpixX + x_pos + 1
-            If Tablo(c1) < 0.5 And Suivi_vect(c1) = 0 Then
+            If c1 < taille_Tablo AndAlso (Tablo(c1) < 0.5 And Suivi_vect(c1) = 0) Then
                 Suivi_vect(c1) = 1
                 continuer = True
                 Y = y_pos
@@ -581,7 +598,7 @@ Partial Public Class Microscope_Optique
             Else
                 'bas droite
                 c2 = y_pos * NbpixX + x_pos + NbpixX + 1
-                If Tablo(c2) < 0.5 And Suivi_vect(c2) = 0 Then
+                If c2 < taille_Tablo AndAlso (Tablo(c2) < 0.5 And Suivi_vect(c2) = 0) Then
                     Suivi_vect(c2) = 1
                     continuer = True
                     Y = y_pos + 1
@@ -589,7 +606,7 @@ Partial Public Class Microscope_Optique
                 Else
                     'bas
                     c3 = y_pos * NbpixX + x_pos + NbpixX
-                    If Tablo(c3) < 0.5 And Suivi_vect(c3) = 0 Then
+                    If c3 < taille_Tablo AndAlso (Tablo(c3) < 0.5 And Suivi_vect(c3) = 0) Then
                         Suivi_vect(c3) = 1
                         continuer = True
                         Y = y_pos + 1
@@ -597,7 +614,7 @@ Partial Public Class Microscope_Optique
                     Else
                         ' bas gauche
                         c8 = y_pos * NbpixX + x_pos + NbpixX - 1
-                        If Tablo(c8) < 0.5 And Suivi_vect(c8) = 0 Then
+                        If c8 < taille_Tablo AndAlso (Tablo(c8) < 0.5 And Suivi_vect(c8) = 0) Then
                             Suivi_vect(c8) = 1
                             continuer = True
                             Y = y_pos + 1
@@ -605,7 +622,7 @@ Partial Public Class Microscope_Optique
                         Else
                             ' gauche
                             c7 = y_pos * NbpixX + x_pos - 1
-                            If Tablo(c7) < 0.5 And Suivi_vect(c7) = 0 Then
+                            If c7 >= 0 AndAlso (Tablo(c7) < 0.5 And Suivi_vect(c7) = 0) Then
                                 Suivi_vect(c7) = 1
                                 continuer = True
                                 Y = y_pos
@@ -613,7 +630,7 @@ Partial Public Class Microscope_Optique
                             Else
                                 'haut gauche
                                 c6 = y_pos * NbpixX + x_pos - NbpixX - 1
-                                If Tablo(c6) < 0.5 And Suivi_vect(c6) = 0 Then
+                                If c6 >= 0 AndAlso (Tablo(c6) < 0.5 And Suivi_vect(c6) = 0) Then
                                     Suivi_vect(c6) = 1
                                     continuer = True
                                     Y = y_pos - 1
@@ -621,7 +638,7 @@ Partial Public Class Microscope_Optique
                                 Else
                                     'haut
                                     c5 = y_pos * NbpixX + x_pos - NbpixX
-                                    If Tablo(c5) < 0.5 And Suivi_vect(c5) = 0 Then
+                                    If c5 >= 0 AndAlso (Tablo(c5) < 0.5 And Suivi_vect(c5) = 0) Then
                                         Suivi_vect(c5) = 1
                                         continuer = True
                                         Y = y_pos - 1
@@ -629,7 +646,7 @@ Partial Public Class Microscope_Optique
                                     Else
                                         'haut droite
                                         c4 = y_pos * NbpixX + x_pos - NbpixX + 1
-                                        If Tablo(c4) < 0.5 And Suivi_vect(c4) = 0 Then
+                                        If c4 >= 0 AndAlso (Tablo(c4) < 0.5 And Suivi_vect(c4) = 0) Then
                                             Suivi_vect(c4) = 1
                                             continuer = True
                                             Y = y_pos - 1
