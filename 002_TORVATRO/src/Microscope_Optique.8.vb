@@ -167,6 +167,7 @@ Partial Public Class Microscope_Optique
         myPen4.Dispose()
         myPen5.Dispose()
         myPen3.Dispose()
+        objectsGraphics.Dispose()
     End Sub
 
     Private Sub BraveVo_OPTICAL_SelectedIndexChanged(sender As Object, e As EventArgs)
@@ -308,6 +309,7 @@ Partial Public Class Microscope_Optique
 
     Private Sub btn_save_maps_Click(sender As Object, e As EventArgs) Handles btn_save_maps.Click
 
+        Dim divideBy_view = divideBy
         Try
             Dim width_video = videoDevice.VideoCapabilities(CmB_Modes_Video.SelectedIndex).FrameSize.Width
             Dim height_video = videoDevice.VideoCapabilities(CmB_Modes_Video.SelectedIndex).FrameSize.Height
@@ -355,7 +357,16 @@ Partial Public Class Microscope_Optique
                     Dim Last = True
                     ' Last = True draws the last stored measurement, then clears the measurement
                     ' points.
+                    Dim xy_last = {x1_last, x2_last, y1_last, y2_last}
+                    x1_last = xy_last(0) * divideBy_view
+                    x2_last = xy_last(1) * divideBy_view
+                    y1_last = xy_last(2) * divideBy_view
+                    y2_last = xy_last(3) * divideBy_view
                     Draw_Mesure_Bar(thumbGraph, Width_drawn, Height_drawn, Last)
+                    x1_last = xy_last(0)
+                    x2_last = xy_last(1)
+                    y1_last = xy_last(2)
+                    y2_last = xy_last(3)
 
                 End If
 
@@ -499,7 +510,9 @@ Partial Public Class Microscope_Optique
 
                 thumbGraph.Dispose()
 
+                Dim oldB = PictureBox1.BackgroundImage
                 PictureBox1.BackgroundImage = thumbB
+                If oldB IsNot Nothing AndAlso oldB IsNot limage AndAlso oldB IsNot image_origine AndAlso oldB IsNot image_actuelle AndAlso oldB IsNot Image_Stored AndAlso oldB IsNot PictBox_Image_Micro.BackgroundImage Then oldB.Dispose()
 
             End If
 
@@ -761,6 +774,10 @@ Partial Public Class Microscope_Optique
                 G.DrawLine(v_pen, deltax, deltay, mp2x, mp2y) ' mini mesure bar
 
             End If
+
+            v_pen.Dispose()
+            v_font.Dispose()
+            v_brush.Dispose()
 
             If Last Then
                 x1 = 0
