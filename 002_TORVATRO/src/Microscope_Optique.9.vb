@@ -97,6 +97,9 @@ Partial Public Class Microscope_Optique
         ' bar and is centred on it.
         y_label = yStart + Add_Text_Size - MyFont.Height - Add_Text_Size \ 3
         G.DrawString(Label_scale_bar, MyFont, My_Font_Brush, New Point(x_label, y_label))
+        ScalePen.Dispose()
+        MyFont.Dispose()
+        My_Font_Brush.Dispose()
     End Sub
     Private Sub Draw_Grid(ByRef Ggrid As Graphics, ByRef PicBox_width As Integer, ByRef PiCBox_heigth As Integer)
         Dim Grid_Color As Color = Btn_Grid_Color.BackColor
@@ -118,9 +121,11 @@ Partial Public Class Microscope_Optique
         ' pixel gives 200 px = 74 µm, then 70 µm, then 70 / 0.37 ≈ 189.2 px. gridspace is an
         ' Integer, so the µm value is already rounded when it is assigned.
         gridspace = CSng(gridspace / 4)
-        ' Reads the current image's objective directly, so Les_Images must be set. Draw_Scale_Bar
-        ' falls back to the numeric field, but this method has no such fallback.
-        gridspace = gridspace * divideBy * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
+        ' Reads the current image's objective, or, like Draw_Scale_Bar, the numeric field when no
+        ' images are loaded.
+        Dim Taille_Pix_X As Double = NUD_Microscope_Pix_Size_X.Value
+        If lo_OPTI.Les_Images IsNot Nothing Then Taille_Pix_X = lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
+        gridspace = gridspace * divideBy * Taille_Pix_X
         If gridspace < 1 Then   '<1 micron*1000nm
 
         ElseIf gridspace < 10 Then
@@ -130,7 +135,7 @@ Partial Public Class Microscope_Optique
         ElseIf gridspace < 1000 Then
             gridspace = CInt(gridspace / 100) * 100
         End If
-        Gridspace_pixel = gridspace / divideBy / lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
+        Gridspace_pixel = gridspace / divideBy / Taille_Pix_X
         ' At most 8 lines per direction, and only those that fall inside the displayed size. All
         ' coordinates are shifted by the picture box location.
         For i = 1 To 8
@@ -459,7 +464,10 @@ Partial Public Class Microscope_Optique
             Dim radius_m = 4
             x1 = e.Location.X
             y1 = e.Location.Y
-            PictureBox1.CreateGraphics().DrawEllipse(myPen, x1, y1, radius_m, radius_m)
+            Using G_m As Graphics = PictureBox1.CreateGraphics()
+                G_m.DrawEllipse(myPen, x1, y1, radius_m, radius_m)
+            End Using
+            myPen.Dispose()
         End If
         If Intercep_Manuel Then
         ElseIf ToolStripMeasure.Checked Then
@@ -504,9 +512,11 @@ Partial Public Class Microscope_Optique
                         PiCBox_heigth = image_origine.Height / divideBy
                         Draw_Grid(G, PicBox_width, PiCBox_heigth)
                     End If
+                    G.Dispose()
 
             End Select
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated Then
+            MeasurePen.Dispose()
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated Then
             Transfert_to_instantgraph(e.X, e.Y, 0)
             Select Case nbclick
                 Case 1
@@ -547,6 +557,8 @@ Partial Public Class Microscope_Optique
                     ToolStripBT_Crop.Checked = False
                     Crop()
             End Select
+            G.Dispose()
+            myPen.Dispose()
         ElseIf ToolStripButton_Edit_Trait.Checked = True Then
             ' The click is capped at the background image size before it is scaled by divideBy.
             x1 = Math.Min(e.Location.X, PictureBox1.BackgroundImage.Width)
@@ -599,7 +611,7 @@ Partial Public Class Microscope_Optique
                         Dim pos_click As Long
                         ' The label array uses the same row-major layout as image_actuelle. A
                         ' label of 0 or less is treated as no grain and nothing is shown.
-                        pos_click = CInt(x1 * divideBy) + CInt(y1 * divideBy) * image_actuelle.Width
+                        pos_click = Math.Min(CInt(x1 * divideBy), image_actuelle.Width - 1) + Math.Min(CInt(y1 * divideBy), image_actuelle.Height - 1) * image_actuelle.Width
                         If array_labels_grains(pos_click) > 0 Then
                             Lbl_Panel_Image.Text = "Grain number: " & array_labels_grains(pos_click).ToString
 
@@ -611,7 +623,7 @@ Partial Public Class Microscope_Optique
                             Dim drawBrush As New SolidBrush(measurement_color)
 
                             g.DrawString("#" & array_labels_grains(pos_click).ToString, drawFont, drawBrush,
-                                         New Point(x1 + PictureBox1.Location.X, y1 + PictureBox1.Location.Y))
+                                         New Point(x1, y1))
                             g.Dispose()
                         End If
                     End If
