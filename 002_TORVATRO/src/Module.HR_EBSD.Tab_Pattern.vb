@@ -171,6 +171,7 @@ Partial Public Class HR_EBSD
         Next
 
         AN_graph.Flush()
+        AN_graph.Dispose()
 
     End Sub
 
@@ -220,6 +221,7 @@ Partial Public Class HR_EBSD
                 AN_graph.FillRectangle(New SolidBrush(mycolor), New RectangleF(PixX * PB_TAB_Pattern_Kiku_Ratio, PixY * PB_TAB_Pattern_Kiku_Ratio, PB_TAB_Pattern_Kiku_Ratio, PB_TAB_Pattern_Kiku_Ratio))
             Next
         Next
+        AN_graph.Dispose()
 
     End Sub
 
