@@ -127,9 +127,9 @@ Partial Public Class Module_Education
                 newsize_max = grid_size
                 If Math.Abs(newheightwidth_ratio - 1) < 0.01 Then
                     ' Grow while the full rows plus a 6-pixel gap per row stay below the height.
-                    ' This counts one row fewer than the shrink pass, so it can undo part of that
-                    ' shrink.
-                    While newsize_max.Height * (nb_sections \ matrix_number) + 6 * (nb_sections \ matrix_number + 1) < FlowLayoutPanel1.Height
+                    ' This counts the rows actually filled, which can be one fewer than the shrink
+                    ' pass, so it can undo part of that shrink.
+                    While newsize_max.Height * ((nb_sections + matrix_number - 1) \ matrix_number) + 6 * ((nb_sections + matrix_number - 1) \ matrix_number + 1) < FlowLayoutPanel1.Height
                         newwidth = newwidth + 1
                         newsize_max = New Size(newwidth, newwidth * interval_ratio)
                     End While
@@ -279,7 +279,7 @@ Partial Public Class Module_Education
             Dim tailleang1, tailleang2 As SizeF
             'usage d'un seul pen (probleme de largeur) mais modif couleur
 
-            Dim Repere_Pen1 As New Pen(uneul.Repere_Pen.Brush, uneul.Epaisseur_traits)
+            Using Repere_Pen1 As New Pen(uneul.Repere_Pen.Brush, uneul.Epaisseur_traits)
 
             Dim orix As Single = 0
             Dim oriy As Single = 0
@@ -356,6 +356,7 @@ Partial Public Class Module_Education
             For iangle = 0 To uneul.Ang2_Limit Step 15
                 uneul.Le_graphics.DrawLine(Repere_Pen1, New Point(uneul.xm - uneul.rayon * 1, uneul.ym + uneul.rayon * iangle), New Point(uneul.xm, uneul.ym + uneul.rayon * iangle))
             Next
+            End Using
 
         Catch ex As Exception
             ' On any failure a message box is shown and whatever was already drawn stays.
@@ -367,7 +368,7 @@ Partial Public Class Module_Education
     Private Sub Trace_Cases(ByRef uneul As Une_Euler_Section)
         'Trace les cases du graphique de la section ODF en fonction de la classe
 
-        Dim Repere_Pen1 As New Pen(uneul.Repere_Pen.Brush, uneul.Epaisseur_traits)
+        Using Repere_Pen1 As New Pen(uneul.Repere_Pen.Brush, uneul.Epaisseur_traits)
 
         Dim rect As New Rectangle
 
@@ -406,6 +407,7 @@ Partial Public Class Module_Education
 
 
         End If
+        End Using
 
     End Sub
 
