@@ -216,6 +216,7 @@ Partial Public Class Module_Education
                         End If
                 End Select
             Next SymOp
+            uneBrush.Dispose()
         Next i
 
     End Sub
@@ -490,7 +491,7 @@ Partial Public Class Module_Education
                     uneul = New Une_Euler_Section
                     With uneul
                         .Ang1_Limit = lo_ODF_Sections.Phi1_Limit
-                        .Ang2_Limit = lo_ODF_Sections.Phi0_Limit
+                        .Ang2_Limit = lo_ODF_Sections.Phi2_Limit
                         .Pas_Ang1 = lo_ODF_Sections.Pas_Phi1
                         .Pas_Ang2 = lo_ODF_Sections.Pas_Phi2
                         .Val_Ang0 = CType((i - 1) * lo_ODF_Sections.Pas_Phi0, Single)
