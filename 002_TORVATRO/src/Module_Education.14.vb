@@ -49,7 +49,7 @@ Partial Public Class Module_Education
         ' Near a(2,2) = ±1, sin(p) is almost zero and the divisions below would blow up, so fi1 is
         ' fixed at 0.
         If (Math.Abs(a(2, 2))) >= 0.9999999 Then
-            fi2 = Math.Atan2(-a(0, 1), a(0, 0))
+            fi2 = Math.Atan2(a(0, 1), a(0, 0))
             fi1 = 0
         Else
             fi1 = Math.Atan2(a(0, 2) / s, a(1, 2) / s)
