@@ -66,7 +66,9 @@ Partial Public Class Module_Education
 
             'GREEN
 
-            g.DrawEllipse(New Pen(Color.GhostWhite, 2), la_rect_perimetre)
+            Dim crayon_cercle As Pen = New Pen(Color.GhostWhite, 2)
+            g.DrawEllipse(crayon_cercle, la_rect_perimetre)
+            crayon_cercle.Dispose()
             g.DrawLine(crayon_green, New PointF(x_haut_g, y_centre), New PointF(x_bas_d, y_centre))
             g.DrawLine(crayon_green, New PointF(x_centre, y_bas_d), New PointF(x_centre, y_haut_g))
 
@@ -271,8 +273,14 @@ Partial Public Class Module_Education
 
                 Next
 
+                crayon_wulf.Dispose()
+                pinceau_wulf.Dispose()
             End If
 
+            crayon_green.Dispose()
+            drawFont.Dispose()
+            blackBrush.Dispose()
+            g.Dispose()
             la_PicBox.BackgroundImage = im_PF_green
         End If
     End Sub
