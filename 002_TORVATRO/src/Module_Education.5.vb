@@ -248,6 +248,8 @@ Partial Public Class Module_Education
             If Not (IsNumeric(lr_centre_X)) Or Single.IsInfinity(lr_centre_X) Or Single.IsNaN(lr_centre_X) Then
                 long_a = long_a
                 ' Pas de cas solution
+                la_dessin.Dispose()
+                Continue For
             End If
             ' Subtracting half of the 7 px dot size centres the dot on the projected point. Int
             ' rounds toward negative infinity, and Abs only changes a corner that would fall left
@@ -301,6 +303,7 @@ Partial Public Class Module_Education
                 g_fig.FillEllipse(la_dessin, lr_rond)
 
             End If
+            la_dessin.Dispose()
         Next
 
         ' The second orientation is either the first orientation rotated about an axis (u, v, w)
@@ -437,6 +440,7 @@ Partial Public Class Module_Education
                                 Dim lr_rot_angle_rad_train As Single
                                 Dim i_loc_draw As Integer
                                 Dim j_loc_draw As Integer
+                                Dim la_rot_draw(2, 2) As Single
 
 
                                 la_rotEuler_to_Che_1 = EULER(lf1, lf0, lf2)
@@ -448,14 +452,14 @@ Partial Public Class Module_Education
                                 la_rot_O2_to_unit_tmp = ROTW(lr_rot_axis_x, lr_rot_axis_y, lr_rot_axis_z, lr_rot_angle_rad_train)
                                 For i_loc_draw = 0 To 2
                                     For j_loc_draw = 0 To 2
-                                        la_rot_unit_to_O2(i_loc_draw, j_loc_draw) = 0
+                                        la_rot_draw(i_loc_draw, j_loc_draw) = 0
                                         For k = 0 To 2
-                                            la_rot_unit_to_O2(i_loc_draw, j_loc_draw) = la_rot_unit_to_O2(i_loc_draw, j_loc_draw) + la_rot_O2_to_unit_tmp(i_loc_draw, k) * la_rotEuler_to_Che_1(j_loc_draw, k)
+                                            la_rot_draw(i_loc_draw, j_loc_draw) = la_rot_draw(i_loc_draw, j_loc_draw) + la_rot_O2_to_unit_tmp(i_loc_draw, k) * la_rotEuler_to_Che_1(j_loc_draw, k)
                                         Next
                                     Next
                                 Next
 
-                                leTripletEuler_loc = MatToEul(la_rot_unit_to_O2)
+                                leTripletEuler_loc = MatToEul(la_rot_draw)
 
                                 'draw the first unit cell in the pole figure
                                 drawunitcell_local_info(-1, -1, lf1, lf0, lf2, g_fig, la_PicBox.Width / 4, la_PicBox.Width / 2, la_PicBox.Width / 2, 64, Color.OrangeRed)
@@ -518,6 +522,8 @@ Partial Public Class Module_Education
                             If Not (IsNumeric(lr_centre_X)) Or Single.IsInfinity(lr_centre_X) Or Single.IsNaN(lr_centre_X) Then
                                 long_a = long_a
                                 ' Pas de cas solution
+                                la_dessin.Dispose()
+                                Continue For
                             End If
                             lr_rond.X = Math.Abs(Int(lr_centre_X - li_taille_point / 2))
                             lr_rond.Y = Math.Abs(Int(lr_centre_Y - li_taille_point / 2))
@@ -525,7 +531,7 @@ Partial Public Class Module_Education
                             lr_rond.Height = li_taille_point
                             ' An outline circle is used here instead of a filled dot, which
                             ' separates the rotated orientation from the others.
-                            g_fig.DrawEllipse(New Pen(Color.OrangeRed, 1), lr_rond)
+                            g_fig.DrawEllipse(Pens.OrangeRed, lr_rond)
                             If Math.Round(Math.Abs(lr_theta - Math.PI / 2), 2) < 0.01 Then 'si z=0
                                 ' Reflexion par rapp a l'axe x=0
                                 lr_kz = -lr_kz
@@ -559,9 +565,10 @@ Partial Public Class Module_Education
                                 lr_rond.Y = Math.Abs(Int(lr_centre_Y - li_taille_point / 2))
                                 lr_rond.Width = li_taille_point
                                 lr_rond.Height = li_taille_point
-                                g_fig.DrawEllipse(New Pen(Color.OrangeRed, 1), lr_rond)
+                                g_fig.DrawEllipse(Pens.OrangeRed, lr_rond)
 
                             End If
+                            la_dessin.Dispose()
                         Next
 
                     Next
@@ -721,6 +728,8 @@ Partial Public Class Module_Education
                     If Not (IsNumeric(lr_centre_X)) Or Single.IsInfinity(lr_centre_X) Or Single.IsNaN(lr_centre_X) Then
                         long_a = long_a
                         ' Pas de cas solution
+                        la_dessin.Dispose()
+                        Continue For
                     End If
                     lr_rond.X = Math.Abs(Int(lr_centre_X - li_taille_point / 2))
                     lr_rond.Y = Math.Abs(Int(lr_centre_Y - li_taille_point / 2))
@@ -763,6 +772,7 @@ Partial Public Class Module_Education
                         g_fig.FillEllipse(la_dessin, lr_rond)
 
                     End If
+                    la_dessin.Dispose()
                 Next
 
 
@@ -774,8 +784,11 @@ Partial Public Class Module_Education
         End If
 
 
+        g_fig.Dispose()
         ' The finished bitmap replaces the image in one step.
+        Dim lo_ancienne_image As Image = la_PicBox.Image
         la_PicBox.Image = LA_bmp
+        If lo_ancienne_image IsNot Nothing Then lo_ancienne_image.Dispose()
     End Sub
 
     ''' <summary>
