@@ -338,7 +338,7 @@ Partial Public Class Module_Education
                 Marker_rA = la_g_im.MeasureString(angleA, FontMarque)
                 la_g_im.DrawString(angleA, FontMarque, New SolidBrush(Color.GhostWhite), temp_rect.X + temp_rect.Width / 2 - Marker_rA.Width / 2, temp_rect.Y + temp_rect.Height / 2)
                 la_g_im.DrawString(rA, FontMarque, New SolidBrush(Color.GhostWhite), temp_rect.X + temp_rect.Width - Marker_rA.Width / 2, temp_rect.Y + temp_rect.Height / 2)
-                la_g_im.DrawString(hkl, FontMarque, New SolidBrush(Color.GhostWhite), temp_rect.X + temp_rect.Width / 2 + RB * Math.Cos(angle_fin * Math.PI / 180), temp_rect.Y + temp_rect.Height / 2 - Marker_rA.Height - RB * Math.Sin(angle_fin * Math.PI / 180))
+                la_g_im.DrawString(hkl, FontMarque, New SolidBrush(Color.GhostWhite), temp_rect.X + temp_rect.Width / 2 + temp_rect.Width / 2 * Math.Cos(120 * Math.PI / 180), temp_rect.Y + temp_rect.Height / 2 - Marker_rA.Height - temp_rect.Height / 2 * Math.Sin(120 * Math.PI / 180))
             Else
 
                 angle_rad = Math.Atan(1 / Math.Sqrt(1 + dmo2 * dmo2))
@@ -374,6 +374,13 @@ Partial Public Class Module_Education
 
 
             End If
+
+            PenAxes.Dispose()
+            PenAxesBlack.Dispose()
+            BrushAngle.Dispose()
+            Font_angles.Dispose()
+            FontMarque.Dispose()
+            la_g_im.Dispose()
 
             ' The PictureBox gets a new bitmap on each call.
             la_PicBox.BackgroundImage = bitim
