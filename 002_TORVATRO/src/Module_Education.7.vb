@@ -265,6 +265,7 @@ Partial Public Class Module_Education
             lany = 0
             ldirz = 0
 
+            grph.Dispose() : bmp.Dispose() : li_ax1.Dispose() : li_ax2.Dispose() : lco.Dispose() : police.Dispose()
             Exit Sub
 
         Else
@@ -398,9 +399,12 @@ Partial Public Class Module_Education
         RectanglePoint.Height = SizePoint
 
         grph.FillEllipse(lacol, RectanglePoint)
+        lacol.Dispose()
         ' The first orientation is outlined in GreenYellow. Second orientations use OrangeRed (2
         ' px for the misorientation path, 1 px for the direct path), which tells them apart.
-        grph.DrawEllipse(New Pen(Color.GreenYellow, 1), RectanglePoint)
+        Using lpen As New Pen(Color.GreenYellow, 1)
+            grph.DrawEllipse(lpen, RectanglePoint)
+        End Using
 
 
 
@@ -548,6 +552,7 @@ Partial Public Class Module_Education
 
                     ' Exiting here also discards the first point already drawn, because the bitmap
                     ' is only assigned at the end.
+                    grph.Dispose() : bmp.Dispose() : li_ax1.Dispose() : li_ax2.Dispose() : lco.Dispose() : police.Dispose()
                     Exit Sub
 
 
@@ -648,7 +653,10 @@ Partial Public Class Module_Education
                 RectanglePoint.Height = SizePoint
 
                 grph.FillEllipse(lacol, RectanglePoint)
-                grph.DrawEllipse(New Pen(Color.OrangeRed, 2), RectanglePoint)
+                lacol.Dispose()
+                Using lpen As New Pen(Color.OrangeRed, 2)
+                    grph.DrawEllipse(lpen, RectanglePoint)
+                End Using
 
             Else
 
@@ -705,6 +713,7 @@ Partial Public Class Module_Education
                     lany = 0
                     ldirz = 0
 
+                    grph.Dispose() : bmp.Dispose() : li_ax1.Dispose() : li_ax2.Dispose() : lco.Dispose() : police.Dispose()
                     Exit Sub
 
 
@@ -815,7 +824,10 @@ Partial Public Class Module_Education
                 RectanglePoint.Height = SizePoint
 
                 grph.FillEllipse(lacol, RectanglePoint)
-                grph.DrawEllipse(New Pen(Color.OrangeRed, 1), RectanglePoint)
+                lacol.Dispose()
+                Using lpen As New Pen(Color.OrangeRed, 1)
+                    grph.DrawEllipse(lpen, RectanglePoint)
+                End Using
 
             End If
 
@@ -824,5 +836,6 @@ Partial Public Class Module_Education
         ' This is the only place the image is assigned. Every early exit above leaves the previous
         ' image in place.
         la_PicBox.Image = bmp
+        grph.Dispose() : li_ax1.Dispose() : li_ax2.Dispose() : lco.Dispose() : police.Dispose()
     End Sub
 End Class
