@@ -418,7 +418,7 @@ Partial Public Class Une_Euler_Section
         ' rotation goes into one angle and the other is set to 0.
         If (Math.Abs(a(2, 2)) >= 1 - 0.0000001) Then
 
-            fi2 = Math.Atan2(-a(0, 1), a(0, 0))
+            fi2 = Math.Atan2(a(0, 1), a(0, 0))
             fi1 = 0
         Else
             fi1 = Math.Atan2(((a(0, 2) / sinfi)), ((a(1, 2) / sinfi)))
