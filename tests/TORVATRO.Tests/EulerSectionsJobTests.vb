@@ -260,4 +260,14 @@ Public Class EulerSectionsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
+    ' Issue 64: at a Phi of 0 the first Euler angle came back mirrored, 330 degrees for 30.
+    <Fact>
+    Public Sub EulerAnglesOfAPhiOfZeroKeepTheFirstAngle()
+        Dim conversion = GetType(TORVATRO.Une_Euler_Section).GetMethod("MatToEul_local", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim c As Single = CSng(Math.Cos(Math.PI / 6))
+        Dim matrice As Single(,) = {{c, 0.5F, 0}, {-0.5F, c, 0}, {0, 0, 1}}
+        Dim angles = CType(conversion.Invoke(New TORVATRO.Une_Euler_Section(), {matrice}), TORVATRO.TripletEuler)
+        Assert.Equal(Math.PI / 6, angles.fi1, 5)
+    End Sub
+
 End Class

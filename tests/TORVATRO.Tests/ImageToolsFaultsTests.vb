@@ -169,4 +169,94 @@ Public Class ImageToolsFaultsTests
                 Assert.InRange(CInt(vignette.GetPixel(vignette.Width \ 2, vignette.Height \ 2).R), 0, 127)
             End Sub)
     End Sub
+
+    ' A saved file whose microscope is not the INI's default (Olympus GX53) opens on its own
+    ' microscope, Reichert.
+    <Fact>
+    Public Sub Opened_file_keeps_its_microscope()
+        Dim o As New TORVATRO.OPTI
+        o.Microscope.Nom = "Reichert"
+        TORVATRO.ModulepublicDeclarations.lo_OPTI = o
+        Try
+            Avec_Image(64, 48, Function(x, y) 100,
+                Sub(f) Assert.Equal("Reichert", CStr(Ctrl(Of ComboBox)(f, "CB_Microscope").SelectedItem)))
+        Finally
+            TORVATRO.ModulepublicDeclarations.lo_OPTI = Nothing
+        End Try
+    End Sub
+
+    ' Four grains split by dark lines, labelled; a Grain ID click on the bottom-right corner of the
+    ' shown (enlarged) image names the corner grain.
+    <Fact>
+    Public Sub Grain_ID_click_on_the_image_corner()
+        Avec_Image(64, 48, Function(x, y) If(x = 32 OrElse y = 24, 20, 200),
+            Sub(f)
+                Clique(f, "Btn_menu_Treatement")
+                Coche(f, "RdB_Seuillage_Otsu") : Clique(f, "Btn_Apply_Seuillage")
+                Coche(f, "RdB_Morpho_Connect_Compo") : Clique(f, "Btn_Apply_Openning")
+                CType(f.GetType().GetProperty("ToolStripBtn_Grain_ID", Tous).GetValue(f), ToolStripButton).Checked = True
+                Dim fond = Ctrl(Of PictureBox)(f, "PictureBox1").BackgroundImage
+                f.GetType().GetMethod("PictureBox1_MouseDown", Tous).Invoke(f, {Nothing, New MouseEventArgs(MouseButtons.Left, 1, fond.Width, fond.Height, 0)})
+                Assert.StartsWith("Grain number: ", Ctrl(Of Label)(f, "Lbl_Panel_Image").Text)
+            End Sub)
+    End Sub
+
+    ' With the grid on and no image in the list yet, a two-click measure draws its bar and grid.
+    <Fact>
+    Public Sub Measure_with_grid_before_any_image_is_listed()
+        TORVATRO.ModulepublicDeclarations.lo_OPTI = Nothing
+        Avec_Image(64, 48, Function(x, y) 100,
+            Sub(f)
+                CType(f.GetType().GetProperty("ToolStripBtnGrid", Tous).GetValue(f), ToolStripButton).Checked = True
+                CType(f.GetType().GetProperty("ToolStripMeasure", Tous).GetValue(f), ToolStripButton).Checked = True
+                Dim clic = f.GetType().GetMethod("PictureBox1_MouseDown", Tous)
+                clic.Invoke(f, {Nothing, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
+                clic.Invoke(f, {Nothing, New MouseEventArgs(MouseButtons.Left, 1, 60, 40, 0)})
+                Assert.Equal(0, CInt(f.GetType().GetField("nbclick", Tous).GetValue(f)))
+            End Sub)
+    End Sub
+
+    ' Six grains of about 256 px each and a minimum grain size of 1000 px: no grain is retained, and
+    ' the planimetry says so instead of failing on the empty grain list.
+    <Fact>
+    Public Sub Planimetry_with_no_grain_above_the_minimum_size_says_so()
+        Avec_Image(60, 40, Function(x, y) If(x Mod 20 < 2 OrElse x Mod 20 > 17 OrElse y Mod 20 < 2 OrElse y Mod 20 > 17, 20, 150 + 10 * (x \ 20 + 3 * (y \ 20))),
+            Sub(f)
+                Clique(f, "Btn_menu_Treatement")
+                Coche(f, "RdB_Seuillage_Otsu") : Clique(f, "Btn_Apply_Seuillage")
+                Clique(f, "Btn_Add_to_List")
+                Coche(f, "RdB_Morpho_Connect_Compo") : Clique(f, "Btn_Apply_Openning")
+                Clique(f, "Btn_menu_Analysis")
+                Ctrl(Of NumericUpDown)(f, "NUD_Taille_Grain_Mini").Value = 1000
+                Coche(f, "RdB_Planimetry_image")
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)(), dit)
+                    Clique(f, "Btn_Analyse_Image_Planimetrie")
+                End Using
+                Assert.Contains(dit, Function(s) s.Contains("No grain is retained"))
+            End Sub)
+    End Sub
+
+    ' A white field whose first column is black: the rising Heyn line that reaches the last column
+    ' crosses no boundary, so it counts no intercept.
+    <Fact>
+    Public Sub Heyn_rising_line_at_the_right_edge_counts_no_false_intercept()
+        Avec_Image(100, 100, Function(x, y) If(x = 0, 0, 200),
+            Sub(f)
+                Clique(f, "Btn_menu_Treatement")
+                Coche(f, "RdB_Seuillage_Otsu") : Clique(f, "Btn_Apply_Seuillage")
+                Clique(f, "Btn_Add_to_List")
+                Clique(f, "Btn_menu_Analysis")
+                Ctrl(Of NumericUpDown)(f, "NUD_Intercepts_Diameter").Value = 100
+                Ctrl(Of NumericUpDown)(f, "NUD_Intercepts_X_center").Value = 60
+                Ctrl(Of NumericUpDown)(f, "NUD_Intercepts_Y_center").Value = 50
+                Coche(f, "RdB_Intercepts_Heyn")
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)(), dit)
+                    Clique(f, "Btn_Analyse_Image_Intercepts")
+                End Using
+                Assert.True(dit.Count = 0, String.Join(vbLf, dit))
+                Assert.Equal(0.0F, TORVATRO.ModulepublicDeclarations.lo_OPTI.Les_Images(0).Intercepts_Heyn.Nb_intersect(3))
+            End Sub)
+    End Sub
 End Class

@@ -288,5 +288,28 @@ Partial Public Class ImageToolsJobTests
         Assert.InRange(lu(10, 200), 0, 80)
         Assert.InRange(lu(240, 200), 170, 255)
     End Sub
+    ' Issue 64: the three-point bilinear rescale the binning filter uses, 2 x 2 to 4 x 4 over a
+    ' ramp 0 at y 0 and 10 at y 1: the samples half-way between the rows are 5.
+    <Fact>
+    Public Sub Reechantillonnage_trois_points_entre_deux_lignes()
+        Dim img As Single(,) = {{0, 10}, {0, 10}}
+        Dim sortie = CType(Programme.GetType("TORVATRO.MOD_Image", True).GetMethod("ImgProcessing___RescaleImage_Sng2D").Invoke(Nothing, {img, 4, 4, "BILINEAR_3PTS"}), Single(,))
+        Assert.Equal(5.0, sortie(0, 1), 3)
+        Assert.Equal(5.0, sortie(1, 1), 3)
+    End Sub
+
+    ' Issue 64: a red map one pixel high (a line scan) fitted into a 200 x 100 box comes out
+    ' 200 x 1 and red, instead of failing on a bitmap zero pixels high.
+    <Fact>
+    Public Sub Carte_d_une_seule_ligne_ajustee_a_sa_boite()
+        Using boite As New PictureBox With {.Size = New Drawing.Size(200, 100)}, carte As New Drawing.Bitmap(400, 1)
+            For x = 0 To 399
+                carte.SetPixel(x, 0, Drawing.Color.Red)
+            Next
+            Programme.GetType("TORVATRO.MOD_Interface", True).GetMethod("PicBox___Image_Zoom_and_TopLeftAlignment").Invoke(Nothing, {boite, carte, Drawing.Drawing2D.InterpolationMode.NearestNeighbor})
+            Assert.Equal(New Drawing.Size(200, 1), boite.Image.Size)
+            Assert.Equal(Drawing.Color.Red.ToArgb(), CType(boite.Image, Drawing.Bitmap).GetPixel(100, 0).ToArgb())
+        End Using
+    End Sub
 End Class
 ' --- end issue 54 ---

@@ -179,4 +179,72 @@ Public Class KikuchiPatternsTests
         End Try
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
+
+    ' A grey 8-bit BMP chosen as background image (ShowKiku, HR-EBSD) is read at one byte per pixel,
+    ' so it matches 8-bit patterns.
+    <Fact>
+    Public Sub BmpBackgroundImageIsReadAtOneBytePerPixel()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim chemin = Path.Combine(dir, "fond.bmp")
+            Bmp(chemin, 40, 30, Enumerable.Range(0, 1200).Select(Function(i) CByte(i Mod 200)).ToArray())
+            Dim args As Object() = {TORVATRO.MOD_File_and_Directory.Extract_OpenDialogInfo_from_fullpath(chemin, 4), Nothing, 0, 0, 0}
+            GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.MOD_Image", True).GetMethod("Img___Read_File_to_Sng1D").Invoke(Nothing, args)
+            Assert.Equal({40, 30, 1}, {CInt(args(2)), CInt(args(3)), CInt(args(4))})
+            Assert.Equal(Enumerable.Range(0, 1200).Select(Function(i) CSng(i Mod 200)).ToArray(), CType(args(1), Single()))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' An imported 8-bit BMP pattern whose header gives 0 colours (a full 256-entry palette) and whose
+    ' rows of 6 pixels are padded to 8 bytes: pixels are read from the data offset, row by row.
+    <Fact>
+    Public Sub EightBitBmpWithFullPaletteAndPaddedRowsIsRead()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim chemin = Path.Combine(dir, "pat.BMP")
+            Using b As New BinaryWriter(File.Create(chemin))
+                b.Write(Text.Encoding.ASCII.GetBytes("BM")) : b.Write(1078 + 16) : b.Write(0) : b.Write(1078)
+                For Each v In {40, 6, 2} : b.Write(v) : Next
+                b.Write(CShort(1)) : b.Write(CShort(8))
+                For Each v In {0, 16, 2835, 2835, 0, 0} : b.Write(v) : Next
+                For i = 0 To 255 : b.Write(New Byte() {CByte(i), CByte(i), CByte(i), 0}) : Next
+                b.Write(New Byte() {1, 2, 3, 4, 5, 6, 0, 0, 11, 12, 13, 14, 15, 16, 0, 0}) ' bottom row first
+            End Using
+            Dim lu = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.MOD_Image", True).GetMethod("Img___Read_BMP").Invoke(Nothing, {chemin})
+            Assert.Equal(New Byte() {11, 12, 13, 14, 15, 16, 1, 2, 3, 4, 5, 6}, CType(lu.GetType().GetField("intens").GetValue(lu), Byte()))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    ' An imported 8-bit TIFF pattern of 4 x 2 pixels written big-endian ("MM"): its header and tags
+    ' are read in the file's byte order.
+    <Fact>
+    Public Sub BigEndianTiffPatternIsRead()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Try
+            Dim chemin = Path.Combine(dir, "pat.tif")
+            Dim be = Function(v As Integer, n As Integer) Enumerable.Range(0, n).Select(Function(k) CByte((v >> (8 * (n - 1 - k))) And 255))
+            Dim o As New List(Of Byte)(Text.Encoding.ASCII.GetBytes("MM"))
+            o.AddRange(be(42, 2)) : o.AddRange(be(8, 4)) : o.AddRange(be(5, 2))
+            For Each e In {New Integer() {256, 4}, New Integer() {257, 2}, New Integer() {258, 8}, New Integer() {259, 1}}
+                o.AddRange(be(e(0), 2)) : o.AddRange(be(3, 2)) : o.AddRange(be(1, 4)) : o.AddRange(be(e(1), 2)) : o.AddRange(be(0, 2))
+            Next
+            o.AddRange(be(273, 2)) : o.AddRange(be(4, 2)) : o.AddRange(be(1, 4)) : o.AddRange(be(74, 4)) ' pixels after the 66-byte IFD
+            o.AddRange(be(0, 4))
+            o.AddRange(New Byte() {10, 20, 30, 40, 50, 60, 70, 80})
+            File.WriteAllBytes(chemin, o.ToArray())
+            Dim lu = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.MOD_Image", True).GetMethod("Img___Read_TIFF").Invoke(Nothing, {chemin})
+            Dim champ = Function(nom As String) lu.GetType().GetField(nom).GetValue(lu)
+            Assert.Equal({4, 2, 1}, {CInt(champ("NbpixX_CCD")), CInt(champ("NbpixY_CCD")), CInt(champ("Nb_Oct_Pixel"))})
+            Assert.Equal(New Byte() {10, 20, 30, 40, 50, 60, 70, 80}, CType(champ("Intensite_lu"), Byte()))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
 End Class

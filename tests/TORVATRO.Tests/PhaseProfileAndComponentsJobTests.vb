@@ -223,4 +223,29 @@ Public Class PhaseProfileAndComponentsJobTests
     End Sub
     ' ---- end of issue 48 block (Components_EBSD.8.vb) ----
 
+    ' Components map on the M. A. D. background, Goss only: the cube pixels are in no component and
+    ' show the MAD grey over the whole MAD range, white at the largest (they got the raw MAD, black).
+    <Fact>
+    Public Sub MadBackgroundOfAPixelInNoComponentSpansTheWholeGreyScale()
+        Dim main = GetType(TORVATRO.MAIN)
+        main.GetMethod("faislemask", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Runtime.Serialization.FormatterServices.GetUninitializedObject(main), Nothing)
+        Call New TORVATRO.MAIN().OPEN_H5TORVATRO_FILE(Carte())
+        Application.DoEvents()
+        Dim e = TORVATRO.ModulepublicDeclarations.lo_EBSD
+        e.MAD(0, 0) = 1.5F
+        e.MADMin = 0.5F
+        e.MADMax = 1.5F
+        Dim fenetre As New TORVATRO.Components_EBSD
+        fenetre.Show()
+        Application.DoEvents()
+        Ctrl(Of ComboBox)(fenetre, "ComboBoxColoringBGideal").SelectedItem = "M. A. D."
+        Ctrl(Of TextBox)(fenetre, "TB_NAME").Text = "Go"
+        Ctrl(Of TextBox)(fenetre, "TB_P0").Text = "45"
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Ctrl(Of Button)(fenetre, "btn_createmapideal").PerformClick()
+        Dim couleurs = TORVATRO.ModulepublicDeclarations.map_COMPO.lescouleurdelamap
+        Assert.Equal(255, CInt(couleurs(0, 0).R))
+        Assert.Equal(0, CInt(couleurs(1, 0).R))
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
 End Class

@@ -140,4 +140,29 @@ Public Class RamanFaultsTests
                 Assert.Equal(465.0F, rama.x_profile(pres.OrderByDescending(Function(k) rama.y_profile_Cor(k)).First()))
             End Sub)
     End Sub
+
+    ' A peak map smoothed once keeps at each point the smoothed value it draws: at (3, 2), beside
+    ' the edge of the 465 cm-1 half, the mean of its 3 x 3 window weighted 4 at the centre, 1
+    ' beside and 0.5 on the diagonals (all but the four corners kept their raw value).
+    <Fact>
+    Public Sub PeakMapSmoothedOnceKeepsItsSmoothedValues()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of NumericUpDown)(fenetre, "NuD_Scale").Value = 1
+                Clique(fenetre, "Btn_Find_Peaks_Click")
+                Controle(Of NumericUpDown)(fenetre, "NuD_Smooth").Value = 0
+                Clique(fenetre, "Btn_Map_Max_Single_Peak_Click")
+                Dim brute = TORVATRO.ModulepublicDeclarations.currentmap_raman.lesdonneesdelamap
+                Controle(Of NumericUpDown)(fenetre, "NuD_Smooth").Value = 1
+                Clique(fenetre, "Btn_Map_Max_Single_Peak_Click")
+                Dim somme = 0.0
+                For dx = -1 To 1
+                    For dy = -1 To 1
+                        somme += brute(3 + dx, 2 + dy) * If(dx = 0 AndAlso dy = 0, 4, If(dx = 0 OrElse dy = 0, 1, 0.5))
+                    Next
+                Next
+                Assert.NotEqual(brute(3, 2), brute(4, 2))
+                Assert.InRange(TORVATRO.ModulepublicDeclarations.currentmap_raman.lesdonneesdelamap(3, 2), somme / 10 - 0.01, somme / 10 + 0.01)
+            End Sub)
+    End Sub
 End Class
