@@ -115,15 +115,16 @@ Partial Public Class Optical_Microscopy_Interface
                 For i = 0 To videoDevice.VideoCapabilities.Length - 1
                     ' Keeps the mode with the largest pixel area. final_w holds that area, not a
                     ' width: 1920 × 1080 gives 2073600. When a later mode has the same area, it
-                    ' takes over if its average frame rate is below final_h. final_h stays at the
-                    ' rate of the first mode found with that area.
+                    ' takes over if its average frame rate is above final_h. final_h always
+                    ' follows the chosen mode.
                     If final_w < videoDevice.VideoCapabilities(i).FrameSize.Width * videoDevice.VideoCapabilities(i).FrameSize.Height Then
                         final_w = videoDevice.VideoCapabilities(i).FrameSize.Width * videoDevice.VideoCapabilities(i).FrameSize.Height
                         final_h = videoDevice.VideoCapabilities(i).AverageFrameRate
                         final_index = i
                     Else
                         If final_w = videoDevice.VideoCapabilities(i).FrameSize.Width * videoDevice.VideoCapabilities(i).FrameSize.Height Then
-                            If final_h > videoDevice.VideoCapabilities(i).AverageFrameRate Then
+                            If final_h < videoDevice.VideoCapabilities(i).AverageFrameRate Then
+                                final_h = videoDevice.VideoCapabilities(i).AverageFrameRate
                                 final_index = i
                             End If
 
@@ -373,6 +374,7 @@ Partial Public Class Optical_Microscopy_Interface
 
             'This file exists save it in an array
             Dim objReader As New StreamReader(mypath & "\INI_FILE_TORVATRO_Optical_Microscope.ini")
+            Try
             'steel line fir : optical microscope liste
             mystring = objReader.ReadLine
 
@@ -440,7 +442,9 @@ Partial Public Class Optical_Microscopy_Interface
 
 
             'exit previous
-            objReader.Close()
+            Finally
+                objReader.Close()
+            End Try
 
             For i = 0 To nb_microscope - 1
                 Me.CB_Microscope.Items.Add(liste_microscope(i).Nom)

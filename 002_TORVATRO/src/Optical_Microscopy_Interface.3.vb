@@ -30,9 +30,9 @@ Partial Public Class Optical_Microscopy_Interface
     ''' </summary>
     Private Sub Btn_Start_Cam_Click(sender As Object, e As EventArgs) Handles Btn_Start_Cam.Click
         If Camera_Running = False Then
-            CameraStart()
+            CameraStart(True)
         End If
-        active_mode_video()
+        If Camera_Running Then active_mode_video()
     End Sub
 
     Private Sub btn_stop_cam_Click(sender As Object, e As EventArgs) Handles btn_stop_cam.Click

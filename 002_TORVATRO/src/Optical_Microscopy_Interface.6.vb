@@ -268,7 +268,7 @@ Partial Public Class Optical_Microscopy_Interface
 
     End Sub
 
-    Private Sub CameraStart()
+    Private Sub CameraStart(Optional ByVal montre_erreur As Boolean = False)
         Try
             If (Not (videoDevice) Is Nothing) Then
 
@@ -299,7 +299,8 @@ Partial Public Class Optical_Microscopy_Interface
 
                 ' The player takes the native frame size first, because resize_video compares its
                 ' aspect ratio against the picture box. With no mode selected the index is -1, the
-                ' lookup throws and the outer Catch leaves the camera stopped without a message.
+                ' lookup throws and the outer Catch leaves the camera stopped, with a message
+                ' only when the user clicked Start.
                 VideoSourcePlayer1.Size = videoDevice.VideoCapabilities(CmB_Modes_Video.SelectedIndex).FrameSize
 
                 resize_video()
@@ -318,7 +319,7 @@ Partial Public Class Optical_Microscopy_Interface
 
 
         Catch ex As Exception
-
+            If montre_erreur Then System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
