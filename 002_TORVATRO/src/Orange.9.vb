@@ -7,6 +7,7 @@ Partial Public Class Orange
 
         Dim lun As Integer
         lun = FreeFile()
+        If System.IO.File.Exists(Nom_TIFF) Then System.IO.File.Delete(Nom_TIFF)
         FileOpen(lun, Nom_TIFF, OpenMode.Binary, OpenAccess.Write)
 
         Dim MAGIC As Integer
@@ -275,6 +276,7 @@ Partial Public Class Orange
         Dim lun As Integer
         lun = FreeFile()
 
+        If System.IO.File.Exists(Nom_TIFF) Then System.IO.File.Delete(Nom_TIFF)
         FileOpen(lun, Nom_TIFF, OpenMode.Binary, OpenAccess.Write)
 
         With MonFichier_TIFF

@@ -359,6 +359,7 @@ Partial Public Class PROFILES
         ' The file stays open until FileClose after Write.
         F = FreeFile()
 
+        If System.IO.File.Exists(Nom_TIFF) Then System.IO.File.Delete(Nom_TIFF)
         FileOpen(F, Nom_TIFF, OpenMode.Binary, OpenAccess.Write)
         With Fich_tiff
             .Omega_CCD = lo_PROF.Theta_Pulstec

@@ -558,6 +558,7 @@ Partial Public Class X_2D
         Dim Fichier As New X_2D_Fichier_TIFF
         Dim nf As Integer
         nf = FreeFile()
+        If System.IO.File.Exists(Nom_TIFF) Then System.IO.File.Delete(Nom_TIFF)
         FileOpen(nf, Nom_TIFF, OpenMode.Binary, OpenAccess.Write)
         With Fichier
             .Omega_CCD = Le_Cliche_Courant.Gonio_Deux_Theta

@@ -2066,6 +2066,7 @@ Public Class X_2D_Pana_XRDML
 
         End With
         unFile = FreeFile()
+        If System.IO.File.Exists(Nom_TIFF) Then System.IO.File.Delete(Nom_TIFF)
         FileOpen(unFile, Nom_TIFF, OpenMode.Binary, OpenAccess.Write)
         CCD_TIFF.Write(unFile)
         FileClose(unFile)
