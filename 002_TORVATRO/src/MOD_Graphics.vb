@@ -56,19 +56,22 @@ Module MOD_Graphics
         thL = cross_parameters.thicknessL
         thS = cross_parameters.thicknessS
         Dim bsh As SolidBrush = New SolidBrush(cross_parameters.color)
+        Dim penL As Pen = New Pen(bsh, thL)
+        Dim penS As Pen = New Pen(bsh, thS)
         If (sizeL = sizeS) Or (thL = thS) Then              'when it is NOT necessary to plot a "real cross" but just a point
-            g.DrawLine(New Pen(bsh, thL), New PointF(pos_X, pos_Y - sizeL), New PointF(pos_X, pos_Y + sizeL))
-            g.DrawLine(New Pen(bsh, thL), New PointF(pos_X - sizeL, pos_Y), New PointF(pos_X + sizeL, pos_Y))
+            g.DrawLine(penL, New PointF(pos_X, pos_Y - sizeL), New PointF(pos_X, pos_Y + sizeL))
+            g.DrawLine(penL, New PointF(pos_X - sizeL, pos_Y), New PointF(pos_X + sizeL, pos_Y))
         Else '...This plots a "REAL CROSS" with 6 lines in its definition
             ' Thick segments only span sizeS to sizeL on each side, so the centre is drawn with
             ' the thin pen alone.
-            g.DrawLine(New Pen(bsh, thL), New PointF(pos_X, pos_Y - sizeS), New PointF(pos_X, pos_Y - sizeL))
-            g.DrawLine(New Pen(bsh, thL), New PointF(pos_X, pos_Y + sizeL), New PointF(pos_X, pos_Y + sizeS))
-            g.DrawLine(New Pen(bsh, thL), New PointF(pos_X - sizeS, pos_Y), New PointF(pos_X - sizeL, pos_Y))
-            g.DrawLine(New Pen(bsh, thL), New PointF(pos_X + sizeL, pos_Y), New PointF(pos_X + sizeS, pos_Y))
-            g.DrawLine(New Pen(bsh, thS), New PointF(pos_X, pos_Y - sizeS), New PointF(pos_X, pos_Y + sizeS))
-            g.DrawLine(New Pen(bsh, thS), New PointF(pos_X - sizeS, pos_Y), New PointF(pos_X + sizeS, pos_Y))
+            g.DrawLine(penL, New PointF(pos_X, pos_Y - sizeS), New PointF(pos_X, pos_Y - sizeL))
+            g.DrawLine(penL, New PointF(pos_X, pos_Y + sizeL), New PointF(pos_X, pos_Y + sizeS))
+            g.DrawLine(penL, New PointF(pos_X - sizeS, pos_Y), New PointF(pos_X - sizeL, pos_Y))
+            g.DrawLine(penL, New PointF(pos_X + sizeL, pos_Y), New PointF(pos_X + sizeS, pos_Y))
+            g.DrawLine(penS, New PointF(pos_X, pos_Y - sizeS), New PointF(pos_X, pos_Y + sizeS))
+            g.DrawLine(penS, New PointF(pos_X - sizeS, pos_Y), New PointF(pos_X + sizeS, pos_Y))
         End If
+        penL.Dispose() : penS.Dispose() : bsh.Dispose()
     End Sub
 
 
@@ -163,6 +166,7 @@ Module MOD_Graphics
 
         Graphics___draw_Cross(g, ratio, x_in_img, y_in_img, my_cross_param)
         Graphics___draw_Text(g, ratio, cross_name, x_in_img, y_in_img, my_text_param)
+        g.Dispose()
     End Sub
 
 
@@ -238,6 +242,7 @@ Module MOD_Graphics
         Next
         flag_is_inside.AddPolygon(aray_pf)
         PointInPolygon___IsInside = flag_is_inside.IsVisible(pt)
+        flag_is_inside.Dispose()
     End Function
 
 
@@ -251,12 +256,16 @@ Module MOD_Graphics
         W_inc = W * ratio
         H_inc = H * ratio
 
-        g.DrawEllipse(New Pen(my_color, thickness), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        Using pn As New Pen(my_color, thickness)
+            g.DrawEllipse(pn, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        End Using
         ' The fill uses alpha 32 of the same colour so the image shows through, and it is painted
         ' over the outline.
         If fill Then
             Dim ccol = Color.FromArgb(32, my_color.R, my_color.G, my_color.B)
-            g.FillEllipse(New SolidBrush(ccol), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            Using bsh As New SolidBrush(ccol)
+                g.FillEllipse(bsh, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            End Using
         End If
         g.Flush()
     End Sub
@@ -271,10 +280,14 @@ Module MOD_Graphics
         W_inc = W * ratio
         H_inc = H * ratio
 
-        g.DrawEllipse(New Pen(my_color, thickness), New RectangleF(X_inc, Y_inc, W_inc, H_inc))
+        Using pn As New Pen(my_color, thickness)
+            g.DrawEllipse(pn, New RectangleF(X_inc, Y_inc, W_inc, H_inc))
+        End Using
         If fill Then
             Dim ccol = Color.FromArgb(32, my_color.R, my_color.G, my_color.B)
-            g.FillEllipse(New SolidBrush(ccol), New RectangleF(X_inc, Y_inc, W_inc, H_inc))
+            Using bsh As New SolidBrush(ccol)
+                g.FillEllipse(bsh, New RectangleF(X_inc, Y_inc, W_inc, H_inc))
+            End Using
         End If
         g.Flush()
     End Sub
@@ -287,10 +300,14 @@ Module MOD_Graphics
         W_inc = W * ratio
         H_inc = H * ratio
 
-        g.DrawEllipse(New Pen(my_color, thickness), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        Using pn As New Pen(my_color, thickness)
+            g.DrawEllipse(pn, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        End Using
         If fill Then
             Dim ccol = Color.FromArgb(32, my_color.R, my_color.G, my_color.B)
-            g.FillEllipse(New SolidBrush(ccol), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            Using bsh As New SolidBrush(ccol)
+                g.FillEllipse(bsh, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            End Using
         End If
         g.Flush()
     End Sub
@@ -323,9 +340,11 @@ Module MOD_Graphics
         Left = (centre_X - radiusAvg) * ratio
         Top = (centre_Y - radiusAvg) * ratio
 
-        g.DrawEllipse(New Pen(my_color, thickness), New Rectangle(X_inc_ext, Y_inc_ext, 2 * R_inc_ext, 2 * R_inc_ext))
+        Using pn As New Pen(my_color, thickness)
+            g.DrawEllipse(pn, New Rectangle(X_inc_ext, Y_inc_ext, 2 * R_inc_ext, 2 * R_inc_ext))
 
-        g.DrawEllipse(New Pen(my_color, thickness), New Rectangle(X_inc_int, Y_inc_int, 2 * R_inc_int, 2 * R_inc_int))
+            g.DrawEllipse(pn, New Rectangle(X_inc_int, Y_inc_int, 2 * R_inc_int, 2 * R_inc_int))
+        End Using
 
         ' One ellipse stroke at the mean radius, with pen width Rext - Rint, paints the band
         ' between the circles because the pen is centred on the path. Example: Rint 10, Rext 20
@@ -333,7 +352,9 @@ Module MOD_Graphics
         If fill Then
             Dim w3 As Integer = (R_inc_ext - R_inc_int) 'Thickness of the circle
             Dim ccol = Color.FromArgb(32, my_color.R, my_color.G, my_color.B)
-            g.DrawEllipse(New Pen(ccol, w3), New Rectangle(Left, Top, 2 * R_inc_avg, 2 * R_inc_avg))
+            Using pn As New Pen(ccol, w3)
+                g.DrawEllipse(pn, New Rectangle(Left, Top, 2 * R_inc_avg, 2 * R_inc_avg))
+            End Using
         End If
 
     End Sub
@@ -364,15 +385,19 @@ Module MOD_Graphics
         Left = (centre_X - radiusAvg) * ratio
         Top = (centre_Y - radiusAvg) * ratio
 
-        g.DrawEllipse(New Pen(my_color, thickness), New RectangleF(X_inc_ext, Y_inc_ext, 2 * R_inc_ext, 2 * R_inc_ext))
+        Using pn As New Pen(my_color, thickness)
+            g.DrawEllipse(pn, New RectangleF(X_inc_ext, Y_inc_ext, 2 * R_inc_ext, 2 * R_inc_ext))
 
-        g.DrawEllipse(New Pen(my_color, thickness), New RectangleF(X_inc_int, Y_inc_int, 2 * R_inc_int, 2 * R_inc_int))
+            g.DrawEllipse(pn, New RectangleF(X_inc_int, Y_inc_int, 2 * R_inc_int, 2 * R_inc_int))
+        End Using
 
         If fill Then
             ' The pen width is rounded to a whole number.
             Dim w3 As Integer = (R_inc_ext - R_inc_int) 'Thickness of the circle
             Dim ccol = Color.FromArgb(32, my_color.R, my_color.G, my_color.B)
-            g.DrawEllipse(New Pen(ccol, w3), New RectangleF(Left, Top, 2 * R_inc_avg, 2 * R_inc_avg))
+            Using pn As New Pen(ccol, w3)
+                g.DrawEllipse(pn, New RectangleF(Left, Top, 2 * R_inc_avg, 2 * R_inc_avg))
+            End Using
 
         End If
     End Sub
@@ -385,10 +410,14 @@ Module MOD_Graphics
         W_inc = W * ratio
         H_inc = H * ratio
 
-        g.DrawRectangle(New Pen(my_color, thickness), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        Using pn As New Pen(my_color, thickness)
+            g.DrawRectangle(pn, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        End Using
         If fill Then
             Dim ccol = Color.FromArgb(32, my_color.R, my_color.G, my_color.B)
-            g.FillRectangle(New SolidBrush(ccol), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            Using bsh As New SolidBrush(ccol)
+                g.FillRectangle(bsh, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            End Using
         End If
         g.Flush()
     End Sub
@@ -400,10 +429,14 @@ Module MOD_Graphics
         W_inc = W * ratio
         H_inc = H * ratio
 
-        g.DrawRectangle(New Pen(my_color, thickness), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        Using pn As New Pen(my_color, thickness)
+            g.DrawRectangle(pn, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+        End Using
         If fill Then
             Dim ccol = Color.FromArgb(32, my_color.R, my_color.G, my_color.B)
-            g.FillRectangle(New SolidBrush(ccol), New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            Using bsh As New SolidBrush(ccol)
+                g.FillRectangle(bsh, New Rectangle(X_inc, Y_inc, W_inc, H_inc))
+            End Using
         End If
         g.Flush()
     End Sub
@@ -412,7 +445,9 @@ Module MOD_Graphics
         Dim ccol = Color.FromArgb(120, my_color.R, my_color.G, my_color.B)
         ' One image pixel becomes a ratio-by-ratio square at alpha 120, so the underlying image
         ' stays partly visible.
-        g.FillRectangle(New SolidBrush(ccol), New RectangleF(pos_X * ratio, pos_Y * ratio, ratio, ratio))
+        Using bsh As New SolidBrush(ccol)
+            g.FillRectangle(bsh, New RectangleF(pos_X * ratio, pos_Y * ratio, ratio, ratio))
+        End Using
         g.Flush()
     End Sub
 
