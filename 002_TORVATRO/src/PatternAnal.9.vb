@@ -166,6 +166,7 @@ Partial Public Class PatternAnal
             W_APC_Bin = lo_EBSD.KIKU_largeur
             H_APC_Bin = lo_EBSD.KIKU_hauteur
 
+            FileClose(22)
             FileOpen(22, datafilefull_KIKU, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
 
             For lig As Integer = 0 To pat_nbpixY - 1
