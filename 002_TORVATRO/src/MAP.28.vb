@@ -17,8 +17,8 @@ Partial Public Class MAP
         ' The file is "<suffix> <first 8 characters, or fewer>.png" in DirName_TORVATRO.
         pathmap1 = DirName_TORVATRO & "\" & suffix & " " & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png"
         pathmap = pathmap1
-        ' nommap is the first 10 characters of the file name after the separator. That name is
-        ' always at least 13 characters long (8, a space and ".png"), so this cannot run short.
+        ' nommap is the first 10 characters of the file name after the separator. The callers'
+        ' suffix alone has 10 characters, so this cannot run short.
         nommap = pathmap1.Substring(DirName_TORVATRO.Length + 1, 10)
         colorbartype = typecolorbar
         legendetype = evol
@@ -110,20 +110,19 @@ Partial Public Class MAP
         If r > 0 And r < Math.Min(lo_EBSD.NbpixX, lo_EBSD.NbpixY) Then
 
             ' Pass 1 reads the raw values from array; later passes smooth the result of the
-            ' previous one. Image pixels are walked, so the base x and y come from dividing by
-            ' lo_EBSD.ifois.
+            ' previous one. Each point of the base grid is visited once per pass.
             For ifois = 1 To r ' Nombre de passes du floue
 
-                ' Indice x et y dans la get_matrice de l'image
+                ' Indice x et y dans la get_matrice de base
 
-                For idx = 0 To lenb_pixelyimages * lenb_pixelximages - 1
-                    iy = Int(idx / lenb_pixelximages)
-                    ix = Int(idx Mod lenb_pixelximages)
+                For idx = 0 To lo_EBSD.NbpixY * lo_EBSD.NbpixX - 1
+                    iy = Int(idx / lo_EBSD.NbpixX)
+                    ix = Int(idx Mod lo_EBSD.NbpixX)
 
                     'indice x et y d'un pixel correspondant à l'angle de désorientation dans la matrice de base
 
-                    y = Int(iy / lo_EBSD.ifois)
-                    x = Int(ix / lo_EBSD.ifois)
+                    y = iy
+                    x = ix
 
 
                     'indice 1D de la matrice de base
@@ -533,18 +532,17 @@ Partial Public Class MAP
                 End If
             ElseIf EBSD_Interface.CB_all_phase_dirangle.Checked = False AndAlso lo_EBSD.Phase(ix_EBSD, iy_EBSD) <> laphase Then 'print phase only
                 ' Band contrast is rescaled from BCMin–BCMax to 0–255: with BCMin 20, BCMax 220
-                ' and BC 120 the value is 127.5, which CInt rounds to 128. Alpha takes the same
-                ' value, so low-contrast points are more transparent. lescouleurdelamap is not set
-                ' for these points.
+                ' and BC 120 the value is 127.5, which CInt rounds to 128. The points are opaque.
+                ' lescouleurdelamap is not set for these points.
                 Dim bcValue As Integer = Math.Min(Math.Max(CInt((lo_EBSD.BC(ix_EBSD, iy_EBSD) - lo_EBSD.BCMin) / (lo_EBSD.BCMax - lo_EBSD.BCMin) * 255), 0), 255)
                 bytes(index) = bcValue 'B
                 bytes(index + 1) = bcValue 'G
                 bytes(index + 2) = bcValue 'R
-                bytes(index + 3) = bcValue
+                bytes(index + 3) = 255
 
             Else
 
-                lacouleurF = Map_colorbar(ValMin, ValMax, array(indice), scale_couleurs, scale_intervals, colorbar_CrystPlast.progression_type)
+                lacouleurF = Map_colorbar(ValMin, ValMax, array(indice), scale_couleurs, scale_intervals, colorbar_ANGLEAXIS.progression_type)
 
                 bytes(index) = lacouleurF.B
                 bytes(index + 1) = lacouleurF.G
