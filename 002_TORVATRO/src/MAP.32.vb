@@ -140,13 +140,14 @@ Partial Public Class MAP
         If fois > 0 And fois < Math.Min(lo_EBSD.NbpixX, lo_EBSD.NbpixY) Then
 
             For iaff = 1 To fois
-                ' The loop runs over output pixels, not data points, so each data point is
-                ' recomputed ifois squared times per pass.
+                ' The loop runs over output pixels; only the first pixel of each block
+                ' recomputes its data point, so each data point is computed once per pass.
                 For itaff = 0 To iiy * iix - 1
                     ' Int floors the floating division. With iix = 400 and itaff = 1234, py = 3
                     ' and px = 34; with ifois = 4 that is data point (8, 0).
                     py = Int(itaff / iix)
                     px = Int(itaff Mod iix)
+                    If px Mod lo_EBSD.ifois <> 0 Or py Mod lo_EBSD.ifois <> 0 Then Continue For
 
                     itv = Int(py / lo_EBSD.ifois)
                     iGAm = Int(px / lo_EBSD.ifois)
@@ -356,6 +357,7 @@ Partial Public Class MAP
             ' Phase 0 marks an unindexed point. It takes the non-indexed colour including its
             ' alpha, while indexed points are always fully opaque.
             If lo_EBSD.Phase(iGAm, itv) = 0 Then
+                lacouleur = Couleur_non_indexed
                 grayValues(kk) = Couleur_non_indexed.B
                 grayValues(kk + 1) = Couleur_non_indexed.G
                 grayValues(kk + 2) = Couleur_non_indexed.R
