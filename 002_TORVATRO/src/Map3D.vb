@@ -316,8 +316,8 @@ Public Class Map3D
     Public Sub Change_la_boule()
 
         Dim dd As ModelVisual3D
-        dd = UserControl11.Content
-        If dd.Content IsNot Nothing Then TryCast(dd.Content.Transform, Transform3DGroup).Children.Clear()
+        dd = myModelVisual3D
+        If dd.Content IsNot Nothing AndAlso TypeOf dd.Content.Transform Is Transform3DGroup Then DirectCast(dd.Content.Transform, Transform3DGroup).Children.Clear()
 
     End Sub
 
@@ -743,14 +743,12 @@ Public Class Map3D
 
             For i = 0 To nb_pix_X - 2
                 ' Cell centres are placed symmetrically about zero. With 4 columns and spacing 1,
-                ' they are 1.5, 0.5, -0.5 and -1.5 after the sign flip.
+                ' they are -1.5, -0.5, 0.5 and 1.5.
                 O1 = (CSng(i - nb_pix_X / 2.0) + 0.5) * theplage
                 MILLEUX0 = (CSng((i + 1) - nb_pix_X / 2.0) + 0.5) * theplage
-                ' Moving heights to Z below swaps Y and Z, which mirrors the mesh. Negating X
-                ' mirrors it once more. Together the two form a rotation, so the winding of each
-                ' triangle keeps its sense.
-                O1 = -O1
-                MILLEUX0 = -MILLEUX0
+                ' Moving heights to Z below swaps Y and Z, which mirrors the mesh. Reading the
+                ' columns from the last one back mirrors it once more, so the print is the map
+                ' turned half a turn, and X keeps its sign, so every facet faces outward.
                 If i Mod 20 = 0 Then
                     active_PGB(i, nb_pix_X - 2, 0, 0)
                 End If
@@ -760,10 +758,10 @@ Public Class Map3D
 
                     ' Exported heights are not capped by NUD_crop as the displayed ones are. Only
                     ' the NINI offset and the kaka scale apply.
-                    xy1 = (NINI + CURMAP2.lesdonneesdelamap(i, j + 1)) * kaka
-                    xy2 = (NINI + CURMAP2.lesdonneesdelamap(i, j)) * kaka
-                    leZ1 = (NINI + CURMAP2.lesdonneesdelamap(i + 1, j)) * kaka
-                    leZ2 = (NINI + CURMAP2.lesdonneesdelamap(i + 1, j + 1)) * kaka
+                    xy1 = (NINI + CURMAP2.lesdonneesdelamap(nb_pix_X - 1 - i, j + 1)) * kaka
+                    xy2 = (NINI + CURMAP2.lesdonneesdelamap(nb_pix_X - 1 - i, j)) * kaka
+                    leZ1 = (NINI + CURMAP2.lesdonneesdelamap(nb_pix_X - 2 - i, j)) * kaka
+                    leZ2 = (NINI + CURMAP2.lesdonneesdelamap(nb_pix_X - 2 - i, j + 1)) * kaka
 
                     If VIDE Then
 
@@ -1036,7 +1034,7 @@ Public Class Map3D
 
 
             ' The base spans the outermost cell centres, ±(n/2 − 0.5) × theplage. This is the same
-            ' extent the sign-flipped loop reached, so its edges meet the bottoms of the side
+            ' extent the loop reached, so its edges meet the bottoms of the side
             ' walls.
             O1 = (CSng(-nb_pix_X / 2.0) + 0.5) * theplage
             MILLEUX0 = (CSng(nb_pix_X / 2.0) - 0.5) * theplage
