@@ -147,6 +147,8 @@ Partial Public Class Microscope_Optique
 
                     Dim statistics_draw, statistics_on_center_double As statis
                     Dim Color_To_be_used As Color
+                    Dim brush_font As New SolidBrush(Btn_Instant_plot_FontColor.BackColor)
+                    Dim brush_dot As New SolidBrush(Btn_Instant_plot_Color.BackColor)
 
 
 
@@ -211,18 +213,18 @@ Partial Public Class Microscope_Optique
                         If j = 0 Then
                             ' Positions are turned back into PictureBox units and shifted by half
                             ' the size of "." so the glyph sits centred on the path.
-                            picgraph.DrawString("1", font_instant_circle, New SolidBrush(Btn_Instant_plot_FontColor.BackColor), New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
+                            picgraph.DrawString("1", font_instant_circle, brush_font, New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
                         ElseIf j = CInt((nb_point_draw_line - 1) / 3) Then
-                            picgraph.DrawString("2", font_instant_circle, New SolidBrush(Btn_Instant_plot_FontColor.BackColor), New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
+                            picgraph.DrawString("2", font_instant_circle, brush_font, New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
                         ElseIf j = CInt(((nb_point_draw_line - 1) * 2) / 3) Then
-                            picgraph.DrawString("3", font_instant_circle, New SolidBrush(Btn_Instant_plot_FontColor.BackColor), New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
+                            picgraph.DrawString("3", font_instant_circle, brush_font, New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
                         Else
                             Select Case selected_drawing
                                 ' A free line shows only the three numbered markers, with no dots
                                 ' between them.
                                 Case "Free Line"
                                 Case Else
-                                    picgraph.DrawString(".", font_instant, New SolidBrush(Btn_Instant_plot_Color.BackColor), New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
+                                    picgraph.DrawString(".", font_instant, brush_dot, New Point((CInt(Math.Round(i_teta(0) / divideBy - string2print_Size.Width / 2))), (CInt(Math.Round(i_teta(1) / divideBy - string2print_Size.Height / 2)))))
                             End Select
                         End If
 
@@ -264,13 +266,16 @@ Partial Public Class Microscope_Optique
                         End If
                         ' If the first sample was not kept, the method leaves with no statistics
                         ' and nbclick still at 2.
-                        If numero_valeur = 0 Then Exit Sub
+                        If numero_valeur = 0 Then picgraph.Dispose() : brush_font.Dispose() : brush_dot.Dispose() : Exit Sub
                         ' Max, min and the running sum cover every sample, including ones not kept
                         ' in the grid or chart.
                         If max_val < intensity Then max_val = intensity
                         If min_val > intensity Then min_val = intensity
                         avg_val = avg_val + intensity
                     Next j
+                    picgraph.Dispose()
+                    brush_font.Dispose()
+                    brush_dot.Dispose()
                     instantgraph.DataGridView1.Columns(0).HeaderText = "X"
                     instantgraph.DataGridView1.Columns(1).HeaderText = "Y"
                     instantgraph.DataGridView1.Columns(2).HeaderText = "Int."
@@ -527,8 +532,10 @@ Partial Public Class Microscope_Optique
                 ListView1.Items(nbimage).ForeColor = Color.DodgerBlue
             Next
         End With
+        Dim old_list As ImageList = ListView1.LargeImageList
         ListView1.LargeImageList = Nothing
         ListView1.LargeImageList = myImageList
+        If old_list IsNot Nothing Then old_list.Dispose()
 
     End Sub
     Private Sub btn_load_maps_Click(sender As Object, e As EventArgs) Handles btn_load_maps.Click
@@ -540,10 +547,12 @@ Partial Public Class Microscope_Optique
             If OpenFileDialogMicroscope.FileName <> String.Empty Then
                 ' Bitmap.FromFile keeps the file open while the image is alive. image_origine and
                 ' image_actuelle refer to the same Bitmap object.
+                Dim old_image As IDisposable = image_origine
                 image_origine = System.Drawing.Bitmap.FromFile(OpenFileDialogMicroscope.FileName)
                 image_actuelle = image_origine
 
                 redraw(image_actuelle)
+                If old_image IsNot Nothing Then old_image.Dispose()
                 NbPiX_X = image_actuelle.Width
                 NbPix_Y = image_actuelle.Height
                 ' This text makes Add_to_maps treat the next saved image as a new mother.
