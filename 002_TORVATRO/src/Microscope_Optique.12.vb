@@ -62,7 +62,9 @@ Partial Public Class Microscope_Optique
                 If ToolStripBtnSuper.Checked Then
                     With lo_OPTI.Les_Images(index)
                         Dim L_Image_Analyse As New ArrayToImage(.Nbpix_X, .Nbpix_Y, .Min_Val, .Max_Val)
+                        Dim old_super As Bitmap = image_super
                         L_Image_Analyse.Convert(.L_Image, image_super)
+                        If old_super IsNot Nothing Then old_super.Dispose()
                     End With
                     'Calcul des facteurs de zoom permettant de coller l'image à la picturebox avec le bon ratio
                     divideByW = image_super.Width / PictureBox1.Width
@@ -84,7 +86,9 @@ Partial Public Class Microscope_Optique
                         g.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
                         g.DrawImage(image_super, New Rectangle(0, 0, image_super.Width / divideBy, image_super.Height / divideBy), 0, 0, image_super.Width, image_super.Height, GraphicsUnit.Pixel)
                         g.Dispose()
+                        Dim oldBmp As Image = PictureBox1.Image
                         PictureBox1.Image = newBmp
+                        If oldBmp IsNot Nothing Then oldBmp.Dispose()
                         Dim my_image As Bitmap = PictureBox1.Image
                         ' A slider at 0 gives alpha 255 and a slider at Maximum gives 0. With a
                         ' Maximum of 100, a value of 25 gives (1 - 0.25) * 255 = 191.25, stored as
@@ -154,7 +158,8 @@ Partial Public Class Microscope_Optique
                             End With
                         End With
                     Catch ex As Exception
-
+                        Dim Ro As New MessageBox(ex.Message, False, False, "echec")
+                        Ro.ShowDialog()
                     End Try
                 End If
             End If
@@ -545,9 +550,10 @@ Partial Public Class Microscope_Optique
 
             ' Adds floor(15 * exp(-t / 10)) nuclei at increment t: 15 at t = 0, 5 at t = 10, 2 at
             ' t = 20 and none from t = 28, up to 138 nuclei in all; nucleation stops once Nb_Grains
-            ' nuclei exist, the size of Tab_germes, theta, speed and liste_grains.
+            ' nuclei exist, the size of Tab_germes, theta, speed and liste_grains, or once no free
+            ' pixel is left to draw (pixel 0 is never drawn).
             For g = 0 To 15 * Math.Exp(-L_Increment / 10) - 1
-                If L_Nb_germes >= Nb_Grains - 1 Then Exit For
+                If L_Nb_germes >= Nb_Grains - 1 OrElse Array.IndexOf(notset, True, 1) < 0 Then Exit For
                 L_Nb_germes = L_Nb_germes + 1
                 not_all_set = True
                 'creation nuclei on yet free grid point only
