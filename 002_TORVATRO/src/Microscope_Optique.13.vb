@@ -312,6 +312,13 @@ Partial Public Class Microscope_Optique
             pb_graphics.Dispose()
         End If
 
+        If Nb_Grains_Retenus < 0 Then
+            Dim messag As String = "No grain is retained for planimetry in the selected area."
+            Dim Ro As New MessageBox(messag, False, False, "echec")
+            Ro.ShowDialog()
+            Exit Sub
+        End If
+
         ' Scale factor that spreads the area of removed pixels (boundary pixels and grains at or
         ' below the minimum size) over the retained grains, so they fill the whole analysed area.
         ' Example: area 10000 µm² with 500 µm² removed gives 10000 / 9500 ≈ 1.053.
