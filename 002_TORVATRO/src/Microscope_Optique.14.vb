@@ -268,7 +268,7 @@ Partial Public Class Microscope_Optique
                 End If
             Next
             ' The count is written beside the last sampled point, at the end of the line.
-            g_img.DrawString(nb.ToString(), FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
+            g_img.DrawString(nb.ToString(), FS_Intersepts, Brushes.DodgerBlue, New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
             .Lg_Lignes(0) = Lg * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
             .Nb_intersect(0) = nb
             ' Crossings per millimetre, with Taille_Pixel_X in micrometres per pixel as the grid
@@ -290,7 +290,7 @@ Partial Public Class Microscope_Optique
                     End If
                 End If
             Next
-            g_img.DrawString(nb.ToString(), FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
+            g_img.DrawString(nb.ToString(), FS_Intersepts, Brushes.DodgerBlue, New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
             .Lg_Lignes(1) = Lg * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
             .Nb_intersect(1) = nb
             .A_l(1) = .Nb_intersect(1) / .Lg_Lignes(1) * 1000
@@ -311,7 +311,7 @@ Partial Public Class Microscope_Optique
                     End If
                 End If
             Next
-            g_img.DrawString(nb.ToString(), FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
+            g_img.DrawString(nb.ToString(), FS_Intersepts, Brushes.DodgerBlue, New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
             ' Each step moves one pixel in both x and y, so the diagonal is sqrt(2) times Lg
             ' pixels long. For R = 500, Lg = CInt(1000 * 0.87) = 870 steps, about 1230 pixels.
             .Lg_Lignes(2) = Math.Sqrt(2) * Lg * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
@@ -324,7 +324,7 @@ Partial Public Class Microscope_Optique
             For ii As Integer = 0 To Lg - 1 - 1
                 px = CInt(X_center - R * 0.87) + ii
                 py = CInt(Y_center + R * 0.87) - ii 'py de depart
-                If px > 0 AndAlso px < NbPiX_X AndAlso py > 0 AndAlso py < NbPix_Y Then
+                If px > 0 AndAlso px < NbPiX_X - 1 AndAlso py > 0 AndAlso py < NbPix_Y Then
                     px_py = px + py * NbPiX_X
                     ' Along the rising diagonal the next pixel is one column right and one row up
                     ' (+1 - NbPiX_X). The py > 0 test keeps that index from dropping below zero.
@@ -334,7 +334,7 @@ Partial Public Class Microscope_Optique
                     End If
                 End If
             Next
-            g_img.DrawString(nb.ToString(), FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
+            g_img.DrawString(nb.ToString(), FS_Intersepts, Brushes.DodgerBlue, New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
             .Lg_Lignes(3) = Math.Sqrt(2) * Lg * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
             .Nb_intersect(3) = nb
             .A_l(3) = .Nb_intersect(3) / .Lg_Lignes(3) * 1000
@@ -351,6 +351,8 @@ Partial Public Class Microscope_Optique
             .A_l_moyen /= .Nb_lignes
             .indice_G_moyen = Index_G_Intercepts(.A_l_moyen)
         End With
+        pen_bleu.Dispose()
+        pen_rouge.Dispose()
         g_img.Dispose()
     End Sub
 
@@ -438,7 +440,7 @@ Partial Public Class Microscope_Optique
                     End If
                 End If
             Next
-            g_img.DrawString(nb.ToString(), FS_Intersepts, New SolidBrush(Color.DodgerBlue), New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
+            g_img.DrawString(nb.ToString(), FS_Intersepts, Brushes.DodgerBlue, New Point(CInt(px / divideBy + 2), CInt(py / divideBy)))
             ' Circumference in micrometres: R = 300 pixels at 0.5 µm per pixel gives 2 * pi * 300
             ' * 0.5, about 942 µm.
             .Lg_Lignes(0) = (2 * Math.PI * R) * lo_OPTI.Les_Images(lo_OPTI.Current_Image).Objectif.Taille_Pixel_X
@@ -450,6 +452,8 @@ Partial Public Class Microscope_Optique
             .indice_G_moyen = .Indice_G(0)
             .Calcul_fait = True
         End With
+        pen_bleu.Dispose()
+        pen_rouge.Dispose()
         g_img.Dispose()
     End Sub
 
