@@ -401,7 +401,7 @@ Partial Public Class Microscope_Optique
                                 Y_int = Y_cercle_haut
 
                                 ' On regarde si on dépasse sur les côtés de l'image.
-                                If X_int > 0 And X_int < NbPiX_X Then
+                                If X_int > 0 And X_int < NbPiX_X - 1 Then
                                     If Y_int > 0 And Y_int < NbPix_Y Then
                                         intensite = X_int + (Y_int) * NbPiX_X
                                         intensite_deux = intensite + 1
@@ -491,8 +491,8 @@ Partial Public Class Microscope_Optique
                                 Y_int = Y_cercle_haut + (X_int - X_cercle_gauche)
 
                                 ' On regarde si on dépasse sur les côtés de l'image.
-                                If X_int > 0 And X_int < NbPiX_X Then
-                                    If Y_int > 0 And Y_int < NbPix_Y Then
+                                If X_int > 0 And X_int < NbPiX_X - 1 Then
+                                    If Y_int > 0 And Y_int < NbPix_Y - 1 Then
                                         intensite = X_int + (Y_int) * NbPiX_X
                                         ' The neighbour is the pixel diagonally down-right (+1
                                         ' column, +1 row), which is the next sample on this line.
@@ -572,7 +572,7 @@ Partial Public Class Microscope_Optique
 
                                 ' On regarde si on dépasse sur les côtés de l'image.
                                 If X_int > 0 And X_int < NbPiX_X Then
-                                    If Y_int > 0 And Y_int < NbPix_Y Then
+                                    If Y_int > 0 And Y_int < NbPix_Y - 1 Then
                                         intensite = X_int + (Y_int) * NbPiX_X
                                         intensite_deux = intensite + (NbPiX_X)
                                         ' On trace le point rouge sur le cercle vert
@@ -650,7 +650,7 @@ Partial Public Class Microscope_Optique
                                 Y_int = Y_cercle_haut - (X_int - X_cercle_gauche)
 
                                 ' On regarde si on dépasse sur les côtés de l'image.
-                                If X_int > 0 And X_int < NbPiX_X Then
+                                If X_int > 0 And X_int < NbPiX_X - 1 Then
                                     If Y_int > 0 And Y_int < NbPix_Y Then
                                         intensite = X_int + (Y_int) * NbPiX_X
                                         ' The neighbour is the pixel diagonally up-right (+1
