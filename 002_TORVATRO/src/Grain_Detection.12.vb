@@ -308,7 +308,8 @@ Partial Public Class Grain_Detection
                     RAVE = Math.Sqrt(RMIN * RMAJ)
                     '! Now for the ANG of rotation from the X axis.
                     '! provide for degeneracy.
-                    ARRDIV = -c / (a - b + 1 / (RTMAJ * RTMAJ) - 1 / (RTMIN * RTMIN))
+                    ' With no cross term and a <= b the denominator is 0: the limit is Atan(infinity) = 90 degrees.
+                    If c = 0 AndAlso a <= b Then ARRDIV = Single.PositiveInfinity Else ARRDIV = -c / (a - b + 1 / (RTMAJ * RTMAJ) - 1 / (RTMIN * RTMIN))
                     TPHI = ARRDIV
                     ANG = Math.Atan(TPHI) * RADCON
                     If ip <> 0 Then

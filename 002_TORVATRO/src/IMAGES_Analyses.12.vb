@@ -289,7 +289,8 @@ Partial Public Class IMAGES_Analyses
 
     ' Uses the radii from before the swap; INTERV then shifts the angle by 90 degrees so that it
     ' follows the axis that ended up as RMAJ.
-    BXNEW = -CX / (ax - bx + 1 / (RMAJ0 * RMAJ0) - 1 / (RMIN0 * RMIN0))
+    ' With no cross term and ax <= bx the denominator is 0: the limit is Atan(infinity) = 90 degrees.
+    If CX = 0 AndAlso ax <= bx Then BXNEW = Single.PositiveInfinity Else BXNEW = -CX / (ax - bx + 1 / (RMAJ0 * RMAJ0) - 1 / (RMIN0 * RMIN0))
     rP = BXNEW
     ANG = Atan(rP) * coefX
     If INTERV <> 0 Then
