@@ -682,8 +682,10 @@ Partial Public Class IMAGES_Analyses
             Next
         End With
 
+        Dim ancienne_liste As ImageList = ListView1.LargeImageList
         ListView1.LargeImageList = Nothing
         ListView1.LargeImageList = imgL
+        If ancienne_liste IsNot Nothing Then ancienne_liste.Dispose()
 
 
     End Sub

@@ -39,7 +39,9 @@ Partial Public Class IMAGES_Analyses
                     cnv = New Accord.Imaging.Converters.ArrayToImage(.Nbpix_X, .Nbpix_Y)
                     cnv.Max = .Max_Val
                     cnv.Min = .Min_Val
+                    Dim ancienne_image_super As Bitmap = image_super
                     cnv.Convert(.L_Image, image_super)
+                    If ancienne_image_super IsNot Nothing Then ancienne_image_super.Dispose()
                     divideByW = image_super.Width / PictureBox1.Width
 
                     divideByH = image_super.Height / PictureBox1.Height
@@ -77,7 +79,7 @@ Partial Public Class IMAGES_Analyses
 
                 End With
             Else
-                ' Any exception here is swallowed, and the fields assigned before it keep
+                ' Any exception here is reported, and the fields assigned before it keep
                 ' their new values.
                 Try
 
@@ -156,7 +158,8 @@ Partial Public Class IMAGES_Analyses
                     End With
 
                 Catch ex As Exception
-
+                    Dim rr_mail = New MessageBox(ex.Message, False, False, "echec")
+                    rr_mail.ShowDialog()
                 End Try
 
             End If
@@ -576,11 +579,11 @@ Partial Public Class IMAGES_Analyses
 
             ' nucleation of new grains on free pixels
             For Nouveau = 0 To 15 * Math.Exp(-Increment / 10) - 1
-                If Grain >= Nb_Grains - 1 Then Exit For
+                If Grain >= Nb_Grains - 1 OrElse Array.IndexOf(Libre, True, 1) < 0 Then Exit For
                 Grain += 1
                 Cherche = True
-                ' The draw repeats until it hits a free pixel, so at least one free pixel must
-                ' remain while nucleation continues.
+                ' The draw repeats until it hits a free pixel; nucleation stops above once none is
+                ' left (pixel 0 is never drawn).
                 While Cherche
                     Germe_Pos(Grain) = Math.Ceiling(Rnd() * Nb_Pix)
                     If Not Libre(Germe_Pos(Grain)) Then

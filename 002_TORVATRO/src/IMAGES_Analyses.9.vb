@@ -373,6 +373,12 @@ Partial Public Class IMAGES_Analyses
 
         End If
 
+        If Nb_Grains_Final < 0 Then
+            Dim rr_mail = New MessageBox("No grain is retained for planimetry in the selected area.", False, False, "echec")
+            rr_mail.ShowDialog()
+            Exit Sub
+        End If
+
         ' Boundary pixels are shared out over the grains: the factor is total area over grain
         ' area. Example: 200000 µm² with 20000 boundary pixels of 0.25 µm² gives 200000 / 195000 ≈
         ' 1.026.
