@@ -134,9 +134,9 @@ Partial Public Class MAP
 
             For onestep = 1 To smoothfactor  ' onestep ++++++++++++
 
-                ' This loop runs over image pixels, not data pixels, so each data pixel is visited
-                ' ifois × ifois times per step. Position2 maps every pixel of one ifois block back
-                ' to the same data cell.
+                ' This loop runs over image pixels, not data pixels, but only the first pixel of
+                ' each ifois block smooths its data cell, once per step. Position2 maps every
+                ' pixel of one ifois block back to the same data cell.
                 For position = 0 To colMAX * ligneMAX - 1
                     ligneoriginale = CInt(Int(position / colMAX))  ' integer
                     colonneoriginale = Int(position Mod colMAX)
@@ -146,6 +146,7 @@ Partial Public Class MAP
                     colonneoriginaleMin = CInt(Int(colonneoriginale / ModulepublicDeclarations.lo_EBSD.ifois))
 
                     position2 = ligneoriginaleMin * ModulepublicDeclarations.lo_EBSD.NbpixX + colonneoriginaleMin
+                    If (ligneoriginale Mod ModulepublicDeclarations.lo_EBSD.ifois) <> 0 Or (colonneoriginale Mod ModulepublicDeclarations.lo_EBSD.ifois) <> 0 Then Continue For
 
                     ' Position2 is row-major with NbpixX cells per row. So left and right step a
                     ' whole row back or forward, and up and down step one column within the row.
@@ -430,6 +431,7 @@ Partial Public Class MAP
                         doublecolors(step2 + 1) = couleurphase2.G
                         doublecolors(step2 + 2) = couleurphase2.R
                         doublecolors(step2 + 3) = 255
+                        lescouleurdelamap(colonneoriginaleMin, ligneoriginaleMin) = Color.FromArgb(255, couleurphase2.R, couleurphase2.G, couleurphase2.B)
                         phasecoloree = True
                     End If
                 End If
@@ -446,9 +448,9 @@ Partial Public Class MAP
                     doublecolors(step2 + 1) = couleur.G
                     doublecolors(step2 + 2) = couleur.R
                     doublecolors(step2 + 3) = 255
+                    lescouleurdelamap(colonneoriginaleMin, ligneoriginaleMin) = couleur
                 End If
             End If
-            lescouleurdelamap(lo_EBSD.NbpixX - 1, lo_EBSD.NbpixY - 1) = couleur
         Next
 
 
