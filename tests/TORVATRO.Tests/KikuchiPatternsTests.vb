@@ -57,13 +57,14 @@ Public Class KikuchiPatternsTests
         Return dir
     End Function
 
-    ' An 8-bit grey BMP of w x h (w a multiple of 4), rows as given.
-    Private Shared Sub Bmp(chemin As String, w As Integer, h As Integer, pixels As Byte())
+    ' An 8-bit grey BMP of w x h, rows as given (padded to 4 bytes by the caller), with the colour
+    ' count of its header.
+    Private Shared Sub Bmp(chemin As String, w As Integer, h As Integer, pixels As Byte(), Optional couleurs As Integer = 256)
         Using b As New BinaryWriter(File.Create(chemin))
             b.Write(Text.Encoding.ASCII.GetBytes("BM")) : b.Write(1078 + w * h) : b.Write(0) : b.Write(1078)
             For Each v In {40, w, h} : b.Write(v) : Next
             b.Write(CShort(1)) : b.Write(CShort(8))
-            For Each v In {0, w * h, 2835, 2835, 256, 256} : b.Write(v) : Next
+            For Each v In {0, w * h, 2835, 2835, couleurs, couleurs} : b.Write(v) : Next
             For i = 0 To 255 : b.Write(New Byte() {CByte(i), CByte(i), CByte(i), 0}) : Next
             b.Write(pixels)
         End Using
@@ -206,14 +207,7 @@ Public Class KikuchiPatternsTests
         Directory.CreateDirectory(dir)
         Try
             Dim chemin = Path.Combine(dir, "pat.BMP")
-            Using b As New BinaryWriter(File.Create(chemin))
-                b.Write(Text.Encoding.ASCII.GetBytes("BM")) : b.Write(1078 + 16) : b.Write(0) : b.Write(1078)
-                For Each v In {40, 6, 2} : b.Write(v) : Next
-                b.Write(CShort(1)) : b.Write(CShort(8))
-                For Each v In {0, 16, 2835, 2835, 0, 0} : b.Write(v) : Next
-                For i = 0 To 255 : b.Write(New Byte() {CByte(i), CByte(i), CByte(i), 0}) : Next
-                b.Write(New Byte() {1, 2, 3, 4, 5, 6, 0, 0, 11, 12, 13, 14, 15, 16, 0, 0}) ' bottom row first
-            End Using
+            Bmp(chemin, 6, 2, New Byte() {1, 2, 3, 4, 5, 6, 0, 0, 11, 12, 13, 14, 15, 16, 0, 0}, 0) ' bottom row first
             Dim lu = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.MOD_Image", True).GetMethod("Img___Read_BMP").Invoke(Nothing, {chemin})
             Assert.Equal(New Byte() {11, 12, 13, 14, 15, 16, 1, 2, 3, 4, 5, 6}, CType(lu.GetType().GetField("intens").GetValue(lu), Byte()))
         Finally
