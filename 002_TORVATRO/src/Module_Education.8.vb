@@ -298,6 +298,7 @@ Partial Public Class Module_Education
             ' build up and look darker, and the fill order does not hide any face.
             If CB_draw_faces.Checked = True Then
                 Dim SplidBrushApha As Color = Color.FromArgb(128, Color.DodgerBlue)
+                Dim faceBrush As New SolidBrush(SplidBrushApha)
 
                 ' Draw the cube's six faces.
                 Dim facepoints(3) As PointF
@@ -306,32 +307,32 @@ Partial Public Class Module_Education
                 facepoints(1) = frontface(1)
                 facepoints(2) = frontface(2)
                 facepoints(3) = frontface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = leftface(0)
                 facepoints(1) = leftface(1)
                 facepoints(2) = leftface(2)
                 facepoints(3) = leftface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = backface(0)
                 facepoints(1) = backface(1)
                 facepoints(2) = backface(2)
                 facepoints(3) = backface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = rightface(0)
                 facepoints(1) = rightface(1)
                 facepoints(2) = rightface(2)
                 facepoints(3) = rightface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = topface(0)
                 facepoints(1) = topface(1)
                 facepoints(2) = topface(2)
                 facepoints(3) = topface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = bottomface(0)
                 facepoints(1) = bottomface(1)
                 facepoints(2) = bottomface(2)
                 facepoints(3) = bottomface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
 
                 ' These are the two hexagonal caps: corners 0 to 5, then 6 to 11.
                 Dim allfacepoints(5) As PointF
@@ -341,14 +342,15 @@ Partial Public Class Module_Education
                 allfacepoints(3) = twoDPoints(3)
                 allfacepoints(4) = twoDPoints(4)
                 allfacepoints(5) = twoDPoints(5)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), allfacepoints)
+                g.FillPolygon(faceBrush, allfacepoints)
                 allfacepoints(0) = twoDPoints(6)
                 allfacepoints(1) = twoDPoints(7)
                 allfacepoints(2) = twoDPoints(8)
                 allfacepoints(3) = twoDPoints(9)
                 allfacepoints(4) = twoDPoints(10)
                 allfacepoints(5) = twoDPoints(11)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), allfacepoints)
+                g.FillPolygon(faceBrush, allfacepoints)
+                faceBrush.Dispose()
             End If
 
             Dim draw_face1(4) As Boolean, draw_face2(4) As Boolean, draw_face3(4) As Boolean
@@ -689,6 +691,7 @@ Partial Public Class Module_Education
 
             If CB_draw_faces.Checked = True Then
                 Dim SplidBrushApha As Color = Color.FromArgb(128, Color.DodgerBlue)
+                Dim faceBrush As New SolidBrush(SplidBrushApha)
 
                 ' Draw the cube's six faces.
                 Dim facepoints(3) As PointF
@@ -697,32 +700,33 @@ Partial Public Class Module_Education
                 facepoints(1) = frontface(1)
                 facepoints(2) = frontface(2)
                 facepoints(3) = frontface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = leftface(0)
                 facepoints(1) = leftface(1)
                 facepoints(2) = leftface(2)
                 facepoints(3) = leftface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = backface(0)
                 facepoints(1) = backface(1)
                 facepoints(2) = backface(2)
                 facepoints(3) = backface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = rightface(0)
                 facepoints(1) = rightface(1)
                 facepoints(2) = rightface(2)
                 facepoints(3) = rightface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = topface(0)
                 facepoints(1) = topface(1)
                 facepoints(2) = topface(2)
                 facepoints(3) = topface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
                 facepoints(0) = bottomface(0)
                 facepoints(1) = bottomface(1)
                 facepoints(2) = bottomface(2)
                 facepoints(3) = bottomface(3)
-                g.FillPolygon(New SolidBrush(SplidBrushApha), facepoints)
+                g.FillPolygon(faceBrush, facepoints)
+                faceBrush.Dispose()
             End If
 
             Dim draw_face1(4) As Boolean, draw_face2(4) As Boolean, draw_face3(4) As Boolean, draw_face4(4) As Boolean, draw_face5(4) As Boolean, draw_face6(4) As Boolean
@@ -778,6 +782,12 @@ Partial Public Class Module_Education
             If (draw_face6(2) = True And draw_face6(3) = True) Then g.DrawLine(Pen_liaison_noire_epaisse_2, bottomface(2), bottomface(3))
             If (draw_face6(3) = True And draw_face6(0) = True) Then g.DrawLine(Pen_liaison_noire_epaisse_2, bottomface(3), bottomface(0))
         End If
+
+        Solidbrush_Face_teinte_rouge.Dispose()
+        Solidbrush_Face_teinte_verte.Dispose()
+        Pen_liaison_noire_epaisse_2.Dispose()
+        Pen_liaison_noire_epaisse_L_2.Dispose()
+        Pen_liaison_noire_epaisse_R_2.Dispose()
 
         ' There is no Try/Finally, so the cursor is reset only when drawing completes without an
         ' exception.
