@@ -57,10 +57,11 @@ Partial Module Module_Education_3Dview
         For i As Integer = 0 To la_phase_courante.NbAtome - 1
             ' Atoms_Selected holds 1-based indices into les_atomes. The sphere size is the spinner
             ' value scaled by atomic radius / 120: radius 120 gives exactly the spinner size,
-            ' radius 60 half of it. A radius of zero or less keeps the previous Rayon, which may
-            ' belong to the atom before.
+            ' radius 60 half of it. A radius of zero or less gives the plain spinner size.
             If CDbl(Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius) > 0 Then
                 Rayon = Convert.ToDouble(module_education.NUD_Taille_Atome.Value) * CDbl(Tableau_periodique.les_atomes(Atoms_Selected(i) - 1).Atomic_Radius) / 120
+            Else
+                Rayon = Convert.ToSingle(module_education.NUD_Taille_Atome.Value)
             End If
             For j As Integer = 0 To la_phase_courante.wyckoff_multi(i) - 1
                 Dim Atome_x(8) As Single
