@@ -67,6 +67,7 @@ Partial Module Module_Education_3Dview
 
         ' faces triangulaires
         If Module_Education.CB_showface.Checked Then
+            Dim lacouleur As System.Windows.Media.Color = couleur
             'face1
             cube.Children.Add(CreateTriangleModel(Esommet, D, J, lacouleur))
             ' Each side face is the quad between a bottom edge and the top edge above it, split
