@@ -88,28 +88,28 @@ Partial Module Module_Education_3Dview
 
             ' Each rectangular side is split along one diagonal into two triangles, giving 12
             ' triangles for the six sides.
-            cube_2.Children.Add(CreateTriangleModel(e1, d1, d2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(e1, d2, e2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(d1, c1, c2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(d1, c2, d2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(c1, b1, b2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(c1, b2, c2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(b1, a1, a2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(b1, a2, b2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(a1, f1, f2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(a1, f2, a2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(f1, e1, e2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(f1, e2, f2, lacouleur))
+            cube_2.Children.Add(CreateTriangleModel(e1, d1, d2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(e1, d2, e2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(d1, c1, c2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(d1, c2, d2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(c1, b1, b2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(c1, b2, c2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(b1, a1, a2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(b1, a2, b2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(a1, f1, f2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(a1, f2, a2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(f1, e1, e2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(f1, e2, f2, couleur))
             ' The bottom hexagon is covered by four triangles: three fan out from a1 and b1-d1-c1
             ' closes the last corner.
-            cube_2.Children.Add(CreateTriangleModel(a1, f1, e1, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(a1, e1, d1, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(a1, d1, b1, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(b1, d1, c1, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(a2, f2, e2, lacouleur)) '// Top edge
-            cube_2.Children.Add(CreateTriangleModel(a2, e2, d2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(a2, d2, b2, lacouleur))
-            cube_2.Children.Add(CreateTriangleModel(b2, d2, c2, lacouleur))
+            cube_2.Children.Add(CreateTriangleModel(a1, f1, e1, couleur))
+            cube_2.Children.Add(CreateTriangleModel(a1, e1, d1, couleur))
+            cube_2.Children.Add(CreateTriangleModel(a1, d1, b1, couleur))
+            cube_2.Children.Add(CreateTriangleModel(b1, d1, c1, couleur))
+            cube_2.Children.Add(CreateTriangleModel(a2, f2, e2, couleur)) '// Top edge
+            cube_2.Children.Add(CreateTriangleModel(a2, e2, d2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(a2, d2, b2, couleur))
+            cube_2.Children.Add(CreateTriangleModel(b2, d2, c2, couleur))
         End If
 
         If Module_Education.CB_showarrete.Checked = True Then
