@@ -133,10 +133,11 @@ Partial Public Class Module_Education
     End Sub
     ''' <summary>
     ''' Builds one section per step of the angle chosen by Type, then rebuilds the checklist.
-    ''' Sections are appended to Les_Sections; this method does not empty it first.
+    ''' Les_Sections is emptied first, then the new sections are appended to it.
     ''' </summary>
     Private Sub CtrlGrid_ODF()
         Dim m_Max As Integer
+        lo_ODF_Sections.Les_Sections.Clear()
         ' Ang0_Limit and Val_Ang0 always describe the sectioned angle; the other two limits are
         ' passed in a fixed order for each type.
         Select Case lo_ODF_Sections.Type
@@ -202,7 +203,9 @@ Partial Public Class Module_Education
         ListView_ODF_Sections.Items.Add("sum")
         ListView_ODF_Sections.Items(m_Max).Checked = False
         ' Sized for "360°", the widest label, plus 20 for the checkbox.
-        ListView_ODF_Sections.Columns(0).Width = 20 + CInt(ListView_ODF_Sections.CreateGraphics.MeasureString("360°", ListView_ODF_Sections.Font).Width)
+        Using g As System.Drawing.Graphics = ListView_ODF_Sections.CreateGraphics
+            ListView_ODF_Sections.Columns(0).Width = 20 + CInt(g.MeasureString("360°", ListView_ODF_Sections.Font).Width)
+        End Using
     End Sub
     'bloc selection de la section
     Private Sub ComboBoxType_Sections_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxType_Sections.SelectedIndexChanged
@@ -268,7 +271,7 @@ Partial Public Class Module_Education
                 ListView_ODF_Sections.Items(0).Checked = True
                 ' Index 9 is 45° only when the list was built with a 5° step; changing the step
                 ' box does not rebuild the list.
-                ListView_ODF_Sections.Items(9).Checked = True
+                If ListView_ODF_Sections.Items.Count > 9 Then ListView_ODF_Sections.Items(9).Checked = True
                 NUD_odfmaxphi1.Value = 360
         End Select
         Make_odf_section()
@@ -426,10 +429,12 @@ Partial Public Class Module_Education
                     Dim encoder As System.Windows.Media.Imaging.PngBitmapEncoder = New System.Windows.Media.Imaging.PngBitmapEncoder()
                     encoder.Frames.Add(System.Windows.Media.Imaging.BitmapFrame.Create(rtb))
 
-                    Dim stream As New IO.MemoryStream
-                    encoder.Save(stream)
-                    Dim imgx As New System.Drawing.Bitmap(stream)
-                    imgx.Save(pathi, System.Drawing.Imaging.ImageFormat.Png)
+                    Using stream As New IO.MemoryStream
+                        encoder.Save(stream)
+                        Using imgx As New System.Drawing.Bitmap(stream)
+                            imgx.Save(pathi, System.Drawing.Imaging.ImageFormat.Png)
+                        End Using
+                    End Using
                     Dim MsgBoxResult As System.Windows.Forms.DialogResult
                     MsgBoxResult = New MessageBox("The file: " + pathi + " has been saved in your working directory.", False, False, "succes").ShowDialog()
                     Select Case MsgBoxResult
