@@ -25,6 +25,7 @@ Partial Public Class HR_EBSD
         ' Binary mode reads values back to back with no separators, so the order and type of each
         ' FileGet below define the file layout. Any change must match the writer exactly.
         FileOpen(ff, fullpath, OpenMode.Binary)
+        Try
 
         Dim tstring As String
         tstring = ""
@@ -283,6 +284,11 @@ Partial Public Class HR_EBSD
 
         End Select
 
+        Catch
+            FileClose(ff)
+            Throw
+        End Try
+
         FileClose(ff)
         ' Reached only when every header check passed and all blocks for the method tag were read.
         err = False
@@ -294,7 +300,7 @@ Partial Public Class HR_EBSD
     ''' file at fullpath.
     ''' </summary>
     Private Sub HR_EBSD___Write_BKGDCORR(fullpath As String)
-        Dim header As New IO.StreamWriter(fullpath)
+        Using header As New IO.StreamWriter(fullpath)
         ' Same first tag as the DICM header. The second tag has the same 16-character length as
         ' the DICM one.
         header.WriteLine("HREBSD")
@@ -311,6 +317,7 @@ Partial Public Class HR_EBSD
         HR_EBSD___Write_CTRL___Pattern_Filtering_and_Mask(header)
 
         header.Close()
+        End Using
     End Sub
 
 End Class
