@@ -8,6 +8,7 @@ Public Class NSP_old
     ''' Set to 1 by Abort and reset to 0 at each launch.
     ''' </summary>
     Dim iabort As Integer
+    Dim runfini As Boolean
     Dim limage As Image
 
     Dim IsDragging As Boolean = False
@@ -37,16 +38,17 @@ Public Class NSP_old
     Private Sub drawtrim()
         PictureBox1.Refresh()
 
-        Dim G As Graphics = PictureBox1.CreateGraphics()
+        Using G As Graphics = PictureBox1.CreateGraphics(), P1 As New Pen(Brushes.OrangeRed, 3), P2 As New Pen(Brushes.DodgerBlue, 3), P3 As New Pen(Brushes.YellowGreen, 3), P4 As New Pen(Brushes.Yellow, 3)
 
         ' This maps map pixels to image pixels. A 920-pixel-wide image of a 460-column map gives
         ' ratio 2, so X1 = 10 is drawn at x = 20. The same ratio is used vertically, so the lines
         ' match only when the image keeps the map's aspect ratio.
         Dim ratio As Single = PictureBox1.Image.Width / lo_EBSD.NbpixX
-        G.DrawLine(New Pen(Brushes.OrangeRed, 3), New Point(NUD_trim_X1.Value * ratio, 0), New Point(NUD_trim_X1.Value * ratio, PictureBox1.Image.Height))
-        G.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(NUD_trim_X2.Value * ratio, 0), New Point(NUD_trim_X2.Value * ratio, PictureBox1.Image.Height))
-        G.DrawLine(New Pen(Brushes.YellowGreen, 3), New Point(0, NUD_trim_Y1.Value * ratio), New Point(PictureBox1.Image.Width, NUD_trim_Y1.Value * ratio))
-        G.DrawLine(New Pen(Brushes.Yellow, 3), New Point(0, NUD_trim_Y2.Value * ratio), New Point(PictureBox1.Image.Width, NUD_trim_Y2.Value * ratio))
+        G.DrawLine(P1, New Point(NUD_trim_X1.Value * ratio, 0), New Point(NUD_trim_X1.Value * ratio, PictureBox1.Image.Height))
+        G.DrawLine(P2, New Point(NUD_trim_X2.Value * ratio, 0), New Point(NUD_trim_X2.Value * ratio, PictureBox1.Image.Height))
+        G.DrawLine(P3, New Point(0, NUD_trim_Y1.Value * ratio), New Point(PictureBox1.Image.Width, NUD_trim_Y1.Value * ratio))
+        G.DrawLine(P4, New Point(0, NUD_trim_Y2.Value * ratio), New Point(PictureBox1.Image.Width, NUD_trim_Y2.Value * ratio))
+        End Using
 
         ' This is the share removed, not kept. A 100 x 100 map with X1 = 10, X2 = 90 and full Y
         ' gives 1 - 8000 / 10000 = 20%.
@@ -200,12 +202,14 @@ Public Class NSP_old
     End Sub
 
     ''' <summary>
-    ''' vazynoisered returns after the helper ends or on abort. The message and Close follow in both
-    ''' cases.
+    ''' vazynoisered returns after the helper ends or on abort. The message follows only a run that
+    ''' ended normally, and Close follows in both cases.
     ''' </summary>
     Private Sub BtnSaveMap_Click(sender As System.Object, e As System.EventArgs) Handles BtnSaveMap.Click
         Call vazynoisered(True)
-        MsgBox("A file *_NR.torvatro has been created in your working directory", vbOKOnly + vbInformation, "A T E X - Info")
+        If runfini Then
+            MsgBox("A file *_NR.torvatro has been created in your working directory", vbOKOnly + vbInformation, "A T E X - Info")
+        End If
         Me.Close()
     End Sub
 
@@ -280,6 +284,13 @@ Public Class NSP_old
         Btn2.Visible = False
         Btn1.Visible = False
         TrackBar1.Visible = False
+    End Sub
+
+    Private Sub NSP_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        If limage IsNot Nothing Then
+            limage.Dispose()
+            limage = Nothing
+        End If
     End Sub
 
     Private Sub PictureBox1_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
@@ -367,6 +378,7 @@ Public Class NSP_old
             FileOpen(num_fic_ori, lefile, OpenMode.Input, OpenAccess.Read)
         Catch ex As Exception
             MsgBox("Error" & ex.ToString, vbOKOnly + vbInformation, "A T E X - Info")
+            Exit Sub
         End Try
         ' Four header lines are skipped. Then come label/value pairs for columns, rows, step X and
         ' step Y, with each label discarded into NXTmp.
@@ -397,7 +409,7 @@ Public Class NSP_old
         Dim VHKL_3(lo_EBSD.Nbphase - 1) As Single
 
         ' There is one line per phase, with two tab-separated fields of three values each
-        ' separated by ";". A bad line jumps past the pixel read to FinLecture.
+        ' separated by ";". A bad line closes the file and ends the read.
         For u = 0 To lo_EBSD.Nbphase - 1
             Try
                 ligne = LineInput(num_fic_ori)
@@ -416,7 +428,8 @@ Public Class NSP_old
 
             Catch ex As Exception
                 MsgBox("Error NbPhase", vbOKOnly + vbInformation, "A T E X - Info")
-                GoTo FinLecture
+                FileClose(num_fic_ori)
+                Exit Sub
             End Try
         Next
 
@@ -489,6 +502,7 @@ FinLecture:
         ' new file would otherwise keep the old file's trailing bytes.
         TargetFile.Delete()
         FS = New FileStream(fname, FileMode.OpenOrCreate, FileAccess.Write)
+        Try
         Dim BinWriter As New BinaryWriter(FS)
 
         ' Raw_tbl rows are in file order with x running fastest, so pixel (i, j) is row j * NbpixX
@@ -519,8 +533,8 @@ FinLecture:
         Next
 
         ' Trim bounds are inclusive pixel indices, so the count is end - start + 1. With the
-        ' defaults X1 = 0 and X2 = NbpixX the count is NbpixX + 1. That trips the check below,
-        ' which falls back to the full range 0 to NbpixX - 1. Example: X1 = 10 and X2 = 50 give 41
+        ' defaults X1 = 0 and X2 = NbpixX the end is first brought back to NbpixX - 1, which
+        ' gives the full range 0 to NbpixX - 1. Example: X1 = 10 and X2 = 50 give 41
         ' columns.
         Dim posx1, posy1, posx2, posy2, totalcol, totalrow As Integer
 
@@ -528,6 +542,13 @@ FinLecture:
         posy1 = NUD_trim_Y1.Value
         posx2 = NUD_trim_X2.Value
         posy2 = NUD_trim_Y2.Value
+
+        If posx2 > lo_EBSD.NbpixX - 1 Then
+            posx2 = lo_EBSD.NbpixX - 1
+        End If
+        If posy2 > lo_EBSD.NbpixY - 1 Then
+            posy2 = lo_EBSD.NbpixY - 1
+        End If
 
 
         totalcol = posx2 - posx1 + 1
@@ -611,7 +632,9 @@ FinLecture:
                 BinWriter.Write(lo_EBSD.BS(i, j))
             Next
         Next
-        FS.Close()
+        Finally
+            FS.Close()
+        End Try
         Raw_tbl.Clear()   ' Cette ligne sert a vider la table des données avant de l'utiliser
 
     End Sub
@@ -696,9 +719,13 @@ FinLecture:
             Dim n As String = "0"
             Dim titi As String
             ' Same wait as in vazynoisered: values up to 100 move the bar and 101 ends it. Abort
-            ' is checked only while PROGRESS.TMP exists.
+            ' is checked on every pass.
             Do
                 n = "0"
+                Application.DoEvents()
+                If iabort = 1 Then
+                    Exit Do
+                End If
                 If File.Exists(DirName_TORVATRO & "\PROGRESS.TMP") Then
                     Dim myStream As New FileStream(DirName_TORVATRO & "\PROGRESS.TMP", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                     Dim myReader As New StreamReader(myStream)
@@ -731,6 +758,7 @@ FinLecture:
     ''' flagsave True takes the stop count from the slider instead of NUD_StopNei.
     ''' </summary>
     Private Sub vazynoisered(ByVal flagsave As Boolean)
+        runfini = False
         If CheckIfRunning("FOR_NSP") = True Then
             Dim tx As String = "Another calculation is running, please wait for its end before launch another." & vbCrLf &
                     "We also recommand to don't have the sets of date in the same folder"
@@ -752,6 +780,7 @@ FinLecture:
             ' files instead of the open map.
             If flagmulti = True Then
                 Call vazynoiseread()
+                runfini = True
                 Exit Sub
             Else
                 GB_btn.Visible = True
@@ -804,10 +833,14 @@ FinLecture:
                 Dim n As String = "0"
                 ' This reads the first line of PROGRESS.TMP. Values up to 100 move the bar, and
                 ' 101 or more ends the wait. n is reset on each pass, so a missing file keeps the
-                ' loop going. DoEvents and the abort check run only while the file exists, so
-                ' Abort is seen only then.
+                ' loop going. DoEvents and the abort check run on every pass, so Abort is seen
+                ' even before the file exists.
                 Do
                     n = "0"
+                    Application.DoEvents()
+                    If iabort = 1 Then
+                        GoTo FinCalcul
+                    End If
                     If File.Exists(DirName_TORVATRO & "\PROGRESS.TMP") Then
                         ' FileShare.ReadWrite lets the helper keep writing while this side reads.
                         Dim myStream As New FileStream(DirName_TORVATRO & "\PROGRESS.TMP", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
@@ -834,10 +867,13 @@ FinLecture:
                 Btnini.FlatStyle = FlatStyle.Standard
                 Btnini.ForeColor = Color.GhostWhite
 
-                ' This waits, with no DoEvents and no timeout, until the helper has written its
-                ' results file.
+                ' This waits, pumping messages, until the helper has written its results file. If
+                ' the helper has ended without writing it, the results display is skipped.
                 Do
-
+                    Application.DoEvents()
+                    If CheckIfRunning("FOR_NSP") = False AndAlso Not File.Exists(DirName_TORVATRO & "\TORVATRO_OUT_RESULTS.txt") Then
+                        GoTo FinCalcul
+                    End If
                 Loop Until File.Exists(DirName_TORVATRO & "\TORVATRO_OUT_RESULTS.txt")
                 Dim myRead As New StreamReader(DirName_TORVATRO & "\TORVATRO_OUT_RESULTS.txt")
                 ' Result lines come in this order: initial, after 8 down to after 1, then after
@@ -894,6 +930,14 @@ FinLecture:
                     Btn2.Visible = True
                     Btn1.Visible = True
                     ' "+S" marks the step whose neighbour count equals NUDneig.
+                    Btn1.Text = "full"
+                    Btn2.Text = "2"
+                    Btn3.Text = "3"
+                    Btn4.Text = "4"
+                    Btn5.Text = "5"
+                    Btn6.Text = "6"
+                    Btn7.Text = "7"
+                    Btn8.Text = "8"
                     If (NUDspike.Value <> 0) Then
                         If NUDneig.Value = 1 Then
                             Btn1.Text = "1+S"
@@ -940,6 +984,7 @@ FinLecture:
 
 
                 BtnSaveMap.Enabled = True
+                runfini = True
 
             End If
 ' This is reached both after a normal run and on abort. An abort skips the results display.
@@ -971,8 +1016,8 @@ FinCalcul:
         For w As Integer = 0 To nbfileNSP - 1
             DirNameNSP(w) = Path.GetDirectoryName(OpenFileDialog1.FileNames(w))
             DataFileFullNSP(w) = Path.GetFullPath(OpenFileDialog1.FileNames(w))
-            ' This takes the last three characters of the path, which vazynoiseread lowercases.
-            FileExtensionNSP(w) = Mid(DataFileFullNSP(w), Len(DataFileFullNSP(w)) - 2, 3)
+            ' This takes the extension without its dot, which vazynoiseread lowercases.
+            FileExtensionNSP(w) = Path.GetExtension(DataFileFullNSP(w)).TrimStart("."c)
             FileSansExtXNSP(w) = Path.GetFileNameWithoutExtension(OpenFileDialog1.FileNames(w))
         Next w
         flagmulti = True
