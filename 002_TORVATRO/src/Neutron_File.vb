@@ -195,16 +195,22 @@ Public Class Neutron_File
                         pastouraNO = pastouraNO + 1
                         ' Values are counted from 1 across all lines of the file. For example, the
                         ' 5th value goes to ring 1, cell 5, and the 145th goes to ring 3, cell 1.
-                        ITOURA = (1 + Int(pastouraNO / Nbe_cases(num_fig)))
-                        base = pastouraNO Mod Nbe_cases(num_fig)
+                        ITOURA = (1 + Int((pastouraNO - 1) / Nbe_cases(num_fig)))
+                        base = ((pastouraNO - 1) Mod Nbe_cases(num_fig)) + 1
 
                         intensite(num_fig, ITOURA, base) = CSng(X(i - 1))
                     Next
                 Loop
 
                 FileClose(z)
+                ' POL files carry no Miller indices, so every figure gets 0 0 0 0.
+                hkl(num_fig, 0) = "0"
+                hkl(num_fig, 1) = "0"
+                hkl(num_fig, 2) = "0"
+                hkl(num_fig, 3) = "0"
 
             Catch ex As Exception
+                FileClose(z)
                 ' A failed file gives back its figure slot, so the next file is read into the same
                 ' index.
                 hkl(NBpolefigure, 0) = "0"
@@ -221,12 +227,12 @@ Public Class Neutron_File
 
         Next
 
-        For n = 0 To NBpolefigure - 1
+        For n = 0 To NBpolefigure
 
             For i = 1 To nbe_cour(n)
 
                 For j = 1 To Nbe_cases(n)
-                    khi2(n, i, j) = khi(n, i)
+                    khi2(n, i, j) = -pas_Khi(n) * (1 - i) + Khi_min(n)
                     ' Phi of cell j is (j - 1) * step. At 5°, cell 1 is 0° and cell 72 is 355°.
                     Phix2(n, i, j) = (j - 1) * (pas_Phi(n))
                     bdf_inf2(n, i, j) = bdf_inf(n, i)
@@ -237,16 +243,16 @@ Public Class Neutron_File
         Next
 
 
-        For n = 0 To NBpolefigure - 1
+        For n = 0 To NBpolefigure
             For i = 1 To nbe_cour(n)
 
-                bdf_inf(num_fig, i) = 0.0#
-                bdf_sup(num_fig, i) = 0.0#
+                bdf_inf(n, i) = 0.0#
+                bdf_sup(n, i) = 0.0#
                 tet2bdf_inf(n) = 20.0#
                 tet2bdf_sup(n) = 40.0#
                 ' Khi of ring i is Khi_min + (i - 1) * step. At 5° from 0°, ring 1 is 0° and ring
                 ' 19 is 90°.
-                khi(num_fig, i) = -pas_Khi(n) * (1 - i) + Khi_min(n)
+                khi(n, i) = -pas_Khi(n) * (1 - i) + Khi_min(n)
 
             Next
 
@@ -265,7 +271,7 @@ Public Class Neutron_File
         Dim XIPF_from_file = New XIPF  'creating new instance of exported data
 
         Try
-            XIPF_from_file.NBpolefigure = NBpolefigure
+            XIPF_from_file.NBpolefigure = NBpolefigure + 1
 
             'SAMPLES
             With XIPF_from_file.Lo_Sample
@@ -282,7 +288,7 @@ Public Class Neutron_File
             End With
 
             ' Les figures de poles
-            For i = 0 To NBpolefigure - 1
+            For i = 0 To NBpolefigure
                 Dim F_Pol_Figj As New Pole_Figure
 
                 With F_Pol_Figj
@@ -293,6 +299,7 @@ Public Class Neutron_File
                     .PF_Type = "EXP"
                     .hkl(0) = hkl(i, 0).ToString
                     .hkl(1) = hkl(i, 1).ToString
+                    .hkl(2) = hkl(i, 2).ToString
                     .hkl(3) = hkl(i, 3).ToString
 
                     ' POL files carry no diffraction angles, so fixed angles and slit and
@@ -436,6 +443,7 @@ Public Class Neutron_File
                 ' here ends the whole batch and later files are not read.
                 If (tet2(num_fig) = 0.0#) Or (tet(num_fig) = 0.0#) Or (pas_Khi(num_fig) = 0.0#) Or
                     (khi_max(num_fig) = 0.0#) Or (pas_Phi(num_fig) = 0.0#) Or (Phi_max(num_fig) = 0.0#) Then
+                    NBpolefigure -= 1
                     MsgBox("The *.LLB file does not contain pole figures!")
                     Exit Sub
                 End If
@@ -561,6 +569,7 @@ Public Class Neutron_File
                     .PF_Type = "EXP"
                     .hkl(0) = hkl(i, 0).ToString
                     .hkl(1) = hkl(i, 1).ToString
+                    .hkl(2) = hkl(i, 2).ToString
                     .hkl(3) = hkl(i, 3).ToString
 
                     ' Unlike the POL conversion, these angles come from the file header.
