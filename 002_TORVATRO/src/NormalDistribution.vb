@@ -1,7 +1,7 @@
 Imports System.Math
 
 Public Class NormalDistribution
-    Private Shared rel_error As Double = 1
+    Private Shared rel_error As Double = 1.0E-15
     Public Shared Function erf(ByVal x As Double) As Double
         ' erf and erfc hand off to each other across |x| = 2.2. At exactly 2.2 neither one
         ' redirects, so they cannot recurse endlessly.
@@ -28,7 +28,7 @@ Public Class NormalDistribution
     End Function
 
     Public Shared Function erfc(ByVal x As Double) As Double
-        Dim one_sqrtpi As Double = 5.641895835477563E+16
+        Dim one_sqrtpi As Double = 0.5641895835477563
         If Abs(x) < 2.2 Then
             Return 1 - erf(x)
         End If
@@ -36,7 +36,7 @@ Public Class NormalDistribution
         If x <= 0 Then
             Return 2 - erfc(-x)
         End If
-        Dim a0 As Double = 1, a1 As Double = x, b0 As Double = x, b1 As Double = x * x + 5, fact As Double = 1, frac0 As Double, frac As Double
+        Dim a0 As Double = 1, a1 As Double = x, b0 As Double = x, b1 As Double = x * x + 0.5, fact As Double = 1, frac0 As Double, frac As Double
         frac = a1 / b1
         ' a1/b1 are successive convergents built by a three-term recurrence. The loop stops when
         ' two in a row agree within rel_error.
@@ -47,7 +47,7 @@ Public Class NormalDistribution
             Dim b2 As Double = b0 * fact + b1 * x
             b0 = b1
             b1 = b2
-            fact += 5
+            fact += 0.5
             frac0 = frac
             frac = a1 / b1
         Loop While Abs(frac0 - frac) / frac > rel_error
@@ -58,14 +58,14 @@ Public Class NormalDistribution
         ' Log(Erfc[x])  erfc(x) = 2/√(pi) * Integrate[Exp[-(t^2), {t, x, inf}]
         ' which is related to the incomplete gamma function.
         ' Hence, Erfc[x] = GammaInc(1/2, x^2)/Sqrt[Pi]
-        Dim one_sqrtpi As Double = 5.641895835477563E+16
+        Dim one_sqrtpi As Double = 0.5641895835477563
         If Abs(x) < 2.2 Then
             Return Log(1 - erf(x))
         End If
         If x <= 0 Then
             Return Log(2 - erfc(-x))
         End If
-        Dim a0 As Double = 1, a1 As Double = x, b0 As Double = x, b1 As Double = x * x + 5, fact As Double = 1, frac0 As Double, frac As Double
+        Dim a0 As Double = 1, a1 As Double = x, b0 As Double = x, b1 As Double = x * x + 0.5, fact As Double = 1, frac0 As Double, frac As Double
         frac = a1 / b1
         Do
             Dim a2 As Double = a0 * fact + a1 * x
@@ -74,7 +74,7 @@ Public Class NormalDistribution
             Dim b2 As Double = b0 * fact + b1 * x
             b0 = b1
             b1 = b2
-            fact += 5
+            fact += 0.5
             frac0 = frac
             frac = a1 / b1
         Loop While Abs(frac0 - frac) / frac > rel_error
