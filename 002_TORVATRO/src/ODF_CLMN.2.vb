@@ -59,7 +59,7 @@ Partial Public Class ODF_CLMN
                             Navg(l) = Navg(l) + Math.Abs(.CLMN_R(Compteur))
                             Compteur_R += 1
                         End If
-                        If Math.Abs(.CLMN_R(Compteur)) > 0.0001 Then
+                        If Math.Abs(.CLMN_I(Compteur)) > 0.0001 Then
                             notNav(l) = notNav(l) + Math.Abs(.CLMN_I(Compteur))
                             Compteur_I += 1
                         End If
