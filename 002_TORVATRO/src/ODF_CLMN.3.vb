@@ -39,7 +39,9 @@ Partial Public Class ODF_CLMN
     Public Sub Rotation_drawPF(ByRef Pict_Box_Rot As System.Windows.Forms.PictureBox, ByRef Axis_Angle As Boolean, ByRef Rot_Angle As Single, ByRef Rot_Axe_X As Single, ByRef Rot_Axe_Y As Single, ByRef Rot_Axe_Z As Single, Optional ByVal Font_Size As Integer = 10, Optional ByVal Pen_Width As Single = 1, Optional ByVal Pnt_Width As Single = 3, Optional ByVal Taille_Pnt As Integer = 5)
         '-------------------------------------- Draw Background into the picturebox
         Dim A As Bitmap = New Bitmap(Pict_Box_Rot.Width, Pict_Box_Rot.Height, Imaging.PixelFormat.Format32bppArgb)
+        Dim Old_Image As Image = Pict_Box_Rot.Image
         Pict_Box_Rot.Image = A
+        If Old_Image IsNot Nothing Then Old_Image.Dispose()
         A = Pict_Box_Rot.Image
         Dim Bru As Graphics = Graphics.FromImage(A)
         Bru.SmoothingMode = Drawing2D.SmoothingMode.HighSpeed
@@ -81,6 +83,7 @@ Partial Public Class ODF_CLMN
         Dim lgtitre As SizeF = Bru.MeasureString("Rotation preview", la_font)
         Bru.DrawString("Rotation preview", la_font, laBrush, New Point(xg, CInt(2 * YO - lgtitre.Height)))
 
+        la_font.Dispose()
         la_font = New Font("Candara", Font_Size, FontStyle.Bold)
         Bru.DrawString("X", la_font, laBrushX, New Point(XO + 2, 0))
         Bru.DrawString("Y", la_font, laBrushY, New Point(CInt(XO - Taille / 2), YO + 2))
@@ -98,7 +101,11 @@ Partial Public Class ODF_CLMN
             Dim Norme As Single = Math.Sqrt(phi1 * phi1 + phi * phi + phi2 * phi2)
             ' A zero axis leaves only the background and the axis labels drawn, with no points.
             ' This also avoids dividing by zero.
-            If Norme = 0 Then Exit Sub
+            If Norme = 0 Then
+                Bru.Dispose() : monstylo.Dispose() : la_font.Dispose()
+                laBrush.Dispose() : laBrushX.Dispose() : laBrushY.Dispose() : laBrushZ.Dispose()
+                Exit Sub
+            End If
             phi1 /= Norme
             phi /= Norme
             phi2 /= Norme
@@ -182,6 +189,9 @@ Partial Public Class ODF_CLMN
         ycarte = CSng((-1 * Rayon * Math.Tan(Lambda / 2) * Math.Cos(Gamma) + YO))
         '---------------------- marque le point dans la figure ------------------------
         Bru.DrawEllipse(Brush_Blue, New Rectangle(CInt(xcarte - Taille_Pnt / 2), CInt(ycarte - Taille_Pnt / 2), Taille_Pnt, Taille_Pnt))
+        Monstylox.Dispose() : Brush_Green.Dispose() : Brush_Blue.Dispose()
+        Bru.Dispose() : monstylo.Dispose() : la_font.Dispose()
+        laBrush.Dispose() : laBrushX.Dispose() : laBrushY.Dispose() : laBrushZ.Dispose()
     End Sub
 
     Private Sub Rb_Axis_Angle_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Rb_Axis_Angle.CheckedChanged
@@ -345,8 +355,8 @@ Partial Public Class ODF_CLMN
                 la_phase_courante.hexa_conv = "Y_in_A"
             End If
         End If
-        ' Every map pixel gets an entry, and pixels of other phases get zero angles. Entry cpt2
-        ' stays equal to Y*NbpixX + X, keeping the arrays aligned with the raster.
+        ' Every map pixel gets an entry, and pixels of other phases get zero angles and a zero
+        ' weight. Entry cpt2 stays equal to Y*NbpixX + X, keeping the arrays aligned with the raster.
         Dim cpt2 As Integer = -1
         If currentmap Is Nothing Then
             cpt2 = -1
@@ -368,7 +378,7 @@ Partial Public Class ODF_CLMN
                         Lo_xipf_trace.Euler_Phi1(cpt2) = 0
                         Lo_xipf_trace.Euler_Phi(cpt2) = 0
                         Lo_xipf_trace.Euler_Phi2(cpt2) = 0
-                        Lo_xipf_trace.Poids(cpt2) = 1.0!
+                        Lo_xipf_trace.Poids(cpt2) = 0.0!
                         Lo_xipf_trace.current_Map_Value(cpt2) = 0.0!
                         Lo_xipf_trace.Color_Map(cpt2) = Color.DodgerBlue
                     End If
@@ -392,7 +402,7 @@ Partial Public Class ODF_CLMN
                         Lo_xipf_trace.Euler_Phi1(cpt2) = 0
                         Lo_xipf_trace.Euler_Phi(cpt2) = 0
                         Lo_xipf_trace.Euler_Phi2(cpt2) = 0
-                        Lo_xipf_trace.Poids(cpt2) = 1.0!
+                        Lo_xipf_trace.Poids(cpt2) = 0.0!
                         Lo_xipf_trace.current_Map_Value(cpt2) = currentmap.lesdonneesdelamap(X, Y)
                         Lo_xipf_trace.Color_Map(cpt2) = currentmap.lescouleurdelamap(X, Y)
                     End If
