@@ -221,8 +221,8 @@ Partial Public Class ORIENTATION_LIST
                                         im += 1
                                     Next
                                 Next
-                                .Spectre_Reel(s) = temp_Reel(s) / inz_Reel
-                                .Spectre_Imag(s) = temp_imag(s) / inz_Imag
+                                If inz_Reel > 0 Then .Spectre_Reel(s) = temp_Reel(s) / inz_Reel
+                                If inz_Imag > 0 Then .Spectre_Imag(s) = temp_imag(s) / inz_Imag
                             Next
                             ' Keeps indices 0 to lmaxpp - 2 and drops the rest. For example,
                             ' lmaxpp = 22 leaves 21 spectrum entries.
