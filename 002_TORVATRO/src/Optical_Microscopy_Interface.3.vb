@@ -123,7 +123,9 @@ Partial Public Class Optical_Microscopy_Interface
                     resize_video()
                     CreateMyListView()
                 End With
-
+            Else
+                PictureBox1.Size = Panel_Image.Size
+                resize_video()
             End If
 
         End If
@@ -168,7 +170,7 @@ Partial Public Class Optical_Microscopy_Interface
         For x = 0 To bmp.Width - 1
             For y = 0 To bmp.Height - 1
                 ' add the RGB components together and divide by 3
-                If CInt(bmp.GetPixel(x, y).R + (bmp.GetPixel(x, y).G + bmp.GetPixel(x, y).B / 3)) > 128 Then
+                If (CInt(bmp.GetPixel(x, y).R) + CInt(bmp.GetPixel(x, y).G) + CInt(bmp.GetPixel(x, y).B)) / 3 > 128 Then
                     bmp.SetPixel(x, y, Color.White)
                 Else
                     bmp.SetPixel(x, y, Color.Black)
@@ -221,8 +223,10 @@ Partial Public Class Optical_Microscopy_Interface
             ListView1.Items(i).ForeColor = Color.DodgerBlue
         Next i
 
+        Dim oldImageList As ImageList = ListView1.LargeImageList
         ListView1.LargeImageList = Nothing
         ListView1.LargeImageList = largeImageList
+        If oldImageList IsNot Nothing Then oldImageList.Dispose()
 
     End Sub
 
@@ -273,6 +277,7 @@ Partial Public Class Optical_Microscopy_Interface
                         Dim ry As Integer = les_images(num_current_image).IMAGE_hauteur / max
 
                         Draw_Mesure_Bar(drect, rx, ry, False, True)
+                        drect.Dispose()
                         nbclick = 0
 
 
@@ -280,12 +285,13 @@ Partial Public Class Optical_Microscopy_Interface
                         y1 = 0
 
                 End Select
+                myPen.Dispose()
 
 
             Else
 
 
-                If (My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated) Then
+                If (My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated) Then
 
                     Transfert_to_instantgraph(e.X, e.Y, 0)
 
