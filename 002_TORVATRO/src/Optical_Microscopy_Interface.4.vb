@@ -106,7 +106,7 @@ Partial Public Class Optical_Microscopy_Interface
                             iy2 = yy
                     End Select
 
-                    Dim tx As Graphics = PictureBox1.CreateGraphics
+                    Using tx As Graphics = PictureBox1.CreateGraphics
                     Dim vecx As Single = 1
                     Dim vecy As Single = 1
                     Dim coeffdir(2) As Single
@@ -203,16 +203,16 @@ Partial Public Class Optical_Microscopy_Interface
                             ' the path, so chart indices can be matched to places on the image.
                             ' Example: N = 720 puts them at i = 0, 240 and 479.
                             If i = 0 Then
-                                tx.DrawString("1", FractionSize, New System.Drawing.SolidBrush(System.Drawing.Color.OrangeRed), New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
+                                tx.DrawString("1", FractionSize, System.Drawing.Brushes.OrangeRed, New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
                             ElseIf i = CInt((N - 1) / 3) Then
-                                tx.DrawString("2", FractionSize, New System.Drawing.SolidBrush(System.Drawing.Color.OrangeRed), New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
+                                tx.DrawString("2", FractionSize, System.Drawing.Brushes.OrangeRed, New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
                             ElseIf i = CInt((N - 1) * 2 / 3) Then
-                                tx.DrawString("3", FractionSize, New System.Drawing.SolidBrush(System.Drawing.Color.OrangeRed), New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
+                                tx.DrawString("3", FractionSize, System.Drawing.Brushes.OrangeRed, New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
                             Else
                                 ' Free lines get only the three numbered labels. Every other mode
                                 ' also draws a dot at each sample.
                                 If TypeVal <> "Free Line" Then
-                                    tx.DrawString(".", Fontarial, New System.Drawing.SolidBrush(System.Drawing.Color.DodgerBlue), New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
+                                    tx.DrawString(".", Fontarial, System.Drawing.Brushes.DodgerBlue, New System.Drawing.Point(px / ratio_image - SizeChar.Width / 2, py / ratio_image - SizeChar.Height / 2))
                                 End If
                             End If
 
@@ -264,7 +264,7 @@ Partial Public Class Optical_Microscopy_Interface
                         .DataGridView1.Columns(2).HeaderText = "Int."
 
                         If cpt = 0 Then GoTo suite
-                        .DataGridView1.RowCount = cpt - 1
+                        .DataGridView1.RowCount = cpt
                         Dim ecart_type As statis
                         ' The second argument is the last index, not a count, so cpt - 1 covers
                         ' all cpt stored values.
@@ -273,7 +273,7 @@ Partial Public Class Optical_Microscopy_Interface
                         .Chart1.ChartAreas(0).AxisX.Title = "Points"
                         .Chart1.ChartAreas(0).AxisY.Title = "Intensity"
 
-                        .Chart1.ChartAreas(0).AxisX.Maximum = cpt - 1
+                        .Chart1.ChartAreas(0).AxisX.Maximum = cpt
                         .Chart1.ChartAreas(0).AxisX.Minimum = 1
                         ' labelle de l'axe
                         If maxt > 0.01 Then
@@ -342,6 +342,7 @@ Partial Public Class Optical_Microscopy_Interface
 
                         instantgraph.Focus()
                     End With
+                    End Using
 
 
                 Case Is = 0
@@ -368,6 +369,8 @@ Partial Public Class Optical_Microscopy_Interface
             .Chart1.Visible = True
         End With
 suite:
+        Fontarial.Dispose()
+        FractionSize.Dispose()
     End Sub
     ' end proc
 
@@ -476,15 +479,20 @@ suite:
 
             Dim gr As Graphics = Graphics.FromImage(New_Map)
             gr.DrawImage(resizedMap, 0, 0, new_width, new_height)
+            resizedMap.Dispose()
             If CB_export_legende.Checked = True Then
                 gr.FillRectangle(New SolidBrush(Color.FromArgb(255, 38, 46, 54)), 0, new_height, new_width, height_legende)
-                gr.DrawImage(Draw_legende(color_legende, ratio, new_width, height_legende), 0, new_height, new_width, height_legende)
+                Dim ratio_export As Single = les_images(num_current_image).IMAGE_largeur / new_width
+                Dim img_legende As Image = Draw_legende(color_legende, ratio_export, new_width, height_legende)
+                gr.DrawImage(img_legende, 0, new_height, new_width, height_legende)
+                img_legende.Dispose()
             End If
             ' The measure bar is only drawn when the measure tool is active.
             If ToolStripMeasure.Checked = True Then
                 Dim bklbl_ContrastesClasses As Boolean = True
                 Draw_Mesure_Bar(gr, new_width, new_height, bklbl_ContrastesClasses, True)
             End If
+            gr.Dispose()
             draw_save_map = New_Map
         Catch ex As Exception
 
