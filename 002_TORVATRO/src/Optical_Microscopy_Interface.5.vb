@@ -16,9 +16,10 @@ Partial Public Class Optical_Microscopy_Interface
 
 	Private Sub NUD_brightness_ValueChanged(sender As Object, e As EventArgs) Handles NUD_brightness.ValueChanged
 		Try
-			' The result replaces the stored image, so the next change starts from this filtered
-			' image rather than from image_origine.
-			les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(les_images(num_current_image).IMAGE_L_Image)
+			' The result replaces the stored image. Each change filters image_origine, so the
+			' corrections don't add up from one step to the next. Before any image was shown,
+			' image_origine is Nothing and the stored image is filtered.
+			les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(If(image_origine, les_images(num_current_image).IMAGE_L_Image))
 			Call AutosizeImage_EBSDmap(les_images(num_current_image).IMAGE_L_Image, PictureBox1, PictureBoxSizeMode.AutoSize)
 		Catch ex As Exception
 		End Try
@@ -26,7 +27,7 @@ Partial Public Class Optical_Microscopy_Interface
 
 	Private Sub NUD_contrast_ValueChanged(sender As Object, e As EventArgs) Handles NUD_contrast.ValueChanged
 		Try
-			les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(les_images(num_current_image).IMAGE_L_Image)
+			les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(If(image_origine, les_images(num_current_image).IMAGE_L_Image))
 			Call AutosizeImage_EBSDmap(les_images(num_current_image).IMAGE_L_Image, PictureBox1, PictureBoxSizeMode.AutoSize)
 		Catch ex As Exception
 		End Try
@@ -34,7 +35,7 @@ Partial Public Class Optical_Microscopy_Interface
 
 	Private Sub NUD_Saturation_ValueChanged(sender As Object, e As EventArgs) Handles NUD_Saturation.ValueChanged
 		Try
-			les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(les_images(num_current_image).IMAGE_L_Image)
+			les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(If(image_origine, les_images(num_current_image).IMAGE_L_Image))
 			Call AutosizeImage_EBSDmap(les_images(num_current_image).IMAGE_L_Image, PictureBox1, PictureBoxSizeMode.AutoSize)
 		Catch ex As Exception
 		End Try
@@ -43,7 +44,7 @@ Partial Public Class Optical_Microscopy_Interface
 	Private Sub NUD_Gamma_ValueChanged(sender As Object, e As EventArgs) Handles NUD_Gamma.ValueChanged
 		Try
 			If Not les_images(num_current_image).IMAGE_L_Image Is Nothing Then
-				les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(les_images(num_current_image).IMAGE_L_Image)
+				les_images(num_current_image).IMAGE_L_Image = Reglage_Contraste(If(image_origine, les_images(num_current_image).IMAGE_L_Image))
 				Call AutosizeImage_EBSDmap(les_images(num_current_image).IMAGE_L_Image, PictureBox1, PictureBoxSizeMode.AutoSize)
 			End If
 		Catch ex As Exception
@@ -170,10 +171,6 @@ Partial Public Class Optical_Microscopy_Interface
 	Private Sub ListView1_Click(sender As Object, e As EventArgs) Handles ListView1.Click
 		Try
 			With les_images(num_current_image)
-				' A stored value outside a control's range throws, and the remaining fields are
-				' then not loaded.
-				NUD_Microscope_Pix_Size_X.Value = .OBJECTIF_Taille_Pixel_X
-				NUD_Microscope_Pix_Size_Y.Value = .OBJECTIF_Taille_Pixel_Y
 				CB_Microscope.Text = .MICROSCOPE_Nom
 				CB_cameras.Text = .MICROSCOPE_Camera
 				TB_User_Name.Text = .SAMPLE_User_Name
@@ -188,6 +185,10 @@ Partial Public Class Optical_Microscopy_Interface
 				If .OBJECTIF_Texte = RdB_Objectif_X10.Text Then RdB_Objectif_X10.Checked = True
 				If .OBJECTIF_Texte = RdB_Objectif_X5.Text Then RdB_Objectif_X5.Checked = True
 				If .OBJECTIF_Texte = RdB_Objectif_X25.Text Then RdB_Objectif_X25.Checked = True
+				' Set last: the microscope and objective changes above load the default pixel
+				' sizes of the objective. A stored value outside a control's range throws.
+				NUD_Microscope_Pix_Size_X.Value = .OBJECTIF_Taille_Pixel_X
+				NUD_Microscope_Pix_Size_Y.Value = .OBJECTIF_Taille_Pixel_Y
 				active_mode_image()
 			End With
 		Catch ex As Exception
@@ -203,7 +204,7 @@ Partial Public Class Optical_Microscopy_Interface
 		' recording.
 		If btn_record.BackColor = Color.GreenYellow Then
 			lewriter = New VideoFileWriter
-			FolderBrowserDialog1.ShowDialog()
+			If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
 			Dim path As String = FolderBrowserDialog1.SelectedPath
 			Dim codec As VideoCodec = VideoCodec.Default
 			Dim largeur As Integer = videoDevice.VideoCapabilities(CmB_Modes_Video.SelectedIndex).FrameSize.Width
@@ -260,13 +261,15 @@ Partial Public Class Optical_Microscopy_Interface
 			If saveFileDialog.ShowDialog() = DialogResult.OK Then
 				Dim list_bitmaps As New List(Of Bitmap)
 
-				If les_images.Count > 0 Then
+				If les_images IsNot Nothing AndAlso les_images.Count > 0 Then
+					Dim index_affiche As Integer = num_current_image
 					For i As Integer = 0 To les_images.Count - 1
 						' draw_save_map reads num_current_image, so it is moved to each index in
-						' turn. After the loop it points at the last image.
+						' turn. After the loop it is set back to the displayed image.
 						num_current_image = i
 						list_bitmaps.Add(draw_save_map())
 					Next
+					num_current_image = index_affiche
 
 					To_powerpoint.ExportBitmapsToPowerPoint(list_bitmaps, saveFileDialog.FileName)
 					Dim Question As String = "The file: " + saveFileDialog.FileName + " has been saved in your working directory."
@@ -364,6 +367,7 @@ Partial Public Class Optical_Microscopy_Interface
 					Exit Sub
 			End Select
 		ElseIf (PictureBox1.Width < 10000) Or (PictureBox1.Height < 10000) Then
+			Dim taille_avant As System.Drawing.Size = PictureBox1.Size
 			Try
 				nbzoomcount += 1
 
@@ -376,7 +380,7 @@ Partial Public Class Optical_Microscopy_Interface
 				PictureBox2.Refresh()
 				PictureBox2.Image = draw_legende(color_legende, ratio, PictureBox2.Width, PictureBox2.Height)
 			Catch ex As Exception
-				nbzoomcount = CInt(nbzoomcount = 0)
+				If PictureBox1.Size = taille_avant Then nbzoomcount -= 1
 			End Try
 		End If
 	End Sub
@@ -507,6 +511,7 @@ Partial Public Class Optical_Microscopy_Interface
 				Dim l_largeur As Integer = CInt(les_images(num_current_image).IMAGE_largeur / ratio)
 				Dim l_hauteur As Integer = CInt(les_images(num_current_image).IMAGE_hauteur / ratio)
 				Call Draw_Mesure_Bar(la_souris, l_largeur, l_hauteur, False, False)
+				la_souris.Dispose()
 			End If
 			If ToolStripGlasses.Checked Then
 
@@ -523,7 +528,9 @@ Partial Public Class Optical_Microscopy_Interface
 				objGraphics.Clear(Color.FromArgb(255, 38, 46, 54))
 				objGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
 				objGraphics.DrawImage(PictureBox1.Image, New Rectangle(0, 0, w, h), New Rectangle(e.X - w2, e.Y - h2, w, h), GraphicsUnit.Pixel)
+				Dim ancien_fond As System.Drawing.Image = pic_zoom.BackgroundImage
 				pic_zoom.BackgroundImage = objBmp
+				If ancien_fond IsNot Nothing Then ancien_fond.Dispose()
 				' The crosshair is drawn into the bitmap already assigned as background and shows
 				' once pic_zoom is refreshed below.
 				objGraphics.DrawLine(Pens.GreenYellow, w2 + 1, h2 - 4, w2 + 1, h2 - 1) ' Droit en haut
@@ -555,13 +562,16 @@ Partial Public Class Optical_Microscopy_Interface
 					' The line follows the cursor only between the first and second click.
 					If nbclick = 1 Then
 						Dim lacouleur As Color = Btn_Measure_Color.BackColor
-						Dim lepen As Pen = New Pen(lacouleur, 1)
-						' Refresh clears the previous line before the new one is drawn from the
-						' first click to the cursor.
-						PictureBox1.Refresh()
-						If nbclick = 1 Then
-							PictureBox1.CreateGraphics().DrawLine(lepen, x1, y1, e.Location.X, e.Location.Y)
-						End If
+						Using lepen As Pen = New Pen(lacouleur, 1)
+							' Refresh clears the previous line before the new one is drawn from the
+							' first click to the cursor.
+							PictureBox1.Refresh()
+							If nbclick = 1 Then
+								Using la_ligne As Graphics = PictureBox1.CreateGraphics()
+									la_ligne.DrawLine(lepen, x1, y1, e.Location.X, e.Location.Y)
+								End Using
+							End If
+						End Using
 					End If
 				End If
 			End If
