@@ -39,6 +39,7 @@ Partial Public Class Orange
 
     Private Sub Lecture_Lucam_Format()
 
+        Dim Valeur_Live_Update_Initiale As Boolean = LUCAM_Live_Update
         Try
             ' Sauvegarde la valeur de la variable LUCAM_Live_Update
 
@@ -128,6 +129,8 @@ Partial Public Class Orange
             LUCAM_Live_Update = Ancienne_valeur_de_LUCAM_Live_Update
 
         Catch ex As Exception
+            LUCAM_Live_Update = Valeur_Live_Update_Initiale
+            MsgBox(" Echec lors de Lecture_Lucam_Format" & vbCr & ex.Message)
 
         End Try
     End Sub
@@ -154,14 +157,16 @@ Partial Public Class Orange
 
             ' The crosshair leaves a 10-pixel gap around the centre, with thick arms from 10 to 30
             ' pixels out. A thin 60-pixel cross is drawn through the centre.
-            myGraphics_TKD.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(X_center, Y_center - 30), New Point(X_center, Y_center - 10))
-            myGraphics_TKD.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(X_center, Y_center + 10), New Point(X_center, Y_center + 30))
+            Using pen_epais As New Pen(Brushes.GreenYellow, 3), pen_fin As New Pen(Brushes.GreenYellow, 1)
+                myGraphics_TKD.DrawLine(pen_epais, New Point(X_center, Y_center - 30), New Point(X_center, Y_center - 10))
+                myGraphics_TKD.DrawLine(pen_epais, New Point(X_center, Y_center + 10), New Point(X_center, Y_center + 30))
 
-            myGraphics_TKD.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(X_center - 30, Y_center), New Point(X_center - 10, Y_center))
-            myGraphics_TKD.DrawLine(New Pen(Brushes.GreenYellow, 3), New Point(X_center + 10, Y_center), New Point(X_center + 30, Y_center))
+                myGraphics_TKD.DrawLine(pen_epais, New Point(X_center - 30, Y_center), New Point(X_center - 10, Y_center))
+                myGraphics_TKD.DrawLine(pen_epais, New Point(X_center + 10, Y_center), New Point(X_center + 30, Y_center))
 
-            myGraphics_TKD.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(X_center, Y_center - 30), New Point(X_center, Y_center + 30))
-            myGraphics_TKD.DrawLine(New Pen(Brushes.GreenYellow, 1), New Point(X_center - 30, Y_center), New Point(X_center + 30, Y_center))
+                myGraphics_TKD.DrawLine(pen_fin, New Point(X_center, Y_center - 30), New Point(X_center, Y_center + 30))
+                myGraphics_TKD.DrawLine(pen_fin, New Point(X_center - 30, Y_center), New Point(X_center + 30, Y_center))
+            End Using
 
             ' The current mapping point is drawn as a circle 20 binned pixels wide, scaled like
             ' the rectangle.
@@ -189,7 +194,7 @@ Partial Public Class Orange
             ' 4 minutes and 10 seconds".
             Dim time_scanning = TimeSpan.FromSeconds(pointX * pointY / (stepszie) * exposure / 1000)
             Dim time_h, time_min As String
-            time_h = time_scanning.Hours.ToString
+            time_h = Floor(time_scanning.TotalHours).ToString
             time_min = time_scanning.Minutes.ToString
             Dim time_s As String = time_scanning.Seconds.ToString
             Dim h1 As String = " hour, "
@@ -333,6 +338,8 @@ Partial Public Class Orange
         If SaveFileDialogOrange.ShowDialog() = DialogResult.OK Then
             Nom_Fichier = SaveFileDialogOrange.FileName
             Call Launch_TKD_Mapping_Kikuchi()
+        Else
+            Exit Sub
         End If
 
         Dim explain As String = "The patterns are stored in the file: " & vbCr & SaveFileDialogOrange.FileName
@@ -530,12 +537,15 @@ Partial Public Class Orange
             End If
 
         Catch ex As DaqException
+            Call fin_PGB()
             MsgBox(ex.Message)
         Finally
-            ' The X, Y and power meter tasks are released whether or not the scan finished.
+            ' The X, Y, power meter and extinction tasks are released whether or not the scan
+            ' finished.
             If Not myTask_X Is Nothing Then myTask_X.Dispose()
             If Not myTask_Y Is Nothing Then myTask_Y.Dispose()
             If Not myTask_PM Is Nothing Then myTask_PM.Dispose()
+            If Not myTask_E Is Nothing Then myTask_E.Dispose()
         End Try
         Cursor.Current = Cursors.Default
 
