@@ -166,6 +166,7 @@ Partial Public Class Orange
 
         Catch ex As DaqException
             ' Only DAQmx errors are reported here. File or UI exceptions propagate to the caller.
+            fin_PGB()
             MsgBox(ex.Message)
         Finally
             ' Dispose of the tasks to free the resources
@@ -177,6 +178,9 @@ Partial Public Class Orange
             End If
             If myTask_PM IsNot Nothing Then
                 myTask_PM.Dispose()
+            End If
+            If myTask_E IsNot Nothing Then
+                myTask_E.Dispose()
             End If
 
         End Try
@@ -441,6 +445,7 @@ Partial Public Class Orange
 
             ' runningTask is set only if it is still Nothing, so it must be cleared from any
             ' earlier scan. Otherwise InputRead ignores every read.
+            runningTask = Nothing
             StartTask()
             myTask_X.Start()
 
@@ -556,6 +561,7 @@ Partial Public Class Orange
 
 
         Catch ex As DaqException
+            fin_PGB()
             MsgBox(ex.Message)
         Finally
             ' Dispose of the tasks to free the resources
