@@ -43,8 +43,8 @@ Partial Public Class Orange
 
         hscale = NUD_DMD_Binning.Value
         ' This is the scan grid size in binned cells. A 1024-wide DMD with binning 2 gives 512.
-        Dim DMD_largeur1 As Integer = CInt(dmd_largeur / hscale)    ' en Pixels
-        Dim DMD_hauteur1 As Integer = CInt(dmd_hauteur / hscale)    ' en Pixels
+        Dim DMD_largeur1 As Integer = CInt(Int(dmd_largeur / hscale))    ' en Pixels
+        Dim DMD_hauteur1 As Integer = CInt(Int(dmd_hauteur / hscale))    ' en Pixels
 
         '              . Dwell  (in seconds) 
         Dim dwell As Double = NUD_Temps_par_Pixel.Value
@@ -178,7 +178,7 @@ Partial Public Class Orange
             For x = 0 To DMD_largeur1 * DMD_hauteur1 - 1
                 ' With min 0.2 V and max 1.2 V, scale is 255. A sample of 0.7 V then maps to
                 ' 127.5, which CInt rounds to 128.
-                buffer(x) = CInt(((Data_Image_DMD(x) - min) * scale))
+                buffer((x Mod DMD_hauteur1) * bmpData.Stride + x \ DMD_hauteur1) = CInt(((Data_Image_DMD(x) - min) * scale))
             Next
 
 
@@ -215,6 +215,7 @@ Partial Public Class Orange
 
             MsgBox("Image done and saved! ")
         Catch err As DaqException
+            fin_PGB()
             MsgBox(err.Message)
             Cursor.Current = Cursors.Default
             MsgBox("Channel: " & Canaux_Physiques_input)
@@ -245,9 +246,11 @@ Partial Public Class Orange
         Dim largeur_picture As Integer = clipBounds.Width
         Dim hauteur_picture As Integer = clipBounds.Height
 
+        img.Dispose()
         img = Faitunecarto(Data_Image_1D, largeur_picture, hauteur_picture, Nb_X, Nb_Y, coeff_de_zoom_im, colorbar_Orange_Image, minscale, maxscale, "")
 
         Gr_Image.DrawImage(img, 0, 0)
+        Gr_Image.Dispose()
 
         Pict_Box.Visible = True
         Pict_Box.Image = img1
@@ -353,6 +356,7 @@ Partial Public Class Orange
             ' A handle of 0 means the open failed.
             If LUCAM_h_camera = 0 Then
                 MsgBox("LucamCameraOpen : " & LUCAM_Msg_Erreur(LucamGetLastError()))
+                Exit Sub
             End If
 
         End If
@@ -413,6 +417,7 @@ Partial Public Class Orange
     ''' therefore sees the frame before the contrast and brightness change.
     ''' </summary>
     Private Sub VideoSourcePlayer1_NewFrame(sender As Object, ByRef image As Bitmap) Handles VideoSourcePlayer1.NewFrame
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
         myGraphics = Graphics.FromImage(image)
 
         If ChkBx_Despeckle.Checked Then
@@ -511,6 +516,7 @@ Partial Public Class Orange
 
         image.UnlockBits(img)
 
+        If myGraphics_TKD IsNot Nothing Then myGraphics_TKD.Dispose()
         myGraphics_TKD = Graphics.FromImage(image)
 
         Try
