@@ -316,8 +316,10 @@ Partial Public Class Orange
                     Case DialogResult.Yes
                     Case DialogResult.No
                 End Select
-                sr.Close()
-                sr.Dispose()
+                If sr IsNot Nothing Then
+                    sr.Close()
+                    sr.Dispose()
+                End If
                 GoTo Initialisation_par_default
             End Try
         Else
@@ -332,7 +334,7 @@ Partial Public Class Orange
         End If
         ' Jauge_def is set only on a successful read; every failure path jumps to the defaults,
         ' which set it to False.
-        If currentDeviceName = "USB-9219" Then
+        If Mid(currentDeviceName, 1, 8) = "USB-9219" Then
             Jauge_def = True
         End If
         Exit Sub
