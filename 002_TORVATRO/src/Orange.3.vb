@@ -146,7 +146,9 @@ Partial Public Class Orange
             ' name is set, nothing is redrawn.
             If Me.ChK_Mask_From_File.Checked Then
                 If Nom_Fichier_DMD <> "" Then
+                    Dim ancienne_image As Image = Me.PictureBox_DMD.BackgroundImage
                     Me.PictureBox_DMD.BackgroundImage = faitunedmd(DMDimage)
+                    If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
                     Me.ChK_Mask_Rectangulaire.Checked = False
                     Me.ChK_Mask_Circulaire.Checked = False
                     Me.Chk_Mask_Annulaire.Checked = False
@@ -161,6 +163,7 @@ Partial Public Class Orange
 
                 ' CreateGraphics draws straight onto the control surface. The drawing is not kept
                 ' and disappears when the PictureBox repaints.
+                If myGraphics IsNot Nothing Then myGraphics.Dispose()
                 myGraphics = Me.PatternImage.CreateGraphics
 
                 If Me.ChK_Mask_Rectangulaire.Checked Then
@@ -194,7 +197,9 @@ Partial Public Class Orange
 
                 create_image_dmd()
 
+                Dim ancienne_image As Image = Me.PictureBox_DMD.BackgroundImage
                 Me.PictureBox_DMD.BackgroundImage = faitunedmd(DMDimage)
+                If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
 
             End If
         Catch ex As Exception
