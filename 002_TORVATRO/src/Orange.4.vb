@@ -489,25 +489,26 @@ Partial Public Class Orange
                          ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_XGA_055X,
                          ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_XGA_07A,
                          ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_XGA_NIR
-                    CurrDmdHeigth = 1024
-                    CurrDmdWidth = 768
+                    CurrDmdHeigth = 768
+                    CurrDmdWidth = 1024
 
                 Case ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_SXGA_PLUS_A
-                    CurrDmdHeigth = 1400
-                    CurrDmdWidth = 1050
+                    CurrDmdHeigth = 1050
+                    CurrDmdWidth = 1400
 
                 Case ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_1080P_095A,
                          ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_1080P_095B
-                    CurrDmdHeigth = 1920
-                    CurrDmdWidth = 1080
+                    CurrDmdHeigth = 1080
+                    CurrDmdWidth = 1920
 
                 ' A disconnected type is given the WUXGA size, so initialisation still completes.
                 Case ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_WUXGA_096A, ALP_basic_Import.AlpBasicDmdTypes.ALPB_DMDTYPE_DISCONNECT
-                    CurrDmdHeigth = 1920
-                    CurrDmdWidth = 1200
+                    CurrDmdHeigth = 1200
+                    CurrDmdWidth = 1920
 
                 Case Else
                     MsgBox("DMD type not supported: " + Format(m_DmdType))
+                    ALP_basic_Import.AlpbDevFree(m_AlpDeviceId)
                     Exit Sub
             End Select
             ' A size mismatch only warns, and the device is still marked initialised.
@@ -795,6 +796,7 @@ Partial Public Class Orange
                 If (img.Width <> dmd_largeur) Or (img.Height <> dmd_hauteur) Then
                     MsgBox("The image size does not match the DMD size." & vbCrLf &
                            " Should be: " & dmd_largeur.ToString & " / " & dmd_hauteur.ToString)
+                    img.Dispose()
                     OpenfileDialog.Dispose()
                     ' Unchecking re-enters this handler and takes the Else branch, which redraws.
                     Me.ChK_Mask_From_File.Checked = False
@@ -811,6 +813,8 @@ Partial Public Class Orange
 
                 ' Compute format of the bitmap
                 b = CInt(Data.Stride / img.Width)  ' b> 1 corresponding to RGB format or RGBA, b=1 format 8 bit gray
+                img.UnlockBits(Data)
+                img.Dispose()
                 ' Reading ignores row padding. Size advances continuously, so rows only line up
                 ' when Stride equals Width × b, which holds when Width × b is a multiple of 4. For
                 ' 8-bit images the bytes are palette indices and are copied as mirror values.
@@ -839,7 +843,9 @@ Partial Public Class Orange
                     Next j
                 End If
 
+                Dim ancienne_image As Image = Me.PictureBox_DMD.BackgroundImage
                 Me.PictureBox_DMD.BackgroundImage = faitunedmd(Me.DMDimage)
+                If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
                 OpenfileDialog.Dispose()
                 Exit Sub
             End If
@@ -877,6 +883,7 @@ Partial Public Class Orange
                 If (img.Width <> dmd_largeur) Or (img.Height <> dmd_hauteur) Then
                     MsgBox("The image size does not match the DMD size." & vbCrLf &
                            " Should be: " & dmd_largeur.ToString & " / " & dmd_hauteur.ToString)
+                    img.Dispose()
                     OpenfileDialog.Dispose()
                     Me.Btn_DMD_Load_File.BackColor = Color.DodgerBlue
                     Exit Sub
@@ -892,6 +899,8 @@ Partial Public Class Orange
 
                 ' Compute format of the bitmap
                 b = CInt(Data.Stride / img.Width)  ' b> 1 corresponding to RGB format or RGBA, b=1 format 8 bit gray
+                img.UnlockBits(Data)
+                img.Dispose()
                 If b = 1 Then
                     ' Load data of the current from file with length stride
                     For j = 0 To dmd_hauteur - 1
@@ -914,7 +923,9 @@ Partial Public Class Orange
                     Next j
                 End If
 
+                Dim ancienne_image As Image = Me.PictureBox_DMD.BackgroundImage
                 Me.PictureBox_DMD.BackgroundImage = faitunedmd(Me.DMDimage)
+                If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
                 OpenfileDialog.Dispose()
                 Exit Sub
             End If
