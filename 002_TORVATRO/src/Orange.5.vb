@@ -18,13 +18,15 @@ Partial Public Class Orange
 
         ' Thick arms run from 10 to 30 pixels out, leaving a 20-pixel gap so the exact centre
         ' stays visible under the thin full-length lines drawn next.
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy - 30), New Point(posx, posy - 10))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy + 10), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx - 30, posy), New Point(posx - 10, posy))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx + 10, posy), New Point(posx + 30, posy))
+        Using penEpais As New Pen(Brushes.DodgerBlue, 3), penFin As New Pen(Brushes.DodgerBlue, 1)
+            myGraphics.DrawLine(penEpais, New Point(posx, posy - 30), New Point(posx, posy - 10))
+            myGraphics.DrawLine(penEpais, New Point(posx, posy + 10), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penEpais, New Point(posx - 30, posy), New Point(posx - 10, posy))
+            myGraphics.DrawLine(penEpais, New Point(posx + 10, posy), New Point(posx + 30, posy))
 
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx, posy - 30), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx - 30, posy), New Point(posx + 30, posy))
+            myGraphics.DrawLine(penFin, New Point(posx, posy - 30), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penFin, New Point(posx - 30, posy), New Point(posx + 30, posy))
+        End Using
 
         Dim rect As New Rectangle
         Dim hauteur, largeur As Integer
@@ -40,6 +42,7 @@ Partial Public Class Orange
         'Remplissage du cercle
         Dim myBrush As New System.Drawing.SolidBrush(Color.FromArgb(64, 255, 69, 0))
         myGraphics.FillEllipse(myBrush, rect)
+        myBrush.Dispose()
     End Sub
     Private Sub dessine_anneaux()
         Dim posx As Integer
@@ -50,13 +53,15 @@ Partial Public Class Orange
         posx = NuD_Centre_X.Value * Binning_X * ratio
         posy = NuD_Centre_Y.Value * Binning_Y * ratio + ledecY
 
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy - 30), New Point(posx, posy - 10))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy + 10), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx - 30, posy), New Point(posx - 10, posy))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx + 10, posy), New Point(posx + 30, posy))
+        Using penEpais As New Pen(Brushes.DodgerBlue, 3), penFin As New Pen(Brushes.DodgerBlue, 1)
+            myGraphics.DrawLine(penEpais, New Point(posx, posy - 30), New Point(posx, posy - 10))
+            myGraphics.DrawLine(penEpais, New Point(posx, posy + 10), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penEpais, New Point(posx - 30, posy), New Point(posx - 10, posy))
+            myGraphics.DrawLine(penEpais, New Point(posx + 10, posy), New Point(posx + 30, posy))
 
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx, posy - 30), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx - 30, posy), New Point(posx + 30, posy))
+            myGraphics.DrawLine(penFin, New Point(posx, posy - 30), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penFin, New Point(posx - 30, posy), New Point(posx + 30, posy))
+        End Using
 
         Dim rect As New Rectangle
 
@@ -83,6 +88,7 @@ Partial Public Class Orange
         ' and R_ext=60 give mid radius 40 and width 40, covering 20 to 60 before scaling.
         brush = New Drawing.Pen(Color.FromArgb(64, 138, 43, 226), CSng(NuD_Annulaire_R_Ext.Value - NuD_Annulaire_R_int.Value) * Binning_X * ratio)
         myGraphics.DrawEllipse(brush, rect)
+        brush.Dispose()
 
         rect.X = CSng(NuD_Centre_X.Value - NuD_Annulaire_R_HAADF_int.Value) * Binning_X * ratio
         rect.Y = CSng(NuD_Centre_Y.Value - NuD_Annulaire_R_HAADF_int.Value) * Binning_Y * ratio + ledecY
@@ -105,6 +111,7 @@ Partial Public Class Orange
         Dim brush2 As Drawing.Pen
         brush2 = New Drawing.Pen(Color.FromArgb(64, 30, 144, 255), CSng(NuD_Annulaire_R_HAADF_Ext.Value - NuD_Annulaire_R_HAADF_int.Value) * Binning_X * ratio)
         myGraphics.DrawEllipse(brush2, rect)
+        brush2.Dispose()
     End Sub
 
     Private Sub dessine_secteur()
@@ -188,6 +195,7 @@ Partial Public Class Orange
                 myGraphics.DrawArc(penCP, rect, CSng(Angle * 180 / Math.PI), CSng(360 / nbc))
 
             End If
+            penCP.Dispose()
 
             ' The number sits half a sector further on, on the mid radius. With nbc=4, sector 1's
             ' label is at 45°.
@@ -198,8 +206,10 @@ Partial Public Class Orange
             Dim lex2 As Single = CSng(NuD_Centre_X.Value) * Binning_X * ratio + lex
             Dim ley2 As Single = CSng(NuD_Centre_Y.Value) * Binning_Y * ratio + ley + ledecY
 
-            Dim tailletexte As SizeF = myGraphics.MeasureString(ii.ToString, New Font("Arial", 24, FontStyle.Bold))
-            myGraphics.DrawString(ii.ToString, New Font("Arial", 24, FontStyle.Bold), Brushes.Yellow, New Point(lex2 - tailletexte.Width / 2, ley2 - tailletexte.Height / 2))
+            Using policeNum As New Font("Arial", 24, FontStyle.Bold)
+                Dim tailletexte As SizeF = myGraphics.MeasureString(ii.ToString, policeNum)
+                myGraphics.DrawString(ii.ToString, policeNum, Brushes.Yellow, New Point(lex2 - tailletexte.Width / 2, ley2 - tailletexte.Height / 2))
+            End Using
 
             ' Angle is reset to the sector start, so the divider marks the boundary between
             ' sectors, running from Rint to Rext.
@@ -217,6 +227,7 @@ Partial Public Class Orange
             Dim mypen As New Pen(Color.Yellow, 10)
 
             myGraphics.DrawLine(mypen, New Point(lex1, ley1), New Point(lex2, ley2)) ' Discriminateur
+            mypen.Dispose()
         Next
 
         ' momentané
@@ -226,13 +237,15 @@ Partial Public Class Orange
 
         posx = NuD_Centre_X.Value * Binning_X * ratio
         posy = NuD_Centre_Y.Value * Binning_Y * ratio + ledecY
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy - 30), New Point(posx, posy - 10))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy + 10), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx - 30, posy), New Point(posx - 10, posy))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx + 10, posy), New Point(posx + 30, posy))
+        Using penEpais As New Pen(Brushes.DodgerBlue, 3), penFin As New Pen(Brushes.DodgerBlue, 1)
+            myGraphics.DrawLine(penEpais, New Point(posx, posy - 30), New Point(posx, posy - 10))
+            myGraphics.DrawLine(penEpais, New Point(posx, posy + 10), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penEpais, New Point(posx - 30, posy), New Point(posx - 10, posy))
+            myGraphics.DrawLine(penEpais, New Point(posx + 10, posy), New Point(posx + 30, posy))
 
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx, posy - 30), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx - 30, posy), New Point(posx + 30, posy))
+            myGraphics.DrawLine(penFin, New Point(posx, posy - 30), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penFin, New Point(posx - 30, posy), New Point(posx + 30, posy))
+        End Using
         rect.X = CSng(NuD_Centre_X.Value - NUD_Rint_Sect.Value) * Binning_X * ratio
         rect.Y = CSng(NuD_Centre_Y.Value - NUD_Rint_Sect.Value) * Binning_Y * ratio + ledecY
         rect.Height = CSng(2 * NUD_Rint_Sect.Value) * Binning_X * ratio
@@ -277,6 +290,8 @@ Partial Public Class Orange
             myGraphics.DrawEllipse(lepenCDF, rect)
             myGraphics.FillEllipse(myBrush, rect)
         Next
+        lepenCDF.Dispose()
+        myBrush.Dispose()
     End Sub
     Private Sub dessine_rectangle()
         Dim i As Integer
@@ -416,6 +431,7 @@ Partial Public Class Orange
 
                         penCP.Color = Color.FromArgb(96, couleur.R, couleur.G, couleur.B)
                         myGraphics.DrawArc(penCP, rect, angledebut, leury)
+                        penCP.Dispose()
 
                         Angle = Angle + Math.PI / nbc
 
@@ -426,8 +442,10 @@ Partial Public Class Orange
                         lex = CSng(NuD_Centre_X.Value) * Binning_X * ratio + leXt
                         ley = CSng(NuD_Centre_Y.Value) * Binning_Y * ratio + leyt + ledecY
 
-                        Dim tailletexte As SizeF = myGraphics.MeasureString(ii.ToString, New Font("Arial", 24, FontStyle.Bold))
-                        myGraphics.DrawString(ii.ToString, New Font("Arial", 24, FontStyle.Bold), Brushes.Orange, New Point(lex - tailletexte.Width / 2, ley - tailletexte.Height / 2))
+                        Using policeNum As New Font("Arial", 24, FontStyle.Bold)
+                            Dim tailletexte As SizeF = myGraphics.MeasureString(ii.ToString, policeNum)
+                            myGraphics.DrawString(ii.ToString, policeNum, Brushes.Orange, New Point(lex - tailletexte.Width / 2, ley - tailletexte.Height / 2))
+                        End Using
                     End If
                 End If
             End If
@@ -438,19 +456,23 @@ Partial Public Class Orange
         ' Dessin du petit cercle au centre
         posx = NuD_Centre_X.Value * Binning_X * ratio
         posy = NuD_Centre_Y.Value * Binning_Y * ratio + ledecY
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy - 30), New Point(posx, posy - 10))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx, posy + 10), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx - 30, posy), New Point(posx - 10, posy))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(posx + 10, posy), New Point(posx + 30, posy))
+        Using penEpais As New Pen(Brushes.DodgerBlue, 3), penFin As New Pen(Brushes.DodgerBlue, 1)
+            myGraphics.DrawLine(penEpais, New Point(posx, posy - 30), New Point(posx, posy - 10))
+            myGraphics.DrawLine(penEpais, New Point(posx, posy + 10), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penEpais, New Point(posx - 30, posy), New Point(posx - 10, posy))
+            myGraphics.DrawLine(penEpais, New Point(posx + 10, posy), New Point(posx + 30, posy))
 
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx, posy - 30), New Point(posx, posy + 30))
-        myGraphics.DrawLine(New Pen(Brushes.DodgerBlue, 1), New Point(posx - 30, posy), New Point(posx + 30, posy))
+            myGraphics.DrawLine(penFin, New Point(posx, posy - 30), New Point(posx, posy + 30))
+            myGraphics.DrawLine(penFin, New Point(posx - 30, posy), New Point(posx + 30, posy))
+        End Using
 
         ' The X and Y letters mark the positive axes used by the table: X to the right of the
         ' cross, Y below it, because screen y increases downward.
-        Dim tailletexte0 As SizeF = myGraphics.MeasureString("X", New Font("Arial", 24, FontStyle.Bold))
-        myGraphics.DrawString("X", New Font("Arial", 24, FontStyle.Bold), Brushes.Orange, New Point(posx + 35, posy - tailletexte0.Height / 2))
-        myGraphics.DrawString("Y", New Font("Arial", 24, FontStyle.Bold), Brushes.Orange, New Point(posx - tailletexte0.Width / 2, posy + 35))
+        Using policeAxe As New Font("Arial", 24, FontStyle.Bold)
+            Dim tailletexte0 As SizeF = myGraphics.MeasureString("X", policeAxe)
+            myGraphics.DrawString("X", policeAxe, Brushes.Orange, New Point(posx + 35, posy - tailletexte0.Height / 2))
+            myGraphics.DrawString("Y", policeAxe, Brushes.Orange, New Point(posx - tailletexte0.Width / 2, posy + 35))
+        End Using
 
     End Sub
 End Class
