@@ -43,25 +43,28 @@ Partial Public Class Orange
             ' at one third and red at two thirds.
             myBrush = New SolidBrush(Color.FromArgb(64, 0, 0, 255))
             myGraphics.FillEllipse(myBrush, rect_FSD)
+            myBrush.Dispose()
 
 
             'center_filament_1
-            rect_FSD.Y = CInt(hauteur / 3) * Binning_X * ratio + ledecY
+            rect_FSD.Y = CInt(hauteur / 3) * Binning_Y * ratio + ledecY
             rect_FSD.X = size_of_rectangle * Binning_Y * ratio
             rect_FSD.Width = width * Binning_X * ratio
             rect_FSD.Height = CInt(hauteur / 3) * Binning_Y * ratio
             myGraphics.DrawEllipse(myPen_fsd, rect_FSD)
             myBrush = New SolidBrush(Color.FromArgb(64, 0, 255, 0))
             myGraphics.FillEllipse(myBrush, rect_FSD)
+            myBrush.Dispose()
 
             'haut_filament_1
-            rect_FSD.Y = CInt(2 * hauteur / 3) * Binning_X * ratio + ledecY
+            rect_FSD.Y = CInt(2 * hauteur / 3) * Binning_Y * ratio + ledecY
             rect_FSD.X = size_of_rectangle * Binning_Y * ratio
             rect_FSD.Width = width * Binning_X * ratio
             rect_FSD.Height = CInt(hauteur / 3) * Binning_Y * ratio
             myGraphics.DrawEllipse(myPen_fsd, rect_FSD)
             myBrush = New SolidBrush(Color.FromArgb(64, 255, 0, 0))
             myGraphics.FillEllipse(myBrush, rect_FSD)
+            myBrush.Dispose()
         Else
 
             width = NUD_FSD_Hauteur.Value
@@ -73,28 +76,31 @@ Partial Public Class Orange
             ' position 200, the band starts at row 740 before scaling.
             rect_FSD.Y = ((hauteur - width - size_of_rectangle) * Binning_Y * ratio) + ledecY
             rect_FSD.Height = width * Binning_X * ratio
-            rect_FSD.Width = CInt(largeur / 3) * Binning_Y * ratio
+            rect_FSD.Width = CInt(largeur / 3) * Binning_X * ratio
             myGraphics.DrawEllipse(myPen_fsd, rect_FSD)
             myBrush = New SolidBrush(Color.FromArgb(64, 0, 0, 255))
             myGraphics.FillEllipse(myBrush, rect_FSD)
+            myBrush.Dispose()
 
             'center_filament_1
             rect_FSD.X = CInt(largeur / 3) * Binning_X * ratio
             rect_FSD.Y = ((hauteur - width - size_of_rectangle) * Binning_Y * ratio) + ledecY
             rect_FSD.Height = width * Binning_X * ratio
-            rect_FSD.Width = CInt(largeur / 3) * Binning_Y * ratio
+            rect_FSD.Width = CInt(largeur / 3) * Binning_X * ratio
             myGraphics.DrawEllipse(myPen_fsd, rect_FSD)
             myBrush = New SolidBrush(Color.FromArgb(64, 0, 255, 0))
             myGraphics.FillEllipse(myBrush, rect_FSD)
+            myBrush.Dispose()
 
             'haut_filament_1
             rect_FSD.X = CInt(2 * largeur / 3) * Binning_X * ratio
             rect_FSD.Y = ((hauteur - width - size_of_rectangle) * Binning_Y * ratio) + ledecY
             rect_FSD.Height = width * Binning_X * ratio
-            rect_FSD.Width = CInt(largeur / 3) * Binning_Y * ratio
+            rect_FSD.Width = CInt(largeur / 3) * Binning_X * ratio
             myGraphics.DrawEllipse(myPen_fsd, rect_FSD)
             myBrush = New SolidBrush(Color.FromArgb(64, 255, 0, 0))
             myGraphics.FillEllipse(myBrush, rect_FSD)
+            myBrush.Dispose()
         End If
 
     End Sub
@@ -135,10 +141,10 @@ Partial Public Class Orange
             LUCAM_Num_Camera = 1
             Lucam_ret = Lumenera.USB.dll.LucamEnumCameras(structure_camera_argb_1, LUCAM_Num_Camera)
 
-            ' OpenOrCreate does not truncate, so frames overwrite from the start and any longer
-            ' earlier content stays after them.
+            ' Create truncates any earlier content, so the file holds only the frames of this
+            ' scan.
             binaryWriter = New System.IO.BinaryWriter(
-                   New System.IO.FileStream("toto.dat", System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Write))
+                   New System.IO.FileStream("toto.dat", System.IO.FileMode.Create, System.IO.FileAccess.Write))
 
             'ouverture camera
             '----------------
@@ -328,6 +334,10 @@ Partial Public Class Orange
 
                 ' Display Errors
                 MsgBox(DaqEx.Message)
+
+                Lucam_ret = Lumenera.USB.dll.LucamDisableFastFrames(LUCAM_h_camera)
+                Fermeture_Camera()
+                binaryWriter.Close()
 
             Finally
 
