@@ -231,7 +231,8 @@ Partial Public Class Orange
 
             fin_PGB()
 
-            ' Reached only when the scan finishes without a DaqException.
+            ' Reached only when the scan finishes without a DaqException; the Catch turns fast frames
+            ' off otherwise.
             LUCAM_Retour = LucamDisableFastFrames(LUCAM_h_camera)
             If Not LUCAM_Retour Then
                 MsgBox(" Pb lors de LucamDisableFastFrames " & vbCr & " Code erreur API : " & LucamGetLastError())
@@ -239,9 +240,12 @@ Partial Public Class Orange
 
         Catch ex As DaqException
             MsgBox(ex.Message)
+            fin_PGB()
+            LUCAM_Retour = LucamDisableFastFrames(LUCAM_h_camera)
         Finally
             If taskAoX IsNot Nothing Then taskAoX.Dispose()
             If taskAoY IsNot Nothing Then taskAoY.Dispose()
+            If taskDo IsNot Nothing Then taskDo.Dispose()
         End Try
 
         Windows.Forms.Cursor.Current = Cursors.Default              'MousePointer = 1
@@ -282,6 +286,7 @@ Partial Public Class Orange
 
         If Not LUCAM_Streaming_en_cours Then
             MsgBox("launch the streaming before, click on 'Take Image'")
+            Exit Sub
         End If
 
         LUCAM_Retour = LucamGetFormat(LUCAM_h_camera, LUCAM_Format_Lu, LUCAM_Vitesse_Lue)
@@ -394,9 +399,11 @@ Partial Public Class Orange
 
         Catch ex As DaqException
             MsgBox(ex.Message)
+            LUCAM_Retour = LucamDisableFastFrames(LUCAM_h_camera)
         Finally
             If taskAoX IsNot Nothing Then taskAoX.Dispose()
             If taskAoY IsNot Nothing Then taskAoY.Dispose()
+            If taskDO IsNot Nothing Then taskDO.Dispose()
         End Try
 
         Windows.Forms.Cursor.Current = Cursors.Default              'MousePointer = 1
