@@ -86,7 +86,7 @@ Partial Public Class Orange
         ' The current format is read first so that fields not set below keep the camera's own
         ' values.
         LUCAM_Retour = LucamGetFormat(LUCAM_h_camera, LUCAM_Format_Lu, LUCAM_Vitesse_Lue)
-        ' A failed camera call only shows a message. The scan carries on regardless.
+        ' A failed LucamGetFormat call only shows a message. The scan carries on regardless.
         If LUCAM_Retour = False Then MsgBox("" & " Echec lors de LucamGetFormat" & vbCr & _
         "Code erreur API : " & LucamGetLastError())
 
@@ -125,8 +125,13 @@ Partial Public Class Orange
         If LUCAM_Retour = False Then MsgBox("" & " Echec lors de LucamStreamVideoControl(..Stop..)" & vbCr & _
         "Code erreur API : " & LucamGetLastError())
         LUCAM_Retour = LucamSetFormat(LUCAM_h_camera, LUCAM_Format_Lu, LUCAM_Vitesse_Lue)
-        If LUCAM_Retour = False Then MsgBox("" & " Echec lors de LucamSetFormat" & vbCr & _
-        "Code erreur API : " & LucamGetLastError())
+        If LUCAM_Retour = False Then
+            MsgBox("" & " Echec lors de LucamSetFormat" & vbCr & _
+            "Code erreur API : " & LucamGetLastError())
+            LucamStreamVideoControl(LUCAM_h_camera, LucamStreamMode.START_DISPLAY, PictureBox_Kiku_Complet.Handle)
+            Cursor.Current = Cursors.Default
+            Exit Sub
+        End If
         LUCAM_Retour = LucamStreamVideoControl(LUCAM_h_camera, LucamStreamMode.START_DISPLAY, PictureBox_Kiku_Complet.Handle)
         If LUCAM_Retour = False Then MsgBox("" & " Echec lors de LucamStreamVideoControl(..Start..)" & vbCr & _
         "Code erreur API : " & LucamGetLastError())
@@ -137,11 +142,15 @@ Partial Public Class Orange
         LUCAM_Taille_Image = (LUCAM_Snapshot_Lu.Format.Width / LUCAM_Snapshot_Lu.Format.SubSampleX * (LUCAM_Snapshot_Lu.Format.Height / LUCAM_Snapshot_Lu.Format.SubSampleY))
         If LUCAM_Snapshot_Lu.Format.PixelFormat = 1 Then LUCAM_Taille_Image = LUCAM_Taille_Image * 2
 
-        ' Fast frames stay enabled for the whole scan and are disabled only after the loop
-        ' completes.
+        ' Fast frames stay enabled for the whole scan and are disabled after the loop
+        ' completes or when a DAQ error stops it.
         LUCAM_Retour = LucamEnableFastFrames(LUCAM_h_camera, LUCAM_Snapshot_Lu)
-        If LUCAM_Retour = False Then MsgBox("" & " Pb lors de LucamEnableFastFrames " & vbCr & _
-        " Code erreur API : " & LucamGetLastError())
+        If LUCAM_Retour = False Then
+            MsgBox("" & " Pb lors de LucamEnableFastFrames " & vbCr & _
+            " Code erreur API : " & LucamGetLastError())
+            Cursor.Current = Cursors.Default
+            Exit Sub
+        End If
 
         Try
             ' Create the analog and digital output tasks.
@@ -287,13 +296,17 @@ Partial Public Class Orange
             ImageMin = Matrix.Min(Data_Image_1D)
             ImageMax = Matrix.Max(Data_Image_1D)
 
+            bmp_copy.Dispose()
             bmp_copy = Faitunecarto(Data_Image_1D, rect1.Width, rect1.Height, Full_X, Full_Y, Couleur, colorbar_Orange_Image, ImageMin, ImageMax, "")
             Cam_g.DrawImage(bmp_copy, 0, 0)
+            Cam_g.Dispose()
             PictureBox_Image.Visible = True
             PictureBox_Image.Image = Cam_bmp
 
         Catch exp As DaqException
+            fin_PGB()
             MsgBox(exp.Message)
+            LucamDisableFastFrames(LUCAM_h_camera)
         Finally
             If taskAOx IsNot Nothing Then
                 taskAOx.Dispose()
@@ -481,12 +494,15 @@ Partial Public Class Orange
             NUD_Image_Min.Value = ImageMin
             NUD_Image_Max.Value = ImageMax
 
+            bmp_copy.Dispose()
             bmp_copy = Faitunecarto(Data_Image_1D, rect1.Width, rect1.Height, Full_X, Full_Y, Couleur, colorbar_Orange_Image, ImageMin, ImageMax, "")
             Cam_g.DrawImage(bmp_copy, 0, 0)
+            Cam_g.Dispose()
             PictureBox_Image.Visible = True
             PictureBox_Image.Image = Cam_bmp
 
         Catch exp As DaqException
+            fin_PGB()
             MsgBox(exp.Message)
         Finally
             If taskAOx IsNot Nothing Then
