@@ -28,13 +28,15 @@ Partial Public Class Orange
         ' FilePut positions are 1-based, while TIFF offsets are 0-based. Each Pos_ value is
         ' therefore the byte offset stored in a tag, and the matching write uses Pos + 1. Entry n
         ' starts at byte offset 10 + (n - 1) * 12, just after the 2-byte entry count at offset 8;
-        ' with 17 entries Pos_Description is 215.
-        Dim Pos_Description As Integer = Loc_tab_ifds + 3 + Nb_DE * 12
+        ' the 4-byte next-directory offset follows the last entry, so with 17 entries
+        ' Pos_Description is 218.
+        Dim Pos_Description As Integer = Loc_tab_ifds + 6 + Nb_DE * 12
         Dim Texte_Acquireur As String = "TORVATRO"
         Dim l_Texte_Acquireur As Integer = Texte_Acquireur.Length
         ' Each text slot is rounded up to the next multiple of 4 strictly above its length, so a
-        ' 4-character text still takes 8 bytes. With these texts: 17 -> 20, 4 -> 8, 12 -> 16, 12
-        ' -> 16, which gives Pos_Acquireur 235, Pos_Algo 243, Pos_Auteur 259 and Pos_Data 275.
+        ' 4-character text still takes 8 bytes. With these texts: 21 -> 24, 8 -> 12, 12 -> 16, 12
+        ' -> 16, which gives Pos_Acquireur 242, Pos_Algo 254 and Pos_Auteur 270. The two
+        ' resolution rationals take the 16 bytes after the author text, so Pos_Data is 302.
         Dim Pos_Acquireur As Integer = Pos_Description + ((l_Texte_Description \ 4) + 1) * 4
         Dim Texte_Algo As String = "Univ Brilevo"
         Dim l_Texte_Algo As Integer = Texte_Algo.Length
@@ -42,8 +44,9 @@ Partial Public Class Orange
         Dim Texte_Auteur As String = "Univ Brilevo"
         Dim l_Texte_Auteur As Integer = Texte_Auteur.Length
         Dim Pos_Auteur As Integer = Pos_Algo + ((l_Texte_Algo \ 4) + 1) * 4
+        Dim Pos_Resolution As Integer = Pos_Auteur + ((l_Texte_Auteur \ 4) + 1) * 4
         Dim Pos_Data As Integer
-        Pos_Data = Pos_Auteur + ((l_Texte_Auteur \ 4) + 1) * 4
+        Pos_Data = Pos_Resolution + 16
         Dim NDE As Integer = 1  ' index du DE
         Dim CodeDE As UShort
         Dim type_DE As UShort
@@ -96,7 +99,7 @@ Partial Public Class Orange
         '*****KIKUCHI.TORVATRO.ORANGE  compresion
         CodeDE = 259
         type_DE = 4   ' Long
-        valeur_DE = 0
+        valeur_DE = 1
         nb_valeurs_DE = 1  '1 valeur
         'Ecriture du DE
         FilePut(lun, CodeDE, Loc_tab_ifds + 3 + (NDE - 1) * 12)
@@ -168,11 +171,15 @@ Partial Public Class Orange
         type_DE = 5    ' Rational
         Dim valeur_DE1 As UInt32 = 1
         Dim valeur_DE2 As UInt32 = 100
+        nb_valeurs_DE = 1  '1 valeur
+        valeur_DE = Pos_Resolution ' en byte
         'Ecriture du DE
         FilePut(lun, CodeDE, Loc_tab_ifds + 3 + (NDE - 1) * 12)
         FilePut(lun, type_DE, Loc_tab_ifds + 5 + (NDE - 1) * 12)
-        FilePut(lun, valeur_DE1, Loc_tab_ifds + 7 + (NDE - 1) * 12)
-        FilePut(lun, valeur_DE2, Loc_tab_ifds + 11 + (NDE - 1) * 12)
+        FilePut(lun, nb_valeurs_DE, Loc_tab_ifds + 7 + (NDE - 1) * 12)
+        FilePut(lun, valeur_DE, Loc_tab_ifds + 11 + (NDE - 1) * 12)
+        FilePut(lun, valeur_DE1, Pos_Resolution + 1)
+        FilePut(lun, valeur_DE2, Pos_Resolution + 5)
         valeur_DE = 1
         NDE = NDE + 1
         '***** Y_ppu
@@ -180,11 +187,15 @@ Partial Public Class Orange
         type_DE = 5    ' Rational
         valeur_DE1 = 1
         valeur_DE2 = 100
+        nb_valeurs_DE = 1  '1 valeur
+        valeur_DE = Pos_Resolution + 8 ' en byte
         'Ecriture du DE
         FilePut(lun, CodeDE, Loc_tab_ifds + 3 + (NDE - 1) * 12)
         FilePut(lun, type_DE, Loc_tab_ifds + 5 + (NDE - 1) * 12)
-        FilePut(lun, valeur_DE1, Loc_tab_ifds + 7 + (NDE - 1) * 12)
-        FilePut(lun, valeur_DE2, Loc_tab_ifds + 11 + (NDE - 1) * 12)
+        FilePut(lun, nb_valeurs_DE, Loc_tab_ifds + 7 + (NDE - 1) * 12)
+        FilePut(lun, valeur_DE, Loc_tab_ifds + 11 + (NDE - 1) * 12)
+        FilePut(lun, valeur_DE1, Pos_Resolution + 9)
+        FilePut(lun, valeur_DE2, Pos_Resolution + 13)
         valeur_DE = 1
         NDE = NDE + 1
         '*****KIKUCHI.TORVATRO.ORANGE  
@@ -220,17 +231,6 @@ Partial Public Class Orange
         FilePut(lun, nb_valeurs_DE, Loc_tab_ifds + 7 + (NDE - 1) * 12)
         FilePut(lun, valeur_DE, Loc_tab_ifds + 11 + (NDE - 1) * 12)
         NDE = NDE + 1
-        '*****KIKUCHI.TORVATRO.ORANGE  Hosty
-        CodeDE = 33432
-        type_DE = 2   ' Ascii
-        valeur_DE = Pos_Auteur ' en byte
-        nb_valeurs_DE = l_Texte_Auteur
-        'Ecriture du DE
-        FilePut(lun, CodeDE, Loc_tab_ifds + 3 + (NDE - 1) * 12)
-        FilePut(lun, type_DE, Loc_tab_ifds + 5 + (NDE - 1) * 12)
-        FilePut(lun, nb_valeurs_DE, Loc_tab_ifds + 7 + (NDE - 1) * 12)
-        FilePut(lun, valeur_DE, Loc_tab_ifds + 11 + (NDE - 1) * 12)
-        NDE = NDE + 1
         '*****KIKUCHI.TORVATRO.ORANGE  sample per pixel
         CodeDE = 339
         type_DE = 1   ' Byte
@@ -250,7 +250,20 @@ Partial Public Class Orange
         FilePut(lun, type_DE, Loc_tab_ifds + 5 + (NDE - 1) * 12)
         FilePut(lun, nb_valeurs_DE, Loc_tab_ifds + 7 + (NDE - 1) * 12)
         FilePut(lun, valeur_DE, Loc_tab_ifds + 11 + (NDE - 1) * 12)
-        'Ecriture des textes Acquireur, Algo et Auteur
+        NDE = NDE + 1
+        '*****KIKUCHI.TORVATRO.ORANGE  Hosty
+        CodeDE = 33432
+        type_DE = 2   ' Ascii
+        valeur_DE = Pos_Auteur ' en byte
+        nb_valeurs_DE = l_Texte_Auteur
+        'Ecriture du DE
+        FilePut(lun, CodeDE, Loc_tab_ifds + 3 + (NDE - 1) * 12)
+        FilePut(lun, type_DE, Loc_tab_ifds + 5 + (NDE - 1) * 12)
+        FilePut(lun, nb_valeurs_DE, Loc_tab_ifds + 7 + (NDE - 1) * 12)
+        FilePut(lun, valeur_DE, Loc_tab_ifds + 11 + (NDE - 1) * 12)
+        NDE = NDE + 1
+        'Ecriture des textes Description, Acquireur, Algo et Auteur
+        FilePut(lun, Texte_Description, Pos_Description + 1, False)
         FilePut(lun, Texte_Acquireur, Pos_Acquireur + 1, False)
         FilePut(lun, Texte_Algo, Pos_Algo + 1, False)
         FilePut(lun, Texte_Auteur, Pos_Auteur + 1, False)
