@@ -22,13 +22,26 @@ Partial Public Class ORIENTATION_LIST
             Dim Phii As Single = (CDbl(NUD_CLMN_Rot_Axe_Y_ebsd.Value) * Math.PI) / 180
             Dim Phi22 As Single = (CDbl(NUD_CLMN_Rot_Axe_Z_ebsd.Value) * Math.PI) / 180
             AX_EU = EULER(Phi11, Phii, Phi22)
-            ' The rotation axis comes from the antisymmetric part of the Euler matrix, and the
+            ' The rotation axis comes from the antisymmetric part of the Euler matrix (or from its
+            ' diagonal when that part is zero or mere rounding noise, as for a half-turn), and the
             ' angle comes from its trace using cos(omega) = (trace - 1) / 2. For example, a trace
             ' of 1 gives acos(0) = 90 degrees, and the identity matrix (trace 3) gives 0.
             val1 = Math.Sqrt((AX_EU(1, 2) - AX_EU(2, 1)) ^ 2 + (AX_EU(2, 0) - AX_EU(0, 2)) ^ 2 + (AX_EU(0, 1) - AX_EU(1, 0)) ^ 2)
-            AXIS(0) = (AX_EU(1, 2) - AX_EU(2, 1)) / val1
-            AXIS(1) = (AX_EU(2, 0) - AX_EU(0, 2)) / val1
-            AXIS(2) = (AX_EU(0, 1) - AX_EU(1, 0)) / val1
+            If val1 < 0.0001 Then
+                AXIS(0) = Math.Sqrt(Math.Max(0.0F, (AX_EU(0, 0) + 1) / 2))
+                AXIS(1) = Math.Sqrt(Math.Max(0.0F, (AX_EU(1, 1) + 1) / 2))
+                AXIS(2) = Math.Sqrt(Math.Max(0.0F, (AX_EU(2, 2) + 1) / 2))
+                If AXIS(0) > 0 Then
+                    If AX_EU(0, 1) + AX_EU(1, 0) < 0 Then AXIS(1) = -AXIS(1)
+                    If AX_EU(0, 2) + AX_EU(2, 0) < 0 Then AXIS(2) = -AXIS(2)
+                ElseIf AX_EU(1, 2) + AX_EU(2, 1) < 0 Then
+                    AXIS(2) = -AXIS(2)
+                End If
+            Else
+                AXIS(0) = (AX_EU(1, 2) - AX_EU(2, 1)) / val1
+                AXIS(1) = (AX_EU(2, 0) - AX_EU(0, 2)) / val1
+                AXIS(2) = (AX_EU(0, 1) - AX_EU(1, 0)) / val1
+            End If
             AXIS(3) = Math.Acos((AX_EU(0, 0) + AX_EU(1, 1) + AX_EU(2, 2) - 1) / 2)
             ' The axis is rounded to 3 decimals and omega to 2. From here on, Euler input follows
             ' the same path as axis/angle input, so the rest of the method sees only the rounded
@@ -130,9 +143,22 @@ Partial Public Class ORIENTATION_LIST
                 Dim Phi22 As Single = (CDbl(NUD_CLMN_Rot_Axe_Z_ebsd.Value) * Math.PI) / 180
                 AX_EU = EULER(Phi11, Phii, Phi22)
                 val1 = Math.Sqrt((AX_EU(1, 2) - AX_EU(2, 1)) ^ 2 + (AX_EU(2, 0) - AX_EU(0, 2)) ^ 2 + (AX_EU(0, 1) - AX_EU(1, 0)) ^ 2)
-                AXIS(0) = (AX_EU(1, 2) - AX_EU(2, 1)) / val1
-                AXIS(1) = (AX_EU(2, 0) - AX_EU(0, 2)) / val1
-                AXIS(2) = (AX_EU(0, 1) - AX_EU(1, 0)) / val1
+                ' A half-turn takes its axis from the diagonal, as in vazyrotate.
+                If val1 < 0.0001 Then
+                    AXIS(0) = Math.Sqrt(Math.Max(0.0F, (AX_EU(0, 0) + 1) / 2))
+                    AXIS(1) = Math.Sqrt(Math.Max(0.0F, (AX_EU(1, 1) + 1) / 2))
+                    AXIS(2) = Math.Sqrt(Math.Max(0.0F, (AX_EU(2, 2) + 1) / 2))
+                    If AXIS(0) > 0 Then
+                        If AX_EU(0, 1) + AX_EU(1, 0) < 0 Then AXIS(1) = -AXIS(1)
+                        If AX_EU(0, 2) + AX_EU(2, 0) < 0 Then AXIS(2) = -AXIS(2)
+                    ElseIf AX_EU(1, 2) + AX_EU(2, 1) < 0 Then
+                        AXIS(2) = -AXIS(2)
+                    End If
+                Else
+                    AXIS(0) = (AX_EU(1, 2) - AX_EU(2, 1)) / val1
+                    AXIS(1) = (AX_EU(2, 0) - AX_EU(0, 2)) / val1
+                    AXIS(2) = (AX_EU(0, 1) - AX_EU(1, 0)) / val1
+                End If
                 AXIS(3) = Math.Acos((AX_EU(0, 0) + AX_EU(1, 1) + AX_EU(2, 2) - 1) / 2)
                 urot = Math.Round(AXIS(0), 3).ToString()
                 vrot = Math.Round(AXIS(1), 3).ToString()
@@ -302,6 +328,10 @@ fin:
         Dim Bvec(2) As Single
         Select Case lecas
             Case "EBSD"
+                omega = NUD_rot_om.Value
+                urot = NUD_rot_u.Value
+                vrot = NUD_rot_v.Value
+                wrot = NUD_rot_w.Value
             Case "ORLI"
                 omega = NUD_rot_om.Value
                 urot = NUD_rot_u.Value
@@ -329,6 +359,9 @@ fin:
             Else
 
             End If
+            Cursor = Cursors.Default
+            Call fin_PGB()
+            Exit Sub
         End If
 
         Dim n As Single = Math.Sqrt(urot * urot + vrot * vrot + wrot * wrot)
@@ -351,8 +384,10 @@ fin:
                                 For k2 = 0 To 2
                                     matrot(k1, k2) = 0
                                     For k3 = 0 To 2
-                                        'attention
-                                        matrot(k1, k2) += matrot_tmp(k1, k3) * matrot1(k2, k3)
+                                        ' Transpose of the Euler matrix times ROTW: the axis is
+                                        ' taken in each pixel's crystal frame, as the "ORLI" case
+                                        ' does with its transformed axis.
+                                        matrot(k1, k2) += matrot1(k3, k1) * matrot_tmp(k3, k2)
                                     Next k3
                                 Next k2
                             Next k1
@@ -464,9 +499,11 @@ fin:
                     Next k
 
                 End If
+                ' A zero angle builds no list: the list as it is is the rotated one.
+                If lo_orli_rot.nbpoint_orli = 0 Then lo_orli_rot = lo_ORLI
                 If CB_create_atmROT.Checked = True Then
 
-                    Call write_text_orilist(lo_ORLI.phi1, lo_ORLI.phi0, lo_ORLI.phi2, lo_ORLI.volfrac, lo_ORLI.nbpoint_orli, lo_ORLI.laphase.latt_a, lo_ORLI.laphase.Latt_b, lo_ORLI.laphase.latt_c, lo_ORLI.laphase.latt_al, lo_ORLI.laphase.latt_be, lo_ORLI.laphase.latt_ga, DirName_TORVATRO & "\" & FileSansExt & "_ROTATED" & ".orli.torvatro.txt")
+                    Call write_text_orilist(lo_orli_rot.phi1, lo_orli_rot.phi0, lo_orli_rot.phi2, lo_orli_rot.volfrac, lo_orli_rot.nbpoint_orli, lo_ORLI.laphase.latt_a, lo_ORLI.laphase.Latt_b, lo_ORLI.laphase.latt_c, lo_ORLI.laphase.latt_al, lo_ORLI.laphase.latt_be, lo_ORLI.laphase.latt_ga, DirName_TORVATRO & "\" & FileSansExt & "_ROTATED" & ".orli.torvatro.txt")
 
                     Call Save_un_dataset_h5(lo_orli_rot, True)
                 Else
