@@ -152,6 +152,8 @@ Public Class PANALYTICAL_File
                         ' one.
                         If index = 50 Then
                             MsgBox("The header of the file is much larger than expected. Unable to read the file.", vbInformation, "TORVATRO")
+                            NBpolefigure = NBpolefigure - 1
+                            FileClose(file_number)
                             Exit Sub
                         End If
 
@@ -294,9 +296,9 @@ Public Class PANALYTICAL_File
                         nbpftcf = nbpftcf + 1
                         file_number = FreeFile()
                         Try
-                            FileOpen(file_number, Nom_Fichier(nbpftcf - 1), OpenMode.Input, OpenAccess.Read)
+                            FileOpen(file_number, Nom_Fichier(i - 1), OpenMode.Input, OpenAccess.Read)
                         Catch ex As Exception
-                            MsgBox(Nom_Fichier(nbpftcf - 1))
+                            MsgBox(Nom_Fichier(i - 1))
                         End Try
 
                         index = -1
@@ -308,6 +310,7 @@ Public Class PANALYTICAL_File
 
                         If index = 50 Then
                             MsgBox("The header of the file is much larger than expected. Unable to read the file.", vbInformation, "TORVATRO")
+                            FileClose(file_number)
                             Exit Sub
                         End If
 
@@ -333,11 +336,11 @@ Public Class PANALYTICAL_File
                                 ' with more are rejected. The defocusing branch uses the same
                                 ' limit.
                                 If Val(Mid(text_complet(j), 24, 3)) > 2 Then
-                                    nbpftcf = nbpftcf - 1
                                     hkltcf(nbpftcf, 0) = 0
                                     hkltcf(nbpftcf, 1) = 0
                                     hkltcf(nbpftcf, 2) = 0
                                     hkltcf(nbpftcf, 3) = 0
+                                    nbpftcf = nbpftcf - 1
                                     Exit Try
                                 End If
                             End If
@@ -360,11 +363,11 @@ Public Class PANALYTICAL_File
                             For j = 1 To nbpftcf - 1
                                 If hkltcf(nbpftcf, 0) = hkltcf(j, 0) And hkltcf(nbpftcf, 1) = hkltcf(j, 1) And hkltcf(nbpftcf, 3) = hkltcf(j, 3) Then
                                     MsgBox("This file is already loaded", MsgBoxStyle.Information, "TORVATRO")
-                                    nbpftcf = nbpftcf - 1
                                     hkltcf(nbpftcf, 0) = 0
                                     hkltcf(nbpftcf, 1) = 0
                                     hkltcf(nbpftcf, 2) = 0
                                     hkltcf(nbpftcf, 3) = 0
+                                    nbpftcf = nbpftcf - 1
                                     Exit Try
                                 End If
                             Next j
@@ -446,9 +449,9 @@ Public Class PANALYTICAL_File
                         nbpftcfDF = nbpftcfDF + 1
                         file_number = FreeFile()
                         Try
-                            FileOpen(file_number, Nom_Fichier(nbpftcfDF - 1), OpenMode.Input, OpenAccess.Read)
+                            FileOpen(file_number, Nom_Fichier(i - 1), OpenMode.Input, OpenAccess.Read)
                         Catch ex As Exception
-                            MsgBox(Nom_Fichier(nbpftcfDF - 1))
+                            MsgBox(Nom_Fichier(i - 1))
                         End Try
 
                         index = -1
@@ -460,6 +463,7 @@ Public Class PANALYTICAL_File
 
                         If index = 50 Then
                             MsgBox("The header of the file is much larger than expected. Unable to read the file.", vbInformation, "TORVATRO")
+                            FileClose(file_number)
                             Exit Sub
                         End If
 
@@ -482,11 +486,11 @@ Public Class PANALYTICAL_File
                             End If
                             If Mid(text_complet(j), 1, 13) = "No. of points" Then
                                 If Val(Mid(text_complet(j), 24, 3)) > 2 Then
-                                    nbpftcfDF = nbpftcfDF - 1
                                     hkltcfDF(nbpftcfDF, 0) = 0
                                     hkltcfDF(nbpftcfDF, 1) = 0
                                     hkltcfDF(nbpftcfDF, 2) = 0
                                     hkltcfDF(nbpftcfDF, 3) = 0
+                                    nbpftcfDF = nbpftcfDF - 1
                                     Exit Try
                                 End If
                             End If
@@ -497,11 +501,11 @@ Public Class PANALYTICAL_File
                             For j = 1 To nbpftcfDF - 1
                                 If hkltcfDF(nbpftcfDF, 0) = hkltcfDF(j, 0) And hkltcfDF(nbpftcfDF, 1) = hkltcfDF(j, 1) And hkltcfDF(nbpftcfDF, 3) = hkltcfDF(j, 3) Then
                                     MsgBox("This file is already loaded", MsgBoxStyle.Information, "TORVATRO")
-                                    nbpftcfDF = nbpftcfDF - 1
                                     hkltcfDF(nbpftcfDF, 0) = 0
                                     hkltcfDF(nbpftcfDF, 1) = 0
                                     hkltcfDF(nbpftcfDF, 2) = 0
                                     hkltcfDF(nbpftcfDF, 3) = 0
+                                    nbpftcfDF = nbpftcfDF - 1
                                     Exit Try
                                 End If
                             Next j
@@ -559,6 +563,7 @@ Public Class PANALYTICAL_File
         Dim attr As Xml.XmlAttribute
         Dim i As Integer
         Dim somme As Single
+        Dim current_stream As System.IO.FileStream = Nothing
 
 
         Dim phi(90), tsum2(180) As Single
@@ -589,6 +594,7 @@ Public Class PANALYTICAL_File
                         ' The same XmlDocument is reused for every file; Load replaces its
                         ' previous content.
                         Dim Filestream As New System.IO.FileStream(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                        current_stream = Filestream
                         doc.Load(Filestream)
 
                         nodeList = doc.GetElementsByTagName("sample")
@@ -715,16 +721,16 @@ Public Class PANALYTICAL_File
                                                                     intens(i + 1, tt) = tsum_data(tt)
                                                                 Next
                                                             Case 181 To 360 'else, they are integrated by 2 (it means that there are 2x more steps in data and phi)
-                                                                Nbe_cases(NBpolefigure) = asize / 2
+                                                                Nbe_cases(NBpolefigure) = asize \ 2
                                                                 j = 0
-                                                                For tt = 1 To asize Step 2
+                                                                For tt = 1 To asize - 1 Step 2
                                                                     j += 1
                                                                     intens(i + 1, j) = (tsum_data(tt) + tsum_data(tt + 1)) / 2
                                                                 Next
                                                             Case 361 To 720
-                                                                Nbe_cases(NBpolefigure) = asize / 4
+                                                                Nbe_cases(NBpolefigure) = asize \ 4
                                                                 j = 0
-                                                                For tt = 1 To asize Step 4
+                                                                For tt = 1 To asize - 3 Step 4
                                                                     j += 1
                                                                     intens(i + 1, j) = (tsum_data(tt) + tsum_data(tt + 1) + tsum_data(tt + 2) + tsum_data(tt + 3)) / 4
                                                                 Next
@@ -874,6 +880,7 @@ Public Class PANALYTICAL_File
                         'Open the XRDML file and load the contents
                         Dim filename As String = Nom_Fichier(file_number - 1)
                         Dim Filestream As New System.IO.FileStream(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                        current_stream = Filestream
                         doc.Load(Filestream)
 
                         nodeList = doc.GetElementsByTagName("sample")
@@ -1029,13 +1036,13 @@ Public Class PANALYTICAL_File
                                 End If
                             Next
 
-                            khi2(NBpolefigure, 1, 0) = tsum_phi(1)
-                            khi2(NBpolefigure, 2, 0) = tsum_phi(1 + nb_azimuths)
+                            khi2(nbpftcf, 1, 0) = tsum_phi(1)
+                            khi2(nbpftcf, 2, 0) = tsum_phi(1 + nb_azimuths)
                             'adding all intensities for the corresponding azimuths
                             For tt = 1 To asize
 
                                 StepSize = 0
-                                For j = 1 To nbe_cour(NBpolefigure) - nb_azimuths Step nb_azimuths
+                                For j = 1 To nbe_courBG(nbpftcf) - nb_azimuths Step nb_azimuths
                                     StepSize += 1
                                     somme = 0
                                     For i = 1 To nb_azimuths
@@ -1049,7 +1056,7 @@ Public Class PANALYTICAL_File
                                     ' the figure's ring count.
                                     If ifcount_dif_InAtobeg = True Then
 
-                                        bdf_inf2read(nbpftcf, StepSize, tt) = intens(tt, j + nbe_cour(NBpolefigure))
+                                        bdf_inf2read(nbpftcf, StepSize, tt) = intens(tt, j + nbe_cour(nbpftcf))
                                         bdf_sup2read(nbpftcf, StepSize, tt) = intens(tt, j)
                                     Else
                                         bdf_inf2read(nbpftcf, StepSize, tt) = somme / nb_azimuths
@@ -1058,7 +1065,7 @@ Public Class PANALYTICAL_File
                                 Next
                             Next
 
-                            nbe_cour(NBpolefigure) = nbe_cour(NBpolefigure) / nb_azimuths
+                            nbe_courBG(nbpftcf) = nbe_courBG(nbpftcf) / nb_azimuths
 
                             Dim skip_figure As Boolean = False
                             If nbpftcf > 1 Then
@@ -1121,6 +1128,7 @@ Public Class PANALYTICAL_File
                         'Open the XRDML file and load the contents
                         Dim filename As String = Nom_Fichier(file_number - 1)
                         Dim Filestream As New System.IO.FileStream(filename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                        current_stream = Filestream
                         doc.Load(Filestream)
 
                         nodeList = doc.GetElementsByTagName("sample")
@@ -1206,7 +1214,7 @@ Public Class PANALYTICAL_File
                                                             End Select
                                                         Next
                                                     Case "commonCountingTime"
-                                                        timeperstep(nbpftcfDF) = grandchild.InnerText
+                                                        tempsCompt(nbpftcfDF) = grandchild.InnerText
                                                     Case "intensities", "counts"
                                                         texte = grandchild.InnerText
                                                         InnerTextSplitted = texte.Split(" ") 'split text into substrings
@@ -1260,12 +1268,15 @@ Public Class PANALYTICAL_File
                             End If
 
                         End If
+                        Filestream.Close()
+                        Filestream.Dispose()
 
                     Next file_number
 
 
             End Select
         Catch ex As Exception
+            If current_stream IsNot Nothing Then current_stream.Close()
             MsgBox("An unexpected error occured during reading the *.xrdml file.")
         End Try
     End Sub
