@@ -187,8 +187,8 @@ Haut1:
                 ' epsilon_1 takes the part that flips sign between alpha and alpha + pi, summed
                 ' over the mirror pair. It is regressed against cos alpha. epsilon_2 takes the
                 ' complementary combination and is regressed against sin alpha.
-                .epsilon_1(i) = 0.5 * (.epsilon_alpha(i) - .epsilon_alpha(i + nb_bornes / 2) + .epsilon_alpha(nb_bornes - i) - .epsilon_alpha(nb_bornes / 2 - i))
-                .epsilon_2(i) = 0.5 * (.epsilon_alpha(i) - .epsilon_alpha(i + nb_bornes / 2) - .epsilon_alpha(nb_bornes - i) + .epsilon_alpha(nb_bornes / 2 - i))
+                .epsilon_1(i) = 0.5 * (.epsilon_alpha(i) - .epsilon_alpha(i + (nb_bornes + 1) \ 2) + .epsilon_alpha((nb_bornes + 1 - i) Mod (nb_bornes + 1)) - .epsilon_alpha((nb_bornes + 1) \ 2 - i))
+                .epsilon_2(i) = 0.5 * (.epsilon_alpha(i) - .epsilon_alpha(i + (nb_bornes + 1) \ 2) - .epsilon_alpha((nb_bornes + 1 - i) Mod (nb_bornes + 1)) + .epsilon_alpha((nb_bornes + 1) \ 2 - i))
                 .cos_alpha(i) = Math.Cos(.alpha(i))
                 .sin_alpha(i) = Math.Sin(.alpha(i))
                 ' Keeps only azimuths between Alpha_deb and Alpha_fin (degrees) inside the
@@ -245,6 +245,7 @@ Haut1:
         somCROIs_cos = 0
         som2_sin = 0
         som2_cos = 0
+        residu = 0
         nb_bornes = les_eps_sin.GetLength(0)
 
         For i = 0 To nb_bornes - 1
@@ -472,7 +473,7 @@ Haut1:
 
             Denominateur = 0
             Numerateur = 0
-            For Indice_Haut = Indice1 To Indice2 - 1
+            For Indice_Haut = Indice1 To Indice2
                 SOMME_TEMP2 = 0
                 For indice_phase = 0 To scn.Fit_nb_phase - 1
                     For indice_plan = 0 To scn.Fit_nb_planParPhase(indice_phase) - 1
@@ -490,8 +491,7 @@ Haut1:
                 BIN_Y(Indice_Haut - Indice1) = SOMME_TEMP2 + scn.BkGd_intens(Indice_Haut)
                 BIN_X(Indice_Haut - Indice1) = scn.Deux_theta(Indice_Haut)
             Next
-            ' The last ROI sample is not modelled. Its BIN_Y reuses the profile sum of the sample
-            ' before it.
+            ' The last ROI sample is modelled too, so these lines repeat its value.
             BIN_Y(Indice2 - Indice1) = SOMME_TEMP2 + scn.BkGd_intens(Indice2)
             BIN_X(Indice2 - Indice1) = scn.Deux_theta(Indice2)
 
@@ -554,7 +554,7 @@ Haut1:
             SOMM3 = 0
             ' Allongement des deux raies K alpha 2 et mesure du F courant-rayon K alpha 1
 
-            For Indice_Haut = Indice1 To Indice2 - 1
+            For Indice_Haut = Indice1 To Indice2
                 SOMME_TEMP2 = 0
                 For indice_phase = 0 To scn.Fit_nb_phase - 1
                     For indice_plan = 0 To scn.Fit_nb_planParPhase(indice_phase) - 1
@@ -581,7 +581,7 @@ Haut1:
             Next
             SOMM2 = 0
             SOMM3 = 0
-            For Indice_Haut = Indice1 To Indice2 - 1
+            For Indice_Haut = Indice1 To Indice2
                 SOMME_TEMP2 = allongement_deux_1_K_alpha2(Indice_Haut - Indice1)
                 For indice_phase = 0 To scn.Fit_nb_phase - 1
                     For indice_plan = 0 To scn.Fit_nb_planParPhase(indice_phase) - 1
@@ -644,7 +644,7 @@ Haut1:
 
             SOMM2 = 0
             SOMM3 = 0
-            For Indice_Haut = Indice1 To Indice2 - 1
+            For Indice_Haut = Indice1 To Indice2
                 SOMME_TEMP2 = 0
                 For indice_phase = 0 To scn.Fit_nb_phase - 1
                     For indice_plan = 0 To scn.Fit_nb_planParPhase(indice_phase) - 1
@@ -671,7 +671,7 @@ Haut1:
 
             SOMM2 = 0
             SOMM3 = 0
-            For Indice_Haut = Indice1 To Indice2 - 1
+            For Indice_Haut = Indice1 To Indice2
                 SOMME_TEMP2 = allongement_deux_beta_K_alpha2(Indice_Haut - Indice1)
                 For indice_phase = 0 To scn.Fit_nb_phase - 1
                     For indice_plan = 0 To scn.Fit_nb_planParPhase(indice_phase) - 1
