@@ -73,7 +73,7 @@ Partial Public Class PROF
                 'Calcul de l'intensité théorique du pic
                 Int_Total_theo = 0
                 Int_Total_Lu = 0
-                For i1d = premier To (dernier - 1)
+                For i1d = premier To dernier
                     Disoriente = (.Deux_theta(i1d) - Pos_theta(quelle_Phase, quel_Plan)) / .Fit_FWHM(quelle_Phase, quel_Plan)
                     J = .Fit_fact_form(quelle_Phase)
                     ' Pearson VII shape: with offset 1 FWHM and shape factor J = 2, the height is
@@ -90,8 +90,8 @@ Partial Public Class PROF
                     BIN_Y(i1d - premier) = Intensite
                     BIN_X(i1d - premier) = .Deux_theta(i1d)
                 Next i1d
-                ' The loop stops at dernier - 1, so the final slot repeats the intensity from the
-                ' last pass instead of evaluating the profile at dernier.
+                ' The loop runs to dernier inclusive, so the final slot holds the profile
+                ' evaluated at dernier.
                 BIN_Y(dernier - premier) = Intensite
                 BIN_X(dernier - premier) = .Deux_theta(dernier)
             End With
@@ -114,7 +114,7 @@ Partial Public Class PROF
                 'Calcul de l'intensité théorique du pic
                 Int_Total_theo = 0
                 Int_Total_Lu = 0
-                For i1d = premier To (dernier - 1)
+                For i1d = premier To dernier
                     Disoriente = (.Deux_theta(i1d) - Pos_theta(quelle_Phase, quel_Plan)) / .Fit_FWHM(quelle_Phase, quel_Plan)
                     J = .Fit_fact_form(quelle_Phase)
                     Intensite = .Fit_intens(quelle_Phase, quel_Plan) * (1.0 + Disoriente * Disoriente) ^ (-J)
@@ -133,7 +133,7 @@ Partial Public Class PROF
                 'Calcul de l'intensité théorique du pic
                 Int_Total_theo = 0
                 Int_Total_Lu = 0
-                For i1d = premier To (dernier - 1)
+                For i1d = premier To dernier
                     Intensite = Long_Onde(i1d - premier)
                     Disoriente = (.Deux_theta(i1d) - Pos_theta(quelle_Phase, quel_Plan)) / .Fit_FWHM(quelle_Phase, quel_Plan)
                     J = .Fit_fact_form(quelle_Phase)
@@ -207,8 +207,8 @@ Partial Public Class PROF
             Int_Total_Lu = 0
             Int_Total_theo_Bdf = 0
             Int_Total_lu_Bdf = 0
-            ' The denominators sum over premier to dernier inclusive, while the residuals below
-            ' stop at dernier - 1.
+            ' The denominators sum over premier to dernier inclusive, the same points as the
+            ' residuals below.
             For i1d = premier To dernier
                 Int_Total_theo = Int_Total_theo + (.X_intensTOUT(i1d) - .BkGd_intens(i1d)) ^ 2
                 ' The _Bdf sums keep the background in the observed intensity, so they give the
@@ -227,7 +227,7 @@ Partial Public Class PROF
             ' Only phase 0's shape factor sets the Lorentz fraction for the whole curve.
             Dim Facteur As Single = .Fit_fact_form(0)
             'calcul de l'intensité théorique globale
-            For i1d = premier To (dernier - 1)
+            For i1d = premier To dernier
                 ' Pseudo-Voigt mix: with Facteur 0.3, Lorentz 100 and Gauss 50, the result is
                 ' 0.3·100 + 0.7·50 = 65.
                 Int_Theo_n_phase = Facteur * theta_L(i1d - premier) + (1 - Facteur) * theta_G(i1d - premier)
