@@ -136,9 +136,9 @@ Partial Public Class PROF
                 SI = 0
                 For xpond = range_start To range_end
                     intens = 0.0
-                    For Kk = 0 To .Fit_nb_phase - 1
-                        For Nn = 0 To .Fit_nb_planParPhase(Kk) - 1
-                            deuxtheta = (.Deux_theta(xpond) - valhkl(quelle_Phase, Nn)) / .Fit_FWHM(quelle_Phase, Nn)
+                    For Kk = quelle_Phase To quelle_Phase
+                        For Nn = quel_Plan To quel_Plan
+                            deuxtheta = (.Deux_theta(xpond) - valhkl(quelle_Phase, Nn)) / .Fit_FWHM(quelle_Phase, Nn) * 2.35482
                             expo = (deuxtheta ^ 2) / 2.0F
                             intens = intens + .Fit_intens(quelle_Phase, Nn) * Exp(-expo)
                         Next
@@ -165,7 +165,7 @@ Partial Public Class PROF
                 SI = 0
                 For xpond = range_start To range_end
                     intens = X_onde_Ka2(xpond - range_start)
-                    deuxtheta = (.Deux_theta(xpond) - valhkl(quelle_Phase, quel_Plan)) / .Fit_FWHM(quelle_Phase, quel_Plan)
+                    deuxtheta = (.Deux_theta(xpond) - valhkl(quelle_Phase, quel_Plan)) / .Fit_FWHM(quelle_Phase, quel_Plan) * 2.35482
                     expo = (deuxtheta ^ 2) / 2.0F
                     ' The Kα2 peak reuses the fitted intensity, scaled by the scan's
                     ' Ratio_Long_Onde.
@@ -216,6 +216,7 @@ Partial Public Class PROF
                     Next
                     pos2 = Min(pos3, .Nb_Donnees_lu - 1)
                     max_z = axe_x(pos1)
+                    xval_max = pos1
                     For pos3 = pos1 To pos2
                         zval = axe_x(pos3)
                         If zval > max_z Then
@@ -345,6 +346,7 @@ Partial Public Class PROF
                     Next
                     pos2 = Min(pos3, .Nb_Donnees_lu - 1)
                     max_z = axe_x(pos1)
+                    xval_max = pos1
                     For pos3 = pos1 To pos2
                         zval = axe_x(pos3)
                         If zval > max_z Then
@@ -447,6 +449,7 @@ Partial Public Class PROF
             ' les_scans. Neither may exceed Nb_Scans, or nothing is summed.
             If Nb_Scans > 1 Then
                 If Nb_Scans < Range_Start Or Nb_Scans < Range_End Then
+                    fin_PGB()
                     Exit Sub
                 End If
                 Longueur = -1000
@@ -570,13 +573,12 @@ Partial Public Class PROF
         ReDim Intens_Int_Simple(Nb_Scans - 1)
         ReDim Intens_Int_Fit(Nb_Scans - 1)
         With les_scans
-            .Item(0).Fit_peak_deb(0, 0) = 0.0F
             ' ROI_deb is the last point not above Fit_peak_deb of scan 0. If Fit_peak_deb lies
-            ' below the first sample, it becomes -1.
+            ' below the first sample, it becomes 0.
             For ROI_i = 0 To Nb_Donnees_lu - 1
                 If .Item(0).Fit_peak_deb(Quelle_Phase, Quel_Plan) < .Item(0).Deux_theta(ROI_i) Then Exit For
             Next
-            ROI_deb = ROI_i - 1
+            ROI_deb = Max(0, ROI_i - 1)
             For ROI_i = 0 To Nb_Donnees_lu - 1
                 If .Item(0).Fit_peak_fin(Quelle_Phase, Quel_Plan) < .Item(0).Deux_theta(ROI_i) Then Exit For
             Next
@@ -633,7 +635,7 @@ Partial Public Class PROF
                 Distance_Inter_Plan = 1.0 / Sqrt(Distance_Inter_Plan)
             Case 4
                 Distance_Inter_Plan = (h1 + k1 + l1) * Sin(alpha) * Sin(alpha) + 2.0 * (h * k + k * l + l * h) * (Cos(alpha) * Cos(alpha) - Cos(alpha))
-                Distance_Inter_Plan = (a * (1.0 - 3 * Cos(alpha) * Cos(alpha) + 2 * Cos(alpha) ^ 3) / Sqrt(Distance_Inter_Plan))
+                Distance_Inter_Plan = (a * Sqrt(1.0 - 3 * Cos(alpha) * Cos(alpha) + 2 * Cos(alpha) ^ 3) / Sqrt(Distance_Inter_Plan))
             Case 5
                 Distance_Inter_Plan = (h1 + k1 + l1 * a * a / c / c)
                 Distance_Inter_Plan = (a / Sqrt(Distance_Inter_Plan))
@@ -722,7 +724,7 @@ Partial Public Class PROF
                 res_r = ErfReal(x)
                 If x <> 0 Then
                     s1 = expz2 / (4 * x) * (1.0 - rexpz2)
-                    s2 = expz2 / (4 * x) * (1.0 - iexpz2)
+                    s2 = expz2 / (4 * x) * (-iexpz2)
                 Else
                     s1 = 0.0
                     s2 = 1 / Val_Pi * y
@@ -757,16 +759,18 @@ Partial Public Class PROF
                 Rm2 = 2 * x * y
                 For n = 192 + 1 To 1 Step -2
                     Rd = Rl2 ^ 2 + Rm2 ^ 2
+                    Rt1 = Rs1
                     Rs1 = 1.0 - (n) * (Rs1 * Rl2 + Rs2 * Rm2) / Rd
-                    Rs2 = -(n) * (Rs2 * Rl2 - Rs1 * Rm2) / Rd
+                    Rs2 = -(n) * (Rs2 * Rl2 - Rt1 * Rm2) / Rd
                 Next n
                 N5 = Exp(y ^ 2 - x ^ 2) * System.Math.Cos(-2 * x * y) / Exy
                 D5 = Exp(y ^ 2 - x ^ 2) * System.Math.Sin(-2 * x * y) / Exy
                 Rd = x ^ 2 + y ^ 2
                 ReErfz = (N5 * x + D5 * y) / Rd
                 res = (D5 * x - N5 * y) / Rd
+                Rt2 = ReErfz
                 ReErfz = 1.0 - Rs1 * ReErfz + Rs2 * res
-                res = -Rs1 * res - Rs2 * ReErfz
+                res = -Rs1 * res - Rs2 * Rt2
                 If x <> 0 Then
                     ReErfz = -ReErfz
                     res = -res
