@@ -83,7 +83,7 @@ Partial Public Class PROF
         Next a
         t = 0
 
-        For a = 1 To s.Fit_nb_phase Step 1
+        For a = 0 To s.Fit_nb_phase - 1 Step 1
             For c = 1 To s.Fit_nb_planParPhase(a) Step 1
                 t = t + 1
             Next c
@@ -233,7 +233,7 @@ Partial Public Class PROF
         For n = 0 To les_scans.Item(0).Fit_nb_phase - 1
             For k = 0 To les_scans.Item(0).Fit_nb_planParPhase(n) - 1
 
-                DTheta_FDP(n, k) = moy_Larg(n, k) / 500
+                DTheta_FDP(n, k) = moy_Larg(n, k) / Math.Min(k_modif, 499)
 
             Next
         Next n
@@ -288,7 +288,7 @@ Partial Public Class PROF
                     Sub_Wrp(Nb_Para, para_tmp, l)
                     If l < err_best_haut Then
                         err_best_haut = l
-                        para_best_haut = para_tmp
+                        para_best_haut = para_tmp.Clone
                     End If
 
                 Next j
@@ -500,12 +500,12 @@ Sortie:
         '*****************************************************************************************************************
 
         Dim v As Integer, i As Integer, j As Integer, k As Integer, Dim_Vecteur As Integer
-        Dim dim_max As Integer
+        Dim dim_max As Integer = 40
         Dim para_tmp2(Nb_Para, Nb_Para - 1) As Single
         Dim para_tmp_ref(Nb_Para - 1) As Single
         Dim err, err_best, err_bas As Single
         Dim err_ordre As Integer
-        Dim para_ref_b(dim_max * Dim_Vecteur), para_ref_h(dim_max * Dim_Vecteur), para_ref_dp(dim_max * Dim_Vecteur), para_ref_tmp(dim_max * Dim_Vecteur) As Single
+        Dim para_ref_b(dim_max), para_ref_h(dim_max), para_ref_dp(dim_max), para_ref_tmp(dim_max) As Single
         Dim para_b(Nb_Para - 1), delta_para_b(Nb_Para - 1), delta_para_h(Nb_Para - 1), delta_para_tmp(Nb_Para - 1) As Single
         Dim q As Integer
         Dim Pre_Wrp_b As System.Single
@@ -579,7 +579,7 @@ Sortie:
 
                     Next k
 
-                    para(i, (j - 1) * 3 + 9, 1) = im
+                    para(i, j * 3 + 9, 1) = im
 
                 Next j
             Next i
