@@ -634,9 +634,9 @@ Partial Public Class PROF
         Delta_Intens = 0
         Wrp_bas = 0
         Numerateur = 0
-        ' This loop uses ROI_Indice_debut and ROI_Indice_fin as they stand, while Sub_Wrp_bas_SL
-        ' and Sub_Wrp both subtract one from them.
-        For Ind1 = Scan_A_Traiter.ROI_Indice_debut To Scan_A_Traiter.ROI_Indice_fin
+        ' This loop subtracts one from ROI_Indice_debut and ROI_Indice_fin, as Sub_Wrp_bas_SL
+        ' and Sub_Wrp both do.
+        For Ind1 = Scan_A_Traiter.ROI_Indice_debut - 1 To Scan_A_Traiter.ROI_Indice_fin - 1
             Intens_Calc = 0
 
             For Ind3 = 1 To Ind2_Var
