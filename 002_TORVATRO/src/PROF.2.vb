@@ -343,10 +343,11 @@ Partial Public Class PROF
                 '*****************************************************
                 ' debut - lecture des donnees experimentales
                 '*****************************************************
-                If .Nb_Donnees_lu < 1 Then
-                    ' Only a message is shown and reading continues with this count. The data
-                    ' arrays below are sized from it, and Deux_theta(0) is read further down.
-                    MsgBox("Nombre de données inferieur à 1 pour le scan : " & num_scan)
+                If .Nb_Donnees_lu < 3 Then
+                    ' A message is shown and reading stops. The data arrays below are sized
+                    ' from this count, and Deux_theta(2) is read further down.
+                    MsgBox("Nombre de données inferieur à 3 pour le scan : " & num_scan)
+                    Exit Sub
                 End If
 
                 '***** lors de la lecture des fichiers anciens DT2, on force
