@@ -237,7 +237,7 @@ Partial Public Class PROF
                 FileGet(Num_Fich, ResD1)
                 FileGet(Num_Fich, res_int)
                 ' If this check fails, the scans already added stay in les_scans.
-                If res_int < 0 OrElse res_int > LOF(Num_Fich) - Seek(Num_Fich) + 1 Then
+                If res_int < 3 OrElse res_int > LOF(Num_Fich) - Seek(Num_Fich) + 1 Then
                     MsgBox("Pb during reading RAW file, incorrect number of data")
                     FileClose(Num_Fich)
                     Exit Sub
