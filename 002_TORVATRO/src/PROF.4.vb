@@ -23,7 +23,7 @@ Partial Public Class PROF
 
         ' The relative path puts the log in the current working directory. Each call overwrites
         ' the previous log.
-        Dim Ficout = New IO.StreamWriter("Pulstec_log_TestCond.txt")
+        Using Ficout As New IO.StreamWriter("Pulstec_log_TestCond.txt")
 
         FileGet(Num_Fichier, NbBytes)
         ' J starts at 0, so the first log entry is numbered 0. Every later read that is logged
@@ -562,8 +562,9 @@ Partial Public Class PROF
         FileGet(Num_Fichier, Flottant)
         Ficout.WriteLine(J.ToString & " R8 " & Flottant.ToString)
         J = J + 1
-        ' The log is closed only on a full read or at one of the two early exits above.
+        ' The log is closed on a full read, at one of the two early exits above, or when a read throws.
         Ficout.Close()
+        End Using
 
 
     End Sub
