@@ -88,6 +88,7 @@ Partial Public Class PROF
         ''
         ''   Fichier qui contient la réécriture du binaire
         sw = New StreamWriter("Pulstec_log_CalibCoeff.txt")
+        Try
 
         ''''
         ''''   Variables temporaires pour lever les paramètres en vue du log
@@ -228,7 +229,9 @@ Partial Public Class PROF
         ''''
         ''''  Fermeture du fichier log
         ''''
-        sw.Close()
+        Finally
+            sw.Close()
+        End Try
 
     End Sub ''''  ReadPULSETEC_SAI_CalibCoeff_Log
 
@@ -278,7 +281,7 @@ Partial Public Class PROF
         Do
             cpt_ligne = cpt_ligne + 1
         Loop While line_w(Nb_Data_lines_fromFile - cpt_ligne) Is Nothing
-        Nb_Data_lines_fromFile = Nb_Data_lines_fromFile - cpt_ligne
+        Nb_Data_lines_fromFile = Nb_Data_lines_fromFile - cpt_ligne + 1
 
         For cpt_ligne = 0 To Nb_Data_lines_fromFile - 1
             If InStr(line_w(cpt_ligne), "ExecIrradiationXray , HV_MONITOR") > 0 Then
@@ -505,6 +508,7 @@ Partial Public Class PROF
         ' Row 0 stays in the buffer but never becomes a scan. For example, rows 0 to 3 read and
         ' then a short line give Nb_Scans = 3, using rows 1 to 3. If all 10000 rows are read,
         ' Nb_Scans is 9999.
+        objStreamReader.Close()
         Nb_Scans = cpt_ligne - 1
 
         ReDim khi(Nb_Scans - 1)
