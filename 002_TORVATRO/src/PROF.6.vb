@@ -88,6 +88,7 @@ Partial Public Class PROF
             End If
 
         Catch ex As Exception
+            FileName_CCD_Jpg = " "
         End Try
 
         ' Le kain alpha des profiles
@@ -273,11 +274,9 @@ Partial Public Class PROF
 
 
                 khi(ind_Scan - 1) = .Khi
-                phi(ind_Scan - 1) = ind_Scan * 360.0F / (Nb_Scans - 1)
+                phi(ind_Scan - 1) = (ind_Scan - 1) * 360.0F / Nb_Scans
 
                 increment = (PULSETEC_Rayon_max - PULSETEC_Rayon_min) / (.Nb_Donnees_lu - 1)
-
-                increment = (40.45 - PULSETEC_Rayon_min) / (.Nb_Donnees_lu - 1)
 
                 For iprof = 0 To .Nb_Donnees_lu - 1
                     ' Equal radius steps are turned into angles by 180 - atan(r / distance) in
