@@ -19,9 +19,9 @@ Partial Public Class PROF
         Dim Nb_comment_lines As Integer = -1
         Dim Nb_Fich As Integer
         Dim Id_line As Integer
+        Dim sr As StreamReader = Nothing
         Try
             Dim Nom_FichierMES As String = Nom_Fichier
-            Dim sr As StreamReader
             Try
                 sr = New StreamReader(Nom_FichierMES)
             Catch ex As Exception
@@ -110,17 +110,17 @@ Partial Public Class PROF
             sr.Close()
 
             Dim Fich As String
-            ' split is reused to hold at most Nb_Fich .ASTS names from the folder, in Dir order.
-            ' For example, with Nb_Fich = 3 and 2 files a and b, it fills {a, b, ""} and keeps {a,
-            ' b}. With 5 files it fills {a, b, c, d} and keeps {a, b, c}. With an empty folder it
+            ' split is reused to hold every .ASTS name in the folder, in Dir order. For example,
+            ' with 2 files a and b, it fills {a, b, ""} and keeps {a, b}. With an empty folder it
             ' keeps none, and the first listed file is reported as not found.
             ReDim split(0 To Nb_Fich)
             Dim NbFichMAX As Integer = 0
             Fich = Dir(DirName_TORVATRO + "\" + "*.ASTS", FileAttribute.Normal)
             split(0) = Fich
-            Do Until Fich = "" Or NbFichMAX >= Nb_Fich
+            Do Until Fich = ""
                 NbFichMAX += 1
                 Fich = Dir()
+                If NbFichMAX > UBound(split) Then ReDim Preserve split(0 To NbFichMAX)
                 split(NbFichMAX) = Fich
             Loop
             NbFichMAX -= 1
@@ -129,9 +129,9 @@ Partial Public Class PROF
             For Id_line = 0 To Nb_Fich - 1
                 Found = False
                 For Id = 0 To NbFichMAX
-                    ' This is a substring match on name + ".", so "S1" matches "S1.ASTS" and also
-                    ' "XS1.ASTS". If several names match, the last one wins.
-                    If InStr(split(Id), Fich_PULSETEC(Id_line) + ".") > 0 Then
+                    ' The name without its extension must equal the listed name, so "S1" matches
+                    ' "S1.ASTS" but not "XS1.ASTS".
+                    If Path.GetFileNameWithoutExtension(split(Id)) = Fich_PULSETEC(Id_line) Then
                         Found = True
                         Fich_PULSETEC_nom_long(Id_line) = DirName_TORVATRO + "\" + split(Id)
                     End If
@@ -259,6 +259,7 @@ Partial Public Class PROF
             type_scan = 1011
 
         Catch ex As Exception
+            If sr IsNot Nothing Then sr.Close()
             MsgBox("erreur de lecture")
         End Try
     End Sub
