@@ -211,6 +211,8 @@ Partial Public Class PROF
         Next
         If chr3 <> "ATEXFILE" Then
             MsgBox("Wrong file type in 'TORVATRO_to_dt2' routine, please contact the TORVATRO team.")
+            FileClose(Num_Data, Num_Ind)
+            fin_PGB()
             Exit Sub
         End If
 
@@ -221,6 +223,8 @@ Partial Public Class PROF
         Next
         If chr3 <> "CODE_TORVATRO_DEB PROF" Then
             MsgBox("Wrong file type in 'TORVATRO_to_dt2' routine, please contact the TORVATRO team.")
+            FileClose(Num_Data, Num_Ind)
+            fin_PGB()
             Exit Sub
         End If
 
@@ -231,6 +235,8 @@ Partial Public Class PROF
         Next
         If chr3 <> "DT2" And chr3 <> "RAW" Then
             MsgBox("Wrong file type in 'TORVATRO_to_dt2' routine, please contact the TORVATRO team.")
+            FileClose(Num_Data, Num_Ind)
+            fin_PGB()
             Exit Sub
         End If
         ''''''''''''''''fin de controle de la structure du fichier out
@@ -245,16 +251,19 @@ Partial Public Class PROF
                 ' PROF", then "DT2" or "RAW"). This offset must change if those tags change.
                 Dim offset As Integer = 33
                 Dim intoffset As Integer
+                Dim lu As Integer = 0
                 intoffset = fsr.Read(los_data, 0, offset)
                 Tof = Tof - offset
-                While Tof > 35
-                    intoffset = fsr.Read(los_data, 0, Tof)
+                While Tof > 0
+                    intoffset = fsr.Read(los_data, lu, Tof)
                     If intoffset = 0 Then
                         Exit While
                     End If
                     offset += intoffset
+                    lu += intoffset
                     Tof -= intoffset
                 End While
+                ReDim Preserve los_data(0 To lu - 1)
                 Tof = los_data.Length
                 FilePut(Num_Ind, los_data)
 
@@ -440,12 +449,12 @@ Partial Public Class PROF
                 tube(1) = "r"
                 tube(2) = " "
                 tube(3) = " "
-            ElseIf myvar4 >= 154 AndAlso myvar4 <= 1544 Then
+            ElseIf myvar4 >= 154 AndAlso myvar4 <= 154.4 Then
                 tube(0) = "C"
                 tube(1) = "u"
                 tube(2) = " "
                 tube(3) = " "
-            ElseIf myvar4 >= 178 AndAlso myvar4 <= 1789 Then
+            ElseIf myvar4 >= 178 AndAlso myvar4 <= 178.9 Then
                 tube(0) = "C"
                 tube(1) = "o"
                 tube(2) = " "
@@ -455,7 +464,7 @@ Partial Public Class PROF
                 tube(1) = "e"
                 tube(2) = " "
                 tube(3) = " "
-            ElseIf myvar4 >= 7 AndAlso myvar4 <= 714 Then
+            ElseIf myvar4 >= 70 AndAlso myvar4 <= 71.4 Then
                 tube(0) = "M"
                 tube(1) = "o"
                 tube(2) = " "
