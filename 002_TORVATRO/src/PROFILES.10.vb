@@ -45,7 +45,7 @@ Partial Public Class PROFILES
                 Next
                 ' Adjacent swaps move larger intensities towards the end of det_plot.
                 For ii = 0 To lo_PROF.les_scans.Count - 1 Step 1
-                    For jj = ii To lo_PROF.les_scans.Count - 2 Step 1
+                    For jj = 0 To lo_PROF.les_scans.Count - 2 - ii Step 1
                         If det_plot(jj) > det_plot(jj + 1) Then
                             som_intens = det_plot(jj)
                             det_plot(jj) = det_plot(jj + 1)
@@ -74,11 +74,10 @@ Partial Public Class PROFILES
                 nb_det = -1
                 For index_dq = 0 To lo_PROF.les_scans.Count - 1 Step 1
                     With lo_PROF.les_scans(index_dq)
-                        ' The peak window indices are recomputed only when this scan's first 2θ
-                        ' differs from scan 0's by more than 0.001. Otherwise idx_deb and idx_fin
-                        ' keep the values from an earlier scan or plane, which are 0 on the first
-                        ' pass.
-                        If Math.Abs(lo_PROF.les_scans(0).Deux_theta(0) - lo_PROF.les_scans(index_dq).Deux_theta(0)) > 0.001 Then
+                        ' The peak window indices are recomputed for the first scan and whenever
+                        ' this scan's first 2θ differs from the previous scan's by more than 0.001.
+                        ' Otherwise idx_deb and idx_fin keep the values from the previous scan.
+                        If index_dq = 0 OrElse Math.Abs(lo_PROF.les_scans(index_dq - 1).Deux_theta(0) - lo_PROF.les_scans(index_dq).Deux_theta(0)) > 0.001 Then
                             For ii = 0 To lo_PROF.les_scans(index_dq).Deux_theta.Count - 1 Step 1
                                 If .Fit_peak_deb(i, j) < lo_PROF.les_scans(index_dq).Deux_theta(ii) Then
                                     Exit For
@@ -197,11 +196,10 @@ Partial Public Class PROFILES
                             End If
                         Next
                     Next
-                    ' This exchange sort does not promise to keep the azimuth order among entries
-                    ' with equal declination.
+                    ' Entries with equal declination are ordered by azimuth.
                     For index_dq = 0 To nb_det - 1 Step 1
                         For index_dz = index_dq + 1 To nb_det Step 1
-                            If Declinaison_FDP(index_dq) > Declinaison_FDP(index_dz) Then
+                            If Declinaison_FDP(index_dq) > Declinaison_FDP(index_dz) OrElse (Declinaison_FDP(index_dq) = Declinaison_FDP(index_dz) AndAlso Azimuth_FDP(index_dq) > Azimuth_FDP(index_dz)) Then
                                 coef_FWHM = Azimuth_FDP(index_dq) : Azimuth_FDP(index_dq) = Azimuth_FDP(index_dz) : Azimuth_FDP(index_dz) = coef_FWHM
                                 coef_FWHM = Declinaison_FDP(index_dq) : Declinaison_FDP(index_dq) = Declinaison_FDP(index_dz) : Declinaison_FDP(index_dz) = coef_FWHM
                                 coef_FWHM = Aire(index_dq) : Aire(index_dq) = Aire(index_dz) : Aire(index_dz) = coef_FWHM
@@ -228,6 +226,8 @@ Partial Public Class PROFILES
                         Case DialogResult.Yes
                         Case DialogResult.No
                     End Select
+                Finally
+                    If StreamFichierLu IsNot Nothing Then StreamFichierLu.Close()
                 End Try
 
             Next
@@ -271,7 +271,7 @@ Partial Public Class PROFILES
                 nb_det = -1
                 For index_dq = 0 To lo_PROF.les_scans.Count - 1 Step 1
                     With lo_PROF.les_scans(index_dq)
-                        If Math.Abs(lo_PROF.les_scans(0).Deux_theta(0) - lo_PROF.les_scans(index_dq).Deux_theta(0)) > 0.001 Then
+                        If index_dq = 0 OrElse Math.Abs(lo_PROF.les_scans(index_dq - 1).Deux_theta(0) - lo_PROF.les_scans(index_dq).Deux_theta(0)) > 0.001 Then
                             For ii = 0 To lo_PROF.les_scans(index_dq).Deux_theta.Count - 1 Step 1
                                 If .Fit_peak_deb(i, j) < lo_PROF.les_scans(index_dq).Deux_theta(ii) Then
                                     Exit For
@@ -363,7 +363,7 @@ Partial Public Class PROFILES
                     Next
                     For index_dq = 0 To nb_det - 1 Step 1
                         For index_dz = index_dq + 1 To nb_det Step 1
-                            If Declinaison_FDP(index_dq) > Declinaison_FDP(index_dz) Then
+                            If Declinaison_FDP(index_dq) > Declinaison_FDP(index_dz) OrElse (Declinaison_FDP(index_dq) = Declinaison_FDP(index_dz) AndAlso Azimuth_FDP(index_dq) > Azimuth_FDP(index_dz)) Then
                                 coef_FWHM = Azimuth_FDP(index_dq) : Azimuth_FDP(index_dq) = Azimuth_FDP(index_dz) : Azimuth_FDP(index_dz) = coef_FWHM
                                 coef_FWHM = Declinaison_FDP(index_dq) : Declinaison_FDP(index_dq) = Declinaison_FDP(index_dz) : Declinaison_FDP(index_dz) = coef_FWHM
                                 coef_FWHM = Aire(index_dq) : Aire(index_dq) = Aire(index_dz) : Aire(index_dz) = coef_FWHM
@@ -386,6 +386,8 @@ Partial Public Class PROFILES
                         Case DialogResult.Yes
                         Case DialogResult.No
                     End Select
+                Finally
+                    If StreamFichierLu IsNot Nothing Then StreamFichierLu.Close()
                 End Try
 
             Next
