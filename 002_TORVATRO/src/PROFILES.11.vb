@@ -38,6 +38,7 @@ Partial Public Class PROFILES
         ' Each WriteLine is one record of the control file, and the fitting program reads them in
         ' this exact order.
         strwriter = New StreamWriter(mypath & "\Options.ctl")
+        Try
 
         strwriter.WriteLine("5               ! 0 >= ODF, 1 >= PF, 2 >= IPF, 3 >= Components, 5 >= Profile")
         strwriter.WriteLine(DirName_TORVATRO & "\" & FileSansExt & ".jjf")
@@ -206,6 +207,9 @@ Partial Public Class PROFILES
         strwriter.WriteLine(PROF_Precision.ToString & "      !precision")
         strwriter.Close()
         strwriter.Dispose()
+        Finally
+            strwriter.Close()
+        End Try
 
     End Sub
 
@@ -259,6 +263,7 @@ Partial Public Class PROFILES
 
         While True
 
+            progress_tmp = resultat
             resultat = "0"
 
             If System.IO.File.Exists(mypath & "\progress.tmp") Then
@@ -268,7 +273,6 @@ Partial Public Class PROFILES
                 Dim reader As New System.IO.StreamReader(str1)
                 System.Windows.Forms.Application.DoEvents()
 
-                progress_tmp = resultat
                 resultat = reader.ReadLine
                 If resultat <= 100 And progress_tmp <> resultat Then active_PGB(resultat, 100, 0, 0)
 
@@ -277,6 +281,7 @@ Partial Public Class PROFILES
             Else
                 MsgBox("Calculation failed")
                 fin_PGB()
+                Panel_Prof_calmet.Enabled = True
                 Exit Sub
             End If
 
@@ -286,7 +291,7 @@ Partial Public Class PROFILES
                 ' n Y values and range residual values. Reading can fail while the file is being
                 ' rewritten, so errors are ignored and the graph is retried on the next pass.
                 If System.IO.File.Exists(mypath & "\profile.bin") Then
-                    Dim streamdiff As New System.IO.FileStream(mypath & "\profile.bin", IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
+                    Using streamdiff As New System.IO.FileStream(mypath & "\profile.bin", IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.ReadWrite)
                     Dim reader As New BinaryReader(streamdiff)
                     Dim myindex As Single
                     BIN_range = reader.ReadSingle
@@ -306,6 +311,7 @@ Partial Public Class PROFILES
                     Next
                     reader.Close()
                     streamdiff.Close()
+                    End Using
 
                     PROF_actualisegraph(BIN_range)
                     Threading.Thread.Sleep(200)
@@ -352,6 +358,7 @@ Partial Public Class PROFILES
         If rep2 = Windows.Forms.DialogResult.Yes Or rep2 = Windows.Forms.DialogResult.No Then
         End If
         fin_PGB()
+        Panel_Prof_calmet.Enabled = True
 
         Exit Sub
 
@@ -360,7 +367,7 @@ Transfert:
         Threading.Thread.Sleep(2000)
 
         If InStr(FileSansExt, ".prof") > 0 Then
-            FileCopy(mypath & "\scans_fit.dat", DirName_TORVATRO & "\" & Mid(FileSansExt, 1, FileSansExt.Length) & "_fit.prof.torvatro")
+            FileCopy(mypath & "\scans_fit.dat", DirName_TORVATRO & "\" & Mid(FileSansExt, 1, InStr(FileSansExt, ".prof") - 1) & "_fit.prof.torvatro")
         Else
             FileCopy(mypath & "\scans_fit.dat", DirName_TORVATRO & "\" & FileSansExt & "_fit.prof.torvatro")
         End If
