@@ -78,11 +78,14 @@ Partial Public Class PROFILES
                                 nb_interval_bkg = nb_interval_bkg + 1
                             End If
                         Next
-                        ' Panels are filled from entry 0 upward for as many entries as were
-                        ' counted. Only five panels exist, so a count above five still sets
+                        ' Panels are filled in order from the usable entries only. Only five
+                        ' panels exist, so a count above five still sets
                         ' NUD_interval_bgd but shows no extra panels.
-                        For i = 0 To nb_interval_bkg - 1
-                            Select Case i
+                        Dim n_bkg As Integer = -1
+                        For i = 0 To .BkGd_zones_debut.Count - 1
+                            If .BkGd_zones_debut(i) < 1 Or .BkGd_zones_fin(i) <= 1 Then Continue For
+                            n_bkg = n_bkg + 1
+                            Select Case n_bkg
                                 Case 0
                                     pan_bg_0.Visible = True
                                     ' The -1 turns the 1-based zone index into a Deux_theta
@@ -447,11 +450,12 @@ Partial Public Class PROFILES
                 Next Count_phases
             End With
 
-            ' Puts back the value saved on entry, so the flag's state after this method matches
-            ' its state before it.
-            Prof_Initialisation = Bool_Init
         End With ' with parametres fits
         End If
+
+        ' Puts back the value saved on entry, so the flag's state after this method matches
+        ' its state before it.
+        Prof_Initialisation = Bool_Init
     End Sub
 
 
