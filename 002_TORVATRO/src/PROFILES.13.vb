@@ -212,7 +212,7 @@ Partial Public Class PROFILES
                 .ROI_Indice_debut = Indice_roi_min
                 .ROI_Indice_fin = Indice_roi_max
                 .laMethode = LAMETHODE
-                .BkGd_type = NUD_degree.Value 'indique le nombre de coefficients
+                .BkGd_degree = NUD_degree.Value 'indique le nombre de coefficients
                 For i = 0 To NUD_interval_bgd.Value - 1
                     .BkGd_zones_debut(i) = lo_PROF.les_scans(PRF_Profile - 1).BkGd_zones_debut(i)
                     .BkGd_zones_fin(i) = lo_PROF.les_scans(PRF_Profile - 1).BkGd_zones_fin(i)
@@ -387,6 +387,9 @@ Partial Public Class PROFILES
 
         Catch ex As Exception
             MsgBox("error in routine 'Fait une carto'")
+        Finally
+            If bmpData IsNot Nothing Then bmp.UnlockBits(bmpData)
+            bmp.Dispose()
         End Try
     End Function
 
