@@ -23,7 +23,7 @@ Partial Public Class PROFILES
 
         ' The elapsed time is shown only when the scan's TimeStamp exceeds 1,600,000. It is
         ' printed relative to the first scan, with three decimals.
-        If lo_PROF.les_scans(Num_Profile - 1).TimeStamp > 1000 ^ 2 * 1.6 Then
+        If Num_Profile > 0 AndAlso lo_PROF.les_scans(Num_Profile - 1).TimeStamp > 1000 ^ 2 * 1.6 Then
             lbl_title.Text += " at " & (lo_PROF.les_scans(Num_Profile - 1).TimeStamp - lo_PROF.les_scans(0).TimeStamp).ToString("#0.000") & "s"
         End If
 
@@ -210,7 +210,7 @@ Partial Public Class PROFILES
                 End If
             Next y
             ' When no point lies beyond the view's right edge, the subset ends at the last point.
-            If imax < 0 Then imax = lo_PROF.Nb_Donnees_lu - 1
+            If imax < 0 Then imax = lo_PROF.Nb_Donnees_lu
 
             ' boucle de binding de data point, à partir du sous ensemble
             Dim TwoThetaZoom(), sumZoom() As Single
