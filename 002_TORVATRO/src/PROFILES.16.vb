@@ -73,11 +73,13 @@ Partial Public Class PROFILES
     Private Sub NUD_FWHM_6_ValueChanged(sender As Object, e As EventArgs) Handles NUD_FWHM_6.ValueChanged
 
         checkNUD(NUD_FWHM_6)
+        PROF_actualisegraph(PRF_Profile)
 
     End Sub
     Private Sub NUD_FWHM_7_ValueChanged(sender As Object, e As EventArgs) Handles NUD_FWHM_7.ValueChanged
 
         checkNUD(NUD_FWHM_7)
+        PROF_actualisegraph(PRF_Profile)
 
     End Sub
     Private Sub NUD_FWHM_8_ValueChanged(sender As Object, e As EventArgs) Handles NUD_FWHM_8.ValueChanged
@@ -528,6 +530,7 @@ Partial Public Class PROFILES
 
                     debut_PGB("Preparing data.")
                     If checkspecialchar(datafilefull_TORVATRO) = False Then
+                        fin_PGB()
                         Exit Sub
                     End If
                     'Le fit AAC
