@@ -30,11 +30,11 @@ Partial Public Class PROFILES
                     .fit_delta_param_beta(new_nb_phase - 1) = .fit_delta_param_beta(last_nb_phase - 1)
                     .fit_delta_param_gamma(new_nb_phase - 1) = .fit_delta_param_gamma(last_nb_phase - 1)
                     .fit_delta_fact_form(new_nb_phase - 1) = .fit_delta_fact_form(last_nb_phase - 1)
-                    ' Every column of the new phase gets column 0 of the old last phase, not the
-                    ' matching column.
+                    ' Every column of the new phase gets the matching column of the old last
+                    ' phase.
                     For jj = 0 To .fit_delta_FWHM.GetLength(1) - 1
-                        .fit_delta_FWHM(new_nb_phase - 1, jj) = .fit_delta_FWHM(last_nb_phase - 1, 0)
-                        .fit_delta_intens(new_nb_phase - 1, jj) = .fit_delta_intens(last_nb_phase - 1, 0)
+                        .fit_delta_FWHM(new_nb_phase - 1, jj) = .fit_delta_FWHM(last_nb_phase - 1, jj)
+                        .fit_delta_intens(new_nb_phase - 1, jj) = .fit_delta_intens(last_nb_phase - 1, jj)
                     Next
                 End With
             End If
@@ -186,7 +186,7 @@ Partial Public Class PROFILES
         End Select
     End Sub
     Private Sub SaveGraphToImageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveGraphToImageToolStripMenuItem.Click
-        ' Any failure, including a failed save, is swallowed with no message.
+        ' Any failure, including a failed save, is reported in a message.
         Try
             Dim target_resolution As Single = 2 ' trs haute resolution
             Dim bm_PROF As Bitmap
@@ -205,8 +205,10 @@ Partial Public Class PROFILES
             If SaveFileDialog_PROF.ShowDialog = DialogResult.OK Then
                 bm_PROF.Save(SaveFileDialog_PROF.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If
+            bm_PROF.Dispose()
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub btn_help_youtube2_Click(sender As Object, e As EventArgs) Handles btn_help_youtube2.Click
@@ -251,8 +253,8 @@ Suiv_scan_1:
         End If
 
         Enable_Phase(Lbl_Crystal_1.Text, NUD_a_1, NUD_b_1, NUD_c_1, NUD_alpha_1, NUD_beta_1, NUD_gamma_1)
-        ' Marked scan 1 or 2 redraws scan 1, and marked scan 5 redraws scan 4.
-        PROF_actualisegraph(Math.Max(1, lo_PROF.le_scan_marque - 1))
+        ' The marked scan is redrawn.
+        PROF_actualisegraph(lo_PROF.le_scan_marque)
 
     End Sub
     ''' <summary>
@@ -289,7 +291,7 @@ Suiv_scan_2:
 
         End If
         Enable_Phase(Lbl_Crystal_2.Text, NUD_a_2, NUD_b_2, NUD_c_2, NUD_alpha_2, NUD_beta_2, NUD_gamma_2)
-        PROF_actualisegraph(Math.Max(1, lo_PROF.le_scan_marque - 1))
+        PROF_actualisegraph(lo_PROF.le_scan_marque)
 
     End Sub
     ''' <summary>
@@ -326,7 +328,7 @@ Suiv_scan_3:
 
         End If
         Enable_Phase(Lbl_Crystal_3.Text, NUD_a_3, NUD_b_3, NUD_c_3, NUD_alpha_3, NUD_beta_3, NUD_gamma_3)
-        PROF_actualisegraph(Math.Max(1, lo_PROF.le_scan_marque - 1))
+        PROF_actualisegraph(lo_PROF.le_scan_marque)
 
     End Sub
     ''' <summary>
@@ -363,7 +365,7 @@ Suiv_scan_4:
 
         End If
         Enable_Phase(Lbl_Crystal_4.Text, NUD_a_4, NUD_b_4, NUD_c_4, NUD_alpha_4, NUD_beta_4, NUD_gamma_4)
-        PROF_actualisegraph(Math.Max(1, lo_PROF.le_scan_marque - 1))
+        PROF_actualisegraph(lo_PROF.le_scan_marque)
 
     End Sub
     ''' <summary>
