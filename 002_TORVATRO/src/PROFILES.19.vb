@@ -18,7 +18,7 @@ Partial Public Class PROFILES
 
         pathout = IO.Path.Combine(DirName_TORVATRO, "all_scans.bmp")
         ' When timestamps are present, each scan gets its interval to the next scan. The last scan
-        ' reuses the previous interval. This step reads the scan at index Nb_Scans - 2.
+        ' reuses the previous interval (index Nb_Scans - 2), or 1 when it is the only scan.
         Dim echtime(lo_PROF.Nb_Scans - 1) As Double
 
         If lo_PROF.les_scans(0).TimeStamp > 0 Then
@@ -26,7 +26,7 @@ Partial Public Class PROFILES
             For i = 0 To lo_PROF.Nb_Scans - 1 - 1
                 echtime(i) = lo_PROF.les_scans(i + 1).TimeStamp - lo_PROF.les_scans(i).TimeStamp
             Next
-            echtime(lo_PROF.Nb_Scans - 1) = echtime(lo_PROF.Nb_Scans - 2)
+            echtime(lo_PROF.Nb_Scans - 1) = If(lo_PROF.Nb_Scans > 1, echtime(lo_PROF.Nb_Scans - 2), 1)
             minechtime = Matrix.Min(echtime)
             Dim maxechtime As Double = Matrix.Max(echtime)
 
@@ -358,6 +358,7 @@ Partial Public Class PROFILES
         Dim meth As Integer
         Dim sys_ph As Integer
         Dim myStreamWriter As IO.StreamWriter = New IO.StreamWriter(prof_DataFileFull)
+        Try
 
 
         ' A leading 5 marks the file as a Profile file.
@@ -527,7 +528,9 @@ Partial Public Class PROFILES
         Next i
 
         myStreamWriter.Close()
-        myStreamWriter.Dispose()
+        Finally
+            myStreamWriter.Dispose()
+        End Try
 
 
     End Sub
