@@ -29,6 +29,7 @@ Partial Public Class PROFILES
         Dim param_delta_alphaind(9) As Single, param_delta_betaind(9) As Single, param_delta_gammaind(9) As Single
         Dim delta_fact_form(9) As Single
         FileReader = New System.IO.StreamReader(prof_DataFileFull)
+        Try
         Dim The_pic_num As Integer
 
         ' Defaults for all ten phases, so phases the file does not define still show a=b=c=0.405
@@ -41,7 +42,7 @@ Partial Public Class PROFILES
             parambetaind(jjj) = 90.0
             paramgammaind(jjj) = 90.0
         Next
-        ' Flag_Lou stays True for the whole fill and is reset only at the very end of this method.
+        ' Flag_Lou stays True for the whole fill and is reset when this method ends, even on an error.
         Flag_Lou = True
         RB_fittinf.Checked = True
         stringReader = FileReader.ReadLine
@@ -493,7 +494,10 @@ Partial Public Class PROFILES
 
         PROF_Param_Fit.NUD_Delta_Intens_9.Value = CDec(delta_picintens(9))
         PROF_Param_Fit.NUD_Delta_FWHM_9.Value = CDec(delta_FWHM(9))
-        Flag_Lou = False
+        Finally
+            FileReader.Dispose()
+            Flag_Lou = False
+        End Try
     End Sub
 
 
