@@ -24,8 +24,11 @@ Partial Public Class PROFILES
         ' The whole saved profile is read only to borrow its settings; its measured data is not
         ' used.
         FileOpen(F_Param, Nom_Fichier_Param, OpenMode.Binary)
-        lo_PROF_TRT.read_bin_File(F_Param)
-        FileClose(F_Param)
+        Try
+            lo_PROF_TRT.read_bin_File(F_Param)
+        Finally
+            FileClose(F_Param)
+        End Try
 
         Dim jj As Integer
         Dim Indic_Pic As Integer
@@ -49,10 +52,11 @@ Partial Public Class PROFILES
                     .les_Phases.Add(p_pic)
                 Next p_pic
 
-                ' Tube, wavelengths and phases above are already replaced when this test fails.
-                ' Only the per-scan settings are skipped when the scan counts differ.
+                ' Tube, wavelengths and phases above are replaced whatever the scan counts. Only
+                ' the per-scan settings are skipped when the scan counts differ, and the message
+                ' says so.
                 If .Nb_Scans <> lo_PROF_TRT.Nb_Scans Then
-                    MsgBox("Parameter transfert impossible")
+                    MsgBox("Parameter transfert impossible for the scans (different number of scans)")
                 Else
                     For Indic_Pic = 0 To .Nb_Scans - 1
                         For jj = 0 To 3
@@ -213,12 +217,14 @@ Partial Public Class PROFILES
 
         Array.Sort(pic_w)
 
-        ' place(j) is the unsorted index of the j-th smallest gap. Equal widths all map to the
-        ' last matching index, so two identical gaps give the same zone twice.
+        ' place(j) is the unsorted index of the j-th smallest gap. Each matched sorted entry is
+        ' used once, so equal widths map to distinct gaps.
         For i = 0 To nbfigu
             For j = 0 To nbfigu
                 If widtemp(i) = pic_w(j) Then
                     place(j) = i
+                    pic_w(j) = Single.NaN
+                    Exit For
                 End If
             Next j
         Next i
@@ -294,9 +300,9 @@ Partial Public Class PROFILES
         h2 = h * h : k2 = k * k : l2 = l * l
         Select Case Code_Cristal
             Case Is = 1 '"Monoclinique"
-                ' End stops the whole application, not only this calculation.
+                ' No position is computed for this case.
                 MsgBox("*** Ce cas de symmetrie n'est pas encore fonctionnel ***")
-                End
+                Return Single.NaN
             Case Is = 2 '"Orthorhombique"
                 ' alpha, beta and gamma go straight into Math.Sin and Math.Cos, so they must be in
                 ' radians.
@@ -309,7 +315,7 @@ Partial Public Class PROFILES
             Case Is = 4 '"Rhomboëdrique"
                 Dp_sur_sin2theta = (h2 + k2 + l2) * Math.Sin(alpha) * Math.Sin(alpha) + _
                                    2 * (h * k + k * l + l * h) * (Math.Cos(alpha) * Math.Cos(alpha) - Math.Cos(alpha))
-                d = a * (1 - 3 * Math.Cos(alpha) * Math.Cos(alpha) + 2 * Math.Pow(Math.Cos(alpha), 3)) / Math.Sqrt(Dp_sur_sin2theta)
+                d = a * Math.Sqrt(1 - 3 * Math.Cos(alpha) * Math.Cos(alpha) + 2 * Math.Pow(Math.Cos(alpha), 3)) / Math.Sqrt(Dp_sur_sin2theta)
 
             Case Is = 5 '"Hexagonal"
                 ' Only a and c are used here; b is ignored.
