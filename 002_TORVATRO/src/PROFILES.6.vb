@@ -8,8 +8,11 @@ Partial Public Class PROFILES
     ''' detector images go to BackgroundImage, so the circle and markers show on top of them.
     ''' </summary>
     Private Sub PROF_drawPF()
+        Dim oldImage As Image = imageFile2
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
         imageFile2 = New Bitmap(PictureBox_prof.Width, PictureBox_prof.Height, Imaging.PixelFormat.Format32bppArgb)
         PictureBox_prof.Image = imageFile2
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         imageFile2 = PictureBox_prof.Image
         ' myGraphics is created here and reused by Trace_FDP_Pulstec, which never creates its
         ' own, so that routine only works when called from this method after this line.
@@ -99,7 +102,7 @@ Partial Public Class PROFILES
             myGraphics.DrawLine(p2, New Point(cx, cy), New Point(x1, y1))
             ' The label is taken from the marked scan's place in its block, not from
             ' PRF_Profile.
-            lbl_phikhi.Text = "Alpha: " & ((lo_PROF.le_scan_marque - Debut_scan - 1) * 360 / Nb_scans_dim).ToString("#0.00") & "°"
+            lbl_phikhi.Text = "Alpha: " & ((lo_PROF.le_scan_marque - Debut_scan) * 360 / Nb_scans_dim).ToString("#0.00") & "°"
             Exit Sub
         End If
 
@@ -143,6 +146,7 @@ Partial Public Class PROFILES
             circleRect.Height = CInt(nx)
             ' A pie from 0 to 360 is a full filled disc centred on the pole.
             myGraphics.FillPie(b, circleRect, 0, 360)
+            b.Dispose()
         Next
     End Sub
 
@@ -473,6 +477,7 @@ Partial Public Class PROFILES
             While lo_PROF.Fich_MES_Index(i1) = lo_PROF.Fich_MES_Index(lo_PROF.le_scan_marque) And i1 < lo_PROF.Nb_Scans - 1
                 i1 = i1 + 1
             End While
+            If lo_PROF.Fich_MES_Index(i1) <> lo_PROF.Fich_MES_Index(lo_PROF.le_scan_marque) Then i1 = i1 - 1
 
         Next i1
 
@@ -586,6 +591,7 @@ Partial Public Class PROFILES
             circleRect.Height = CInt(nx)
 
             myGraphics.FillPie(b, circleRect, 0, 360)
+            b.Dispose()
 
         Next
 
@@ -663,7 +669,7 @@ Partial Public Class PROFILES
 
         For scan = 0 To lo_PROF.Nb_Scans - 1
             intensity_max = Math.Max(intensity_max, lo_PROF.les_scans(scan).X_intensTOUT.AsParallel.Max)
-            intensity_min = Math.Max(intensity_min, lo_PROF.les_scans(scan).X_intensTOUT.AsParallel.Min)
+            intensity_min = Math.Min(intensity_min, lo_PROF.les_scans(scan).X_intensTOUT.AsParallel.Min)
 
         Next
         ' Replaces the maximum found above; the colour scale always tops out at 20.
