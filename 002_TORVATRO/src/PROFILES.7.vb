@@ -36,6 +36,7 @@ Partial Public Class PROFILES
 
         Largeur_Pic = PictureBox_prof.Width
         Hauteur_Pic = PictureBox_prof.Height
+        Rayon = Math.Min(Largeur_Pic, Hauteur_Pic) / 2
 
         PictureBox_prof.BackgroundImage = Nothing
 
@@ -109,6 +110,7 @@ Partial Public Class PROFILES
 
             ' A sweep from 0 to 360 fills a full disc.
             myGraphics.FillPie(myBrush, macoord, 0, 360)
+            myBrush.Dispose()
 
         Next
 
