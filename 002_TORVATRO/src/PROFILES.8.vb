@@ -161,10 +161,10 @@ Partial Public Class PROFILES
                 'this implies that the main background is on the all spectrum
                 '  of Theta explored for all the scans
                 'To improve, look for on the saved file up and down bound for xi and xf
-                If Math.Abs(lo_PROF.les_scans(0).Deux_theta(0) - lo_PROF.les_scans(r).Deux_theta(0)) > 0.001 Then
+                If r = 0 OrElse Math.Abs(lo_PROF.les_scans(r - 1).Deux_theta(0) - lo_PROF.les_scans(r).Deux_theta(0)) > 0.001 Then
 
-                    ' Bounds are recomputed only when this scan starts more than 0.001° away from
-                    ' scan 0. Otherwise the xi/xf from the last recomputation, or from scan 0,
+                    ' Bounds are recomputed for scan 0 and whenever this scan starts more than
+                    ' 0.001° away from the previous scan. Otherwise the previous scan's xi/xf
                     ' stay in force.
                     For t = 0 To lo_PROF.les_scans(r).Deux_theta.Count - 1
                         If thetai(i) < lo_PROF.les_scans(r).Deux_theta(t) Then Exit For
@@ -309,7 +309,7 @@ TryAppo:
                     ' pour chque valeur after 
                     For sort = pt + 1 To compteurpoints(i)
                         '   si la valeur pt+1 est plus petite que sort
-                        If Declinaison_FDP(pt) > Declinaison_FDP(sort) Then
+                        If Declinaison_FDP(pt) > Declinaison_FDP(sort) OrElse (Declinaison_FDP(pt) = Declinaison_FDP(sort) AndAlso Azimuth_FDP(pt) > Azimuth_FDP(sort)) Then
                             ' echange
                             tampon = Azimuth_FDP(pt)
                             ' All four arrays are swapped together so each point keeps its own
@@ -394,7 +394,7 @@ TryAppo:
                     ' The step is the gap between the first two distinct values, and every later
                     ' gap must equal it exactly as a Single.
                     pas_dp_temp = dpunique_temp(1) - dpunique_temp(0)
-                    For ka = 0 To dpunique_temp.Count - 3
+                    For ka = 0 To dpunique_temp.Count - 2
                         If (dpunique_temp(ka + 1) - dpunique_temp(ka)) <> pas_dp_temp Then
                             lapolfig.Regular_Grid = False
                             Exit For
@@ -502,6 +502,8 @@ TryAppo:
                 lo_expf_local.List_PF.Add(lapolfig)
             Catch ex As Exception
                 Call New MessageBox("Problem during writing CRM file(s)", False, False, "echec").ShowDialog()
+            Finally
+                Confichier.Close()
             End Try
 
         Next i
