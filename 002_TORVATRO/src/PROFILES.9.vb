@@ -109,9 +109,10 @@ Partial Public Class PROFILES
                 'gestion barre de progression
                 '----------------------------
                 Call active_PGB(Ke + 1, lo_PROF.Nb_Scans, indexfigu + 1, nbfigu)
-                ' The bounds are searched again only when this scan's 2θ axis starts more than
-                ' 0.001 away from scan 0. Otherwise the indices from the last search are kept.
-                If Math.Abs(lo_PROF.les_scans(0).Deux_theta(0) - lo_PROF.les_scans(Ke).Deux_theta(0)) > 0.001 Then
+                ' The bounds are searched again for scan 0 and when this scan's 2θ axis starts more
+                ' than 0.001 away from the previous scan's. Otherwise the indices from the last
+                ' search are kept.
+                If Ke = 0 OrElse Math.Abs(lo_PROF.les_scans(Ke - 1).Deux_theta(0) - lo_PROF.les_scans(Ke).Deux_theta(0)) > 0.001 Then
                     For Juinf = 0 To lo_PROF.les_scans(Ke).Deux_theta.Count - 1
                         If thetai(indexfigu) < lo_PROF.les_scans(Ke).Deux_theta(Juinf) Then Exit For
                     Next
@@ -219,12 +220,12 @@ Partial Public Class PROFILES
                         Next
                     Next
 
-                    For Ke = 0 To compteurpoints(indexfigu) - 1
+                    For Ke = 0 To compteurpoints(indexfigu)
 
-                        ' Cell indices are taken relative to the first kept point. For khi 12 with
-                        ' a first khi of 0 and a 5° step, Int(2.4) + 1 = 3.
-                        indexh = Int((Declinaison_FDP(Ke) - Declinaison_FDP(0)) / .PasKhi) + 1
-                        indexk = Int((Azimuth_FDP(Ke) - Azimuth_FDP(0)) / .PasPhi) + 1
+                        ' Cell indices follow the absolute cell boundaries. For khi 12 at a 5°
+                        ' step, Int(2.4) + 1 = 3.
+                        indexh = Int(Declinaison_FDP(Ke) / .PasKhi) + 1
+                        indexk = Int(Azimuth_FDP(Ke) / .PasPhi) + 1
                         .intensite_reg(indexh, indexk) += Aire(Ke)
                         .bdf_inf_reg(indexh, indexk) = LO_Bgd_Intens_PF(Ke)
                         .bdf_sup_reg(indexh, indexk) = LO_Bgd_Intens_PF(Ke)
@@ -234,23 +235,28 @@ Partial Public Class PROFILES
 
                     Dim Liste_PRoches(3) As Single
                     Dim Liste_Intens(3) As Single
+                    Dim Liste_Index(3) As Integer
 
                     Dim Present_Valeur As Boolean = False
                     For indexh = 1 To CInt(.Max_Khi / .PasKhi)
                         For indexk = 1 To .Nbe_Cases
                             Present_Valeur = False
                             Dim poids As Single
+                            Dim somme_intens As Single = 0.0!
+                            Dim somme_poids As Single = 0.0!
                             For KeP = 0 To 3
                                 ' 5000 is larger than any angular distance on the sphere, which is
                                 ' at most 180°, so the first real point always replaces it.
                                 Liste_PRoches(KeP) = 5000.0!
                                 Liste_Intens(KeP) = -1000.0!
+                                Liste_Index(KeP) = -1
 
-                                For Ke = 0 To compteurpoints(indexfigu) - 1
+                                For Ke = 0 To compteurpoints(indexfigu)
                                     poids = Distance_Sphere(.Phi_reg(indexh, indexk), .khi_reg(indexh, indexk), Azimuth_FDP(Ke), Declinaison_FDP(Ke))
-                                    If poids < Liste_PRoches(KeP) Then
+                                    If poids < Liste_PRoches(KeP) AndAlso Array.IndexOf(Liste_Index, Ke, 0, KeP) < 0 Then
                                         Liste_PRoches(KeP) = poids
                                         Liste_Intens(KeP) = Aire(Ke)
+                                        Liste_Index(KeP) = Ke
                                     End If
                                 Next
                             Next
@@ -258,7 +264,8 @@ Partial Public Class PROFILES
                                 ' Points closer than 0.01° count as lying on the cell centre, and
                                 ' their intensity is taken directly instead of being weighted.
                                 If Liste_PRoches(KeP) > 0.01 Then
-                                    .intensite_reg(indexh, indexk) += (Liste_Intens(KeP) / Liste_PRoches(KeP))
+                                    somme_intens += (Liste_Intens(KeP) / Liste_PRoches(KeP))
+                                    somme_poids += (1.0! / Liste_PRoches(KeP))
                                 Else
                                     .intensite_reg(indexh, indexk) = Liste_Intens(KeP)
                                     Present_Valeur = True
@@ -266,7 +273,7 @@ Partial Public Class PROFILES
                                 End If
                             Next
 
-                            If Present_Valeur Then .intensite_reg(indexh, indexk) = .intensite_reg(indexh, indexk) / Accord.Math.Matrix.Sum(Liste_PRoches)
+                            If Not Present_Valeur Then .intensite_reg(indexh, indexk) = somme_intens / somme_poids
 
                             ' The 0.01 floor keeps every cell positive, so Intens_Min is never
                             ' below 0.01.
@@ -290,9 +297,11 @@ Partial Public Class PROFILES
                 End With
 
             Catch ex As Exception
-                ' Any failure skips only this figure. The loop goes on, and the success message
-                ' and the save still follow.
+                ' Any failure stops the processing. The progress bar is closed, and nothing is
+                ' reported as successful or saved.
                 Call New MessageBox("Problem during writing XIPF file(s)", False, False, "echec").ShowDialog()
+                Call fin_PGB()
+                Exit Sub
             End Try
 
         Next
@@ -441,7 +450,7 @@ Exit_cod:
                 'gestion barre de progression
                 '----------------------------
                 Call active_PGB(Ke + 1, lo_PROF.Nb_Scans, indexfigu + 1, nbfigu)
-                If Math.Abs(lo_PROF.les_scans(0).Deux_theta(0) - lo_PROF.les_scans(Ke).Deux_theta(0)) > 0.001 Then
+                If Ke = 0 OrElse Math.Abs(lo_PROF.les_scans(Ke - 1).Deux_theta(0) - lo_PROF.les_scans(Ke).Deux_theta(0)) > 0.001 Then
                     For Juinf = 0 To lo_PROF.les_scans(Ke).Deux_theta.Count - 1
                         If thetai(indexfigu) < lo_PROF.les_scans(Ke).Deux_theta(Juinf) Then Exit For
                     Next
@@ -533,16 +542,16 @@ Exit_cod:
                         Next
                     Next
 
-                    For Ke = 0 To compteurpoints(indexfigu) - 1
+                    For Ke = 0 To compteurpoints(indexfigu)
 
-                        ' Indices are relative to the first kept point, so that point falls in
-                        ' ring 1 and cell 1.
-                        indexh = Int((Declinaison_FDP(Ke) - Declinaison_FDP(0)) / .PasKhi) + 1
-                        indexk = Int((Azimuth_FDP(Ke) - Azimuth_FDP(0)) / .PasPhi) + 1
+                        ' Indices follow the absolute cell boundaries, matching the stored cell
+                        ' centres.
+                        indexh = Int(Declinaison_FDP(Ke) / .PasKhi) + 1
+                        indexk = Int(Azimuth_FDP(Ke) / .PasPhi) + 1
                         .intensite_reg(indexh, indexk) += Aire(Ke)
                         .bdf_inf_reg(indexh, indexk) = LO_Bgd_Intens_PF(Ke)
                         .bdf_sup_reg(indexh, indexk) = LO_Bgd_Intens_PF(Ke)
-                        ' Starting at 1, a cell with n scans is divided by n + 1 below.
+                        ' Starting at 1, a cell with n scans holds n + 1 and is divided by n below.
                         .Coef_Cor_reg(indexh, indexk) += 1
                     Next
 
@@ -550,7 +559,7 @@ Exit_cod:
                         For indexk = 1 To .Nbe_Cases
                             ' Cells with no scan are divided by 1 and then raised to the 0.01
                             ' floor.
-                            .intensite_reg(indexh, indexk) = .intensite_reg(indexh, indexk) / .Coef_Cor_reg(indexh, indexk)
+                            .intensite_reg(indexh, indexk) = .intensite_reg(indexh, indexk) / Math.Max(.Coef_Cor_reg(indexh, indexk) - 1.0!, 1.0!)
                             .intensite_reg(indexh, indexk) = Math.Max(.intensite_reg(indexh, indexk), 0.01)
                             .Coef_Cor_reg(indexh, indexk) = 1.0!
                         Next
@@ -564,6 +573,8 @@ Exit_cod:
 
             Catch ex As Exception
                 Call New MessageBox("Problem during writing XIPF file(s)", False, False, "echec").ShowDialog()
+                Call fin_PGB()
+                Exit Sub
             End Try
 
         Next
@@ -628,9 +639,9 @@ Exit_cod:
         py2 = CSng(System.Math.Sin(vp2) * System.Math.Sin(vt2))
         pz2 = CSng(System.Math.Cos(vt2))
 
-        ' In Single precision the dot product of two equal points can exceed 1, and Math.Acos then
-        ' returns NaN.
-        Distance = CSng(System.Math.Acos(px1 * px2 + py1 * py2 + pz1 * pz2) / rad)
+        ' In Single precision the dot product of two equal points can exceed 1, so it is kept
+        ' within [-1, 1] before Math.Acos.
+        Distance = CSng(System.Math.Acos(System.Math.Min(1.0, System.Math.Max(-1.0, px1 * px2 + py1 * py2 + pz1 * pz2))) / rad)
         Return Distance
 
     End Function
