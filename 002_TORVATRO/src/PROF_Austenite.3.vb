@@ -186,7 +186,11 @@ Partial Public Class PROF_Austenite
                 Else
                     the_chart.ChartAreas.Item(0).AxisY.Minimum = Tmp_min * 0.9
                 End If
-                the_chart.ChartAreas.Item(0).AxisY.Maximum = Tmp_max * 1.1
+                If Tmp_max < 0 Then
+                    the_chart.ChartAreas.Item(0).AxisY.Maximum = Tmp_max * 0.9
+                Else
+                    the_chart.ChartAreas.Item(0).AxisY.Maximum = Tmp_max * 1.1
+                End If
                 the_chart.ChartAreas.Item(0).AxisY.LabelStyle.Format = "#0.00"
                 the_chart.ChartAreas.Item(0).AxisY.Title = "Intensity ratio (%)"
 
