@@ -105,9 +105,10 @@ Partial Module Module_Education_3Dview
                 ' from 0 to 180 degrees. With a 0.5 partner on the same site, the loop below
                 ' shifts it to 180 to 360.
                 AngleF(i) = AngleI(i) + la_phase_courante.Occupancy(i) * 360.0F
+                If la_phase_courante.Occupancy(i) >= 1 Then atome_nombre(i) = -1
                 For k = 0 To atome_nombre(i)
-                    AngleI(i) += AngleF(i)
-                    AngleF(i) = AngleI(i) + la_phase_courante.Occupancy(contatomes(i, k)) * 360.0F
+                    AngleI(i) += la_phase_courante.Occupancy(contatomes(i, k)) * 360.0F
+                    AngleF(i) = AngleI(i) + la_phase_courante.Occupancy(i) * 360.0F
                 Next k
             Next i
         Else
@@ -145,9 +146,6 @@ Partial Module Module_Education_3Dview
             Else
                 Atome_Rayon_base = Module_Education.NUD_Taille_Atome.Value
             End If
-
-            AngleI(a) = 0.0
-            AngleF(a) = 360.0
 
 
 
@@ -307,9 +305,10 @@ Partial Module Module_Education_3Dview
             For i = 0 To la_phase_courante.NbAtome - 1
                 AngleI(i) = 0.0
                 AngleF(i) = AngleI(i) + la_phase_courante.Occupancy(i) * 360.0F
+                If la_phase_courante.Occupancy(i) >= 1 Then atome_nombre(i) = -1
                 For k = 0 To atome_nombre(i)
-                    AngleI(i) += AngleF(i)
-                    AngleF(i) = AngleI(i) + la_phase_courante.Occupancy(contatomes(i, k)) * 360.0F
+                    AngleI(i) += la_phase_courante.Occupancy(contatomes(i, k)) * 360.0F
+                    AngleF(i) = AngleI(i) + la_phase_courante.Occupancy(i) * 360.0F
                 Next k
             Next i
         Else
@@ -344,9 +343,6 @@ Partial Module Module_Education_3Dview
             Else
                 Atome_Rayon_base = Module_Education.NUD_Taille_Atome.Value
             End If
-
-            AngleI(a) = 0.0
-            AngleF(a) = 360.0
 
 
 

@@ -78,11 +78,12 @@ Partial Public Class Phases_Definition
                 longitude_ini_tab(i) = 0
                 ' Each atom's slice spans occupancy times 360 degrees, so 0.5 gives 0 to 180.
                 longitude_fin_tab(i) = longitude_ini_tab(i) + (la_phase_courante.Occupancy(i) * 360)
+                If la_phase_courante.Occupancy(i) >= 1 Then VB(i) = -1
                 For j = 0 To VB(i)
-                    ' Each stored partner moves the start along and sets a new end from that
-                    ' partner's occupancy.
-                    longitude_ini_tab(i) += longitude_fin_tab(i)
-                    longitude_fin_tab(i) = longitude_ini_tab(i) + (la_phase_courante.Occupancy(V(i, j)) * 360)
+                    ' Each stored partner moves the start along by that partner's slice; the end
+                    ' stays one slice of this atom's occupancy past the start.
+                    longitude_ini_tab(i) += (la_phase_courante.Occupancy(V(i, j)) * 360)
+                    longitude_fin_tab(i) = longitude_ini_tab(i) + (la_phase_courante.Occupancy(i) * 360)
                 Next
             Next
         Else
@@ -113,8 +114,6 @@ Partial Public Class Phases_Definition
                 rayon_atome = CType(NUD_Taille_Atome.Value, Single)
             End If
 
-            longitude_ini_tab(k) = 0
-            longitude_fin_tab(k) = 360
             For l = 0 To la_phase_courante.wyckoff_multi(k) - 1
                 ' Only one cell is added, so a coordinate below -1 stays negative.
                 If Atom_Coord_X(k, l) < 0 Then
