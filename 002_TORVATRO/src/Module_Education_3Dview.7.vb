@@ -126,14 +126,14 @@ Partial Module Module_Education_3Dview
         PP(7).Y = p3.Y
         PP(7).Z = p3.Z
 
-        ' Two triangles per parallelogram face, twelve in all. All three colour slots take
-        ' lacouleur, not the couleur argument.
+        ' Two triangles per parallelogram face, twelve in all. All three colour slots take the
+        ' couleur argument.
         If Module_Education.CB_showface.Checked = True Then
             Dim couleur_f1, couleur_f2, couleur_f3 As System.Windows.Media.Color
 
-            couleur_f1 = lacouleur
-            couleur_f2 = lacouleur
-            couleur_f3 = lacouleur
+            couleur_f1 = couleur
+            couleur_f2 = couleur
+            couleur_f3 = couleur
             cube_2.Children.Add(CreateTriangleModel(r, s, p2, couleur_f3))
             cube_2.Children.Add(CreateTriangleModel(r, p2, p3, couleur_f3))
             cube_2.Children.Add(CreateTriangleModel(s, p, p1, couleur_f2))
@@ -467,8 +467,10 @@ Partial Module Module_Education_3Dview
                     Dim phic2 As Single = Module_Education.NUD_phi2.Value * Math.PI / 180.0
                     Dim rot As Single
                     rot = Module_Education.NUD_rot_om.Value
-                    ' With a rotation of about zero, fi1, fi0, fi2 keep the first cell's values,
-                    ' so both cells show the same orientation.
+                    fi1 = phic1
+                    fi0 = phic
+                    fi2 = phic2
+                    ' With a rotation of about zero, the second cell keeps these starting angles.
                     If Math.Abs(rot) > 0.000001 Then
                         'de depart on a l'orientation centrale et l'angle variant.
                         'Donc on cree une seule orientation par pole  
@@ -542,17 +544,11 @@ Partial Module Module_Education_3Dview
                     fi0 = Phi0_2
                     fi2 = Phi2_2
                 End If
-                ' This runs after either branch above, so for hexagonal phases the second cell
-                ' always takes Phi1_2, Phi0_2, Phi2_2, plus 30° on phi2 unless x is along a.
+                ' This runs after either branch above, so for hexagonal phases the second cell's
+                ' phi2 gains 30° unless x is along a.
                 If laphase.SystemCrist = "Hexagonal" Then
-                    If EBSD_Interface.RB_x_in_a.Checked = True Then
-                        fi1 = Phi1_2
-                        fi0 = Phi0_2
-                        fi2 = Phi2_2
-                    Else
-                        fi1 = Phi1_2
-                        fi0 = Phi0_2
-                        fi2 = Phi2_2 + Math.PI / 6.0
+                    If EBSD_Interface.RB_x_in_a.Checked = False Then
+                        fi2 = fi2 + Math.PI / 6.0
                     End If
                 End If
 
@@ -599,16 +595,33 @@ Partial Module Module_Education_3Dview
         mat(1, 2) = s1 * s2
         mat(2, 2) = -s1 * c2 * s3 + c1 * c3
 
-        ' Rotation angle from the trace: acos((trace − 1) / 2). Math.Acos returns NaN if rounding
-        ' pushes the ratio just past ±1.
-        ang_axe(3) = Math.Acos((mat(0, 0) + mat(1, 1) + mat(2, 2) - 1) / 2)
+        ' Rotation angle from the trace: acos((trace − 1) / 2). The ratio is held within ±1, since
+        ' rounding can push it just past.
+        ang_axe(3) = Math.Acos(Math.Max(-1.0, Math.Min(1.0, (mat(0, 0) + mat(1, 1) + mat(2, 2) - 1) / 2)))
         Dim sinang As Single
         sinang = Math.Sin(ang_axe(3))
-        ' The axis is not normalised; its length is 2·sin(angle), so at 0° and 180° it is the zero
+        ' The axis is not normalised; up to 90° its length is 2·sin(angle), so at 0° it is the zero
         ' vector. Example: (0, 0, π/2) gives trace 1, angle 90° and axis (0, 2, 0).
         ang_axe(0) = (mat(1, 2) - mat(2, 1))
         ang_axe(1) = (mat(2, 0) - mat(0, 2))
         ang_axe(2) = (mat(0, 1) - mat(1, 0))
+        If ang_axe(3) > Math.PI / 2 Then
+            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
+            ' part, column k of the largest diagonal term, signed to agree with the differences.
+            Dim k As Integer = 0
+            If mat(1, 1) > mat(k, k) Then k = 1
+            If mat(2, 2) > mat(k, k) Then k = 2
+            Dim sym(2) As Single
+            For i As Integer = 0 To 2
+                sym(i) = mat(i, k) + mat(k, i)
+            Next
+            sym(k) = 2 * (mat(k, k) - Math.Cos(ang_axe(3)))
+            Dim sgn As Single = 1
+            If sym(0) * ang_axe(0) + sym(1) * ang_axe(1) + sym(2) * ang_axe(2) < 0 Then sgn = -1
+            For i As Integer = 0 To 2
+                ang_axe(i) = sgn * sym(i)
+            Next
+        End If
         ang_axe(3) = ang_axe(3) * 180 / Math.PI
 
         Return ang_axe
