@@ -109,9 +109,9 @@ Partial Module Module_Education_3Dview
         If Module_Education.CB_showface.Checked = True Then
 
 
-            Dim Color1 As System.Windows.Media.Color = lacouleur
-            Dim Color2 As System.Windows.Media.Color = lacouleur
-            Dim Color3 As System.Windows.Media.Color = lacouleur
+            Dim Color1 As System.Windows.Media.Color = couleur
+            Dim Color2 As System.Windows.Media.Color = couleur
+            Dim Color3 As System.Windows.Media.Color = couleur
 
 
             ' Each pair of triangles covers one parallelogram face, split along a diagonal.
