@@ -447,17 +447,36 @@ Partial Public Class Dview
         R(8) = -s1 * c * s2 + c1 * c2
         ' The rotation angle comes from the trace of the matrix, since trace = 1 + 2cos(theta).
         ' For Phi1 = 90°, Phi = 0, Phi2 = 0 the diagonal is 0, 1, 0, so theta = acos(0) = 90°.
-        theta = Math.Acos((R(0) + R(4) + R(8) - 1) / 2)
+        ' The ratio is held within ±1, since rounding can push it just past.
+        theta = Math.Acos(Math.Max(-1.0, Math.Min(1.0, (R(0) + R(4) + R(8) - 1) / 2)))
         Dim d As Single
         d = Math.Sin(theta)
         aa(3) = theta
 
-        ' The axis is taken from the antisymmetric part of the matrix and is not normalised. Its
-        ' length is 2 sin(theta), so the 90°, 0, 0 example gives (0, 2, 0). When all three angles
-        ' are zero the matrix is the identity, theta is 0 and the axis is (0, 0, 0).
+        ' The axis is taken from the antisymmetric part of the matrix and is not normalised. Up
+        ' to 90° its length is 2 sin(theta), so the 90°, 0, 0 example gives (0, 2, 0). When all
+        ' three angles are zero the matrix is the identity, theta is 0 and the axis is (0, 0, 0).
         aa(0) = R(5) - R(7)
         aa(1) = R(6) - R(2)
         aa(2) = R(1) - R(3)
+        If theta > Math.PI / 2 Then
+            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
+            ' part, column k of the largest diagonal term, signed to agree with the differences.
+            Dim mt(,) As Single = {{R(0), R(1), R(2)}, {R(3), R(4), R(5)}, {R(6), R(7), R(8)}}
+            Dim k As Integer = 0
+            If mt(1, 1) > mt(k, k) Then k = 1
+            If mt(2, 2) > mt(k, k) Then k = 2
+            Dim sym(2) As Single
+            For i As Integer = 0 To 2
+                sym(i) = mt(i, k) + mt(k, i)
+            Next
+            sym(k) = 2 * (mt(k, k) - Math.Cos(theta))
+            Dim sgn As Single = 1
+            If sym(0) * aa(0) + sym(1) * aa(1) + sym(2) * aa(2) < 0 Then sgn = -1
+            For i As Integer = 0 To 2
+                aa(i) = sgn * sym(i)
+            Next
+        End If
         ' Only the angle is turned into degrees, because AxisAngleRotation3D.Angle takes degrees.
         ' The axis components stay as computed.
         aa(3) = aa(3) * 180 / Math.PI

@@ -92,13 +92,31 @@ Partial Public Class Lattice3D
         cc = (-a2 * b1 * c2 + a1 * c1)
 
         ' With Phi = 90° and the other two angles 0, the trace is 0 + 0 + 1 = 1, so Acos(0) gives
-        ' 90°. Single rounding can push the argument just outside [-1, 1], where Acos returns NaN.
-        a(3) = Math.Acos((aa + bb + cc - 1) / 2)
+        ' 90°. The argument is held within [-1, 1], since Single rounding can push it just past.
+        a(3) = Math.Acos(Math.Max(-1.0, Math.Min(1.0, (aa + bb + cc - 1) / 2)))
         Dim s As Single = Math.Sin(a(3))
 
         a(0) = (bc - cb)
         a(1) = (ca - ac)
         a(2) = (ab - ba)
+        If a(3) > Math.PI / 2 Then
+            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
+            ' part, column k of the largest diagonal term, signed to agree with the differences.
+            Dim mt(,) As Single = {{aa, ab, ac}, {ba, bb, bc}, {ca, cb, cc}}
+            Dim k As Integer = 0
+            If mt(1, 1) > mt(k, k) Then k = 1
+            If mt(2, 2) > mt(k, k) Then k = 2
+            Dim sym(2) As Single
+            For i As Integer = 0 To 2
+                sym(i) = mt(i, k) + mt(k, i)
+            Next
+            sym(k) = 2 * (mt(k, k) - Math.Cos(a(3)))
+            Dim sgn As Single = 1
+            If sym(0) * a(0) + sym(1) * a(1) + sym(2) * a(2) < 0 Then sgn = -1
+            For i As Integer = 0 To 2
+                a(i) = sgn * sym(i)
+            Next
+        End If
         a(3) = a(3) * 180 / Math.PI
 
         Euler_to_angle_axis = a

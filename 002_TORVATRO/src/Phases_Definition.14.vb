@@ -96,16 +96,34 @@ Partial Public Class Phases_Definition
         Dim t As Single = -b * c * f + a * e
 
         ' The rotation angle comes from l + p + t as acos((sum - 1) / 2). With all three Euler
-        ' angles at 0, the sum is 3 and the angle is 0. Single rounding can push the argument just
-        ' outside [-1, 1], where Acos gives NaN.
-        rotation(3) = Acos((l + p + t - 1) / 2)
+        ' angles at 0, the sum is 3 and the angle is 0. The argument is held within [-1, 1], since
+        ' Single rounding can push it just past.
+        rotation(3) = Acos(Math.Max(-1.0, Math.Min(1.0, (l + p + t - 1) / 2)))
         Dim qw As Single = Sin(rotation(3))
 
-        ' The axis is taken from the antisymmetric part of the matrix. Its length scales with
-        ' sin(angle), so it is zero at 0° and 180°.
+        ' The axis is taken from the antisymmetric part of the matrix. Up to 90° its length
+        ' scales with sin(angle), so it is zero at 0°.
         rotation(0) = s - q
         rotation(1) = m - r
         rotation(2) = o - n
+        If rotation(3) > Math.PI / 2 Then
+            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
+            ' part, column k of the largest diagonal term, signed to agree with the differences.
+            Dim mt(,) As Single = {{l, o, r}, {n, p, s}, {m, q, t}}
+            Dim k As Integer = 0
+            If mt(1, 1) > mt(k, k) Then k = 1
+            If mt(2, 2) > mt(k, k) Then k = 2
+            Dim sym(2) As Single
+            For i As Integer = 0 To 2
+                sym(i) = mt(i, k) + mt(k, i)
+            Next
+            sym(k) = 2 * (mt(k, k) - Math.Cos(rotation(3)))
+            Dim sgn As Single = 1
+            If sym(0) * rotation(0) + sym(1) * rotation(1) + sym(2) * rotation(2) < 0 Then sgn = -1
+            For i As Integer = 0 To 2
+                rotation(i) = sgn * sym(i)
+            Next
+        End If
 
         rotation(3) = rotation(3) * 180 / PI
 

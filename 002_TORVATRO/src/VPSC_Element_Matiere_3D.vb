@@ -1226,15 +1226,32 @@ Module VPSC_Element_Matiere_3D
         om32 = b * d
         om33 = -b * c * f + a * e
         ' The angle comes from the trace: a trace of 3 gives 0° and a trace of −1 gives 180°.
-        ' Single rounding can push the argument just past ±1, and Acos then returns NaN.
-        repval(3) = CSng(Acos((om11 + om22 + om33 - 1) / 2))
+        ' The argument is held within ±1, since Single rounding can push it just past.
+        repval(3) = CSng(Acos(Math.Max(-1.0, Math.Min(1.0, (om11 + om22 + om33 - 1) / 2))))
         Dim T As Single = Sin(repval(3))
-        ' The axis comes from the antisymmetric part of the matrix, with length 2·sin(angle), and
-        ' is not normalized. It is zero at 0°, where there is no rotation anyway, and also at
-        ' exactly 180°, where this formula gives no direction.
+        ' The axis comes from the antisymmetric part of the matrix, with length 2·sin(angle) up to
+        ' 90°, and is not normalized. It is zero at 0°, where there is no rotation anyway.
         repval(0) = (om32 - om23)
         repval(1) = (om13 - om31)
         repval(2) = (om21 - om12)
+        If repval(3) > Math.PI / 2 Then
+            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
+            ' part, column k of the largest diagonal term, signed to agree with the differences.
+            Dim mt(,) As Single = {{om11, om21, om31}, {om12, om22, om32}, {om13, om23, om33}}
+            Dim k As Integer = 0
+            If mt(1, 1) > mt(k, k) Then k = 1
+            If mt(2, 2) > mt(k, k) Then k = 2
+            Dim sym(2) As Single
+            For i As Integer = 0 To 2
+                sym(i) = mt(i, k) + mt(k, i)
+            Next
+            sym(k) = 2 * (mt(k, k) - Math.Cos(repval(3)))
+            Dim sgn As Single = 1
+            If sym(0) * repval(0) + sym(1) * repval(1) + sym(2) * repval(2) < 0 Then sgn = -1
+            For i As Integer = 0 To 2
+                repval(i) = sgn * sym(i)
+            Next
+        End If
         ' Converted to degrees because AxisAngleRotation3D.Angle is given in degrees.
         repval(3) = CSng(repval(3) * 180 / PI)
         Return repval
