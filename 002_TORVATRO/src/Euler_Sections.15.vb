@@ -453,13 +453,13 @@ Partial Public Class Euler_Sections
             Case "Rolling 45° (phi1 up to 360°)"
                 ComboBoxType_Sections.SelectedItem = ComboBoxType_Sections.Items(2)
                 NUD_ODFangstep.Value = 5
-                ' All sections are cleared, then only items 0 and 9 are checked. The list needs at
-                ' least 10 items, and no Try guards this.
+                ' All sections are cleared, then only items 0 and 9 are checked; item 9 only when
+                ' the list has at least 10 items.
                 For i As Integer = 1 To ListView_ODF_Sections.Items.Count
                     ListView_ODF_Sections.Items(i - 1).Checked = False
                 Next
                 ListView_ODF_Sections.Items(0).Checked = True
-                ListView_ODF_Sections.Items(9).Checked = True
+                If ListView_ODF_Sections.Items.Count > 9 Then ListView_ODF_Sections.Items(9).Checked = True
                 NUD_odfmaxphi1.Value = 360
 
         End Select
