@@ -583,6 +583,7 @@ Public Class SELBEVEL_File
                 hkl(NBpolefigure, 2) = "0"
                 hkl(NBpolefigure, 3) = "0"
             Catch ex As Exception
+                FileClose(NF)
                 hkl(NBpolefigure, 0) = "0"
                 hkl(NBpolefigure, 1) = "0"
                 hkl(NBpolefigure, 2) = "0"
@@ -614,7 +615,7 @@ Public Class SELBEVEL_File
     Public Function Convert_POL_to_TORVATRO() As XIPF
         Dim CODL2 As New XIPF
         Try
-            CODL2.NBpolefigure = NBpolefigure
+            CODL2.NBpolefigure = NBpolefigure + 1
             Dim ibx As Integer
             With CODL2.Lo_Sample
                 .Nom = Trim(commentaire(3))
