@@ -330,6 +330,15 @@ Partial Public Class Optical_Microscopy_Interface
         If CB_add_magnification.Checked And Not CB_add_Sample_info.Checked Then newGraphics.DrawString("X" & les_images(num_current_image).OBJECTIF_Grandissement.ToString, drawFont, drawBrush, New Point(borderspace + Lenght_in_pixels + 20, y_start - drawFont.Height / 2))
         If Not CB_add_magnification.Checked And CB_add_Sample_info.Checked Then newGraphics.DrawString(les_images(num_current_image).SAMPLE_Name, drawFont, drawBrush, New Point(borderspace + Lenght_in_pixels + 20, y_start - drawFont.Height / 2))
 
+        newGraphics.Dispose()
+        newPen.Dispose()
+        drawFont.Dispose()
+        drawFont8.Dispose()
+        drawFont10.Dispose()
+        drawBrush.Dispose()
+        DrawBrush_num.Dispose()
+        bmp_Logo.Dispose()
+        mylogo.Dispose()
 
         Return bmp
 
@@ -678,9 +687,6 @@ Partial Public Class Optical_Microscopy_Interface
             With les_images(the_Index)
 
 
-                NUD_Microscope_Pix_Size_X.Value = .OBJECTIF_Taille_Pixel_X
-                NUD_Microscope_Pix_Size_Y.Value = .OBJECTIF_Taille_Pixel_Y
-
                 CB_Microscope.Text = .MICROSCOPE_Nom
                 CB_cameras.Text = .MICROSCOPE_Camera
 
@@ -696,6 +702,11 @@ Partial Public Class Optical_Microscopy_Interface
                 If .OBJECTIF_Texte = RdB_Objectif_X10.Text Then RdB_Objectif_X10.Checked = True
                 If .OBJECTIF_Texte = RdB_Objectif_X5.Text Then RdB_Objectif_X5.Checked = True
                 If .OBJECTIF_Texte = RdB_Objectif_X25.Text Then RdB_Objectif_X25.Checked = True
+
+                ' Set last: the microscope and objective changes above load the default pixel
+                ' sizes of the objective.
+                NUD_Microscope_Pix_Size_X.Value = .OBJECTIF_Taille_Pixel_X
+                NUD_Microscope_Pix_Size_Y.Value = .OBJECTIF_Taille_Pixel_Y
 
             End With
             active_mode_image()
