@@ -27,7 +27,7 @@ Partial Public Class Optical_Microscopy_Interface
     ''' <summary>
     ''' Draws the measured line with its length, end ticks and optionally the angle arc. Last
     ''' redraws the stored measurement and then clears the current points. toprint rescales the
-    ''' stored points by target size over PictureBox1 size.
+    ''' drawn copy of the stored points by target size over PictureBox1 size.
     ''' </summary>
     Private Sub Draw_Mesure_Bar(ByRef G As Drawing.Graphics, ByRef PicBox_width As Integer, ByRef PiCBox_heigth As Integer, ByVal toprint As Boolean, Optional ByRef Last As Boolean = False)
 
@@ -73,17 +73,12 @@ Partial Public Class Optical_Microscopy_Interface
                 wy = (PiCBox_heigth / PictureBox1.Height)
                 wm = Math.Max(wx, wy)
 
-                ratiomax = Math.Max(wx, wy)
-                x1_last = (x1_last * wm)
-                x2_last = (x2_last * wm)
-                y1_last = (y1_last * wm)
-                y2_last = (y2_last * wm)
-
                 If Last = True Then
-                    x1 = x1_last
-                    x2 = x2_last
-                    y1 = y1_last
-                    y2 = y2_last
+                    ratiomax = ratiomax / wm
+                    x1 = (x1_last * wm)
+                    x2 = (x2_last * wm)
+                    y1 = (y1_last * wm)
+                    y2 = (y2_last * wm)
                     nbclick = 0
                 End If
 
@@ -255,6 +250,10 @@ Partial Public Class Optical_Microscopy_Interface
 
 
             End If
+
+            mypen.Dispose()
+            myFont.Dispose()
+            myBrush.Dispose()
 
             If Last = True Then
                 x1 = 0
