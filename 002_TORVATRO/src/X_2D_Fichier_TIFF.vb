@@ -1594,9 +1594,9 @@ Public Class X_2D_Fichier_TIFF
         FilePut(N_file, dword2_val, Offset_IFD + 11 + (i_val - 1) * 12)
 
 
-        ' 2.15 images copyright
+        ' 2.16 images copyright (written after 339: entries go in ascending tag order)
 
-        i_val = 15
+        i_val = 16
         word1_val = &H82B0 '33432 decimal
         word2_val = &H2
         dword2_val = Nom_Copyright_Offset
@@ -1609,9 +1609,9 @@ Public Class X_2D_Fichier_TIFF
 
 
 
-        ' 2.16 format de l'image
+        ' 2.15 format de l'image
 
-        i_val = 16
+        i_val = 15
         word1_val = &H153 '339 format echantillon
 
         word2_val = &H1 ' Byte
