@@ -173,6 +173,7 @@ Public Class Pendule
     Private Sub VideoSourcePlayer1_NewFrame(sender As Object, ByRef image As Bitmap) Handles VideoSourcePlayer1.NewFrame
         ' Drawing goes onto the frame bitmap before the player shows it. redraw uses this
         ' Graphics, so it draws nothing until the first frame has arrived.
+        If myGraphics IsNot Nothing Then myGraphics.Dispose()
         myGraphics = Graphics.FromImage(image)
         i_compteur += 1
         ' Acquisition state lives in the button caption. "Stop" means a file is open and frames
