@@ -128,6 +128,9 @@ Partial Public Class Orange
         LUCAM_Retour = LucamSetFormat(LUCAM_h_camera, LUCAM_Format_Lu, LUCAM_Vitesse_Lue)
         If Not LUCAM_Retour Then
             MsgBox(" Echec lors de LucamSetFormat" & vbCr & "Code erreur API : " & CStr(LucamGetLastError))
+            LucamStreamVideoControl(LUCAM_h_camera, LucamStreamMode.START_DISPLAY, PictureBox_Kiku_Complet.Handle)
+            Windows.Forms.Cursor.Current = Cursors.Default
+            Exit Sub
         End If
 
         LUCAM_Retour = LucamStreamVideoControl(LUCAM_h_camera, LucamStreamMode.START_DISPLAY, PictureBox_Kiku_Complet.Handle)
@@ -145,6 +148,8 @@ Partial Public Class Orange
         LUCAM_Retour = LucamEnableFastFrames(LUCAM_h_camera, Snapshot)
         If Not LUCAM_Retour Then
             MsgBox(" Pb lors de LucamEnableFastFrames " & vbCr & " Code erreur API : " & LucamGetLastError())
+            Windows.Forms.Cursor.Current = Cursors.Default
+            Exit Sub
         End If
 
         Try
