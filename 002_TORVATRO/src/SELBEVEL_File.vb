@@ -1130,7 +1130,7 @@ Fin_Fichier:
                         Dim Phi_Unique_values = Phi_Values.Distinct()
                         Dim Pas_Value As Single
                         Pas_Value = Phi_Unique_values(1) - Phi_Unique_values(0)
-                        For ic = 0 To Phi_Unique_values.Count - 3
+                        For ic = 0 To Phi_Unique_values.Count - 2
                             If Phi_Unique_values(ic + 1) - Phi_Unique_values(ic) <> Pas_Value Then
                                 .Regular_Grid = False
                                 Exit For
@@ -1270,7 +1270,7 @@ Fin_Fichier:
                     Dim Phi_Unique_values = Phi_Values.Distinct()
                     Dim Pas_Value As Single
                     Pas_Value = Phi_Unique_values(1) - Phi_Unique_values(0)
-                    For ic = 0 To Phi_Unique_values.Count - 3
+                    For ic = 0 To Phi_Unique_values.Count - 2
                         If Phi_Unique_values(ic + 1) - Phi_Unique_values(ic) <> Pas_Value Then
                             .Regular_Grid = False
                             Exit For
