@@ -280,6 +280,8 @@ Public Class ProfilesJobTests
         Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_0").Value = 154.5D
         Ctrl(Of NumericUpDown)(pr, "NUD_Interest_max").Value = 162
         Ctrl(Of NumericUpDown)(pr, "NUD_Interest_min").Value = 150
+        Clique(pr, "btn_prof_fit")
+        Clique(pr, "Btn_PROF_Apply_To_All")
         Clique(pr, "PB_play")
         Dim sc = TORVATRO.ModulepublicDeclarations.lo_PROF.les_scans
         ' The peak sits higher at α = 0 than at 180°: a smaller lattice spacing there.
