@@ -392,4 +392,89 @@ Public Class ChartsAndDevicesJobsTests
     End Sub
     ' --- end issue 52, instantgraph.vb ---
 
+    ' --- issue 66, Orange.3.vb ---
+    ' Each mask redraw (every settings change, every camera frame) shows a new DMD preview; the
+    ' preview it replaces is released instead of piling up.
+    <Fact>
+    Public Sub OrangeMaskRedrawReleasesThePreviousDmdPreview()
+        Dim dit As New List(Of String)
+        Using t = Repond(Nothing, dit)
+            Dim f As New TORVATRO.Orange
+            f.Show()
+            Try
+                Dim apercu = CType(Membre(f, "PictureBox_DMD"), PictureBox)
+                Membre(f, "Nud_Mask_Circulaire").Value = 100
+                Dim ancienne = apercu.BackgroundImage
+                Assert.NotNull(ancienne)
+                Membre(f, "Nud_Mask_Circulaire").Value = 120
+                Assert.NotSame(ancienne, apercu.BackgroundImage)
+                Assert.Throws(Of ArgumentException)(Function() ancienne.Width)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+    ' --- end issue 66, Orange.3.vb ---
+
+    ' --- issue 66, Orange.9 / Orange.10 / Orange.15 ---
+    ' The Kikuchi TIFF that Orange's scans save (Save_TIF) names its description text and 1/100
+    ' resolutions by offsets that hold them, and lists its tags in ascending order.
+    <Fact>
+    Public Sub OrangeScanTiffHoldsItsDescriptionAndResolution()
+        Dim chemin = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".tif")
+        Dim f As New TORVATRO.Orange
+        Appelle(f, "Save_TIF", chemin, 2, 2, 32, New Single(1, 1) {{1, 2}, {3, 4}})
+        f.Dispose()
+        Dim b = File.ReadAllBytes(chemin)
+        File.Delete(chemin)
+        Dim tags = Enumerable.Range(0, BitConverter.ToUInt16(b, 8)).Select(Function(k) 10 + 12 * k).ToDictionary(Function(e) CInt(BitConverter.ToUInt16(b, e)), Function(e) e)
+        Assert.Equal(tags.Keys.OrderBy(Function(k) k), tags.Keys)
+        Dim e270 = tags(270)
+        Assert.Equal("Kikuchi from TORVATRO", System.Text.Encoding.ASCII.GetString(b, BitConverter.ToInt32(b, e270 + 8), BitConverter.ToInt32(b, e270 + 4)))
+        Dim r282 = BitConverter.ToInt32(b, tags(282) + 8)
+        Assert.Equal({1UI, 100UI}, {BitConverter.ToUInt32(b, r282), BitConverter.ToUInt32(b, r282 + 4)})
+    End Sub
+
+    ' A map of 1000 x 1000 points, step 1 and 100 ms exposure takes 100000 s: the expected time
+    ' counts the day in its hours.
+    <Fact>
+    Public Sub OrangeExpectedTimeOfAScanOverADayCountsAllItsHours()
+        Dim f As New TORVATRO.Orange
+        Membre(f, "NUD_TKD_stepszie").Value = 1D
+        Membre(f, "NUD_TKD_exposure").Value = 100D
+        Membre(f, "NUD_TKD_pointX").Value = 1000D
+        Membre(f, "NUD_TKD_pointY").Value = 1000D
+        Assert.Equal("27 hours, 46 minutes and 40 seconds", CStr(Membre(f, "lbl_expected_time").Text))
+        f.Dispose()
+    End Sub
+
+    ' An Orange ini file that exists but cannot be opened (held by another program) is reported
+    ' and the default settings are used.
+    <Fact>
+    Public Sub OrangeIniThatCannotBeOpenedGivesTheDefaults()
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dossier)
+        Dim ini = Path.Combine(dossier, "INI_FILE_TORVATRO_Orange.ini")
+        File.WriteAllLines(ini, {"USB-6008", "Dev7"})
+        Dim declaration = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.Declaration", True).GetField("Device_ID")
+        declaration.SetValue(Nothing, "Dev7")
+        Dim courant = Environment.CurrentDirectory
+        Dim dit As New List(Of String)
+        Dim f As New TORVATRO.Orange
+        Try
+            Environment.CurrentDirectory = dossier
+            Using verrou = File.Open(ini, FileMode.Open, FileAccess.ReadWrite, FileShare.None), t = Repond(Nothing, dit)
+                Appelle(f, "lecture_ini")
+            End Using
+        Finally
+            Environment.CurrentDirectory = courant
+            f.Dispose()
+            Directory.Delete(dossier, True)
+        End Try
+
+        Assert.Contains(dit, Function(s) s IsNot Nothing AndAlso s.Contains("An error occured when reading the '*.ini' file."))
+        Assert.Equal("Dev1", CStr(declaration.GetValue(Nothing)))
+    End Sub
+    ' --- end issue 66, Orange.9 / Orange.10 / Orange.15 ---
+
 End Class

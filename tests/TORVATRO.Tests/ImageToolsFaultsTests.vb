@@ -259,4 +259,58 @@ Public Class ImageToolsFaultsTests
                 Assert.Equal(0.0F, TORVATRO.ModulepublicDeclarations.lo_OPTI.Les_Images(0).Intercepts_Heyn.Nb_intersect(3))
             End Sub)
     End Sub
+
+    ' MAIN ▸ Optical Microscopy (Optical_Microscopy_Interface): the black-and-white conversion
+    ' thresholds the mean of R, G and B at 128, so a grey of 100 turns black and a grey of 200 white.
+    <Fact>
+    Public Sub Optical_microscopy_black_and_white_thresholds_the_grey_mean()
+        Using f As New TORVATRO.Optical_Microscopy_Interface(), b As New Bitmap(2, 1)
+            b.SetPixel(0, 0, Color.FromArgb(100, 100, 100))
+            b.SetPixel(1, 0, Color.FromArgb(200, 200, 200))
+            f.ToBlackAndWhiteForDarkerImages(b)
+            Assert.Equal(Color.Black.ToArgb(), b.GetPixel(0, 0).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), b.GetPixel(1, 0).ToArgb())
+        End Using
+    End Sub
+
+    ' Optical Microscopy with a grey image of 100 shown: brightness stepped to 10 then 20 gives a
+    ' grey of 120, not 130.
+    <Fact>
+    Public Sub Optical_microscopy_brightness_steps_do_not_add_up()
+        Using f As New TORVATRO.Optical_Microscopy_Interface(), b As New Bitmap(8, 8, PixelFormat.Format24bppRgb)
+            Using g = Graphics.FromImage(b)
+                g.Clear(Color.FromArgb(100, 100, 100))
+            End Using
+            f.les_images = {New TORVATRO.Optical_Microscopy_Interface.Une_Image With {.IMAGE_L_Image = b, .IMAGE_largeur = 8, .IMAGE_hauteur = 8, .OBJECTIF_Taille_Pixel_X = 1}}
+            f.GetType().GetMethod("active_mode_image", Tous).Invoke(f, Nothing)
+            Dim luminosite = Ctrl(Of NumericUpDown)(f, "NUD_brightness")
+            luminosite.Value = 10
+            luminosite.Value = 20
+            Assert.Equal(120, CInt(f.les_images(0).IMAGE_L_Image.GetPixel(4, 4).R))
+        End Using
+    End Sub
+
+    ' Optical Microscopy with a measurement on a 400x200 image: exporting it twice gives the same
+    ' picture, the measurement at the same place.
+    <Fact>
+    Public Sub Optical_microscopy_second_export_draws_the_measurement_in_the_same_place()
+        Using f As New TORVATRO.Optical_Microscopy_Interface(), b As New Bitmap(400, 200, PixelFormat.Format24bppRgb)
+            b.SetResolution(96, 96)
+            f.les_images = {New TORVATRO.Optical_Microscopy_Interface.Une_Image With {.IMAGE_L_Image = b, .IMAGE_largeur = 400, .IMAGE_hauteur = 200, .OBJECTIF_Taille_Pixel_X = 1}}
+            CType(f.GetType().GetProperty("ToolStripMeasure", Tous).GetValue(f), ToolStripButton).Checked = True
+            For Each p In {"x1_last", "y1_last", "y2_last"}
+                f.GetType().GetField(p, Tous).SetValue(f, 100)
+            Next
+            f.GetType().GetField("x2_last", Tous).SetValue(f, 300)
+            Dim premiere = CType(f.draw_save_map(), Bitmap), seconde = CType(f.draw_save_map(), Bitmap)
+            Assert.NotNull(premiere)
+            Dim ecarts = 0
+            For x = 0 To premiere.Width - 1
+                For y = 0 To premiere.Height - 1
+                    If premiere.GetPixel(x, y) <> seconde.GetPixel(x, y) Then ecarts += 1
+                Next
+            Next
+            Assert.Equal(0, ecarts)
+        End Using
+    End Sub
 End Class

@@ -254,4 +254,82 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
+    ' Issue 66: a half-turn typed as Euler angles took its axis from the rounding noise of the
+    ' Euler matrix, so (300, 90, 240) turned the list about Z instead of about its own axis.
+    <Fact>
+    Public Sub AHalfTurnTypedAsEulerAnglesTurnsTheListAboutItsOwnAxis()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .SystemCrist = "Cubic", .Spatial_Grp = 229,
+                    .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
+                TORVATRO.ModulepublicDeclarations.TORVATRO_TYPE = "ORLI"
+                TORVATRO.ModulepublicDeclarations.lo_ORLI = New TORVATRO.ORLI With {.nbpoint_orli = 1, .phi1 = {0}, .phi0 = {0}, .phi2 = {0},
+                    .volfrac = {1}, .C1 = {1}, .C2 = {0}, .C3 = {0}, .C4 = {0}, .C5 = {0}, .laphase = phase}
+                Defaut("ORIENTATION_LIST").Show()
+                Application.DoEvents()
+                CType(Controle("ORIENTATION_LIST", "Rb_Euler_Angle_ebsd"), RadioButton).Checked = True
+                CType(Controle("ORIENTATION_LIST", "NUD_CLMN_Rot_Axe_X_ebsd"), NumericUpDown).Value = 300
+                CType(Controle("ORIENTATION_LIST", "NUD_CLMN_Rot_Axe_Y_ebsd"), NumericUpDown).Value = 90
+                CType(Controle("ORIENTATION_LIST", "NUD_CLMN_Rot_Axe_Z_ebsd"), NumericUpDown).Value = 240
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+                    CType(Controle("ORIENTATION_LIST", "btn_rot_data"), Button).PerformClick()
+                End Using
+                ' The orientation (0, 0, 0) turned by this half-turn is (300, 90, 240) itself.
+                Dim l = TORVATRO.ModulepublicDeclarations.lo_ORLI
+                Assert.Equal({300.0, 90.0, 240.0}, {l.phi1(0), l.phi0(0), l.phi2(0)}.Select(Function(a) Math.Round(a * 180 / Math.PI)))
+            End Sub)
+    End Sub
+
+    ' Issue 66: the crystal rotation of a list, saved, wrote the unrotated angles into the file it
+    ' named _ROTATED. (0, 0, 0) turned by 30° about its [001] is (330, 0, 0).
+    <Fact>
+    Public Sub TheSavedCrystalRotationOfAListHoldsTheRotatedAngles()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .SystemCrist = "Cubic", .Spatial_Grp = 229,
+                    .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
+                TORVATRO.ModulepublicDeclarations.TORVATRO_TYPE = "ORLI"
+                TORVATRO.ModulepublicDeclarations.FileSansExt = "liste"
+                TORVATRO.ModulepublicDeclarations.lo_ORLI = New TORVATRO.ORLI With {.nbpoint_orli = 1, .phi1 = {0}, .phi0 = {0}, .phi2 = {0},
+                    .volfrac = {1}, .C1 = {1}, .C2 = {0}, .C3 = {0}, .C4 = {0}, .C5 = {0}, .laphase = phase}
+                Defaut("ORIENTATION_LIST").Show()
+                Application.DoEvents()
+                Dim onglets = CType(Controle("ORIENTATION_LIST", "TabControl1"), TabControl)
+                onglets.SelectedTab = onglets.TabPages("TabPage2")
+                CType(Controle("ORIENTATION_LIST", "CB_equivalent"), CheckBox).Checked = False
+                CType(Controle("ORIENTATION_LIST", "NUD_rot_u"), NumericUpDown).Value = 0
+                CType(Controle("ORIENTATION_LIST", "NUD_rot_v"), NumericUpDown).Value = 0
+                CType(Controle("ORIENTATION_LIST", "NUD_rot_om"), NumericUpDown).Value = 30
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+                    CType(Controle("ORIENTATION_LIST", "btn_rot_crystal"), Button).PerformClick()
+                End Using
+                Dim ligne = File.ReadAllLines(Path.Combine(dossier, "liste_ROTATED.orli.torvatro.txt"))(3).Split(" "c)
+                Assert.Equal({330.0, 0.0, 0.0}, ligne.Take(3).Select(Function(a) Math.Round(CDbl(a))))
+            End Sub)
+    End Sub
+
+    ' Issue 66: "Export ODF" of a list divided by a count of 0 for an order with no imaginary
+    ' coefficient above the threshold (l = 0 has none), and saved NaN in its spectrum.
+    <Fact>
+    Public Sub TheOdfExportedFromAListHasNoNaNInItsSpectrum()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .SystemCrist = "Cubic", .Spatial_Grp = 229,
+                    .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
+                TORVATRO.ModulepublicDeclarations.TORVATRO_TYPE = "ORLI"
+                TORVATRO.ModulepublicDeclarations.lo_ORLI = New TORVATRO.ORLI With {.nbpoint_orli = 1, .phi1 = {0}, .phi0 = {0}, .phi2 = {0},
+                    .volfrac = {1}, .C1 = {1}, .C2 = {0}, .C3 = {0}, .C4 = {0}, .C5 = {0}, .laphase = phase}
+                Defaut("ORIENTATION_LIST").Show()
+                Application.DoEvents()
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String), dit)
+                    CType(Controle("ORIENTATION_LIST", "Btn_Export_ODF"), Button).PerformClick()
+                End Using
+                Dim odf = TORVATRO.ModulepublicDeclarations.Lo_xipf_trace.l_ODF
+                Assert.DoesNotContain(odf.Spectre_Reel.Concat(odf.Spectre_Imag), Function(v) Single.IsNaN(v))
+            End Sub)
+    End Sub
+
 End Class

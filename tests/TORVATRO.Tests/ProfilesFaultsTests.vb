@@ -281,4 +281,13 @@ Public Class ProfilesFaultsTests
         Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
     End Sub
 
+    ' Issue 66: a rhombohedral cell (code 4) has d = a·√(1 − 3cos²α + 2cos³α) / √(...): the
+    ' primitive cell of aluminium (a = 0.40495/√2 nm, α = 60°) puts its (100) where the cubic cell
+    ' puts (111), at 38.47° with Cu Kα1.
+    <Fact>
+    Public Sub RhombohedralCellOfAluminiumPutsItsPeakAtTheCubicOne()
+        Dim a = CSng(0.40495 / Math.Sqrt(2)), al = CSng(Math.PI / 3)
+        Assert.Equal(38.47F, New TORVATRO.PROF().Fonct_Dtheta(0.15406F, a, a, a, al, al, al, 4, 1, 0, 0), 1)
+    End Sub
+
 End Class

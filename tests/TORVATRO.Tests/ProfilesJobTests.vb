@@ -328,4 +328,80 @@ Public Class ProfilesJobTests
         Assert.InRange(lu.Les_Strains.Regress_Lin_a(0), -0.008F, -0.007F)
     End Sub
 
+    ' Issue 66, PROFILES.9: five scans of the aluminium (111) peak at ψ = 0 to 60° (φ = 0),
+    ' integrated on the regular 5° grid, put into each ψ cell the counts summed over the peak
+    ' window, the last scan's cell too, and a cell that one scan falls in is not halved.
+    <Fact>
+    Public Sub RegularGridIntegrationPutsEachScanWholeInItsCell()
+        Dim psis = {0, 15, 30, 45, 60}
+        Dim pr = Importe(1, psis.Select(Function(p) Scan("psi" & p & ".dat", 1.5406, 34, 43, {38.45, 1000, 0.3})).ToArray())
+        Dim lu = TORVATRO.ModulepublicDeclarations.lo_PROF
+        For i = 0 To 4
+            lu.khi(i) = psis(i)
+            lu.les_scans(i).Khi = psis(i)
+        Next
+        Ctrl(Of NumericUpDown)(pr, "NUD_Ph_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_h_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_k_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_l_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_end_0").Value = 40
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_0").Value = 37
+        Ctrl(Of RadioButton)(pr, "RB_Integration").Checked = True
+        Ctrl(Of RadioButton)(pr, "RB_Integration_Regular_Grid").Checked = True
+        aSauver = Path.Combine(dossier, "grille.h5atex")
+        Clique(pr, "PB_play")
+        PasDeFaute()
+        ' The window runs from the first point above 37° to the first point above 40°.
+        Dim t = lu.les_scans(0).Deux_theta
+        Dim aire = Enumerable.Range(Array.FindIndex(t, Function(x) x > 37), Array.FindIndex(t, Function(x) x > 40) - Array.FindIndex(t, Function(x) x > 37) + 1).Sum(Function(n) lu.les_scans(0).X_intensTOUT(n))
+        Dim pf = CType(pr.GetType().GetField("lo_expf_local", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pr), TORVATRO.EXPF).List_PF(0)
+        Assert.All(psis, Sub(p) Assert.Equal(aire, pf.intensite_reg(p \ 5 + 1, 1), 0))
+    End Sub
+
+    ' Issue 66, PROFILES.4: one peak (44 to 46°) in the middle of the region of interest (30 to
+    ' 60°) leaves two free gaps of the same width: Auto background puts one zone in each of them
+    ' (2° in from their edges), not twice the same one.
+    <Fact>
+    Public Sub AutoBackgroundUsesBothGapsOfTheSameWidth()
+        Dim pr = Importe(1, Scan("al.dat", 1.5406, 30, 60, {45, 1000, 0.3}))
+        Ctrl(Of NumericUpDown)(pr, "NUD_prof_nbpeak").Value = 2
+        Ctrl(Of NumericUpDown)(pr, "NUD_prof_nbpeak").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_max").Value = 60
+        Ctrl(Of NumericUpDown)(pr, "NUD_Interest_min").Value = 30
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_end_0").Value = 46
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_0").Value = 44
+        Clique(pr, "Btn_Autobgd")
+        PasDeFaute()
+        Assert.Equal({48D, 58D, 32D, 42D}, {"NUD_bgd_sta_0", "NUD_bgd_end_0", "NUD_bgd_sta_1", "NUD_bgd_end_1"}.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value))
+    End Sub
+
+    ' Issue 66, PROFILES.8: four scans of one peak at 39.7° (ψ = 0 to 60°), the second of them
+    ' measured from 34.5° and the others from 34°, integrated to a CRM pole figure over 37 to 40°:
+    ' the two scans after the shifted one are summed over their own 37 to 40° window, not over the
+    ' shifted scan's indices, so they give the first scan's intensity.
+    <Fact>
+    Public Sub CrmIntegrationFindsThePeakWindowOfEachScan()
+        Dim debuts = {34, 34.5, 34, 34}
+        Dim pr = Importe(1, Enumerable.Range(0, 4).Select(Function(k) Scan("s" & k & ".dat", 1.5406, debuts(k), debuts(k) + 9, {39.7, 1000, 0.3})).ToArray())
+        Dim lu = TORVATRO.ModulepublicDeclarations.lo_PROF
+        For i = 0 To 3
+            lu.khi(i) = 20 * i
+            lu.les_scans(i).Khi = 20 * i
+        Next
+        Ctrl(Of NumericUpDown)(pr, "NUD_Ph_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_h_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_k_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_l_0").Value = 1
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_end_0").Value = 40
+        Ctrl(Of NumericUpDown)(pr, "NUD_pic_sta_0").Value = 37
+        Ctrl(Of RadioButton)(pr, "RB_Integration").Checked = True
+        Ctrl(Of RadioButton)(pr, "RB_Integration_CRM").Checked = True
+        aSauver = Path.Combine(dossier, "crm.h5atex")
+        Clique(pr, "PB_play")
+        PasDeFaute()
+        Dim pf = CType(pr.GetType().GetField("lo_expf_local", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(pr), TORVATRO.EXPF).List_PF(0)
+        Assert.Equal(4, pf.Int_crm.Length)
+        Assert.Equal({pf.Int_crm(0), pf.Int_crm(0)}, {pf.Int_crm(2), pf.Int_crm(3)})
+    End Sub
+
 End Class
