@@ -46,6 +46,8 @@ Public Class Optical_Microscopy_3Dview
     Dim nb_pix_X As Integer
     Dim nb_pix_Y As Integer
     Dim FPFP() As Single
+    ' The height map as loaded; each Redraw starts again from it.
+    Dim FPFP_src() As Single
     Dim maxfp As Single
     Dim minfp As Single
     Dim Type_data As String ' DATA TYPE IN IMAGE PILE
@@ -111,8 +113,8 @@ Public Class Optical_Microscopy_3Dview
             nb_pix_X = Nb_Pixel_X
             nb_pix_Y = Nb_Pixel_Y
 
-            ' The copy keeps the caller's array untouched when Redraw inverts FPFP.
-            FPFP = tablo.Clone
+            ' The copy keeps the caller's array untouched, and Redraw takes FPFP from it.
+            FPFP_src = tablo.Clone
 
             ' An empty array makes Max throw.
             maxfp = tablo.AsParallel.Max
@@ -128,9 +130,11 @@ Public Class Optical_Microscopy_3Dview
 
     Private Sub Redraw()
 
-        ' Inversion works on FPFP in place, and the old maximum becomes 0. Each Redraw with the
-        ' box checked flips the data again. Example: 2..10 becomes 8..0, with the new max 8 and
-        ' min 0.
+        ' Each Redraw starts from the loaded data, so the inversion is applied once. The old
+        ' maximum becomes 0. Example: 2..10 becomes 8..0, with the new max 8 and min 0.
+        FPFP = FPFP_src.Clone
+        maxfp = FPFP.AsParallel.Max
+        minfp = FPFP.AsParallel.Min
         If CB_inverse_value.Checked Then
 
 
