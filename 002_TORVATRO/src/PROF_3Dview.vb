@@ -257,6 +257,10 @@ Public Class PROF_3Dview
         Try
 
             pr = System.Drawing.Image.FromFile(mypath & "\profiles_3Dview.png")
+            Dim hBmp As IntPtr = pr.GetHbitmap
+            PNG = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(hBmp, IntPtr.Zero, System.Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+            DeleteObject(hBmp)
+            pr.Dispose()
             ImgBsh0 = New System.Windows.Media.ImageBrush(PNG)
             RenderOptions.SetBitmapScalingMode(ImgBsh0, System.Windows.Media.BitmapScalingMode.NearestNeighbor)
             ImgBsh0.Stretch = Windows.Media.Stretch.Fill
@@ -411,12 +415,12 @@ Public Class PROF_3Dview
             Select Case CB_VIDEO_VROT_EVOL.SelectedItem
 
                 Case "Linear"
-                    TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START + ROT_V_CYCLE * i / (NBFRAME - 1), 0), 360))
+                    TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START + ROT_V_CYCLE * i / (NBFRAME - 1), 0), TrB_Alpha.Maximum))
                 Case "Triangle"
                     If i < NBFRAME / 2 Then
-                        TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START + ROT_V_CYCLE * i / (NBFRAME - 1) * 2, 0), 360))
+                        TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START + ROT_V_CYCLE * i / (NBFRAME - 1) * 2, 0), TrB_Alpha.Maximum))
                     Else
-                        TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START - ROT_V_CYCLE * i / (NBFRAME - 1) * 2 + ROT_V_CYCLE * 2, 0), 360))
+                        TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START - ROT_V_CYCLE * i / (NBFRAME - 1) * 2 + ROT_V_CYCLE * 2, 0), TrB_Alpha.Maximum))
                     End If
 
                 Case "Sinus"
@@ -427,7 +431,7 @@ Public Class PROF_3Dview
 
                 Case "Half Sinus"
                     Dim speed_sin As Single = CSng(i / (NBFRAME - 1) * 2 * Math.PI)
-                    TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START + Math.Sin(speed_sin / 2) * ROT_V_END - Math.Sin(speed_sin / 2) * ROT_V_START, 0), 360))
+                    TrB_Alpha.Value = CInt(Math.Min(Math.Max(ROT_V_START + Math.Sin(speed_sin / 2) * ROT_V_END - Math.Sin(speed_sin / 2) * ROT_V_START, 0), TrB_Alpha.Maximum))
 
                 Case Else
             End Select
