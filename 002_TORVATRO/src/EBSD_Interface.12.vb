@@ -301,10 +301,10 @@ Partial Public Class EBSD_Interface
             REp = EULER(fiR, thetaR, phiR)
 
             ' Axis from the antisymmetric part of REp and angle from acos((trace - 1) / 2). For a
-            ' zero or 180° rotation that part vanishes and normQ is 0, so the axis is then taken
-            ' from the diagonal and the symmetric part of REp.
+            ' zero or 180° rotation that part vanishes and normQ is 0 or mere rounding noise, so the
+            ' axis is then taken from the diagonal and the symmetric part of REp.
             normQ = Sqrt((REp(1, 2) - REp(2, 1)) ^ 2 + (REp(2, 0) - REp(0, 2)) ^ 2 + (REp(0, 1) - REp(1, 0)) ^ 2)
-            If normQ = 0 Then
+            If normQ < 0.0001 Then
                 QuaternMat(0) = Sqrt(Max(0.0F, (REp(0, 0) + 1) / 2))
                 QuaternMat(1) = Sqrt(Max(0.0F, (REp(1, 1) + 1) / 2))
                 QuaternMat(2) = Sqrt(Max(0.0F, (REp(2, 2) + 1) / 2))
