@@ -459,24 +459,8 @@ Partial Public Class Dview
         aa(0) = R(5) - R(7)
         aa(1) = R(6) - R(2)
         aa(2) = R(1) - R(3)
-        If theta > Math.PI / 2 Then
-            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
-            ' part, column k of the largest diagonal term, signed to agree with the differences.
-            Dim mt(,) As Single = {{R(0), R(1), R(2)}, {R(3), R(4), R(5)}, {R(6), R(7), R(8)}}
-            Dim k As Integer = 0
-            If mt(1, 1) > mt(k, k) Then k = 1
-            If mt(2, 2) > mt(k, k) Then k = 2
-            Dim sym(2) As Single
-            For i As Integer = 0 To 2
-                sym(i) = mt(i, k) + mt(k, i)
-            Next
-            sym(k) = 2 * (mt(k, k) - Math.Cos(theta))
-            Dim sgn As Single = 1
-            If sym(0) * aa(0) + sym(1) * aa(1) + sym(2) * aa(2) < 0 Then sgn = -1
-            For i As Integer = 0 To 2
-                aa(i) = sgn * sym(i)
-            Next
-        End If
+        ' Past 90° the axis is taken from the symmetric part instead.
+        SymmetricAxis_from_RotMat({{R(0), R(1), R(2)}, {R(3), R(4), R(5)}, {R(6), R(7), R(8)}}, theta, aa)
         ' Only the angle is turned into degrees, because AxisAngleRotation3D.Angle takes degrees.
         ' The axis components stay as computed.
         aa(3) = aa(3) * 180 / Math.PI

@@ -99,24 +99,8 @@ Partial Public Class Lattice3D
         a(0) = (bc - cb)
         a(1) = (ca - ac)
         a(2) = (ab - ba)
-        If a(3) > Math.PI / 2 Then
-            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
-            ' part, column k of the largest diagonal term, signed to agree with the differences.
-            Dim mt(,) As Single = {{aa, ab, ac}, {ba, bb, bc}, {ca, cb, cc}}
-            Dim k As Integer = 0
-            If mt(1, 1) > mt(k, k) Then k = 1
-            If mt(2, 2) > mt(k, k) Then k = 2
-            Dim sym(2) As Single
-            For i As Integer = 0 To 2
-                sym(i) = mt(i, k) + mt(k, i)
-            Next
-            sym(k) = 2 * (mt(k, k) - Math.Cos(a(3)))
-            Dim sgn As Single = 1
-            If sym(0) * a(0) + sym(1) * a(1) + sym(2) * a(2) < 0 Then sgn = -1
-            For i As Integer = 0 To 2
-                a(i) = sgn * sym(i)
-            Next
-        End If
+        ' Past 90° the axis is taken from the symmetric part instead.
+        SymmetricAxis_from_RotMat({{aa, ab, ac}, {ba, bb, bc}, {ca, cb, cc}}, a(3), a)
         a(3) = a(3) * 180 / Math.PI
 
         Euler_to_angle_axis = a

@@ -308,6 +308,29 @@ Module MOD_Rotation
         Return axis_angle
     End Function
 
+    ''' <summary>
+    ''' For an angle past 90° the antisymmetric differences already in axe(0..2) shrink toward zero,
+    ''' so the axis is taken from the symmetric part of mt instead: column k of the largest diagonal
+    ''' term, signed to agree with the differences. Up to 90° axe is left as it is. Only the
+    ''' symmetric part and the diagonal are read, so mt may be given transposed.
+    ''' </summary>
+    Public Sub SymmetricAxis_from_RotMat(mt(,) As Single, angle As Double, axe() As Single)
+        If angle <= Math.PI / 2 Then Exit Sub
+        Dim k As Integer = 0
+        If mt(1, 1) > mt(k, k) Then k = 1
+        If mt(2, 2) > mt(k, k) Then k = 2
+        Dim sym(2) As Single
+        For i As Integer = 0 To 2
+            sym(i) = mt(i, k) + mt(k, i)
+        Next
+        sym(k) = 2 * (mt(k, k) - Math.Cos(angle))
+        Dim sgn As Single = 1
+        If sym(0) * axe(0) + sym(1) * axe(1) + sym(2) * axe(2) < 0 Then sgn = -1
+        For i As Integer = 0 To 2
+            axe(i) = sgn * sym(i)
+        Next
+    End Sub
+
 #End Region 'CONVERSION
 
 #Region " EULER ANGLES "

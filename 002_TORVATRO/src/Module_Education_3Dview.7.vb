@@ -605,23 +605,8 @@ Partial Module Module_Education_3Dview
         ang_axe(0) = (mat(1, 2) - mat(2, 1))
         ang_axe(1) = (mat(2, 0) - mat(0, 2))
         ang_axe(2) = (mat(0, 1) - mat(1, 0))
-        If ang_axe(3) > Math.PI / 2 Then
-            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
-            ' part, column k of the largest diagonal term, signed to agree with the differences.
-            Dim k As Integer = 0
-            If mat(1, 1) > mat(k, k) Then k = 1
-            If mat(2, 2) > mat(k, k) Then k = 2
-            Dim sym(2) As Single
-            For i As Integer = 0 To 2
-                sym(i) = mat(i, k) + mat(k, i)
-            Next
-            sym(k) = 2 * (mat(k, k) - Math.Cos(ang_axe(3)))
-            Dim sgn As Single = 1
-            If sym(0) * ang_axe(0) + sym(1) * ang_axe(1) + sym(2) * ang_axe(2) < 0 Then sgn = -1
-            For i As Integer = 0 To 2
-                ang_axe(i) = sgn * sym(i)
-            Next
-        End If
+        ' Past 90° the axis is taken from the symmetric part instead.
+        SymmetricAxis_from_RotMat(mat, ang_axe(3), ang_axe)
         ang_axe(3) = ang_axe(3) * 180 / Math.PI
 
         Return ang_axe

@@ -106,24 +106,8 @@ Partial Public Class Phases_Definition
         rotation(0) = s - q
         rotation(1) = m - r
         rotation(2) = o - n
-        If rotation(3) > Math.PI / 2 Then
-            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
-            ' part, column k of the largest diagonal term, signed to agree with the differences.
-            Dim mt(,) As Single = {{l, o, r}, {n, p, s}, {m, q, t}}
-            Dim k As Integer = 0
-            If mt(1, 1) > mt(k, k) Then k = 1
-            If mt(2, 2) > mt(k, k) Then k = 2
-            Dim sym(2) As Single
-            For i As Integer = 0 To 2
-                sym(i) = mt(i, k) + mt(k, i)
-            Next
-            sym(k) = 2 * (mt(k, k) - Math.Cos(rotation(3)))
-            Dim sgn As Single = 1
-            If sym(0) * rotation(0) + sym(1) * rotation(1) + sym(2) * rotation(2) < 0 Then sgn = -1
-            For i As Integer = 0 To 2
-                rotation(i) = sgn * sym(i)
-            Next
-        End If
+        ' Past 90° the axis is taken from the symmetric part instead.
+        SymmetricAxis_from_RotMat({{l, o, r}, {n, p, s}, {m, q, t}}, rotation(3), rotation)
 
         rotation(3) = rotation(3) * 180 / PI
 

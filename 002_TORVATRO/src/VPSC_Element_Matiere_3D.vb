@@ -1234,24 +1234,8 @@ Module VPSC_Element_Matiere_3D
         repval(0) = (om32 - om23)
         repval(1) = (om13 - om31)
         repval(2) = (om21 - om12)
-        If repval(3) > Math.PI / 2 Then
-            ' Past 90° the differences shrink toward zero, so the axis is taken from the symmetric
-            ' part, column k of the largest diagonal term, signed to agree with the differences.
-            Dim mt(,) As Single = {{om11, om21, om31}, {om12, om22, om32}, {om13, om23, om33}}
-            Dim k As Integer = 0
-            If mt(1, 1) > mt(k, k) Then k = 1
-            If mt(2, 2) > mt(k, k) Then k = 2
-            Dim sym(2) As Single
-            For i As Integer = 0 To 2
-                sym(i) = mt(i, k) + mt(k, i)
-            Next
-            sym(k) = 2 * (mt(k, k) - Math.Cos(repval(3)))
-            Dim sgn As Single = 1
-            If sym(0) * repval(0) + sym(1) * repval(1) + sym(2) * repval(2) < 0 Then sgn = -1
-            For i As Integer = 0 To 2
-                repval(i) = sgn * sym(i)
-            Next
-        End If
+        ' Past 90° the axis is taken from the symmetric part instead.
+        SymmetricAxis_from_RotMat({{om11, om21, om31}, {om12, om22, om32}, {om13, om23, om33}}, repval(3), repval)
         ' Converted to degrees because AxisAngleRotation3D.Angle is given in degrees.
         repval(3) = CSng(repval(3) * 180 / PI)
         Return repval
