@@ -28,15 +28,7 @@ Partial Public Class ORIENTATION_LIST
             ' of 1 gives acos(0) = 90 degrees, and the identity matrix (trace 3) gives 0.
             val1 = Math.Sqrt((AX_EU(1, 2) - AX_EU(2, 1)) ^ 2 + (AX_EU(2, 0) - AX_EU(0, 2)) ^ 2 + (AX_EU(0, 1) - AX_EU(1, 0)) ^ 2)
             If val1 < 0.0001 Then
-                AXIS(0) = Math.Sqrt(Math.Max(0.0F, (AX_EU(0, 0) + 1) / 2))
-                AXIS(1) = Math.Sqrt(Math.Max(0.0F, (AX_EU(1, 1) + 1) / 2))
-                AXIS(2) = Math.Sqrt(Math.Max(0.0F, (AX_EU(2, 2) + 1) / 2))
-                If AXIS(0) > 0 Then
-                    If AX_EU(0, 1) + AX_EU(1, 0) < 0 Then AXIS(1) = -AXIS(1)
-                    If AX_EU(0, 2) + AX_EU(2, 0) < 0 Then AXIS(2) = -AXIS(2)
-                ElseIf AX_EU(1, 2) + AX_EU(2, 1) < 0 Then
-                    AXIS(2) = -AXIS(2)
-                End If
+                Axe_demi_tour(AX_EU, AXIS)
             Else
                 AXIS(0) = (AX_EU(1, 2) - AX_EU(2, 1)) / val1
                 AXIS(1) = (AX_EU(2, 0) - AX_EU(0, 2)) / val1
@@ -119,6 +111,22 @@ Partial Public Class ORIENTATION_LIST
         Cursor = Cursors.Default
         Call fin_PGB()
     End Sub
+
+    ''' <summary>
+    ''' Axis of a half-turn, whose antisymmetric part is zero or mere rounding noise: taken from
+    ''' the diagonal and signed by the symmetric part of the Euler matrix.
+    ''' </summary>
+    Private Sub Axe_demi_tour(AX_EU(,) As Single, AXIS() As Single)
+        AXIS(0) = Math.Sqrt(Math.Max(0.0F, (AX_EU(0, 0) + 1) / 2))
+        AXIS(1) = Math.Sqrt(Math.Max(0.0F, (AX_EU(1, 1) + 1) / 2))
+        AXIS(2) = Math.Sqrt(Math.Max(0.0F, (AX_EU(2, 2) + 1) / 2))
+        If AXIS(0) > 0 Then
+            If AX_EU(0, 1) + AX_EU(1, 0) < 0 Then AXIS(1) = -AXIS(1)
+            If AX_EU(0, 2) + AX_EU(2, 0) < 0 Then AXIS(2) = -AXIS(2)
+        ElseIf AX_EU(1, 2) + AX_EU(2, 1) < 0 Then
+            AXIS(2) = -AXIS(2)
+        End If
+    End Sub
     ''' <summary>
     ''' This is the same sample-frame rotation as vazyrotate, applied to every orientation of every
     ''' simulation result in lo_VPSC, in place.
@@ -143,17 +151,8 @@ Partial Public Class ORIENTATION_LIST
                 Dim Phi22 As Single = (CDbl(NUD_CLMN_Rot_Axe_Z_ebsd.Value) * Math.PI) / 180
                 AX_EU = EULER(Phi11, Phii, Phi22)
                 val1 = Math.Sqrt((AX_EU(1, 2) - AX_EU(2, 1)) ^ 2 + (AX_EU(2, 0) - AX_EU(0, 2)) ^ 2 + (AX_EU(0, 1) - AX_EU(1, 0)) ^ 2)
-                ' A half-turn takes its axis from the diagonal, as in vazyrotate.
                 If val1 < 0.0001 Then
-                    AXIS(0) = Math.Sqrt(Math.Max(0.0F, (AX_EU(0, 0) + 1) / 2))
-                    AXIS(1) = Math.Sqrt(Math.Max(0.0F, (AX_EU(1, 1) + 1) / 2))
-                    AXIS(2) = Math.Sqrt(Math.Max(0.0F, (AX_EU(2, 2) + 1) / 2))
-                    If AXIS(0) > 0 Then
-                        If AX_EU(0, 1) + AX_EU(1, 0) < 0 Then AXIS(1) = -AXIS(1)
-                        If AX_EU(0, 2) + AX_EU(2, 0) < 0 Then AXIS(2) = -AXIS(2)
-                    ElseIf AX_EU(1, 2) + AX_EU(2, 1) < 0 Then
-                        AXIS(2) = -AXIS(2)
-                    End If
+                    Axe_demi_tour(AX_EU, AXIS)
                 Else
                     AXIS(0) = (AX_EU(1, 2) - AX_EU(2, 1)) / val1
                     AXIS(1) = (AX_EU(2, 0) - AX_EU(0, 2)) / val1
