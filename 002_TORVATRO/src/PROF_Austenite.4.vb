@@ -484,7 +484,10 @@ Partial Public Class PROF_Austenite
             If SaveFileDialog_Prof.ShowDialog = Windows.Forms.DialogResult.OK Then
                 bmp.Save(SaveFileDialog_Prof.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If
+            bmp.Dispose()
         Catch ex As Exception
+            Dim msg As New MessageBox("The chart image could not be saved: " & ex.Message, False, False, "echec")
+            msg.ShowDialog()
         End Try
     End Sub
 
