@@ -28,6 +28,7 @@ Partial Public Class PROF_Austenite
         ' and the other axes in black.
         the_chart.BackColor = Color.White
         the_chart.ChartAreas(0).BackColor = Color.White
+        Dim couleur_serie0 As Color = the_chart.Series(0).Color
         the_chart.Series(0).Color = Color.Blue
         the_chart.Series(0).SmartLabelStyle.CalloutLineColor = Color.Blue
         the_chart.ChartAreas(0).AxisX.LabelStyle.ForeColor = Color.Black
@@ -65,6 +66,7 @@ Partial Public Class PROF_Austenite
         the_chart.Titles(0).ForeColor = Color.Black
         ' The bitmap takes the enlarged size, so the exported pixel count scales with coef while
         ' the chart itself returns to w and h.
+        l_image.Dispose()
         l_image = New Bitmap(the_chart.Width, the_chart.Height)
         the_chart.DrawToBitmap(l_image, New Rectangle(0, 0, the_chart.Width, the_chart.Height))
         ' The original size comes back straight after drawing, before the dark colours are
@@ -75,6 +77,7 @@ Partial Public Class PROF_Austenite
         'retour des couleurs/ aspect chart
         the_chart.BackColor = Color.Transparent
         the_chart.ChartAreas(0).BackColor = Color.Transparent
+        the_chart.Series(0).Color = couleur_serie0
 
         the_chart.Series(0).SmartLabelStyle.CalloutLineColor = Color.GhostWhite
         the_chart.ChartAreas(0).AxisX.LabelStyle.ForeColor = Color.GhostWhite
