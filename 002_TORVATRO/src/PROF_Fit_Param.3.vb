@@ -17,8 +17,8 @@ Partial Public Class PROF_Fit_Param
         S2 = Math.Sin((rad - teta) / 2)
         C2 = Math.Tan((rad + teta) / 2)
 
-        R(0) = Xs * S2 / C1
-        R(1) = Xs * S1 / C1
+        R(0) = Xs * S1 / C1
+        R(1) = Xs * S2 / C1
         R(2) = C2
         ' With all three angles at 0, the argument is 1/1 - 1 = 0, so R(3) = 0.
         R(3) = Math.Sqrt(1 / (Math.Pow((Math.Cos(phi / 2) * C1), 2)) - 1)
@@ -143,13 +143,21 @@ Partial Public Class PROF_Fit_Param
         Dim aa(3) As Single
         ' X is the length of the antisymmetric part of m, and it is used to normalise the axis.
         X = Math.Sqrt((Math.Pow((m(1, 2) - m(2, 1)), 2)) + (Math.Pow((m(2, 0) - m(0, 2)), 2)) + (Math.Pow((m(0, 1) - m(1, 0)), 2)))
-        ' A matrix with no antisymmetric part, including the identity, returns all zeros,
-        ' including a zero axis.
+        ' The identity returns all zeros, including a zero axis. A half-turn, which also has no
+        ' antisymmetric part, takes its axis from the symmetric part.
         If X = 0 Then
             aa(0) = 0
             aa(1) = 0
             aa(2) = 0
             aa(3) = 0
+            If m(0, 0) + m(1, 1) + m(2, 2) < 1 Then
+                aa(3) = Math.PI
+                SymmetricAxis_from_RotMat(m, aa(3), aa)
+                X = Math.Sqrt(aa(0) * aa(0) + aa(1) * aa(1) + aa(2) * aa(2))
+                For i As Integer = 0 To 2
+                    aa(i) = aa(i) / X
+                Next
+            End If
         Else
             aa(0) = (m(1, 2) - m(2, 1)) / X
             aa(1) = (m(2, 0) - m(0, 2)) / X
