@@ -5,7 +5,7 @@ Partial Public Class PROF_Fit_Param
 
     Private Sub btn_strain_lattice_Click(sender As Object, e As EventArgs) Handles btn_strain_lattice.Click
         ' Every text box is parsed before any output is written, so a non-numeric entry throws
-        ' here and the empty Catch leaves all labels and result boxes as they were. CDbl follows
+        ' here and the Catch reports the error and leaves all labels and result boxes as they were. CDbl follows
         ' the current culture's decimal separator.
         Try
             'initialize lattice properties
@@ -121,7 +121,7 @@ Partial Public Class PROF_Fit_Param
             TB_gaa.Text = gastr.ToString("e10")
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
         actualise_deformation_gradient_lbl()
     End Sub
@@ -163,6 +163,11 @@ Public Class BraveVo
         ' Drawing goes to an off-screen bitmap that is copied in one call, which avoids flicker.
         Dim B As New Bitmap(Width, Height)
         Dim G As Graphics = Graphics.FromImage(B)
+        Dim BackBrush As New SolidBrush(Color.FromArgb(38, 46, 54))
+        Dim BackPen As New Pen(Color.FromArgb(38, 46, 54))
+        Dim ArrowPen As New Pen(Color.GreenYellow)
+        Dim BoldFont As New Font(Font.FontFamily, Font.Size, FontStyle.Bold)
+        Dim CenterFormat As New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center}
 
 
         Try
@@ -173,8 +178,8 @@ Public Class BraveVo
 
         G.Clear(Color.FromArgb(38, 46, 54)) 'Overall Background
         ' This fills the tab strip, 136 + 4 = 140 px wide.
-        G.FillRectangle(New SolidBrush(Color.FromArgb(38, 46, 54)), New Rectangle(0, 0, ItemSize.Height + 4, Height))
-        G.DrawLine(New Pen(Color.FromArgb(38, 46, 54)), New Point(ItemSize.Height + 3, 0), New Point(ItemSize.Height + 3, 999))
+        G.FillRectangle(BackBrush, New Rectangle(0, 0, ItemSize.Height + 4, Height))
+        G.DrawLine(BackPen, New Point(ItemSize.Height + 3, 0), New Point(ItemSize.Height + 3, 999))
 
         For T As Integer = 0 To TabCount - 1
             If T = SelectedIndex Then
@@ -185,8 +190,9 @@ Public Class BraveVo
                 cBlend.Colors = {Color.FromArgb(232, 232, 240), Color.FromArgb(232, 232, 240), Color.FromArgb(232, 232, 240)}
                 cBlend.Positions = {0.0F, 0.5F, 1.0F}
                 Dim lgBrush As New Drawing2D.LinearGradientBrush(VerticalRect, Color.Black, Color.Black, 90) With {.InterpolationColors = cBlend}
-                G.FillRectangle(New SolidBrush(Color.FromArgb(38, 46, 54)), VerticalRect)
-                G.DrawRectangle(New Pen(Color.FromArgb(38, 46, 54)), VerticalRect)
+                lgBrush.Dispose()
+                G.FillRectangle(BackBrush, VerticalRect)
+                G.DrawRectangle(BackPen, VerticalRect)
 
                 G.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
@@ -196,7 +202,7 @@ Public Class BraveVo
                      New Point(ItemSize.Height + 4, GetTabRect(T).Location.Y + ItemSize.Width / 2 - 8),
                      New Point(ItemSize.Height + 4, GetTabRect(T).Location.Y + ItemSize.Width / 2 + 4)}
                 G.FillPolygon(Brushes.GreenYellow, ArrowPoint)
-                G.DrawPolygon(New Pen(Color.GreenYellow), ArrowPoint)
+                G.DrawPolygon(ArrowPen, ArrowPoint)
 
                 If ImageList IsNot Nothing Then
                     Try
@@ -206,20 +212,20 @@ Public Class BraveVo
                             G.DrawImage(ImageList.Images(TabPages(T).ImageIndex), New Point(VerticalRect.Location.X + 8, VerticalRect.Location.Y + 6))
                             ' The leading spaces push the centered text right so it clears the
                             ' icon drawn 8 px in from the tab's left edge.
-                            G.DrawString("      " & TabPages(T).Text, Font, Brushes.GreenYellow, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                            G.DrawString("      " & TabPages(T).Text, Font, Brushes.GreenYellow, VerticalRect, CenterFormat)
                         Else
                             ' Without an icon the selected tab's text is bold, while with an icon
                             ' it keeps the regular font.
-                            G.DrawString(TabPages(T).Text, New Font(Font.FontFamily, Font.Size, FontStyle.Bold), Brushes.GreenYellow, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                            G.DrawString(TabPages(T).Text, BoldFont, Brushes.GreenYellow, VerticalRect, CenterFormat)
                         End If
                     Catch ex As Exception
-                        G.DrawString(TabPages(T).Text, New Font(Font.FontFamily, Font.Size, FontStyle.Bold), Brushes.GreenYellow, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                        G.DrawString(TabPages(T).Text, BoldFont, Brushes.GreenYellow, VerticalRect, CenterFormat)
                     End Try
                 Else
-                    G.DrawString(TabPages(T).Text, New Font(Font.FontFamily, Font.Size, FontStyle.Bold), Brushes.GreenYellow, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                    G.DrawString(TabPages(T).Text, BoldFont, Brushes.GreenYellow, VerticalRect, CenterFormat)
                 End If
-                G.DrawLine(New Pen(Color.FromArgb(38, 46, 54)), New Point(VerticalRect.Location.X - 1, VerticalRect.Location.Y - 1), New Point(VerticalRect.Location.X, VerticalRect.Location.Y))
-                G.DrawLine(New Pen(Color.FromArgb(38, 46, 54)), New Point(VerticalRect.Location.X - 1, VerticalRect.Bottom - 1), New Point(VerticalRect.Location.X, VerticalRect.Bottom))
+                G.DrawLine(BackPen, New Point(VerticalRect.Location.X - 1, VerticalRect.Location.Y - 1), New Point(VerticalRect.Location.X, VerticalRect.Location.Y))
+                G.DrawLine(BackPen, New Point(VerticalRect.Location.X - 1, VerticalRect.Bottom - 1), New Point(VerticalRect.Location.X, VerticalRect.Bottom))
 
             Else
 
@@ -227,28 +233,29 @@ Public Class BraveVo
                 ' their neighbours.
                 Dim VerticalRect As New Rectangle(New Point(GetTabRect(T).Location.X - 2, GetTabRect(T).Location.Y - 2), New Size(GetTabRect(T).Width + 3, GetTabRect(T).Height + 1))
 
-                G.FillRectangle(New SolidBrush(Color.FromArgb(38, 46, 54)), VerticalRect)
-                G.DrawLine(New Pen(Color.FromArgb(38, 46, 54)), New Point(VerticalRect.Right, VerticalRect.Top), New Point(VerticalRect.Right, VerticalRect.Bottom))
+                G.FillRectangle(BackBrush, VerticalRect)
+                G.DrawLine(BackPen, New Point(VerticalRect.Right, VerticalRect.Top), New Point(VerticalRect.Right, VerticalRect.Bottom))
 
                 If ImageList IsNot Nothing Then
                     Try
                         If ImageList.Images(TabPages(T).ImageIndex) IsNot Nothing Then
                             G.DrawImage(ImageList.Images(TabPages(T).ImageIndex), New Point(VerticalRect.Location.X + 8, VerticalRect.Location.Y + 6))
-                            G.DrawString("      " & TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                            G.DrawString("      " & TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, CenterFormat)
                         Else
-                            G.DrawString(TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                            G.DrawString(TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, CenterFormat)
                         End If
                     Catch ex As Exception
-                        G.DrawString(TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                        G.DrawString(TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, CenterFormat)
                     End Try
                 Else
-                    G.DrawString(TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, New StringFormat() With {.LineAlignment = StringAlignment.Center, .Alignment = StringAlignment.Center})
+                    G.DrawString(TabPages(T).Text, Font, Brushes.DimGray, VerticalRect, CenterFormat)
                 End If
             End If
         Next
 
-        e.Graphics.DrawImage(B.Clone(), 0, 0)
-        ' The frame bitmap and its Graphics are created on each paint and released here.
+        e.Graphics.DrawImage(B, 0, 0)
+        ' The frame bitmap, its Graphics and the drawing objects are created on each paint and released here.
+        BackBrush.Dispose() : BackPen.Dispose() : ArrowPen.Dispose() : BoldFont.Dispose() : CenterFormat.Dispose()
         G.Dispose() : B.Dispose()
     End Sub
 
