@@ -1,12 +1,16 @@
 Partial Public Class PROF_Imports
     Private Sub Ctrl_NUD()
-        ' Equal column numbers change nothing here, so the import still depends on the earlier
-        ' flag values.
+        ' Equal column numbers flag an error, so the import does not run.
         If NUD_Khi.Value <> NUD_Intens.Value Then
             NUD_Khi.BackColor = Color.DodgerBlue
             NUD_Intens.BackColor = Color.DodgerBlue
             err_Import_crm = 0
             Import_crm_OK = True
+        Else
+            NUD_Khi.BackColor = Color.Red
+            NUD_Intens.BackColor = Color.Red
+            err_Import_crm = 1
+            Import_crm_OK = False
         End If
 
     End Sub
