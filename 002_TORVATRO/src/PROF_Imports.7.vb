@@ -45,7 +45,7 @@ Partial Public Class PROF_Imports
         For i = 1 To filenb
             Dim sReader As StreamReader
             Try
-                sReader = New IO.StreamReader(DataFileFullXray)
+                sReader = New IO.StreamReader(DataFileFullXrayS(i - 1))
                 ii = 0
                 Do
                     sline = sReader.ReadLine
@@ -62,6 +62,8 @@ Partial Public Class PROF_Imports
                 sReader.Close()
             Catch ex As Exception
                 MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", vbInformation, "TORVATRO")
+                Nb_ligne(i) = 0
+                err_Import_crm += 1
             End Try
         Next i
 
@@ -100,7 +102,7 @@ Partial Public Class PROF_Imports
                 ' Only the first 500 lines are scanned and shown. Any of them that starts with #,
                 ' % or * or whose first token is not numeric adds to the header count. This holds
                 ' even after the data starts, so header-like lines in the body raise Nb_Header.
-                For ii = 0 To Min(499, Nb_ligne(i))
+                For ii = 0 To Min(499, Nb_ligne(i) - 1)
                     sline = Trim(tempocolonnes(ii))
                     words = sline.Split(New Char() {";"c, vbTab, " "c, ":"c, "/"c, ","c})
                     If (Mid(sline, 1, 1) = "#" Or Mid(sline, 1, 1) = "%" Or Mid(sline, 1, 1) = "*" Or Not IsNumeric(words(0))) Then
@@ -185,6 +187,8 @@ Partial Public Class PROF_Imports
                 End If
 
                 Dim k As Integer = -1
+                ReDim Preserve Deux_theta(Nb_Ligne_Max)
+                ReDim Preserve X_intensTOUT(filenb, Nb_Ligne_Max)
 
                 For ii = Nb_Header(i) To Nb_ligne(i) - 1
                     sline = Trim(tempocolonnes(ii))
@@ -205,8 +209,8 @@ Partial Public Class PROF_Imports
                 Next ii
                 ' Trims to k+1 points; with no data row k stays -1 and the array becomes empty.
                 ' Under Preserve only the last dimension of X_intensTOUT can change, so the file
-                ' dimension stays filenb. Later files can then store at most k+1 points before the
-                ' index runs past the end.
+                ' dimension stays filenb. Each later file first regrows both arrays to
+                ' Nb_Ligne_Max points.
                 ReDim Preserve Deux_theta(k)
                 ReDim Preserve X_intensTOUT(filenb, k)
                 NUD_Khi.Value = 1.0
@@ -292,7 +296,7 @@ Partial Public Class PROF_Imports
         For i = 1 To filenb
             Dim sReader As StreamReader
             Try
-                sReader = New IO.StreamReader(DataFileFullXray)
+                sReader = New IO.StreamReader(DataFileFullXrayS(i - 1))
                 ii = 0
                 Do
                     sline = sReader.ReadLine
@@ -336,7 +340,7 @@ Partial Public Class PROF_Imports
                 NBpolefigure += 1
                 Nb_Header(i) = 0
                 Dim sheader As String = ""
-                For ii = 0 To Min(499, Nb_ligne(i))
+                For ii = 0 To Min(499, Nb_ligne(i) - 1)
                     sline = Trim(tempocolonnes(ii))
                     words = sline.Split(New Char() {";"c, vbTab, " "c, ":"c, "/"c, ","c})
                     If (Mid(sline, 1, 1) = "#" Or Mid(sline, 1, 1) = "%" Or Mid(sline, 1, 1) = "*" Or Not IsNumeric(words(0))) Then
@@ -408,6 +412,8 @@ Partial Public Class PROF_Imports
                 End If
 
                 Dim k As Integer = -1
+                ReDim Preserve Deux_theta(Nb_Ligne_Max)
+                ReDim Preserve X_intensTOUT(filenb, Nb_Ligne_Max)
 
                 For ii = Nb_Header(i) To Nb_ligne(i) - 1
                     sline = Trim(tempocolonnes(ii))
