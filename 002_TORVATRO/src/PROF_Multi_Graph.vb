@@ -209,13 +209,13 @@ Public Class PROF_Multi_Graph
                         Dim first_scan As Integer = CInt(sub_monstring(0))
                         Dim last_scan As Integer = sub_monstring(1)
                         For j As Integer = first_scan To last_scan
-                            If j - 1 >= 0 And j - 1 <= lo_PROF.Nb_Scans Then
+                            If j - 1 >= 0 And j - 1 < lo_PROF.Nb_Scans Then
                                 list_of_series.Add(j - 1)
                             End If
                         Next
                     Else
                         Dim value_scan As Integer = monstring(i) - 1
-                        If value_scan >= 0 And value_scan <= lo_PROF.Nb_Scans Then
+                        If value_scan >= 0 And value_scan < lo_PROF.Nb_Scans Then
                             list_of_series.Add(value_scan)
                         End If
                     End If
@@ -554,13 +554,13 @@ Public Class PROF_Multi_Graph
                         Dim first_scan As Integer = CInt(sub_monstring(0))
                         Dim last_scan As Integer = sub_monstring(1)
                         For j As Integer = first_scan To last_scan
-                            If j - 1 >= 0 And j - 1 <= lo_PROF.Nb_Scans Then
+                            If j - 1 >= 0 And j - 1 < lo_PROF.Nb_Scans Then
                                 listscankeep.Add(j - 1)
                             End If
                         Next
                     Else
                         Dim value_scan As Integer = monstring(i) - 1
-                        If value_scan >= 0 And value_scan <= lo_PROF.Nb_Scans Then
+                        If value_scan >= 0 And value_scan < lo_PROF.Nb_Scans Then
                             listscankeep.Add(value_scan)
                         End If
                     End If
@@ -602,11 +602,15 @@ Public Class PROF_Multi_Graph
 
             For i As Integer = 0 To indexscan - 1 - 1
                 ' The interval is measured to the next scan in the data (listscankeep(i) + 1), not
-                ' to the next kept scan. The last kept scan reuses the previous interval, so this
-                ' branch expects at least two kept scans.
+                ' to the next kept scan. The last kept scan reuses the previous interval; a single
+                ' kept scan gets an interval of 1.
                 tempincrement(i) = lo_PROF.les_scans(listscankeep(i) + 1).TimeStamp - lo_PROF.les_scans(listscankeep(i)).TimeStamp
             Next
-            tempincrement(indexscan - 1) = tempincrement(indexscan - 1 - 1)
+            If indexscan > 1 Then
+                tempincrement(indexscan - 1) = tempincrement(indexscan - 1 - 1)
+            Else
+                tempincrement(indexscan - 1) = 1
+            End If
 
 
             time_origine = tempincrement.Min
@@ -624,11 +628,11 @@ Public Class PROF_Multi_Graph
 
             ReDim image_globale(nombrePixelsX * totalpointplot - 1)
         Else
-            ' Without time scaling, the buffer has one row per scan in the whole data set. If
-            ' fewer scans are kept, the rows past them stay at zero and count in the min and max
-            ' below.
-            nombrePixelsX = lo_PROF.Nb_Scans
-            ReDim image_globale(lo_PROF.Nb_Scans * totalpointplot - 1)
+            ' Without time scaling, the buffer has one row per scan in the whole data set, or one
+            ' per kept entry when more are kept. If fewer scans are kept, the rows past them stay
+            ' at zero and count in the min and max below.
+            nombrePixelsX = Math.Max(lo_PROF.Nb_Scans, indexscan)
+            ReDim image_globale(nombrePixelsX * totalpointplot - 1)
 
             For scancounter As Integer = 0 To indexscan - 1
                 tempincrement(scancounter) = 1
@@ -708,7 +712,9 @@ Public Class PROF_Multi_Graph
         nom_image = ""
         ' The width is the point count and the height is the row count, with no resampling.
         image = Faitunecarto(image_globale, totalpointplot, nombrePixelsX, totalpointplot, nombrePixelsX, PixelType_Variation, colorbar_prof_multigraph, miniInt, maxinteninsty, nom_image)
+        Dim ancienne_image As System.Drawing.Image = PictureBox_2D_Image.BackgroundImage
         PictureBox_2D_Image.BackgroundImage = image
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
 
         ReDim image_globale(0)
 
@@ -852,6 +858,7 @@ Public Class PROF_Multi_Graph
             Chart_prof.DrawToBitmap(ExportBmp, New Rectangle(0, 0, Chart_prof.Width, Chart_prof.Height))
             ' Save the bmp object to the click event file name + .png
             ExportBmp.Save(sFileName)
+            ExportBmp.Dispose()
             Chart_prof.BackColor = Color.Transparent
             Application.DoEvents()
 
@@ -906,6 +913,7 @@ Public Class PROF_Multi_Graph
             Dim sFileName As String = Path.GetFullPath(SaveFileDialog1.FileName)
 
             Dim objWriter As New System.IO.StreamWriter(sFileName)
+            Try
             Dim stringtoprint As String
 
 
@@ -935,7 +943,9 @@ Public Class PROF_Multi_Graph
                 Next
                 objWriter.WriteLine(stringtoprint)
             Next
+            Finally
             objWriter.Close()
+            End Try
             fin_PGB()
 
             Dim mondial As New MessageBox("The file has been saved", False, False, "succes")
