@@ -201,8 +201,8 @@ Partial Public Class PROF_Param_Fit
             NUD_Delta_FWHM_8.Enabled = False
             NUD_Delta_FWHM_9.Enabled = False
         Else
-            ' Unticking re-enables all twenty peak fields. This includes the ones that the
-            ' per-quantity locks disabled.
+            ' Unticking re-enables all twenty peak fields; the per-quantity locks that are still
+            ' ticked then disable theirs again.
             NUD_Delta_Intens_0.Enabled = True
             NUD_Delta_Intens_1.Enabled = True
             NUD_Delta_Intens_2.Enabled = True
@@ -223,6 +223,8 @@ Partial Public Class PROF_Param_Fit
             NUD_Delta_FWHM_7.Enabled = True
             NUD_Delta_FWHM_8.Enabled = True
             NUD_Delta_FWHM_9.Enabled = True
+            CB_same_peak_Dintens_CheckedChanged(CB_same_peak_Dintens, EventArgs.Empty)
+            CB_same_peak_DFWHM_CheckedChanged(CB_same_peak_DFWHM, EventArgs.Empty)
         End If
     End Sub
 
