@@ -416,7 +416,6 @@ Partial Public Class PROF_Param_Fit
                 nud_al.Enabled = False
                 nud_ga.Enabled = False
 
-                nud_Db.Enabled = False
                 nud_Dl.Enabled = False
                 nud_Dg.Enabled = False
             Case Is = "Triclinic"
