@@ -179,6 +179,7 @@ Partial Public Class PROF_Strain
                 ElseIf MesErreur <> Windows.Forms.DialogResult.No Then
                 End If
                 Me.Close()
+                Exit Sub
             Case 1
                 Panel_PROF_Strain_Options.Size = New Point(Panel_PROF_Strain_Options.Size.Width, 270)
                 Panel_Select_Phase.Visible = False
@@ -204,6 +205,7 @@ Partial Public Class PROF_Strain
                 ElseIf MesErreur <> Windows.Forms.DialogResult.No Then
                 End If
                 Me.Close()
+                Exit Sub
         End Select
 
 
