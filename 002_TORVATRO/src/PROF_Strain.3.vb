@@ -115,7 +115,7 @@ Partial Public Class PROF_Strain
                     ' 1.1, so -2.0E-3 gives -2.2E-3. A positive one is multiplied by 0.9, so
                     ' 2.0E-3 gives 1.8E-3.
                     If tempo2 < 0 Then the_chart.ChartAreas(0).AxisY.Minimum = tempo2 * 1.1 Else the_chart.ChartAreas(0).AxisY.Minimum = tempo2 * 0.9
-                    the_chart.ChartAreas(0).AxisY.Maximum = tempo1 * 1.1
+                    If tempo1 < 0 Then the_chart.ChartAreas(0).AxisY.Maximum = tempo1 * 0.9 Else the_chart.ChartAreas(0).AxisY.Maximum = tempo1 * 1.1
                     the_chart.ChartAreas(0).AxisY.LabelStyle.Format = "0.000E0"
                     the_chart.ChartAreas(0).AxisY.Title = "Epsilon_1"
 
@@ -656,7 +656,7 @@ Partial Public Class PROF_Strain
                     tempo1 = .epsilon_alpha.Max
                     tempo2 = .epsilon_alpha.Min
                     If tempo2 < 0 Then the_chart.ChartAreas(0).AxisY.Minimum = tempo2 * 1.1 Else the_chart.ChartAreas(0).AxisY.Minimum = tempo2 * 0.9
-                    the_chart.ChartAreas(0).AxisY.Maximum = tempo1 * 1.1
+                    If tempo1 < 0 Then the_chart.ChartAreas(0).AxisY.Maximum = tempo1 * 0.9 Else the_chart.ChartAreas(0).AxisY.Maximum = tempo1 * 1.1
                     ' No label format is set here either, so the Y axis keeps the format left by
                     ' the previous mode.
                     the_chart.ChartAreas(0).AxisY.Title = "Epsilon"
@@ -716,10 +716,10 @@ Partial Public Class PROF_Strain
             End Select
         End With
 
-        ' Runs after every mode, so series 0 always ends with the opaque line colour. Only its
-        ' marker border keeps the zero_trait alpha set in each case.
-        the_chart.Series(0).Color = Btn_color_line.BackColor
-        the_chart.Visible = True
+        ' Runs after every mode: series 0 takes the line colour again, keeping the zero_trait
+        ' alpha that the case set.
+        the_chart.Series(0).Color = Color.FromArgb(the_chart.Series(0).Color.A, Btn_color_line.BackColor)
+        the_chart.Visible = (CB_drawmode.Text <> "Detector")
     End Sub
 
 End Class
