@@ -228,6 +228,14 @@ Partial Public Class PROF_Strain
     ''' </summary>
     Private Sub Trace_Detecteur(ByRef L_image As PictureBox)
         Dim Le_fond_bitmap As Bitmap
+        If FDP_Detecteur IsNot Nothing Then
+            With FDP_Detecteur
+                If .Repere_Pen IsNot Nothing Then .Repere_Pen.Dispose()
+                If .Contour_Pen IsNot Nothing Then .Contour_Pen.Dispose()
+                If .Ecriture_Brush IsNot Nothing Then .Ecriture_Brush.Dispose()
+                If .Wulf_Brush IsNot Nothing Then .Wulf_Brush.Dispose()
+            End With
+        End If
         FDP_Detecteur = New Pole_Figure
         Dim Val_max_Detec As Single
         Dim val_min_Detec As Single
@@ -364,6 +372,8 @@ Partial Public Class PROF_Strain
         FDP_Detecteur.plot_Graphics()
         Application.DoEvents()
         AutosizeImagePF(Le_fond_bitmap, Pic_Box_PROF_Detecteur, PictureBoxSizeMode.Normal)
+        FDP_Detecteur.Le_graphics.Dispose()
+        Le_fond_bitmap.Dispose()
 
         Pic_Box_PROF_Detecteur.Visible = True
 
@@ -488,8 +498,9 @@ Partial Public Class PROF_Strain
             If SaveFileDialog_Prof.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Jpg_Image.Save(SaveFileDialog_Prof.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If
+            Jpg_Image.Dispose()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show("The image could not be saved: " & ex.Message, "Save as image", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
