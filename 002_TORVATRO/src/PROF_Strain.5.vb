@@ -28,10 +28,10 @@ Partial Public Class PROF_Strain
 
 
         'Back Color
-        Dim Back_Ano(1) As Color
+        Dim Back_Ano(the_chart.Annotations.Count) As Color
         ' Annotation colours are saved here and put back after export, because annotations can
         ' each carry their own colours.
-        Dim FOre_Ano(1) As Color
+        Dim FOre_Ano(the_chart.Annotations.Count) As Color
         For i As Integer = 0 To the_chart.Annotations.Count - 1
             Back_Ano(i) = the_chart.Annotations(i).BackColor
             FOre_Ano(i) = the_chart.Annotations(i).ForeColor
@@ -39,6 +39,7 @@ Partial Public Class PROF_Strain
 
         the_chart.BackColor = Color.White
         the_chart.ChartAreas(0).BackColor = Color.White
+        Dim Serie_Color As Color = the_chart.Series(0).Color
         the_chart.Series(0).Color = Color.Blue
         the_chart.Series(0).SmartLabelStyle.CalloutLineColor = Color.Blue
 
@@ -75,6 +76,7 @@ Partial Public Class PROF_Strain
 
         ' The bitmap is allocated at the enlarged size, so the whole scaled chart is captured
         ' rather than only its on-screen area.
+        If l_image IsNot Nothing Then l_image.Dispose()
         l_image = New Bitmap(the_chart.Width, the_chart.Height)
         the_chart.DrawToBitmap(l_image, New Rectangle(0, 0, the_chart.Width, the_chart.Height))
 
@@ -84,6 +86,7 @@ Partial Public Class PROF_Strain
         the_chart.BackColor = Color.Transparent
         the_chart.ChartAreas(0).BackColor = Color.Transparent
 
+        the_chart.Series(0).Color = Serie_Color
         the_chart.Series(0).SmartLabelStyle.CalloutLineColor = Color.GhostWhite
 
         'Axe des X 
