@@ -128,7 +128,7 @@ Partial Public Class PROF_Strain_Sin2
                     Else
                         the_chart.ChartAreas(0).AxisY.Minimum = Min_Y_Scan * 0.9
                     End If
-                    the_chart.ChartAreas(0).AxisY.Maximum = Max_Y_Scan * 1.1
+                    the_chart.ChartAreas(0).AxisY.Maximum = If(Max_Y_Scan < 0, Max_Y_Scan * 0.9, Max_Y_Scan * 1.1)
 
                     the_chart.ChartAreas(0).AxisY.LabelStyle.Format = "0.000E0"
                     the_chart.ChartAreas(0).AxisY.Title = "Epsilon"
@@ -451,7 +451,7 @@ Partial Public Class PROF_Strain_Sin2
 
                     For i = 0 To .Nb_Khi - 1
                         X_scan(i) = .Khi(i, view_set_index)
-                        Y_scan(i) = .FWHM_sin2(i, view_set_index)
+                        Y_scan(i) = .Intens_sin2(i, view_set_index)
                     Next
 
                     the_chart.Series(0).ToolTip = "#VALY{0.} | #VALX{0.00}°"
@@ -525,7 +525,7 @@ Partial Public Class PROF_Strain_Sin2
 
                     For i = 0 To .Nb_Khi - 1
                         X_scan(i) = .Khi(i, view_set_index)
-                        Y_scan(i) = .FWHM_sin2(i, view_set_index)
+                        Y_scan(i) = .Rwp_sin2(i, view_set_index)
                     Next
 
                     the_chart.Series(0).ToolTip = "#VALY{0.00000} | #VALX{0.00}°"
@@ -597,7 +597,7 @@ Partial Public Class PROF_Strain_Sin2
 
                     For i = 0 To .Nb_Khi - 1
                         X_scan(i) = .Khi(i, view_set_index)
-                        Y_scan(i) = .FWHM_sin2(i, view_set_index)
+                        Y_scan(i) = .Epsilon(i, view_set_index)
                     Next
 
                     the_chart.Series(0).ToolTip = "#VALY{0.0000E0} | #VALX{0.00}°"
@@ -617,7 +617,7 @@ Partial Public Class PROF_Strain_Sin2
                     Else
                         the_chart.ChartAreas(0).AxisY.Minimum = Min_Y_Scan * 0.9
                     End If
-                    the_chart.ChartAreas(0).AxisY.Maximum = Max_Y_Scan * 1.1
+                    the_chart.ChartAreas(0).AxisY.Maximum = If(Max_Y_Scan < 0, Max_Y_Scan * 0.9, Max_Y_Scan * 1.1)
                     the_chart.ChartAreas(0).AxisY.Title = "Epsilon"
 
                     the_chart.Series(0).Points.DataBindXY(X_scan, Y_scan)
