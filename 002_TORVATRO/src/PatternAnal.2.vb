@@ -42,6 +42,16 @@ Partial Public Class PatternAnal
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            If disposing Then
+                myPen_anal.Dispose()
+                myPen_anal_HAADF.Dispose()
+                myPen_circ.Dispose()
+                myPen_rect.Dispose()
+                myPen_fsd.Dispose()
+                myPen_secteur.Dispose()
+                myPen_Profile_X.Dispose()
+                myPen_Profile_Y.Dispose()
+            End If
         Finally
             MyBase.Dispose(disposing)
         End Try
