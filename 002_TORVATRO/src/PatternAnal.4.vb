@@ -182,6 +182,7 @@ Partial Public Class PatternAnal
                     myGraphics.DrawArc(semi_opaque_pen, draw_rect, CSng(angle * 180 / Math.PI), CSng(360 / Nombre_de_secteur))
                 End If
             Next k
+            semi_opaque_pen.Dispose()
             ' Half a sector further puts the label in the angular middle of its sector, at the
             ' mean radius.
             angle += Math.PI / Nombre_de_secteur
@@ -189,8 +190,10 @@ Partial Public Class PatternAnal
             dessin_Y_segment = CSng(((NUD_Rext_Sect.Value + NUD_Rint_Sect.Value) / 2) * Binning_X * ratio * Math.Sin(angle))
             dessin_X_segment3 = CSng(NuD_Centre_X.Value) * Binning_X * ratio + dessin_X_segment
             dessin_Y_segment3 = CSng(NuD_Centre_Y.Value) * Binning_Y * ratio + dessin_Y_segment + ledecY
-            Dim mySizeF As SizeF = myGraphics.MeasureString(i.ToString, New Font("Arial", 12, FontStyle.Bold))
-            myGraphics.DrawString(i.ToString, New Font("Arial", 12, FontStyle.Bold), Brushes.Yellow, New Point(CInt(dessin_X_segment3 - (mySizeF.Width / 2)), CInt(dessin_Y_segment3 - (mySizeF.Height / 2))))
+            Using label_font As New Font("Arial", 12, FontStyle.Bold)
+                Dim mySizeF As SizeF = myGraphics.MeasureString(i.ToString, label_font)
+                myGraphics.DrawString(i.ToString, label_font, Brushes.Yellow, New Point(CInt(dessin_X_segment3 - (mySizeF.Width / 2)), CInt(dessin_Y_segment3 - (mySizeF.Height / 2))))
+            End Using
             ' The angle is reset to the sector start so the boundary line sits on the edge, not
             ' under the label.
             angle = (i - 1) * 2 * Math.PI / Nombre_de_secteur
@@ -209,12 +212,14 @@ Partial Public Class PatternAnal
         ' The cross is drawn after the sectors so it stays on top of the filled arcs.
         Dim X_pic As Integer = CInt(CSng(NuD_Centre_X.Value) * Binning_X * ratio)
         Dim Y_pic As Integer = CInt(CSng(NuD_Centre_Y.Value) * Binning_Y * ratio + ledecY)
-        myGraphics.DrawLine(New Pen(Brushes.Yellow, 3), New Point(X_pic, Y_pic - 30), New Point(X_pic, Y_pic - 10))
-        myGraphics.DrawLine(New Pen(Brushes.Yellow, 3), New Point(X_pic, Y_pic + 10), New Point(X_pic, Y_pic + 30))
-        myGraphics.DrawLine(New Pen(Brushes.Yellow, 3), New Point(X_pic - 30, Y_pic), New Point(X_pic - 10, Y_pic))
-        myGraphics.DrawLine(New Pen(Brushes.Yellow, 3), New Point(X_pic + 10, Y_pic), New Point(X_pic + 30, Y_pic))
-        myGraphics.DrawLine(New Pen(Brushes.Yellow, 1), New Point(X_pic, Y_pic - 30), New Point(X_pic, Y_pic + 30))
-        myGraphics.DrawLine(New Pen(Brushes.Yellow, 1), New Point(X_pic - 30, Y_pic), New Point(X_pic + 30, Y_pic))
+        Using pen_epais As New Pen(Brushes.Yellow, 3), pen_fin As New Pen(Brushes.Yellow, 1)
+            myGraphics.DrawLine(pen_epais, New Point(X_pic, Y_pic - 30), New Point(X_pic, Y_pic - 10))
+            myGraphics.DrawLine(pen_epais, New Point(X_pic, Y_pic + 10), New Point(X_pic, Y_pic + 30))
+            myGraphics.DrawLine(pen_epais, New Point(X_pic - 30, Y_pic), New Point(X_pic - 10, Y_pic))
+            myGraphics.DrawLine(pen_epais, New Point(X_pic + 10, Y_pic), New Point(X_pic + 30, Y_pic))
+            myGraphics.DrawLine(pen_fin, New Point(X_pic, Y_pic - 30), New Point(X_pic, Y_pic + 30))
+            myGraphics.DrawLine(pen_fin, New Point(X_pic - 30, Y_pic), New Point(X_pic + 30, Y_pic))
+        End Using
 
         ' The inner and outer limit circles are drawn last, over the arcs.
         draw_rect.X = CInt(CSng(NuD_Centre_X.Value - NUD_Rint_Sect.Value) * Binning_X * ratio)
@@ -255,9 +260,10 @@ Partial Public Class PatternAnal
         ' zero throws.
         Nombre_de_plage_CDF = CType(360 / NUD_CDF_Step.Value, Integer)
         For i As Integer = 1 To Nombre_de_plage_CDF
-            myBrush_circle = New SolidBrush(Map_colorbar(1, Nombre_de_plage_CDF, i, couleurs, intervals, ModulepublicDeclarations.colorbar_patternanal.progression_type))
+            myBrush_circle.Dispose()
+            Dim couleur_plage As Color = Map_colorbar(1, Nombre_de_plage_CDF, i, couleurs, intervals, ModulepublicDeclarations.colorbar_patternanal.progression_type)
             ' The mapped RGB is kept and alpha is forced to 96, so the fill stays translucent.
-            myBrush_circle = New SolidBrush(Color.FromArgb(96, CInt(myBrush_circle.Color.R), CInt(myBrush_circle.Color.G), CInt(myBrush_circle.Color.B)))
+            myBrush_circle = New SolidBrush(Color.FromArgb(96, CInt(couleur_plage.R), CInt(couleur_plage.G), CInt(couleur_plage.B)))
             angle = (i - 1) * pas_angle * rad
             ' The sign puts aperture 1 (angle 0) on the left of the centre, at X_centre -
             ' rayon_plage.
@@ -275,6 +281,8 @@ Partial Public Class PatternAnal
 
 
         Next
+        myBrush_circle.Dispose()
+        myPen_circle.Dispose()
 
     End Sub
     ''' <summary>
@@ -287,16 +295,16 @@ Partial Public Class PatternAnal
         Dim myPen_line As New Pen(Color.FromArgb(255, Color.SpringGreen), 1)
         Dim start_point As New Point
         start_point.X = CInt(CSng(NUD_trim_X1_CC.Value) * Binning_X * ratio)
-        start_point.Y = CInt(CSng(NUD_trim_Y1_CC.Value) * Binning_X * ratio + ledecY)
+        start_point.Y = CInt(CSng(NUD_trim_Y1_CC.Value) * Binning_Y * ratio + ledecY)
         Dim end_point As New Point
         end_point.X = CInt(CSng(NUD_trim_X2_CC.Value) * Binning_X * ratio)
-        end_point.Y = CInt(CSng(NUD_trim_Y2_CC.Value) * Binning_X * ratio + ledecY)
+        end_point.Y = CInt(CSng(NUD_trim_Y2_CC.Value) * Binning_Y * ratio + ledecY)
         myGraphics.DrawLine(myPen_ray, start_point, end_point)
 
         start_point.X = CInt(CSng(NUD_trim_X1_CC.Value) * Binning_X * ratio)
-        start_point.Y = CInt(CSng(NUD_trim_Y1_CC.Value) * Binning_X * ratio + ledecY)
+        start_point.Y = CInt(CSng(NUD_trim_Y1_CC.Value) * Binning_Y * ratio + ledecY)
         end_point.X = CInt(CSng(NUD_trim_X2_CC.Value) * Binning_X * ratio)
-        end_point.Y = CInt(CSng(NUD_trim_Y2_CC.Value) * Binning_X * ratio + ledecY)
+        end_point.Y = CInt(CSng(NUD_trim_Y2_CC.Value) * Binning_Y * ratio + ledecY)
         ' The thin line is drawn after the band so it stays sharp on top of it.
         myGraphics.DrawLine(myPen_line, start_point, end_point)
 
@@ -314,6 +322,7 @@ Partial Public Class PatternAnal
         Dim nb_rectangle_sqrt As Integer = CInt(NuD_Rectangle.Value)
         Dim X_width As Single
         Dim y_width As Single
+        Dim label_font As New Font("Arial", 16, FontStyle.Bold)
 
         ' The full grid is drawn only when neither checkbox is ticked. If both are ticked, both
         ' blocks below run and horizontal bands overlay vertical bands.
@@ -325,21 +334,25 @@ Partial Public Class PatternAnal
             For i As Integer = 0 To nb_rectangle_sqrt
                 myGraphics.DrawLine(myPen_rect, i * X_width - delta_X, delta_Y, (i * X_width - delta_X), PatternImage.Image.Height + delta_Y)
                 myGraphics.DrawLine(myPen_rect, 0 - delta_X, (i) * y_width + delta_Y, PatternImage.Image.Width - delta_X, (i) * y_width + delta_Y)
-                For j As Integer = 0 To nb_rectangle_sqrt
-                    Dim mySizeF As SizeF = myGraphics.MeasureString((i * nb_rectangle_sqrt + j + 1).ToString, New Font("Arial", 16, FontStyle.Bold))
-                    ' Cells are numbered row by row from the top left: column i, row j shows j * n
-                    ' + i + 1. Example: n = 3, column 1, row 2 shows 8.
-                    myGraphics.DrawString((j * nb_rectangle_sqrt + i + 1).ToString, New Font("Arial", 16, FontStyle.Bold), Brushes.GreenYellow, New Point(CInt(i * X_width - delta_X + X_width / 2 - mySizeF.Width / 2), CInt(j * y_width + delta_Y + y_width / 2 - mySizeF.Height / 2)))
-                Next j
+                If i < nb_rectangle_sqrt Then
+                    For j As Integer = 0 To nb_rectangle_sqrt - 1
+                        Dim mySizeF As SizeF = myGraphics.MeasureString((j * nb_rectangle_sqrt + i + 1).ToString, label_font)
+                        ' Cells are numbered row by row from the top left: column i, row j shows j * n
+                        ' + i + 1. Example: n = 3, column 1, row 2 shows 8.
+                        myGraphics.DrawString((j * nb_rectangle_sqrt + i + 1).ToString, label_font, Brushes.GreenYellow, New Point(CInt(i * X_width - delta_X + X_width / 2 - mySizeF.Width / 2), CInt(j * y_width + delta_Y + y_width / 2 - mySizeF.Height / 2)))
+                    Next j
+                End If
             Next i
         End If
         If CB_rect_horizontal_only.Checked Then
             y_width = CSng(PatternImage.Image.Height / nb_rectangle_sqrt)
             For i As Integer = 0 To nb_rectangle_sqrt
                 myGraphics.DrawLine(myPen_rect, 0 - delta_X, (i) * y_width + delta_Y, PatternImage.Image.Width - delta_X, (i) * y_width + delta_Y)
-                Dim mySizeF As SizeF = myGraphics.MeasureString((i + 1).ToString, New Font("Arial", 16, FontStyle.Bold))
-                ' Band labels are centred horizontally and numbered from the top, starting at 1.
-                myGraphics.DrawString((i + 1).ToString, New Font("Arial", 16, FontStyle.Bold), Brushes.GreenYellow, New Point(CInt(PatternImage.Image.Width / 2 - delta_X - mySizeF.Width / 2), CInt(i * y_width + delta_Y + y_width / 2 - mySizeF.Height / 2)))
+                If i < nb_rectangle_sqrt Then
+                    Dim mySizeF As SizeF = myGraphics.MeasureString((i + 1).ToString, label_font)
+                    ' Band labels are centred horizontally and numbered from the top, starting at 1.
+                    myGraphics.DrawString((i + 1).ToString, label_font, Brushes.GreenYellow, New Point(CInt(PatternImage.Image.Width / 2 - delta_X - mySizeF.Width / 2), CInt(i * y_width + delta_Y + y_width / 2 - mySizeF.Height / 2)))
+                End If
             Next i
             ' An outer frame closes the bands, since only horizontal separators are drawn in the
             ' loop.
@@ -349,12 +362,15 @@ Partial Public Class PatternAnal
             X_width = CSng(PatternImage.Image.Width / nb_rectangle_sqrt)
             For i As Integer = 0 To nb_rectangle_sqrt
                 myGraphics.DrawLine(myPen_rect, i * X_width - delta_X, delta_Y, (i * X_width - delta_X), PatternImage.Image.Height + delta_Y)
-                Dim mysizeF As SizeF = myGraphics.MeasureString((i + 1).ToString, New Font("Arial", 16, FontStyle.Bold))
-                myGraphics.DrawString((i + 1).ToString, New Font("Arial", 16, FontStyle.Bold), Brushes.GreenYellow, New Point(CInt(i * X_width - delta_X + X_width / 2 - mysizeF.Width / 2), CInt(delta_Y + PatternImage.Image.Height / 2 - mysizeF.Height / 2)))
+                If i < nb_rectangle_sqrt Then
+                    Dim mysizeF As SizeF = myGraphics.MeasureString((i + 1).ToString, label_font)
+                    myGraphics.DrawString((i + 1).ToString, label_font, Brushes.GreenYellow, New Point(CInt(i * X_width - delta_X + X_width / 2 - mysizeF.Width / 2), CInt(delta_Y + PatternImage.Image.Height / 2 - mysizeF.Height / 2)))
+                End If
             Next
             myGraphics.DrawRectangle(myPen_rect, 0 - delta_X, delta_Y, PatternImage.Image.Width - delta_X, CSng(PatternImage.Image.Height))
 
         End If
+        label_font.Dispose()
     End Sub
 
 End Class
