@@ -25,6 +25,7 @@ Partial Public Class PatternAnal
 
         Dim couleur_amb As Color
         Dim dessin As Rectangle
+        Dim police As New Font("Arial", 12, FontStyle.Bold)
         ' Columns of DataGridView2 are sectors. Row 0 is the x offset, row 1 the y offset, row 2
         ' the opening angle and row 3 the width. A column is drawn only when its width is numeric
         ' and above zero.
@@ -115,6 +116,7 @@ Partial Public Class PatternAnal
                     monstylo_s_2.Color = Color.FromArgb(96, couleur_amb.R, couleur_amb.G, couleur_amb.B)
 
                     myGraphics.DrawArc(monstylo_s_2, dessin, rayon_secteur, gamma_secteur)
+                    monstylo_s_2.Dispose()
 
                     a = a + PI / A_Inter
 
@@ -126,9 +128,9 @@ Partial Public Class PatternAnal
 
                     ' The number is centred on the offset point itself, which lies in the middle
                     ' of the arc band.
-                    Dim TEXT_Size = myGraphics.MeasureString(i.ToString, New Font("Arial", 12, FontStyle.Bold))
+                    Dim TEXT_Size = myGraphics.MeasureString(i.ToString, police)
 
-                    myGraphics.DrawString(i.ToString, New Font("Arial", 12, FontStyle.Bold), Brushes.Yellow, New Point(CInt(t1 - TEXT_Size.Width / 2), CInt(t2 - TEXT_Size.Height / 2)))
+                    myGraphics.DrawString(i.ToString, police, Brushes.Yellow, New Point(CInt(t1 - TEXT_Size.Width / 2), CInt(t2 - TEXT_Size.Height / 2)))
 
                 End If
             End If
@@ -153,9 +155,12 @@ boucle_2:
         myGraphics.DrawLine(monstylo_s, New Point(CInt(x_centre), CInt(y_Centre - 30)), New Point(CInt(x_centre), CInt(y_Centre + 30)))
         myGraphics.DrawLine(monstylo_s, New Point(CInt(x_centre - 30), CInt(y_Centre)), New Point(CInt(x_centre + 30), CInt(y_Centre)))
 
-        Dim LABEL_Size = myGraphics.MeasureString("X", New Font("Arial", 12, FontStyle.Bold))
-        myGraphics.DrawString("X", New Font("Arial", 12, FontStyle.Bold), Brushes.Yellow, New Point(x_centre + 35, CInt(y_Centre - LABEL_Size.Height / 2)))
-        myGraphics.DrawString("Y", New Font("Arial", 12, FontStyle.Bold), Brushes.Yellow, New Point(CInt(x_centre - LABEL_Size.Width / 2), y_Centre + 35))
+        Dim LABEL_Size = myGraphics.MeasureString("X", police)
+        myGraphics.DrawString("X", police, Brushes.Yellow, New Point(x_centre + 35, CInt(y_Centre - LABEL_Size.Height / 2)))
+        myGraphics.DrawString("Y", police, Brushes.Yellow, New Point(CInt(x_centre - LABEL_Size.Width / 2), y_Centre + 35))
+        police.Dispose()
+        monstylo_b.Dispose()
+        monstylo_s.Dispose()
 
     End Sub
 
@@ -180,6 +185,8 @@ boucle_2:
             myGraphics.DrawRectangle(MonStylo_S, dessin)
             Dim mybrush As New SolidBrush(Color.FromArgb(64, 0, 0, 255))
             myGraphics.FillRectangle(mybrush, dessin)
+            MonStylo_S.Dispose()
+            mybrush.Dispose()
 
 
             dessin.Y = CInt(CInt(hauteur / 3) * Binning_X * ratio + ledecY)
@@ -190,6 +197,8 @@ boucle_2:
             myGraphics.DrawRectangle(MonStylo_S, dessin)
             mybrush = New SolidBrush(Color.FromArgb(64, 0, 255, 0))
             myGraphics.FillRectangle(mybrush, dessin)
+            MonStylo_S.Dispose()
+            mybrush.Dispose()
 
             dessin.Y = CInt(CInt(2 * hauteur / 3) * Binning_X * ratio + ledecY)
             dessin.X = CInt(Position_FSD * Binning_Y * ratio)
@@ -199,6 +208,8 @@ boucle_2:
             myGraphics.DrawRectangle(MonStylo_S, dessin)
             mybrush = New SolidBrush(Color.FromArgb(64, 255, 0, 0))
             myGraphics.FillRectangle(mybrush, dessin)
+            MonStylo_S.Dispose()
+            mybrush.Dispose()
         Else
 
             Taille_FSD = Convert.ToInt32(NUD_FSD_Hauteur.Value)
@@ -214,6 +225,8 @@ boucle_2:
             myGraphics.DrawRectangle(MonStylo_S, dessin)
             Dim mybrush As New SolidBrush(Color.FromArgb(64, 0, 0, 255))
             myGraphics.FillRectangle(mybrush, dessin)
+            MonStylo_S.Dispose()
+            mybrush.Dispose()
 
             dessin.X = CInt(CInt(largeur / 3) * Binning_X * ratio)
             dessin.Y = CInt((hauteur - Taille_FSD - Position_FSD) * Binning_Y * ratio + ledecY)
@@ -223,6 +236,8 @@ boucle_2:
             myGraphics.DrawRectangle(MonStylo_S, dessin)
             mybrush = New SolidBrush(Color.FromArgb(64, 0, 255, 0))
             myGraphics.FillRectangle(mybrush, dessin)
+            MonStylo_S.Dispose()
+            mybrush.Dispose()
 
             dessin.X = CInt(CInt(2 * largeur / 3) * Binning_X * ratio)
             dessin.Y = CInt((hauteur - Taille_FSD - Position_FSD) * Binning_Y * ratio + ledecY)
@@ -232,6 +247,8 @@ boucle_2:
             myGraphics.DrawRectangle(MonStylo_S, dessin)
             mybrush = New SolidBrush(Color.FromArgb(64, 255, 0, 0))
             myGraphics.FillRectangle(mybrush, dessin)
+            MonStylo_S.Dispose()
+            mybrush.Dispose()
 
         End If
 
@@ -322,6 +339,8 @@ boucle_2:
 
         Dim mybrush As New SolidBrush(Color.FromArgb(64, 40, 144, 255))
         myGraphics.FillRectangle(mybrush, dessin)
+        MonStylo_S.Dispose()
+        mybrush.Dispose()
 
     End Sub
 
