@@ -181,7 +181,7 @@ Partial Public Class PatternAnal
                     Deltay = y_pixel - y_centre_source_point
                     ' On a single-line If, both statements after Then are conditional, so the
                     ' index and the sum change only inside the circle.
-                    If Deltax * Deltax + Deltay * Deltay < apperture_CDF * apperture_CDF Then indice = y_pixel * largeur + x_pixel : sommec = sommec + intens1D(indice)
+                    If Deltax * Deltax + Deltay * Deltay < apperture_CDF * apperture_CDF Then indice = CInt(y_pixel) * largeur + CInt(x_pixel) : sommec = sommec + intens1D(indice)
                 Next
             Next
             Intens_Integree_CDF(X_image, Y_image, angle) = sommec
