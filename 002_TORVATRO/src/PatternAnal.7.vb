@@ -43,6 +43,9 @@ Partial Public Class PatternAnal
                 For i = 0 To map_BF_R.Length - 1
                     listmap.Remove(map_BF_R(i))
                 Next
+                For i = 0 To map_BF_R.Length - 1
+                    listmap_patx.Remove(map_BF_R(i))
+                Next
             Catch ex As Exception
 
 
@@ -461,6 +464,9 @@ Partial Public Class PatternAnal
                 For i = 0 To map_BF_S.Length - 1
                     listmap.Remove(map_BF_S(i))
                 Next
+                For i = 0 To map_BF_S.Length - 1
+                    listmap_patx.Remove(map_BF_S(i))
+                Next
             Catch ex As Exception
 
             End Try
@@ -750,6 +756,9 @@ Partial Public Class PatternAnal
                 For i = 0 To map_BF_S_C.Length - 1
                     listmap.Remove(map_BF_S_C(i))
 
+                Next
+                For i = 0 To map_BF_S_C.Length - 1
+                    listmap_patx.Remove(map_BF_S_C(i))
                 Next
             Catch ex As Exception
 
