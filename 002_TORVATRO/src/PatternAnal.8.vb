@@ -147,22 +147,22 @@ Partial Public Class PatternAnal
         Dim u_ini As Integer
         Dim v_ini As Integer
 
-        For u_vr = Nothing To P2l - 3
+        For u_vr = Nothing To P2l - 1
             du_vr = u_vr / largemoinslun
             ' Output column u maps to source column floor(u * largeur_ini / P2l): 100 to 128
             ' columns puts u = 64 at 0.5, source column 50, dx = 0.
             u_ini = Int(du_vr * largemoinslun_ini)
             dx = (du_vr - u_ini * du)
-            For v_vr = Nothing To P2h - 3
+            For v_vr = Nothing To P2h - 1
                 dv_vr = v_vr / hautmoinslun
                 v_ini = Int(dv_vr * hautmoinslun_ini)
                 dy = (dv_vr - v_ini * dv)
 
 
-                f_dudv_vr = Image_ini(u_ini + 1, v_ini) - Image_ini(u_ini, v_ini)
-                deriv_dudv_vr = Image_ini(u_ini, v_ini + 1) - Image_ini(u_ini, v_ini)
+                f_dudv_vr = Image_ini(Math.Min(u_ini + 1, largeur_ini - 1), v_ini) - Image_ini(u_ini, v_ini)
+                deriv_dudv_vr = Image_ini(u_ini, Math.Min(v_ini + 1, hauteur_ini - 1)) - Image_ini(u_ini, v_ini)
 
-                dderiv_dudv_vr = (Image_ini(u_ini, v_ini) + Image_ini(u_ini + 1, v_ini + 1) - Image_ini(u_ini + 1, v_ini) - Image_ini(u_ini, v_ini + 1))
+                dderiv_dudv_vr = (Image_ini(u_ini, v_ini) + Image_ini(Math.Min(u_ini + 1, largeur_ini - 1), Math.Min(v_ini + 1, hauteur_ini - 1)) - Image_ini(Math.Min(u_ini + 1, largeur_ini - 1), v_ini) - Image_ini(u_ini, Math.Min(v_ini + 1, hauteur_ini - 1)))
 
 
                 ' dx / dul_ini is the fractional source offset in [0, 1); this is f00 + fx(f10 -
@@ -277,10 +277,13 @@ Partial Public Class PatternAnal
             If Chk_Mask_Secteur_custom.Checked Then
                 Dim temp1 As Integer = Nothing
                 ' Only columns with a value in row 3 are counted, and the sectors read below are
-                ' the first that many columns, so the grid must be filled from the left.
+                ' the first that many columns, so filled columns are moved left in their order.
                 DataGridView2.ColumnCount = NUD_custom_sector.Value
                 For i = Nothing To DataGridView2.ColumnCount - 1
                     If DataGridView2.Rows(3).Cells(i).Value <> "" Then
+                        For rr As Integer = 0 To 3
+                            DataGridView2.Rows(rr).Cells(temp1).Value = DataGridView2.Rows(rr).Cells(i).Value
+                        Next
                         temp1 = temp1 + 1
                     End If
                 Next i
@@ -318,10 +321,10 @@ Partial Public Class PatternAnal
                     Ray(i) = DataGridView2.Rows(3).Cells(i).Value
                     anglestart(i) = Math.Atan2(leYc(i), leXc(i)) - alpha(i) / 2
                     ' These stay squared: centre (30, 40) with Ray 20 gives leray 2500, lerayext
-                    ' 2600, lerayint 2400.
+                    ' 3600, lerayint 1600.
                     leray(i) = leXc(i) * leXc(i) + leYc(i) * leYc(i)
-                    lerayext(i) = leray(i) + Ray(i) * Ray(i) / 4
-                    lerayint(i) = leray(i) - Ray(i) * Ray(i) / 4
+                    lerayext(i) = (Math.Sqrt(leray(i)) + Ray(i) / 2) ^ 2
+                    lerayint(i) = Math.Max(0, Math.Sqrt(leray(i)) - Ray(i) / 2) ^ 2
                 Next i
 
 
@@ -391,7 +394,7 @@ Partial Public Class PatternAnal
                 End If
 
                 If xmin = xmax Then
-                    For y1 = ymin To ymax
+                    For y1 = Math.Min(ymin, ymax) To Math.Max(ymin, ymax)
                         x1 = xmin
                         y = y1 * largeur + x1
                         If y >= 0 And y <= largeur * hauteur - 1 Then lemaskray(y) = 1
@@ -399,7 +402,7 @@ Partial Public Class PatternAnal
                 End If
 
                 If ymin = ymax Then
-                    For x = xmin To xmax
+                    For x = Math.Min(xmin, xmax) To Math.Max(xmin, xmax)
                         x1 = x
                         y1 = ymin
                         y = y1 * largeur + x1
@@ -466,6 +469,7 @@ Partial Public Class PatternAnal
                             Dim lepixcurrent2 As Integer
                             Dim nbavg As Integer = Nothing
                             Dim intens1D_avg() As Single
+                            Array.Clear(intens1D, 0, intens1D.Length)
                             For x = Math.Max(kx - nb_mean, 0) To Math.Min(kx + nb_mean, lo_EBSD.NbpixX - 1)
                                 For y = Math.Max(ky - nb_mean, 0) To Math.Min(ky + nb_mean, lo_EBSD.NbpixY - 1)
                                     lepixc = y * pat_nbpixX + x
