@@ -72,10 +72,14 @@ Partial Public Class PatternAnal
                 ' reads past the last column.
                 DataGridView2.ColumnCount = CInt(NUD_custom_sector.Value)
                 For jj As Integer = 0 To DataGridView2.ColumnCount - 1
-                    ' Counts the columns whose row 3 (Ray) is filled. Only the count is kept, and
-                    ' the loop below reads columns 0 to count - 1, so the filled columns must be
-                    ' the leftmost ones.
-                    If DataGridView2.Rows(3).Cells(jj).Value <> "" Then nbsecteur_def += 1
+                    ' Counts the columns whose row 3 (Ray) is filled. The loop below reads columns
+                    ' 0 to count - 1, so filled columns are moved left in their original order.
+                    If DataGridView2.Rows(3).Cells(jj).Value <> "" Then
+                        For rr As Integer = 0 To 3
+                            DataGridView2.Rows(rr).Cells(nbsecteur_def).Value = DataGridView2.Rows(rr).Cells(jj).Value
+                        Next
+                        nbsecteur_def += 1
+                    End If
                 Next
                 If nbsecteur_def > 0 Then
                     ' Setting the value fires NUD_custom_sector_ValueChanged, which trims
@@ -119,11 +123,11 @@ Partial Public Class PatternAnal
                     ' direction. Example: centre (0, 50) with 60 degrees gives pi/2 - pi/6 = pi/3.
                     anglestart(kk) = Math.Atan2(leYc(kk), leXc(kk)) - alpha(kk) / 2
                     ' Radial bounds are kept as squared distances. Example: centre (30, 40), Ray
-                    ' 20 gives leray 2500, lerayext 2600, lerayint 2400, that is leray plus or
-                    ' minus (Ray/2)^2.
+                    ' 20 gives leray 2500, lerayext 3600, lerayint 1600, that is the radius plus
+                    ' or minus Ray/2, squared.
                     leray(kk) = leXc(kk) * leXc(kk) + leYc(kk) * leYc(kk)
-                    lerayext(kk) = leray(kk) + Ray(kk) * Ray(kk) / 4
-                    lerayint(kk) = leray(kk) - Ray(kk) * Ray(kk) / 4
+                    lerayext(kk) = (Math.Sqrt(leray(kk)) + Ray(kk) / 2) ^ 2
+                    lerayint(kk) = Math.Max(0, Math.Sqrt(leray(kk)) - Ray(kk) / 2) ^ 2
                 Next
             End If
 
@@ -196,10 +200,12 @@ Partial Public Class PatternAnal
                                     ' counted in nbp.
                                     If lo_EBSD.KIKU_coormap(lapixvois) > 0 Then
                                         nbp += 1
-                                        intenstemp = Pattern___Sng1D_from_BinaryFile_EXPLICIT_LOCAL(First_byte_relatif_GOOD_Pattern, lapixvois, Octets_par_Az_lignes_Binaire, W_APC_Bin, H_APC_Bin)
-                                        For kk As Single = 0 To nbpixintens - 1
-                                            intens1D(kk) += intenstemp(kk)
-                                        Next
+                                        If lapixvois <> lapix Then
+                                            intenstemp = Pattern___Sng1D_from_BinaryFile_EXPLICIT_LOCAL(First_byte_relatif_GOOD_Pattern, lo_EBSD.KIKU_coormap(lapixvois), Octets_par_Az_lignes_Binaire, W_APC_Bin, H_APC_Bin)
+                                            For kk As Single = 0 To nbpixintens - 1
+                                                intens1D(kk) += intenstemp(kk)
+                                            Next
+                                        End If
                                     End If
                                 Next
                             Next
