@@ -80,7 +80,9 @@ Partial Public Class PatternAnal
     ''' </summary>
     Dim myGraphics As Graphics
 
-    Private Declare Function GetTickCount Lib "kernel32" Alias "GetTickCount" () As Long
+    Private Function GetTickCount() As Integer
+        Return Environment.TickCount
+    End Function
 
     ' Proprietes des panels
     Private Panel_areas_Taille As Taille
