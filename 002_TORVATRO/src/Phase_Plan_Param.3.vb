@@ -195,7 +195,11 @@ Partial Public Class Phase_Plan_Param
         la_phase_courante.max_indices_reflecteurs = NUD_Phase_Miller_max.Value
         la_phase_courante.seuil_dhkl = NUD_Phase_D_hkl_Limit.Value
         la_phase_courante.seuil_fact_struct = NUD_Struct_Fac_Threshold.Value
-        Lambda = (NUD_Param_Lambda.Value)
+        If CStr(CmB_Lambda.SelectedItem) = "Electrons" Then
+            Traite_Lambda()
+        Else
+            Lambda = (NUD_Param_Lambda.Value)
+        End If
     End Sub
 
     Private Sub Traite_Lambda()
@@ -263,12 +267,13 @@ Partial Public Class Phase_Plan_Param
             fit_fact_form = 2.1
             Calcul_Profile()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
     Private Sub DataGridView_Planes_CellMouseDown(sender As Object, e As DataGridViewCellMouseEventArgs) Handles DataGridView_Planes.CellMouseDown
         Dim val_y As Single
-        If e.RowIndex >= 0 Then
+        If e.RowIndex >= 0 AndAlso fit_2theta(e.RowIndex) >= 0 Then
             For i = 0 To Chart_prof.Series("Simu").Points.Count - 1
                 ' Looks for the first simulated point within 0.05 deg of the plane's 2theta. If
                 ' none is found, val_y stays 0 and the marker starts at the baseline.
