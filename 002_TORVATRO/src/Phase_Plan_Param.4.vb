@@ -227,6 +227,7 @@ Partial Public Class Phase_Plan_Param
             fit_fact_form = 2.1
             Calcul_Profile()
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -238,6 +239,7 @@ Partial Public Class Phase_Plan_Param
             Calcul_Profile()
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -288,6 +290,7 @@ Partial Public Class Phase_Plan_Param
             Calcul_Profile()
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
