@@ -32,18 +32,18 @@ Partial Public Class Phases_Definition
             ' Two triangles per face, each wound counter-clockwise as seen from outside, so the
             ' normal points outward. Swapping two points in any call flips which side WPF treats
             ' as the front.
-            cube.Children.Add(CreateTriangleModel(D, C, G, lacouleur))
-            cube.Children.Add(CreateTriangleModel(D, G, H, lacouleur))
-            cube.Children.Add(CreateTriangleModel(C, B, F, lacouleur))
-            cube.Children.Add(CreateTriangleModel(C, F, G, lacouleur))
-            cube.Children.Add(CreateTriangleModel(B, A, E, lacouleur))
-            cube.Children.Add(CreateTriangleModel(B, E, F, lacouleur))
-            cube.Children.Add(CreateTriangleModel(A, D, H, lacouleur))
-            cube.Children.Add(CreateTriangleModel(A, H, E, lacouleur))
-            cube.Children.Add(CreateTriangleModel(H, G, F, lacouleur))
-            cube.Children.Add(CreateTriangleModel(H, F, E, lacouleur))
-            cube.Children.Add(CreateTriangleModel(C, D, A, lacouleur))
-            cube.Children.Add(CreateTriangleModel(C, A, B, lacouleur))
+            cube.Children.Add(CreateTriangleModel(D, C, G, couleur))
+            cube.Children.Add(CreateTriangleModel(D, G, H, couleur))
+            cube.Children.Add(CreateTriangleModel(C, B, F, couleur))
+            cube.Children.Add(CreateTriangleModel(C, F, G, couleur))
+            cube.Children.Add(CreateTriangleModel(B, A, E, couleur))
+            cube.Children.Add(CreateTriangleModel(B, E, F, couleur))
+            cube.Children.Add(CreateTriangleModel(A, D, H, couleur))
+            cube.Children.Add(CreateTriangleModel(A, H, E, couleur))
+            cube.Children.Add(CreateTriangleModel(H, G, F, couleur))
+            cube.Children.Add(CreateTriangleModel(H, F, E, couleur))
+            cube.Children.Add(CreateTriangleModel(C, D, A, couleur))
+            cube.Children.Add(CreateTriangleModel(C, A, B, couleur))
         End If
 
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
