@@ -183,17 +183,16 @@ Partial Public Class Phases_Definition
     End Sub
 
     Private Sub btn_color_planes_Click(sender As System.Object, e As System.EventArgs) Handles btn_color_planes.Click
-        ColorDialog1.ShowDialog()  'affichage feuille
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub 'affichage feuille
         ' lacouleur is shared by the plane and direction buttons and holds whichever colour was
-        ' chosen last. The dialog result is not checked, so Cancel reapplies ColorDialog1's
-        ' previous colour.
+        ' chosen last.
         lacouleur = System.Windows.Media.Color.FromArgb(ColorDialog1.Color.A, ColorDialog1.Color.R, ColorDialog1.Color.G, ColorDialog1.Color.B)
         btn_color_planes.BackColor = ColorDialog1.Color         'colorie couleur
         sequenceplot()
     End Sub
 
     Private Sub btn_color_directions_Click(sender As System.Object, e As System.EventArgs) Handles btn_color_directions.Click
-        ColorDialog1.ShowDialog()  'affichage feuille
+        If ColorDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub 'affichage feuille
         lacouleur = System.Windows.Media.Color.FromArgb(ColorDialog1.Color.A, ColorDialog1.Color.R, ColorDialog1.Color.G, ColorDialog1.Color.B)
         btn_color_directions.BackColor = ColorDialog1.Color         'colorie couleur
         sequenceplot()
@@ -375,6 +374,7 @@ Partial Public Class Phases_Definition
         ' The frame count is kept as Single so that the divisions below are floating point.
         Dim nb_frames As Single = CSng(Me.NUD_video_NBFRAMES.Value)
 
+        Try
         Call debut_PGB("Making Video", 0, 0)
         ' Within the loop, i / (nb_frames - 1) runs from 0 on the first frame to 1 on the last.
         ' For example, 5 frames give 0, 0.25, 0.5, 0.75 and 1.
@@ -401,6 +401,8 @@ Partial Public Class Phases_Definition
                     Dim result_ As Single = ROT_H_START + Math.Sin(it_) * ROT_H_END - Math.Sin(it_) * ROT_H_START
                     If (result_ >= 0) And (result_ <= 360) Then
                         Me.TrB_Theta.Value = result_
+                    ElseIf result_ > 360 Then
+                        Me.TrB_Theta.Value = result_ - 360
                     Else
                         Me.TrB_Theta.Value = 360 + result_
                     End If
@@ -422,11 +424,8 @@ Partial Public Class Phases_Definition
                 Case "Sinus"
                     Dim it_ As Single = i / (nb_frames - 1) * 2 * Math.PI
                     Dim result_ As Single = ROT_V_START + Math.Sin(it_) * ROT_V_END - Math.Sin(it_) * ROT_V_START
-                    If (result_ >= 0) And (result_ <= 360) Then
-                        Me.TrB_Alpha.Value = CInt(result_)
-                    Else
-                        Me.TrB_Alpha.Value = CInt(360 + result_)
-                    End If
+                    ' TrB_Alpha runs from -89 to 89, so the value is clamped to that range.
+                    Me.TrB_Alpha.Value = CInt(Min(Max(result_, Me.TrB_Alpha.Minimum), Me.TrB_Alpha.Maximum))
                 Case "Half Sinus"
                     Dim it_ As Single = i / (nb_frames - 1) * 2 * Math.PI
                     Me.TrB_Alpha.Value = CInt(Min(Max(ROT_V_START + Math.Sin(it_ / 2) * ROT_V_END - Math.Sin(it_ / 2) * ROT_V_START, 0), 360))
@@ -472,7 +471,10 @@ Partial Public Class Phases_Definition
             Dim m_savebmp As System.Drawing.Bitmap = New System.Drawing.Bitmap(ImageStream)
 
             VFW.WriteVideoFrame(m_savebmp)
+            m_savebmp.Dispose()
+            ImageStream.Dispose()
         Next
+        Finally
         Call fin_PGB()
 
         VFW.Close()
@@ -480,6 +482,7 @@ Partial Public Class Phases_Definition
         ' This undoes the enlargement made before recording, using the same quality factor.
         Me.ElementHost1.Width = Me.ElementHost1.Width / Me.NUD_VIDEO_QUALITY.Value * 2
         Me.ElementHost1.Height = Me.ElementHost1.Height / Me.NUD_VIDEO_QUALITY.Value * 2
+        End Try
 
         Dim msg As New MessageBox("The file " + file_name + vbNewLine + " has been created", Nothing, False, "succes")
     End Sub
