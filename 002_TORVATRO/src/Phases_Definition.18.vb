@@ -87,7 +87,7 @@ Partial Public Class Phases_Definition
             Dim file_path As String = SaveFileDialog_phasedef.FileName
             Me.Cursor = Cursors.WaitCursor
             Dim bmp_render As RenderTargetBitmap
-            Dim ms As MemoryStream
+            Dim ms As MemoryStream = Nothing
             Dim result As DialogResult
             Dim check1, check2 As Boolean
             Try
@@ -98,8 +98,9 @@ Partial Public Class Phases_Definition
                 encoder.Save(ms)
                 ' The PNG is encoded in memory and reloaded as a GDI+ bitmap, which then writes
                 ' the file.
-                Dim bmp As New System.Drawing.Bitmap(ms)
-                bmp.Save(file_path, System.Drawing.Imaging.ImageFormat.Png)
+                Using bmp As New System.Drawing.Bitmap(ms)
+                    bmp.Save(file_path, System.Drawing.Imaging.ImageFormat.Png)
+                End Using
                 Dim msg_text As String = "The file: " & file_path & " has been saved in your working directory."
                 check1 = False
                 check2 = False
@@ -112,6 +113,8 @@ Partial Public Class Phases_Definition
                 check1 = False
                 Dim err_msg As New MessageBox(err_text, check2, check1, "echec")
                 Dim err_result As DialogResult = err_msg.ShowDialog()
+            Finally
+                If ms IsNot Nothing Then ms.Dispose()
             End Try
             Me.Cursor = Cursors.Default
         End If
