@@ -23,9 +23,9 @@ Partial Public Class Phases_Definition
         la_phase_courante.Nom = TB_phasename.Text
 
         'if the phase_name exist then do you like overwrite ?
-        If InStr(texte_tot, la_phase_courante.Nom) > 0 Then
+        If Array.IndexOf(texte_tot.Split(New Char() {CChar(vbCr), CChar(vbLf)}), la_phase_courante.Nom) >= 0 Then
 
-            ' InStr matches the name anywhere in the file text, including inside another phase's
+            ' Only a whole line equal to the name counts, not the name inside another phase's
             ' name or comment.
             Dim mbx As New MessageBox("The current phase already exists in the phase data file." & vbNewLine &
                                               "The current phase will be over written.", True, True, "succes")
