@@ -188,7 +188,9 @@ Partial Public Class Phases_Definition
 
 
         Catch ex As Exception
-
+            nb_dir_cryst = 0
+            nb_plan_cryst = 0
+            If Enable_DGW Then System.Windows.Forms.MessageBox.Show(ex.Message)
 
         End Try
     End Sub
