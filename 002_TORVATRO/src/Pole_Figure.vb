@@ -646,7 +646,7 @@ Public Class Pole_Figure
             Me.Trace_Intens = True
             ' Max_Khi is taken from the measured points here. Reduit_FDP and the dashed circle in
             ' Trace_Repere depend on it.
-            Me.Max_Khi = Enumerable.Max(khi_crm)
+            If nbpo_crm > 0 Then Me.Max_Khi = Enumerable.Max(khi_crm)
             Me.Max_Khi_rad = Me.Max_Khi * rad
 
         End If
@@ -1076,6 +1076,10 @@ Public Class Pole_Figure
 
             Try
 
+                ' The display rotation is removed before the lookup, so the cell matches the data
+                ' angle. For Affiche_Rotation between 0 and 360 the result stays in [0, 360).
+                Phi = (Phi + 360 - Affiche_Rotation) Mod 360
+
                 If Me.Regular_Grid = True Then
                     ' Ring and sector indices count from 1: with PasKhi = 5, Khi = 12 falls in
                     ' ring Int(1 + 2.4) = 3. An index past the grid raises an exception, which is
@@ -1093,7 +1097,7 @@ Public Class Pole_Figure
                         End If
                     Next i
                     ' Points beyond Max_Khi report an intensity of 0.
-                    If pos > 0 And Khi < Max_Khi Then
+                    If pos >= 0 And Khi < Max_Khi Then
                         Intens = Int_crm(pos)
                     Else
                         Intens = 0
@@ -1102,9 +1106,6 @@ Public Class Pole_Figure
 
                 End If
 
-                ' The display rotation is removed from the returned angle only after the lookup.
-                ' For Affiche_Rotation between 0 and 360 the result stays in [0, 360).
-                Phi = (Phi + 360 - Affiche_Rotation) Mod 360
             Catch ex As Exception
                 Intens = 0
             End Try
@@ -1408,7 +1409,7 @@ Public Class Pole_Figure
                 ' same orientation as the grid drawing.
                 point = projection(Me.rayon, (Me.khi_crm(i)) * rad, 2 * PI - (Me.phi_crm(i) + Affiche_Rotation) * rad - PI / 2)
                 ' Never smaller than 4 pixels.
-                taille = Max(4, Min(Me.rayon / 2 * (Me.dphi_crm(i) + Affiche_Rotation) * rad, Me.rayon / 2 * Me.dkhi_crm(i) * rad))
+                taille = Max(4, Min(Me.rayon / 2 * Me.dphi_crm(i) * rad, Me.rayon / 2 * Me.dkhi_crm(i) * rad))
                 rectangle.X = point.X - taille / 2
                 rectangle.Y = point.Y - taille / 2
                 rectangle.Width = taille
@@ -1510,7 +1511,12 @@ Public Class Pole_Figure
         End Select
         P_Max = Intens_Max
         P_Min = Intens_Min
-        Dim V As vecteur = Public_Functions.calculnormal(ph, pk, pl, Me.la_phase, 0)
+        Dim V As vecteur
+        If (Me.la_phase.hexa_conv = "X_in_A") Then
+            V = Public_Functions.calculnormal(ph, pk, pl, Me.la_phase, 0)
+        Else
+            V = Public_Functions.calculnormal(ph, pk, pl, Me.la_phase, 1)
+        End If
         ph = V.X
         pk = V.Y
         pl = V.Z
@@ -1544,7 +1550,7 @@ Public Class Pole_Figure
                     Case "Current Map"
                         MsgBox("If this point is reached, something went wrong.")
                     Case "Phi1"
-                        valeur = Phi1 * 180 / PI
+                        valeur = Me.Euler_Phi1(i) * 180 / PI
                     Case "Phi"
                         valeur = PHI * 180 / PI
                     Case "Phi2"
@@ -1610,7 +1616,10 @@ Public Class Pole_Figure
                 ' A pole within 0.01 rad of the equator lies on the rim. Its opposite end is also
                 ' projected so the point shows on both halves of the rim.
                 If Math.Abs(LeVector(j).X - PI / 2) < 0.01 Then
-                    j += 1
+                    Dim pointrim As PointF = projection(Me.rayon, LeVector(j).X, LeVector(j).Z)
+                    rectangle.X = pointrim.X - Taille_Projection_Directe / 2
+                    rectangle.Y = pointrim.Y - Taille_Projection_Directe / 2
+                    Le_graphics.FillEllipse(brosse, rectangle)
                     SC3bis = -SC3bis
                     LeVector(j) = projvec(SC1bis, SC2bis, SC3bis)
                 End If
@@ -1654,6 +1663,7 @@ Public Class Pole_Figure
                     Le_graphics.FillEllipse(brosse, rectangle)
                 End If
             Next j
+            brosse.Dispose()
 
         Next i
     End Sub
@@ -1768,7 +1778,7 @@ Public Class Pole_Figure
                     Case "Current Map"
                         MsgBox("If this point is reached, something went wrong.")
                     Case "Phi1"
-                        valeur = Phi1 * 180 / PI
+                        valeur = Me.Euler_Phi1(i) * 180 / PI
                     Case "Phi"
                         valeur = PHI * 180 / PI
                     Case "Phi2"
@@ -1824,7 +1834,9 @@ Public Class Pole_Figure
 
                 LeVector(j) = projvec(SC1bis, SC2bis, SC3bis)
                 If Math.Abs(LeVector(j).X - PI / 2) < 0.01 Then
-                    j += 1
+                    If LeVector(j).Z < 0 Then LeVector(j).Z += Math.PI * 2
+                    LeVector(j).Z = LeVector(j).Z Mod (PI * 2)
+                    TXT.WriteLine(((LeVector(j).Z) * 180 / PI).ToString("F3") & " ; " & ((LeVector(j).X) * 180 / PI).ToString("F3") & " ; " & valeur.ToString)
                     SC3bis = -SC3bis
                     LeVector(j) = projvec(SC1bis, SC2bis, SC3bis)
                 End If
@@ -2363,15 +2375,19 @@ Public Class Pole_Figure
                             rectangle.Y = Int(point_proj.Y - cb.Spread * Me.rayon / 250)
                             rectangle.Height = cb.Spread * 2 * Me.rayon / 250
                             rectangle.Width = cb.Spread * 2 * Me.rayon / 250
-                            Le_graphics.FillEllipse(New SolidBrush(Color.FromArgb(64, brosse_composantes.Color.R, brosse_composantes.Color.G, brosse_composantes.Color.B)), rectangle)
+                            Using brosse_spread As New SolidBrush(Color.FromArgb(64, brosse_composantes.Color.R, brosse_composantes.Color.G, brosse_composantes.Color.B))
+                                Le_graphics.FillEllipse(brosse_spread, rectangle)
+                            End Using
                         End If
                     Next Ind
                 End If
+                brosse_composantes.Dispose()
 
             End If
 
 
         Next cb
+        FontComp.Dispose()
     End Sub
 
     Private Sub Trace_Niveaux_2triangles()
@@ -3430,7 +3446,9 @@ Suivant:
             Me.xm = Me.rayon / 0.95
         End If
 
-        Me.Ecriture_Font = New Font(Me.Ecriture_FontName, CSng(Me.Ecriture_FontSize), FontStyle.Regular)
+        If Me.Ecriture_Font Is Nothing OrElse Me.Ecriture_Font.Name <> Me.Ecriture_FontName OrElse Me.Ecriture_Font.Size <> CSng(Me.Ecriture_FontSize) OrElse Me.Ecriture_Font.Style <> FontStyle.Regular Then
+            Me.Ecriture_Font = New Font(Me.Ecriture_FontName, CSng(Me.Ecriture_FontSize), FontStyle.Regular)
+        End If
         Me.PasPhi_rad = Me.PasPhi * PI / 180
         Me.PasKhi_rad = Me.PasKhi * PI / 180
         Me.Max_Khi_rad = Me.Max_Khi * PI / 180
@@ -3538,8 +3556,8 @@ Suivant:
             Next i
             For i = 1 To Me.Nbe_Cour
                 For j = 1 To Me.Nbe_Cases
-                    tab_teta(i, j) = Math.Acos(Math.Abs(rotthreeDV.Z)) / rad
-                    tab_phi(i, j) = Math.Atan2(rotthreeDV.Y, rotthreeDV.X) / rad
+                    Nouv_FigX.khi_reg(i, j) = CSng(tab_teta(i, j))
+                    Nouv_FigX.Phi_reg(i, j) = CSng(tab_phi(i, j))
                 Next j
             Next i
 
