@@ -96,6 +96,7 @@ Partial Class Pole_Figures
         ' The page image is sized from the first control in FlowLayoutPanel1, which must exist.
         ' Only the first pole figure is printed.
         Dim The_Bitmap_4 As New Bitmap(FlowLayoutPanel1.Controls(0).Width * 1, FlowLayoutPanel1.Controls(0).Height * 1, Imaging.PixelFormat.Format32bppArgb)
+        Dim l_ancien_graphics As Graphics = Lo_xipf_trace.Les_figure_pole(0).Le_graphics
         Lo_xipf_trace.Les_figure_pole(0).Le_graphics = Graphics.FromImage(The_Bitmap_4)
         Lo_xipf_trace.Les_figure_pole(0).La_ODF.lmaxpp = Lo_xipf_trace.l_ODF.lmaxpp
         Lo_xipf_trace.Les_figure_pole(0).plot_Graphics()
@@ -104,10 +105,16 @@ Partial Class Pole_Figures
         ' The image is placed at (400, 400) in the page's default units.
         e.Graphics.DrawImage(The_Bitmap_4, 400, 400)
 
-        e.Graphics.DrawString("ATEXATX", New Font("arial", 14), New SolidBrush(Color.Black), 400, 400)
+        Using la_Font As New Font("arial", 14), le_Brush As New SolidBrush(Color.Black)
+            e.Graphics.DrawString("ATEXATX", la_Font, le_Brush, 400, 400)
+        End Using
 
         Dim The_Bitmap_5 = Graphics.FromImage(The_Bitmap_4)
         e.Graphics.PageUnit = GraphicsUnit.Millimeter
+        The_Bitmap_5.Dispose()
+        Lo_xipf_trace.Les_figure_pole(0).Le_graphics.Dispose()
+        Lo_xipf_trace.Les_figure_pole(0).Le_graphics = l_ancien_graphics
+        The_Bitmap_4.Dispose()
 
     End Sub
 
@@ -277,9 +284,7 @@ Partial Class Pole_Figures
 12:
 
         Catch ex As Exception
-            MsgBox("Error during level setting.")
-            Me.Dispose()
-            Me.Close()
+            MsgBox("Please plot a pole figure before adapting the levels.", MsgBoxStyle.Information, "A T E X")
         End Try
     End Sub
 
