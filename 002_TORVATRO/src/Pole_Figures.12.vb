@@ -174,8 +174,10 @@ Partial Public Class Pole_Figures
                     ' Figures are laid out row-major. With ncol = 3, the 5th figure goes to column
                     ' 1, row 1. Int takes the floor of a floating division.
                     top_layout_G.DrawImage(bmpout, _
-                       New Rectangle((a_fig - 1) Mod ncol * bmpout.Width, Int((a_fig - 1) / ncol) * bmpout.Height, bmpout.Width, bmpout.Height))
+                       New Rectangle(((a_fig - 1) Mod ncol) * bmpout.Width, Int((a_fig - 1) / ncol) * bmpout.Height, bmpout.Width, bmpout.Height))
+                    bmpout.Dispose()
                 Next
+                top_layout_G.Dispose()
                 ' Each composite bitmap becomes one video frame, in set order.
                 ImgListmv.Add(top_layout_bmp)
             End If
