@@ -580,9 +580,12 @@ Partial Public Class Pole_Figures
             End If
 
             NUD_directSize.Value = 4
-            ' This runs after the per-type choices above, so every type starts on the first entry.
-            ' For ORLI and VPSC that is "Phi1", not the "Vol. Fraction" picked earlier.
-            CB_colorchannel.SelectedItem = CB_colorchannel.Items(0)
+            ' This runs after the per-type choices above. Types other than ORLI and VPSC start on
+            ' the first entry; ORLI and VPSC keep the "Vol. Fraction" picked earlier, if their
+            ' choice above was reached.
+            If CB_colorchannel.SelectedIndex < 0 OrElse (TORVATRO_TYPE <> "ORLI" AndAlso TORVATRO_TYPE <> "VPSC") Then
+                CB_colorchannel.SelectedItem = CB_colorchannel.Items(0)
+            End If
 
             ' A stored step of 1 or more is kept. Otherwise the step is derived from the EBSD
             ' pixel count.
