@@ -85,11 +85,14 @@ Partial Public Class Pole_Figures
 
                     'cahche l image presente dans la pict
                     Dim le_bitmap As New Bitmap(FlowLayoutPanel1.Controls(GrainNo).Width * 1, FlowLayoutPanel1.Controls(GrainNo).Height * 1, PixelFormat.Format32bppArgb)
+                    If Lo_xipf_trace.Les_figure_pole(GrainNo).Le_graphics IsNot Nothing Then Lo_xipf_trace.Les_figure_pole(GrainNo).Le_graphics.Dispose()
                     Lo_xipf_trace.Les_figure_pole(GrainNo).Le_graphics = Graphics.FromImage(le_bitmap)
 
                     ' Paint the control's back colour first, because a new 32bpp ARGB bitmap
                     ' starts out transparent.
-                    Lo_xipf_trace.Les_figure_pole(GrainNo).Le_graphics.FillRectangle(New SolidBrush(FlowLayoutPanel1.Controls(GrainNo).BackColor), Lo_xipf_trace.Les_figure_pole(GrainNo).Le_graphics.VisibleClipBounds)
+                    Using le_fond As New SolidBrush(FlowLayoutPanel1.Controls(GrainNo).BackColor)
+                        Lo_xipf_trace.Les_figure_pole(GrainNo).Le_graphics.FillRectangle(le_fond, Lo_xipf_trace.Les_figure_pole(GrainNo).Le_graphics.VisibleClipBounds)
+                    End Using
                     la_phase_courante = Lo_xipf_trace.Lo_Sample.la_Phase
 
 
@@ -121,6 +124,8 @@ Partial Public Class Pole_Figures
             Catch ex As Exception
                 Cursor = Cursors.Default
                 fin_PGB()
+                ' Shown only after the user acted in this window, not while the load plots.
+                If ActiveForm Is Me Then MsgBox("Error during pole figure plotting (sub Trace_Figure): " & ex.Message, MsgBoxStyle.OkOnly, "Error")
             End Try
         End If
     End Sub
@@ -209,10 +214,8 @@ Partial Public Class Pole_Figures
             Btn_Isoline_Color_11.BackColor = Public_Functions.Map_colorbar(Intens_Min, Intens_Max, niv(11), couleurs, intervals, "linear")
             Btn_Isoline_Color_12.BackColor = Public_Functions.Map_colorbar(Intens_Min, Intens_Max, niv(12), couleurs, intervals, "linear")
         Catch ex As Exception
-            ' Any error here closes the whole form.
+            ' An error here is reported and the window stays open.
             MsgBox("Error during level setting (sub Actualise_Panel_levels)")
-            Me.Dispose()
-            Me.Close()
         End Try
     End Sub
     Private Sub Read_Plot_Param_PF(lafig As Integer)
