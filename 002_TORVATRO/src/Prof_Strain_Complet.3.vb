@@ -156,7 +156,7 @@ Partial Public Class Prof_Strain_Complet
                     the_chart.ChartAreas(0).AxisY.Minimum = min_corr * 1.1
                 Else : the_chart.ChartAreas(0).AxisY.Minimum = min_corr * 0.9
                 End If
-                the_chart.ChartAreas(0).AxisY.Maximum = 1.1 * max_corr
+                the_chart.ChartAreas(0).AxisY.Maximum = max_corr + Math.Abs(max_corr) * 0.1
                 the_chart.ChartAreas(0).AxisY.LabelStyle.Format = "0.000E0"
                 the_chart.ChartAreas(0).AxisY.Title = "Epsilon_1"
                 the_chart.Series.Item(0).Points.DataBindXY(StrainPlot.cos_alpha, StrainPlot.epsilon_1)
@@ -665,7 +665,7 @@ Partial Public Class Prof_Strain_Complet
                     the_chart.ChartAreas(0).AxisY.Minimum = min_corr * 1.1
                 Else : the_chart.ChartAreas(0).AxisY.Minimum = min_corr * 0.9
                 End If
-                the_chart.ChartAreas(0).AxisY.Maximum = max_corr * 1.1
+                the_chart.ChartAreas(0).AxisY.Maximum = max_corr + Math.Abs(max_corr) * 0.1
                 the_chart.ChartAreas(0).AxisY.Title = "Epsilon"
                 the_chart.Series.Item(0).Points.DataBindXY(Values, StrainPlot.epsilon_alpha)
 
@@ -711,8 +711,7 @@ Partial Public Class Prof_Strain_Complet
 
                 max_min_loc(Lbl_Local_Val, Values, StrainPlot.epsilon_alpha, "", "Epsilon", "°", "", "#0.00", "#0.0000E0")
             ' The detector view hides the chart, places the picture box at a fixed position and
-            ' size, and draws into it with Trace_Detecteur. The chart is set visible again after
-            ' the Select.
+            ' size, and draws into it with Trace_Detecteur. The chart stays hidden in this mode.
             Case "Detector"
                 the_chart.Visible = False
                 Pic_Box_PROF_Detecteur.Location = New Point(293, 38)
@@ -723,9 +722,9 @@ Partial Public Class Prof_Strain_Complet
                 Trace_Detecteur(Pic_Box_PROF_Detecteur)
         End Select
         StrainPlot = Nothing
-        ' After every mode, the line colour of series 0 goes back to the opaque button colour. The
-        ' alpha of 85 set in each branch survives only on its marker border.
-        the_chart.Series.Item(0).Color = Btn_color_line.BackColor
-        the_chart.Visible = True
+        ' After every mode, the line colour of series 0 goes back to the button colour, keeping the
+        ' alpha that the branch set.
+        the_chart.Series.Item(0).Color = Color.FromArgb(the_chart.Series.Item(0).Color.A, Btn_color_line.BackColor)
+        the_chart.Visible = (CB_drawmode.Text <> "Detector")
     End Sub
 End Class
