@@ -345,6 +345,14 @@ Partial Public Class Prof_Strain_Complet
 
 
     Private Sub Trace_Detecteur(ByRef L_image As PictureBox)
+        If FDP_Detecteur IsNot Nothing Then
+            With FDP_Detecteur
+                If .Repere_Pen IsNot Nothing Then .Repere_Pen.Dispose()
+                If .Contour_Pen IsNot Nothing Then .Contour_Pen.Dispose()
+                If .Ecriture_Brush IsNot Nothing Then .Ecriture_Brush.Dispose()
+                If .Wulf_Brush IsNot Nothing Then .Wulf_Brush.Dispose()
+            End With
+        End If
         FDP_Detecteur = New Pole_Figure
         debut_PGB("Plotting in progress", 0, 0)
         ReDim Eta(lo_PROF.les_scans(0).Deux_theta.GetLength(0) - 1)
@@ -475,6 +483,8 @@ Partial Public Class Prof_Strain_Complet
         Application.DoEvents()
 
         AutosizeImagePF(Image_Echelle, Pic_Box_PROF_Detecteur, PictureBoxSizeMode.Normal)
+        FDP_Detecteur.Le_graphics.Dispose()
+        Image_Echelle.Dispose()
 
         Pic_Box_PROF_Detecteur.Visible = True
         fin_PGB()
