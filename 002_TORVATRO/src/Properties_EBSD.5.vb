@@ -12,14 +12,19 @@ Partial Public Class properties_ebsd
         Dim a As String
         Dim tabpp() As String
         Dim tab1(), tab2(), tab3(), tab4(), tab5(), tab6(), tabml(), tabte(), tabtc(), taber(), tabpe() As String
+        Try
 
         'lecture du fichier phase (tout)
         nbmat = -1
-        ' Reading stops at the "endoffile" line or after 1000 lines, whichever comes first.
+        ' Reading stops at the "endoffile" line, at the end of the file or after 1000 lines,
+        ' whichever comes first. Blank lines are skipped.
         For k = 1 To 1000
             a = fichent.ReadLine()
-            If a = "endoffile" Then
+            If a Is Nothing OrElse a = "endoffile" Then
                 Exit For
+            End If
+            If a.Length = 0 Then
+                Continue For
             End If
             ' Only one trailing space is removed here. Rempl keeps a final space because it
             ' compares against an empty character past the end.
@@ -248,7 +253,9 @@ Partial Public Class properties_ebsd
 
             End If
         Next
+        Finally
         fichent.Close()
+        End Try
     End Sub
 
     ''' <summary>
