@@ -113,7 +113,7 @@ Partial Public Class Properties_Figures
         ' Floors: the maximum level is at least 1 and the minimum at least 0.7. For example,
         ' intensities from 0.2 to 4.5 give levels 0.7 and 4.5.
         NUD_maxlevel.Value = Math.Max(1, intens_MAX)
-        NUD_minlevel.Value = Math.Max(0.7, intens_MIN)
+        NUD_minlevel.Value = Math.Max(0.7, Math.Min(intens_MIN, intens_MAX))
         actualise_Panel_levels(NUD_maxlevel.Value, NUD_minlevel.Value)
 
         ' The zoom is reset before Taille_Initiale sizes the figures, so each run starts from
