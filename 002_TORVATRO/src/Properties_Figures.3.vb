@@ -178,7 +178,7 @@ Partial Public Class Properties_Figures
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
-
+            fin_PGB()
         End Try
 
     End Sub
@@ -547,66 +547,66 @@ Partial Public Class Properties_Figures
     ''' </summary>
     Private Sub Pict_PF_1_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_1.MouseMove
         Remplit_StatusStrip(1, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 0)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 0)
     End Sub
 
     Private Sub Pict_PF_2_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_2.MouseMove
         Remplit_StatusStrip(2, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 1)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 1)
     End Sub
 
     Private Sub Pict_PF_3_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_3.MouseMove
         Remplit_StatusStrip(3, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 2)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 2)
     End Sub
 
     Private Sub Pict_PF_4_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_4.MouseMove
         Remplit_StatusStrip(4, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 3)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 3)
     End Sub
 
     Private Sub Pict_PF_5_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_5.MouseMove
         Remplit_StatusStrip(5, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 4)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 4)
     End Sub
 
     Private Sub Pict_PF_6_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_6.MouseMove
         Remplit_StatusStrip(6, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 5)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 5)
     End Sub
 
     Private Sub Pict_PF_7_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_7.MouseMove
         Remplit_StatusStrip(7, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 6)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 6)
     End Sub
 
     Private Sub Pict_PF_8_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_8.MouseMove
         Remplit_StatusStrip(8, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 7)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 7)
     End Sub
 
     Private Sub Pict_PF_9_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_9.MouseMove
         Remplit_StatusStrip(9, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 8)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 8)
     End Sub
 
     Private Sub Pict_PF_10_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_10.MouseMove
         Remplit_StatusStrip(10, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 9)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 9)
     End Sub
 
     Private Sub Pict_PF_11_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_11.MouseMove
         Remplit_StatusStrip(11, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 10)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 10)
     End Sub
 
     Private Sub Pict_PF_12_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_12.MouseMove
         Remplit_StatusStrip(12, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 11)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 11)
     End Sub
 
     Private Sub Pict_PF_13_MouseMove(sender As Object, e As MouseEventArgs) Handles Pict_PF_13.MouseMove
         Remplit_StatusStrip(13, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 12)
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then transfert_to_instantgraph_mouse_move(e.X, e.Y, 12)
     End Sub
 End Class
