@@ -20,17 +20,18 @@ Partial Public Class Properties_textures
         Dim k As Integer
         ' The settings file is read from mypath; StreamReader throws if it does not exist.
         fs1 = New StreamReader(mypath & "\INI_FILE_TORVATRO_properties.ini")
+        Try
         nbmat = -1
 
         ' Only header lines read here advance the counter; the tensor lines read inside a block do
-        ' not count toward the 1000 limit. The file must end with an "endoffile" line and contain
-        ' no blank lines. At end of stream ReadLine returns Nothing, and Mid with a start of 0
-        ' throws, both before any check runs.
+        ' not count toward the 1000 limit. Blank lines are skipped, and so is the end of stream,
+        ' where ReadLine returns Nothing, which compares equal to "".
         For k = 1 To 1000
             tl = fs1.ReadLine()
             If tl = "endoffile" Then
                 Exit For
             End If
+            If tl = "" Then Continue For
 
             ' Only one trailing space is removed. Any further empty token from Split is harmless,
             ' because only the leading values of each line are read.
@@ -295,7 +296,9 @@ Partial Public Class Properties_textures
             End If
 
         Next k
-        fs1.Close()
+        Finally
+            fs1.Close()
+        End Try
     End Sub
 
     Private Sub initval()
