@@ -103,7 +103,7 @@ Partial Public Class Properties_textures
         NUD_rang_impair_properties.Value = CDec(lmaxi)
         NUD_Isotropic_Part_properties.Value = CDec(isotropic_part)
         NUD_Gauss_properties.Value = CDec(Gauss_Phi)
-        CB_Sample_Sym_properties.SelectedText = Sample_Symetry
+        If Sample_Symetry <> "" Then CB_Sample_Sym_properties.SelectedItem = Sample_Symetry
         ' When boxing is off, the method combo and box size keep whatever they held before.
         If boxing Then
             CB_method_properties.SelectedItem = "Boxing"
