@@ -666,7 +666,7 @@ Partial Public Class Properties_textures
             For p1 = 1 To nbalpha + 1
                 For p0 = 1 To nbbeta + 1
                     les_valeurs(p0, p1) = laprp(p1 - 1, nbbeta - p0 + 1)
-                    DiagProp.WriteLine(Math.Round(p1 * 180 / Math.PI, 2).ToString & "  " & Math.Round(p0 * 180 / Math.PI, 2).ToString & "  " & Math.Round((les_valeurs(p0, p1)), 2).ToString)
+                    DiagProp.WriteLine(Math.Round((p1 - 1) * stepprop, 2).ToString & "  " & Math.Round((nbbeta - p0 + 1) * stepprop, 2).ToString & "  " & Math.Round((les_valeurs(p0, p1)), 2).ToString)
 
                     If max < les_valeurs(p0, p1) Then max = les_valeurs(p0, p1)
                     If min > les_valeurs(p0, p1) Then min = les_valeurs(p0, p1)
