@@ -63,6 +63,7 @@ Partial Public Class Properties_textures
             active_PGB(i1, 3, 0, 0)
 
             For i5 = 0 To 5
+                ReDim PE_Dir(2, 5)
                 For i2 = 1 To nb_phi1
                     For i3 = 1 To nb_phi
                         For i4 = 1 To nb_phi2
@@ -89,7 +90,6 @@ Partial Public Class Properties_textures
                             Next
                             For Ii = 0 To 2
                                 For Ij = 0 To 5
-                                    PE_Dir(Ii, Ij) = 0
                                     For Ij2 = 0 To 2
                                         ' The field index (rows) is rotated by the 3x3 matrix
                                         ' scrot, while the strain index (Voigt columns 0..5) went
