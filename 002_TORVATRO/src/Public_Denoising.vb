@@ -107,7 +107,7 @@ Module Public_Denoising
             For i As Integer = 1 To width - 2
                 For j As Integer = 1 To height - 2
                     Dim divP As Single = dualP1(i, j) - dualP1(i, j - 1) + (dualP2(i, j) - dualP2(i - 1, j))
-                    u(i, j) = fNormalized(i, j) - lambda * divP
+                    u(i, j) = fNormalized(i, j) + lambda * divP
                 Next
             Next
         Next
@@ -171,13 +171,13 @@ Module Public_Denoising
                 Next
             Next
 
-            ' -- Étape 2 : mise à jour de u = f − λ div(p)
+            ' -- Étape 2 : mise à jour de u = f + λ div(p)
             For y As Integer = 1 To height - 2
                 For x As Integer = 1 To width - 2
                     Dim idx As Integer = y * width + x
                     ' Only interior samples are updated; border samples keep the normalized input.
                     Dim divP As Single = dualP1(idx) - dualP1(idx - 1) + (dualP2(idx) - dualP2(idx - width))
-                    u(idx) = fNormalized(idx) - lambda * divP
+                    u(idx) = fNormalized(idx) + lambda * divP
                 Next
             Next
         Next
