@@ -308,7 +308,14 @@ Module Public_Function_H5Pinvoke
         ' On a failed read, the empty string is returned.
         If Not Ret < 0 Then
             ' Conversion stops at the first null byte.
-            mypathe = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(buffer)
+            If H5T.is_variable_str([type]) > 0 Then
+                mypathe = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(System.Runtime.InteropServices.Marshal.ReadIntPtr(buffer))
+                H5D.vlen_reclaim([type], space, H5P.DEFAULT, buffer)
+            Else
+                mypathe = System.Runtime.InteropServices.Marshal.PtrToStringAnsi(buffer, CInt(H5T.get_size([type])))
+                Dim fin As Integer = mypathe.IndexOf(ChrW(0))
+                If fin >= 0 Then mypathe = mypathe.Substring(0, fin)
+            End If
         End If
         System.Runtime.InteropServices.Marshal.FreeHGlobal(buffer)
         Return mypathe
@@ -355,6 +362,7 @@ Module Public_Function_H5Pinvoke
         H5Filter.Register(New LzfFilter())
 
         Dim file As NativeFile = H5File.OpenRead(lefichier)
+        Try
         Img___Read_H5oina.NX_kiku = file.Dataset("/1/EBSD/Header/Pattern Width").Read(Of Integer)()
         Img___Read_H5oina.NY_kiku = file.Dataset("/1/EBSD/Header/Pattern Height").Read(Of Integer)()
         ' números de px en X, Y
@@ -367,9 +375,11 @@ Module Public_Function_H5Pinvoke
         Else
             Img___Read_H5oina.Nb_kiku = NY * NX
         End If
+        Finally
         ' Releases the file so it can be opened again by the other readers.
         file.Dispose()
         file = Nothing
+        End Try
     End Function
     ''' <summary>
     ''' Probes which pattern set exists by reading only the first pattern (start 0,0,0, count 1
@@ -396,6 +406,8 @@ Module Public_Function_H5Pinvoke
             Catch ex2 As Exception
                 Return -1
             End Try
+        Finally
+            file.Dispose()
         End Try
     End Function
     ''' <summary>
@@ -517,7 +529,7 @@ Module Public_Function_H5Pinvoke
             ' Each slice is converted to the byte layout set by kiku_pixoct before it is
             ' written.
             Dim data_byte() As Byte = Pattern___Convert_Sng2D_to_Xbits(intensity, kiku_W, kiku_H, kiku_pixoct)
-            FilePut(55, data_byte)
+            FilePut(fileidWrite, data_byte)
 
 
         Next ikiku
