@@ -282,9 +282,9 @@ Module Public_Functions_3D
         ' to the four Positions.Add calls in their order.
         Dim k As Long = -4
 
-        ' Runs num_phi + 1 strips of num_theta faces each. For example, num_phi 18 and num_theta
-        ' 36 give 684 faces, 2736 positions and 4104 indices.
-        For i = 0 To num_phi
+        ' Runs num_phi strips of num_theta faces each. For example, num_phi 18 and num_theta
+        ' 36 give 648 faces, 2592 positions and 3888 indices.
+        For i = 0 To num_phi - 1
             ' Find the end of this face strip.
             phi2 = phi1 + dphi
             Dim Y2A, z2 As Double
