@@ -23,6 +23,9 @@ Module Public_Functions_HDF5
         ' The file's own type is used as the memory type, so the dataset must already be stored as
         ' 32-bit floats to fill the Single buffer.
         H5D.read(dataSet, H5DataType, H5data)
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         ' The whole first dimension is read, but only element 0 is returned.
         Return data(0)
@@ -44,6 +47,9 @@ Module Public_Functions_HDF5
         Dim H5DataType As H5DataTypeId = H5D.getType(dataSet)
 
         H5D.read(dataSet, H5DataType, H5data)
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         ' The Integer is widened to the Single return type, so magnitudes above 2^24 may be
         ' rounded.
@@ -75,6 +81,9 @@ Module Public_Functions_HDF5
         For i = 0 To Nelem - 1
             String_a_lire = Marshal.PtrToStringAnsi(data(i))
         Next
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         Return String_a_lire
 
@@ -96,6 +105,9 @@ Module Public_Functions_HDF5
         Dim H5DataType As H5DataTypeId = H5D.getType(dataSet)
 
         H5D.read(dataSet, H5DataType, H5data)
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         Return data(0, indice)
 
@@ -117,6 +129,9 @@ Module Public_Functions_HDF5
         Dim H5DataType As H5DataTypeId = H5D.getType(dataSet)
 
         H5D.read(dataSet, H5DataType, H5data)
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         ' The first row is read as red, green and blue, so it needs at least three columns. Alpha
         ' is always opaque.
@@ -146,6 +161,9 @@ Module Public_Functions_HDF5
         Dim H5DataType As H5DataTypeId = H5D.getType(dataSet)
 
         H5D.read(dataSet, H5DataType, H5data)
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         ' convertir
         For i = 0 To Ysize - 1
@@ -181,6 +199,9 @@ Module Public_Functions_HDF5
         Dim H5DataType As H5DataTypeId = H5D.getType(dataSet)
 
         H5D.read(dataSet, H5DataType, H5data)
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         ' convertir
         For i = 0 To Ysize - 1
@@ -216,6 +237,9 @@ Module Public_Functions_HDF5
         Dim H5DataType As H5DataTypeId = H5D.getType(dataSet)
 
         H5D.read(dataSet, H5DataType, H5data)
+        H5T.close(H5DataType)
+        H5S.close(DataSpace)
+        H5D.close(dataSet)
 
         ' convertir
         For i = 0 To Ysize - 1

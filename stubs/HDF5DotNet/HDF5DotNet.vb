@@ -1,4 +1,4 @@
-' Stand-in for HDF5DotNet: its id classes, H5Array and the H5/H5F/H5D/H5S calls the program makes, done through HDF.PInvoke.
+' Stand-in for HDF5DotNet: its id classes, H5Array and the H5/H5F/H5D/H5S/H5T calls the program makes, done through HDF.PInvoke.
 Imports Native = HDF.PInvoke
 
 Namespace HDF5DotNet
@@ -88,6 +88,9 @@ Namespace HDF5DotNet
         Public Shared Function [getType](dataSetId As H5DataSetId) As H5DataTypeId
             Return New H5DataTypeId(Native.H5D.get_type(dataSetId.Id))
         End Function
+        Public Shared Sub close(dataSetId As H5DataSetId)
+            Native.H5D.close(dataSetId.Id)
+        End Sub
         ''' <summary>Reads the whole dataset into the array, converting to the given memory type.</summary>
         Public Shared Sub read(Of T)(dataSetId As H5DataSetId, memType As H5DataTypeId, data As H5Array(Of T))
             Dim handle As GCHandle = GCHandle.Alloc(data.Data, GCHandleType.Pinned)
@@ -102,6 +105,9 @@ Namespace HDF5DotNet
     End Class
 
     Public NotInheritable Class H5S
+        Public Shared Sub close(spaceId As H5DataSpaceId)
+            Native.H5S.close(spaceId.Id)
+        End Sub
         Public Shared Function getSimpleExtentDims(spaceId As H5DataSpaceId) As Long()
             Dim dims(Native.H5S.get_simple_extent_ndims(spaceId.Id) - 1) As ULong
             Native.H5S.get_simple_extent_dims(spaceId.Id, dims, Nothing)
@@ -110,6 +116,12 @@ Namespace HDF5DotNet
         Public Shared Function getSimpleExtentNPoints(spaceId As H5DataSpaceId) As Long
             Return Native.H5S.get_simple_extent_npoints(spaceId.Id)
         End Function
+    End Class
+
+    Public NotInheritable Class H5T
+        Public Shared Sub close(typeId As H5DataTypeId)
+            Native.H5T.close(typeId.Id)
+        End Sub
     End Class
 
 End Namespace
