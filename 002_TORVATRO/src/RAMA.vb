@@ -266,7 +266,7 @@ Public Class RAMA
         FileGetObject(Num_Fich, y_profile_orig)
         ' X_ram and Y_ram take their size from the grid counts read above.
         ReDim X_ram(0 To NbpixX - 1)
-        ReDim Y_ram(0 To NbpixY - 1)
+        ReDim Y_ram(0 To Math.Max(NbpixY, 1) - 1)
         FileGetObject(Num_Fich, X_ram)
         FileGetObject(Num_Fich, Y_ram)
         ' Pas_Shift is the shift range divided by the point count, the step used to scale the
@@ -417,8 +417,9 @@ Public Class RAMA
         Dim count As Integer
         Dim Somme As Double
         Dim separator() As Char = {vbTab}
+        Dim inputFile As StreamReader = Nothing
         Try
-            Dim inputFile As New StreamReader(Nom_Fichier)
+            inputFile = New StreamReader(Nom_Fichier)
             Dim str_firstline As String = inputFile.ReadLine
             Dim coord_Exist As Boolean = False
             'test si on a les coordonnées
@@ -590,6 +591,7 @@ Public Class RAMA
             Return True
 
         Catch ex As Exception
+            If inputFile IsNot Nothing Then inputFile.Close()
             MsgBox("An error occured during reading of the datat file.", vbCritical, "Raman: reading error")
             Return False
         End Try
@@ -610,8 +612,9 @@ Public Class RAMA
         ' The comma is a field separator, so numbers must use a point as the decimal mark.
         Dim separator() As Char = {";", vbTab, " ", ":", "/", ","}
 
+        Dim inputFile As StreamReader = Nothing
         Try
-            Dim inputFile As New StreamReader(Nom_Fichier)
+            inputFile = New StreamReader(Nom_Fichier)
             str_Continue = inputFile.ReadLine()
             Dim i As Integer
             i = 0
@@ -665,6 +668,7 @@ Public Class RAMA
             str_Continue = inputFile.ReadLine()
             If InStr(str_Continue, "##END") = 0 Then  'Il faudrait avoir ##END en fin du fichier
                 MsgBox("Should finish with ''##END='' ")
+                inputFile.Close()
                 Return False
             End If
             inputFile.Close()
@@ -754,6 +758,7 @@ Public Class RAMA
             Return True
 
         Catch ex As Exception
+            If inputFile IsNot Nothing Then inputFile.Close()
             MsgBox("An error occured during reading of the datat file.", vbCritical, "Raman: reading error")
             Return False
         End Try
@@ -799,11 +804,11 @@ Public Class RAMA
                 Next
 
                 .y_profile_sum_int = y_profile_sum_int.Clone
-                ' These three are cloned without a Nothing test, so y_profile_Cor, y_profile_Deriv
-                ' and y_profile_Deriv2 must all exist before copying.
-                .y_profile_Cor = y_profile_Cor.Clone
-                .y_profile_Deriv = y_profile_Deriv.Clone
-                .y_profile_Deriv2 = y_profile_Deriv2.Clone
+                ' These three are cloned only when y_profile_Cor, y_profile_Deriv and
+                ' y_profile_Deriv2 exist.
+                If y_profile_Cor IsNot Nothing Then .y_profile_Cor = y_profile_Cor.Clone
+                If y_profile_Deriv IsNot Nothing Then .y_profile_Deriv = y_profile_Deriv.Clone
+                If y_profile_Deriv2 IsNot Nothing Then .y_profile_Deriv2 = y_profile_Deriv2.Clone
                 If y_profile_Fit IsNot Nothing Then .y_profile_Fit = y_profile_Fit.Clone
                 If x_profile_Fit IsNot Nothing Then .x_profile_Fit = x_profile_Fit.Clone
                 .y_somme = y_somme.Clone
@@ -1056,8 +1061,8 @@ Public Class RAMA
                 End If
             Next
         Next
+        Le_min_min = Le_min_min / Le_max_max * 100 * 100
         Le_max_max = 10000
-        Le_min_min = Le_min_min * 100 * 100
 
 
         Dim Somme2 As Double
@@ -1186,6 +1191,7 @@ Public Class RAMA
 
                         Derive2_Sav_Gol(b, a)
                 End Select
+            Case "None"
             Case Else
                 MsgBox("Derive Code non reconnu")
         End Select
@@ -1522,7 +1528,7 @@ Public Class RAMA
                     y_data(i_temp) = y_profile(I_Profile, i_temp)
                 Next
             Case 2
-                pts1 = Nb_schift / 2
+                pts1 = Nb_schift \ 2
                 ReDim y_orig(pts1 - 1)
                 ReDim y_data(pts1 - 1)
                 ReDim x_data(pts1 - 1)
@@ -1798,9 +1804,11 @@ Public Class RAMA
                         y_profile_Cor_Temp(i_temp - Nb_schift \ 2) = (y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 5) + y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 4) + y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 3)) / 3
                         ' Advancing the loop variable here makes this branch also handle the next
                         ' coefficient; the For step then moves past it.
-                        i_temp = i_temp + 1
-                        y_profile_Cor_Temp(i_temp) = 0
-                        y_profile_Cor_Temp(i_temp - Nb_schift \ 2) = (y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 5) + y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 4) + y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 3)) / 3
+                        If i_temp < Nb_schift - 1 Then
+                            i_temp = i_temp + 1
+                            y_profile_Cor_Temp(i_temp) = 0
+                            y_profile_Cor_Temp(i_temp - Nb_schift \ 2) = (y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 5) + y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 4) + y_profile_Cor_Temp(i_temp - Nb_schift \ 2 - 3)) / 3
+                        End If
                         Spikes_presents += 1
                     Else
                         'Correction d'un spike down/up
@@ -1950,8 +1958,10 @@ Public Class RAMA
                         z_score(j_temp - 1) = (z_score(j_temp - 5) + z_score(j_temp - 4) + z_score(j_temp - 3)) / 3
                         ystandard_Double(j_temp) = (ystandard_Double(j_temp - 4) + ystandard_Double(j_temp - 3) + ystandard_Double(j_temp - 2)) / 3
                         z_score(j_temp) = (z_score(j_temp - 4) + z_score(j_temp - 3) + z_score(j_temp - 2)) / 3
-                        ystandard_Double(j_temp + 1) = (ystandard_Double(j_temp - 3) + ystandard_Double(j_temp - 2) + ystandard_Double(j_temp - 1)) / 3
-                        z_score(j_temp + 1) = (z_score(j_temp - 3) + z_score(j_temp - 2) + z_score(j_temp - 1)) / 3
+                        If j_temp < Nb_schift - 1 Then
+                            ystandard_Double(j_temp + 1) = (ystandard_Double(j_temp - 3) + ystandard_Double(j_temp - 2) + ystandard_Double(j_temp - 1)) / 3
+                            z_score(j_temp + 1) = (z_score(j_temp - 3) + z_score(j_temp - 2) + z_score(j_temp - 1)) / 3
+                        End If
                         Spikes_presents += 1
                     End If
                 Next
@@ -2027,7 +2037,7 @@ Public Class RAMA
 
         Select Case poly_temp
             Case 0 'moyenne simple
-                ' Order 0 is a plain moving average divided by the width.
+                ' Order 0 is a plain moving average divided by the number of points summed.
                 y_profile_Cor2 = y_profile_Cor.Clone
                 For k_temp = pas To Nb_schift - 1 - pas
                     somme = 0
@@ -2036,11 +2046,12 @@ Public Class RAMA
                         current_index += 1
                         somme += y_profile_Cor2(l_temp)
                     Next
-                    y_profile_Cor(k_temp) = somme / taille
+                    y_profile_Cor(k_temp) = somme / (current_index + 1)
                 Next
                 Exit Sub
             Case 1 'Savitgol ordre 1
                 y_profile_Cor2 = y_profile_Cor.Clone
+                taille = 2 * pas + 1 ' an even width still sums 2 * pas + 1 points
                 max1 = taille * (taille - 1) / 2
                 num12 = taille * taille * taille / 3 - taille * taille / 2 + taille / 6
                 For k_temp = pas To Nb_schift - 1 - pas
@@ -2629,6 +2640,7 @@ Public Class RAMA
             Next i_temp
             If dist < Compmin Then
                 Param = Comp_temp.Clone
+                Min_temp = Comp_temp.Clone
                 Compmin = dist
             Else
                 For j_temp = 0 To Dimin - 1
