@@ -506,9 +506,9 @@ Public Class RAMA_2
         ' With h = 0 each window holds only the point itself, so every result is 0.
         h_local_min = Les_Corr_Raman.Bkg_param(0)
         ' For the first points the window runs forward, from x_i to x_i + h. The next loop
-        ' recomputes points h onward with a centred window of 2h + 1 points, so only points 0 to h
-        ' - 1 keep the forward result. With h = 2, point 1 uses points 1..3 and point 10 uses
-        ' points 8..12.
+        ' recomputes points h onward with a centred window of 2h + 1 points, cut short at the last
+        ' point, so only points 0 to h - 1 keep the forward result. With h = 2, point 1 uses
+        ' points 1..3 and point 10 uses points 8..12.
         For x_i = 0 To Nb_schift - 1 - h_local_min
             min_local = les_Prof_Raman(prof_courant).y_profile(x_i)
             For i = x_i To x_i + h_local_min
@@ -518,9 +518,9 @@ Public Class RAMA_2
             Next
             les_Prof_Raman(prof_courant).y_profile_Cor(x_i) = les_Prof_Raman(prof_courant).y_profile(x_i) - min_local
         Next
-        For x_i = h_local_min To Nb_schift - 1 - h_local_min
+        For x_i = h_local_min To Nb_schift - 1
             min_local = les_Prof_Raman(prof_courant).y_profile(x_i)
-            For i = x_i - h_local_min To x_i + h_local_min
+            For i = x_i - h_local_min To Math.Min(x_i + h_local_min, Nb_schift - 1)
                 If min_local > les_Prof_Raman(prof_courant).y_profile(i) Then
                     min_local = les_Prof_Raman(prof_courant).y_profile(i)
                 End If
@@ -599,14 +599,15 @@ Public Class RAMA_2
                         compteur += 1
                         temp_value += temp_arr(i)
                     Next
-                    les_Prof_Raman(prof_courant).y_profile_Cor(x_i) = temp_value / l_smooth_sav_gol
+                    les_Prof_Raman(prof_courant).y_profile_Cor(x_i) = temp_value / (compteur + 1)
                 Next
             Case 1
                 temp_arr = les_Prof_Raman(prof_courant).y_profile_Cor.Clone
                 ' Degree 1 fits a straight line to each window by least squares. Di is the slope
                 ' and si the intercept, and the output is that line taken at x = h_shift_sav_gol.
-                Ct1 = l_smooth_sav_gol * (l_smooth_sav_gol + 1) / 2
-                Ct0 = 1 / 3 * l_smooth_sav_gol ^ 3 + 1 / 2 * l_smooth_sav_gol ^ 2 + 1 / 6 * l_smooth_sav_gol
+                l_smooth_sav_gol = 2 * h_shift_sav_gol + 1 ' an even length still sums 2 * h + 1 points
+                Ct1 = l_smooth_sav_gol * (l_smooth_sav_gol - 1) / 2
+                Ct0 = 1 / 3 * l_smooth_sav_gol ^ 3 - 1 / 2 * l_smooth_sav_gol ^ 2 + 1 / 6 * l_smooth_sav_gol
                 For x_i = h_shift_sav_gol To Nb_schift - 1 - h_shift_sav_gol
                     compteur = -1
                     val_1 = 0
