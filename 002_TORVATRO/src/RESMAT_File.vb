@@ -45,6 +45,7 @@ Public Class RESMAT_File
     Dim hkltcfDF(nbe_fig_max, 3) As Integer
     Dim defucktcf(nbe_fig_max, nbe_cour_max) As Single
     Dim lest As Single
+    Dim lest_tcf(nbe_fig_max) As Single
     Sub Read_HPF(ByVal Nom_Fichiers() As String)
         Dim Nbficher As Integer
         Dim i As Integer
@@ -128,7 +129,10 @@ Public Class RESMAT_File
 Fichier_Suivant:
                 fichier.Close()
             Catch ex As Exception
+                NBpolefigure -= 1
                 MsgBox("The 'HPF' file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
+            Finally
+                fichier.Close()
             End Try
         Next
     End Sub
@@ -212,7 +216,10 @@ Fichier_Suivant:
 Fichier_Suivant:
                 fichier.Close()
             Catch ex As Exception
+                NBpolefigure -= 1
                 MsgBox("The 'EPF' file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
+            Finally
+                fichier.Close()
             End Try
         Next
     End Sub
@@ -342,9 +349,10 @@ Fichier_Suivant:
                 hkltcfDF(nbpftcfDF, 1) = CInt(str_temp(2))
                 hkltcfDF(nbpftcfDF, 2) = CInt("0")
                 hkltcfDF(nbpftcfDF, 3) = CInt(str_temp(3))
-                ' lest holds only the step of the last record read, and Add_to_XIPF checks every
-                ' figure against it.
+                ' lest holds the step of the current record, and lest_tcf keeps each record's
+                ' step for Add_to_XIPF to check.
                 lest = CSng(str_temp(4))
+                lest_tcf(nbpftcfDF) = lest
                 ' Each record is followed by three lines, and only the third, holding the
                 ' coefficients, is parsed.
                 strng = fichier.ReadLine
@@ -377,12 +385,12 @@ Fichier_Suivant:
             Next
             If tr = True Then
                 ' A step mismatch only warns; the coefficients are still applied.
-                If pftemp.PasKhi <> lest Then MsgBox("The Khi step in the TCF file does not corespond to the loaded experimental pole figures.", MsgBoxStyle.Information, "TORVATRO")
+                If pftemp.PasKhi <> lest_tcf(ind) Then MsgBox("The Khi step in the TCF file does not corespond to the loaded experimental pole figures.", MsgBoxStyle.Information, "TORVATRO")
                 For c = 1 To pftemp.Nbe_Cases
                     For r = 1 To pftemp.Nbe_Cour
                         ' The coefficient depends only on the ring, so every phi cell of ring r
-                        ' gets stored value r.
-                        pftemp.Coef_Cor_reg(r, c) = defucktcf(ind, r)
+                        ' gets stored value r - 1, the one for its khi.
+                        pftemp.Coef_Cor_reg(r, c) = defucktcf(ind, r - 1)
                     Next
                 Next
             Else
