@@ -181,6 +181,7 @@ Public Class RIGAKU_FILE
                 NBpolefigure += 1
                 If NBpolefigure > 12 Then
                     NBpolefigure -= 1
+                    FICLU.Close()
                     Return
                 End If
                 ' CORRESPOND A LA LIGNE :1         1       22     -1.00     34.00      0.00       .00     10.00    100.00     75.00
@@ -305,6 +306,7 @@ Public Class RIGAKU_FILE
             FICLU.Close()
 
         Catch ex As Exception
+            FICLU.Close()
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
         End Try
 
@@ -421,6 +423,7 @@ Public Class RIGAKU_FILE
             FICLU.Close()
 
         Catch ex As Exception
+            FICLU.Close()
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
         End Try
 
@@ -978,6 +981,7 @@ Public Class RIGAKU_FILE
                 Loop Until Mid(Entete(nbre_ligne_entete), 1, 9) = "*COUNT" + Chr(9) + Chr(9) + "=" Or nbre_ligne_entete = 1000
                 If nbre_ligne_entete = 1000 Then
                     MsgBox("The header of the file is much larger than expected. Unable to read the file.", MsgBoxStyle.Information, "TORVATRO")
+                    FileClose(NumFileHandler)
                     Exit Sub
                 End If
 
@@ -1139,7 +1143,7 @@ Public Class RIGAKU_FILE
                     ' Full lines hold four comma-separated values. 72 cells give 18 lines and no
                     ' remainder; 73 cells give 18 lines plus one value on a last line, handled by
                     ' the Select below.
-                    For I = 1 To CInt(Nbe_cases(NBpolefigure) / 4)
+                    For I = 1 To Nbe_cases(NBpolefigure) \ 4
                         FIN_DUBLOC = LineInput(NumFileHandler)
 
                         values = FIN_DUBLOC.Split(New Char() {","c})
@@ -1309,6 +1313,8 @@ trop_grd:
                 Loop Until Mid(Entete(nbre_ligne_entete), 1, 9) = "*COUNT" + Chr(9) + Chr(9) + "=" Or nbre_ligne_entete = 200
                 If nbre_ligne_entete = 200 Then
                     MsgBox("The header of the file is much larger than expected. Unable to read the file.", MsgBoxStyle.Information, "TORVATRO")
+                    FileClose(NumFileHandler)
+                    nbpftcfDF = NBpolefigureDF - 1
                     Exit Sub
                 End If
 
@@ -1426,7 +1432,7 @@ trop_grd:
                         ' The ring index is reversed as in readPF_rigaku_ASC, so defucktcf lines
                         ' up with the pole figure rings.
                         istepphi = nbe_courDF(NBpolefigureDF) - jstepKhi + 1
-                        For I = 1 To CInt(nbe_casesDF(NBpolefigureDF) / 4)
+                        For I = 1 To nbe_casesDF(NBpolefigureDF) \ 4
                             FIN_DUBLOC = LineInput(NumFileHandler)
                             values = FIN_DUBLOC.Split(New Char() {","c})
                             k = (I - 1) * 4 + 1
@@ -1491,7 +1497,7 @@ trop_grd:
             End Try
         Next icn
 
-        ' This is the only place the count is published; leaving through trop_grd skips it.
+        ' The count is published here and on the long-header exit; leaving through trop_grd skips it.
         nbpftcfDF = NBpolefigureDF
         FileClose(NumFileHandler)
         Exit Sub
@@ -1838,6 +1844,8 @@ trop_grd:
 
                 MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
 
+                NBpolefigure = icn - 1
+
                 Exit For
 
             End Try
@@ -1962,7 +1970,7 @@ trop_grd:
                 '** Speed => Convert to seconds by step befor change units **
                 '
 
-                If InStr(extract_from_RAS_header("* MEAS_SCAN_SPEED_UNIT"), "deg/min") > 0 And timeperstep(icn) <> 0 Then
+                If InStr(extract_from_RAS_header("*MEAS_SCAN_SPEED_UNIT "), "deg/min") > 0 And timeperstep(icn) <> 0 Then
 
                     ' A speed in deg/min becomes seconds per step: a step of 5 at 10 deg/min gives
                     ' 5*60/10 = 30 s. Other units keep the raw speed, and a zero speed stays 0.
@@ -2712,8 +2720,8 @@ trop_grd:
                 .Num_Manip = 1
 
                 For I = 0 To .Nb_Scans - 1
-                    .khi(I) = PRF_Khi(I)
-                    .phi(I) = PRF_Phi(I)
+                    .khi(I) = PRF_Khi(I + 1)
+                    .phi(I) = PRF_Phi(I + 1)
                 Next I
 
                 .Rayon_gonio = PRF_Rayon_gonio
@@ -2749,7 +2757,7 @@ trop_grd:
                         .Temps_PPas = PRF_Temps_PPas
                         For step_2theta = 0 To .Nb_Donnees_lu - 1
                             .Deux_theta(step_2theta) = PRF_2theta_Ini + PRF_Pas2theta * step_2theta
-                            .X_intensTOUT(step_2theta) = PRF_intensTOUT(num_step, step_2theta)
+                            .X_intensTOUT(step_2theta) = PRF_intensTOUT(num_step, step_2theta + 1)
                         Next step_2theta
 
                         .Deux_theta_Ini = .Deux_theta(0)
@@ -2763,8 +2771,8 @@ trop_grd:
 
                         .Deux_theta_Offset = 0.0
 
-                        .Phi = PRF_Phi(num_step)
-                        .Khi = PRF_Khi(num_step)
+                        .Phi = PRF_Phi(num_step + 1)
+                        .Khi = PRF_Khi(num_step + 1)
                         .Fit_nb_phase = 1
 
                         Structure_Phase_Tampon = La_Structure.les_Phases.Item(0)
