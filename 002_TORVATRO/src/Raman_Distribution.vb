@@ -191,11 +191,12 @@ Public Class Raman_Distribution
         For jcol = 0 To val.GetLength(0) - 1
             For jlig = 0 To val.GetLength(1) - 1
 
-                ' The inequalities are strict, so a value exactly equal to HistMin or HistMax is
-                ' not counted.
-                If val(jcol, jlig) < HistMax And val(jcol, jlig) > HistMin Then
+                ' The bounds are inclusive, and a value exactly equal to HistMax goes into the
+                ' last class.
+                If val(jcol, jlig) <= HistMax And val(jcol, jlig) >= HistMin Then
                     ' Int floors the result. Example: HistMin 0, width 2, value 5.3 gives class 2.
                     nclass = Int((val(jcol, jlig) - HistMin) / HistAmpl)
+                    If nclass = HistClas And val(jcol, jlig) = HistMax Then nclass = HistClas - 1
                     If nclass >= 0 And nclass < HistClas Then HistValNb(nclass, 0) = HistValNb(nclass, 0) + 1
                     ' letotal counts only pixels that fell in a class, so the normalisation below
                     ' ignores pixels outside the range.
@@ -342,7 +343,7 @@ Public Class Raman_Distribution
         Chart1.ChartAreas(0).AxisX.Minimum = HistMin
         ' The X axis extends two class widths past HistMax.
         Chart1.ChartAreas(0).AxisX.Maximum = HistMax + 2 * HistAmpl
-        Chart1.ChartAreas(0).AxisX.Interval = HistMax / 5
+        Chart1.ChartAreas(0).AxisX.Interval = (HistMax - HistMin) / 5
         xaxe.MinValue = HistMin
         xaxe.MaxValue = HistMax + 2 * HistAmpl
         ' Leaves 5% headroom above the tallest bar.
@@ -477,23 +478,23 @@ Public Class Raman_Distribution
                     lbl_moy_abs.Text = "From all data: Average = " + Single_to_string_max(DistMoy) + " - Standart Dev. = " + Single_to_string_max(DistStd) + " - I (Var/ave)norm = " + Single_to_string_max(distribmoy.ecartype ^ 2 / distribmoy.moy)
                     lbl_moy_abs.Visible = True
                 End If
-            ' These values are in radians and are converted to degrees for the lines and the
-            ' labels.
+            ' These values are in radians. The lines stay in radians like the axis, and the
+            ' labels are converted to degrees.
             Case "Disorientation", "Grains Disor. Uncorrelated", "Grains Disorientations"
                 If Not Single.IsInfinity(ecartype) AndAlso IsNumeric(ecartype) AndAlso Not Single.IsNaN(ecartype) Then
                     Chart1.Series.Add(Nbclass + 1)
-                    Chart1.Series(CStr(Nbclass + 1)).Points.AddXY(moyenne * 180 / Math.PI, 0)
-                    Chart1.Series(CStr(Nbclass + 1)).Points.AddXY(moyenne * 180 / Math.PI, 100)
+                    Chart1.Series(CStr(Nbclass + 1)).Points.AddXY(moyenne, 0)
+                    Chart1.Series(CStr(Nbclass + 1)).Points.AddXY(moyenne, 100)
                     Chart1.Series(CStr(Nbclass + 1)).Color = Color.Red
 
                     Chart1.Series.Add(Nbclass + 2)
-                    Chart1.Series(CStr(Nbclass + 2)).Points.AddXY((moyenne - ecartype) * 180 / Math.PI, 0)
-                    Chart1.Series(CStr(Nbclass + 2)).Points.AddXY((moyenne - ecartype) * 180 / Math.PI, 100)
+                    Chart1.Series(CStr(Nbclass + 2)).Points.AddXY(moyenne - ecartype, 0)
+                    Chart1.Series(CStr(Nbclass + 2)).Points.AddXY(moyenne - ecartype, 100)
                     Chart1.Series(CStr(Nbclass + 2)).Color = Color.Orange
 
                     Chart1.Series.Add(Nbclass + 3)
-                    Chart1.Series(CStr(Nbclass + 3)).Points.AddXY((moyenne + ecartype) * 180 / Math.PI, 0)
-                    Chart1.Series(CStr(Nbclass + 3)).Points.AddXY((moyenne + ecartype) * 180 / Math.PI, 100)
+                    Chart1.Series(CStr(Nbclass + 3)).Points.AddXY(moyenne + ecartype, 0)
+                    Chart1.Series(CStr(Nbclass + 3)).Points.AddXY(moyenne + ecartype, 100)
                     Chart1.Series(CStr(Nbclass + 3)).Color = Color.Orange
                     Chart1.Series(CStr(Nbclass + 1)).ChartType = SeriesChartType.FastLine
                     Chart1.Series(CStr(Nbclass + 2)).ChartType = SeriesChartType.FastLine
@@ -586,7 +587,7 @@ Public Class Raman_Distribution
             variance = variance + HistValNb(jclass, 0) * ((jclass + 1) * HistAmpl - HistAmpl / 2 - moyenne) ^ 2
         Next
 
-        If HistMin < 0 Then moyenne = moyenne + HistMin
+        moyenne = moyenne + HistMin
         variance = variance / integral
         ecartype = Math.Sqrt(variance)
     End Sub
@@ -607,6 +608,7 @@ Public Class Raman_Distribution
             Dim bmp As Bitmap = New Bitmap(CartesianChart1.Width, CartesianChart1.Height, PixelFormat.Format32bppArgb)
             CartesianChart1.DrawToBitmap(bmp, New Rectangle(0, 0, CartesianChart1.Width, CartesianChart1.Height))
             bmp.Save(FullPath)
+            bmp.Dispose()
             CartesianChart1.BackColor = Color.Transparent
 
             Application.DoEvents()
