@@ -93,7 +93,9 @@ Partial Public Class Raman_Form
                     labelrect.Height = 2 * lacolorbar.Width
 
                     Dim carré_couleur As Color = labels_clusters_couleurs(labelindex)
-                    gimage.FillRectangle(New SolidBrush(carré_couleur), labelrect)
+                    Using carré_brush As New SolidBrush(carré_couleur)
+                        gimage.FillRectangle(carré_brush, labelrect)
+                    End Using
 
 
                     Dim labelsize As SizeF = gimage.MeasureString(text_format, lafontraman)
@@ -135,7 +137,9 @@ Partial Public Class Raman_Form
                         labelrect.Height = 2 * lacolorbar.Height
 
                         Dim carré_couleur As Color = labels_clusters_couleurs(labelindex)
-                        gimage.FillRectangle(New SolidBrush(carré_couleur), labelrect)
+                        Using carré_brush As New SolidBrush(carré_couleur)
+                            gimage.FillRectangle(carré_brush, labelrect)
+                        End Using
                         gimage.DrawString("Cluster " & (labelindex + 1).ToString & " | " & Math.Round(Raman_PCA.clusters.Proportions(labelindex) * 100, 2).ToString & "%", lafontraman, textbrush, New Point(labelrect.X + labelrect.Width + gapscale, labelrect.Y))
                         labelw = labelw
                     Else
@@ -148,7 +152,9 @@ Partial Public Class Raman_Form
                         labelrect.Height = 2 * lacolorbar.Height
 
                         Dim carré_couleur As Color = labels_clusters_couleurs(labelindex)
-                        gimage.FillRectangle(New SolidBrush(carré_couleur), labelrect)
+                        Using carré_brush As New SolidBrush(carré_couleur)
+                            gimage.FillRectangle(carré_brush, labelrect)
+                        End Using
 
                         gimage.DrawString("Cluster " & (labelindex + 1).ToString & " | " & Math.Round(Raman_PCA.clusters.Proportions(labelindex) * 100, 2).ToString & "%", lafontraman, textbrush, New Point(labelrect.X + labelrect.Width + gapscale, labelrect.Y))
 
@@ -220,9 +226,9 @@ Partial Public Class Raman_Form
                         End If
 
                     Else
-                        ' For a negative leMin the search starts at -10 steps. It moves up to the
-                        ' first multiple above leMin only when leMin lies above -10 × interval.
-                        nbrecursiveinterval = -10
+                        ' For a negative leMin the search starts at the step at or below leMin and
+                        ' moves up to the first multiple above leMin.
+                        nbrecursiveinterval = CInt(Math.Floor(lamap.leMin / interval))
                         firstint = nbrecursiveinterval * interval
 
                         While firstint <= lamap.leMin ' le bas de la colorbar tombe sur un ticks
@@ -290,7 +296,7 @@ nextintervals2:
                         End If
 
                     Else
-                        Nintervals_tot = -10
+                        Nintervals_tot = CInt(Math.Floor(lamap.leMin / interval))
                         firstint = Nintervals_tot * interval
 
                         While firstint <= lamap.leMin ' le bas de la colorbar tombe sur un ticks
@@ -367,13 +373,17 @@ nextintervals:
 
                             For i = 0 To nsruf - 1
                                 Dim scale_rect_cell As RectangleF = New Rectangle(scale_rect.X, scale_rect.Y + i * scale_rect.Height / nsruf, scale_rect.Width, scale_rect.Height / nsruf)
-                                gimage.FillRectangle(New SolidBrush(colorBlend.Colors(nsruf - i - 1)), scale_rect_cell)
+                                Using cell_brush As New SolidBrush(colorBlend.Colors(nsruf - i - 1))
+                                    gimage.FillRectangle(cell_brush, scale_rect_cell)
+                                End Using
                             Next
 
                         Else
                             For i = 0 To nsruf - 1
                                 Dim scale_rect_cell As RectangleF = New Rectangle(scale_rect.X + i * scale_rect.Width / nsruf, scale_rect.Y, scale_rect.Width / nsruf, scale_rect.Height)
-                                gimage.FillRectangle(New SolidBrush(colorBlend.Colors(i)), scale_rect_cell)
+                                Using cell_brush As New SolidBrush(colorBlend.Colors(i))
+                                    gimage.FillRectangle(cell_brush, scale_rect_cell)
+                                End Using
                             Next
 
                         End If
@@ -465,8 +475,10 @@ nextintervals:
                                     If histotype Then
                                         polydessinlignevh(0).X = polydessinlignevh(0).X - polydessinlignevh(0).Width - 3 * facteur_agrandissement
                                         polydessinlignevh(0).Y = polydessinlignevh(0).Y
-                                        gimage.FillRectangles(New SolidBrush(imincouleur), polydessinlignevh)
-                                        gimage.DrawRectangles(New Pen(Color.DimGray, 1), polydessinlignevh)
+                                        Using histo_brush As New SolidBrush(imincouleur), histo_pen As New Pen(Color.DimGray, 1)
+                                            gimage.FillRectangles(histo_brush, polydessinlignevh)
+                                            gimage.DrawRectangles(histo_pen, polydessinlignevh)
+                                        End Using
                                     End If
                                 Next
                                 If histotype = False Then
@@ -501,8 +513,10 @@ nextintervals:
                                     If histotype Then
                                         polydessinlignevh(0).X = polydessinlignevh(0).X - polydessinlignevh(0).Width
                                         polydessinlignevh(0).Y = polydessinlignevh(0).Y - facteur_agrandissement / 2
-                                        gimage.FillRectangles(New SolidBrush(imincouleur), polydessinlignevh)
-                                        gimage.DrawRectangles(New Pen(Color.DimGray, 1), polydessinlignevh)
+                                        Using histo_brush As New SolidBrush(imincouleur), histo_pen As New Pen(Color.DimGray, 1)
+                                            gimage.FillRectangles(histo_brush, polydessinlignevh)
+                                            gimage.DrawRectangles(histo_pen, polydessinlignevh)
+                                        End Using
                                     End If
                                 Next
                                 If histotype = False Then
@@ -516,6 +530,7 @@ nextintervals:
                     End Try
 
                 End If
+                If lgBrushH IsNot Nothing Then lgBrushH.Dispose()
 
                 ' on trace les labels
 
@@ -582,6 +597,9 @@ nextintervals:
                 gimage.DrawString(stringlelabel2.ToString & " " & lamap.unite, lafontraman, textbrush, location2)
             End If
         End If
+        lafontraman.Dispose()
+        textbrush.Dispose()
+        mypen.Dispose()
     End Sub
     ''' <summary>
     ''' Builds a density histogram of the map over lemin..lemax. With zero pixels it returns
