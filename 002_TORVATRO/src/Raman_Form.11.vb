@@ -107,9 +107,11 @@ Partial Public Class Raman_Form
                     While SizeFontt.Width < lamapbitmap.Width / coeff
                         SizeFontt = graphmap.MeasureString("  A T E X ", bordfont)
                         laISfontt += 1
+                        bordfont.Dispose()
                         bordfont = New Font(ff8, laISfontt, FontStyle.Bold)
                     End While
                     laISfontt = Math.Min(laISfontt, 14)
+                    bordfont.Dispose()
                     bordfont = New Font(ff8, CSng(laISfontt * Math.Sqrt(ratio)), FontStyle.Bold)
                     SizeFontt = graphmap.MeasureString("  A T E X ", bordfont)
 
@@ -120,6 +122,9 @@ Partial Public Class Raman_Form
                     PcB_Btmp.Location = New Point(0, 0)
                     nbzoomcount = 0
                     redraw_raman_map(lamap)
+                    bordfont.Dispose()
+                    couleurTXTbrushh.Dispose()
+                    graphmap.Dispose()
                     Return lamapbitmap
                 End If
 
@@ -131,6 +136,7 @@ Partial Public Class Raman_Form
                 PcB_Btmp.Location = New Point(0, 0)
                 nbzoomcount = 0
                 redraw_raman_map(lamap)
+                lamapbitmap.Dispose()
                 Return blackeBmp
             End If
 
@@ -204,6 +210,8 @@ Partial Public Class Raman_Form
 
             graph.FillRectangle(Brushes.White, margeext20 - (2 * margeext320), margeext20 - (2 * margeext320), mapwidth + (4 * margeext320), mapheight + (4 * margeext320))
             graph.DrawRectangle(noir, margeext20 - (2 * margeext320), margeext20 - (2 * margeext320), mapwidth + (4 * margeext320), mapheight + (4 * margeext320))
+            graph.Dispose()
+            Map_final.Dispose()
 
             ' Three canvas sizes. Without legend: map plus 3/4 margin wide and plus one margin
             ' tall. Vertical scale: three margins wider for the bar and info column. Horizontal:
@@ -418,9 +426,11 @@ Partial Public Class Raman_Form
                             ' text.
                             graph.FillRectangle(New SolidBrush(Color.FromArgb(196, 0, 0, 0)), margeext20 + mapwidth + (2 * margeext320) + margeext320, margeext20 + margeext320, margeext320init320 + margeext320init320, mapheight)
                         End If
-                        ' posixmestextes and posixhmestextes keep their Dim value 0 unless their
-                        ' branch runs. The vertical info block subtracts one from the other.
+                        ' posixmestextes keeps its Dim value 0 unless this branch runs; posixhmestextes
+                        ' is set here and again with the colour bar. The vertical info block
+                        ' subtracts one from the other.
                         posixmestextes = margeext20 + mapwidth + (2 * margeext320) + margeext320init320 + margeext320init320
+                        posixhmestextes = margeext10 + mapwidth + margeext80 + margeext20
                     Else
                         If CB_map_shadow.Checked Then graph.FillRectangle(New SolidBrush(Color.FromArgb(196, 0, 0, 0)), margeext20 + margeext320, margeext20 + margeext320, mapwidth, mapheight)  'little shadow
                         graph.DrawImage(lamapbitmap, margeext20, margeext20, mapwidth, mapheight)
@@ -797,6 +807,8 @@ Partial Public Class Raman_Form
 
             End If
 
+            graph.Dispose()
+            lamapbitmap.Dispose()
             Return Map_final
 
         Catch
