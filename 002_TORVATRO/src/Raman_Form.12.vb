@@ -346,18 +346,26 @@ Partial Public Class Raman_Form
 
     Private Sub SaveAllMapsToImage_Click(sender As Object, e As EventArgs) Handles SaveAllMapsToImage.Click
 
-        ' An exception stops the loop, so later maps are not written, yet the message below is
-        ' still shown. Each file is named after its map, so maps with the same nommap overwrite
+        ' A map that cannot be saved is skipped and counted, and the message below reports it.
+        ' Each file is named after its map, so maps with the same nommap overwrite
         ' one another.
-        Try
-            For i As Integer = 0 To listmap_raman.Count - 1
-                currentmap_raman = listmap_raman(i) 'ATTENZIONE!! currentmap_raman si riferisce a listmap_raman invece che listmap !!
-
+        Dim carte_affichee As MAP = currentmap_raman
+        Dim nb_echecs As Integer = 0
+        For i As Integer = 0 To listmap_raman.Count - 1
+            currentmap_raman = listmap_raman(i) 'ATTENZIONE!! currentmap_raman si riferisce a listmap_raman invece che listmap !!
+            Try
                 savemapasclipboard2_raman(currentmap_raman, False, CB_dark_background.Checked, CB_Map_Only.Checked, False).Save(DirName_TORVATRO & "\" & currentmap_raman.nommap & ".png", System.Drawing.Imaging.ImageFormat.Png)
-            Next
-        Catch ex As Exception
+            Catch ex As Exception
+                nb_echecs += 1
+            End Try
+        Next
+        currentmap_raman = carte_affichee
+        redraw_raman_map(currentmap_raman)
 
-        End Try
+        If nb_echecs > 0 Then
+            MsgBox(nb_echecs & " of " & listmap_raman.Count & " images could not be saved in your working directory.", MsgBoxStyle.Information, "A T E X - Info")
+            Exit Sub
+        End If
 
         Dim result As DialogResult
         Dim MessageForm1 As New MessageBox("All the images are located in your working directory.", False, False, "succes")
@@ -432,6 +440,8 @@ Partial Public Class Raman_Form
 
         Dim milieu_bande As Single
         Dim ll_min, ll_min_inf, ll_max As Integer
+        Dim ChkB_Plot_Deriv_First_bis As Boolean = ChkB_Plot_Deriv_First.Checked
+        Dim ChkB_Plot_Deriv_Secd_bis As Boolean = ChkB_Plot_Deriv_Secd.Checked
 
 
         Try
@@ -464,8 +474,8 @@ Partial Public Class Raman_Form
             ' Correction is run twice: once with derivative order 1 to capture y_profile_Deriv,
             ' then with order 2 for y_profile_Deriv2. The user's two plot check boxes are saved
             ' here and restored afterwards, so the search leaves them as they were.
-            Dim ChkB_Plot_Deriv_First_bis = ChkB_Plot_Deriv_First.Checked
-            Dim ChkB_Plot_Deriv_Secd_bis = ChkB_Plot_Deriv_Secd.Checked
+            ChkB_Plot_Deriv_First_bis = ChkB_Plot_Deriv_First.Checked
+            ChkB_Plot_Deriv_Secd_bis = ChkB_Plot_Deriv_Secd.Checked
 
             ChkB_Plot_Deriv_First.Checked = True
 
@@ -706,6 +716,9 @@ Partial Public Class Raman_Form
 
 
         Catch ex As Exception
+            ChkB_Plot_Deriv_First.Checked = ChkB_Plot_Deriv_First_bis
+            ChkB_Plot_Deriv_Secd.Checked = ChkB_Plot_Deriv_Secd_bis
+            MsgBox(ex.Message, MsgBoxStyle.Information, "A T E X - Info")
         End Try
 
     End Sub
