@@ -73,9 +73,12 @@ Partial Public Class Raman_Form
             ' compaction loop overwrites it with second-derivative values.
             Dim y_schift_Deriv2() As Single = lo_RAMA.y_profile_Deriv.Clone
             ' A Savitzky-Golay second derivative needs polynomial degree 2 or more. Below that the
-            ' sub returns before any peak field is written, with the first-derivative box still
-            ' checked.
-            If NUD_Deriv_Sav_Gol_Deg.Value < 2 Then Exit Sub
+            ' sub returns before any peak field is written, after restoring the first-derivative
+            ' box.
+            If NUD_Deriv_Sav_Gol_Deg.Value < 2 Then
+                ChkB_Plot_Deriv_First.Checked = ChkB_flag_First
+                Exit Sub
+            End If
             lo_RAMA.Derive_param(0) = 2
             ChkB_Plot_Deriv_First.Checked = False
             ChkB_Plot_Deriv_Secd.Checked = True
@@ -144,7 +147,7 @@ Partial Public Class Raman_Form
                     End If
                 Next
                 '-------------------------------------------------------------------------------------------------------
-                If lemax(i) > 10 ^ 4 Then
+                If lemax(i) >= 10 ^ 3 Then
                     For i_rech = i To 15
                         pic_starting(i_rech) = lo_RAMA.x_profile(0)
                         pic_ending(i_rech) = lo_RAMA.x_profile(1)
@@ -165,7 +168,7 @@ Partial Public Class Raman_Form
                 End While
                 ' istar counts compacted samples but is added to a full-profile index. The two
                 ' agree only when the kept samples are consecutive in the full profile.
-                pic_ending(i) = lo_RAMA.x_profile(lepos(i) + istar)
+                pic_ending(i) = lo_RAMA.x_profile(Min(lepos(i) + istar, lo_RAMA.x_profile.Length - 1))
                 ' Left edge: the same test mirrored (first derivative above 0.04), but starting 6
                 ' samples before the minimum, so the default span is asymmetric.
                 iend = 6
@@ -175,9 +178,8 @@ Partial Public Class Raman_Form
                 ' Max(..., 0) keeps the start index from going below the first profile point.
                 pic_starting(i) = lo_RAMA.x_profile(Max(lepos(i) - iend, 0))
                 ' Masks the claimed span with 1e3 so the next pass picks a different minimum, as
-                ' long as some unmasked sample still lies below 1e3. The last kept sample is never
-                ' masked because of the i_depart - 1 bound.
-                For i_rech = Max(i_mid - iend, 0) To Min(i_mid + istar, i_depart - 1)
+                ' long as some unmasked sample still lies below 1e3.
+                For i_rech = Max(i_mid - iend, 0) To Min(i_mid + istar, i_depart)
                     y_schift_Deriv22(i_rech) = 10 ^ 3
                 Next
             Next
@@ -297,7 +299,10 @@ Partial Public Class Raman_Form
             Dim y_schift_cor() As Single = lo_RAMA.y_profile_Cor.Clone
             Dim y_schift_Deriv() As Single = lo_RAMA.y_profile_Deriv.Clone
             Dim y_schift_Deriv2() As Single = lo_RAMA.y_profile_Deriv.Clone
-            If NUD_Deriv_Sav_Gol_Deg.Value < 2 Then Exit Sub
+            If NUD_Deriv_Sav_Gol_Deg.Value < 2 Then
+                ChkB_Plot_Deriv_First.Checked = ChkB_flag_First
+                Exit Sub
+            End If
             lo_RAMA.Derive_param(0) = 2
             ChkB_Plot_Deriv_First.Checked = False
             ChkB_Plot_Deriv_Secd.Checked = True
@@ -350,7 +355,7 @@ Partial Public Class Raman_Form
                     End If
                 Next
                 '-------------------------------------------------------------------------------------------------------
-                If lemax(i) > 10 ^ 4 Then
+                If lemax(i) >= 10 ^ 3 Then
                     For i_rech = i To 15
                         pic_starting(i_rech) = lo_RAMA.x_profile(0)
                         pic_ending(i_rech) = lo_RAMA.x_profile(1)
@@ -367,7 +372,7 @@ Partial Public Class Raman_Form
                 While istar < Ecart_si_pic_detectt AndAlso i_mid + istar < i_depart AndAlso y_schift_Deriv22(i_mid + istar) < 0
                     istar += 1
                 End While
-                pic_ending(i) = lo_RAMA.x_profile(lepos(i) + istar)
+                pic_ending(i) = lo_RAMA.x_profile(Min(lepos(i) + istar, lo_RAMA.x_profile.Length - 1))
                 iend = 1
                 While iend < Ecart_si_pic_detectt AndAlso i_mid - iend > 0 AndAlso y_schift_Deriv22(i_mid - iend) < 0
                     iend += 1
@@ -375,7 +380,7 @@ Partial Public Class Raman_Form
                 pic_starting(i) = lo_RAMA.x_profile(Max(lepos(i) - iend, 0))
                 ' Same masking as in trouvelespics_Deriv_2; here the masked span is the negative
                 ' lobe of the second derivative.
-                For i_rech = Max(i_mid - iend, 0) To Min(i_mid + istar, i_depart - 1)
+                For i_rech = Max(i_mid - iend, 0) To Min(i_mid + istar, i_depart)
                     y_schift_Deriv22(i_rech) = 10 ^ 3
                 Next
             Next
