@@ -95,7 +95,7 @@ Partial Class Raman_Form
                 ' A negative maximum means no unblanked positive point is left, so the search
                 ' stops before reaching sixteen peaks.
                 If intens(n_pic) < 0 Then
-                    For nn_pic = n_pic To 7
+                    For nn_pic = n_pic To 15
                         pic_sta_15(nn_pic) = lo_RAMA.x_profile(0)
                         pic_end_15(nn_pic) = lo_RAMA.x_profile(1)
                     Next nn_pic
@@ -204,6 +204,7 @@ Partial Class Raman_Form
             End With
 
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
