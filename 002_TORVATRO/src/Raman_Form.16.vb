@@ -4,7 +4,7 @@ Partial Public Class Raman_Form
     Private Sub ToolStrip_btnshowmax_Click(sender As System.Object, e As System.EventArgs) Handles ToolStrip_btnshowmax.Click
         Dim nbpixx = currentmap_raman.lesdonneesdelamap.GetLength(0)
         Dim nbpixy = currentmap_raman.lesdonneesdelamap.GetLength(1)
-        Dim maxmap As Single = 0
+        Dim maxmap As Single = Single.MinValue
         ' Starts at Single.MaxValue so the first pixel always replaces it.
         Dim minymap As Single = Single.MaxValue
         For i = 0 To nbpixx - 1
@@ -37,6 +37,7 @@ Partial Public Class Raman_Form
             ' Drawing through CreateGraphics is not kept; the next repaint of PcB_Btmp erases the
             ' markers.
             graph = PcB_Btmp.CreateGraphics
+            Try
 
             Dim diam As Single = 24
             Dim rappoort As Single
@@ -76,6 +77,11 @@ Partial Public Class Raman_Form
                     End If
                 Next
             Next
+            Finally
+                graph.Dispose()
+                couleurmax.Dispose() : color_text_max.Dispose() : RedPen.Dispose() : RedPen2.Dispose()
+                couleur_ming.Dispose() : color_text_ming.Dispose() : GreenPen.Dispose() : GreenPen2.Dispose()
+            End Try
         End If
     End Sub
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
@@ -239,9 +245,12 @@ Partial Public Class Raman_Form
             Rectanglelepolygon.Y = NUD_Circle_YC.Value * yfactor - Rectanglelepolygon.Height / 2
 
 
-            graph.DrawPie(New Pen(Brushes.DodgerBlue, 3), Rectanglelepolygon, 0, 450)
-            graph.FillPie(New SolidBrush(Color.FromArgb(64, 38, 46, 54)), Rectanglelepolygon, 0, 450)
+            Dim penpie = New Pen(Brushes.DodgerBlue, 3)
+            Dim brushpie = New SolidBrush(Color.FromArgb(64, 38, 46, 54))
+            graph.DrawPie(penpie, Rectanglelepolygon, 0, 450)
+            graph.FillPie(brushpie, Rectanglelepolygon, 0, 450)
             graph.Flush()
+            penpie.Dispose() : brushpie.Dispose() : couleur_inf.Dispose() : couleur_sup.Dispose() : graph.Dispose()
         Catch ex As Exception
 
         End Try
@@ -271,21 +280,28 @@ Partial Public Class Raman_Form
             Dim graph As Graphics
             graph = PcB_Btmp.CreateGraphics
 
+            Dim pengauche = New Pen(Brushes.OrangeRed, 3)
+            Dim pendroite = New Pen(Brushes.DodgerBlue, 3)
+            Dim penhaut = New Pen(Brushes.YellowGreen, 3)
+            Dim penbas = New Pen(Brushes.Yellow, 3)
+            Dim brushaire = New SolidBrush(Color.FromArgb(64, 38, 46, 54))
             ' The edges get distinct colours: left OrangeRed, right DodgerBlue, top YellowGreen,
             ' bottom Yellow.
-            graph.DrawLine(New Pen(Brushes.OrangeRed, 3), New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y1.Value * yfactor), New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y2.Value * yfactor))
-            graph.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y1.Value * yfactor), New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y2.Value * yfactor))
+            graph.DrawLine(pengauche, New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y1.Value * yfactor), New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y2.Value * yfactor))
+            graph.DrawLine(pendroite, New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y1.Value * yfactor), New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y2.Value * yfactor))
 
-            graph.DrawLine(New Pen(Brushes.YellowGreen, 3), New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y1.Value * yfactor), New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y1.Value * yfactor))
-            graph.DrawLine(New Pen(Brushes.Yellow, 3), New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y2.Value * yfactor), New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y2.Value * yfactor))
+            graph.DrawLine(penhaut, New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y1.Value * yfactor), New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y1.Value * yfactor))
+            graph.DrawLine(penbas, New Point(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y2.Value * yfactor), New Point(NUD_AREA_X2.Value * xfactor, NUD_AREA_Y2.Value * yfactor))
 
             ' Width and height stay positive because the value handlers keep X2 above X1 and Y2
             ' above Y1.
-            graph.FillRectangle(New SolidBrush(Color.FromArgb(64, 38, 46, 54)), New Rectangle(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y1.Value * yfactor, NUD_AREA_X2.Value * xfactor - NUD_AREA_X1.Value * xfactor, NUD_AREA_Y2.Value * yfactor - NUD_AREA_Y1.Value * yfactor))
+            graph.FillRectangle(brushaire, New Rectangle(NUD_AREA_X1.Value * xfactor, NUD_AREA_Y1.Value * yfactor, NUD_AREA_X2.Value * xfactor - NUD_AREA_X1.Value * xfactor, NUD_AREA_Y2.Value * yfactor - NUD_AREA_Y1.Value * yfactor))
             ' Gives the share of the map left outside the rectangle, in map pixels. On a 100 x 100
             ' map, a 50 x 50 rectangle keeps 25% and reports 75% trimmed.
             lbl_trimedarea.Text = "Trimed Area: " & Math.Round((1 - (NUD_AREA_X2.Value - NUD_AREA_X1.Value) * (NUD_AREA_Y2.Value - NUD_AREA_Y1.Value) / lo_RAMA.NbpixX / lo_RAMA.NbpixY) * 100, 2).ToString + "%"
             graph.Flush()
+            pengauche.Dispose() : pendroite.Dispose() : penhaut.Dispose() : penbas.Dispose() : brushaire.Dispose()
+            couleur_inf.Dispose() : couleur_sup.Dispose() : graph.Dispose()
 
         Catch ex As Exception
 
@@ -344,8 +360,10 @@ Partial Public Class Raman_Form
 
             ' Adding half a factor puts each end at the centre of its map pixel rather than its
             ' corner. With xfactor 4 and X1 = 10, the end sits at x = 42.
-            graph.DrawLine(New Pen(Brushes.DodgerBlue, 3), New Point(NUD_trim_X1_CC.Value * xfactor + xfactor / 2, NUD_trim_Y1_CC.Value * yfactor + yfactor / 2), New Point(NUD_trim_X2_CC.Value * xfactor + xfactor / 2, NUD_trim_Y2_CC.Value * yfactor + yfactor / 2))
+            Dim penligne = New Pen(Brushes.DodgerBlue, 3)
+            graph.DrawLine(penligne, New Point(NUD_trim_X1_CC.Value * xfactor + xfactor / 2, NUD_trim_Y1_CC.Value * yfactor + yfactor / 2), New Point(NUD_trim_X2_CC.Value * xfactor + xfactor / 2, NUD_trim_Y2_CC.Value * yfactor + yfactor / 2))
             graph.Flush()
+            penligne.Dispose() : couleur_inf.Dispose() : couleur_sup.Dispose() : graph.Dispose()
         Catch ex As Exception
 
         End Try
