@@ -305,6 +305,7 @@ Partial Public Class Phases_Definition
             End With
 
         Catch ex As Exception
+            If Enable_DGW Then MsgBox("Phase parameters could not be read: " & ex.Message)
         End Try
     End Sub
 
