@@ -45,35 +45,35 @@ Partial Public Class XRAY_Imports
                     Exit Do
                 End Try
 
-                indicateurdefin = valeurlue.Substring(0, 1)
+                indicateurdefin = Mid(valeurlue, 1, 1)
 
                 fichiertraitement = Mid(valeurlue, 1, 9)
 
                 If Mid(valeurlue, 1, 9) = "_STEPSIZE" Then
-                    uxd_thetastep = CSng(Mid(valeurlue, 11, valeurlue.Length - 11))
+                    uxd_thetastep = CSng(Mid(valeurlue, 11))
                 End If
                 If Mid(valeurlue, 1, 6) = "_START" Then
-                    uxd_thetastart = CSng(Mid(valeurlue, 8, valeurlue.Length - 8))
+                    uxd_thetastart = CSng(Mid(valeurlue, 8))
                 End If
                 If Mid(valeurlue, 1, 4) = "_KHI" Then
                     ' j counts _KHI lines. A _PHI line is stored at the index of the last _KHI, so
                     ' it must come after one: with j = 0 the index would be -1.
                     j = j + 1
-                    uxd_khi(j - 1) = CSng(Mid(valeurlue, 6, valeurlue.Length - 6))
+                    uxd_khi(j - 1) = CSng(Mid(valeurlue, 6))
                 End If
                 If Mid(valeurlue, 1, 4) = "_PHI" Then
 
-                    uxd_phi(j - 1) = CSng(Mid(valeurlue, 6, valeurlue.Length - 6))
+                    uxd_phi(j - 1) = CSng(Mid(valeurlue, 6))
                 End If
                 If Mid(valeurlue, 1, 8) = "_2THETA=" Then
-                    uxd_Dtheta = CSng(Mid(valeurlue, 9, valeurlue.Length - 9))
+                    uxd_Dtheta = CSng(Mid(valeurlue, 9))
                 End If
                 If Mid(valeurlue, 1, 6) = "_ANODE" Then
                     uxd_anode(0) = CChar(Mid(valeurlue, 9, 1))
                     uxd_anode(1) = CChar(Mid(valeurlue, 10, 1))
                 End If
                 If Mid(valeurlue, 1, 6) = "_THETA" Then
-                    uxd_thetalu = CSng(Mid(valeurlue, 8, valeurlue.Length - 8))
+                    uxd_thetalu = CSng(Mid(valeurlue, 8))
                 End If
 
                 ' This marker goes straight to the data read and skips the header filter.
