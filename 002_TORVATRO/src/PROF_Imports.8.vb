@@ -40,7 +40,7 @@ Partial Public Class PROF_Imports
                 Separateur(0) = ","
         End Select
 
-        ' si plusieurs fichiers sont choisis, on réatribue un nombre de fichier =0
+        ' si plusieurs fichiers sont choisis, on les compte, sinon nombre de fichier =1
         If OpenFileDialogPROF.Multiselect = True Then
             filenb = OpenFileDialogPROF.FileNames.Length
             If filenb > 0 Then
@@ -53,7 +53,7 @@ Partial Public Class PROF_Imports
                 Next
             End If
         Else
-            filenb = 0
+            filenb = 1
             DirNameXrayS(0) = Path.GetDirectoryName(OpenFileDialogPROF.FileNames(0))
             DataFileFullXrayS(0) = Path.GetFullPath(OpenFileDialogPROF.FileNames(0))
             FileExtensionXrayS(0) = Path.GetExtension(OpenFileDialogPROF.FileNames(0))
@@ -68,12 +68,14 @@ Partial Public Class PROF_Imports
 
             Catch ex As Exception
                 MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
+                Exit Sub
             End Try
 
             ' Every header line is read here, so the data loop below starts on the first line
             ' after the header. Only a line containing "lambda" is used, and the text after "="
             ' becomes the mean wavelength, for example "lambda = 1.5406" gives 1.5406. CSng parses
             ' it with the current culture.
+            Try
             For i = 0 To CInt(TextBoxNbLineHeader.Text) - 1
                 sline = Trim(pftext.ReadLine())
 
@@ -167,9 +169,9 @@ Partial Public Class PROF_Imports
                         .tube(2) = " "
                         .tube(3) = " "
                         .Long_Onde_Moy = .Long_Onde_Moy / 1.0
-                        .Long_Onde_Ka1 = Long_Onde_Moy
-                        .Long_Onde_Ka2 = Long_Onde_Moy
-                        .Long_Onde_Kb = Long_Onde_Moy
+                        .Long_Onde_Ka1 = .Long_Onde_Moy
+                        .Long_Onde_Ka2 = .Long_Onde_Moy
+                        .Long_Onde_Kb = .Long_Onde_Moy
                         .Unite_Long_Onde(0) = "A"
                         .Unite_Long_Onde(1) = " "
                         .Unite_Long_Onde(2) = " "
@@ -209,8 +211,10 @@ Partial Public Class PROF_Imports
             Next iligne
 
 
+            Finally
             ' on ferme le fichier
             pftext.Close()
+            End Try
 
 
             'redimensionne le tableau en precisant que les indices debute a 0, comme en C++
