@@ -45,7 +45,9 @@ Partial Public Class Prof_Strain_Complet
             If (SaveFileDialog_Prof.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 l_image.Save(SaveFileDialog_Prof.FileName, System.Drawing.Imaging.ImageFormat.Png)
             End If
+            l_image.Dispose()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "A T E X - Info")
         End Try
 
     End Sub
@@ -69,14 +71,15 @@ Partial Public Class Prof_Strain_Complet
         the_chart.Height = height_save * coef
 
         '' sauvegarde de couleurs d'annotations
-        Dim color_annot_back(0 To 1) As Color
-        ' Both arrays have two slots and the loops index them by annotation position, so the save
-        ' and restore hold for charts with at most two annotations.
-        Dim color_annot_fore(0 To 1) As Color
+        Dim color_annot_back(the_chart.Annotations.Count) As Color
+        ' Both arrays have a slot per annotation and the loops index them by annotation position.
+        Dim color_annot_fore(the_chart.Annotations.Count) As Color
         For i = 0 To the_chart.Annotations.Count - 1
             color_annot_back(i) = the_chart.Annotations(i).BackColor
             color_annot_fore(i) = the_chart.Annotations(i).ForeColor
         Next
+
+        Dim color_series_save As Color = the_chart.Series(0).Color
 
         '' changement de couleur pour l'impression
         the_chart.BackColor = System.Drawing.Color.White
@@ -116,6 +119,7 @@ Partial Public Class Prof_Strain_Complet
 
         ' A new bitmap at the scaled size replaces the one passed in, and the caller receives it
         ' through ByRef.
+        If l_image IsNot Nothing Then l_image.Dispose()
         l_image = New Bitmap(the_chart.Width, the_chart.Height)
         ' This must run before the restore below, because DrawToBitmap paints the chart in its
         ' current state.
@@ -125,8 +129,8 @@ Partial Public Class Prof_Strain_Complet
         the_chart.Width = width_save
         the_chart.Height = height_save
         ' From here the code sets fixed screen-theme values rather than the values read before
-        ' recolouring (only annotations get saved values back), so a change to the on-screen
-        ' palette elsewhere needs the same change here.
+        ' recolouring (only annotations and the series colour get saved values back), so a change
+        ' to the on-screen palette elsewhere needs the same change here.
         the_chart.BackColor = Color.Transparent
         the_chart.ChartAreas(0).BackColor = System.Drawing.Color.Transparent
         the_chart.Series(0).SmartLabelStyle.CalloutLineColor = System.Drawing.Color.GhostWhite
@@ -146,6 +150,7 @@ Partial Public Class Prof_Strain_Complet
         the_chart.Series(0).MarkerColor = System.Drawing.Color.Transparent
         ' The marker border goes back to the point colour chosen with Btn_color_Points.
         the_chart.Series(0).MarkerBorderColor = Btn_color_Points.BackColor
+        the_chart.Series(0).Color = color_series_save
 
         ' LineColor takes the saved ForeColor, since the line colour itself was not saved.
         For i = 0 To the_chart.Annotations.Count - 1
@@ -170,10 +175,6 @@ Partial Public Class Prof_Strain_Complet
     ''' </summary>
     Private Sub Btn_Load_Data_1_Click(sender As Object, e As EventArgs) Handles Btn_Load_Data_1.Click
         Dim FileNumber As Integer = FreeFile()
-
-        ' Stays True until all three sets are loaded, so the Value assignments below and the view
-        ' buttons do not replot while a set is missing.
-        Form_initialisation = True
 
         With OpenFileDialog_Strain
             .Title = "Open *.prof.torvatro files"
@@ -220,13 +221,19 @@ Partial Public Class Prof_Strain_Complet
                     ' Only the machine-name check stops the load of set 1.
                     If (machine_name <> "ATX") Then
                         MsgBox("This file is corrupted, please contact the TORVATRO team.", MsgBoxStyle.OkOnly, "A T E X - Info")
+                        FileClose(FileNumber)
                         Exit Sub
                     End If
 
+                    ' Stays True until all three sets are loaded, so the Value assignments below and
+                    ' the view buttons do not replot while a set is missing.
+                    Form_initialisation = True
                     le_prof_1 = New PROF
-                    le_prof_1.read_bin(FileNumber)
-
-                    FileClose(FileNumber)
+                    Try
+                        le_prof_1.read_bin(FileNumber)
+                    Finally
+                        FileClose(FileNumber)
+                    End Try
 
                     ' When this load completes the three sets, the flag is cleared before the
                     ' Value assignment below, so that assignment raises ValueChanged and replots
@@ -266,7 +273,6 @@ Partial Public Class Prof_Strain_Complet
     ''' </summary>
     Private Sub Btn_Load_Data_2_Click(sender As Object, e As EventArgs) Handles Btn_Load_Data_2.Click
         Dim FileNumber As Integer = FreeFile()
-        Form_initialisation = True
 
         With OpenFileDialog_Strain
             .Title = "Open *prof.torvatro files"
@@ -310,10 +316,13 @@ Partial Public Class Prof_Strain_Complet
                     MsgBox("This file is corrupted, please contact the TORVATRO team.", MsgBoxStyle.OkOnly, "A T E X - Info")
                 End If
 
+                Form_initialisation = True
                 le_prof_2 = New PROF
-                le_prof_2.read_bin(FileNumber)
-
-                FileClose(FileNumber)
+                Try
+                    le_prof_2.read_bin(FileNumber)
+                Finally
+                    FileClose(FileNumber)
+                End Try
 
                 If Check_data_sets() Then
                     Form_initialisation = False
@@ -342,7 +351,6 @@ Partial Public Class Prof_Strain_Complet
     ''' </summary>
     Private Sub Btn_Load_Data_3_Click(sender As Object, e As EventArgs) Handles Btn_Load_Data_3.Click
         Dim FileNumber As Integer = FreeFile()
-        Form_initialisation = True
 
         With OpenFileDialog_Strain
             .Title = "Open *prof.torvatro files"
@@ -386,10 +394,13 @@ Partial Public Class Prof_Strain_Complet
                     MsgBox("This file is corrupted, please contact the TORVATRO team.", MsgBoxStyle.OkOnly, "A T E X - Info")
                 End If
 
+                Form_initialisation = True
                 le_prof_3 = New PROF
-                le_prof_3.read_bin(FileNumber)
-
-                FileClose(FileNumber)
+                Try
+                    le_prof_3.read_bin(FileNumber)
+                Finally
+                    FileClose(FileNumber)
+                End Try
 
                 If Check_data_sets() Then
                     Form_initialisation = False
