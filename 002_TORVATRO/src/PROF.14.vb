@@ -453,7 +453,9 @@ Partial Public Class PROF
                     Exit Sub
                 End If
                 Longueur = -1000
+                Dim le_plus_long As Integer = Range_Start - 1
                 For scan_ind = Range_Start To Range_End
+                    If les_scans(scan_ind - 1).Nb_Donnees_lu > Longueur Then le_plus_long = scan_ind - 1
                     Longueur = Max(Longueur, les_scans(scan_ind - 1).Nb_Donnees_lu)
                 Next
                 ' The class-wide Nb_Donnees_lu is overwritten with the length of the longest
@@ -496,10 +498,8 @@ Partial Public Class PROF
                     End If
                     For i = 0 To Nb_Donnees_lu - 1
                         La_Somme.X_intensTOUT(i) = X_intens_Int(i)
-                        ' The summed 2θ axis is copied from the first scan of les_scans, not the
-                        ' first of the range. That scan must hold at least Nb_Donnees_lu points,
-                        ' or the Catch reports an error.
-                        La_Somme.Deux_theta(i) = les_scans(0).Deux_theta(i)
+                        ' The summed 2θ axis is copied from the longest scan of the range.
+                        La_Somme.Deux_theta(i) = les_scans(le_plus_long).Deux_theta(i)
                     Next
                 End With
             Else
