@@ -322,7 +322,6 @@ Partial Public Class PROF_Strain_Sin2
     End Sub
 
     Private Sub SaveAsImageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsImageToolStripMenuItem.Click
-        ' Any exception from drawing or saving is discarded without a message.
         Try
             Dim scale As Single = 1.0
             Dim bm As New Bitmap(Chart1.Width, Chart1.Height)
@@ -333,8 +332,10 @@ Partial Public Class PROF_Strain_Sin2
             ' area name. Example: "specimen_A" → "specimen_<area>.png".
             SaveFileDialog_Prof.FileName = FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & "_" & Chart1.ChartAreas(0).Name & ".png"
             If SaveFileDialog_Prof.ShowDialog = Windows.Forms.DialogResult.OK Then bm.Save(SaveFileDialog_Prof.FileName, System.Drawing.Imaging.ImageFormat.Png)
-
+            bm.Dispose()
         Catch ex As Exception
+            Dim msg As New MessageBox("The chart image could not be saved: " & ex.Message, False, False, "echec")
+            msg.ShowDialog()
         End Try
     End Sub
 
