@@ -449,9 +449,9 @@ Partial Public Class PatternAnal
             Dim l1 As Integer = lo_EBSD.KIKU_hauteur
 
 
-            For ky = Nothing To pat_nbpixY - 1
+            For ky = 0 To pat_nbpixY - 1
                 active_PGB_PatAnal(ky, pat_nbpixY)
-                For kx = Nothing To pat_nbpixX - 1
+                For kx = 0 To pat_nbpixX - 1
                     ' Map points are row-major over pat_nbpixX; a coormap value of 0 or less means
                     ' no stored pattern and the point is skipped.
                     i = ky * pat_nbpixX + kx   'le pixcurrent
@@ -478,14 +478,14 @@ Partial Public Class PatternAnal
                                         nbavg = nbavg + 1
                                         intens1D_avg = Pattern___Sng1D_from_BinaryFile_EXPLICIT(i1, lepixcurrent2, j1, k1, l1)
 
-                                        For k = Nothing To lepix - 1
+                                        For k = 0 To lepix - 1
                                             intens1D(k) = intens1D(k) + intens1D_avg(k)
                                         Next
                                     End If
                                 Next
                             Next
 
-                            For k = Nothing To lepix - 1
+                            For k = 0 To lepix - 1
                                 intens1D(k) = intens1D(k) / nbavg
                             Next
                         End If
@@ -503,31 +503,31 @@ Partial Public Class PatternAnal
 
                             '===>  mean=0  standard dev =1
                             Dim moy_ecartype_struct1 As moy_ecartype = average1D(intens1D)
-                            For a = Nothing To lepix - 1
+                            For a = 0 To lepix - 1
                                 intens1D(a) = (intens1D(a) - moy_ecartype_struct1.moy) / moy_ecartype_struct1.ecartype
                             Next a
                             Dim moy_ecartype_structREF As moy_ecartype = average1D(intensREF1D)
-                            For a = Nothing To lepix - 1
+                            For a = 0 To lepix - 1
                                 intensREF1D(a) = (intensREF1D(a) - moy_ecartype_structREF.moy) / moy_ecartype_structREF.ecartype
                             Next a
 
                             If RB_difference.Checked Then 'difference
-                                For a = Nothing To lepix - 1
+                                For a = 0 To lepix - 1
                                     intens1D(a) = intens1D(a) - intensREF1D(a)
                                 Next a
                             End If
                             If RB_Add.Checked Then 'Add
-                                For a = Nothing To lepix - 1
+                                For a = 0 To lepix - 1
                                     intens1D(a) = intens1D(a) + intensREF1D(a)
                                 Next a
                             End If
                             If RB_Max.Checked Then 'Maxi
-                                For a = Nothing To lepix - 1
+                                For a = 0 To lepix - 1
                                     intens1D(a) = Math.Max(intens1D(a), intensREF1D(a))
                                 Next a
                             End If
                             If RB_Min.Checked Then
-                                For a = Nothing To lepix - 1
+                                For a = 0 To lepix - 1
                                     intens1D(a) = Math.Min(intens1D(a), intensREF1D(a))
                                 Next a
                             End If
