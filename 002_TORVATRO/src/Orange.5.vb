@@ -360,10 +360,11 @@ Partial Public Class Orange
                     Rayk(ii - 1) = CSng(DataGridView2.Rows(3).Cells(ii - 1).Value)
                     anglestartk(ii - 1) = Math.Atan2(leYck(ii - 1), leXck(ii - 1)) - alphak(ii - 1) / 2
                     ' lerayk holds the squared radius, not the radius, and lerayextk and lerayintk
-                    ' add or subtract W²/4. Example: X=30, Y=40, W=10 gives 2500, 2525 and 2475.
+                    ' the squares of the radius plus and minus W/2. Example: X=30, Y=40, W=10
+                    ' gives 2500, 3025 and 2025.
                     lerayk(ii - 1) = leXck(ii - 1) * leXck(ii - 1) + leYck(ii - 1) * leYck(ii - 1)
-                    lerayextk(ii - 1) = lerayk(ii - 1) + Rayk(ii - 1) * Rayk(ii - 1) / 4
-                    lerayintk(ii - 1) = lerayk(ii - 1) - Rayk(ii - 1) * Rayk(ii - 1) / 4
+                    lerayextk(ii - 1) = (Math.Sqrt(lerayk(ii - 1)) + Rayk(ii - 1) / 2) ^ 2
+                    lerayintk(ii - 1) = Math.Max(0, Math.Sqrt(lerayk(ii - 1)) - Rayk(ii - 1) / 2) ^ 2
 
                     rect.X = CSng((NuD_Centre_X.Value - leraymax) * Binning_X * ratio)
                     rect.Y = CSng((NuD_Centre_Y.Value - leraymax) * Binning_Y * ratio + ledecY)
