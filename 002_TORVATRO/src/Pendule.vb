@@ -237,6 +237,10 @@ Public Class Pendule
         Me.Dispose()
     End Sub
 
+    Private Sub Pendule_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If StartAcqui.Text = "Stop" Then StartAcqui.Text = "Start" : FileClose(Num_Fichier)
+    End Sub
+
     Private Sub Btn_Small_mini_Click(sender As Object, e As EventArgs)
         Me.WindowState = FormWindowState.Minimized
     End Sub
@@ -256,7 +260,7 @@ Public Class Pendule
                 Nom_Fichier = "penduluum_" & k & ".txt"
             End While
             ' Output mode creates or truncates the file. It stays open until the second click on
-            ' StartAcqui closes it.
+            ' StartAcqui, or the closing of the form, closes it.
             FileOpen(Num_Fichier, Nom_Fichier, OpenMode.Output)
             Label6.Text = "Data saved to file : " + Nom_Fichier
             Label6.Visible = True
