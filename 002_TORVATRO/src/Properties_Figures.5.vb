@@ -224,11 +224,11 @@ Partial Public Class Properties_Figures
                         ' points can be matched to the figure. Example: 100 samples put them at i
                         ' = 0, 33 and 66.
                         If i = 0 Then
-                            s.DrawString("1", myfont, New System.Drawing.SolidBrush(System.Drawing.Color.OrangeRed), New Point(xpos * IncrementPx - dim1.Width / 2, ypos * IncrementPx - dim1.Height / 2))
+                            s.DrawString("1", myfont, System.Drawing.Brushes.OrangeRed, New Point(xpos * IncrementPx - dim1.Width / 2, ypos * IncrementPx - dim1.Height / 2))
                         ElseIf i = Math.Round((Longueur_S - 1) / 3) Then
-                            s.DrawString("2", myfont, New System.Drawing.SolidBrush(System.Drawing.Color.OrangeRed), New Point(xpos * IncrementPx - dim1.Width / 2, ypos * IncrementPx - dim1.Height / 2))
+                            s.DrawString("2", myfont, System.Drawing.Brushes.OrangeRed, New Point(xpos * IncrementPx - dim1.Width / 2, ypos * IncrementPx - dim1.Height / 2))
                         ElseIf i = Math.Round(2 * (Longueur_S - 1) / 3) Then
-                            s.DrawString("3", myfont, New System.Drawing.SolidBrush(System.Drawing.Color.OrangeRed), New Point(xpos * IncrementPx - dim1.Width / 2, ypos * IncrementPx - dim1.Height / 2))
+                            s.DrawString("3", myfont, System.Drawing.Brushes.OrangeRed, New Point(xpos * IncrementPx - dim1.Width / 2, ypos * IncrementPx - dim1.Height / 2))
                         Else
                             s.DrawString("o", myFont_Lit, System.Drawing.Brushes.GhostWhite, New Point(xpos * IncrementPx - dim1.Width / 2, ypos * IncrementPx - dim1.Height / 2))
                         End If
@@ -299,6 +299,9 @@ Partial Public Class Properties_Figures
                         ' If the first sample is dropped, the section ends here with the click
                         ' count still at 2.
                         If Npoints = 0 Then
+                            s.Dispose()
+                            myfont.Dispose()
+                            myFont_Lit.Dispose()
                             Exit Sub
                         End If
                         ' Imax, Imin and IntensityMean take every sample, including dropped ones
@@ -313,6 +316,9 @@ Partial Public Class Properties_Figures
                     .DataGridView1.Columns(2).HeaderText = "Int."
 
                     If Npoints = 0 Then
+                        s.Dispose()
+                        myfont.Dispose()
+                        myFont_Lit.Dispose()
                         Exit Sub
                     End If
                     .DataGridView1.RowCount = Npoints
@@ -384,6 +390,7 @@ Partial Public Class Properties_Figures
                     nbclick = 0
                     ix1 = 0
                     iy1 = 0
+                    s.Dispose()
 
                     .Chart1.Series(0).ChartType = SeriesChartType.Point
                     .Chart1.Series(0).MarkerStyle = MarkerStyle.Circle
@@ -394,6 +401,8 @@ Partial Public Class Properties_Figures
                     .DataGridView1.Columns(2).Width = 50
                     instantgraph.Focus()
                 Case 0
+                    myfont.Dispose()
+                    myFont_Lit.Dispose()
                     Exit Sub
             End Select
             .Chart1.Series(0).SmartLabelStyle.CalloutLineColor = Color.FromArgb(255, 239, 236, 202)
@@ -410,6 +419,8 @@ Partial Public Class Properties_Figures
             .DataGridView1.Visible = True
             .Chart1.Visible = True
         End With
+        myfont.Dispose()
+        myFont_Lit.Dispose()
     End Sub
 
 End Class
