@@ -9,7 +9,7 @@ Partial Public Class Properties_Figures
         Remplit_StatusStrip(14, New PointF(e.X, e.Y))
         ' The movement is passed on only while the live graph instance exists and has a window
         ' handle.
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 13)
         End If
 
@@ -17,28 +17,28 @@ Partial Public Class Properties_Figures
 
     Private Sub Pict_PF_15_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_15.MouseMove
         Remplit_StatusStrip(15, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 14)
         End If
     End Sub
 
     Private Sub Pict_PF_16_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_16.MouseMove
         Remplit_StatusStrip(16, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 15)
         End If
     End Sub
 
     Private Sub Pict_PF_17_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_17.MouseMove
         Remplit_StatusStrip(17, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 16)
         End If
     End Sub
 
     Private Sub Pict_PF_18_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_18.MouseMove
         Remplit_StatusStrip(18, New PointF(e.X, e.Y))
-        If My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        If My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph_mouse_move(e.X, e.Y, 17)
         End If
     End Sub
@@ -51,7 +51,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_1_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_1.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             ' The figure index passed here is one less than the thumbnail number, so it is 0 for
             ' Pict_PF_1 and 17 for Pict_PF_18.
             transfert_to_instantgraph(e.X, e.Y, 0)
@@ -64,7 +64,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_2_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_2.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 1)
         End If
         La_Figure_Marque = 2 : Marque_la_figure(Pict_PF_2)
@@ -73,7 +73,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_3_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_3.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 2)
         End If
         La_Figure_Marque = 3 : Marque_la_figure(Pict_PF_3)
@@ -82,7 +82,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_4_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_4.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 3)
         End If
         La_Figure_Marque = 4 : Marque_la_figure(Pict_PF_4)
@@ -91,7 +91,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_5_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_5.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 4)
         End If
         La_Figure_Marque = 5 : Marque_la_figure(Pict_PF_5)
@@ -100,7 +100,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_6_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_6.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 5)
         End If
         La_Figure_Marque = 6 : Marque_la_figure(Pict_PF_6)
@@ -109,7 +109,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_7_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_7.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 6)
         End If
         La_Figure_Marque = 7 : Marque_la_figure(Pict_PF_7)
@@ -118,7 +118,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_8_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_8.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 7)
         End If
         La_Figure_Marque = 8 : Marque_la_figure(Pict_PF_8)
@@ -127,7 +127,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_9_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_9.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 8)
         End If
         La_Figure_Marque = 9 : Marque_la_figure(Pict_PF_9)
@@ -136,7 +136,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_10_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_10.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 9)
         End If
         La_Figure_Marque = 10 : Marque_la_figure(Pict_PF_10)
@@ -145,7 +145,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_11_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_11.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 10)
         End If
         La_Figure_Marque = 11 : Marque_la_figure(Pict_PF_11)
@@ -154,7 +154,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_12_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_12.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 11)
         End If
         La_Figure_Marque = 12 : Marque_la_figure(Pict_PF_12)
@@ -163,7 +163,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_13_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_13.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 12)
         End If
         La_Figure_Marque = 13 : Marque_la_figure(Pict_PF_13)
@@ -172,7 +172,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_14_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_14.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 13)
         End If
         La_Figure_Marque = 14 : Marque_la_figure(Pict_PF_14)
@@ -181,7 +181,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_15_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_15.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 14)
         End If
         La_Figure_Marque = 15 : Marque_la_figure(Pict_PF_15)
@@ -190,7 +190,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_16_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_16.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 15)
         End If
         La_Figure_Marque = 16 : Marque_la_figure(Pict_PF_16)
@@ -199,7 +199,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_17_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_17.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 16)
         End If
         La_Figure_Marque = 17 : Marque_la_figure(Pict_PF_17)
@@ -208,7 +208,7 @@ Partial Public Class Properties_Figures
     Private Sub Pict_PF_18_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Pict_PF_18.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
             Coord_Marque.X = e.X : Coord_Marque.Y = e.Y
-        ElseIf My.Forms.m_instantgraph IsNot Nothing And instantgraph.IsHandleCreated = True Then
+        ElseIf My.Forms.m_instantgraph IsNot Nothing AndAlso instantgraph.IsHandleCreated = True Then
             transfert_to_instantgraph(e.X, e.Y, 17)
         End If
         ' Pict_PF_18 is the last thumbnail, so La_Figure_Marque never exceeds 18 and the array
