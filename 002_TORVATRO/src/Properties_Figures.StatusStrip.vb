@@ -65,6 +65,7 @@ Partial Public Class Properties_Figures
             End Select
             g.DrawEllipse(Pens.GhostWhite, rectangle1)
         End If
+        g.Dispose()
     End Sub
 
 End Class
