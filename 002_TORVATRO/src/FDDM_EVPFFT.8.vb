@@ -27,8 +27,8 @@ Partial Public Class FDDM_EVPFFT
     ''' Reads every material block from the properties file into the parallel arrays, indexed 0 to
     ''' nbmat. A block is a header line whose first token is not numeric, giving the name and then
     ''' the temperature. It is followed by exactly eleven data lines: six for CC, then one each for
-    ''' ML, TE, TC, ER and PE. The file must end with a line reading exactly endoffile, because an
-    ''' empty line or reaching the end of the file first makes Mid or line.Length throw.
+    ''' ML, TE, TC, ER and PE. Reading stops at a line reading exactly endoffile; empty lines and
+    ''' the end of the file are skipped.
     ''' </summary>
     Private Sub readpropini()
         Using sr As StreamReader = New StreamReader(mypath & "\INI_FILE_TORVATRO_properties.ini")
@@ -43,6 +43,7 @@ Partial Public Class FDDM_EVPFFT
             If line = "endoffile" Then
                 Exit For
             End If
+            If line = "" Then Continue For
             ' Only one trailing space is dropped here; if there are several, Rempl leaves one, and
             ' the empty token that follows the last value is never read.
             If (Mid(line, line.Length, 1) = " ") Then
