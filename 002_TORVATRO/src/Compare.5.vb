@@ -354,7 +354,7 @@ Partial Public Class COMPARE
         If Gauss_Phi > 0.00001 Then
             NUD_Gauss_Compare.Value = Gauss_Phi
         End If
-        Me.CB_Sample_Sym_Compare.SelectedText = Sample_Symetry
+        If Sample_Symetry <> "" Then Me.CB_Sample_Sym_Compare.SelectedItem = Sample_Symetry
         ' Without boxing, the method and the box size stay as they are.
         If boxing Then
             Me.CB_method_compare.SelectedItem = "Boxing + C-coefficients"
