@@ -241,4 +241,60 @@ Public Class KikuchiPatternsTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+    ' PatternAnal's Compute button on a 1 x 1 map whose one pattern is 64 x 64 pixels of 1 in the
+    ' map's pattern file, the window's fields set as its Load sets them; the controls are set first.
+    Private Shared Function PatternAnal_Calcule(regle As Action(Of Form)) As Form
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim kiku = Path.Combine(dir, "map.kiku.torvatro")
+        File.WriteAllBytes(kiku, Enumerable.Repeat(CByte(1), 64 * 64).ToArray())
+        TORVATRO.ModulepublicDeclarations.lo_EBSD = New TORVATRO.EBSD With {.NbpixX = 1, .NbpixY = 1, .nbpix = 1, .stepX = 1, .stepY = 1, .KIKU_largeur = 64, .KIKU_hauteur = 64, .KIKU_pixoct = 1, .KIKU_coormap = {1}}
+        TORVATRO.ModulepublicDeclarations.datafilefull_KIKU = kiku
+        TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = kiku
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+        TORVATRO.ModulepublicDeclarations.FileSansExt = "map"
+        TORVATRO.ModulepublicDeclarations.TORVATRO_TYPE = ""
+        Dim f As New TORVATRO.PatternAnal
+        For Each c In {"largeur", "hauteur"} : f.GetType().GetField(c, Tous).SetValue(f, 64.0F) : Next
+        For Each c In {"pat_nbpixX", "pat_nbpixY"} : f.GetType().GetField(c, Tous).SetValue(f, 1) : Next
+        Controle(Of PictureBox)(f, "PatternImage").Image = New Drawing.Bitmap(64, 64)
+        Controle(Of NumericUpDown)(f, "NuD_Centre_X").Value = 32
+        Controle(Of NumericUpDown)(f, "NuD_Centre_Y").Value = 32
+        regle(f)
+        Appelle(f, "btn_compute_Click")
+        Return f
+    End Function
+
+    ' A custom sector typed in the third column only, centred 20 pixels right of the beam centre,
+    ' 90 degrees wide and Ray 10 wide, sums its band from radius 15 to 25: about 314 pixels.
+    <Fact>
+    Public Sub PatternAnalCustomSectorInALaterColumnSumsItsWholeBand()
+        Using f = PatternAnal_Calcule(
+            Sub(fa)
+                Controle(Of NumericUpDown)(fa, "NUD_custom_sector").Value = 3
+                Dim g = Controle(Of DataGridView)(fa, "DataGridView2")
+                g.RowCount = 4
+                For r = 0 To 3 : g.Rows(r).Cells(2).Value = {"20", "0", "90", "10"}(r) : Next
+                Controle(Of CheckBox)(fa, "Chk_Mask_Secteur_custom").Checked = True
+            End Sub)
+            Dim somme = CType(f.GetType().GetField("Intens_Integree_Secteur_custom", Tous).GetValue(f), Single(,,))(0, 0, 0)
+            Assert.InRange(somme, 280.0F, 350.0F)
+        End Using
+    End Sub
+
+    ' The moving average on a 1 x 1 map, whose 3 x 3 kernel is clipped to the point itself, is the
+    ' pattern itself: the circular mask of radius 10 sums one per pixel inside it.
+    <Fact>
+    Public Sub PatternAnalKernelClippedToOnePointKeepsThePattern()
+        Dim dedans = (From x In Enumerable.Range(22, 21) From y In Enumerable.Range(22, 21) Where (x - 32) ^ 2 + (y - 32) ^ 2 < 100).Count()
+        Using f = PatternAnal_Calcule(
+            Sub(fa)
+                Controle(Of NumericUpDown)(fa, "Nud_Mask_Circulaire").Value = 10
+                Controle(Of CheckBox)(fa, "ChK_Mask_Circulaire").Checked = True
+                Controle(Of CheckBox)(fa, "CB_kernel").Checked = True
+                Controle(Of NumericUpDown)(fa, "NUD_kernel_size").Value = 3
+            End Sub)
+            Assert.Equal(CSng(dedans), CType(f.GetType().GetField("Intens_Integree_Circ", Tous).GetValue(f), Single(,))(0, 0))
+        End Using
+    End Sub
 End Class

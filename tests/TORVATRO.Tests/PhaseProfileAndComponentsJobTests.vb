@@ -248,4 +248,22 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.Equal(0, CInt(couleurs(1, 0).R))
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
+
+    ' Electrons at 200 kV (lambda 0.002508 nm): the (1 1 1) plane of aluminium (d = 2.338 A) reflects
+    ' at 2theta = 0.615 deg. The voltage was taken as a wavelength of 200 nm, so no plane reflected.
+    <Fact>
+    Public Sub ElectronsAt200kVGiveTheirSmallBraggAngles()
+        Dim fenetre As New TORVATRO.Phase_Plan_Param
+        fenetre.Show()
+        Application.DoEvents()
+        Ctrl(Of ComboBox)(fenetre, "CmB_Lambda").SelectedItem = "Electrons"
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_Param_Lambda").Value = 200
+        Dim calcul = Ctrl(Of Button)(fenetre, "btn_calcul_plans")
+        fenetre.ActiveControl = calcul
+        calcul.PerformClick()
+        Dim plans = Ctrl(Of DataGridView)(fenetre, "DataGridView_Planes")
+        Assert.Equal("(1 1 1)", plans.Rows(0).Cells(0).Value)
+        Assert.Equal(".615", plans.Rows(0).Cells(3).Value)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
 End Class

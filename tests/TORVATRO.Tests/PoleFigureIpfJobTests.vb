@@ -245,4 +245,56 @@ Public Class PoleFigureIpfJobTests
         End Using
     End Sub
 
+    ' On a point figure turned by 90° for display, the status reads the measured point under the
+    ' cursor: the one at azimuth 0 (the first point), drawn left of the centre.
+    <Fact>
+    Public Sub StatusOfATurnedPointFigureReadsThePointUnderTheCursor()
+        Using image As New Drawing.Bitmap(400, 400), g = Drawing.Graphics.FromImage(image)
+            Dim pf As New TORVATRO.Pole_Figure With {.Le_graphics = g, .Regular_Grid = False, .Affiche_Rotation = 90, .Max_Khi = 90,
+                .nbpo_crm = 2, .phi_crm = {0, 120}, .khi_crm = {41, 41}, .Int_crm = {5, 9}}
+            Dim phi, khi, intens As Single
+            pf.Get_Status_Info(0, 0, phi, khi, intens)
+            pf.Get_Status_Info(pf.xm - pf.rayon / 2, pf.ym, phi, khi, intens)
+            Assert.Equal(5.0F, intens)
+        End Using
+    End Sub
+
+    ' The exported direct projection of a cubic orientation lists every {100} pole: the two on the
+    ' Z axis once and each pole on the rim with its opposite end, 8 + 16 * 2 lines.
+    <Fact>
+    Public Sub DirectProjectionExportListsEveryPoleOnTheRim()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        Dim pf As New TORVATRO.Pole_Figure With {.Euler_Phi1 = {0}, .Euler_Phi = {0}, .Euler_Phi2 = {0}, .Poids = {1},
+            .nbpointstep = 1, .Color_Channel = "Vol. Fraction"}
+        pf.la_phase.SYM = "O"
+        pf.la_phase.SystemCrist = "Cubic"
+        pf.la_phase.latt_a = 2.866F
+        pf.hkl(0) = 1
+        Using flux As New MemoryStream(), txt As New StreamWriter(flux)
+            pf.Trace_Projection_Directe_Export(txt)
+            txt.Flush()
+            Dim lignes = Text.Encoding.UTF8.GetString(flux.ToArray()).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Equal(40, lignes.Length)
+        End Using
+    End Sub
+
+    ' All figures saved as separate images under a name the user typed take that name, each with
+    ' its type and indices, (111) among them.
+    <Fact>
+    Public Sub AllPoleFiguresSavedSeparatelyUnderATypedName()
+        Dim dossier = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Dim fautes = Dans_La_Fenetre(229, 2.866F, 2.866F, 90, "btn_PolFig", "Pole_Figures",
+            Sub(figures)
+                Dim premiere = Controle(Of PictureBox)(figures, "Pict_PF_1")
+                Dim tous = CType(premiere.ContextMenuStrip.Items("ToolStrip_btn_save_all"), ToolStripDropDownItem)
+                Using t = Repond(Path.Combine(dossier, "figures.png"))
+                    tous.DropDownItems("Save_All_to_several").PerformClick()
+                End Using
+            End Sub)
+        Dim noms = Directory.GetFiles(dossier).Select(Function(f) Path.GetFileName(f)).ToArray()
+        Directory.Delete(dossier, True)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.Contains("figures_PF_REC_111.png", noms)
+    End Sub
+
 End Class

@@ -404,4 +404,85 @@ Public Class ProfilesJobTests
         Assert.Equal({pf.Int_crm(0), pf.Int_crm(0)}, {pf.Int_crm(2), pf.Int_crm(3)})
     End Sub
 
+    ' Issue 68, PROF_Imports.7: a scan shorter than 500 lines (101 points from 30 to 35°) keeps
+    ' its first point: the empty slot after its last line is no header line.
+    <Fact>
+    Public Sub ShortDatScanKeepsItsFirstPoint()
+        Importe(1, Scan("court.dat", 1.5406, 30, 35, {32.5, 1000, 0.3}))
+        PasDeFaute()
+        Dim sc = TORVATRO.ModulepublicDeclarations.lo_PROF.les_scans(0)
+        Assert.Equal(101, sc.Nb_Donnees_lu)
+        Assert.Equal(30.0F, sc.Deux_theta(0), 3)
+    End Sub
+
+    ' Issue 68, PROF_Imports.7: two scans of different lengths (601 and 801 points) are each
+    ' counted on their own file and read whole.
+    <Fact>
+    Public Sub DatScansOfDifferentLengthsAreReadWhole()
+        Importe(1, Scan("a.dat", 1.5406, 30, 60, {38.45, 1000, 0.3}), Scan("b.dat", 1.5406, 30, 70, {38.45, 500, 0.3}))
+        PasDeFaute()
+        Dim lu = TORVATRO.ModulepublicDeclarations.lo_PROF
+        Assert.Equal(601, lu.les_scans(0).Nb_Donnees_lu)
+        Assert.Equal(801, lu.les_scans(1).Nb_Donnees_lu)
+    End Sub
+
+    ' Issue 68, PROF_Imports.8: a wave length outside the listed tubes (1.0 Å) is kept for Ka1, Ka2
+    ' and Kb, not replaced by the import window's default Cu one.
+    <Fact>
+    Public Sub UnlistedWaveLengthIsKeptForKa1Ka2AndKb()
+        Importe(1, Scan("al.dat", 1.0, 20, 40, {25.0, 1000, 0.3}))
+        PasDeFaute()
+        Dim sc = TORVATRO.ModulepublicDeclarations.lo_PROF.les_scans(0)
+        Assert.Equal(1.0, sc.Long_Onde_Ka1, 6)
+        Assert.Equal(1.0, sc.Long_Onde_Ka2, 6)
+        Assert.Equal(1.0, sc.Long_Onde_Kb, 6)
+    End Sub
+
+    ' Issue 68, PROF_Multi_Graph: a custom list naming one scan past the last ("1;3" of two scans)
+    ' draws scan 1 alone, and in 2D Image mode a list repeating the scans ("1-2;1-2") gives one
+    ' image row per entry; both stopped the redraw with an index out of range.
+    <Fact>
+    Public Sub MultiProfileCustomListsPastTheLastScanOrRepeatedAreDrawn()
+        Dim pr = Importe(1, Scan("a.dat", 1.5406, 30, 60, {38.45, 1000, 0.3}), Scan("b.dat", 1.5406, 30, 60, {38.45, 500, 0.3}))
+        Clique(pr, "Btn_Multi_Profile")
+        Dim multi = Defaut("PROF_Multi_Graph")
+        Ctrl(Of CheckBox)(multi, "CB_custom_range").Checked = True
+        Ctrl(Of TextBox)(multi, "TB_custom_range").Text = "1;3"
+        Clique(multi, "Btn_Redraw")
+        Assert.Equal(1, Ctrl(Of DataVisualization.Charting.Chart)(multi, "Chart_prof").Series.Count)
+        Ctrl(Of TextBox)(multi, "TB_custom_range").Text = "1-2;1-2"
+        Ctrl(Of ComboBox)(multi, "CB_charttype").SelectedItem = "2D Image"
+        Clique(multi, "Btn_Redraw")
+        PasDeFaute()
+        Assert.Equal(4, Ctrl(Of PictureBox)(multi, "PictureBox_2D_Image").BackgroundImage.Height)
+    End Sub
+
+    ' Issue 68, PROF_Strain_Sin2.3: on the five sin²ψ scans of job 91, the Epsilon(Psi) view plots
+    ' the strain of each scan against ψ, not its peak width.
+    <Fact>
+    Public Sub SinSquarePsiEpsilonViewShowsTheStrains()
+        Dim psis = {0, 15, 30, 45, 60}
+        Dim pr = Importe(1, psis.Select(Function(p) Scan("psi" & p & ".dat", 1.5406, 34, 43, {38.45 + 0.3 * Math.Sin(p * Math.PI / 180) ^ 2, 1000, 0.3})).ToArray())
+        Dim lu = TORVATRO.ModulepublicDeclarations.lo_PROF
+        lu.type_scan = 201
+        For i = 0 To 4
+            lu.khi(i) = psis(i)
+            lu.les_scans(i).Khi = psis(i)
+        Next
+        Ctrl(Of ComboBox)(pr, "CB_Math_Func_prof").SelectedItem = "Gauss"
+        Ctrl(Of RadioButton)(pr, "RB_fittinf").Checked = True
+        For Each r In {({"Ph_0", 1D}), ({"h_0", 1D}), ({"k_0", 1D}), ({"l_0", 1D}), ({"pic_end_0", 40D}), ({"pic_sta_0", 37D}), ({"Interest_max", 43D}), ({"Interest_min", 34D})}
+            Ctrl(Of NumericUpDown)(pr, "NUD_" & CStr(r(0))).Value = CDec(r(1))
+        Next
+        Clique(pr, "btn_prof_fit")
+        Clique(pr, "Btn_PROF_Apply_To_All")
+        Clique(pr, "PB_play")
+        Clique(pr, "btn_PROF_Strain")
+        Dim sin2 = Defaut("PROF_Strain_Sin2")
+        Ctrl(Of ComboBox)(sin2, "CB_drawmode").SelectedItem = "Epsilon(Psi)"
+        PasDeFaute()
+        Dim eps = lu.Les_Strains.Epsilon
+        Assert.Equal(Enumerable.Range(0, 5).Select(Function(i) CDbl(eps(i, 0))), Ctrl(Of DataVisualization.Charting.Chart)(sin2, "Chart1").Series(0).Points.Select(Function(p) p.YValues(0)))
+    End Sub
+
 End Class

@@ -87,4 +87,21 @@ Public Class PublicFunctionsTests
         Assert.Equal(Color.White.ToArgb, at(rev, 0))
     End Sub
 
+    ' Total-variation denoising (Public_Denoising) as the EBSD map's TVD filter runs it on Phi1, Phi0
+    ' and Phi2, with the window's lambda, tau and iteration count: a lone high pixel on a flat map is
+    ' pulled down toward its neighbours, not raised.
+    <Fact>
+    Public Sub TotalVariationDenoise_LowersALonePeak()
+        Dim f(4, 4) As Single
+        For i = 0 To 4
+            For j = 0 To 4
+                f(i, j) = 1
+            Next
+        Next
+        f(2, 2) = 2
+        Dim tvd = Prog.GetType("TORVATRO.Public_Denoising", True).GetMethod("TotalVariationDenoise2D_Array")
+        Dim u As Single(,) = tvd.Invoke(Nothing, {f, 0.1F, 0.125F, 100})
+        Assert.InRange(u(2, 2), 1.0F, 1.95F)
+    End Sub
+
 End Class

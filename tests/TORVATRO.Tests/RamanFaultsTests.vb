@@ -165,4 +165,46 @@ Public Class RamanFaultsTests
                 Assert.InRange(TORVATRO.ModulepublicDeclarations.currentmap_raman.lesdonneesdelamap(3, 2), somme / 10 - 0.01, somme / 10 + 0.01)
             End Sub)
     End Sub
+    ' Issue 68: a map whose values all lie far below zero (-100 to -90, step 1) gets its inner
+    ' ticks: the ends plus -98 to -91 are drawn across the bar's left edge, 10 ticks in all.
+    <Fact>
+    Public Sub AllNegativeMapLegendHasItsInnerTicks()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Clique(fenetre, "Btn_Find_Peaks_Click")
+                Clique(fenetre, "Btn_Map_Max_Single_Peak_Click")
+                Dim carte = TORVATRO.ModulepublicDeclarations.currentmap_raman
+                carte.leMin = -100 : carte.leMax = -90
+                Using image As New Drawing.Bitmap(200, 360), g = Drawing.Graphics.FromImage(image)
+                    g.Clear(Drawing.Color.White)
+                    fenetre.trace_une_colorbar_raman(g, New Drawing.Rectangle(50, 20, 24, 300), carte, True, 10, Drawing.Color.Black, 1, 10, 10, 60, False, False)
+                    Dim traits = Enumerable.Range(10, 320).Count(Function(y) image.GetPixel(45, y).R < 128 AndAlso image.GetPixel(45, y - 1).R >= 128)
+                    Assert.Equal(10, traits)
+                End Using
+            End Sub)
+    End Sub
+
+    ' Issue 68: with the mask around the 465 cm-1 peak (17 points) every point is claimed after
+    ' a few passes; the slots left get the first two profile points, 102 and 105.
+    <Fact>
+    Public Sub PeakSearchInANarrowWindowFillsTheSlotsLeft()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of NumericUpDown)(fenetre, "NuD_Masq_Draw_Inf").Value = 440
+                Controle(Of NumericUpDown)(fenetre, "NuD_Masq_Draw_Sup").Value = 490
+                Clique(fenetre, "Btn_Find_Peaks_Click")
+                Assert.Equal(102D, Controle(Of NumericUpDown)(fenetre, "NUD_pic_sta_15").Value)
+                Assert.Equal(105D, Controle(Of NumericUpDown)(fenetre, "NUD_pic_end_15").Value)
+            End Sub)
+    End Sub
+    ' Issue 68: moving the start of peak 5 past its end moves the end on, as for peaks 0 to 3.
+    <Fact>
+    Public Sub PeakFiveStartMovedPastItsEndMovesTheEnd()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of NumericUpDown)(fenetre, "NUD_pic_end_5").Value = 500
+                Controle(Of NumericUpDown)(fenetre, "NUD_pic_sta_5").Value = 600
+                Assert.True(Controle(Of NumericUpDown)(fenetre, "NUD_pic_end_5").Value > 600D)
+            End Sub)
+    End Sub
 End Class

@@ -141,4 +141,29 @@ Public Class RamanMoreJobTests
         Directory.Delete(dir, True)
     End Sub
     ' --- end issue 48, Raman_Form.19 ---
+    ' --- issue 68, RAMA.vb (K-means spike removal) ---
+    ' A RRUFF spectrum whose last point is a cosmic-ray spike, treated with the K-means spike
+    ' removal and no background or smoothing: the spike goes, and the profile is drawn.
+    <Fact>
+    Public Sub KMeansRemovesASpikeOnTheLastPoint()
+        Dim dir = Dossier()
+        Dim f = Path.Combine(dir, "R050031.txt")
+        File.WriteAllLines(f, {"##NAMES=Quartz"}.Concat(Enumerable.Range(0, 100).Select(Function(k) (150 + 10 * k) & ", " & If(k = 99, 50000, CInt(100 + 500 * Math.Exp(-((150 + 10 * k - 460) / 15) ^ 2)) + k Mod 3))).Concat({"##END="}))
+        Dim lu As New TORVATRO.RAMA
+        Assert.True(lu.Import_RRUFF_txt(f))
+        Dim fautes As New List(Of String)
+        Dim fenetre = Ouvre(lu, dir, fautes)
+        CType(fenetre.Controls.Find("RdB_Bkg_None", True)(0), RadioButton).Checked = True
+        CType(fenetre.Controls.Find("RdB_Smooth_None", True)(0), RadioButton).Checked = True
+        CType(fenetre.Controls.Find("ComBox_Spike_Methods", True)(0), ComboBox).SelectedItem = "K_means"
+        CType(fenetre.Controls.Find("NUD_Spike_Thereshold", True)(0), NumericUpDown).Value = 1
+        fenetre.GetType().GetMethod("Btn_Prof_Plot_Treat_Click", Any).Invoke(fenetre, {Nothing, EventArgs.Empty})
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Dim rama = TORVATRO.ModulepublicDeclarations.lo_RAMA
+        Assert.InRange(rama.y_profile_Cor(99), 0.0F, 2 * rama.y_profile_Cor(90))
+        Assert.NotEmpty(CType(fenetre.Controls.Find("Chart1", True)(0), DataVisualization.Charting.Chart).Series)
+        fenetre.Close()
+        Directory.Delete(dir, True)
+    End Sub
+    ' --- end issue 68, RAMA.vb ---
 End Class

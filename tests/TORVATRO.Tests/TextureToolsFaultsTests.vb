@@ -141,4 +141,13 @@ Public Class TextureToolsFaultsTests
     End Sub
     ' --- end issue 48, COMPARE.3.vb ---
 
+    ' --- issue 68, PROF_Fit_Param.3.vb ---
+    ' The quaternion (0, 1, 0, 0), a half-turn about x, gives the axis (1, 0, 0) and 180 degrees,
+    ' not a zero axis and angle.
+    <Fact>
+    Public Sub CalculatorGivesTheAxisOfAHalfTurn()
+        Dim r = Calcule("btn_From_Quat", "TB_q1=0 TB_q2=1 TB_q3=0 TB_q4=0", "TB_AA1_R TB_AA2_R TB_AA3_R TB_AA4_R")
+        Assert.Equal({1.0, 0, 0, 180}, r)
+    End Sub
+
 End Class

@@ -200,4 +200,61 @@ Public Class TextureToolsJobTests
                 Assert.Equal("damask.geom", liste.Origine)
             End Sub)
     End Sub
+    ' Texture properties (Properties_textures) of coefficients saved from a .pvh file: the elastic
+    ' stiffness of every direction is written to <file>_prop.txt with alpha and beta in degrees, in
+    ' 1 degree steps, beta running down from 89 (they were the loop indices taken as radians).
+    <Fact>
+    Public Sub PropertiesWriteTheDirectionalStiffnessWithItsAnglesInDegrees()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim pvh = Path.Combine(dossier, "cube.pvh"), h5 = Path.Combine(dossier, "cube.h5atex")
+                File.WriteAllText(pvh, "cube texture sample" & vbLf & "    8    1    4    2   12    0" & vbLf & " 1.0" & vbLf & "1.2" & vbLf & "0.4" & vbLf & "-0.2" & vbLf & "-0.8" & vbLf &
+                                  "0.3" & vbLf & "0.1" & vbLf & "-0.1" & vbLf & "0.9" & vbLf & "-0.2" & vbLf & "0.15" & vbLf & "0.05" & vbLf & "-0.05" & vbLf)
+                Dim programme = GetType(TORVATRO.ModulepublicDeclarations).Assembly
+                Dim lecteur As New TORVATRO.KU_Velvitec_File
+                lecteur.Read_pvh(pvh)
+                Dim fileId As Long = CLng(programme.GetType("TORVATRO.HDF5Compat", True).GetMethod("H5FCreateUTF8").Invoke(Nothing, {h5, 2UL, 0L, 0L}))
+                Dim hdf5 = programme.GetType("TORVATRO.TORVATRO_HDF5", True)
+                hdf5.GetMethod("write_enetete_dans_H5atex").Invoke(Nothing, {fileId})
+                hdf5.GetMethod("write_torvatro_hdf5_CLMN").Invoke(Nothing, {fileId, lecteur.Convert_to_CLMN(), -1})
+                programme.GetType("TORVATRO.h5_function_viewer", True).GetMethod("H5_CloseAllObjects").Invoke(Nothing, {fileId})
+                Dim f As New TORVATRO.Properties_textures
+                f.Show()
+                Application.DoEvents()
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({h5}), New List(Of String))
+                    CType(Controle("Properties_textures", "btn_data_prop"), Button).PerformClick()
+                    Application.DoEvents()
+                    CType(Controle("Properties_textures", "Btn_prop"), Button).PerformClick()
+                    Application.DoEvents()
+                End Using
+                Dim lignes = File.ReadAllLines(Path.Combine(dossier, "cube_prop.txt"))
+                Assert.StartsWith("0  89  ", lignes(1))
+                Assert.StartsWith("0  88  ", lignes(2))
+                Assert.StartsWith("1  89  ", lignes(91))
+            End Sub)
+    End Sub
+
+    ' Refresh of the texture properties window reads the materials file; a blank line between two
+    ' materials (left by an edit) is skipped and every material is listed.
+    <Fact>
+    Public Sub PropertiesRefreshSkipsABlankLineOfTheMaterialsFile()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Dim ini = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI_FILE_TORVATRO_properties.ini")).ToList()
+                ini.Insert(ini.IndexOf("Ni 293"), "")
+                File.WriteAllLines(Path.Combine(dossier, "INI_FILE_TORVATRO_properties.ini"), ini)
+                Dim f As New TORVATRO.Properties_textures
+                f.Show()
+                Application.DoEvents()
+                TORVATRO.ModulepublicDeclarations.mypath = dossier
+                Try
+                    f.GetType().GetMethod("btn_refresh_Click", Tous).Invoke(f, {Nothing, EventArgs.Empty})
+                Finally
+                    TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+                End Try
+                Dim materiaux = CType(Controle("Properties_textures", "CB_Material"), ComboBox).Items.Cast(Of Object).Select(Function(m) m.ToString).ToList()
+                Assert.Equal({"Fe_alpha (293K)", "Ni (293K)", "Al (293K)", "Cu (293K)", "Ti_alpha (293K)", "Mg (293K)"}, materiaux)
+            End Sub)
+    End Sub
+
 End Class
