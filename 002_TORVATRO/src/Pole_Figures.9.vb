@@ -117,8 +117,8 @@ Partial Public Class Pole_Figures
                             ix2 = ix1
                             iy2 = yy
                         Case "Crossing PF. Centre"
-                            ix1 = ix2
-                            iy1 = iy2
+                            ix1 = xx
+                            iy1 = yy
                             ' Mirrors the point through the figure centre. ix1 = 100 with xm = 150
                             ' gives ix2 = 200. A point exactly on either axis through the centre
                             ' matches no branch, so ix2 and iy2 keep their previous values.
@@ -307,14 +307,14 @@ Partial Public Class Pole_Figures
                         ' For Npt = 360 they fall at 0, CInt(119.67) = 120 and CInt(239.33) = 239.
                         ' Each mark is centred using the size of "o" in the title font.
                         If point_number = 0 Then
-                            G.DrawString("1", police_legend, New SolidBrush(System.Drawing.Color.OrangeRed),
+                            G.DrawString("1", police_legend, System.Drawing.Brushes.OrangeRed,
 New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imagelabel * scale_init - message_legend.Height / 2))
                         ElseIf point_number = CInt((Npt - 1) / 3) Then
-                            G.DrawString("2", police_legend, New SolidBrush(System.Drawing.Color.OrangeRed),
+                            G.DrawString("2", police_legend, System.Drawing.Brushes.OrangeRed,
 New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imagelabel * scale_init - message_legend.Height / 2))
 
                         ElseIf point_number = CInt((Npt - 1) * 2 / 3) Then
-                            G.DrawString("3", police_legend, New SolidBrush(System.Drawing.Color.OrangeRed),
+                            G.DrawString("3", police_legend, System.Drawing.Brushes.OrangeRed,
 New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imagelabel * scale_init - message_legend.Height / 2))
                         Else
                             G.DrawString("o", police_titre, System.Drawing.Brushes.GhostWhite, New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imagelabel * scale_init - message_legend.Height / 2))
@@ -414,6 +414,9 @@ New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imag
                         ' This is reached with a zero count only when the first sample was
                         ' dropped. The method then returns with nbclick still at 2.
                         If Nb_Points_plot = 0 Then
+                            G.Dispose()
+                            police_titre.Dispose()
+                            police_legend.Dispose()
                             Exit Sub
                         End If
                         ' Max, min and total run over every sample, including dropped duplicates
@@ -434,6 +437,9 @@ New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imag
                     ' clicks hit the same pixel in line mode, or when neither radio button is
                     ' checked.
                     If Nb_Points_plot = 0 Then
+                        G.Dispose()
+                        police_titre.Dispose()
+                        police_legend.Dispose()
                         Exit Sub
                     End If
                     .DataGridView1.RowCount = Nb_Points_plot
@@ -443,7 +449,7 @@ New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imag
                     .Chart1.ChartAreas(0).AxisY.Title = "Intensity"
 
 
-                    .Chart1.ChartAreas(0).AxisX.Maximum = Nb_Points_plot - 1
+                    .Chart1.ChartAreas(0).AxisX.Maximum = Nb_Points_plot
                     .Chart1.ChartAreas(0).AxisX.Minimum = 1
                     ' Leaves 10% headroom: a maximum of 3.2 gives an axis top of 3.52. At or below
                     ' 0.01 the top is fixed at 1 so the axis does not collapse.
@@ -513,8 +519,11 @@ New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imag
                     .DataGridView1.Columns(1).Width = 50
                     .DataGridView1.Columns(2).Width = 50
                     instantgraph.Focus()
+                    G.Dispose()
                 ' A click that wraps the counter to 0 draws nothing and skips the styling below.
                 Case 0
+                    police_titre.Dispose()
+                    police_legend.Dispose()
                     Exit Sub
             End Select
             ' The styling runs after both the first and the second click.
@@ -535,6 +544,8 @@ New Point(X_init_imagelabel * scale_init - message_legend.Width / 2, Y_init_imag
             .DataGridView1.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
             .DataGridView1.Visible = True
             .Chart1.Visible = True
+            police_titre.Dispose()
+            police_legend.Dispose()
 
         End With
 
