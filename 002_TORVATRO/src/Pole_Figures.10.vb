@@ -81,6 +81,7 @@ Partial Public Class Pole_Figures
                 ' rectangle1 keeps its default zero size.
                 g.DrawEllipse(Pens.GhostWhite, rectangle1)
             End If
+            g.Dispose()
         End If
     End Sub
 
@@ -169,7 +170,10 @@ Partial Public Class Pole_Figures
             ' The data comes from La_Figure_Marque (1-based), not from the La_figure parameter.
             With Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1)
                 'pas de niveau isolignes en projection directe
-                If RB_DirProj.Checked Then Exit Sub
+                If RB_DirProj.Checked Then
+                    If Application.OpenForms("laboule") IsNot Nothing Then CObj(Application.OpenForms("laboule")).sequenceplot(Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1))
+                    Exit Sub
+                End If
 
                 'Modifie les paramètres des isolignes en fonction de la figure marquée
                 NUD_nblevel.Value = .Nb_Niveaux
@@ -180,8 +184,12 @@ Partial Public Class Pole_Figures
                     NUD_minlevel.Maximum = CDec(Max(.Intens_Min, CSng(NUD_minlevel.Minimum)) * 1.1)
                 End If
 
-                ' Max keeps the value from going below the Minimum. A value above the Maximum
-                ' makes NumericUpDown throw, which ends in the message below.
+                NUD_minlevel.Value = CDec(Max(.Intens_Min, CSng(NUD_minlevel.Minimum)))
+                If Max(.Intens_Max, CSng(NUD_maxlevel.Minimum)) > CSng(NUD_maxlevel.Maximum) Then
+                    NUD_maxlevel.Maximum = CDec(Max(.Intens_Max, CSng(NUD_maxlevel.Minimum)) * 1.1)
+                End If
+                ' Max keeps the value from going below the Minimum, and the Maximum is raised
+                ' above so that the value fits.
                 NUD_maxlevel.Value = CDec(Max(.Intens_Max, CSng(NUD_maxlevel.Minimum)))
                 ' Each label falls through to the ones below it, so entering at N fills levels N
                 ' down to 1 and leaves the higher boxes untouched. For example, 3 levels fills
@@ -308,6 +316,7 @@ Partial Public Class Pole_Figures
         If SaveFileDialog_PF.ShowDialog() = DialogResult.OK Then
             Dim leBMP As Bitmap = CType(Plot_PF_Papier(Lo_xipf_trace.Les_figure_pole(La_Figure_Marque - 1), False), Bitmap)
             leBMP.Save(SaveFileDialog_PF.FileName, System.Drawing.Imaging.ImageFormat.Png)
+            leBMP.Dispose()
         End If
 
     End Sub
@@ -362,8 +371,11 @@ Partial Public Class Pole_Figures
                 ghBMP.DrawImage(tempBMP, New Rectangle(((ind_FdP - 1) Mod ncol) * tempBMP.Width,
                                                        Int((ind_FdP - 1) / ncol) * tempBMP.Height,
                                     tempBMP.Width, tempBMP.Height))
+                tempBMP.Dispose()
             Next
+            ghBMP.Dispose()
             lebmp.Save(SaveFileDialog_PF.FileName, System.Drawing.Imaging.ImageFormat.Png)
+            lebmp.Dispose()
 
         End If
     End Sub ' save all pole figure to one image
@@ -409,10 +421,13 @@ Partial Public Class Pole_Figures
                     ghBMP.DrawImage(tempBMP, New Rectangle(((ind_FdP - 1) Mod ncol) * tempBMP.Width,
                                                            Int((ind_FdP - 1) / ncol) * tempBMP.Height,
                                             tempBMP.Width, tempBMP.Height))
+                    tempBMP.Dispose()
                 Next
+                ghBMP.Dispose()
                 ' Call the export function
                 bitmapsToExport.Add(lebmp)
                 To_powerpoint.ExportBitmapsToPowerPoint(bitmapsToExport, saveFileDialog.FileName)
+                lebmp.Dispose()
                 Dim message As String = "The file: " & saveFileDialog.FileName & " has been saved in your working directory."
                 Dim NoYesChoice As Boolean = True
                 Dim CloseAll As Boolean = True
@@ -447,11 +462,16 @@ Partial Public Class Pole_Figures
 
                 ' The last 10 characters are cut because the default suffix "_PFhkl.png" is 10
                 ' long. For example, "ABCDEFGH_PFhkl.png" with type REC and hkl 1 1 1 gives
-                ' "ABCDEFGH_PF_REC_111.png". A name typed with another ending still loses its last
-                ' 10 characters.
-                laFig = Mid(SaveFileDialog_PF.FileName, 1, Len(SaveFileDialog_PF.FileName) - 10)
+                ' "ABCDEFGH_PF_REC_111.png". A name typed with another ending loses only its
+                ' extension.
+                If SaveFileDialog_PF.FileName.EndsWith("_PFhkl.png", StringComparison.OrdinalIgnoreCase) Then
+                    laFig = Mid(SaveFileDialog_PF.FileName, 1, Len(SaveFileDialog_PF.FileName) - 10)
+                Else
+                    laFig = System.IO.Path.ChangeExtension(SaveFileDialog_PF.FileName, Nothing)
+                End If
                 laFig = laFig & "_PF_" & Uneficher.PF_Type & "_" & Uneficher.hkl(0).ToString & Uneficher.hkl(1).ToString & Uneficher.hkl(3).ToString & ".png"
                 lebmp.Save(laFig, System.Drawing.Imaging.ImageFormat.Png)
+                lebmp.Dispose()
 
             Next
         End If
