@@ -81,8 +81,8 @@ Partial Public Class Properties_Figures
                             ix2 = ix1
                             iy2 = yy
                         Case "Crossing PF. Centre"
-                            ix1 = ix2
-                            iy1 = iy2 ' in order to have for this case ix1,iy1 at the position of the center
+                            ix1 = xx
+                            iy1 = yy
 
                             ' The start point is mirrored through the pole centre. Example: xPole
                             ' = 100 and ix1 = 60 give ix2 = 140. A start point exactly on the
@@ -385,8 +385,6 @@ Partial Public Class Properties_Figures
                     .Chart1.Series(1).BorderWidth = 2
                     .Chart1.Series(2).BorderWidth = 2
                     .Chart1.Series(3).BorderWidth = 4
-                    ' ix2 and iy2 are not reset, and the Crossing PF. Centre branch reads them on
-                    ' the next second click.
                     nbclick = 0
                     ix1 = 0
                     iy1 = 0
