@@ -334,7 +334,7 @@ Partial Public Class Raman_Form
                     End If
                 End If
             End If
-            If InStr(Le_Nud.Name, "_1") > 0 Then
+            If Le_Nud.Name.EndsWith("_1") Then
                 If NUD_pic_end_1.Value <= NUD_pic_sta_1.Value + 1 Then
                     If InStr(Le_Nud.Name, "sta_1") > 0 Then
                         NUD_pic_end_1.Value = Min(NUD_pic_sta_1.Value + pas * 2, lo_RAMA.x_profile(lo_RAMA.Nb_schift - 1))
@@ -343,7 +343,7 @@ Partial Public Class Raman_Form
                     End If
                 End If
             End If
-            If InStr(Le_Nud.Name, "_2") > 0 Then
+            If Le_Nud.Name.EndsWith("_2") Then
                 If NUD_pic_end_2.Value <= NUD_pic_sta_2.Value + 1 Then
                     If InStr(Le_Nud.Name, "sta_2") > 0 Then
                         NUD_pic_end_2.Value = Min(NUD_pic_sta_2.Value + pas * 2, lo_RAMA.x_profile(lo_RAMA.Nb_schift - 1))
@@ -352,7 +352,7 @@ Partial Public Class Raman_Form
                     End If
                 End If
             End If
-            If InStr(Le_Nud.Name, "_3") > 0 Then
+            If Le_Nud.Name.EndsWith("_3") Then
                 If NUD_pic_end_3.Value <= NUD_pic_sta_3.Value + 1 Then
                     If InStr(Le_Nud.Name, "sta_3") > 0 Then
                         NUD_pic_end_3.Value = Min(NUD_pic_sta_3.Value + pas * 2, lo_RAMA.x_profile(lo_RAMA.Nb_schift - 1))
@@ -361,9 +361,31 @@ Partial Public Class Raman_Form
                     End If
                 End If
             End If
+            If Le_Nud.Name.EndsWith("_4") Then Check_Pair(Le_Nud, NUD_pic_sta_4, NUD_pic_end_4, pas)
+            If Le_Nud.Name.EndsWith("_5") Then Check_Pair(Le_Nud, NUD_pic_sta_5, NUD_pic_end_5, pas)
+            If Le_Nud.Name.EndsWith("_6") Then Check_Pair(Le_Nud, NUD_pic_sta_6, NUD_pic_end_6, pas)
+            If Le_Nud.Name.EndsWith("_7") Then Check_Pair(Le_Nud, NUD_pic_sta_7, NUD_pic_end_7, pas)
+            If Le_Nud.Name.EndsWith("_8") Then Check_Pair(Le_Nud, NUD_pic_sta_8, NUD_pic_end_8, pas)
+            If Le_Nud.Name.EndsWith("_9") Then Check_Pair(Le_Nud, NUD_pic_sta_9, NUD_pic_end_9, pas)
+            If Le_Nud.Name.EndsWith("_10") Then Check_Pair(Le_Nud, NUD_pic_sta_10, NUD_pic_end_10, pas)
+            If Le_Nud.Name.EndsWith("_11") Then Check_Pair(Le_Nud, NUD_pic_sta_11, NUD_pic_end_11, pas)
+            If Le_Nud.Name.EndsWith("_12") Then Check_Pair(Le_Nud, NUD_pic_sta_12, NUD_pic_end_12, pas)
+            If Le_Nud.Name.EndsWith("_13") Then Check_Pair(Le_Nud, NUD_pic_sta_13, NUD_pic_end_13, pas)
+            If Le_Nud.Name.EndsWith("_14") Then Check_Pair(Le_Nud, NUD_pic_sta_14, NUD_pic_end_14, pas)
+            If Le_Nud.Name.EndsWith("_15") Then Check_Pair(Le_Nud, NUD_pic_sta_15, NUD_pic_end_15, pas)
 
         End If
 
+    End Sub
+
+    Private Sub Check_Pair(Le_Nud As NumericUpDown, Nud_sta As NumericUpDown, Nud_end As NumericUpDown, pas As Single)
+        If Nud_end.Value <= Nud_sta.Value + 1 Then
+            If Le_Nud Is Nud_sta Then
+                Nud_end.Value = Min(Nud_sta.Value + pas * 2, lo_RAMA.x_profile(lo_RAMA.Nb_schift - 1))
+            Else
+                Nud_sta.Value = Max(Nud_end.Value - pas * 2, 1)
+            End If
+        End If
     End Sub
 
     Private Function text_Nub_NOK() As Boolean
