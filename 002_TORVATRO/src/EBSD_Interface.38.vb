@@ -1429,9 +1429,8 @@ Partial Public Class EBSD_Interface
                         End If
 
                     Else
-                        ' Counting starts ten steps below zero, so the lowest tick that can be
-                        ' generated is -10 × pas.
-                        startboucle = -10
+                        ' Counting starts at the step at or below leMin.
+                        startboucle = CInt(Math.Floor(lamap.leMin / pas))
                         i_inf = startboucle * pas
                         While i_inf <= lamap.leMin
                             startboucle += 1
@@ -1481,7 +1480,7 @@ Partial Public Class EBSD_Interface
                             startboucle = 1
                         End If
                     Else
-                        startboucle = -10
+                        startboucle = CInt(Math.Floor(lamap.leMin / pas))
                         i_inf = startboucle * pas
                         While i_inf <= lamap.leMin
                             startboucle += 1
