@@ -472,10 +472,8 @@ Partial Public Class Raman_Form
             lo_RAMA.Derive_param(2) = NUD_Deriv_Sav_Gol_Size.Value
 
             ' Correction is run twice: once with derivative order 1 to capture y_profile_Deriv,
-            ' then with order 2 for y_profile_Deriv2. The user's two plot check boxes are saved
-            ' here and restored afterwards, so the search leaves them as they were.
-            ChkB_Plot_Deriv_First_bis = ChkB_Plot_Deriv_First.Checked
-            ChkB_Plot_Deriv_Secd_bis = ChkB_Plot_Deriv_Secd.Checked
+            ' then with order 2 for y_profile_Deriv2. The user's two plot check boxes were saved
+            ' before the Try and are restored afterwards, so the search leaves them as they were.
 
             ChkB_Plot_Deriv_First.Checked = True
 
