@@ -42,8 +42,6 @@ Partial Public Class PatternAnal
                 ' skips the clean-up so the new maps can still be built.
                 For i = 0 To map_BF_R.Length - 1
                     listmap.Remove(map_BF_R(i))
-                Next
-                For i = 0 To map_BF_R.Length - 1
                     listmap_patx.Remove(map_BF_R(i))
                 Next
             Catch ex As Exception
@@ -463,8 +461,6 @@ Partial Public Class PatternAnal
                 ' and the clean-up is skipped.
                 For i = 0 To map_BF_S.Length - 1
                     listmap.Remove(map_BF_S(i))
-                Next
-                For i = 0 To map_BF_S.Length - 1
                     listmap_patx.Remove(map_BF_S(i))
                 Next
             Catch ex As Exception
@@ -755,10 +751,8 @@ Partial Public Class PatternAnal
                 ' custom sector maps still be produced.
                 For i = 0 To map_BF_S_C.Length - 1
                     listmap.Remove(map_BF_S_C(i))
-
-                Next
-                For i = 0 To map_BF_S_C.Length - 1
                     listmap_patx.Remove(map_BF_S_C(i))
+
                 Next
             Catch ex As Exception
 
