@@ -84,7 +84,7 @@ Partial Public Class Raman_Form
                         g.RotateTransform(-angle)
                         g.DrawString(" Length = " + Math.Round(LongueurMesure, 3).ToString, MyFont, myBrush, CInt(LongueurCoupe - labelDimensions.Width), CInt(-labelDimensions.Height))
                         g.ResetTransform()
-                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 + 10 + PcB_Btmp.Location.X), CInt(y1 + 8 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 + 10), CInt(y1 + 8))
                         'trace des Serifs courts
                         Dim x3 As Single = CSng(x1 - (Math.Sin(angle3) * LongueurSerif))
                         Dim y3 As Single = CSng(y1 - (Math.Cos(angle3) * LongueurSerif))
@@ -105,7 +105,7 @@ Partial Public Class Raman_Form
                         g.RotateTransform(-angle)
                         g.DrawString(" Length = " + Math.Round(LongueurMesure, 3).ToString, MyFont, myBrush, CInt(-LongueurCoupe), 0)
                         g.ResetTransform()
-                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 - diamC / 2 + PcB_Btmp.Location.X), CInt(y1 - 20 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 - diamC / 2), CInt(y1 - 20))
                         Dim x3 As Single = CSng(x1 - (Math.Sin(angle3) * LongueurSerif))
                         Dim y3 As Single = CSng(y1 - (Math.Cos(angle3) * LongueurSerif))
                         Dim x4 As Single = CSng(x1 + (Math.Sin(angle3) * LongueurSerif))
@@ -123,7 +123,7 @@ Partial Public Class Raman_Form
                         g.RotateTransform(angle)
                         g.DrawString(" Length = " + Math.Round(LongueurMesure, 3).ToString, MyFont, myBrush, CInt(LongueurCoupe - labelDimensions.Width), 0)
                         g.ResetTransform()
-                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 + 10 + PcB_Btmp.Location.X), CInt(y1 - 20 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 + 10), CInt(y1 - 20))
                         ' Downward lines mirror the slope, so the serif direction uses pi minus
                         ' the angle.
                         Dim x3 As Single = CSng(x1 - (Math.Sin(Math.PI - angle3) * LongueurSerif))
@@ -143,7 +143,7 @@ Partial Public Class Raman_Form
                         g.RotateTransform(angle)
                         g.DrawString(" Length = " + Math.Round(LongueurMesure, 3).ToString, MyFont, myBrush, CInt(-LongueurCoupe), CInt(-labelDimensions.Height))
                         g.ResetTransform()
-                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 - diamC / 2 + PcB_Btmp.Location.X), CInt(y1 + 8 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " + Math.Round(angle, 2).ToString + "°", MyFont, myBrush, CInt(x1 - diamC / 2), CInt(y1 + 8))
                         Dim x3 As Single = CSng(x1 - (Math.Sin(Math.PI - angle3) * LongueurSerif))
                         Dim y3 As Single = CSng(y1 - (Math.Cos(Math.PI - angle3) * LongueurSerif))
                         Dim x4 As Single = CSng(x1 + (Math.Sin(Math.PI - angle3) * LongueurSerif))
@@ -155,6 +155,10 @@ Partial Public Class Raman_Form
                         y4 = CSng(y2 + (Math.Cos(Math.PI - angle3) * LongueurSerif))
                         g.DrawLine(MyPen, x3, y3, x4, y4)
                     End If
+                    g.Dispose()
+                    MyPen.Dispose()
+                    MyFont.Dispose()
+                    myBrush.Dispose()
                     ' Resets so that the next click starts a new measurement.
                     nbclick = 0
                     x1 = 0
@@ -169,6 +173,7 @@ Partial Public Class Raman_Form
             g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
             Dim halfSize As Integer = 20
             PcB_Btmp.Cursor.DrawStretched(g, New Rectangle(e.Location.X - halfSize, e.Location.Y - halfSize, halfSize * 2, halfSize * 2))
+            g.Dispose()
         End If
 
         ' Instant plot runs when igraph is set and either integration is off or neither horizontal
@@ -272,7 +277,7 @@ Partial Public Class Raman_Form
                                     If nodfils.Checked = True Then
                                         ' Group nodes are not quantities. Each counted node's text
                                         ' must equal a MAP titre for its values to be found.
-                                        If nodfils.Text <> "On Pixels" And nodfils.Text <> "On Grains" And nodfils.Text <> "On Plotted Maps" Then
+                                        If nodfils.Text <> "On Pixels" And nodfils.Text <> "On Grains" And nodfils.Text <> "On Plotted Maps" And ind < 8 Then
                                             ind += 1
                                             nodfils.ForeColor = lesc(ind - 1)
 
@@ -288,6 +293,8 @@ Partial Public Class Raman_Form
                                 Dim X As New MessageBox(msg, False, False, "info")
                                 res = X.ShowDialog()
                                 nbclick = 2
+                                g.Dispose()
+                                Exit Sub
 
 
                             End If
@@ -500,7 +507,7 @@ Partial Public Class Raman_Form
                                     If typecase = 6 Then
 
 
-                                        locCx = CSng(x1 + Math.Abs(x2 - x1) / 2)
+                                        locCx = CSng((x1 + x2) / 2)
                                         locCy = CSng(y1)
                                         locr = CSng(Math.Abs(x2 - x1) / 2 / coeffX)
 
@@ -551,8 +558,8 @@ Partial Public Class Raman_Form
                                                         ' 1.
                                                         matintegrcoupe(i3, i) = matintegrcoupe(i3, i) + va
 
-                                                        If AxisYmin(i3) < matintegrcoupe(i3, i) Then AxisYmin(i3) = matintegrcoupe(i3, i)
-                                                        If AxisYmax(i3) > matintegrcoupe(i3, i) Then AxisYmax(i3) = matintegrcoupe(i3, i)
+                                                        If i2 + 1 > sizeline / 2 And AxisYmin(i3) < matintegrcoupe(i3, i) Then AxisYmin(i3) = matintegrcoupe(i3, i)
+                                                        If i2 + 1 > sizeline / 2 And AxisYmax(i3) > matintegrcoupe(i3, i) Then AxisYmax(i3) = matintegrcoupe(i3, i)
                                                     Else
 
                                                         If .RB_instantplot_abcis_point.Checked Then
@@ -606,16 +613,16 @@ Partial Public Class Raman_Form
                                     For j As Integer = 0 To ind - 1
 
                                         If .RB_instantplot_abcis_point.Checked Then
-                                            .DataGridView_instantplot.Rows(i).Cells(0).Value = matintegrcoupe(j, i) / (count + 1)
+                                            .DataGridView_instantplot.Rows(i).Cells(j).Value = matintegrcoupe(j, i) / (count + 1)
                                             pointSeries(j).Values.Add(New LiveCharts.Defaults.ObservablePoint(i, matintegrcoupe(j, i) / (count + 1)))
                                         Else
-                                            .DataGridView_instantplot.Rows(i).Cells(0).Value = matintegrcoupe(j, i) / (count + 1)
+                                            .DataGridView_instantplot.Rows(i).Cells(j).Value = matintegrcoupe(j, i) / (count + 1)
                                             pointSeries(j).Values.Add(New LiveCharts.Defaults.ObservablePoint(i * lo_RAMA.stepX, matintegrcoupe(j, i) / (count + 1)))
                                         End If
                                     Next
                                 Next
                                 For i3 As Integer = 0 To ind - 1
-                                    .CartesianChart_instantplot.Series.Add(pointSeries(i3))
+                                    If Not .CartesianChart_instantplot.Series.Contains(pointSeries(i3)) Then .CartesianChart_instantplot.Series.Add(pointSeries(i3))
                                 Next
 
                             Else
@@ -676,6 +683,7 @@ Partial Public Class Raman_Form
 
 
                         End If
+                        g.Dispose()
 
                         ' Columns(0) throws when the grid has no columns, and the error is ignored
                         ' here.
@@ -699,7 +707,7 @@ Partial Public Class Raman_Form
         If CB_multiplot.Checked And RB_free_shape.Checked Then
 
             Dim coeffX As Single = CSng(PcB_Btmp.Width / lo_RAMA.NbpixX / lo_RAMA.stepX) ' facteur  de conv mesure pixel distance ref pcbox 
-            Dim coeffY As Single = CSng(PcB_Btmp.Width / lo_RAMA.NbpixY / lo_RAMA.stepY) ' facteur  de conv mesure pixel distance ref pcbox 
+            Dim coeffY As Single = CSng(PcB_Btmp.Height / lo_RAMA.NbpixY / lo_RAMA.stepY) ' facteur  de conv mesure pixel distance ref pcbox 
 
             Dim mpoint As PointF = New Point(e.X, e.Y)
 
@@ -751,8 +759,10 @@ Partial Public Class Raman_Form
             ' on every vertex.
             If nbpointcustomarea > 1 Then
 
-                g.FillPolygon(New System.Drawing.SolidBrush(Color.FromArgb(96, 30, 144, 255)), listpointcustomarea)
-                g.DrawPolygon(New Pen(Brushes.DodgerBlue, 2), listpointcustomarea)
+                Using polyBrush As New System.Drawing.SolidBrush(Color.FromArgb(96, 30, 144, 255)), polyPen As New Pen(Brushes.DodgerBlue, 2)
+                    g.FillPolygon(polyBrush, listpointcustomarea)
+                    g.DrawPolygon(polyPen, listpointcustomarea)
+                End Using
                 For i As Integer = 0 To nbpointcustomarea - 1
                     g.FillPie(Brushes.GhostWhite, listpointcustomarea(i).X - r1, listpointcustomarea(i).Y - r1, r1 * 2, r1 * 2, 0, 360)
 
@@ -760,6 +770,7 @@ Partial Public Class Raman_Form
             ElseIf nbpointcustomarea = 1 Then
                 g.FillPie(Brushes.GhostWhite, listpointcustomarea(0).X - r1, listpointcustomarea(0).Y - r1, r1 * 2, r1 * 2, 0, 360)
             End If
+            g.Dispose()
 
         End If
 
