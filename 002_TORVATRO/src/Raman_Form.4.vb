@@ -316,14 +316,14 @@ Partial Public Class Raman_Form
 
         ' Takes the first wavenumber above each peak bound. If none is above, the defaults of 0
         ' and the last index stay.
-        For i = 0 To lo_RAMA.Nb_schift
+        For i = 0 To lo_RAMA.x_profile.Length - 1
             If lo_RAMA.x_profile(i) > NUD_pic_sta_0.Value Then
                 Indice_Raman_Select_Inf = i
                 Exit For
             End If
         Next
 
-        For i = 0 To lo_RAMA.Nb_schift
+        For i = 0 To lo_RAMA.x_profile.Length - 1
             If lo_RAMA.x_profile(i) > NUD_pic_end_0.Value Then
                 Indice_Raman_Select_Sup = i
                 Exit For
