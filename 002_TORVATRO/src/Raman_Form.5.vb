@@ -7,7 +7,7 @@ Partial Public Class Raman_Form
     '   Initialisation du graphique
     '***********************************************************************
     Public Sub Init_Graphique(the_chart As DataVisualization.Charting.Chart, Optional clear_series As Boolean = False)
-        ' Only the series are cleared. Each call adds another title, and the settings below change
+        ' Only the series are cleared. The title is added only once, and the settings below change
         ' only the first one.
         If clear_series = True Then
             the_chart.Series.Clear()
@@ -16,7 +16,7 @@ Partial Public Class Raman_Form
         ' The background image is centred at its own size, without scaling.
         the_chart.ChartAreas.Item(0).BackImageWrapMode = DataVisualization.Charting.ChartImageWrapMode.Unscaled
         the_chart.BackColor = Color.Transparent
-        the_chart.Titles.Add(0)
+        If the_chart.Titles.FindByName("0") Is Nothing Then the_chart.Titles.Add(0)
         the_chart.Titles(0).Visible = False
         the_chart.Titles(0).Font = Font_Titres
         the_chart.Titles(0).ForeColor = Color.GhostWhite
@@ -105,7 +105,9 @@ Partial Public Class Raman_Form
                     VHTsmallGraphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
                     VHTsmallGraphics.DrawImage(PcB_Btmp.Image, New Rectangle(0, 0, wsizeinit, hsizeinit),
                              New Rectangle(e.X - VHSISmallSizeW, e.Y - VHSISmallSizeH, wsizeinit, hsizeinit), GraphicsUnit.Pixel)
+                    Dim old_zoom_image As Image = pic_zoom.BackgroundImage
                     pic_zoom.BackgroundImage = VHTSmallimage
+                    If old_zoom_image IsNot Nothing Then old_zoom_image.Dispose()
                     ' Four short ticks around the centre leave a gap so the hovered pixel stays
                     ' visible.
                     VHTsmallGraphics.DrawLine(Pens.GreenYellow, VHSISmallSizeW + 1, VHSISmallSizeH - 4, VHSISmallSizeW + 1, VHSISmallSizeH - 1)
@@ -198,7 +200,7 @@ Partial Public Class Raman_Form
                         ' unrotated drawing.
                         g.DrawString(" Length = " & Math.Round(LongueurMesure, 3).ToString, textfont, textcolor, New Point(diag - textsize.Width, -textsize.Height))
                         g.ResetTransform()
-                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 + 10 + PcB_Btmp.Location.X, y1 + 8 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 + 10, y1 + 8))
                         Dim Xp1 As Single
                         Dim Yp1 As Single
                         Dim xP2 As Single
@@ -221,7 +223,7 @@ Partial Public Class Raman_Form
                         g.RotateTransform(-AngleEnDegre)
                         g.DrawString(" Length = " & Math.Round(LongueurMesure, 3).ToString, textfont, textcolor, New Point(-diag, 0))
                         g.ResetTransform()
-                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 - rayon / 2 + PcB_Btmp.Location.X, y1 - 20 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 - rayon / 2, y1 - 20))
                         Dim Xp1 As Single
                         Dim Yp1 As Single
                         Dim xP2 As Single
@@ -242,7 +244,7 @@ Partial Public Class Raman_Form
                         g.RotateTransform(AngleEnDegre)
                         g.DrawString(" Length = " & Math.Round(LongueurMesure, 3).ToString, textfont, textcolor, New Point(diag - textsize.Width, 0))
                         g.ResetTransform()
-                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 + 10 + PcB_Btmp.Location.X, y1 - 20 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 + 10, y1 - 20))
                         Dim Xp1 As Single
                         Dim Yp1 As Single
                         Dim xP2 As Single
@@ -265,7 +267,7 @@ Partial Public Class Raman_Form
                         g.RotateTransform(AngleEnDegre)
                         g.DrawString(" Length = " & Math.Round(LongueurMesure, 3).ToString, textfont, textcolor, New Point(-diag, -textsize.Height))
                         g.ResetTransform()
-                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 - rayon / 2 + PcB_Btmp.Location.X, y1 + 8 + PcB_Btmp.Location.Y))
+                        g.DrawString(" Angle = " & Math.Round(AngleEnDegre, 2).ToString & "°", textfont, textcolor, New Point(x1 - rayon / 2, y1 + 8))
                         Dim Xp1 As Single
                         Dim Yp1 As Single
                         Dim xP2 As Single
@@ -281,6 +283,11 @@ Partial Public Class Raman_Form
                         yp2 = y2 + Math.Cos(Math.PI - anglediagrad) * pts_width
                         g.DrawLine(pen_measure, Xp1, Yp1, xP2, yp2)
                     End If
+                    g.Dispose()
+                    pen_measure.Dispose()
+                    textfont.Dispose()
+                    textcolor.Dispose()
+                    TransparentBrush.Dispose()
                 End If
                 ' The preview is drawn only when a start point exists and integration is either
                 ' off or neither horizontal nor vertical.
@@ -317,6 +324,7 @@ Partial Public Class Raman_Form
                         g.DrawEllipse(pen_instantplot, Rectangle_pour_arc)
 
                     End If
+                    g.Dispose()
 
                 End If
 
@@ -334,24 +342,27 @@ Partial Public Class Raman_Form
 
                     ' A negative lenumpointbouge means no vertex is being dragged.
                     If lenumpointbouge >= 0 Then
-                        NumPixXlocMouse = Int(pos_x_mouse / lo_RAMA.stepX)
-                        NumPixYlocMouse = Int(pos_y_mouse / lo_RAMA.stepY)
+                        NumPixXlocMouse = Int((pos_x_mouse - lo_RAMA.leminX) / lo_RAMA.stepX)
+                        NumPixYlocMouse = Int((pos_y_mouse - lo_RAMA.leminY) / lo_RAMA.stepY)
                         PcB_Btmp.Refresh()
                         Panel43.Refresh()
                         ' The dragged vertex follows the pointer, and the polygon is redrawn over
                         ' the refreshed image.
                         listpointcustomarea(lenumpointbouge) = LocalMousePosition
                         If nbpointcustomarea > 1 Then
-                            g.FillPolygon(New SolidBrush(Color.FromArgb(96, 30, 144, 255)), listpointcustomarea)
-                            g.DrawPolygon(New Pen(Brushes.DodgerBlue, 2), listpointcustomarea)
+                            Using polyBrush As New SolidBrush(Color.FromArgb(96, 30, 144, 255)), polyPen As New Pen(Brushes.DodgerBlue, 2)
+                                g.FillPolygon(polyBrush, listpointcustomarea)
+                                g.DrawPolygon(polyPen, listpointcustomarea)
+                            End Using
                             For i = 0 To nbpointcustomarea - 1
                                 g.FillPie(Brushes.GhostWhite, listpointcustomarea(i).X - r, listpointcustomarea(i).Y - r, r * 2, r * 2, 0, 360)
                             Next
-                        ElseIf nbpointcustomarea = 0 Then
+                        ElseIf nbpointcustomarea = 1 Then
                             g.FillPie(Brushes.GhostWhite, listpointcustomarea(0).X - r, listpointcustomarea(0).Y - r, r * 2, r * 2, 0, 360)
                         End If
 
                     End If
+                    g.Dispose()
                 End If
             End If
 

@@ -25,7 +25,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End Get
         End Property
 
-        Friend Function FindByName(name As String) As T
+        Public Function FindByName(name As String) As T
             Return Me.FirstOrDefault(Function(e) e.Name = name)
         End Function
 
