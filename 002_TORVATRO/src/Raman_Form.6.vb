@@ -70,9 +70,9 @@ Partial Public Class Raman_Form
             ' indice_Inf is one less: the last point at or below it.
             Indice_Raman_Draw_Inf = i
 
-            ' If the first x already exceeds the lower bound, indice_Inf is -1 and Array.Copy
-            ' throws, so the Catch leaves an empty chart.
-            Dim indice_Inf As Integer = i - 1
+            ' If the first x already exceeds the lower bound, indice_Inf stays at 0 so the copy
+            ' starts at the first point.
+            Dim indice_Inf As Integer = Max(i - 1, 0)
 
             For i = 0 To lo_RAMA.x_profile.Length - 1 ' Trouver indice X_max
                 If (lo_RAMA.x_profile(i) > NuD_Masq_Draw_Sup.Value) Then Exit For
@@ -139,13 +139,13 @@ Partial Public Class Raman_Form
                     Dim j As Integer
                     For j = 0 To lo_RAMA.x_profile.Length - 1 ' Trouver indice X_fit
                         ' j is the first point at or beyond the peak centre, and the line starts
-                        ' at the intensity of the point before it. That intensity always comes
-                        ' from y_profile_Cor, even when the sum is shown. A centre at or below the
-                        ' first x gives j = 0 and index -1, which throws.
+                        ' at the intensity of the point before it. That intensity comes from the
+                        ' curve shown. A centre at or below the first x gives j = 0, and the
+                        ' first point is used.
                         If (lo_RAMA.x_profile(j) >= lo_RAMA.Fit_Wave_Num(i)) Then Exit For
                     Next
 
-                    temp_series.Points.AddXY(lo_RAMA.Fit_Wave_Num(i), lo_RAMA.y_profile_Cor(j - 1))
+                    temp_series.Points.AddXY(lo_RAMA.Fit_Wave_Num(i), curr_data_Y_full(Max(j - 1, 0)))
                     ' The fixed top of 100000 is clipped by the Y axis maximum.
                     temp_series.Points.AddXY(lo_RAMA.Fit_Wave_Num(i), 100000)
                     Chart1.Series.Add(temp_series)
@@ -196,20 +196,20 @@ Partial Public Class Raman_Form
 
 
                     ' Decimals grow as the magnitude shrinks: 0 at |v| ≥ 1, 1 below 1, 2 below
-                    ' 0.1. Rounding the magnitude keeps the sign, so -0.0437 gives -0.04.
+                    ' 0.1. Rounding outward keeps the data inside the axis, so -0.0437 gives -0.05.
                     new_scale = 0
                     If Abs(Ymin_I) < 1 Then new_scale = 1
                     If Abs(Ymin_I) < 0.1 Then new_scale = 2
                     ' Both derivatives share AxisY2, so when both are checked the second
                     ' derivative's limits replace these.
-                    .ChartAreas(0).AxisY2.Minimum = Math.Sign(Ymin_I) * Round(Abs(Ymin_I), new_scale)
+                    .ChartAreas(0).AxisY2.Minimum = Floor(Ymin_I * 10 ^ new_scale) / 10 ^ new_scale
 
 
                     new_scale = 0
                     If Abs(Ymax_I) < 1 Then new_scale = 1
                     If Abs(Ymax_I) < 0.1 Then new_scale = 2
 
-                    .ChartAreas(0).AxisY2.Maximum = Round(Ymax_I, new_scale)
+                    .ChartAreas(0).AxisY2.Maximum = Ceiling(Ymax_I * 10 ^ new_scale) / 10 ^ new_scale
                     .ChartAreas(0).AxisY2.Crossing = 0
 
                     ' DataBindXY makes one point per element, so indx below addresses the matching
@@ -276,14 +276,14 @@ Partial Public Class Raman_Form
                     new_scale = 0
                     If Abs(Ymin_I) < 1 Then new_scale = 1
                     If Abs(Ymin_I) < 0.1 Then new_scale = 2
-                    .ChartAreas(0).AxisY2.Minimum = Math.Sign(Ymin_I) * Round(Abs(Ymin_I), new_scale)
+                    .ChartAreas(0).AxisY2.Minimum = Floor(Ymin_I * 10 ^ new_scale) / 10 ^ new_scale
 
 
                     new_scale = 0
                     If Abs(Ymax_I) < 1 Then new_scale = 1
                     If Abs(Ymax_I) < 0.1 Then new_scale = 2
 
-                    .ChartAreas(0).AxisY2.Maximum = Round(Ymax_I, new_scale)
+                    .ChartAreas(0).AxisY2.Maximum = Ceiling(Ymax_I * 10 ^ new_scale) / 10 ^ new_scale
                     .ChartAreas(0).AxisY2.Crossing = 0
 
                     Derive_Series.Points.DataBindXY(Temp_X_full, Temp_Y_full)
@@ -425,9 +425,8 @@ Partial Public Class Raman_Form
                         Chart1.Series.Add(temp_series)
                     End If
 
-                    ' Residuals are drawn only when ChkB_X_Inverse is checked. If y_profile_Fit is
-                    ' Nothing here, Count throws and the Catch clears the chart.
-                    If ChkB_X_Inverse.Checked Then
+                    ' Residuals are drawn only when ChkB_X_Inverse is checked and a fit exists.
+                    If ChkB_X_Inverse.Checked AndAlso lo_RAMA.y_profile_Fit IsNot Nothing Then
 
                         '--------------------------------------------------------------------------------------------------------------------------
                         '-------------------Draw Residuals---------------------------
