@@ -272,7 +272,7 @@ Partial Public Class Raman_Form
         For i = 0 To lo_RAMA.Nbpix - 1
             lo_RAMA.indice_profile_courant = i
             list_som_int_interv(i) = 0
-            For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
+            For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor_tous.GetLength(1) - 1)
                 list_som_int_interv(i) += lo_RAMA.y_profile_Cor_tous(i, j)
             Next
         Next
@@ -391,7 +391,7 @@ Partial Public Class Raman_Form
                 list_som_int_interv(i) = 0
                 ' Inclusive bounds, as in extrait_val_peak. The toto entries start at 0, so the
                 ' sum needs no reset.
-                For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
+                For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor.Length - 1)
                     toto(i) += lo_RAMA.y_profile_Cor(j)
                 Next
             Next
@@ -410,8 +410,8 @@ Partial Public Class Raman_Form
                 Correction()
                 ' Each pixel is read and corrected again here. The values do not come from
                 ' y_profile_Cor_tous.
-                val_max = lo_RAMA.y_profile_Cor(0)
-                For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
+                val_max = lo_RAMA.y_profile_Cor(Indice_Raman_Select_Inf)
+                For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor.Length - 1)
                     If lo_RAMA.y_profile_Cor(j) > val_max Then
                         val_max = lo_RAMA.y_profile_Cor(j)
                     End If
