@@ -267,7 +267,9 @@ Partial Public Class Raman_Form
                 CB_mixing_map3.Items.Item(3)
 
 
+        Dim oldImageList As ImageList = ListView1.LargeImageList
         ListView1.LargeImageList = Nothing
+        If oldImageList IsNot Nothing Then oldImageList.Dispose()
         ListView1.LargeImageList = imageListLarge
 
 
@@ -539,12 +541,23 @@ Partial Public Class Raman_Form
 
             End If
 
+            couleurBackGround.Dispose()
+            LaBarre.Dispose()
+            Stylo.Dispose()
+            myFont3.Dispose()
+            myFont4.Dispose()
+            myBrush.Dispose()
+            myFont.Dispose()
+            grfx.Dispose()
+
         Catch ex As Exception
 
         End Try
 
         ' Assigned even after a drawing failure, so the legend shows whatever was drawn, blank at
         ' worst.
+        Dim oldLegendImage As Image = PB_legende.Image
         PB_legende.Image = lim_PB_legendes
+        If oldLegendImage IsNot Nothing AndAlso oldLegendImage IsNot lim_PB_legendes Then oldLegendImage.Dispose()
     End Sub
 End Class
