@@ -110,6 +110,7 @@ Public Class Raman_Instant_Plot
             Dim bmp As Bitmap = New Bitmap(CartesianChart_instantplot.Width, CartesianChart_instantplot.Height, PixelFormat.Format32bppArgb)
             CartesianChart_instantplot.DrawToBitmap(bmp, New Rectangle(0, 0, CartesianChart_instantplot.Width, CartesianChart_instantplot.Height))
             bmp.Save(fil1)
+            bmp.Dispose()
             CartesianChart_instantplot.BackColor = Color.Transparent
             Application.DoEvents()
 
