@@ -54,6 +54,7 @@ Public Class Raman_PCA
     Private Qualites12() As Double
     Private colorbar_contributions As une_colorbar
     Private FILE_DATA As OpenDialogInfo
+    Private data_file_loaded As Boolean
     ''' <summary>
     ''' One color per wavenumber for the arrows. Several methods declare locals with the same name
     ''' for colorbar colors.
@@ -368,8 +369,8 @@ Public Class Raman_PCA
 
                 ' The arrow is scaled by the same factor as the circle radius, so a loading of 1
                 ' reaches the circle.
-                var_x(1) = Compo_principales(i, 0) * color_max * alpha
-                var_y(1) = Compo_principales(i, 1) * color_max * alpha
+                var_x(1) = Compo_principales(i, NUD_CPA_X_axis.Value - 1) * color_max * alpha
+                var_y(1) = Compo_principales(i, NUD_CPA_Y_axis.Value - 1) * color_max * alpha
 
                 Chart_PCA.Series("VAR:" & (i + 2).ToString).Points.DataBindXY(var_x, var_y)
                 Chart_PCA.Series("VAR:" & (i + 2).ToString).Points.ElementAt(0).MarkerSize = 0
@@ -624,7 +625,7 @@ Public Class Raman_PCA
 
     ''' <summary>
     ''' set1 to set4 load fixed tables with their own sizes and labels, in the same (variable,
-    ''' individual) layout. Any other name reads the corrected profiles.
+    ''' individual) layout. file rereads the loaded data file; any other name reads the corrected profiles.
     ''' </summary>
     Private Sub fais_la_matrice_DATA(leset As String)
         Select Case leset
@@ -1136,6 +1137,8 @@ Public Class Raman_PCA
                 var_label(4) = "VAR5"
                 var_label(5) = "VAR6"
 
+            Case "file"
+                read_data(FILE_DATA.fullpath)
             Case Else
 
                 init_data_3()
@@ -1220,7 +1223,11 @@ Public Class Raman_PCA
 
     Private Sub btn_analyse_Click(sender As Object, e As EventArgs) Handles BTN_ANALYSE.Click
         ' The result panels stay hidden until an analysis has produced data for them.
-        AnalysePCA("")
+        If data_file_loaded Then
+            AnalysePCA("file")
+        Else
+            AnalysePCA("")
+        End If
         Panel_clusters.Visible = True
         Panel_results.Visible = True
 
@@ -1270,6 +1277,7 @@ Public Class Raman_PCA
                 FILE_DATA = Extract_OpenDialogInfo_from_fullpath(OpenFileDialog_data.FileName, 4)
                 lbl_data_file.Text = OpenFileDialog_data.FileName
                 read_data(FILE_DATA.fullpath)
+                data_file_loaded = True
             End If
             BTN_ANALYSE.Visible = True
 
@@ -1290,6 +1298,7 @@ Public Class Raman_PCA
         Dim separator_name As String
 
         srcFile = New System.IO.StreamReader(lefichier)
+        Try
         line1 = srcFile.ReadLine     'ligne 0 pour nom
         line1 = srcFile.ReadLine     'ligne 1 pour separator
         tab = line1.Split(New String() {" "}, StringSplitOptions.RemoveEmptyEntries)
@@ -1342,7 +1351,9 @@ Public Class Raman_PCA
                 data_matrix(j, i) = CDbl(tab(j + 1))
             Next
         Next
-        srcFile.Close()
+        Finally
+            srcFile.Close()
+        End Try
 
     End Sub
 
@@ -1478,9 +1489,8 @@ Public Class Raman_PCA
             For i_data = 0 To nb_data - 1
                 If i_cluster = labels_clusters(i_data) Then
                     For i_vars = 0 To nb_var - 1
-                        ' Each entry accumulates the raw intensities of the cluster's profiles.
-                        ' Nothing here divides by the member count, so the curve height grows with
-                        ' cluster size.
+                        ' Each entry accumulates the raw intensities of the cluster's profiles;
+                        ' the sums are divided by the member count when the curves are built.
                         cluster_moyenneprofile(i_cluster, i_vars) += data_matrix(i_vars, i_data)
 
                     Next
@@ -1493,8 +1503,9 @@ Public Class Raman_PCA
 
         For i_cluster = 0 To clusters.Count - 1
             Dim lesdatacluster As New Series
+            Dim nb_membres As Integer = Math.Max(1, labels_clusters.Count(Function(l) l = i_cluster))
             For i_vars = 0 To nb_var - 1
-                vals_data(i_vars) = cluster_moyenneprofile(i_cluster, i_vars)
+                vals_data(i_vars) = cluster_moyenneprofile(i_cluster, i_vars) / nb_membres
 
             Next
 
@@ -1608,10 +1619,10 @@ Public Class Raman_PCA
 
 
         Try
-            For v As Integer = 0 To listmap_raman.Count - 1
+            For v As Integer = listmap_raman.Count - 1 To 0 Step -1
 
                 Dim ledebut As String = listmap_raman(v).titre
-                If listmap_raman(v).titre.Substring(0, 7) = "Cluster" Then listmap_raman.Remove(listmap_raman(v))
+                If listmap_raman(v).titre.StartsWith("Cluster", StringComparison.Ordinal) Then listmap_raman.Remove(listmap_raman(v))
             Next
         Catch ex As Exception
 
@@ -1736,14 +1747,14 @@ Public Class Raman_PCA
         If SaveFileDialog_PCA.ShowDialog = Windows.Forms.DialogResult.OK Then
             lepath = System.IO.Path.GetFullPath(SaveFileDialog_PCA.FileName)
             FileWriter = New System.IO.StreamWriter(lepath)
+            Try
 
             FileWriter.WriteLine("File generated by TORVATRO-software")
             FileWriter.WriteLine("F" & NUD_CPA_X_axis.Value.ToString & "  F" & NUD_CPA_Y_axis.Value.ToString & "  Qualities  Contributions")
 
-            ' The row count comes from Series(0), which is the circle when components are shown
-            ' and the data points otherwise. Each series adds X, Y, quality and contribution
-            ' columns, and series with fewer points write - - instead.
-            nbpoints = Chart_PCA.Series(0).Points.Count
+            ' The row count is the number of profiles. Each series adds X, Y, quality and
+            ' contribution columns, and series with fewer points write - - instead.
+            nbpoints = nb_data
 
             debut_PGB("Writing txt file", 0, 0)
             For k = 0 To nbpoints - 1
@@ -1759,7 +1770,9 @@ Public Class Raman_PCA
                 FileWriter.WriteLine(valeur)
             Next
 
-            FileWriter.Close()
+            Finally
+                FileWriter.Close()
+            End Try
             fin_PGB()
 
             Dim ans As DialogResult = (New MessageBox("The file has been saved", False, False, "succes")).ShowDialog()
@@ -1836,6 +1849,7 @@ Public Class Raman_PCA
             bmp = New Bitmap(Chart1.Width, Chart1.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Chart1.DrawToBitmap(bmp, New Rectangle(0, 0, Chart1.Width, Chart1.Height))
             bmp.Save(lepath)
+            bmp.Dispose()
             Chart1.BackColor = Color.Transparent
             Application.DoEvents()
             Dim ans As DialogResult = (New MessageBox("The graphic has been saved", False, False, "succes")).ShowDialog()
@@ -1862,6 +1876,7 @@ Public Class Raman_PCA
             bmp = New Bitmap(Chart_PCA.Width, Chart_PCA.Height, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Chart_PCA.DrawToBitmap(bmp, New Rectangle(0, 0, Chart_PCA.Width, Chart_PCA.Height))
             bmp.Save(lepath)
+            bmp.Dispose()
             Chart_PCA.BackColor = Color.Transparent
             Application.DoEvents()
             Dim ans As DialogResult = (New MessageBox("The graphic has been saved", False, False, "succes")).ShowDialog()
