@@ -84,8 +84,8 @@ Partial Public Class Rolling
                 ' Until here, force and torque are per unit width.
                 ForceLam = ForceLam * largeurbande
                 CoupleLam = CoupleLam * largeurbande / 1000  'kN.m
-                ' velup / rayondef is an angular speed in 1/s.
-                puissanceLam = CoupleLam * velup / rayondef
+                ' velup / rollrayon is the roll angular speed in 1/s.
+                puissanceLam = CoupleLam * velup / rollrayon
 
                 lbl_Glissement.Text = Math.Round(glissement, 3).ToString
                 lbl_BEnV.Text = Math.Round(VEnB, 1).ToString
@@ -427,7 +427,7 @@ Partial Public Class Rolling
                         f2.Close()
 
                         Dim result As DialogResult
-                        Dim msg = "The velocity file composed of " + count_elem.ToString + " increments, has been created in your working directory"
+                        Dim msg = "The velocity file composed of " + (count_elem + 1).ToString + " increments, has been created in " + outfull
                         Dim mySdecision As New MessageBox(msg, False, False, "succes")
 
                         result = mySdecision.ShowDialog()
