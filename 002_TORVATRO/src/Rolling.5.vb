@@ -104,9 +104,9 @@ Partial Public Class Rolling
                 k = 5000
                 nn = 0
                 ' For kk of 6000 the arrays hold Int(6000 / 2) = 3000 points, scans 0 to 2999. An
-                ' odd kk such as 5001 also gives 2500 points, because the Double bound 2499.5 ends
-                ' the loop at 2499.
-                For j = 0 To kk / 2 - 1
+                ' odd kk such as 5001 also gives 2500 points, because the bound Int(5001 / 2) - 1
+                ' ends the loop at 2499.
+                For j = 0 To Int(kk / 2) - 1
                     DataSource = Math.Min(j, k)
                     yb(nn) = DataSource
                     yby(nn) = Force_Up(DataSource)
@@ -417,9 +417,9 @@ Partial Public Class Rolling
         Init_Graphique(Chart_Forces)
 
 
-        ' Proceeds when at least one of the two entered speeds is at most VRotMax. CSng throws if
+        ' Proceeds when both entered speeds are at most VRotMax. CSng throws if
         ' either box does not hold a number.
-        If ((CSng((TB_Speed_Lower_Acq.Text)) <= VRotMax) Or (CSng((TB_Speed_Upper_Acq.Text)) <= VRotMax)) Then
+        If ((CSng((TB_Speed_Lower_Acq.Text)) <= VRotMax) And (CSng((TB_Speed_Upper_Acq.Text)) <= VRotMax)) Then
 
             '' PREPARATION OF DAQ
             VoltUp = CDec(CSng(TB_Speed_Upper_Acq.Text) * VoltMax / VRotMax)
@@ -504,7 +504,7 @@ Partial Public Class Rolling
                             MsgBox(ex.Message)
 
                         Finally
-                            taskhandle.Dispose()
+                            If taskhandle IsNot Nothing Then taskhandle.Dispose()
 
                         End Try
 
@@ -519,7 +519,7 @@ Partial Public Class Rolling
                             MsgBox(ex.Message)
 
                         Finally
-                            taskhandle2.Dispose()
+                            If taskhandle2 IsNot Nothing Then taskhandle2.Dispose()
 
                         End Try
 
@@ -542,7 +542,7 @@ Partial Public Class Rolling
                             MsgBox(ex.Message)
 
                         Finally
-                            taskhandle.Dispose()
+                            If taskhandle IsNot Nothing Then taskhandle.Dispose()
 
                         End Try
 
@@ -557,7 +557,7 @@ Partial Public Class Rolling
                             MsgBox(ex.Message)
 
                         Finally
-                            taskhandle2.Dispose()
+                            If taskhandle2 IsNot Nothing Then taskhandle2.Dispose()
 
                         End Try
                     End If
