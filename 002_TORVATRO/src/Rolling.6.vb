@@ -75,11 +75,13 @@ Partial Public Class Rolling
 
             Force_Up(kompteur) = dataUp(0)
         Catch ex As DaqException
+            LoopTimer.Enabled = False
             MsgBox(ex.Message)
+            Exit Sub
         Finally
             ' The task is disposed on every tick, success or failure, so the next tick can create
             ' a fresh task on the same channel.
-            TaskAcqVoltUp.Dispose()
+            If TaskAcqVoltUp IsNot Nothing Then TaskAcqVoltUp.Dispose()
         End Try
 
         Try
@@ -91,9 +93,11 @@ Partial Public Class Rolling
 
             Force_Do(kompteur) = dataDown(0)
         Catch ex As DaqException
+            LoopTimer.Enabled = False
             MsgBox(ex.Message)
+            Exit Sub
         Finally
-            TaskAcqVoltDown.Dispose()
+            If TaskAcqVoltDown IsNot Nothing Then TaskAcqVoltDown.Dispose()
         End Try
 
         ' The chart is redrawn with all points up to kompteur.
@@ -217,11 +221,11 @@ Partial Public Class Rolling
     ''' </summary>
     Private Sub Q_speedUp_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles Q_speedUp.MouseHover, Q_speedUp_Acq.MouseHover
         ToolTip2.ToolTipTitle = "TORVATRO Help"
-        ToolTip2.SetToolTip(Q_speedUp, "Rotational speed of the upper roll, from 0 to 17 rpm")
+        ToolTip2.SetToolTip(DirectCast(sender, Control), "Rotational speed of the upper roll, from 0 to 17 rpm")
     End Sub
     Private Sub Q_speedbottom_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles Q_speedbottom.MouseHover, Q_speedbottom_Acq.MouseHover
         ToolTip2.ToolTipTitle = "TORVATRO Help"
-        ToolTip2.SetToolTip(Q_speedbottom, "Rotational speed of the bottom roll, from 0 to 17 rpm")
+        ToolTip2.SetToolTip(DirectCast(sender, Control), "Rotational speed of the bottom roll, from 0 to 17 rpm")
     End Sub
     Private Sub Q_speedratio_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles Q_speedratio.MouseHover
         ToolTip2.ToolTipTitle = "TORVATRO Help"
@@ -241,7 +245,7 @@ Partial Public Class Rolling
     End Sub
     Private Sub Q_longueur_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles Q_longueur.MouseHover, PictureBox1.MouseHover
         ToolTip2.ToolTipTitle = "TORVATRO Help"
-        ToolTip2.SetToolTip(Q_longueur, "Initial sheet length in mm")
+        ToolTip2.SetToolTip(DirectCast(sender, Control), "Initial sheet length in mm")
     End Sub
     Private Sub Q_largeur_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles Q_largeur.MouseHover
         ToolTip2.ToolTipTitle = "TORVATRO Help"
