@@ -130,6 +130,7 @@ Public Class SEIFERT_File
                     FileOpen(fichdata, Nom_Fichier(ifig - 1), OpenMode.Input, OpenAccess.Read)
                 Catch ex As Exception
                     MsgBox(Nom_Fichier(ifig - 1))
+                    Continue For
                 End Try
                 ' The counter is never reset, so each call appends figures after those already
                 ' read. Figures are numbered from 1 and may not exceed nbe_fig_max (12), or
@@ -143,6 +144,7 @@ Public Class SEIFERT_File
                     If EOF(fichdata) Or (Num_ligne = 5000) Then
                         If Num_ligne = 5000 Then
                             MsgBox("The header of the file is much larger than expected. Unable to read the file.", MsgBoxStyle.Information, "TORVATRO")
+                            FileClose(fichdata)
                             Exit Sub
                         End If
                         Exit Do
@@ -263,6 +265,7 @@ Public Class SEIFERT_File
                 FileClose(fichdata)
             Next ifig 'Loop for number of file to read (ifig)
         Catch ex As Exception
+            If fichdata <> 0 Then FileClose(fichdata)
             MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
         End Try
         ' Releases the header buffer once all files are processed.
