@@ -2410,7 +2410,7 @@ Partial Public Class Schmid_factor
                 tableau(7, 1) = "("
                 tableau(7, 2) = "1"
                 tableau(7, 3) = "1"
-                tableau(7, 4) = "1"
+                tableau(7, 4) = "-1"
                 tableau(7, 5) = ")"
                 tableau(7, 6) = "<"
                 tableau(7, 7) = "0"
