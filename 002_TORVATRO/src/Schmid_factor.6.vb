@@ -53,6 +53,7 @@ Partial Public Class Schmid_factor
             ' The StreamWriter created from a path overwrites any previous file of that name.
             SCHMID_Fichier = New System.IO.StreamWriter(DirName_TORVATRO & "\TORVATRO_OUT_Schmid.txt")
         End If
+        Try
 
         ReDim Preserve SSlist(totSS - 1)
         ReDim Preserve SSlist(totSS - 1)
@@ -184,6 +185,7 @@ Partial Public Class Schmid_factor
                                 Dim mmi As Single
                                 mmi = Math.Max(Math.Abs(X), Math.Abs(Y))
                                 mmi = Math.Max(mmi, Math.Abs(Z))
+                                If mmi = 0 Then mmi = 1
                                 miller_norm(0) = X / mmi
                                 miller_norm(1) = Y / mmi
                                 miller_norm(2) = -X / mmi - Y / mmi
@@ -216,6 +218,7 @@ Partial Public Class Schmid_factor
 
                                 Dim norm As Single
                                 norm = Math.Sqrt(normdes_plans(0) * normdes_plans(0) + normdes_plans(1) * normdes_plans(1) + normdes_plans(2) * normdes_plans(2))
+                                If norm = 0 Then norm = 1
                                 normdes_plans(0) = normdes_plans(0) / norm
                                 normdes_plans(1) = normdes_plans(1) / norm
                                 normdes_plans(2) = normdes_plans(2) / norm
@@ -239,11 +242,12 @@ Partial Public Class Schmid_factor
                                 End If
 
                                 norm = Math.Sqrt(sensdirect(0) * sensdirect(0) + sensdirect(1) * sensdirect(1) + sensdirect(2) * sensdirect(2))
+                                If norm = 0 Then norm = 1
                                 sensdirect(0) = sensdirect(0) / norm
                                 sensdirect(1) = sensdirect(1) / norm
                                 sensdirect(2) = sensdirect(2) / norm
 
-                            Else
+                            ElseIf Not (normdes_plans(0) = 0 And normdes_plans(1) = 0 And normdes_plans(2) = 0) Then
 
                                 Dim SC As vecteur = calculnormal(normdes_plans(0), normdes_plans(1), normdes_plans(2), lo_EBSD.les_phases(Ph - 1), 0)
                                 normdes_plans(0) = SC.X : normdes_plans(1) = SC.Y : normdes_plans(2) = SC.Z
@@ -361,6 +365,9 @@ Partial Public Class Schmid_factor
             Dim jj As New MessageBox(msg, True, True, "succes")
             Dim ip As DialogResult = jj.ShowDialog()
         End If
+        Finally
+            If SCHMID_Fichier IsNot Nothing Then SCHMID_Fichier.Dispose()
+        End Try
     End Sub
 
     ''' <summary>
@@ -439,11 +446,11 @@ Partial Public Class Schmid_factor
                 If EBSD_Interface.RB_x_in_a.Checked = True Then
                     r1 = h1 - k1 / 2
                     r2 = k1 * Math.Sqrt(3) / 2
-                    r3 = l1 * lo_EBSD.les_phases(Ph - 1).latt_c / lo_EBSD.les_phases(Ph - 1).latt_a
+                    r3 = l1 * lo_EBSD.les_phases(Ph - 1).latt_a / lo_EBSD.les_phases(Ph - 1).latt_c
                 Else
                     r1 = h1 * Math.Sqrt(3) / 2
                     r2 = k1 - h1 / 2
-                    r3 = l1 * lo_EBSD.les_phases(Ph - 1).latt_c / lo_EBSD.les_phases(Ph - 1).latt_a
+                    r3 = l1 * lo_EBSD.les_phases(Ph - 1).latt_a / lo_EBSD.les_phases(Ph - 1).latt_c
                 End If
             End If
 
