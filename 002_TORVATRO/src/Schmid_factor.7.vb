@@ -440,9 +440,9 @@ slt3:
                     If Math.Round(uu_hexa(0) * vv_hexa(0) + uu_hexa(1) * vv_hexa(1) + uu_hexa(2) * vv_hexa(2) + (-uu_hexa(0) - uu_hexa(1)) * (-vv_hexa(0) - vv_hexa(1)), 2) = 0 Then
                         Compteur = Compteur + 1
                         ReDim Preserve LesSSs(Compteur)
-                        LesSSs(Compteur).h = uu_hexa(0)
-                        LesSSs(Compteur).k = uu_hexa(1)
-                        LesSSs(Compteur).l = uu_hexa(2)
+                        LesSSs(Compteur).h = vv_hexa(0)
+                        LesSSs(Compteur).k = vv_hexa(1)
+                        LesSSs(Compteur).l = vv_hexa(2)
 
                         LesSSs(Compteur).u = uu_hexa(0)
                         LesSSs(Compteur).v = uu_hexa(1)
@@ -544,7 +544,7 @@ slt3:
                             temy = utp + 2 * vtp
                             temz = wtp
                             temy = temy / Math.Sqrt(3)
-                            temz = temz / lo_EBSD.les_phases(phaseactive - 1).latt_c / lo_EBSD.les_phases(phaseactive - 1).latt_a
+                            temz = temz / (lo_EBSD.les_phases(phaseactive - 1).latt_c / lo_EBSD.les_phases(phaseactive - 1).latt_a)
                         End If
                         'produit scalaire entre le systeme de glissement analytique et generale
                         'normalisees 
@@ -621,13 +621,16 @@ slt3:
     End Sub
 
     ''' <summary>
-    ''' Any exception from the export is discarded, so a failed write shows no message.
+    ''' Any exception from the export is reported in a message, and the chart gets back its colours.
     ''' </summary>
     Private Sub Btn_instantplots_Click(sender As Object, e As EventArgs) Handles Btn_instantplots.Click
         Try
             save_as_png()
         Catch ex As Exception
-
+            Chart2.BackColor = Color.Transparent
+            Chart2.Series(0).LabelForeColor = Color.FromArgb(255, (210), (219), (239))
+            Dim msgBox As New MessageBox(ex.Message, False, False, "info")
+            msgBox.ShowDialog()
         End Try
 
     End Sub
@@ -709,11 +712,12 @@ slt3:
             Chart2.Series(0).LabelForeColor = colorAxis ' changes Label color
             ' DoEvents lets the chart repaint with the new colours before it is captured.
             Application.DoEvents()
-            Dim bmp As New Bitmap(Chart2.Width, Chart2.Height, Imaging.PixelFormat.Format32bppArgb)
+            Using bmp As New Bitmap(Chart2.Width, Chart2.Height, Imaging.PixelFormat.Format32bppArgb)
             Chart2.DrawToBitmap(bmp, New Rectangle(0, 0, Chart2.Width, Chart2.Height))
             ' An in-memory bitmap has no encoder of its own, so Save(path) writes PNG whatever the
             ' extension.
             bmp.Save(path)
+            End Using
             Chart2.BackColor = Color.Transparent
 
             Application.DoEvents()
