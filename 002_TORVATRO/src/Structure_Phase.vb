@@ -1000,8 +1000,8 @@ Public Class Structure_Phase
                 Nb_Plans = 9
                 ReDim plans(Nb_Plans - 1)
                 plans(0).h = 1
-                plans(0).k = 1
-                plans(0).l = 2
+                plans(0).k = 0
+                plans(0).l = 0
 
                 plans(1).h = 0
                 plans(1).k = 0
