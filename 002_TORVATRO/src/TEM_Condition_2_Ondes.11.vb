@@ -121,7 +121,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
     Private Sub trace_zones_limites_kikuchi(g As Graphics)
         If RB_ZONES_AXIS.Checked = True Or RB_TWO_BEAMS.Checked = True Then
-            Dim le_pen As New Pen(Brushes.Lime, 2)
+            Using le_pen As New Pen(Brushes.Lime, 2)
             le_pen.DashStyle = DashStyle.Dash
 
             Dim ANG_TILT_MAX As Single
@@ -164,6 +164,7 @@ Partial Public Class TEM_Condition_2_Ondes
                 g.DrawEllipse(le_pen, rect_zones_ellipse)
 
             End If
+            End Using
         End If
     End Sub
 
