@@ -189,6 +189,7 @@ Partial Public Class TEM_Condition_2_Ondes
                 If CB_band_width.Checked Then
                     graphbandeau.DrawLine(myPen, Pt_BA0.X, Pt_BA0.Y, Pt_BA1.X, Pt_BA1.Y)
                 End If
+                myPen.Dispose()
 
                 If CB_Band_bords.Checked Then
                     Dim dx As Single = Pt_BA1.X - Pt_BA0.X
@@ -243,6 +244,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
                     'calcul du milieu de segment dont le milieu sera le centre du texte
                     Dim Texte_style As New Font("Arial", CSng(NUD_size_text_kiku.Value), FontStyle.Bold)
+                    Dim Texte_brush As New SolidBrush(les_plans(itplans).couleur)
                     Dim taille_texte As SizeF = graphbandeau.MeasureString(Pts_caracteristiques, Texte_style)
                     Dim Groundposx As Single = Pt_BA1.X - Pt_BA0.X
                     Dim Groundposy As Single = Pt_BA1.Y - Pt_BA0.Y
@@ -285,14 +287,16 @@ Partial Public Class TEM_Condition_2_Ondes
                         ' the rotated x axis, i.e. along the band.
                         graphbandeau.TranslateTransform(40, 0)
 
-                        graphbandeau.DrawString(Pts_caracteristiques, New Font("Arial", CSng(NUD_size_text_kiku.Value), FontStyle.Bold), New SolidBrush(les_plans(itplans).couleur), 0, 0)
+                        graphbandeau.DrawString(Pts_caracteristiques, Texte_style, Texte_brush, 0, 0)
                         ' Required: without the reset the next label and the zone axes would
                         ' be drawn in this rotated frame.
                         graphbandeau.ResetTransform()
 
                     Else
-                        graphbandeau.DrawString(Pts_caracteristiques, New Font("Arial", CSng(NUD_size_text_kiku.Value), FontStyle.Bold), New SolidBrush(les_plans(itplans).couleur), Pt_N)
+                        graphbandeau.DrawString(Pts_caracteristiques, Texte_style, Texte_brush, Pt_N)
                     End If
+                    Texte_brush.Dispose()
+                    Texte_style.Dispose()
                 End If
             End If
 
@@ -708,6 +712,7 @@ Partial Public Class TEM_Condition_2_Ondes
                             If CB_Spot_on_Kiku.Checked = True Then
                                 graphbandeau.FillEllipse(mybrushambi, rectanglesreffpix)
                             End If
+                            mybrushambi.Dispose()
 
                         End If
 
