@@ -97,7 +97,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
         ' Both candidates are orthogonal to the normal by construction: their dot product with it
         ' cancels to zero.
-        If Math.Abs(normal.X) < Math.Abs(normal.Y) Then
+        If Math.Abs(normal.X) > Math.Abs(normal.Y) Then
             perpendicular = New Accord.Math.Vector3(normal.Z, 0, -normal.X)
         Else
             perpendicular = New Accord.Math.Vector3(0, normal.Z, -normal.Y)
