@@ -392,8 +392,8 @@ Partial Public Class TEM_Condition_2_Ondes
 
         Dim permutations As Single()() = {
         New Single() {u, v, w},
-        New Single() {-v, u + v, w},
-        New Single() {-(u + v), u, w}
+        New Single() {-v, u - v, w},
+        New Single() {v - u, -u, w}
     }
 
         Dim uniqueDirections As New List(Of Single())
