@@ -11,6 +11,8 @@ Partial Public Class TEM_Condition_2_Ondes
         If e.KeyCode = Keys.Delete AndAlso SelectedBand IsNot Nothing Then
             Bands.Remove(SelectedBand)
             SelectedBand = Nothing
+            ActiveBand = Nothing
+            Mode = EditMode.None
             PB_KIKU.Invalidate()
         End If
     End Sub
@@ -106,13 +108,16 @@ Partial Public Class TEM_Condition_2_Ondes
                         ' The indices are joined without separators, so (1, −1, 0) gives "<1-10>".
                         label = "<" + intersect.prodX.ToString + intersect.prodY.ToString + intersect.prodZ.ToString + ">"
                         g.FillEllipse(Brushes.GhostWhite, intersect.position.X - ellipseSize / 2, intersect.position.Y - ellipseSize / 2, ellipseSize, ellipseSize)
-                        g.DrawString("<" + intersect.prodX.ToString + intersect.prodY.ToString + intersect.prodZ.ToString + ">", New Font("Arial", 12, FontStyle.Bold), Brushes.GhostWhite, intersect.position.X + ellipseSize / 2, intersect.position.Y - ellipseSize / 2)
+                        Using f As New Font("Arial", 12, FontStyle.Bold)
+                            g.DrawString("<" + intersect.prodX.ToString + intersect.prodY.ToString + intersect.prodZ.ToString + ">", f, Brushes.GhostWhite, intersect.position.X + ellipseSize / 2, intersect.position.Y - ellipseSize / 2)
+                        End Using
                         lbl_g.Text = label
 
                         Exit For
                     End If
                 Next
             End If
+            g.Dispose()
 
             If to_us = True Then
                 calcul_rot_from_click(sample, True)
@@ -278,7 +283,7 @@ Partial Public Class TEM_Condition_2_Ondes
         Dim cosT As Double = Math.Cos(theta)
         Dim sinT As Double = Math.Sin(theta)
         Dim dy0 As Double = dx
-        Dim dz0 As Double = dz * (Math.PI / 2 - cosT)
+        Dim dz0 As Double = sinT * dy + cosT * dz
 
         ' -------- 4) Rotation autour de Y (ResultY) --------
         Dim phi As Double = -Math.Atan2(dy0, dz0)
@@ -493,8 +498,7 @@ Partial Public Class TEM_Condition_2_Ondes
             Dim bandeDetectee As Boolean = False
 
             ' Every plane within 10 px is highlighted and planCourant ends as the last one hit.
-            ' The clearing branch can only fire on misses that come before the first hit in this
-            ' pass. Its synchronous Refresh erases the old highlight before later hits draw again.
+            ' A highlight left by another band on the last move is wiped once, before the first hit.
             For Each b As un_plan In les_plans
 
                 ' 1) Distance au segment central
@@ -504,6 +508,7 @@ Partial Public Class TEM_Condition_2_Ondes
                 ' Si dans les deux cas la souris est dans un "rectangle" de largeur 10,
                 ' on définit un hit-test simple (vous pouvez plutôt stocker un rectangle et faire un Contains).
                 If distCentral < 10 Then
+                    If hoverOnBande And Not bandeDetectee And Not b.Equals(planCourant) Then PB_FDP.Refresh() : PB_KIKU.Refresh() : PB_Diff_Diag.Refresh()
                     bandeDetectee = True
 
                     ' Drawing made through CreateGraphics is not kept, so the next repaint of
@@ -514,6 +519,9 @@ Partial Public Class TEM_Condition_2_Ondes
                     highlight_bande(g, b)
                     highlight_spot(g3, b)
                     highlight_PF(g2, b)
+                    g.Dispose()
+                    g2.Dispose()
+                    g3.Dispose()
                     planCourant = b
                     hoverOnBande = True
 
@@ -528,16 +536,18 @@ Partial Public Class TEM_Condition_2_Ondes
                         calcul_rot_from_click(mousse, False)
                     End If
 
-                ElseIf hoverOnBande And Not bandeDetectee Then
-                    lbl_braggg.Text = "-"
-                    PB_FDP.Refresh()
-                    PB_KIKU.Refresh()
-                    PB_Diff_Diag.Refresh()
-                    hoverOnBande = False
-                    planCourant = Nothing
                 End If
 
             Next
+            ' The views are cleared once per move, when no band is hit.
+            If hoverOnBande And Not bandeDetectee Then
+                lbl_braggg.Text = "-"
+                PB_FDP.Refresh()
+                PB_KIKU.Refresh()
+                PB_Diff_Diag.Refresh()
+                hoverOnBande = False
+                planCourant = Nothing
+            End If
 
         End If
 
@@ -614,9 +624,12 @@ Partial Public Class TEM_Condition_2_Ondes
                         Next
                         Dim texte As String
                         texte = "<" + intersect.prodX.ToString + intersect.prodY.ToString + intersect.prodZ.ToString + ">"
-                        g.FillEllipse(New SolidBrush(couleur), intersect.position.X - ellipseSize / 2, intersect.position.Y - ellipseSize / 2, ellipseSize, ellipseSize)
+                        Using br As New SolidBrush(couleur), f As New Font("Arial", 12, FontStyle.Bold)
+                            g.FillEllipse(br, intersect.position.X - ellipseSize / 2, intersect.position.Y - ellipseSize / 2, ellipseSize, ellipseSize)
 
-                        g.DrawString(texte, New Font("Arial", 12, FontStyle.Bold), New SolidBrush(couleur), intersect.position.X + ellipseSize / 2, intersect.position.Y - ellipseSize / 2)
+                            g.DrawString(texte, f, br, intersect.position.X + ellipseSize / 2, intersect.position.Y - ellipseSize / 2)
+                        End Using
+                        pen.Dispose()
                         lbl_g.Text = texte
                         Dim mousse As New PointF(intersect.position.X, intersect.position.Y)
                         If to_us = True Then
@@ -624,9 +637,15 @@ Partial Public Class TEM_Condition_2_Ondes
                         End If
 
                         hoverOnPoint = True
+                        g.Dispose()
+                        g2.Dispose()
+                        g3.Dispose()
                         Exit For
 
                     End If
+                    g.Dispose()
+                    g2.Dispose()
+                    g3.Dispose()
 
                 ElseIf hoverOnPoint And Not bandeDetectee Then
                         lbl_g.Text = "-"
