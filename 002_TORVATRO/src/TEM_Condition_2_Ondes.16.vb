@@ -82,10 +82,12 @@ Partial Public Class TEM_Condition_2_Ondes
                     ' The image must be assigned before the box is checked. Checking fires
                     ' CheckedChanged, which would otherwise open this dialog again because
                     ' image_kiku is still Nothing.
+                    Dim ancienne_image As Image = image_kiku
                     image_kiku = Image.FromFile(ofd.FileName)
                     PB_KIKU.BackgroundImageLayout = ImageLayout.Zoom
                     CB_show_kikuchi_image.Checked = True
                     redraw_all()
+                    If ancienne_image IsNot Nothing AndAlso PB_KIKU.BackgroundImage IsNot ancienne_image Then ancienne_image.Dispose()
                     btn_load_kikuchi.BackColor = Color.GreenYellow
                 Catch ex As Exception
                 End Try
@@ -171,12 +173,13 @@ Partial Public Class TEM_Condition_2_Ondes
         ' A hit needs both axes strictly within 5 px of a spot, a square of up to 4 px on each
         ' side.
         Dim tolerance As Integer = 5
-        ' Every plane is tested. A plane that misses, reached before the matching one, clears the
-        ' old highlight, and the match then redraws it. If several spots match, the last one sets
-        ' planCourant and the Bragg angle.
+        ' Every plane is tested. A highlight left by another plane on the last move is wiped once,
+        ' before the first match. If several spots match, the last one sets planCourant and the
+        ' Bragg angle.
         For Each unplan As un_plan In les_plans
             If (Math.Abs(p.X - unplan.spot1.X) < tolerance And Math.Abs(p.Y - unplan.spot1.Y) < tolerance) Or
                (Math.Abs(p.X - unplan.spot2.X) < tolerance And Math.Abs(p.Y - unplan.spot2.Y) < tolerance) Then
+                If hoverOnBande And Not trouvé And Not unplan.Equals(planCourant) Then PB_FDP.Refresh() : PB_KIKU.Refresh() : PB_Diff_Diag.Refresh()
                 trouvé = True
                 ' Highlights are drawn straight onto the controls, not in Paint, so any Refresh
                 ' erases them.
@@ -189,25 +192,27 @@ Partial Public Class TEM_Condition_2_Ondes
                 highlight_spot(gr_diff_diag, unplan)
 
                 highlight_PF(gr_fdp, unplan)
+                gr_kikuchi.Dispose()
+                gr_fdp.Dispose()
+                gr_diff_diag.Dispose()
 
                 planCourant = unplan
                 hoverOnBande = True
                 ' The Bragg angle always uses the first phase's lattice and crystal system.
                 bragg = BraggAngle(unplan.h_int, unplan.k_int, unplan.l_int, les_phases(0).latt_a, les_phases(0).Latt_b, les_phases(0).latt_c, les_phases(0).latt_al, les_phases(0).latt_be, les_phases(0).latt_ga, le_microscope.Beam_lambda_nm, les_phases(0).SystemCrist)
                 lbl_braggg.Text = Math.Round(bragg, 2).ToString & "°"
-            Else
-                ' The Refresh calls run only on the first miss after a hover, not on every mouse
-                ' move.
-                If hoverOnBande = True And trouvé = False Then
-                    lbl_braggg.Text = "-"
-                    PB_FDP.Refresh()
-                    PB_KIKU.Refresh()
-                    PB_Diff_Diag.Refresh()
-                    hoverOnBande = False
-                    planCourant = Nothing
-                End If
             End If
         Next
+        ' The Refresh calls run only on the first move that hits no plane after a hover, not on
+        ' every mouse move.
+        If hoverOnBande = True And trouvé = False Then
+            lbl_braggg.Text = "-"
+            PB_FDP.Refresh()
+            PB_KIKU.Refresh()
+            PB_Diff_Diag.Refresh()
+            hoverOnBande = False
+            planCourant = Nothing
+        End If
 
 
     End Sub
@@ -219,8 +224,9 @@ Partial Public Class TEM_Condition_2_Ondes
 
         Dim myColor As Color = p.couleur
         Dim linewidth As Single = 2
-        Dim myPen As New Pen(myColor, linewidth)
-        legraph.DrawLine(myPen, p.pt1, p.pt2)
+        Using myPen As New Pen(myColor, linewidth)
+            legraph.DrawLine(myPen, p.pt1, p.pt2)
+        End Using
 
     End Sub
     Private Sub highlight_spot(ByVal legraph As Graphics, ByVal p As un_plan)
@@ -247,6 +253,8 @@ Partial Public Class TEM_Condition_2_Ondes
             myRect = New RectangleF((p.spot2.X - taille / 2), (p.spot2.Y - taille / 2), taille, taille)
             legraph.FillEllipse(myBrush, myRect)
         End If
+        myBrush.Dispose()
+        myBrushGOST.Dispose()
 
 
     End Sub
@@ -273,6 +281,8 @@ Partial Public Class TEM_Condition_2_Ondes
             End If
 
         End If
+        myBrush.Dispose()
+        myBrushGOST.Dispose()
 
     End Sub
 
@@ -301,6 +311,8 @@ Partial Public Class TEM_Condition_2_Ondes
                 End If
             End If
         Next
+        myBrush.Dispose()
+        myBrushGOST.Dispose()
 
     End Sub
 
@@ -359,8 +371,10 @@ Partial Public Class TEM_Condition_2_Ondes
 
     Public Sub DrawHandleWidth(g As Graphics, p1 As PointF, p2 As PointF)
         Dim size As Single = 10
-        g.DrawRectangle(New Pen(Color.OrangeRed, 2), p1.X - size / 2, p1.Y - size / 2, size, size)
-        g.DrawLine(New Pen(Color.OrangeRed, 2), p1.X, p1.Y, p2.X, p2.Y)
+        Using handlePen As New Pen(Color.OrangeRed, 2)
+            g.DrawRectangle(handlePen, p1.X - size / 2, p1.Y - size / 2, size, size)
+            g.DrawLine(handlePen, p1.X, p1.Y, p2.X, p2.Y)
+        End Using
     End Sub
 
     Public Sub DrawHandleMiddleline(g As Graphics, lepen As Pen, p1 As PointF, p2 As PointF)
