@@ -32,8 +32,9 @@ Partial Public Class TEM_Condition_2_Ondes
                 directions.Add(New vecteur With {.X = -u, .Y = v, .Z = -w})
             Case "222 (D2)", "222"
                 directions.Add(New vecteur With {.X = u, .Y = v, .Z = w})
-                directions.Add(New vecteur With {.X = -u, .Y = v, .Z = w})
-                directions.Add(New vecteur With {.X = u, .Y = -v, .Z = w})
+                directions.Add(New vecteur With {.X = -u, .Y = -v, .Z = w})
+                directions.Add(New vecteur With {.X = -u, .Y = v, .Z = -w})
+                directions.Add(New vecteur With {.X = u, .Y = -v, .Z = -w})
             Case "MM2 (C2V)", "mm2"
                 directions.Add(New vecteur With {.X = u, .Y = v, .Z = w})
                 directions.Add(New vecteur With {.X = -u, .Y = v, .Z = w})
@@ -46,6 +47,8 @@ Partial Public Class TEM_Condition_2_Ondes
                 directions.Add(New vecteur With {.X = -u, .Y = -v, .Z = w})
                 directions.Add(New vecteur With {.X = u, .Y = v, .Z = -w})
                 directions.Add(New vecteur With {.X = -u, .Y = v, .Z = -w})
+                directions.Add(New vecteur With {.X = u, .Y = -v, .Z = -w})
+                directions.Add(New vecteur With {.X = -u, .Y = -v, .Z = -w})
             Case "4 (C4)", "-4 (S4)", "4/M (C4H)", "4", "-4", "4/m"
                 directions.Add(New vecteur With {.X = u, .Y = v, .Z = w})
                 directions.Add(New vecteur With {.X = -v, .Y = u, .Z = w})
@@ -125,36 +128,36 @@ Partial Public Class TEM_Condition_2_Ondes
                 For Each vec In vecs
                     directions.Add(New vecteur With {.X = vec(0), .Y = vec(1), .Z = vec(3)})
                 Next
-            ' These are the same six rows as the 3 / -3 case.
-            Case "6 (C6)", "-6 (C3H)", "6/M (C6H)", "6", "-6", "6/m"
+            ' These are the six rows of the 3 / -3 case with w kept, as for rotations about c.
+            Case "6 (C6)", "-6 (C3H)", "6", "-6"
                 Dim k As Single = -(u + v)
                 Dim vecs()() As Single = {
                     New Single() {u, v, k, w},
                     New Single() {v, k, u, w},
                     New Single() {k, u, v, w},
-                    New Single() {-u, -v, -k, -w},
-                    New Single() {-v, -k, -u, -w},
-                    New Single() {-k, -u, -v, -w}
+                    New Single() {-u, -v, -k, w},
+                    New Single() {-v, -k, -u, w},
+                    New Single() {-k, -u, -v, w}
                 }
                 For Each vec In vecs
                     directions.Add(New vecteur With {.X = vec(0), .Y = vec(1), .Z = vec(3)})
                 Next
-            ' These are the same six rows as the 3 / -3 case.
+            ' These are the same six rows as the 6 case.
             Case "622 (D6)", "6MM (C6V)", "-6M2 (D3H)", "622", "6mm", "-6m2"
                 Dim k As Single = -(u + v)
                 Dim vecs()() As Single = {
                     New Single() {u, v, k, w},
                     New Single() {v, k, u, w},
                     New Single() {k, u, v, w},
-                    New Single() {-u, -v, -k, -w},
-                    New Single() {-v, -k, -u, -w},
-                    New Single() {-k, -u, -v, -w}
+                    New Single() {-u, -v, -k, w},
+                    New Single() {-v, -k, -u, w},
+                    New Single() {-k, -u, -v, w}
                 }
                 For Each vec In vecs
                     directions.Add(New vecteur With {.X = vec(0), .Y = vec(1), .Z = vec(3)})
                 Next
             ' These are the same twelve rows as the -3m case.
-            Case "6/MMM (D6H)", "6/mmm"
+            Case "6/MMM (D6H)", "6/mmm", "6/M (C6H)", "6/m"
                 Dim k As Single = -(u + v)
                 Dim vecs()() As Single = {
                     New Single() {u, v, k, w},
