@@ -219,6 +219,7 @@ Partial Public Class TEM_Condition_2_Ondes
             Dim largeur_affichee As Single = largeur * PB_KIKU.Width * le_microscope.Detector_DD_Frac
             Dim largeur_a_afficher_for_pen As Single = largeur * PB_KIKU.Width * le_microscope.Detector_DD_Frac
             Dim myPen As New Pen(Color.FromArgb(CInt(alpha), le_plan.couleur), largeur_a_afficher_for_pen)
+            myPen.Dispose()
 
             Dim Bande_proje As New un_plan_projete With {
                     .plan = le_plan,
@@ -429,16 +430,18 @@ Partial Public Class TEM_Condition_2_Ondes
             Dim matchcount As Integer = 0
             ori.Cost = 0.0F
             Dim indicesToRemove As List(Of Integer) = New List(Of Integer)
+            Dim bandMatched(nBe - 1) As Boolean
             ' matchcount counts finite cells, not distinct bands. One detected band accepted by
             ' two theoretical planes adds two. A plane accepted by two bands is added to
-            ' indicesToRemove twice, so band_to_keep can hold it twice.
+            ' indicesToRemove only once.
             For aI = 0 To costMat.GetLength(0) - 1
                 'Parcours des colonnes de la matrice =  bandes detectées par en final inclue celle déjà matchées
                 For eI = 0 To costMat.GetLength(1) - 1
                     If Not Single.IsPositiveInfinity(costMat(aI, eI)) Then
                         matchcount += 1          ' compte le nb de bande matchée
                         ori.Cost += costMat(aI, eI)
-                        indicesToRemove.Add(aI)
+                        If Not indicesToRemove.Contains(aI) Then indicesToRemove.Add(aI)
+                        bandMatched(eI) = True
                         If ratio_couverture < matchcount Then
                             ratio_couverture = matchcount
                         End If
@@ -452,7 +455,7 @@ Partial Public Class TEM_Condition_2_Ondes
             Next
 
             'Mettre condition si le nombre de match est égal au bands.count alors garder cost sinon retirer
-            If matchcount = nBe Then
+            If matchcount = nBe AndAlso Array.TrueForAll(bandMatched, Function(m) m) Then
                 ori.Cost = ori.Cost
                 ori.Score = -ori.Cost
             Else
@@ -521,6 +524,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
                 ' --- Array COUT = compte le nb de bande matchée ---
                 Dim matchcount As Integer = 0
+                Dim bandMatched(nBe - 1) As Boolean
                 ori.Cost = 0.0F
                 For aI = 0 To costMat.GetLength(0) - 1
                     'Parcours des colonnes de la matrice =  bandes detectées par en final inclue celle déjà matchées
@@ -528,13 +532,14 @@ Partial Public Class TEM_Condition_2_Ondes
                         If Not Single.IsPositiveInfinity(costMat(aI, eI)) Then
                             matchcount += 1          ' compte le nb de bande matchée
                             ori.Cost += costMat(aI, eI)
+                            bandMatched(eI) = True
                         End If
                     Next
                 Next
 
 
                 'Mettre condition si le nombre de match est égal au bands.count alors garder cost sinon retirer
-                If matchcount = nBe Then
+                If matchcount = nBe AndAlso Array.TrueForAll(bandMatched, Function(m) m) Then
                     ori.Cost = ori.Cost
                     ori.Score = -ori.Cost
                 Else
