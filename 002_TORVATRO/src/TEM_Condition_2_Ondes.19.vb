@@ -70,11 +70,11 @@ Partial Public Class TEM_Condition_2_Ondes
                 Dim outside As Integer = If(o1 <> 0, o1, o2)
                 Dim x As Single, y As Single
                 If (outside And TOP) <> 0 Then
-                    x = x1 + (x2 - x1) * (yMax - y1) / (y2 - y1)
-                    y = yMax
-                ElseIf (outside And BOTTOM) <> 0 Then
                     x = x1 + (x2 - x1) * (yMin - y1) / (y2 - y1)
                     y = yMin
+                ElseIf (outside And BOTTOM) <> 0 Then
+                    x = x1 + (x2 - x1) * (yMax - y1) / (y2 - y1)
+                    y = yMax
                 ElseIf (outside And RIGHT) <> 0 Then
                     y = y1 + (y2 - y1) * (xMax - x1) / (x2 - x1)
                     x = xMax
@@ -327,7 +327,8 @@ Partial Public Class TEM_Condition_2_Ondes
                         .B1 = b1,
                         .B2 = b2,
                         .B3 = b3,
-                        .Angles = sortedAngles
+                        .Angles = sortedAngles,
+                        .Score = score
                     }
 
                     out.Add(newTriplet)
