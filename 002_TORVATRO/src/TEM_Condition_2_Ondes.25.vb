@@ -55,7 +55,7 @@ Partial Public Class TEM_Condition_2_Ondes
         For j = 0 To les_plans_reduits.Count - 1
             ' Calcul des intensités et diametres des spots
             '-------------------------
-            Dim Sg As Double = Math.PI * les_phases(0).volume_maille / (le_microscope.Beam_lambda_nm * les_plans(j).fact_struct)
+            Dim Sg As Double = Math.PI * les_phases(0).volume_maille / (le_microscope.Beam_lambda_nm * les_plans_reduits(j).fact_struct)
             ' The wavelength is passed in picometres (nm × 1000).
             Dim intensity As Single = TEM_Diffraction_Effect(Thickness_mm, Sg, (le_microscope.Beam_lambda_nm * 1000))
             If max_intensity < intensity Then max_intensity = intensity
