@@ -121,7 +121,7 @@ Partial Public Class TEM_Condition_2_Ondes
       ' Center stays in image pixels here, while DrawSpotsOnPictureBox stores PictureBox pixels.
       Dim xc As Single = CSng(NUD_PCX.Value) * pb.Width
       Dim yc As Single = CSng(NUD_PCY.Value) * pb.Height
-      leSpot.dist_to_PC = Math.Sqrt((xc - leSpot.Center.X) ^ 2 + (yc - leSpot.Center.Y) ^ 2)
+      leSpot.dist_to_PC = Math.Sqrt((xc - ctr.X) ^ 2 + (yc - ctr.Y) ^ 2)
 
       'on calcule la valeur du dhkl associé au spot /
       ' L = (dhkl*Dispcam)/(Lambda*d)
@@ -140,8 +140,8 @@ Partial Public Class TEM_Condition_2_Ondes
 
       'on calcule l'angle / centre
 
-      Dim dx = CSng(leSpot.Center.X - xc)
-      Dim dy = CSng(leSpot.Center.Y - yc)
+      Dim dx = CSng(ctr.X - xc)
+      Dim dy = CSng(ctr.Y - yc)
       ' The angle is in radians in [0, 2π) from +X. Image Y points down, so the angle grows
       ' clockwise on screen.
       leSpot.Angle = CSng(AngleRad_0_2PI(dx, dy))
@@ -162,8 +162,8 @@ Partial Public Class TEM_Condition_2_Ondes
         For Idx = 0 To 1
           Dim p As PointF = lplan.spot1
           If Idx = 1 Then p = lplan.spot2
-          Dim dx1 = leSpot.Center.X - p.X
-          Dim dy1 = leSpot.Center.Y - p.Y
+          Dim dx1 = ctr.X - p.X
+          Dim dy1 = ctr.Y - p.Y
           Dim D As Single = Math.Sqrt(dx1 * dx1 + dy1 * dy1)
 
           If D > seuil_angle Then Continue For
@@ -224,13 +224,18 @@ Partial Public Class TEM_Condition_2_Ondes
 
       ' On dessine donc les hkl
       g.DrawString(texte, fnt, brush, textX, textY)
+      fnt.Dispose()
+      brush.Dispose()
 
       output.Add(leSpot)
     Next
 
     ' The overlay bitmap starts fully transparent, so the BackgroundImage still shows under the
     ' circles and labels.
+    g.Dispose()
+    Dim oldImage As Image = pb.Image
     pb.Image = bmp
+    If oldImage IsNot Nothing Then oldImage.Dispose()
 
     Return output
 
@@ -315,18 +320,19 @@ Partial Public Class TEM_Condition_2_Ondes
           If score < bestScore Then
             bestScore = score
             leplanTrouve = lplan
-          End If
-          If Idx = 0 Then
-            leSpot.h_find = leplanTrouve.h_int
-            leSpot.k_find = leplanTrouve.k_int
-            leSpot.l_find = leplanTrouve.l_int
-            leSpot.leplantrouve = leplanTrouve
-            leSpot.fam_find = leplanTrouve.lafamille
-          Else
-            leSpot.h_find = -leplanTrouve.h_int
-            leSpot.k_find = -leplanTrouve.k_int
-            leSpot.l_find = -leplanTrouve.l_int
-            leSpot.fam_find = leplanTrouve.lafamille
+            If Idx = 0 Then
+              leSpot.h_find = leplanTrouve.h_int
+              leSpot.k_find = leplanTrouve.k_int
+              leSpot.l_find = leplanTrouve.l_int
+              leSpot.leplantrouve = leplanTrouve
+              leSpot.fam_find = leplanTrouve.lafamille
+            Else
+              leSpot.h_find = -leplanTrouve.h_int
+              leSpot.k_find = -leplanTrouve.k_int
+              leSpot.l_find = -leplanTrouve.l_int
+              leSpot.leplantrouve = leplanTrouve
+              leSpot.fam_find = leplanTrouve.lafamille
+            End If
           End If
         Next
       Next
@@ -358,6 +364,8 @@ Partial Public Class TEM_Condition_2_Ondes
 
       ' On dessine donc les hkl
       g.DrawString(texte, fnt, brush, textX, textY)
+      fnt.Dispose()
+      brush.Dispose()
       les_spots_trouves.Add(leSpot)
     Next
 
@@ -375,7 +383,10 @@ Partial Public Class TEM_Condition_2_Ondes
     ' Distinct removes labels repeated across spots or calls and keeps first-seen order.
     familyspot_trouve = familyspot_trouve.Distinct().ToList()
     ' Afficher le résultat
+    g.Dispose()
+    Dim oldImage As Image = pb.Image
     pb.Image = bmp
+    If oldImage IsNot Nothing Then oldImage.Dispose()
 
 
   End Sub
@@ -620,7 +631,7 @@ Partial Public Class TEM_Condition_2_Ondes
   End Function
   Public Function GetZoomRect(pb As PictureBox) As RectangleF
     Dim zoom = GetZoomRatio(pb)
-    Dim img = pb.Image
+    Dim img = pb.BackgroundImage
     Dim w = img.Width * zoom
     Dim h = img.Height * zoom
     Dim offsetX = (pb.ClientSize.Width - w) / 2
@@ -673,8 +684,8 @@ Partial Public Class TEM_Condition_2_Ondes
     Dim bin(h - 1, w - 1) As Boolean
     For y = 0 To h - 1
       For x = 0 To w - 1
-        ' A pixel equal to the threshold counts as object.
-        bin(y, x) = gray(y, x) >= threshold
+        ' A pixel equal to the threshold counts as background.
+        bin(y, x) = gray(y, x) > threshold
       Next
     Next
     ' 4. Parcours des objets
@@ -779,7 +790,7 @@ Partial Public Class TEM_Condition_2_Ondes
       If wB = 0 Then Continue For
       wF = total - wB
       ' When every remaining pixel is background the loop stops. A uniform image therefore returns
-      ' 0, and the whole image then becomes one blob.
+      ' 0, and the whole image then becomes one blob unless it is black.
       If wF = 0 Then Exit For
       sumB += z2 * histo(z2)
       Dim mB As Double = sumB / wB
