@@ -62,11 +62,11 @@ Partial Public Class TEM_Condition_2_Ondes
 
             ' Translucent pens at alpha 128 of 255 and width 5. Each path below is drawn with one
             ' of these and then again with the opaque pen of the same colour and width.
-            Dim penSelect As Pen = New Pen(New SolidBrush(Color.FromArgb(opacity, couleur_spot)), epaisseur)
-            Dim penSelect_sel As Pen = New Pen(New SolidBrush(Color.FromArgb(opacity, couleur_spot_sel)), epaisseur)
-            Dim penSelect_sym As Pen = New Pen(New SolidBrush(Color.FromArgb(opacity, couleur_spot_symetrique)), epaisseur)
-            Dim penFamily As Pen = New Pen(New SolidBrush(Color.FromArgb(opacity, couleur_traj)), epaisseur)
-            Dim penFamily_ZA As Pen = New Pen(New SolidBrush(Color.FromArgb(opacity, couleur_traj_ZA)), epaisseur)
+            Dim penSelect As Pen = New Pen(Color.FromArgb(opacity, couleur_spot), epaisseur)
+            Dim penSelect_sel As Pen = New Pen(Color.FromArgb(opacity, couleur_spot_sel), epaisseur)
+            Dim penSelect_sym As Pen = New Pen(Color.FromArgb(opacity, couleur_spot_symetrique), epaisseur)
+            Dim penFamily As Pen = New Pen(Color.FromArgb(opacity, couleur_traj), epaisseur)
+            Dim penFamily_ZA As Pen = New Pen(Color.FromArgb(opacity, couleur_traj_ZA), epaisseur)
 
             Dim epaisseur_select_traj As Integer = 5
 
@@ -82,6 +82,7 @@ Partial Public Class TEM_Condition_2_Ondes
             Dim g_spottraj As Graphics = Me.PB_FDP.CreateGraphics()
 
             Dim plan_trouve As Boolean = False
+            Dim za_trouve As Boolean = False
 
             If RB_TWO_BEAMS.Checked Then
                 For i As Integer = 0 To (les_plans.Count - 1)
@@ -185,8 +186,8 @@ Partial Public Class TEM_Condition_2_Ondes
                         Dim beta_demande As Single = 0.0
 
                         ' Defaults for this hover. Each quadrant block below sets only the values
-                        ' its mode and limits allow. The dashes written here are replaced by the
-                        ' camera-convention block further down, which always writes numbers.
+                        ' its mode and limits allow. The dashes written here are kept by the
+                        ' camera-convention block further down, which rewrites only numbers.
                         lbl_g.Text = symbole
                         lbl_ROT.Text = "-"
                         gamma_demande = 0.0
@@ -1887,21 +1888,20 @@ Partial Public Class TEM_Condition_2_Ondes
 
                         'CAMERA CONVENTION - ou non 
                         If CB_Cam_Above.Checked Then
-                            ' This block decides what is finally shown. It overwrites all four
-                            ' labels from the *_demande values, which are already rounded to two
-                            ' decimals. With CB_Cam_Above checked every sign is flipped for
-                            ' display, while the stored values keep the calculation's sign. A
-                            ' value never assigned in the branches above is still 0 and shows as
-                            ' 0°, not "-".
-                            lbl_ROT.Text = (-gamma_demande).ToString & "°"
-                            lbl_TILT.Text = (-kappa_demande).ToString & "°"
-                            lbl_ALPHA_ONLY.Text = (-alpha_demande).ToString & "°"
-                            lbl_BETA_ONLY.Text = (-beta_demande).ToString & "°"
+                            ' This block decides what is finally shown. It rewrites each label
+                            ' that holds a value from the *_demande values, which are already
+                            ' rounded to two decimals. With CB_Cam_Above checked every sign is
+                            ' flipped for display, while the stored values keep the calculation's
+                            ' sign. A label left at "-" by the branches above keeps its dash.
+                            If lbl_ROT.Text <> "-" Then lbl_ROT.Text = (-gamma_demande).ToString & "°"
+                            If lbl_TILT.Text <> "-" Then lbl_TILT.Text = (-kappa_demande).ToString & "°"
+                            If lbl_ALPHA_ONLY.Text <> "-" Then lbl_ALPHA_ONLY.Text = (-alpha_demande).ToString & "°"
+                            If lbl_BETA_ONLY.Text <> "-" Then lbl_BETA_ONLY.Text = (-beta_demande).ToString & "°"
                         Else
-                            lbl_ROT.Text = gamma_demande.ToString & "°"
-                            lbl_TILT.Text = kappa_demande.ToString & "°"
-                            lbl_ALPHA_ONLY.Text = alpha_demande.ToString & "°"
-                            lbl_BETA_ONLY.Text = beta_demande.ToString & "°"
+                            If lbl_ROT.Text <> "-" Then lbl_ROT.Text = gamma_demande.ToString & "°"
+                            If lbl_TILT.Text <> "-" Then lbl_TILT.Text = kappa_demande.ToString & "°"
+                            If lbl_ALPHA_ONLY.Text <> "-" Then lbl_ALPHA_ONLY.Text = alpha_demande.ToString & "°"
+                            If lbl_BETA_ONLY.Text <> "-" Then lbl_BETA_ONLY.Text = beta_demande.ToString & "°"
                         End If
 
                         'END CAMERA CONVENTION
@@ -1925,8 +1925,10 @@ Partial Public Class TEM_Condition_2_Ondes
 
                         ' The halo, twice the spot diameter and at alpha 96, is filled first so
                         ' that the opaque 8-pixel disc stays on top of it.
-                        g_spottraj.FillEllipse(New SolidBrush(Color.FromArgb(96, Color.GhostWhite)), rect_select_spot_symetrique)
-                        g_spottraj.FillEllipse(New SolidBrush(Color.GhostWhite), rect_select_spot)
+                        Using Br_halo As New SolidBrush(Color.FromArgb(96, Color.GhostWhite)), Br_disc As New SolidBrush(Color.GhostWhite)
+                            g_spottraj.FillEllipse(Br_halo, rect_select_spot_symetrique)
+                            g_spottraj.FillEllipse(Br_disc, rect_select_spot)
+                        End Using
 
                         Dim spot_coord As New PointF(rect_select_spot.X + rect_select_spot.Width, rect_select_spot.Y + rect_select_spot.Height)
                         'TEXTE SPOT
@@ -1943,6 +1945,7 @@ Partial Public Class TEM_Condition_2_Ondes
                         End If
                         Dim Taille_family As SizeF
                         Taille_family = g_spottraj.MeasureString(symbole_spot, spot_family)
+                        spot_family.Dispose()
                         If (dx >= 0 And dy >= 0) Then
                             Dim pos_texte As New PointF(rect_select_spot.X - Taille_family.Width, rect_select_spot.Y)
                         ElseIf (dx <= 0 And dy >= 0) Then
@@ -2269,8 +2272,10 @@ Partial Public Class TEM_Condition_2_Ondes
                         rect_select_spot_symetrique.Width = dia_Spot_symetrique
                         rect_select_spot_symetrique.Height = dia_Spot_symetrique
 
-                        g_spottraj.FillEllipse(New SolidBrush(Color.FromArgb(96, Color.GhostWhite)), rect_select_spot_symetrique)
-                        g_spottraj.FillEllipse(New SolidBrush(Color.GhostWhite), rect_select_spot)
+                        Using Br_halo As New SolidBrush(Color.FromArgb(96, Color.GhostWhite)), Br_disc As New SolidBrush(Color.GhostWhite)
+                            g_spottraj.FillEllipse(Br_halo, rect_select_spot_symetrique)
+                            g_spottraj.FillEllipse(Br_disc, rect_select_spot)
+                        End Using
 
                         Dim spot_coord As New PointF(rect_select_spot.X + rect_select_spot.Width, rect_select_spot.Y + rect_select_spot.Height)
                         'TEXTE SPOT
@@ -2287,6 +2292,7 @@ Partial Public Class TEM_Condition_2_Ondes
                         End If
                         Dim Taille_family As SizeF
                         Taille_family = g_spottraj.MeasureString(symbole_spot, spot_family)
+                        spot_family.Dispose()
                         If (dx >= 0 And dy >= 0) Then
                             Dim pos_texte As New PointF(rect_select_spot.X - Taille_family.Width, rect_select_spot.Y)
                         ElseIf (dx <= 0 And dy >= 0) Then
@@ -2302,6 +2308,7 @@ Partial Public Class TEM_Condition_2_Ondes
                         End If
 
                         ' Only the first zone axis in range is handled.
+                        za_trouve = True
                         Exit For
                     End If
                 Next
@@ -2323,6 +2330,8 @@ Partial Public Class TEM_Condition_2_Ondes
                 If (Math.Abs(pp.X - lepl.PF_pt1.X) < delta And Math.Abs(pp.Y - lepl.PF_pt1.Y) < delta) Or
                     (Math.Abs(pp.X - lepl.PF_ptsym.X) < delta And Math.Abs(pp.Y - lepl.PF_ptsym.Y) < delta) Then
 
+                    ' A highlight left by another plane on the last move is wiped once.
+                    If hoverOnBande And Not virtualselectOnPlan And Not lepl.Equals(planCourant) Then PB_KIKU.Refresh() : PB_Diff_Diag.Refresh()
                     virtualselectOnPlan = True
 
                     ' The highlight is drawn directly on PB_KIKU and PB_Diff_Diag. It lasts until
@@ -2332,6 +2341,8 @@ Partial Public Class TEM_Condition_2_Ondes
                     Dim g_diffdiag As Graphics = PB_Diff_Diag.CreateGraphics()
                     Me.highlight_bande(g_FDP, lepl)
                     Me.highlight_spot(g_diffdiag, lepl)
+                    g_FDP.Dispose()
+                    g_diffdiag.Dispose()
                     ' The family highlight goes onto the same pole-figure Graphics as the
                     ' trajectories, after them, so it is drawn on top.
                     Me.highlight_PF_family(g_spottraj, lepl)
@@ -2350,18 +2361,21 @@ Partial Public Class TEM_Condition_2_Ondes
 
                 End If
 
-                ' This reset sits inside the For Each, so it is tested once per plane, not once
-                ' per move. If a hover was active and the plane now hit is not first in les_plans,
-                ' the first non-matching plane refreshes the other views and clears the flag, and
-                ' the later hit highlights them again. When nothing is hit, the first iteration
-                ' clears the state and the remaining iterations do nothing.
-                If hoverOnBande = True And Not virtualselectOnPlan Then
-                    lbl_braggg.Text = "-"
-                    PB_KIKU.Refresh()
-                    PB_Diff_Diag.Refresh()
-                    hoverOnBande = False
-                    planCourant = Nothing
-                End If
+            Next
+
+            ' This reset runs once per move, after all planes are tested. If a hover was active
+            ' and no plane is hit now, it refreshes the other views and clears the state. A
+            ' Bragg value written for a hovered zone axis is kept.
+            If hoverOnBande = True And Not virtualselectOnPlan Then
+                If Not za_trouve Then lbl_braggg.Text = "-"
+                PB_KIKU.Refresh()
+                PB_Diff_Diag.Refresh()
+                hoverOnBande = False
+                planCourant = Nothing
+            End If
+
+            For Each obj As IDisposable In New IDisposable() {penSelect, penSelect_sel, penSelect_sym, penFamily, penFamily_ZA, penSelect_traj, penSelect_sel_traj, penSelect_sym_traj, penFamily_traj, penFamily_traj_ZA, Br_spot, Br_spot_sel, Br_spot_sym, Br_traj, Br_traj_ZA, g_spottraj}
+                obj.Dispose()
             Next
 
         Catch ex As Exception
