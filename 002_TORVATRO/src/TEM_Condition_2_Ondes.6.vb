@@ -61,7 +61,7 @@ Partial Public Class TEM_Condition_2_Ondes
             Case "monoclinic"
                 Dim b_rad As Double = beta * Math.PI / 180
                 ' Only beta is used here; alpha and gamma are ignored.
-                dSpacing = 1 / Math.Sqrt(hD * hD / (a * a) + kD * kD * Math.Sin(b_rad) ^ 2 / (b * b) + lD * lD / (c * c) - 2 * hD * lD * Math.Cos(b_rad) / (a * c))
+                dSpacing = 1 / Math.Sqrt((hD * hD / (a * a) + kD * kD * Math.Sin(b_rad) ^ 2 / (b * b) + lD * lD / (c * c) - 2 * hD * lD * Math.Cos(b_rad) / (a * c)) / Math.Sin(b_rad) ^ 2)
 
             Case "triclinic"
                 ' Conversion des angles en radians
