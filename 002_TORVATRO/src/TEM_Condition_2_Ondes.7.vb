@@ -25,11 +25,11 @@ Partial Public Class TEM_Condition_2_Ondes
         Dim Solid_Brush_path_X_prime_Y_prime As New SolidBrush(couleur_etiquettes_pts_non_sym)
         Dim Solid_Brush_cercle_beta_avant_sym As New SolidBrush(couleur_cercle_beta_avant_symétrie)
 
-        Dim pinceaux_fantômes_vecteur_beta_min As New Pen(New SolidBrush(Color.FromArgb(16, couleur_vecteur_beta_min)), 6)
-        Dim pinceaux_fantômes_vecteur_beta_max As New Pen(New SolidBrush(Color.FromArgb(16, couleur_vecteur_beta_max)), 6)
-        Dim pinceaux_fantomes_vecteur_beta_avant_symetro As New Pen(New SolidBrush(Color.FromArgb(16, couleur_vecteur_beta_avant_symetrie)), 6)
-        Dim pinceau_fantomes_etiquettes_pts_non_sym As New Pen(New SolidBrush(Color.FromArgb(16, couleur_etiquettes_pts_non_sym)), 6)
-        Dim pinceau_fantomes_cercle_beta_avant_sym As New Pen(New SolidBrush(Color.FromArgb(16, couleur_cercle_beta_avant_symétrie)), 6)
+        Dim pinceaux_fantômes_vecteur_beta_min As New Pen(Color.FromArgb(16, couleur_vecteur_beta_min), 6)
+        Dim pinceaux_fantômes_vecteur_beta_max As New Pen(Color.FromArgb(16, couleur_vecteur_beta_max), 6)
+        Dim pinceaux_fantomes_vecteur_beta_avant_symetro As New Pen(Color.FromArgb(16, couleur_vecteur_beta_avant_symetrie), 6)
+        Dim pinceau_fantomes_etiquettes_pts_non_sym As New Pen(Color.FromArgb(16, couleur_etiquettes_pts_non_sym), 6)
+        Dim pinceau_fantomes_cercle_beta_avant_sym As New Pen(Color.FromArgb(16, couleur_cercle_beta_avant_symétrie), 6)
 
         Dim pinceaux_vecteur_beta_min As New Pen(Solid_Brush_Vecteur_beta_min, 3)
         Dim pinceaux_vecteur_beta_max As New Pen(Solid_Brush_Vecteur_beta_max, 3)
@@ -660,7 +660,8 @@ Partial Public Class TEM_Condition_2_Ondes
         lbl_ALPHA_ONLY.Text = "-"
         lbl_BETA_ONLY.Text = "-"
 
-        Dim ALLfdp As Graphics = Graphics.FromImage(New Bitmap(PB_FDP.Width, PB_FDP.Height, Imaging.PixelFormat.Format32bppArgb))
+        Dim ALLfdp_bmp As New Bitmap(PB_FDP.Width, PB_FDP.Height, Imaging.PixelFormat.Format32bppArgb)
+        Dim ALLfdp As Graphics = Graphics.FromImage(ALLfdp_bmp)
 
         ' The radius is half the smaller picture-box side, less a 25 px margin at each end, and
         ' the figure is centred in the box. A 500 × 400 box gives min(450, 350) / 2 = 175 and
@@ -684,6 +685,9 @@ Partial Public Class TEM_Condition_2_Ondes
 
         ' The list is rebuilt on each call. If no plane was accepted, it stays "Plane(s): " and
         ' nothing is drawn.
+        Dim Solid_Brush_halo_fdp As New SolidBrush(Color.FromArgb(96, Color.GhostWhite))
+        Dim Solid_Brush_anneau_fdp As New SolidBrush(Color.FromArgb(255, 38, 46, 54))
+        Dim Solid_Brush_coeur_fdp As New SolidBrush(Color.GhostWhite)
         label = "Plane(s): "
         lbl_tout_les_2_ondes.Text = label
         For zar = 0 To cercle_beta0.Count - 1 Step 1
@@ -806,10 +810,10 @@ Partial Public Class TEM_Condition_2_Ondes
             rect_supersup.Width = Math.Round(circle_width_plus2)
             rect_supersup.Height = Math.Round(circle_width_plus2)
 
-            gfdp.FillEllipse(New SolidBrush(Color.FromArgb(96, Color.GhostWhite)), rect_superior)
+            gfdp.FillEllipse(Solid_Brush_halo_fdp, rect_superior)
 
-            gfdp.FillEllipse(New SolidBrush(Color.FromArgb(255, 38, 46, 54)), rect_supersup)
-            gfdp.FillEllipse(New SolidBrush(Color.GhostWhite), rect)
+            gfdp.FillEllipse(Solid_Brush_anneau_fdp, rect_supersup)
+            gfdp.FillEllipse(Solid_Brush_coeur_fdp, rect)
             Dim temp_x, temp_y As Single
             temp_x = Rot_ecran(0, 0) * Vecteur_normal_x + Rot_ecran(0, 1) * Vecteur_normal_y
             temp_y = Rot_ecran(1, 0) * Vecteur_normal_x + Rot_ecran(1, 1) * Vecteur_normal_y
@@ -840,13 +844,34 @@ Partial Public Class TEM_Condition_2_Ondes
                 rect_superior2.Y = Math.Round(-temp_y - (circle_width_plus1 / 2) + (centre_y))
                 rect_superior2.Width = Math.Round(circle_width_plus1)
                 rect_superior2.Height = Math.Round(circle_width_plus1)
-                gfdp.FillEllipse(New SolidBrush(Color.FromArgb(96, Color.GhostWhite)), rect_superior2)
+                gfdp.FillEllipse(Solid_Brush_halo_fdp, rect_superior2)
 
-                gfdp.FillEllipse(New SolidBrush(Color.FromArgb(255, 38, 46, 54)), rect_supersup)
-                gfdp.FillEllipse(New SolidBrush(Color.GhostWhite), rect2)
+                gfdp.FillEllipse(Solid_Brush_anneau_fdp, rect_supersup)
+                gfdp.FillEllipse(Solid_Brush_coeur_fdp, rect2)
             End If
 
         Next
+
+        Solid_Brush_halo_fdp.Dispose()
+        Solid_Brush_anneau_fdp.Dispose()
+        Solid_Brush_coeur_fdp.Dispose()
+        ALLfdp.Dispose()
+        ALLfdp_bmp.Dispose()
+        pinceaux_fantômes_vecteur_beta_min.Dispose()
+        pinceaux_fantômes_vecteur_beta_max.Dispose()
+        pinceaux_fantomes_vecteur_beta_avant_symetro.Dispose()
+        pinceau_fantomes_etiquettes_pts_non_sym.Dispose()
+        pinceau_fantomes_cercle_beta_avant_sym.Dispose()
+        pinceaux_vecteur_beta_min.Dispose()
+        pinceaux_vecteur_beta_max.Dispose()
+        pinceaux_vecteur_beta_avant_symetro.Dispose()
+        pinceaux_etiquettes_pts_non_sym.Dispose()
+        pinceau_cercle_beta_avant_sym.Dispose()
+        Solid_Brush_Vecteur_beta_min.Dispose()
+        Solid_Brush_Vecteur_beta_max.Dispose()
+        Solid_Brush_vecteur_beta_avant_symético.Dispose()
+        Solid_Brush_path_X_prime_Y_prime.Dispose()
+        Solid_Brush_cercle_beta_avant_sym.Dispose()
 
     End Sub
 
