@@ -473,11 +473,14 @@ Partial Public Class TEM_Condition_2_Ondes
         projection_stereo_to_graphic(gr, les_plans, Matrix_triade_Euler, PB_FDP, rot_z)
 
 
+        Dim ancienne_image As Image = PB_FDP.Image
         PB_FDP.Image = b
+        If ancienne_image IsNot Nothing Then ancienne_image.Dispose()
 
 
         ' Draws on the same bitmap after it has been assigned to PB_FDP.
         calcul_tout_les_2_ondes(gr)
+        gr.Dispose()
 
 
     End Sub
