@@ -190,14 +190,13 @@ Partial Public Class TEM_Condition_2_Ondes
                     laposition_point_Prim.Y = 0
                     laposition_point_Prim.Z = 0
 
-                    ' Wulf_Rot is ByVal, so this only changes the local copy, but the Wulff
-                    ' net below reads that copy. Whenever this branch runs, the first two net
-                    ' passes use 90 instead of the caller's angle.
-                    Wulf_Rot = 90
+                    ' The zone curves use a fixed 90-degree angle held in a local, so the
+                    ' caller's Wulf_Rot stays intact for the Wulff net below.
+                    Dim Zone_Rot As Single = 90
                     rotaxeX = laposition_point_Prim.X
                     rotaxeY = laposition_point_Prim.Y
                     rotaxeZ = laposition_point_Prim.Z
-                    rotangle = (Wulf_Rot * PI) / 180
+                    rotangle = (Zone_Rot * PI) / 180
                     norm = Math.Sqrt(rotaxeX * rotaxeX + rotaxeY * rotaxeY + rotaxeZ * rotaxeZ)
                     rotaxeX = rotaxeX / norm
                     rotaxeY = rotaxeY / norm
@@ -208,6 +207,7 @@ Partial Public Class TEM_Condition_2_Ondes
                     ROTmat = ROTW(rotaxeZ, rotaxeX, rotaxeY, rotangle)
 
                     Dim listpoints As New List(Of PointF)
+                    Dim SB_dot As New SolidBrush(Color.GreenYellow)
 
                     ' Beta only runs from 0 to just under 180 degrees because the point at
                     ' beta + 180 on a great circle is the antipode of the point at beta. The
@@ -296,10 +296,10 @@ Partial Public Class TEM_Condition_2_Ondes
                         RR.Y = coordYF - Wulf_spot_Taille / 2
                         RR.Width = Wulf_spot_Taille
                         RR.Height = Wulf_spot_Taille
-                        gfdp.FillEllipse(New SolidBrush(Color.GreenYellow), RR)
+                        gfdp.FillEllipse(SB_dot, RR)
 
                         'plot du 2ème dot
-                        listpoints.Add(New PointF(RR.X, RR.Y))
+                        listpoints.Add(New PointF(coordXF, coordYF))
 
                         alpha = NUD_max_alpha_tilt.Value * PI / 180
                         beta = angle * PI / 180
@@ -361,7 +361,7 @@ Partial Public Class TEM_Condition_2_Ondes
                         RR.Width = Wulf_spot_Taille
                         RR.Height = Wulf_spot_Taille
 
-                        gfdp.FillEllipse(New SolidBrush(Color.GreenYellow), RR)
+                        gfdp.FillEllipse(SB_dot, RR)
 
                     Next
 
@@ -426,7 +426,7 @@ Partial Public Class TEM_Condition_2_Ondes
                         RR.Width = Wulf_spot_Taille
                         RR.Height = Wulf_spot_Taille
 
-                        gfdp.FillEllipse(New SolidBrush(Color.GreenYellow), RR)
+                        gfdp.FillEllipse(SB_dot, RR)
 
                         'plot du 2ème dot
                         alpha = NUD_max_alpha_tilt.Value * PI / 180
@@ -489,10 +489,11 @@ Partial Public Class TEM_Condition_2_Ondes
                         RR.Width = Wulf_spot_Taille
                         RR.Height = Wulf_spot_Taille
 
-                        gfdp.FillEllipse(New SolidBrush(Color.GreenYellow), RR)
-                        listpoints.Add(New PointF(RR.X, RR.Y))
+                        gfdp.FillEllipse(SB_dot, RR)
+                        listpoints.Add(New PointF(coordXF, coordYF))
 
                     Next
+                    SB_dot.Dispose()
                     ' Graphics.FillPolygon takes an array. Both loops start at 0, so the list
                     ' is never empty here.
                     Dim ptsA(listpoints.Count - 1) As PointF
@@ -536,13 +537,12 @@ Partial Public Class TEM_Condition_2_Ondes
                     laposition_point_Prim.Y = 0
                     laposition_point_Prim.Z = 0
 
-                    ' As in the double-tilt branch, this overwrites the local Wulf_Rot that
-                    ' the first two Wulff passes read.
-                    Wulf_Rot = 90
+                    ' As in the double-tilt branch, a local holds the fixed 90 degrees.
+                    Dim Zone_Rot As Single = 90
                     rotaxeX = laposition_point_Prim.X
                     rotaxeY = laposition_point_Prim.Y
                     rotaxeZ = laposition_point_Prim.Z
-                    rotangle = (Wulf_Rot * PI) / 180
+                    rotangle = (Zone_Rot * PI) / 180
                     norm = Math.Sqrt(rotaxeX * rotaxeX + rotaxeY * rotaxeY + rotaxeZ * rotaxeZ)
                     rotaxeX = rotaxeX / norm
                     rotaxeY = rotaxeY / norm
@@ -768,6 +768,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
         ' Ticks, axes and net use the caller's colour, alpha and width. latransparence must
         ' lie in 0 to 255 for Color.FromArgb.
+        myPen.Dispose()
         myPen = New Drawing.Pen(Color.FromArgb(latransparence, lacouleur), epaisseurtrait)
         'Ticks
         decalage = 2
@@ -1209,7 +1210,9 @@ Partial Public Class TEM_Condition_2_Ondes
 
             '***************************
             'fin du code
+            SB.Dispose()
         End If
+        myPen.Dispose()
 
     End Sub
 End Class
