@@ -94,6 +94,11 @@ Partial Module TORVATRO_HDF5
         buff_6 = rdata_6.AddrOfPinnedObject()
         status = H5D.read(datasetId, H5T.NATIVE_INT64, 0, 0, 0, buff_6)
         rdata_6.Free()
+        H5S.close(fSpace)
+        H5D.close(datasetId)
+        If status < 0 Then
+            Throw New Exception("Erreur lors de la lecture des données du dataset.")
+        End If
         hdf5_read_long_H5T_NATIVE_INT64_1Darray = rdata
     End Function
     Public Function hdf5_read_double1D_H5T_NATIVE_SINGLE_2Darray(ByRef fileId As Long, datasetname As String, ByVal Xsize As Integer, ByVal Ysize As Integer) As Single(,)
@@ -129,6 +134,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_DOUBLE, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -184,6 +191,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_INT, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -219,6 +228,8 @@ Partial Module TORVATRO_HDF5
         Dim ndims As Integer = H5S.get_simple_extent_ndims(dataspace)
         Dim dims(ndims - 1) As UInt64
         H5S.get_simple_extent_dims(dataspace, dims, Nothing)
+        H5S.close(dataspace)
+        H5D.close(datasetId)
 
         Return CInt(dims(0))
 
@@ -254,6 +265,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_UINT8, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -299,6 +312,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_UINT16, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -347,6 +362,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_FLOAT, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -393,6 +410,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_DOUBLE, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -438,6 +457,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_INT, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -484,6 +505,8 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_DOUBLE, 0, 0, 0, buff_6)
 
                 If status < 0 Then
+                    H5S.close(dataspace)
+                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
@@ -582,6 +605,8 @@ Partial Module TORVATRO_HDF5
 
         ' Vérifier les bornes de la slice demandée
         If sliceIndex >= dims(0) Then
+            H5S.close(filespace)
+            H5D.close(datasetId)
             Throw New ArgumentException("Index de slice hors des limites du dataset.")
         End If
 
@@ -601,6 +626,7 @@ Partial Module TORVATRO_HDF5
         handle.Free()
 
         ' Nettoyer
+        H5S.close(memspace)
         H5S.close(filespace)
         H5D.close(datasetId)
 
@@ -625,7 +651,9 @@ Partial Module TORVATRO_HDF5
         H5S.get_simple_extent_dims(filespace, dims, Nothing)
 
         ' Vérifier les bornes de la slice demandée
-        If sliceIndex >= dims(2) Then
+        If sliceIndex >= dims(0) Then
+            H5S.close(filespace)
+            H5D.close(datasetId)
             Throw New ArgumentException("Index de slice hors des limites du dataset.")
         End If
 
@@ -645,6 +673,7 @@ Partial Module TORVATRO_HDF5
         handle.Free()
 
         ' Nettoyer
+        H5S.close(memspace)
         H5S.close(filespace)
         H5D.close(datasetId)
 
@@ -753,6 +782,7 @@ Partial Module TORVATRO_HDF5
         data_6.Free()
         H5D.close(dataset)
         H5S.close(dataspace)
+        H5T.close(atype)
 
     End Sub
     Public Sub hdf5_write_long_H5T_NATIVE_INT64(ByRef legroupId As Long, datasetname As String, ByVal lLong As Long)
