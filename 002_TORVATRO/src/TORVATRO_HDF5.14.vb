@@ -18,7 +18,7 @@ Imports System.Security
 Partial Module TORVATRO_HDF5
 
     Private Function ConvertImageToColorArray(ByVal image As Image) As Byte(,,)
-        Dim bmp As New Bitmap(image)
+        Using bmp As New Bitmap(image)
         Dim width As Integer = bmp.Width
         Dim height As Integer = bmp.Height
         ' Indexed as (row, column, channel), while GetPixel takes (x, y); alpha is dropped.
@@ -34,6 +34,7 @@ Partial Module TORVATRO_HDF5
         Next
 
         Return colorArray
+        End Using
     End Function
 
     Private Function PrepareStringArrayForH5(ByVal stringArray As String(), ByVal maxStringLength As Integer) As Byte()
