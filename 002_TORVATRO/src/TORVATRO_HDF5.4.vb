@@ -79,8 +79,8 @@ Partial Module TORVATRO_HDF5
     Public Function read_torvatro_hdf5_ORLI(ByVal filename As String, ByVal nomdudataset As String, ByVal read_imagelist As Boolean) As ORLI
 
         ' Ouverture du File
-        Dim fileId As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDWR, H5P.DEFAULT)
-        ' The file is opened with H5F.ACC_RDWR, so reading needs write access to it.
+        Dim fileId As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDONLY, H5P.DEFAULT)
+        ' The file is opened with H5F.ACC_RDONLY, so reading needs no write access to it.
         Dim lEbsd As New TORVATRO.EBSD
         ' lread_ok stays 1, which VB treats as True in the If tests, so every section below is
         ' read.
@@ -248,7 +248,7 @@ Partial Module TORVATRO_HDF5
     Public Function read_torvatro_hdf5_CLMN(ByVal filename As String, ByVal nomdudataset As String, ByVal read_imagelist As Boolean) As CLMN
 
         ' Ouverture du File
-        Dim fileId As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDWR, H5P.DEFAULT)
+        Dim fileId As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDONLY, H5P.DEFAULT)
         Dim lread_ok As Integer = 1
 
         Dim rootPath As String = "/" + nomdudataset + "/"
