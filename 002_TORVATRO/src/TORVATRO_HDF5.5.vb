@@ -10,9 +10,10 @@ Partial Module TORVATRO_HDF5
     Public Function read_torvatro_hdf5_VPSC(filename As String, ByVal nomdudataset As String, ByVal read_imagelist As Boolean) As VPSC
 
         Dim file As Long = 0
-        ' Flag 1 is H5F_ACC_RDWR, so the file is opened for writing as well as reading. The 0 is
+        ' Flag 0 is H5F_ACC_RDONLY, so the file is opened for reading only. The 0 is
         ' H5P_DEFAULT for the access properties.
-        file = HDF5Compat.H5FOpenUTF8(filename, 1UL, 0L)
+        file = HDF5Compat.H5FOpenUTF8(filename, 0UL, 0L)
+        Try
         Dim leebsd As New EBSD
         Dim ll As Boolean
 
@@ -406,11 +407,11 @@ Partial Module TORVATRO_HDF5
             ReDim Preserve LeVpsc.ImageList_Euler_Sections(max_id3)
 
         End If
-        ' This runs only on the normal path; an exception thrown above, outside the Try, never
-        ' reaches it.
-        h5_function_viewer.H5_CloseAllObjects(file)
-
         Return LeVpsc
+        Finally
+            ' This runs on every path, including when an exception is thrown above.
+            h5_function_viewer.H5_CloseAllObjects(file)
+        End Try
     End Function
 
 End Module
