@@ -253,8 +253,8 @@ Partial Module TORVATRO_HDF5
                 hdf5_write_single_H5T_NATIVE_FLOAT(le_groupe_FDP_individuel_Id, "FDP_Gamma_sup", lX_2D.Les_Parametres.FDP_Gamma_sup(i))
                 hdf5_write_integer_H5T_NATIVE_INT32(le_groupe_FDP_individuel_Id, "FDP_picPhase", lX_2D.Les_Parametres.FDP_picPhase(i))
                 ' The Miller indices are stored as one integer array in h, k, l order.
-                Dim tab_Miler_temp() As Integer = {lX_2D.Les_Parametres.FDP_Xh(i), lX_2D.Les_Parametres.FDP_Xk(i), lX_2D.Les_Parametres.FDP_Xl(i)}
                 If lX_2D.Les_Parametres.FDP_Xh IsNot Nothing Then
+                    Dim tab_Miler_temp() As Integer = {lX_2D.Les_Parametres.FDP_Xh(i), lX_2D.Les_Parametres.FDP_Xk(i), lX_2D.Les_Parametres.FDP_Xl(i)}
                     hdf5_write_single_H5T_NATIVE_INT_1Darray(le_groupe_FDP_individuel_Id, "Miller", tab_Miler_temp)
                 End If
                 ' Dim tab_couleur(3) gives four bytes, because VB takes the upper bound, not the
