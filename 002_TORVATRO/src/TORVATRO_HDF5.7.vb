@@ -12,7 +12,8 @@ Partial Module TORVATRO_HDF5
         Dim file_id As Int64
         ' Open the file and the groups.
 
-        file_id = HDF5Compat.H5FOpenUTF8(filename, 1UL, 0L)
+        file_id = HDF5Compat.H5FOpenUTF8(filename, 0UL, 0L)
+        Try
 
         ' Every section below is guarded by this flag. It is set True here, so all groups are
         ' always read.
@@ -119,7 +120,7 @@ Partial Module TORVATRO_HDF5
             xe.le_Detecteur.NbpixY_CCD = hdf5_read_integer_H5T_NATIVE_INT(file_id, full_path & "NbpixY_CCD")
 
             xe.le_Detecteur.NbpixX_bin = hdf5_read_integer_H5T_NATIVE_INT(file_id, full_path & "NbpixX_bin")
-            xe.le_Detecteur.NbpixX_bin = hdf5_read_integer_H5T_NATIVE_INT(file_id, full_path & "NbpixX_bin")
+            xe.le_Detecteur.NbpixY_bin = hdf5_read_integer_H5T_NATIVE_INT(file_id, full_path & "NbpixY_bin")
             xe.le_Detecteur.Nb_Bit_Pixel = hdf5_read_integer_H5T_NATIVE_INT(file_id, full_path & "Nb_Bit_Pixel")
 
             xe.le_Detecteur.pixel_size_X_mm = hdf5_read_single_H5T_NATIVE_FLOAT(file_id, full_path & "pixel_size_X_mm")
@@ -144,7 +145,7 @@ Partial Module TORVATRO_HDF5
 
             ' A zero-filled array is set before the read so that Flood_Fill_Values is still
             ' allocated when the dataset is absent and the read throws.
-            xe.le_Detecteur.Flood_Fill_Values = New Single(xe.le_Detecteur.NbpixX_bin * xe.le_Detecteur.NbpixX_bin - 1) {}
+            xe.le_Detecteur.Flood_Fill_Values = New Single(xe.le_Detecteur.NbpixX_bin * xe.le_Detecteur.NbpixY_bin - 1) {}
             ' A missing "Flood_Fill_Values" entry is tolerated. The error is discarded and reading
             ' continues with the next group.
             Try
@@ -250,6 +251,7 @@ Partial Module TORVATRO_HDF5
             xe.Les_Parametres.borne_sup_bdf = New Single(9) {}
             xe.Les_Parametres.pichauteur = New Single(9) {}
             xe.Les_Parametres.compteurpoints = New Integer(9) {}
+            xe.Les_Parametres.coeffs = Nothing
 
             Dim myn As Integer
 
@@ -342,12 +344,15 @@ Partial Module TORVATRO_HDF5
                 Catch ex As Exception
                 End Try
 
-                ' A missing or empty "coeffs" dataset leaves cf unset or empty, and coeffs is then
-                ' set to Nothing.
+                ' A missing or empty "coeffs" dataset leaves cf unset or empty, and row myn of
+                ' coeffs is then left untouched.
                 If cf Is Nothing OrElse cf.Length < 1 Then
-                    xe.Les_Parametres.coeffs = Nothing
                 Else
-                    xe.Les_Parametres.coeffs = New Double(9, cf.Length - 1) {}
+                    If xe.Les_Parametres.coeffs Is Nothing Then
+                        xe.Les_Parametres.coeffs = New Double(9, cf.Length - 1) {}
+                    ElseIf xe.Les_Parametres.coeffs.GetLength(1) < cf.Length Then
+                        ReDim Preserve xe.Les_Parametres.coeffs(9, cf.Length - 1)
+                    End If
                     ' Row myn receives this figure's coefficients. The column count follows
                     ' cf.Length.
                     For myz = 0 To cf.Length - 1
@@ -449,12 +454,13 @@ Partial Module TORVATRO_HDF5
             xe.Epaisseur_traits = hdf5_read_single_H5T_NATIVE_FLOAT(file_id, full_path & "Line_Thickness")
 
         End If
-        ' Close the file.
-        h5_function_viewer.H5_CloseAllObjects(file_id)
-
         ' The returned object holds every section read above. Fields whose optional reads failed
         ' keep the defaults set before those reads.
         Return xe
+        Finally
+            ' Close the file.
+            h5_function_viewer.H5_CloseAllObjects(file_id)
+        End Try
 
     End Function
 
