@@ -341,8 +341,8 @@ Partial Module TORVATRO_HDF5
                 tmp_TORVATRO_Scan.tube(i) = CChar(Mid(tmp_Entete, (i + 1), 1))
             Next
             tmp_TORVATRO_Scan.Unite_Long_Onde = CType(hdf5_read_string_H5T_STRING(PROF_Scan_fileId, tmp_subGroup & "Wave length unit"), Char())
-            tmp_TORVATRO_Scan.kV = hdf5_read_integer_H5T_NATIVE_INT(PROF_Scan_fileId, tmp_subGroup & "Xray_GV")
-            tmp_TORVATRO_Scan.mA = hdf5_read_integer_H5T_NATIVE_INT(PROF_Scan_fileId, tmp_subGroup & "Xray_GC")
+            tmp_TORVATRO_Scan.kV = hdf5_read_double_H5T_NATIVE_DOUBLE(PROF_Scan_fileId, tmp_subGroup & "Xray_GV")
+            tmp_TORVATRO_Scan.mA = hdf5_read_double_H5T_NATIVE_DOUBLE(PROF_Scan_fileId, tmp_subGroup & "Xray_GC")
             tmp_TORVATRO_Scan.largColl = hdf5_read_single_H5T_NATIVE_FLOAT(PROF_Scan_fileId, tmp_subGroup & "Beam width")
             tmp_TORVATRO_Scan.hautColl = hdf5_read_single_H5T_NATIVE_FLOAT(PROF_Scan_fileId, tmp_subGroup & "Beam heigth")
 
