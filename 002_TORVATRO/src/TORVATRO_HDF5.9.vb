@@ -178,9 +178,10 @@ Partial Module TORVATRO_HDF5
             End If
 
         End If
+        H5G.close(group_datav2)
     End Sub
     Public Function read_torvatro_hdf5_EXPF(ByVal filename As String, ByVal nomdudataset As String) As EXPF
-        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDWR, H5P.DEFAULT)
+        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDONLY, H5P.DEFAULT)
 
         Dim lire_tout As Integer
         lire_tout = 1
@@ -297,7 +298,7 @@ Partial Module TORVATRO_HDF5
                 la_PF.Collimateur_Hauteur = TORVATRO_HDF5.hdf5_read_single_H5T_NATIVE_FLOAT(fileId, nomdataset & "Beam Height")
                 la_PF.Collimateur_Largeur = TORVATRO_HDF5.hdf5_read_single_H5T_NATIVE_FLOAT(fileId, nomdataset & "Beam Width")
                 la_PF.Fentes_Hauteur = TORVATRO_HDF5.hdf5_read_single_H5T_NATIVE_FLOAT(fileId, nomdataset & "Slits Height")
-                la_PF.Fentes_Largeur = TORVATRO_HDF5.hdf5_read_single_H5T_NATIVE_FLOAT(fileId, nomdataset & "Slits Width")
+                la_PF.Fentes_Largeur = TORVATRO_HDF5.hdf5_read_single_H5T_NATIVE_FLOAT(fileId, nomdataset & "slits Width")
 
                 nomgroup1 = "POLE FIGURES/"
                 sousgroup1 = "_" + (j + 1).ToString & "/DATA/"
@@ -443,7 +444,7 @@ Partial Module TORVATRO_HDF5
         H5G.close(group_datav2)
     End Sub
     Public Function read_torvatro_hdf5_RAMA(ByVal filename As String, ByVal nomdudataset As String) As RAMA
-        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDWR, H5P.DEFAULT)
+        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDONLY, H5P.DEFAULT)
 
         Dim lEBSD As New EBSD
         Dim read_all As Boolean
