@@ -136,6 +136,8 @@ Partial Module TORVATRO_HDF5
                 hdf5_write_single_H5T_NATIVE_FLOAT(gonioGroupId, "Pulstec Phi", l_Prof.Phi_Pulstec)
             End If
 
+            H5G.close(gonioGroupId)
+
         End If
 #End Region
 
@@ -291,9 +293,9 @@ Partial Module TORVATRO_HDF5
     ''' </summary>
     Public Function read_torvatro_hdf5_PROF(ByVal filename As String, ByVal nomdudataset As String) As PROF
 
-        ' The file name goes through the UTF-8 open helper and is opened read-write. The same name
+        ' The file name goes through the UTF-8 open helper and is opened read-only. The same name
         ' is opened again for each scan below.
-        Dim fileId As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDWR, Nothing)
+        Dim fileId As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDONLY, Nothing)
 
         Dim withGroup As Boolean = True
 
@@ -478,7 +480,7 @@ Partial Module TORVATRO_HDF5
             For csca As Integer = 0 To tmp_Profil.Nb_Scans - 1
                 ' Each scan is read through its own file handle, which is closed with
                 ' H5_CloseAllObjects at the end of the iteration.
-                Dim fileIdy As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDWR, Nothing)
+                Dim fileIdy As Int64 = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDONLY, Nothing)
                 Public_Functions.active_PGB(csca, tmp_Profil.Nb_Scans - 1, 0, 0)
 
                 ' For nomdudataset "3_PROF" and csca = 0 this gives "/3_PROF/SCANS/SCAN_1/", the
@@ -497,14 +499,16 @@ Partial Module TORVATRO_HDF5
                 h5_function_viewer.H5_CloseAllObjects(fileIdy)
             Next
 
+            fileId = HDF5Compat.H5FOpenUTF8(filename, H5F.ACC_RDONLY, Nothing)
+
 
             Groupstr = "SCANS/" : varstring = "SUM/"
             AlldsString = folderpath + Groupstr + varstring
-            read_torvatro_hdf5_PROF_SCAN(fileId, AlldsString, 1)
+            tmp_Profil.La_Somme = read_torvatro_hdf5_PROF_SCAN(fileId, AlldsString, 1)
 
             Groupstr = "SCANS/" : varstring = "FIT/"
             AlldsString = folderpath + Groupstr + varstring
-            read_torvatro_hdf5_PROF_SCAN(fileId, AlldsString, 1)
+            tmp_Profil.Le_Fit = read_torvatro_hdf5_PROF_SCAN(fileId, AlldsString, 1)
 
         End If
 #End Region
@@ -524,6 +528,7 @@ Partial Module TORVATRO_HDF5
 
 
 #Region "STRAIN"
+            If H5L.exists(fileId, folderpath + "STRAIN") > 0 Then tmp_Profil.Avec_Strain = 1
             If tmp_Profil.Avec_Strain = 1 Then
 
                 tmp_Profil.type_scan = 101
