@@ -49,10 +49,12 @@ Module TORVATRO_Video
                         ' pointing at the last map in the list.
                         currentmap = maplist.Item(k)
                         Dim ImageSource As Bitmap = EBSD_Interface.savemapasclipboard2(currentmap, False, False, False, False)
-                        I_video.WriteVideoFrame(ImageSource)
+                        Using frame As New Bitmap(ImageSource, Largeur, Hauteur)
+                            I_video.WriteVideoFrame(frame)
+                        End Using
                     Next
                 Catch ex As Exception
-
+                    System.Windows.Forms.MessageBox.Show("Video export failed: " & ex.Message)
                 End Try
 
                 I_video.Close()
@@ -88,10 +90,12 @@ Module TORVATRO_Video
                 Try
                     For k As Integer = 0 To imagelist.Count - 1
                         Dim ImageSource As Bitmap = imagelist.Item(k)
-                        I_video.WriteVideoFrame(ImageSource)
+                        Using frame As New Bitmap(ImageSource, Largeur, Hauteur)
+                            I_video.WriteVideoFrame(frame)
+                        End Using
                     Next
                 Catch ex As Exception
-
+                    System.Windows.Forms.MessageBox.Show("Video export failed: " & ex.Message)
                 End Try
 
                 I_video.Close()
