@@ -96,11 +96,11 @@ Partial Class Texturex_Fortran
                     Next
 
                     Call MatToEuler_rad(ssg, ax, ay, aet)
-                    ' Adding 0.5 before Int rounds to the nearest node, and the + 1 shifts
-                    ' indices. 12 degrees on a 5 degree step gives 1 + Int(2.9) = 3.
-                    m1 = 1 + Int(ax / pas_rad + 0.5)
-                    j = 1 + Int(ay / pas_rad + 0.5)
-                    m2 = 1 + Int(aet / pas_rad + 0.5)
+                    ' Adding 0.5 before Int rounds to the nearest node. 12 degrees on a 5
+                    ' degree step gives Int(2.9) = 2.
+                    m1 = Int(ax / pas_rad + 0.5)
+                    j = Int(ay / pas_rad + 0.5)
+                    m2 = Int(aet / pas_rad + 0.5)
                     fgt(m1, j, m2) = fgt(m1, j, m2) + 1
 
                 Next
@@ -112,7 +112,7 @@ Partial Class Texturex_Fortran
             For m1 = 0 To i1_max - 1
                 For j = 0 To ii_max - 1
                     aet = (j + 1 - 0.5) * pas_rad
-                    aet = Math.Abs(Math.Cos(aet))
+                    aet = Math.Abs(Math.Sin(aet))
                     For m2 = 0 To i2_max - 1
                         pt2 = pt2 + fgt(m1, j, m2) * aet
                     Next m2
@@ -142,21 +142,21 @@ Partial Class Texturex_Fortran
                 ' the first Phi row adds nothing.
                 r = j * pas_rad
                 If j = 0 Or j = nb_phi - 1 Then
-                    q = (Math.Sin(r) * pas_rad)
-                Else
                     q = (Math.Sin(r) * pas_rad) / 2
+                Else
+                    q = (Math.Sin(r) * pas_rad)
                 End If
                 For m1 = 0 To nb_phi1 - 1
                     If m1 = 0 Or m1 = nb_phi1 - 1 Then
-                        angle1 = pas_rad
-                    Else
                         angle1 = pas_rad / 2
+                    Else
+                        angle1 = pas_rad
                     End If
                     For m2 = 0 To nb_phi2 - 1
                         If m2 = 0 Or m2 = nb_phi2 - 1 Then
-                            angle2 = pas_rad
-                        Else
                             angle2 = pas_rad / 2
+                        Else
+                            angle2 = pas_rad
                         End If
                         ' Empty cells add neither volume nor index. TIndex is the sum of f squared
                         ' times dg over the reduced region.
@@ -269,15 +269,15 @@ Partial Class Texturex_Fortran
                             ssg(i, 2) = symtx(i1, i, 0) * ss(0, 2) + symtx(i1, i, 1) * ss(1, 2) + symtx(i1, i, 2) * ss(2, 2)
                         Next i
                         '   NORMAL CHANGE
-                        ss1(1) = ssg(1, 1) * ss2(1) + ssg(2, 1) * ss2(2) + ssg(3, 1) * ss2(3)
-                        ss1(2) = ssg(1, 2) * ss2(1) + ssg(2, 2) * ss2(2) + ssg(3, 2) * ss2(3)
-                        ss1(3) = ssg(1, 3) * ss2(1) + ssg(2, 3) * ss2(2) + ssg(3, 3) * ss2(3)
+                        ss1(1) = ssg(0, 0) * ss2(0) + ssg(1, 0) * ss2(1) + ssg(2, 0) * ss2(2)
+                        ss1(2) = ssg(0, 1) * ss2(0) + ssg(1, 1) * ss2(1) + ssg(2, 1) * ss2(2)
+                        ss1(3) = ssg(0, 2) * ss2(0) + ssg(1, 2) * ss2(1) + ssg(2, 2) * ss2(2)
 
                         pt2 = Math.Sqrt(ss1(1) * ss1(1) + ss1(2) * ss1(2) + ss1(3) * ss1(3))
 
-                        ss1(0) = ss1(0) / pt2
                         ss1(1) = ss1(1) / pt2
                         ss1(2) = ss1(2) / pt2
+                        ss1(3) = ss1(3) / pt2
 
                         cdel = Math.Atan2(ss1(2), ss1(1))
                         ' Clamping to the open interval keeps rounding above 1 from making Acos
@@ -442,9 +442,9 @@ Partial Class Texturex_Fortran
                         ss1(1) = ss1(1) / pt2
                         ss1(2) = ss1(2) / pt2
 
-                        cdel = Math.Atan2(ss1(2), ss1(1))
+                        cdel = Math.Atan2(ss1(1), ss1(0))
 
-                        ss1(3) = Math.Max(ss1(3), -1 + epsilon)
+                        ss1(3) = Math.Max(ss1(2), -1 + epsilon)
                         ss1(3) = Math.Min(ss1(3), 1 - epsilon)
 
                         If ss1(3) < 0 Then
@@ -516,9 +516,9 @@ Partial Class Texturex_Fortran
             Dim m1 As Integer, m1i As Integer, mi As Integer, m2i As Integer
             Dim pas_rad As Single = Boxing_Step * rad
 
-            ' The loop variable is the public field i_phase, so everything called after this loop
-            ' sees i_phase = Nb_Phase_i + 1. The Phi arrays are read at indices 1 to Nb_Phase_i
-            ' here, not 0 to Nb_Phase_i - 1.
+            ' The loop variable is the public field i_phase, whose value is restored after this
+            ' loop. The Phi arrays are 1-based (slot 0 unused) and are read at indices 1 to Nb_Phase_i.
+            Dim i_phase_sel As Integer = i_phase
             For i_phase = 1 To Nb_Phase_i
 
                 'limitation des valeurs de phi1, Phi et phi2
@@ -543,6 +543,7 @@ Partial Class Texturex_Fortran
                 fgt(m1i, mi, m2i) = fgt(m1i, mi, m2i) + POIDS(i_phase)
 
             Next i_phase
+            i_phase = i_phase_sel
             'Cij coefficient calculation
 
             If Les_C_sont_lus = True Then
