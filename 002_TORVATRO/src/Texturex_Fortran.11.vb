@@ -329,7 +329,7 @@ Partial Friend Class Texturex_Fortran
         ' stopped.
         Nb_Iterations = is2
 
-        If ipp = 1 Then
+        If TSymE = "ORTH" Or TSymE = "orth" Or TSymE = "Orth" Then
 
             Call NECRICO(iwn)
 
@@ -539,7 +539,7 @@ Partial Friend Class Texturex_Fortran
         iwn = 0
         Nb_Iterations = is2
 
-        If ipp = 1 Then
+        If TSymE = "ORTH" Or TSymE = "orth" Or TSymE = "Orth" Then
             Call NECRICO(iwn)
         Else
             Call NECRICT_CUB(iwn)
