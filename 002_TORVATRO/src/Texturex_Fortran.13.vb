@@ -34,9 +34,9 @@ Partial Friend Class Texturex_Fortran
             '  Debut colonne A modifier lors de Iw=2
             L = JP + 1
 
-            ' The lowest degree in the system is (JP+1)\4, but never below 2. JP=7 gives 8\4 = 2,
-            ' and JP=12 gives 13\4 = 3.
-            JPP = L \ 4
+            ' The lowest degree in the system is (JP+1)\4 raised to an even value, but never below 2.
+            ' JP=7 gives 8\4 = 2, and JP=12 gives 13\4 = 3, raised to 4.
+            JPP = 2 * ((L \ 4 + 1) \ 2)
             If JPP <= 2 Then JPP = 2
             ML3 = 0
             For JT = JPP To Lmaxp Step 2
@@ -96,7 +96,7 @@ Partial Friend Class Texturex_Fortran
 
             '  Fin colonne A modifier lors de Iw=2
             ML3 = 0
-            For JT = lmin To Lmaxp Step 2
+            For JT = JPP To Lmaxp Step 2
                 JTT = JT / 2
                 ML1 = ml(JTT)
                 For IT = 1 To ML1
@@ -241,7 +241,7 @@ Partial Friend Class Texturex_Fortran
             '  Debut colonne A modifier lors de Iw=2
             L = JP + 1
 
-            JPP = L \ 4
+            JPP = 2 * ((L \ 4 + 1) \ 2)
             If JPP <= 2 Then JPP = 2
             ML3 = 0
             For JT = JPP To Lmaxp Step 2
@@ -721,7 +721,7 @@ Partial Friend Class Texturex_Fortran
                 Next
 
             Else
-                For J = Nb_data_Exp(i_fig) To Nb_data_Rec(i_fig)
+                For J = Nb_data_Exp(i_fig) + 1 To Nb_data_Rec(i_fig)
                     VAPLN = Fdp_Rec(J, i_fig)
                     If VAPLN < 0.0 Then
                         xneghi(i_fig) = xneghi(i_fig) + VAPLN
@@ -883,8 +883,8 @@ CONTINUE_COURONNES:
 
         ' This fit uses the supplementary figures as well as the measured ones.
         NBFIG = Nb_Figure_Exp + Nb_Figure_Sup
-        ' lmin is a shared field. Setting it here also fixes the first degree used by COEFIC and
-        ' COEFIC_Norme when they copy results back.
+        ' lmin is a shared field. Setting it here also fixes the first degree used by
+        ' COEFIC_Norme when it copies results back.
         lmin = 2
         For JP = lmin To Lmaxp Step 2
             JPP = JP / 2
