@@ -379,7 +379,7 @@ Partial Friend Class Texturex_Fortran
             'Here verify that the pole figure is not zero - otherwise it is pointless to do calculation !
             If (Fdp_intensite < epsilon) Then
                 MsgBox(" *** Error during PF normalisation, not enought or too low intensities *** ")
-                Debugger.Break()
+                If Debugger.IsAttached Then Debugger.Break()
             Else
 
 
@@ -401,8 +401,8 @@ Partial Friend Class Texturex_Fortran
             IMP.WriteLine(" ")
             IMP.WriteLine("From ""Pseudo_Norme_GR"" routine :")
             For C = 1 To Nb_Figure_Exp
-                ' FDP_Weigth(C) here is the class array, which this routine does not fill.
-                IMP.WriteLine("    - Pole Fig. (" & hkl_Exp(1, C).ToString() & " " & hkl_Exp(2, C).ToString() & " " & hkl_Exp(3, C).ToString() & ")  Norme = " & (X_Norme(C)).ToString("#.000") & ",  Weigth = " & FDP_Weigth(C).ToString())
+                ' Fdp_Poids depends only on the grid, so it is the same weight for every figure.
+                IMP.WriteLine("    - Pole Fig. (" & hkl_Exp(1, C).ToString() & " " & hkl_Exp(2, C).ToString() & " " & hkl_Exp(3, C).ToString() & ")  Norme = " & (X_Norme(C)).ToString("#.000") & ",  Weigth = " & Fdp_Poids.ToString())
                 IMP.WriteLine("      Khi from: " & ((Num_Prem_Cour(C) - 0.5) * Pas_Decli_deg).ToString() & " to " & ((Nb_Couronne_Exp - 0.5) * Pas_Decli_deg).ToString())
             Next C
         End If
