@@ -60,8 +60,8 @@ Partial Class Texturex_Fortran
         ' Only odd orders from 7 upward (7, 9, 11, ...) up to lmaxi are estimated and updated
         ' here.
         l_start = 7
-        ' Allocated once before the pass loop and never cleared, so these sums carry over from one
-        ' pass to the next.
+        ' Allocated once before the pass loop and cleared at the start of each pass, so each pass
+        ' sums only its own deficit.
         Dim Sum_coef_S(lmaxi, lmaxi, lmaxi + 1), Sum_coef_D(lmaxi, lmaxi, lmaxi + 1) As Double
         ' Scales the weighted grid sums into normalised integrals. It is reused after the loop for
         ' the final index.
@@ -176,6 +176,7 @@ Partial Class Texturex_Fortran
 
             ' ReDim clears the correction field each pass before it is rebuilt.
             ReDim fgt_Sortie(nb_phi1, nb_phi, nb_phi2)
+            ReDim Sum_coef_S(lmaxi, lmaxi, lmaxi + 1), Sum_coef_D(lmaxi, lmaxi, lmaxi + 1)
 
             Alpha = 0.0R
             CL = -Alpha * Alpha / 4.0R
