@@ -140,7 +140,7 @@ Partial Friend Class Texturex_Fortran
                         pcsnf1(l, ip1, 2) = (Cos(flttcol) - Cos(flttmls)) / in1
                     Else
                         pcsnf1(l, ip1, 1) = (Cos(flttcol) - Cos(flttmls)) / in1
-                        pcsnf1(l, ip1, 2) = (Sin(flttcol) - Sin(flttmls)) / in1
+                        pcsnf1(l, ip1, 2) = -(Sin(flttcol) - Sin(flttmls)) / in1
                     End If
                 End If
 
