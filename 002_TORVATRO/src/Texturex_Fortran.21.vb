@@ -278,6 +278,8 @@ Partial Friend Class Texturex_Fortran
             Next x
         Next y
 
+        TIndex = C
+
         If (Ecriture_Log > 0) Then
             IMP.WriteLine(" ")
             IMP.WriteLine(" ")
