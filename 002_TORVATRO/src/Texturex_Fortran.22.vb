@@ -562,14 +562,14 @@ Partial Friend Class Texturex_Fortran
 
                             HIR(K, 2) = c
 
-                            If ((IHKL(2, K) = 0) And (IHKL(3, K) = 0)) Then         'et (IHKL(3, K)=0) comme fait dans le premier
+                            If ((IHKL(1, K) = 0) And (IHKL(2, K) = 0)) Then         'comme fait dans le premier
                                 ' On avait 0 / 0
                                 ' On choisit de forcer phi = 0
                                 d = 0.0#
                             Else
-                                d = Acos(uss / Sqrt(uss * uss + vss * vss + wss * wss))               'recuperer le cosinus localement
+                                d = Acos(uss / Sqrt(uss * uss + vss * vss))               'recuperer le cosinus localement
 
-                                If (IHKL(2, K) < 0) Then
+                                If (vss < 0) Then
                                     d = pi2 - d
                                 End If
                             End If
