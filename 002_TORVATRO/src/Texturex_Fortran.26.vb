@@ -248,12 +248,11 @@ Partial Class Texturex_Fortran
 
         If Nb_Fibre_Euler > 0 Then
 
-            ' The second dimension is sized from Phi1_limite at 1 degree steps. The profile length
-            ' of every fibre, including Φ and φ2 fibres, must therefore stay within
-            ' Int(Phi1_limite) + 1. Only index 1 of the first dimension is written in this
-            ' routine.
+            ' The second dimension is sized from the largest of the three limits at 1 degree
+            ' steps, so the profile of a φ1, Φ or φ2 fibre fits. Only index 1 of the first
+            ' dimension is written in this routine.
             ReDim fgt_fibre(4,
-                            CInt(Int(Phi1_limite / dtpas) + 1), Nb_Fibre_Euler)
+                            CInt(Int(Math.Max(Phi1_limite, Math.Max(Phi_limite, Phi2_limite)) / dtpas) + 1), Nb_Fibre_Euler)
             ReDim Nb_Points_Fibre(Nb_Fibre_Euler)
             Type_p = 6
             ' The full 360, 180 and 360 degree ranges are divided by the box limits, times 3. With
@@ -733,8 +732,8 @@ Partial Class Texturex_Fortran
 
                                     End If
 
-8:                                  Angle_Desorientation_2(Type_p, Phi1r, PhiEV, Phi2EV,
-                                                   Phi1r, Phir, Phi2r, devers, nsect)
+8:                                  Angle_Desorientation_2(Type_p, Phi1EV / rad, Phir / rad, Phi2EV / rad,
+                                                   Phi1r / rad, Phir / rad, Phi2r / rad, devers, nsect)
                                     ieth = devers * rad
 
                                     If (Fgt > 0.0 And ieth < Angl_tol) Then
@@ -852,10 +851,10 @@ Partial Class Texturex_Fortran
                         Phi2rrst = Math.Min(Phi2rrst, Phi2_limite)
 
                         npas = CInt(Int(Math.Abs(Phi2rrst - Phi2rini) / dtpas) + 1)
-                        ' Only Int(tol) + 1 steps are taken here, e.g. 11 for a 10 degree
+                        ' Int(2 tol) + 1 steps are taken here, e.g. 21 for a 10 degree
                         ' tolerance. The φ1 and Φ grids therefore run from tol below the fibre
-                        ' angle up to the fibre angle.
-                        nb_dpas = CInt(Int(Angl_tol / rad / dtpas) + 1)
+                        ' angle up to tol above it.
+                        nb_dpas = CInt(Int(2 * Angl_tol / rad / dtpas) + 1)
 
                         dphi1lim = Math.Acos(Math.Cos(Phi2EV) / Math.Sqrt(1 + Math.Cos(Phi2EV) * Math.Cos(Phi2EV)))
                         dphilim = Math.Acos(Math.Cos(0.5 * Math.PI - Phi2EV) /
@@ -986,8 +985,8 @@ Partial Class Texturex_Fortran
                                         Next L
                                     End If
 
-81:                                 Angle_Desorientation_2(Type_p, Phi1r, PhiEV, Phi2EV,
-                                                   Phi1r, Phir, Phi2r, devers, nsect)
+81:                                 Angle_Desorientation_2(Type_p, Phi1EV / rad, PhiEV / rad, Phi2r / rad,
+                                                   Phi1r / rad, Phir / rad, Phi2r / rad, devers, nsect)
 
                                     ieth = devers * rad
 
