@@ -83,9 +83,9 @@ Partial Friend Class Texturex_Fortran
         Next
         If Me.Nb_Fibre_Euler > 0 Then
             ' Every branch stores its profile by step index in the second dimension, so a fibre's
-            ' step count must not exceed Int(Phi1_limite / Pas_PF) + 1. This routine writes only
-            ' slot 1 of the first dimension.
-            ReDim fgt_fibre(4, Int(Phi1_limite / Pas_PF) + 1, Me.Nb_Fibre_Euler)
+            ' step count must not exceed Int of the largest of the three limits / Pas_PF, plus 1.
+            ' This routine writes only slot 1 of the first dimension.
+            ReDim fgt_fibre(4, Int(Math.Max(Phi1_limite, Math.Max(Phi_limite, Phi2_limite)) / Pas_PF) + 1, Me.Nb_Fibre_Euler)
             ReDim Nb_Points_Fibre(Me.Nb_Fibre_Euler)
             column_type_current = 6
             ' Weights for the nl terms: nl = 1 (nk = 0) counts once, every nl from 2 to Lmaxm + 1
@@ -425,7 +425,7 @@ Partial Friend Class Texturex_Fortran
                                             Next
                                         Next
                                     End If
-                                    Call Angle_Desorientation_2(column_type_current, D_Phi1, phi_min, phi2_min, D_Phi1, D_Phi, D_Phi_2, ang_desor, char_euler)
+                                    Call Angle_Desorientation_2(column_type_current, phi1_max / rad, D_Phi / rad, phi2_max / rad, D_Phi1 / rad, D_Phi / rad, D_Phi_2 / rad, ang_desor, char_euler)
                                     angle = ang_desor * rad
                                     If (PDNFP > 0 And angle < pax) Then
                                         volume_courant = PDNFP * pas_euler_1 * pas_euler * pas_euler_2
@@ -565,7 +565,7 @@ Partial Friend Class Texturex_Fortran
                                             Next
                                         Next
                                     End If
-                                    Call Angle_Desorientation_2(column_type_current, D_Phi1, phi_min, phi2_min, D_Phi1, D_Phi, D_Phi_2, ang_desor, char_euler)
+                                    Call Angle_Desorientation_2(column_type_current, phi1_max / rad, phi_max / rad, D_Phi_2 / rad, D_Phi1 / rad, D_Phi / rad, D_Phi_2 / rad, ang_desor, char_euler)
                                     angle = ang_desor * rad
                                     If (PDNFP > 0 And angle < pax) Then
                                         volume_courant = PDNFP * pas_euler_1 * pas_euler * pas_euler_2
