@@ -62,13 +62,13 @@ Partial Class Texturex_Fortran
                     MsgBox(" *** at least one fibre Is Not well defined (norme of (x,y,z) Is close to zero) ***")
                 End If
                 ' Along z the azimuth is undefined, so both angles are set to zero. Acos returns
-                ' angles in 0 to pi.
+                ' the polar angle in 0 to pi and Atan2 the azimuth in -pi to pi.
                 If (gam1 * gam1 + alpha * alpha < 0.0000001) Then
                     cmh1 = 0.0
                     smh1 = 0.0
                 Else
                     cmh1 = Acos(phi1)
-                    smh1 = Acos(gam1 / Sqrt(gam1 * gam1 + alpha * alpha))
+                    smh1 = Atan2(alpha, gam1)
                 End If
 
                 lnkcrp = Composante_Fract_Vol(i_compos, 4)
@@ -94,10 +94,9 @@ Partial Class Texturex_Fortran
                 End If
                 For L_l = 4 To Lmaxp Step 2
                     n_point = L_l / 2 - 1
-                    ' "/" is floating division and the Integer assignment rounds halves to even.
-                    ' L=4 gives 2, L=6 gives 2 (from 2.5), L=8 gives 3 and L=10 gives 4 (from
-                    ' 3.5).
-                    l_lg = L_l / 4 + 1
+                    ' "\" is integer division, which truncates.
+                    ' L=4 gives 2, L=6 gives 2, L=8 gives 3 and L=10 gives 3.
+                    l_lg = L_l \ 4 + 1
                     ' mult = sqrt(2(2L+1)); L=4 gives sqrt(18), about 4.24.
                     mult = Sqrt(4 * L_l + 2.0)
                     For i_pf = 1 To MdL(L_l)
@@ -419,7 +418,7 @@ Partial Class Texturex_Fortran
                 Omega = Angle_Deso_Max / Nb_OI_Discret ^ (1.0 / 3.0)
                 Randomize()
                 i_oi = 1
-                While i_oi < Nb_OI_Discret
+                While i_oi <= Nb_OI_Discret
                     Phi1_t = Alea.NextDouble() * Phi1_limite
                     ' Acos of a uniform number makes cos Phi uniform, so Phi in 0 to 90 deg
                     ' follows the sin Phi density of orientation space.
@@ -428,7 +427,7 @@ Partial Class Texturex_Fortran
                     flag_ok = 1
                     ' A candidate is kept only if its misorientation to every stored orientation
                     ' is at least Omega.
-                    For j_oi = 1 To i_oi - 1
+                    For j_oi = 2 To i_oi
                         Phi1_c = Composante_Fract_Vol(j_oi, 1)
                         Phi_c = Composante_Fract_Vol(j_oi, 2)
                         Phi2_c = Composante_Fract_Vol(j_oi, 3)
@@ -440,7 +439,8 @@ Partial Class Texturex_Fortran
                     Next
                     If flag_ok = 1 Then
                         ' Row 1 serves as scratch, so the candidate alone is evaluated through
-                        ' Calcul_Volume. Accepted orientations are stored from row 2 on.
+                        ' Calcul_Volume. Accepted orientations are stored from row 2 on; the last
+                        ' one accepted stays in row 1 only.
                         Composante_Fract_Vol(1, 1) = Phi1_t
                         Composante_Fract_Vol(1, 2) = Phi_t
                         Composante_Fract_Vol(1, 3) = Phi2_t
@@ -452,10 +452,12 @@ Partial Class Texturex_Fortran
                         ' time.
                         If Composante_Fract_Vol(1, 9) * Alea.NextDouble() > 0.05 Then
                             i_oi = i_oi + 1
-                            Composante_Fract_Vol(i_oi, 1) = Phi1_t
-                            Composante_Fract_Vol(i_oi, 2) = Phi_t
-                            Composante_Fract_Vol(i_oi, 3) = Phi2_t
-                            Composante_Fract_Vol(i_oi, 7) = Omega
+                            If i_oi <= Nb_OI_Discret Then
+                                Composante_Fract_Vol(i_oi, 1) = Phi1_t
+                                Composante_Fract_Vol(i_oi, 2) = Phi_t
+                                Composante_Fract_Vol(i_oi, 3) = Phi2_t
+                                Composante_Fract_Vol(i_oi, 7) = Omega
+                            End If
                             If i_oi Mod 100 = 0 Then
                                 Public_Functions.active_PGB(i_oi, Nb_OI_Discret, 0, 0)
                             End If
@@ -484,7 +486,7 @@ Partial Class Texturex_Fortran
                     Phi_t = Acos(Alea.NextDouble()) / rad
                     Phi2_t = Alea.NextDouble() * Phi2_limite
                     flag_ok = 1
-                    For j_oi = 1 To i_oi - 1
+                    For j_oi = 2 To i_oi
                         Phi1_c = Composante_Fract_Vol(j_oi, 1)
                         Phi_c = Composante_Fract_Vol(j_oi, 2)
                         Phi2_c = Composante_Fract_Vol(j_oi, 3)
@@ -517,7 +519,12 @@ Partial Class Texturex_Fortran
                         End If
                     End If
                 End While
-                ' i_oi started at 1, so i_oi - 1 orientations were accepted.
+                ' i_oi started at 1, so i_oi - 1 orientations were accepted, in rows 2 to i_oi.
+                ' The last one moves into row 1.
+                Composante_Fract_Vol(1, 1) = Composante_Fract_Vol(i_oi, 1)
+                Composante_Fract_Vol(1, 2) = Composante_Fract_Vol(i_oi, 2)
+                Composante_Fract_Vol(1, 3) = Composante_Fract_Vol(i_oi, 3)
+                Composante_Fract_Vol(1, 7) = Composante_Fract_Vol(i_oi, 7)
                 Nb_OI_Discret = i_oi - 1
                 Nb_Fract_Vol = Nb_OI_Discret
                 For i_oi = 1 To Nb_Fract_Vol
@@ -654,17 +661,17 @@ Partial Class Texturex_Fortran
                 Calcul_Volume()
 
             Case 6
-                Omega = Composante_Fract_Vol(i_oi, 7)
+                Omega = Omega_Discret
                 Randomize()
                 i_oi = 1
                 j_oi = 1
                 While i_oi < Nb_OI_Discret + 1
-                    Phi1_t = Phi1_c + (Alea.NextDouble() - 0.5) * 4.0 * Omega
+                    Phi1_t = FFi1_Discret + (Alea.NextDouble() - 0.5) * 4.0 * Omega
                     ' Phi is drawn over 0 to 180 deg with uniform cos, and Phi1 and Phi2 within ±2
                     ' Omega. Only draws within Omega of (FFi1_Discret, FFi_Discret, FFi2_Discret)
                     ' are kept.
                     Phi_t = Acos(2.0 * Alea.NextDouble() - 1.0) / rad
-                    Phi2_t = Phi2_c + (Alea.NextDouble() - 0.5) * 4.0 * Omega
+                    Phi2_t = FFi2_Discret + (Alea.NextDouble() - 0.5) * 4.0 * Omega
                     j_oi = j_oi + 1
                     Angle_Desorientation_2(Code_Sym, Phi1_t, Phi_t, Phi2_t, FFi1_Discret, FFi_Discret, FFi2_Discret, Deso, Num_Sym)
                     If Deso < Omega Then
@@ -683,8 +690,8 @@ Partial Class Texturex_Fortran
                 Calcul_Volume()
         End Select
 
-        For i_oi = 1 To Nb_OI_Discret
-            ' Column 8 of the first Nb_OI_Discret rows is multiplied by 1000.
+        For i_oi = 1 To Nb_Fract_Vol
+            ' Column 8 of the first Nb_Fract_Vol rows is multiplied by 1000.
             Composante_Fract_Vol(i_oi, 8) = Composante_Fract_Vol(i_oi, 8) * 1000.0
         Next
         i_oi = 1
