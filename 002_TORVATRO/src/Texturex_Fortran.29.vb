@@ -7,15 +7,15 @@ Partial Class Texturex_Fortran
 	
 	
 	Private Sub rotation()
-		Dim CFC_Cub As Boolean
+		Dim CFC_Cub As Boolean = True
 	
 		
 			Select Case From_CLM
 				Case 1 'lecture fichier CLM
 					
-					' Exit Select leaves only this Select. The symmetry Select below still runs,
+					' Exit Sub leaves the routine, so the symmetry Select below does not run
 					' on whatever Coef_C and Coef_CI already hold.
-					If Not Les_C_sont_lus Then Exit Select 'Exit si coefs  C(l,m,n) non remplis dans la structure
+					If Not Les_C_sont_lus Then Exit Sub 'Exit si coefs  C(l,m,n) non remplis dans la structure
 					
 				Case 2 ' calcul des coefs C(l,m,n) modif
 					If CFC_Cub Then
@@ -645,7 +645,7 @@ Partial Class Texturex_Fortran
     ''' message is shown.
     ''' </summary>
     Private Sub Convolution()
-        Dim besoinPL As Boolean
+        Dim besoinPL As Boolean = True
         Dim i As Integer
         Dim CT_C1(Lmaxm, Lmaxm, Lmaxm + 1) As Double 'The first convolution term
         Dim CT_C2(Lmaxm, Lmaxm, Lmaxm + 1) As Double 'The second convolution term
@@ -660,9 +660,10 @@ Partial Class Texturex_Fortran
             Case 1 'lecture fichier CLM
                 If Les_C_sont_lus Then
                 Else
-                    ' If the C(l,m,n) were not read, the message is shown, but the Laue-group
-                    ' Select below still runs.
+                    ' If the C(l,m,n) were not read, the message is shown and the Laue-group
+                    ' Select below does not run.
                     MsgBox(" The C(l,m,n) coefficients are all almost zero, the rotation is not possible")
+                    Exit Sub
                 End If
 
             Case 2 ' calcul des coefs C(l,m,n) modif
