@@ -23,7 +23,7 @@ Partial Class Texturex_Fortran
 
         Controle_Parametres()
 
-        If Texturex_Succes = False Then Exit Sub
+        If Texturex_Succes = False Then GoTo Fin_Calcul
 
 
         la_Phase.rempli_structure_phase_from_space_groupe(la_Phase.Spatial_Grp)
@@ -49,7 +49,7 @@ Partial Class Texturex_Fortran
             Case 1     'if calculation from single orientations
 
                 Call SYMMETRIES()
-                If Texturex_Succes = False Then Exit Sub
+                If Texturex_Succes = False Then GoTo Fin_Calcul
 
 
                 ' All three Boxing values call the same routine. Any other value computes no
@@ -76,7 +76,7 @@ Partial Class Texturex_Fortran
 
                 Call SYMMETRIES_CLM()
 
-                If Texturex_Succes = False Then Exit Sub
+                If Texturex_Succes = False Then GoTo Fin_Calcul
 
                 Call Indice_Texture_Spectre()
 
@@ -88,7 +88,7 @@ Partial Class Texturex_Fortran
                     Case 0
 
                         Call Calcul_Sections()
-                        If Texturex_Succes = False Then Exit Sub
+                        If Texturex_Succes = False Then GoTo Fin_Calcul
 
                     Case 1
                         Call Calcul_Pole_figure()
@@ -107,7 +107,7 @@ Partial Class Texturex_Fortran
 
             Case 21
                 Call SYMMETRIES()
-                If Texturex_Succes = False Then Exit Sub
+                If Texturex_Succes = False Then GoTo Fin_Calcul
 
                 Call Indice_Texture_Spectre()
 
@@ -147,7 +147,7 @@ Partial Class Texturex_Fortran
             Case 3
                 Call Read_data_From_Xray()
                 Call SYMMETRIES()
-                If Texturex_Succes = False Then Exit Sub
+                If Texturex_Succes = False Then GoTo Fin_Calcul
 
                 ' The X-ray analysis always runs as a single phase.
                 i_phase = 1
@@ -164,7 +164,7 @@ Partial Class Texturex_Fortran
 
                 Call lecturefdp()
                 Call SYMMETRIES()
-                If Texturex_Succes = False Then Exit Sub
+                If Texturex_Succes = False Then GoTo Fin_Calcul
 
 
                 i_phase = 1
@@ -176,6 +176,7 @@ Partial Class Texturex_Fortran
         End Select
 
 
+Fin_Calcul:
         ' The log is flushed and closed only when logging was requested.
         If Ecriture_Log > 0 Then
             IMP.Flush()
