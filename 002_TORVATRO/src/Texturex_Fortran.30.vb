@@ -530,13 +530,13 @@ Partial Friend Class Texturex_Fortran
 
             t5 = 0.0
             Nom_terme_indentique = Int(l / MulZ) + 1
-            For L2 = 0 To l
+            For L2 = 1 To l + 1
                 If L2 = 1 Then
                     GR1 = 2.0
                 Else
                     GR1 = one_d
                 End If
-                For m = 0 To Nom_terme_indentique - 1
+                For m = 1 To Nom_terme_indentique
                     t6 = Coef_C(l, m, L2) * Coef_C(l, m, L2) + Coef_CI(l, m, L2) * Coef_CI(l, m, L2)
                     t5 += GR1 * (t6)
                     C_bar_reel(l) += GR1 * System.Math.Sqrt(t6)
