@@ -225,11 +225,11 @@ Partial Class Texturex_Fortran
 
                             If ((L \ 2) * 2 <> L) Then
 
-                                Coef_C_Cyclique(j, k + (Lmaxp / MulZ), L + Lmaxp) = zero_d
+                                Coef_C_Cyclique(j, k + Lmaxp \ MulZ, L + Lmaxp) = zero_d
 
                             End If
 
-                            Coef_CI_Cyclique(j, k + (Lmaxp / MulZ), L + Lmaxp) = zero_d
+                            Coef_CI_Cyclique(j, k + Lmaxp \ MulZ, L + Lmaxp) = zero_d
 
                         Next k
 
@@ -240,15 +240,17 @@ Partial Class Texturex_Fortran
 
             ElseIf TSymE = "AXIZ" Or TSymE = "axiz" Or TSymE = "Axiz" Then
 
-                ' Every coefficient of even degree, L = 0 included, is cleared here, while odd
+                ' Every coefficient of even degree except L = 0 is cleared here, while odd
                 ' degrees are kept.
                 For j = lmin To Lmaxp Step 2
                     For L = -j To j
 
                         For k = (-1) * Int(j / MulZ) To Int(j / MulZ)
 
-                            Coef_C_Cyclique(j, k + (Lmaxp / MulZ), L + Lmaxp) = zero_d
-                            Coef_CI_Cyclique(j, k + (Lmaxp / MulZ), L + Lmaxp) = zero_d
+                            If L <> 0 Then
+                                Coef_C_Cyclique(j, k + Lmaxp \ MulZ, L + Lmaxp) = zero_d
+                                Coef_CI_Cyclique(j, k + Lmaxp \ MulZ, L + Lmaxp) = zero_d
+                            End If
 
                         Next k
 
@@ -614,7 +616,7 @@ Partial Class Texturex_Fortran
                             Dummy_txt = " n = " & L.ToString("#0") & vbCrLf
                             ' Each (k, n) pair is mapped back to the block and offset where the
                             ' accumulation loop stored it, using Abs(k+1) and Abs(L+1).
-                            If (k <= 0 And L < 0) Then
+                            If (k < 0 And L < 0) Then
                                 If (Coef_C(j, Math.Abs(k + 1), Math.Abs(L + 1)) > 0) Then
                                     Dummy_txt &= " " & Coef_C(j, Math.Abs(k + 1), Math.Abs(L + 1)).ToString("E3") & " + "
                                 Else
@@ -654,7 +656,7 @@ Partial Class Texturex_Fortran
                                 End If
 
                             End If
-                            If (k > 0 And L >= 0) Then
+                            If (k >= 0 And L >= 0) Then
 
                                 If (Coef_C(j, Math.Abs(k + 1) + Lmaxp / 2, Math.Abs(L + 1) + Lmaxp) > 0) Then
                                     Dummy_txt &= " " & Coef_C(j, Math.Abs(k + 1) + Lmaxp / 2, Math.Abs(L + 1) + Lmaxp).ToString("E3") & " + "
