@@ -404,7 +404,7 @@ Partial Friend Class Texturex_Fortran
             H = 1
             ' Subsamples with stride H. Example: 30000 grains and Nboimax = 10000 give H = 4 and
             ' Nboi = 7500. The loop at LO = 1, 5, … then yields exactly 7500 entries.
-            If Nboi > Nboimax Then H = (Nboi / Nboimax) + 1 : Nboi = Nboi / H
+            If Nboi > Nboimax Then H = (Nboi / Nboimax) + 1 : Nboi = (Nboi + H - 1) \ H
             If Nboi > Nboimax Then
                 MsgBox("ATTENTION, the number of ideal orientations is too large, try the ""boxing"" option.")
                 Texturex_Succes = False
