@@ -130,6 +130,7 @@ Partial Module TORVATRO_HDF5
             End Try
         Finally
             H5S.close(spaceId)
+            H5T.close(stringType)
         End Try
     End Sub
 
