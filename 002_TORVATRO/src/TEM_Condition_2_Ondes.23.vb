@@ -342,6 +342,15 @@ Partial Public Class TEM_Condition_2_Ondes
 
             End Select
 
+            partj = Code + 1
+            If les_phases(iPht).Motif <> "P" Then
+                For parti = 0 To partj - 1
+                    les_phases(iPht).famille(parti).h_i = CInt(Tab_Le_plan(parti, 1))
+                    les_phases(iPht).famille(parti).k_i = CInt(Tab_Le_plan(parti, 2))
+                    les_phases(iPht).famille(parti).l_i = CInt(Tab_Le_plan(parti, 3))
+                Next
+            End If
+
             'Calcul des distance interréticulaires
             If les_phases(iPht).SystemCrist = "Trigonal" Then
                 Ri = les_phases(iPht).latt_a
@@ -445,6 +454,9 @@ Partial Public Class TEM_Condition_2_Ondes
 
                     Code = Code + 1
                     les_phases(iPht).famille(Code).d_hkl = les_phases(iPht).famille(partr).d_hkl                    'creation d'un tableau autre indice ()
+                    les_phases(iPht).famille(Code).h_i = les_phases(iPht).famille(partr).h_i
+                    les_phases(iPht).famille(Code).k_i = les_phases(iPht).famille(partr).k_i
+                    les_phases(iPht).famille(Code).l_i = les_phases(iPht).famille(partr).l_i
                     Tab_Le_plan(Code, 1) = Tab_Le_plan(partr, 1)
                     Tab_Le_plan(Code, 2) = Tab_Le_plan(partr, 2)
                     Tab_Le_plan(Code, 3) = Tab_Le_plan(partr, 3)
