@@ -130,7 +130,7 @@ Partial Public Class TEM_Condition_2_Ondes
             symetrie = "TETRAGONAL"
         ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta = 90 And gamma = 90) Then
             symetrie = "ORTHORHOMBIC"
-        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta <> 120 And gamma = 90) Then
+        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta <> 90 And gamma = 90) Then
             symetrie = "MONOCLINIC"
         ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha <> beta And gamma <> beta And gamma <> alpha) AndAlso (alpha <> 90 And beta <> 90) Then
             symetrie = "TRICLINIC"
@@ -347,6 +347,7 @@ Partial Public Class TEM_Condition_2_Ondes
     Private Sub active_PGB_tem(i As Single, lemax As Single, lbl_info As Label, Panel_progressbar As Panel, PanBgPGB As Panel, lbl_pgbar As Label, PanFgPGB As Panel, PnPG2 As Panel)
         If lemax = 0 Then
             lbl_pgbar.Text = " "
+            Exit Sub
         ElseIf Math.Round(100 * (i + 1) / lemax, 0) = 0 Then
             lbl_pgbar.Text = Math.Min(Math.Round(100 * (i + 1) / lemax, 1), 100).ToString() & "%"
         Else
