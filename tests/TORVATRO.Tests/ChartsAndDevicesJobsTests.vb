@@ -477,4 +477,23 @@ Public Class ChartsAndDevicesJobsTests
     End Sub
     ' --- end issue 66, Orange.9 / Orange.10 / Orange.15 ---
 
+    ' Rolling at the window's defaults (1000 rpm): the power is the torque times the roll's
+    ' angular speed, 1000 x 2 pi / 60 rad/s, not the surface speed over the flattened radius.
+    <Fact>
+    Public Sub RollingPowerIsTheTorqueTimesTheRollAngularSpeed()
+        Dim dossier = Path.Combine(My.Computer.FileSystem.SpecialDirectories.Desktop, "ROLLING")
+        Dim avant = If(Directory.Exists(dossier), Directory.GetFiles(dossier), {})
+        Dim f As New TORVATRO.Rolling
+        f.Show()
+        Dim couple = CDbl(Membre(f, "lbl_CoupleLam").Text)
+        Dim puissance = CDbl(Membre(f, "lbl_PuissanceLam").Text)
+        f.Close()
+        For Each fichier In Directory.GetFiles(dossier).Except(avant)
+            File.Delete(fichier)
+        Next
+
+        Assert.True(couple > 1, couple.ToString)
+        Assert.InRange(puissance, (couple - 0.05) * 1000 * 2 * Math.PI / 60, (couple + 0.05) * 1000 * 2 * Math.PI / 60)
+    End Sub
+
 End Class

@@ -170,4 +170,49 @@ Public Class HDF5Tests
         End Try
     End Sub
 
+    ' ---- Issue 70, TORVATRO_HDF5_Functions.vb and TORVATRO_HDF5.8.vb ----
+    ' A profile of one scan taken at 40 kV and 30 mA, with its sum scan at khi 12.5, saved to an
+    ' .h5atex file and read back: the scan keeps its tube voltage and current, and the profile
+    ' keeps its sum scan.
+    <Fact>
+    Public Sub ProfileReadBackKeepsTubeVoltageAndSumScan()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim fileId = NewH5atex(path)
+            Dim prof As New TORVATRO.PROF With {.Nb_Scans = 1}
+            prof.les_scans.Add(New TORVATRO.Scan With {.kV = 40, .mA = 30, .Khi = 5})
+            prof.La_Somme.Khi = 12.5F
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_PROF", fileId, prof, -1)
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            Dim back As TORVATRO.PROF = Run("TORVATRO_HDF5", "read_torvatro_hdf5_PROF", path, "1_PROF")
+            Assert.Equal(5.0F, back.les_scans(0).Khi)
+            Assert.Equal(40, back.les_scans(0).kV)
+            Assert.Equal(30, back.les_scans(0).mA)
+            Assert.Equal(12.5F, back.La_Somme.Khi)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+    ' A 2-D detector image set whose binned detector is 4 x 2 pixels, saved to an .h5atex file and
+    ' read back: the detector keeps its 2 binned rows.
+    <Fact>
+    Public Sub DetectorImageSetReadBackKeepsItsBinnedRowCount()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim fileId = NewH5atex(path)
+            Dim images As New TORVATRO.X_2D
+            images.le_Detecteur.NbpixX_bin = 4
+            images.le_Detecteur.NbpixY_bin = 2
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_X_2D", fileId, images, -1)
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            Dim back As TORVATRO.X_2D = Run("TORVATRO_HDF5", "read_torvatro_hdf5_X_2D", path, "1_X_2D")
+            Assert.Equal(2, back.le_Detecteur.NbpixY_bin)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+    ' ---- end of issue 70 block ----
+
 End Class

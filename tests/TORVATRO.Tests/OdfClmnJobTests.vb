@@ -177,4 +177,62 @@ Public Class OdfClmnJobTests
         Assert.Equal(1.0, CDbl(tf.GetType().GetField("TIndex", Tous).GetValue(tf)), 6)
     End Sub
 
+    ' Issue 70: 13 grains with room for 10 are subsampled with a stride of 2, which gives grains 1,
+    ' 3, ..., 13: seven orientations, the last one the 13th grain.
+    <Fact>
+    Public Sub GrainsAboveTheLimitAreSubsampledIntoArraysThatHoldThem()
+        Dim tf = Activator.CreateInstance(GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Texturex_Fortran", True), True)
+        Dim pose = Sub(champ As String, valeur As Object) tf.GetType().GetField(champ, Tous).SetValue(tf, valeur)
+        Dim angles = Enumerable.Range(0, 14).Select(Function(i) i * 0.01).ToArray()
+        pose("Nboimax", 10) : pose("Boxing", 0) : pose("Lmaxp", 8) : pose("lmaxi", 7) : pose("Nb_Phase_i", 13)
+        pose("Phi1_Phase", angles) : pose("Phi_Phase", angles.Clone()) : pose("Phi2_Phase", angles.Clone()) : pose("POIDS", Enumerable.Repeat(1.0, 14).ToArray())
+        Dim args As Object() = {0}
+
+        tf.GetType().GetMethod("LecCri", Tous).Invoke(tf, args)
+
+        Assert.Equal(7, CInt(args(0)))
+        Assert.Equal(0.13, CType(tf.GetType().GetField("Phi1", Tous).GetValue(tf), Double())(7), 9)
+    End Sub
+
+    ' Issue 70: axial sample symmetry about Z keeps the n = 0 coefficients of a monoclinic (C2)
+    ' grain and clears the others, so the n = 0 column of degree 2 is that of the unsymmetrised set.
+    <Fact>
+    Public Sub AxialSampleSymmetryKeepsTheZeroSampleOrder()
+        Dim colonne = Function(symetrie As String) As Double()
+                          Dim tf = Activator.CreateInstance(GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Texturex_Fortran", True), True)
+                          Dim pose = Sub(champ As String, valeur As Object) tf.GetType().GetField(champ, Tous).SetValue(tf, valeur)
+                          pose("TSymE", symetrie) : pose("MulZ", 2) : pose("Boxing", 0) : pose("Lmaxp", 4) : pose("lmaxi", 3) : pose("Phi0", 5.0)
+                          pose("Nb_Phase_i", 1) : pose("Phi1_Phase", New Double() {0, 0.3}) : pose("Phi_Phase", New Double() {0, 0.5}) : pose("Phi2_Phase", New Double() {0, 0.2}) : pose("POIDS", New Double() {0, 1})
+                          TORVATRO.ModulepublicDeclarations.Texturex_Succes = True
+                          tf.GetType().GetMethod("Grain_Basse_Sym_Cyclique", Tous).Invoke(tf, Nothing)
+                          Dim c = CType(tf.GetType().GetField("Coef_C_Cyclique", Tous).GetValue(tf), Double(,,))
+                          Return Enumerable.Range(0, 3).Select(Function(k) c(2, k, 4)).ToArray()
+                      End Function
+        Dim triclinique = colonne("TRIC")
+
+        Assert.Contains(triclinique, Function(v) Math.Abs(v) > 0.01)
+        Assert.Equal(triclinique, colonne("AXIZ"))
+    End Sub
+
+    ' Issue 70: a phi2 fibre from 0 to 120 degrees in a box whose phi1 limit is 90 keeps its 121-point
+    ' profile, and a uniform ODF has a mean density of 1 along it.
+    <Fact>
+    Public Sub Phi2FibreLongerThanThePhi1LimitIsProfiled()
+        Dim tf = Activator.CreateInstance(GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Texturex_Fortran", True), True)
+        Dim pose = Sub(champ As String, valeur As Object) tf.GetType().GetField(champ, Tous).SetValue(tf, valeur)
+        pose("Phi1_limite", 90.0F) : pose("Phi_limite", 90.0F) : pose("Phi2_limite", 120.0F)
+        pose("lmin", 2) : pose("Lmaxp", 4) : pose("MulZ", 2) : pose("Nb_Fract_Vol", 1)
+        CType(tf.GetType().GetField("Type_composante", Tous).GetValue(tf), Char())(1) = "e"c
+        Dim composante = CType(tf.GetType().GetField("Composante_Fract_Vol", Tous).GetValue(tf), Single(,))
+        For Each colonne In {({3, 45.0F}), ({4, 45.0F}), ({6, 120.0F}), ({7, 2.0F})}
+            composante(1, CInt(colonne(0))) = colonne(1)
+        Next
+        tf.GetType().GetMethod("Calcul_Qlmn", Tous).Invoke(tf, Nothing)
+
+        tf.GetType().GetMethod("Cvol_fibre_Euler_num", Tous).Invoke(tf, Nothing)
+
+        Assert.Equal(121, CType(tf.GetType().GetField("Nb_Points_Fibre", Tous).GetValue(tf), Integer())(1))
+        Assert.Equal(1.0, composante(1, 9), 5)
+    End Sub
+
 End Class

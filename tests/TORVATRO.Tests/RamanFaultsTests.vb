@@ -207,4 +207,88 @@ Public Class RamanFaultsTests
                 Assert.True(Controle(Of NumericUpDown)(fenetre, "NUD_pic_end_5").Value > 600D)
             End Sub)
     End Sub
+
+    ' PCA of the map into clusters: each cluster's curve is the mean of its profiles, not their
+    ' sum, so at the first wavenumber it equals the mean intensity of its members there.
+    <Fact>
+    Public Sub PcaClusterCurvesAreTheMeanProfilesOfTheirClusters()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Clique(fenetre, "btn_PCA_Click")
+                Dim pca = Application.OpenForms.OfType(Of TORVATRO.Raman_PCA).Single()
+                Clique(pca, "btn_analyse_Click")
+                Dim donnees = CType(GetType(TORVATRO.Raman_PCA).GetField("data_matrix", Any).GetValue(pca), Double(,))
+                Dim courbes = Controle(Of DataVisualization.Charting.Chart)(pca, "Chart1").Series
+                For c = 0 To courbes.Count - 1
+                    Dim n = c
+                    Dim membres = Enumerable.Range(0, 48).Where(Function(p) pca.labels_clusters(p) = n).ToList()
+                    Assert.Equal(membres.Average(Function(p) donnees(0, p)), courbes(c).Points(0).YValues(0), 1)
+                Next
+            End Sub)
+    End Sub
+
+    ' The PCA values export with the components' circle shown writes one row per profile of the
+    ' 48-point map after its two header lines.
+    <Fact>
+    Public Sub PcaValuesExportWithTheComponentsShownWritesEveryProfile()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Clique(fenetre, "btn_PCA_Click")
+                Dim pca = Application.OpenForms.OfType(Of TORVATRO.Raman_PCA).Single()
+                Clique(pca, "btn_analyse_Click")
+                Controle(Of CheckBox)(pca, "CB_show_Components").Checked = True
+                Dim txt = Path.Combine(dir, "pca.txt")
+                Dim bureau = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
+                Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", dir)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)({txt}), New List(Of String))
+                    Clique(pca, "ExportValuesToolStripMenuItem_Click")
+                End Using
+                Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", bureau)
+                Assert.Equal(2 + 48, File.ReadAllLines(txt).Length)
+            End Sub)
+    End Sub
+    ' A peak window that ends on the last wavenumber (1299 cm-1) has no point above its upper
+    ' edge: its map sums the points from 1203 to the last one, and reads none past the end.
+    <Fact>
+    Public Sub PeakWindowEndingOnTheLastWavenumberMakesItsMap()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of NumericUpDown)(fenetre, "NuD_Scale").Value = 1
+                Controle(Of NumericUpDown)(fenetre, "NuD_Smooth").Value = 0
+                Clique(fenetre, "Btn_Find_Peaks_Click")
+                Controle(Of NumericUpDown)(fenetre, "NUD_pic_end_0").Value = 1299
+                Controle(Of NumericUpDown)(fenetre, "NUD_pic_sta_0").Value = 1200
+                Clique(fenetre, "Btn_Map_Max_Single_Peak_Click")
+                Dim rama = TORVATRO.ModulepublicDeclarations.lo_RAMA
+                Dim somme = Enumerable.Range(367, 33).Sum(Function(k) CDbl(rama.y_profile_Cor_tous(0, k)))
+                Assert.InRange(Carte("Peak_____1").lesdonneesdelamap(0, 0), somme - 0.5, somme + 0.5)
+            End Sub)
+    End Sub
+    ' A peak window below the first wavenumber (102 cm-1) puts its centre line at the first
+    ' point: the profile is still drawn.
+    <Fact>
+    Public Sub PeakWindowBelowTheSpectrumKeepsTheProfileDrawn()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of NumericUpDown)(fenetre, "NUD_pic_sta_0").Value = 90
+                Controle(Of NumericUpDown)(fenetre, "NUD_pic_end_0").Value = 100
+                Dim courbes = Controle(Of DataVisualization.Charting.Chart)(fenetre, "Chart1").Series
+                Assert.Contains(courbes, Function(c) c.Name = "Profile Intensity")
+            End Sub)
+    End Sub
+    ' A custom profile list reaching one past the last profile (49 of 48) plots profiles 47 and
+    ' 48 and leaves 49 out.
+    <Fact>
+    Public Sub MultigraphCustomListOnePastTheLastProfileLeavesItOut()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Using multi As New TORVATRO.Raman_Multigraph
+                    multi.lemask = Enumerable.Repeat(1, 48).ToArray()
+                    Controle(Of CheckBox)(multi, "CB_custom_range").Checked = True
+                    Controle(Of TextBox)(multi, "TB_custom_range").Text = "47-49"
+                    multi.Show()
+                    Assert.Equal(2, Controle(Of DataVisualization.Charting.Chart)(multi, "Chart_prof").Series.Count)
+                End Using
+            End Sub)
+    End Sub
 End Class

@@ -107,4 +107,75 @@ Public Class TemEcciJobTests
         fenetre.Close()
     End Sub
 
+    ' ---- Issue 70, TEM_Condition_2_Ondes.26.vb ----
+    ' Two white spots on a black pattern: Otsu's level 0 is the top of the black class, so only the
+    ' two spots are objects (not the whole image as one blob).
+    <Fact>
+    Public Sub TemSpotsOnABlackPatternAreFoundApart()
+        Using fenetre As New TORVATRO.TEM_Condition_2_Ondes, image As New Drawing.Bitmap(64, 64)
+            Using g = Drawing.Graphics.FromImage(image)
+                g.Clear(Drawing.Color.Black)
+                g.FillRectangle(Drawing.Brushes.White, 10, 10, 5, 5)
+                g.FillRectangle(Drawing.Brushes.White, 40, 30, 5, 5)
+            End Using
+            Dim taches = fenetre.DetectSpots(image)
+            Assert.Equal(2, taches.Count)
+            Assert.Equal(12.0, taches(0).Center.X, 3)
+        End Using
+    End Sub
+
+    ' ---- Issue 70, TEM_Condition_2_Ondes.17.vb ----
+    ' The zone axes equivalent to [1 2 3] in point group 222 are its images by the three two-fold axes.
+    <Fact>
+    Public Sub TemZoneAxesOfA222PhaseAreItsTwoFoldImages()
+        Using fenetre As New TORVATRO.TEM_Condition_2_Ondes
+            Dim axes = fenetre.GetUniqueDirections(1, 2, 3, "222").Select(Function(v) v.X & " " & v.Y & " " & v.Z)
+            Assert.Equal({"1 2 3", "-1 -2 3", "-1 2 -3", "1 -2 -3"}, axes)
+        End Using
+    End Sub
+
+    ' ---- Issue 70, TEM_Condition_2_Ondes.5.vb and .6.vb ----
+    ' Under the default double tilt (3 3 1) is reached by one tilt alone: the rotation and tilt it
+    ' cannot use stay "-". They were shown as 0°, a stage position the user could not set.
+    <Fact>
+    Public Sub TemTwoBeamUnusedAnglesOfCoCrV331StayDashes()
+        Dim fenetre As New TORVATRO.TEM_Condition_2_Ondes
+        fenetre.Show()
+        Application.DoEvents()
+        Dim plans = CType(GetType(TORVATRO.TEM_Condition_2_Ondes).GetField("les_plans", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fenetre), List(Of TORVATRO.TEM_Condition_2_Ondes.un_plan))
+        Dim plan = plans.First(Function(q) q.h_int = 3 And q.k_int = 3 And q.l_int = 1)
+        Souris(Ctrl(Of PictureBox)(fenetre, "PB_FDP"), plan.PF_pt1.X, plan.PF_pt1.Y)
+        Assert.Equal("18.43°", Ctrl(Of Label)(fenetre, "lbl_ALPHA_ONLY").Text)
+        Assert.Equal("-", Ctrl(Of Label)(fenetre, "lbl_ROT").Text)
+        Assert.Equal("-", Ctrl(Of Label)(fenetre, "lbl_TILT").Text)
+        fenetre.Close()
+    End Sub
+
+    ' Monoclinic (1 0 0) with a = 0.5 nm and beta = 120°: d = a sin(beta) = 0.433 nm, so at 200 kV
+    ' the Bragg angle is 0.1659°, not the 0.1437° of d = a.
+    <Fact>
+    Public Sub TemBraggAngleOfAMonoclinicPlaneUsesSinBeta()
+        Dim fenetre As New TORVATRO.TEM_Condition_2_Ondes
+        Assert.Equal(0.1659, fenetre.BraggAngle(1, 0, 0, 0.5, 0.6, 0.7, 90, 120, 90, 0.002508, "Monoclinic"), 4)
+        fenetre.Dispose()
+    End Sub
+
+    ' ---- Issue 70, ECCI_Diffraction_Condition.5.vb (as TEM_Condition_2_Ondes.24.vb) ----
+    ' A cell with a, b, c all different, alpha = gamma = 90 and beta = 120 is monoclinic.
+    <Fact>
+    Public Sub EcciCellWithBeta120IsMonoclinic()
+        Dim fenetre As New TORVATRO.ECCI_Diffraction_Condition
+        fenetre.Show()
+        Application.DoEvents()
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_aa").Value = 0.5D
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_bb").Value = 0.6D
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_cc").Value = 0.7D
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_al").Value = 90
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_be").Value = 120
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_ga").Value = 90
+        Ctrl(Of Button)(fenetre, "Calculer").PerformClick()
+        Assert.Equal("MONOCLINIC", Ctrl(Of Label)(fenetre, "lbl_sym").Text)
+        fenetre.Close()
+    End Sub
+
 End Class
