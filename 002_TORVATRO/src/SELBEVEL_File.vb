@@ -735,6 +735,7 @@ Public Class SELBEVEL_File
                 hkl(NBpolefigure, 2) = "0"
                 hkl(NBpolefigure, 3) = "0"
             Catch ex As Exception
+                NF.Close()
                 Dim MsgBox As New MessageBox("The *.LST file could not be properly read, please check the format or contact the TORVATRO team.", False, False, "echec")
                 Dim dialog As DialogResult
                 dialog = MsgBox.ShowDialog()
@@ -894,6 +895,7 @@ Public Class SELBEVEL_File
                 hkl(NBpolefigure, 2) = "0"
                 hkl(NBpolefigure, 3) = "0"
             Catch ex As Exception
+                NF.Close()
                 Dim MsgBox As New MessageBox("The *.TXT file could not be properly read, please check the format or contact the TORVATRO team.", False, False, "echec")
                 Dim dialog As DialogResult
                 dialog = MsgBox.ShowDialog()
@@ -1053,6 +1055,7 @@ Fin_Fichier:
                 NF.Close()
                 '
             Catch ex As Exception
+                NF.Close()
                 MsgBox("The file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
             End Try
         Next i
