@@ -620,7 +620,7 @@ Partial Public Class EBSD_PCA
     ''' panels.
     ''' </summary>
     Private Sub btn_analyse_Click(sender As Object, e As EventArgs) Handles BTN_ANALYSE.Click
-        AnalysePCA("")
+        AnalysePCA(If(data_file_loaded, "BATCH", ""))
         Btn_Graphics.Enabled = True
 
         Tab_Control_PCA.SelectTab(Graphics)
@@ -677,6 +677,7 @@ Partial Public Class EBSD_PCA
                 lbl_data_file.Text = OpenFileDialog_data.FileName
 
                 read_data(FILE_DATA.fullpath)
+                data_file_loaded = True
             End If
             BTN_ANALYSE.Visible = True
 
@@ -685,6 +686,7 @@ Partial Public Class EBSD_PCA
     End Sub
 
 
+    Private data_file_loaded As Boolean
     Private Sub read_data(ByVal lefichier As String)
         Dim separateur As String
         Dim monfileReader As StreamReader = New StreamReader(lefichier)
