@@ -173,7 +173,7 @@ Partial Public Class Flowlines
                                           "     0.00000")
                 Next
                 File_write2.Close()
-                Dim Message As String = "The velocity file composed of " & size.ToString() & " increments, has been created in your working directory"
+                Dim Message As String = "The velocity file composed of " & size.ToString() & " increments, has been created in " & outfull
                 Dim MBX10 As New MessageBox(Message, False, False, "succes")
                 Dim result3 As DialogResult = MBX10.ShowDialog()
                 If result3 = Windows.Forms.DialogResult.No OrElse result3 = Windows.Forms.DialogResult.Yes Then
