@@ -1686,8 +1686,9 @@ Module Public_Functions
 
             Case "222 (D2)", "222"
                 result.Add(New plan With {.H = h, .K = k, .L = l})
-                result.Add(New plan With {.H = -h, .K = k, .L = l})
-                result.Add(New plan With {.H = h, .K = -k, .L = l})
+                result.Add(New plan With {.H = -h, .K = -k, .L = l})
+                result.Add(New plan With {.H = -h, .K = k, .L = -l})
+                result.Add(New plan With {.H = h, .K = -k, .L = -l})
 
             Case "MM2 (C2V)", "mm2"
                 result.Add(New plan With {.H = h, .K = k, .L = l})
@@ -1702,6 +1703,8 @@ Module Public_Functions
                 result.Add(New plan With {.H = -h, .K = -k, .L = l})
                 result.Add(New plan With {.H = h, .K = k, .L = -l})
                 result.Add(New plan With {.H = -h, .K = k, .L = -l})
+                result.Add(New plan With {.H = h, .K = -k, .L = -l})
+                result.Add(New plan With {.H = -h, .K = -k, .L = -l})
 
             Case "4 (C4)", "-4 (S4)", "4/M (C4H)", "4", "-4", "4/m"
                 result.Add(New plan With {.H = h, .K = k, .L = l})
@@ -1786,15 +1789,15 @@ Module Public_Functions
                     result.Add(New plan With {.H = perm(0), .K = perm(1), .L = perm(3)})
                 Next
 
-            Case "6 (C6)", "-6 (C3H)", "6/M (C6H)", "6", "-6", "6/m"
+            Case "6 (C6)", "-6 (C3H)", "6", "-6"
                 Dim i As Single = -(h + k)
                 Dim cyclicPermutations = New Single()() {
                     New Single() {h, k, i, l},
                     New Single() {k, i, h, l},
                     New Single() {i, h, k, l},
-                    New Single() {-h, -k, -i, -l},
-                    New Single() {-k, -i, -h, -l},
-                    New Single() {-i, -h, -k, -l}
+                    New Single() {-h, -k, -i, l},
+                    New Single() {-k, -i, -h, l},
+                    New Single() {-i, -h, -k, l}
                 }
                 For Each perm In cyclicPermutations
                     result.Add(New plan With {.H = perm(0), .K = perm(1), .L = perm(3)})
@@ -1806,15 +1809,15 @@ Module Public_Functions
                     New Single() {h, k, i, l},
                     New Single() {k, i, h, l},
                     New Single() {i, h, k, l},
-                    New Single() {-h, -k, -i, -l},
-                    New Single() {-k, -i, -h, -l},
-                    New Single() {-i, -h, -k, -l}
+                    New Single() {-h, -k, -i, l},
+                    New Single() {-k, -i, -h, l},
+                    New Single() {-i, -h, -k, l}
                 }
                 For Each perm In cyclicPermutations
                     result.Add(New plan With {.H = perm(0), .K = perm(1), .L = perm(3)})
                 Next
 
-            Case "6/MMM (D6H)", "6/mmm"
+            Case "6/MMM (D6H)", "6/mmm", "6/M (C6H)", "6/m"
                 Dim i As Single = -(h + k)
                 Dim cyclicPermutations = New Single()() {
                     New Single() {h, k, i, l},
