@@ -182,7 +182,7 @@ Partial Public Class Dico_Indexation
         ElseIf Not (a = b) And Not (a = c) And Not (b = c) Then
             If alpha = 90 And beta = 90 And gamma = 90 Then
                 symout = "ORTHORHOMBIC"
-            ElseIf alpha = 90 And Not (beta = 120) And gamma = 90 Then
+            ElseIf alpha = 90 And Not (beta = 90) And gamma = 90 Then
                 symout = "MONOCLINIC"
             ElseIf Not (alpha = beta) And Not (gamma = beta) And Not (gamma = alpha) Then
                 If Not (alpha = 90) And Not (beta = 90) Then

@@ -375,7 +375,7 @@ Partial Public Class ECCI_Diffraction_Condition
 
     ''' <summary>
     ''' Tests are exact Single comparisons, so lattice values must match exactly. Order matters: the
-    ''' all-90° cases are taken first, so MONOCLINIC is reached only with beta neither 90 nor 120.
+    ''' all-90° cases are taken first, so MONOCLINIC is reached only with beta other than 90.
     ''' For example, a, b and c all different with beta = 100 gives MONOCLINIC. Anything unmatched
     ''' returns "unknown".
     ''' </summary>
@@ -389,7 +389,7 @@ Partial Public Class ECCI_Diffraction_Condition
             detectsym = "TETRAGONAL"
         ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta = 90 And gamma = 90) Then
             detectsym = "ORTHORHOMBIC"
-        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta <> 120 And gamma = 90) Then
+        ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha = 90 And beta <> 90 And gamma = 90) Then
             detectsym = "MONOCLINIC" 'I assume c parallel to screw axis       
         ElseIf (a <> b And a <> c And b <> c) AndAlso (alpha <> beta And beta <> gamma And gamma <> alpha) AndAlso (alpha <> 90 And beta <> 90) Then
             detectsym = "TRICLINIC"
