@@ -224,6 +224,7 @@ Partial Public Class Creator
         ' With no maximum no percentage can be computed, so the label is blanked.
         If lemax = 0 Then
             lbl_pgbar.Text = " "
+            Exit Sub
 
         ElseIf Math.Round(100 * (i + 1) / lemax, 0) = 0 Then
             lbl_pgbar.Text = Math.Min(Math.Round(100 * (i + 1) / lemax, 1), 100).ToString + "%"
