@@ -61,9 +61,9 @@ Partial Public Class Raman_Form
 
                 DirNameADDMAP(index - 1) = Path.GetDirectoryName(Me.OpenFileDialogADDMAP.FileName)
                 datafilefullADDMAP(index - 1) = Path.GetFullPath(Me.OpenFileDialogADDMAP.FileName)
-                ' This takes the last three characters of the path, without the dot. For example,
+                ' This takes the extension of the path, without the dot. For example,
                 ' "scan.png" gives "png".
-                FileExtensionADDMAP(index - 1) = Mid(datafilefullADDMAP(index - 1), Len(datafilefullADDMAP(index - 1)) - 2, 3)
+                FileExtensionADDMAP(index - 1) = Mid(Path.GetExtension(datafilefullADDMAP(index - 1)), 2)
                 FileSansExtADDMAP(index - 1) = Path.GetFileNameWithoutExtension(Me.OpenFileDialogADDMAP.FileName)
 
 
@@ -86,7 +86,7 @@ Partial Public Class Raman_Form
                 btn_add_carto.ForeColor = System.Drawing.Color.GhostWhite
             End If
         Catch ex As Exception
-
+            Call New MessageBox("The image could not be loaded: " & ex.Message, False, False, "echec").ShowDialog()
         End Try
     End Sub
     Private Sub CB_add_bkg_image_CheckedChanged(sender As Object, e As EventArgs) Handles CB_add_bkg_image.CheckedChanged
@@ -152,9 +152,9 @@ Partial Public Class Raman_Form
         Dim datamap3(lo_RAMA.NbpixX - 1, lo_RAMA.NbpixY - 1) As Single
 
         Dim map1name, map2name, map3name As String
+        ' All three combo boxes need a selection, or nothing is mixed.
+        If CB_mixing_map1.SelectedItem Is Nothing OrElse CB_mixing_map2.SelectedItem Is Nothing OrElse CB_mixing_map3.SelectedItem Is Nothing Then Exit Sub
         For Each lamap In listmap_raman
-            ' All three combo boxes need a selection. SelectedItem.ToString fails on Nothing, and
-            ' this handler has no Try.
             If lamap.nommap = CB_mixing_map1.SelectedItem.ToString Then
                 ' The loop runs over the map's own grid, and integer division folds each Scale x
                 ' Scale block onto one native pixel. With Scale 3, i = 0, 1, 2 all write to i2 =
@@ -335,10 +335,11 @@ Partial Public Class Raman_Form
         For indice_courant = 0 To lo_RAMA.x_profile.Length - 1 ' recupere l'Indice cb 1 la boufla croissante
             If lo_RAMA.x_profile(indice_courant) > NuD_Masq_Draw_Inf.Value Then Exit For
         Next
-        ' This stores the first index above the bound, which is one past the first saved index.
+        ' This stores the first index above the bound, which is one past the first saved index
+        ' unless it is 0.
         Indice_Raman_Draw_Inf = indice_courant
         Dim i_inf As Integer
-        i_inf = indice_courant - 1
+        i_inf = Math.Max(indice_courant - 1, 0)
 
         ' If no shift is above the upper bound, the loop ends with indice_courant equal to Length,
         ' so i_sup is the last index. For the example above with a bound of 102.5, i_sup is 2, and
@@ -427,7 +428,7 @@ Partial Public Class Raman_Form
         Next
         Indice_Raman_Draw_Inf = indice_courant
         Dim i_inf As Integer
-        i_inf = indice_courant - 1
+        i_inf = Math.Max(indice_courant - 1, 0)
 
         For indice_courant = 0 To lo_RAMA.x_profile.Length - 1
             If lo_RAMA.x_profile(indice_courant) > NuD_Masq_Draw_Sup.Value Then Exit For
