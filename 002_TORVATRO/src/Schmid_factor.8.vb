@@ -28,6 +28,9 @@ Partial Public Class Schmid_factor
     End Sub
 
 
+    ' The per-system maps of the last run, removed from listmap at the next one.
+    Private Shared listmapss As MAP() = New MAP() {}
+
     ''' <summary>
     ''' Flattens the per-pixel grids row by row, so indpix = j * NbpixX + i. With NbpixX = 100,
     ''' pixel (i = 3, j = 2) becomes index 203.
@@ -87,11 +90,9 @@ Partial Public Class Schmid_factor
 
 
             ' The previous maps are removed before new ones replace them, so listmap keeps no
-            ' earlier maps. The family map only exists when there is more than one family.
+            ' earlier maps.
             listmap.Remove(map_schmid)
-            If nbcomp > 1 Then
-                listmap.Remove(map_schmidfam)
-            End If
+            listmap.Remove(map_schmidfam)
             listmap.Remove(map_schmid_n)
             listmap.Remove(map_schmid_d)
 
@@ -159,7 +160,10 @@ Partial Public Class Schmid_factor
             listmap.Add(map_schmid)
             ' codess has nbpix + 1 slots; only the first nbpix are filled from Eachmap(pixel,
             ' system).
-            Dim listmapss(totSS - 1) As MAP
+            For Each oldmap As MAP In listmapss
+                listmap.Remove(oldmap)
+            Next
+            ReDim listmapss(totSS - 1)
             Dim codess(lo_EBSD.nbpix) As Single
             If CB_schmid_export_all_map.Checked Then
 
@@ -171,7 +175,7 @@ Partial Public Class Schmid_factor
                     listmap.Remove(listmapss(isys))
                     listmapss(isys) = New MAP
                     I_Step_G += 1
-                    listmapss(isys).plotschmid(codess, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_FACTOR" & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
+                    listmapss(isys).plotschmid(codess, schmidcol, colorbar_schmid.name, CB_colorbartype.SelectedItem, Color.Red, zemin, zemax, lo_EBSD.ifois, DirName_TORVATRO & "\" & "SCHMID_" & isys.ToString("000") & FileSansExt.Substring(0, Math.Min(8, FileSansExt.Length)) & ".png", True, I_Step_G, N_Step_G)
 
                     listmapss(isys).titre = "SF:" & SSlist(isys)
                     listmap.Add(listmapss(isys))
