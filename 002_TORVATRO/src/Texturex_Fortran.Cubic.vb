@@ -37,9 +37,9 @@ Partial Friend Class Texturex_Fortran
             '  Debut colonne A modifier lors de Iw=2
             L = JP + 1
 
-            ' The lowest degree in the system is (JP+1)\4, but never below 2. JP=7 gives 8\4 = 2,
-            ' and JP=12 gives 13\4 = 3.
-            JPP = L \ 4
+            ' The lowest degree in the system is (JP+1)\4 raised to an even value, but never below 4.
+            ' JP=19 gives 20\4 = 5, raised to 6.
+            JPP = 2 * ((L \ 4 + 1) \ 2)
             If JPP <= 4 Then JPP = 4
             ML3 = 0
             For JT = JPP To Lmaxp Step 2
@@ -146,7 +146,7 @@ Partial Friend Class Texturex_Fortran
             '  Debut colonne A modifier lors de Iw=2
             L = JP + 1
 
-            JPP = L \ 4
+            JPP = 2 * ((L \ 4 + 1) \ 2)
             If JPP <= 4 Then JPP = 4
             ML3 = 0
             For JT = JPP To Lmaxp Step 2
@@ -565,7 +565,7 @@ Partial Friend Class Texturex_Fortran
                 Next
 
             Else
-                For J = Nb_data_Exp(i_fig) To Nb_data_Rec(i_fig)
+                For J = Nb_data_Exp(i_fig) + 1 To Nb_data_Rec(i_fig)
                     VAPLN = Fdp_Rec(J, i_fig)
                     If VAPLN < 0.0 Then
                         xneghi(i_fig) = xneghi(i_fig) + VAPLN
