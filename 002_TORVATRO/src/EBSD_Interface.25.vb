@@ -62,18 +62,21 @@ Partial Public Class EBSD_Interface
                     listpointcustomarea(lenumpointbouge) = loc
 
                     If nbpointcustomarea > 1 Then
-                        g.FillPolygon(New SolidBrush(Color.FromArgb(96, 30, 144, 255)), listpointcustomarea)
-                        g.DrawPolygon(New Pen(Brushes.DodgerBlue, 2), listpointcustomarea)
+                        Using polyBrush As New SolidBrush(Color.FromArgb(96, 30, 144, 255)), polyPen As New Pen(Brushes.DodgerBlue, 2)
+                            g.FillPolygon(polyBrush, listpointcustomarea)
+                            g.DrawPolygon(polyPen, listpointcustomarea)
+                        End Using
 
                         For i = 0 To nbpointcustomarea - 1
                             g.FillPie(Brushes.GhostWhite, (listpointcustomarea(i).X - circleradius), (listpointcustomarea(i).Y - circleradius), circleradius * 2, circleradius * 2, 0, 360)
                         Next
                     Else
-                        If nbpointcustomarea = 0 Then
+                        If nbpointcustomarea = 1 Then
                             g.FillPie(Brushes.GhostWhite, (listpointcustomarea(0).X - circleradius), (listpointcustomarea(0).Y - circleradius), circleradius * 2, circleradius * 2, 0, 360)
                         End If
                     End If
                 End If
+                g.Dispose()
             End If
             ''Frm Kiku
             If ShowKiku.IsHandleCreated = True Then
@@ -637,6 +640,7 @@ Partial Public Class EBSD_Interface
                     myEllipseBounds.Height = Math.Abs(x2 - x1)
                     gd.DrawEllipse(pen_instantplot, myEllipseBounds)
                 End If
+                gd.Dispose()
             End If
 
 
@@ -662,7 +666,9 @@ Partial Public Class EBSD_Interface
                 g.DrawImage(Me.PictureBox1.BackgroundImage, New Rectangle(0, 0, w, h), New Rectangle(e.X - x2, e.Y - y2, w, h), GraphicsUnit.Pixel)
                 ' The bitmap is assigned before the crosshair is drawn. It is the same object, so
                 ' the crosshair shows when the lens is refreshed.
+                Dim old_zoom_image As Image = pic_zoom.BackgroundImage
                 pic_zoom.BackgroundImage = bmp
+                If old_zoom_image IsNot Nothing Then old_zoom_image.Dispose()
                 ' These four short ticks form a crosshair that leaves the centre pixel visible.
                 g.DrawLine(Pens.GreenYellow, x2 + 1, y2 - 4, x2 + 1, y2 - 1)
                 g.DrawLine(Pens.GreenYellow, x2 + 1, y2 + 6, x2 + 1, y2 + 3)
@@ -757,7 +763,7 @@ Partial Public Class EBSD_Interface
                     plotcoord.RotateTransform(-angle1)
                     plotcoord.DrawString(" Length = " & Math.Round((LongueurMesure), 3).ToString, fontmesure, SolidBrushmesure, New Point(longueur_tige - mesuretext.Width, -mesuretext.Height))
                     plotcoord.ResetTransform()
-                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 + 10 + PictureBox1.Location.X, y1 + 8 + PictureBox1.Location.Y))
+                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 + 10, y1 + 8))
                     ' The end ticks are 20 px long (±10) and run perpendicular to the line. In the
                     ' up-right case the tick direction (sin θ, cos θ) is at right angles to the
                     ' line direction (cos θ, -sin θ).
@@ -777,7 +783,7 @@ Partial Public Class EBSD_Interface
                     plotcoord.RotateTransform(-angle1)
                     plotcoord.DrawString(" Length = " & Math.Round((LongueurMesure), 3).ToString, fontmesure, SolidBrushmesure, New Point(-longueur_tige, 0))
                     plotcoord.ResetTransform()
-                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 - madiameterarc / 2 + PictureBox1.Location.X, y1 - 20 + PictureBox1.Location.Y))
+                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 - madiameterarc / 2, y1 - 20))
 
                     x1tige = x1 - Math.Sin(anglemesureplus) * longueur_tige_1_2
                     y1tige = y1 - Math.Cos(anglemesureplus) * longueur_tige_1_2
@@ -795,7 +801,7 @@ Partial Public Class EBSD_Interface
                     plotcoord.RotateTransform(angle1)
                     plotcoord.DrawString(" Length = " & Math.Round((LongueurMesure), 3).ToString, fontmesure, SolidBrushmesure, New Point(longueur_tige - mesuretext.Width, 0))
                     plotcoord.ResetTransform()
-                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 + 10 + PictureBox1.Location.X, y1 - 20 + PictureBox1.Location.Y))
+                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 + 10, y1 - 20))
                     ' When the line points downward the tick uses PI - angle to stay
                     ' perpendicular: (sin θ, -cos θ) against the line direction (cos θ, sin θ).
                     x1tige = x1 - Math.Sin(PI - anglemesureplus) * longueur_tige_1_2
@@ -814,7 +820,7 @@ Partial Public Class EBSD_Interface
                     plotcoord.RotateTransform(angle1)
                     plotcoord.DrawString(" Length = " & Math.Round((LongueurMesure), 3).ToString, fontmesure, SolidBrushmesure, New Point(-longueur_tige, -mesuretext.Height))
                     plotcoord.ResetTransform()
-                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 - madiameterarc / 2 + PictureBox1.Location.X, y1 + 8 + PictureBox1.Location.Y))
+                    plotcoord.DrawString(" Angle = " & Math.Round(angle1, 2).ToString & "°", fontmesure, SolidBrushmesure, New Point(x1 - madiameterarc / 2, y1 + 8))
                     x1tige = x1 - Math.Sin(PI - anglemesureplus) * longueur_tige_1_2
                     y1tige = y1 - Math.Cos(PI - anglemesureplus) * longueur_tige_1_2
                     x2tige = x1 + Math.Sin(PI - anglemesureplus) * longueur_tige_1_2
@@ -826,6 +832,11 @@ Partial Public Class EBSD_Interface
                     y2tige = y2 + Math.Cos(PI - anglemesureplus) * longueur_tige_1_2
                     plotcoord.DrawLine(MonCrayon, x1tige, y1tige, x2tige, y2tige)
                 End If
+                plotcoord.Dispose()
+                MonCrayon.Dispose()
+                fontmesure.Dispose()
+                SolidBrushmesure.Dispose()
+                whitebrush.Dispose()
             End If
 
             If Tab_Control_EBSD.SelectedTab.Name = "NanoIndentation" And lo_NANO IsNot Nothing Then
