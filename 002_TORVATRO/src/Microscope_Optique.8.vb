@@ -656,7 +656,7 @@ Partial Public Class Microscope_Optique
                 If CB_Mesure_Angle.Checked Then
 
                     G.DrawPie(v_pen, rect1, 0, -Angle_mes_bar)
-                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 + 10 + PictureBox1.Location.X, y1 + 8 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 + 10, y1 + 8))
 
                 End If
 
@@ -690,7 +690,7 @@ Partial Public Class Microscope_Optique
                 If CB_Mesure_Angle.Checked Then
 
                     G.DrawPie(v_pen, rect1, 180, -Angle_mes_bar)
-                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 - Taille_arc / 2 + PictureBox1.Location.X, y1 - 20 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 - Taille_arc / 2, y1 - 20))
                 End If
 
                 deltax = x1 - Math.Sin(Angle_mes_bar_rad) * mark_size
@@ -719,7 +719,7 @@ Partial Public Class Microscope_Optique
                 If CB_Mesure_Angle.Checked Then
 
                     G.DrawPie(v_pen, rect1, 0, Angle_mes_bar)
-                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 + 10 + PictureBox1.Location.X, y1 - 20 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 + 10, y1 - 20))
 
                 End If
 
@@ -753,7 +753,7 @@ Partial Public Class Microscope_Optique
                 If CB_Mesure_Angle.Checked Then
 
                     G.DrawPie(v_pen, rect1, 180, Angle_mes_bar)
-                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 - Taille_arc / 2 + PictureBox1.Location.X, y1 + 8 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(Angle_mes_bar, 2).ToString & "°", v_font, v_brush, New Point(x1 - Taille_arc / 2, y1 + 8))
 
                 End If
 

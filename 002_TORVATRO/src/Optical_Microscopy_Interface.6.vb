@@ -148,7 +148,7 @@ Partial Public Class Optical_Microscopy_Interface
 
                 If CB_Mesure_Angle.Checked Then
                     G.DrawPie(mypen, rect_mass, 0, -anglerad)
-                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point(x1 + 10 + PictureBox1.Location.X, y1 + 8 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point(x1 + 10, y1 + 8))
                 End If
 
                 'cote 1 
@@ -176,7 +176,7 @@ Partial Public Class Optical_Microscopy_Interface
 
                 If CB_Mesure_Angle.Checked Then
                     G.DrawPie(mypen, rect_mass, 180, -anglerad)
-                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point((x1 - (distance_ang / 2)) + PictureBox1.Location.X, y1 - 20 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point((x1 - (distance_ang / 2)), y1 - 20))
                 End If
 
                 'cote 1 
@@ -202,7 +202,7 @@ Partial Public Class Optical_Microscopy_Interface
 
                 If CB_Mesure_Angle.Checked Then
                     G.DrawPie(mypen, rect_mass, 0, anglerad)
-                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point(x1 + 10 + PictureBox1.Location.X, y1 - 20 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point(x1 + 10, y1 - 20))
                 End If
 
                 'cote 1 
@@ -231,7 +231,7 @@ Partial Public Class Optical_Microscopy_Interface
 
                 If CB_Mesure_Angle.Checked Then
                     G.DrawPie(mypen, rect_mass, 180, anglerad)
-                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point((x1 - (distance_ang / 2)) + PictureBox1.Location.X, y1 + 8 + PictureBox1.Location.Y))
+                    G.DrawString(" Angle = " & Math.Round(anglerad, 2).ToString & "°", myFont, myBrush, New Point((x1 - (distance_ang / 2)), y1 + 8))
                 End If
 
                 'cote 1 
