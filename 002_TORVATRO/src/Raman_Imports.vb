@@ -140,8 +140,8 @@ Public Class Raman_Imports
             ReDim Preserve FileSansExtADDMAP(NewIndex - 1)
             DirNameADDMAP(NewIndex - 1) = Path.GetDirectoryName(OpenFileDialogADDMAP.FileName)
             datafilefullADDMAP(NewIndex - 1) = Path.GetFullPath(OpenFileDialogADDMAP.FileName)
-            ' Last three characters of the path: "map.png" gives "png" and "map.tiff" gives "iff".
-            FileExtensionADDMAP(NewIndex - 1) = Mid(datafilefullADDMAP(NewIndex - 1), Len(datafilefullADDMAP(NewIndex - 1)) - 2, 3)
+            ' Extension of the path without the dot: "map.png" gives "png" and "map.tiff" gives "tiff".
+            FileExtensionADDMAP(NewIndex - 1) = Mid(Path.GetExtension(datafilefullADDMAP(NewIndex - 1)), 2)
             FileSansExtADDMAP(NewIndex - 1) = Path.GetFileNameWithoutExtension(OpenFileDialogADDMAP.FileName)
             AutosizeImage_EBSDmap(Image.FromFile(datafilefullADDMAP(NewIndex - 1)), PB_bkg_image, PictureBoxSizeMode.CenterImage)
             PB_bkg_image.BorderStyle = BorderStyle.None
