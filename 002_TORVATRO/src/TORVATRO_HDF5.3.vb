@@ -14,11 +14,12 @@ Partial Module TORVATRO_HDF5
     ''' </summary>
     Function read_torvatro_hdf5_EBSD(ByVal filename As String, nomdudataset As String) As EBSD
         '--- file open
-        Dim file_id As Int64 = HDF5Compat.H5FOpenUTF8(filename, 1UL, 0L)
+        Dim file_id As Int64 = HDF5Compat.H5FOpenUTF8(filename, 0UL, 0L)
 
         '--- declaration of the ebsd object
         Dim dataset_ebsd As New EBSD
         Dim lecture_visual_studio As Boolean = True
+        Try
 
         '--- reading
         Dim chemdata As String = "/" + nomdudataset + "/"
@@ -716,9 +717,11 @@ Partial Module TORVATRO_HDF5
             Next
         End With
 
-        ' This is the only place the file is closed. An exception escaping any earlier unguarded
-        ' read leaves the function before reaching it.
-        h5_function_viewer.H5_CloseAllObjects(file_id)
+        Finally
+            ' This is the only place the file is closed. It runs in Finally, so an exception
+            ' escaping any earlier unguarded read still reaches it.
+            h5_function_viewer.H5_CloseAllObjects(file_id)
+        End Try
 
         '---
         Return dataset_ebsd
