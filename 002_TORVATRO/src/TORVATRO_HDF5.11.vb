@@ -246,6 +246,9 @@ Partial Module TORVATRO_HDF5
             retval_str = Runtime.InteropServices.Marshal.PtrToStringAnsi(Data)
         End If
         FreeHGlobal(Data)
+        H5T.close(dataType)
+        H5S.close(dataspace)
+        H5D.close(dataSet)
         hdf5_read_string_H5T_STRING = retval_str
     End Function
 
@@ -278,6 +281,9 @@ Partial Module TORVATRO_HDF5
             Dim retval_float As Single
             retval_float = BitConverter.ToSingle(myData, 0)
             dataHandle.Free()
+            H5T.close(b_h5t)
+            H5S.close(dt_h5s)
+            H5D.close(dt_h5d)
             hdf5_read_single_H5T_NATIVE_FLOAT = retval_float
             Exit Function
         Catch
@@ -314,6 +320,9 @@ Partial Module TORVATRO_HDF5
             Dim retval_double As Double
             retval_double = BitConverter.ToDouble(myData, 0)
             dataHandle.Free()
+            H5T.close(b_h5t)
+            H5S.close(dt_h5s)
+            H5D.close(dt_h5d)
             hdf5_read_double_H5T_NATIVE_DOUBLE = retval_double
             Exit Function
         Catch
@@ -348,6 +357,9 @@ Partial Module TORVATRO_HDF5
             Dim retval_integer As Integer
             retval_integer = BitConverter.ToInt32(myData, 0)
             dataHandle.Free()
+            H5T.close(b_h5t)
+            H5S.close(dt_h5s)
+            H5D.close(dt_h5d)
             hdf5_read_integer_H5T_NATIVE_INT = retval_integer
             Exit Function
         Catch
@@ -383,6 +395,9 @@ Partial Module TORVATRO_HDF5
             Dim retval_integer As Integer
             retval_integer = dataHandle.Target(0)
             dataHandle.Free()
+            H5T.close(b_h5t)
+            H5S.close(dt_h5s)
+            H5D.close(dt_h5d)
             hdf5_read_boolean_H5T_NATIVE_HBOOL = False
             If retval_integer = 1 Then hdf5_read_boolean_H5T_NATIVE_HBOOL = True
             Exit Function
@@ -419,6 +434,9 @@ Partial Module TORVATRO_HDF5
             Dim retval_integer As Long
             retval_integer = BitConverter.ToInt64(myData, 0)
             dataHandle.Free()
+            H5T.close(b_h5t)
+            H5S.close(dt_h5s)
+            H5D.close(dt_h5d)
             hdf5_read_Long_H5T_NATIVE_INT64 = retval_integer
             Exit Function
         Catch
@@ -444,6 +462,8 @@ Partial Module TORVATRO_HDF5
         Dim errcode As Integer
         errcode = H5D.read(dataSet, H5T.NATIVE_FLOAT, 0, 0, 0, hPtr)
         dataHandle.Free()
+        H5S.close(dataSpace)
+        H5D.close(dataSet)
         hdf5_read_single_H5T_NATIVE_FLOAT_1Darray = myData
     End Function
 
@@ -466,6 +486,8 @@ Partial Module TORVATRO_HDF5
         Dim errcode As Integer
         errcode = H5D.read(dataSet, H5T.NATIVE_INT, 0, 0, 0, hPtr)
         dataHandle.Free()
+        H5S.close(dataSpace)
+        H5D.close(dataSet)
         hdf5_read_integer_H5T_NATIVE_INT_1Darray = myData
     End Function
 
@@ -487,6 +509,8 @@ Partial Module TORVATRO_HDF5
         Dim errcode As Integer
         errcode = H5D.read(dataSet, H5T.NATIVE_UINT8, 0, 0, 0, hPtr)
         dataHandle.Free()
+        H5S.close(dataSpace)
+        H5D.close(dataSet)
         hdf5_read_bytes_H5T_NATIVE_UINT8_1Darray = myData
     End Function
 
@@ -513,6 +537,8 @@ Partial Module TORVATRO_HDF5
         Dim errcode As Integer
         errcode = H5D.read(dataSet, H5T.NATIVE_UINT8, 0, 0, 0, hPtr)
         dataHandle.Free()
+        H5S.close(dataSpace)
+        H5D.close(dataSet)
         dataColor.A = myData(0)
         dataColor.R = myData(1)
         dataColor.G = myData(2)
@@ -549,10 +575,10 @@ Partial Module TORVATRO_HDF5
             End If
         Finally
             dataHandle.Free()
+            ' Fermer les identifiants pour libérer les ressources
+            H5S.close(dataSpace)
+            H5D.close(dataSet)
         End Try
-        ' Fermer les identifiants pour libérer les ressources
-        H5S.close(dataSpace)
-        H5D.close(dataSet)
         hdf5_read_double_H5T_NATIVE_DOUBLE_1Darray = myData
     End Function
 
