@@ -252,7 +252,7 @@ Partial Module TORVATRO_HDF5
     ''' "2_XIPF" gives "/2_XIPF/SAMPLE/Width".
     ''' </summary>
     Public Function read_torvatro_hdf5_XIPF(filename As String, nomdudataset As String) As XIPF
-        Dim fid As Int64 = HDF5Compat.H5FOpenUTF8(filename, 1UL, 0L)
+        Dim fid As Int64 = HDF5Compat.H5FOpenUTF8(filename, 0UL, 0L)
         Dim all_header As Integer = 1
         ' The trailing slash lets each block append a subgroup name ending in "/" and then a
         ' dataset name.

@@ -409,7 +409,7 @@ Partial Module TORVATRO_HDF5
         Dim groupId As Long
 
         ' Open the file
-        fileId = HDF5Compat.H5FOpenUTF8(fileName, H5F.ACC_RDWR, H5P.DEFAULT)
+        fileId = HDF5Compat.H5FOpenUTF8(fileName, H5F.ACC_RDONLY, H5P.DEFAULT)
         If fileId < 0 Then
             Throw New Exception("Erreur lors de l'ouverture du fichier.")
         End If
@@ -436,9 +436,8 @@ Partial Module TORVATRO_HDF5
     Public Function ListRootGroups(filePath As String, Optional alphanum As Boolean = False) As List(Of String)
         Dim groups As New List(Of String)()
 
-        ' The file is opened read-write, so a file that cannot be opened for writing makes this
-        ' throw even though it is only read.
-        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filePath, H5F.ACC_RDWR, H5P.DEFAULT)
+        ' The file is opened read-only, as it is only read.
+        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filePath, H5F.ACC_RDONLY, H5P.DEFAULT)
         If fileId < 0 Then
             Throw New Exception("Impossible d'ouvrir le fichier HDF5.")
         End If
@@ -557,7 +556,7 @@ Partial Module TORVATRO_HDF5
     ''' </summary>
     Public Function CountDatasetsInGroup(filePath As String, groupName As String) As Integer
         ' Ouvrir le fichier HDF5
-        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filePath, H5F.ACC_RDWR, H5P.DEFAULT)
+        Dim fileId As Long = HDF5Compat.H5FOpenUTF8(filePath, H5F.ACC_RDONLY, H5P.DEFAULT)
         If fileId < 0 Then
             Throw New Exception("Failed to open HDF5 file.")
         End If
