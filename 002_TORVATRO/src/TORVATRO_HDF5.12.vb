@@ -134,17 +134,15 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_DOUBLE, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
 
-            H5S.close(dataspace)
-            H5D.close(datasetId)
             Dim posi As Integer = 0
             For ix As Integer = 0 To CInt(Xsize - 1)
                 For iy As Integer = 0 To CInt(Ysize - 1)
@@ -191,17 +189,15 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_INT, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
 
-            H5S.close(dataspace)
-            H5D.close(datasetId)
             Dim posi As Integer = 0
             For ix As Integer = 0 To CInt(Xsize - 1)
                 For iy As Integer = 0 To CInt(Ysize - 1)
@@ -265,17 +261,15 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_UINT8, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
 
-            H5S.close(dataspace)
-            H5D.close(datasetId)
 
             retaslefichier = rdata
         End If
@@ -312,17 +306,15 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_UINT16, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
 
-            H5S.close(dataspace)
-            H5D.close(datasetId)
 
             retaslefichier = rdata
         End If
@@ -362,17 +354,15 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_FLOAT, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
 
-            H5S.close(dataspace)
-            H5D.close(datasetId)
 
             retaslefichier = rdata
         End If
@@ -410,17 +400,15 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_DOUBLE, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
 
-            H5S.close(dataspace)
-            H5D.close(datasetId)
 
             retaslefichier = rdata
         End If
@@ -457,17 +445,15 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_INT, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
 
-            H5S.close(dataspace)
-            H5D.close(datasetId)
 
             retaslefichier = rdata
         End If
@@ -505,13 +491,13 @@ Partial Module TORVATRO_HDF5
                 Dim status As Long = H5D.read(datasetId, H5T.NATIVE_DOUBLE, 0, 0, 0, buff_6)
 
                 If status < 0 Then
-                    H5S.close(dataspace)
-                    H5D.close(datasetId)
                     ' Erreur lors de la lecture des données
                     Throw New Exception("Erreur lors de la lecture des données du dataset.")
                 End If
             Finally
                 handle.Free()
+                H5S.close(dataspace)
+                H5D.close(datasetId)
             End Try
             For i As Decimal = 0 To CDec(dims(0) - 1)  'iy pour les bouclesX
                 For ii As Decimal = 0 To CDec(dims(1) - 1) 'ix pour les boucles Y
@@ -519,9 +505,6 @@ Partial Module TORVATRO_HDF5
                 Next
             Next
 
-
-            H5S.close(dataspace)
-            H5D.close(datasetId)
 
             retaslefichier = data
         End If
