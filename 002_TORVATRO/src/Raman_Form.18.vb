@@ -621,9 +621,6 @@ Partial Public Class Raman_Form
                                         End If
                                     Next
                                 Next
-                                For i3 As Integer = 0 To ind - 1
-                                    If Not .CartesianChart_instantplot.Series.Contains(pointSeries(i3)) Then .CartesianChart_instantplot.Series.Add(pointSeries(i3))
-                                Next
 
                             Else
                                 pen_instantplot2.Color = Color.FromArgb(196, 248, 248, 255)

@@ -558,6 +558,6 @@ Partial Public Class Raman_Form
         ' worst.
         Dim oldLegendImage As Image = PB_legende.Image
         PB_legende.Image = lim_PB_legendes
-        If oldLegendImage IsNot Nothing AndAlso oldLegendImage IsNot lim_PB_legendes Then oldLegendImage.Dispose()
+        If oldLegendImage IsNot Nothing Then oldLegendImage.Dispose()
     End Sub
 End Class

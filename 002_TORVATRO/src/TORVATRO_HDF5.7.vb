@@ -346,8 +346,7 @@ Partial Module TORVATRO_HDF5
 
                 ' A missing or empty "coeffs" dataset leaves cf unset or empty, and row myn of
                 ' coeffs is then left untouched.
-                If cf Is Nothing OrElse cf.Length < 1 Then
-                Else
+                If cf IsNot Nothing AndAlso cf.Length >= 1 Then
                     If xe.Les_Parametres.coeffs Is Nothing Then
                         xe.Les_Parametres.coeffs = New Double(9, cf.Length - 1) {}
                     ElseIf xe.Les_Parametres.coeffs.GetLength(1) < cf.Length Then

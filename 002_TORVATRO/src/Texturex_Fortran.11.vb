@@ -161,7 +161,7 @@ Partial Friend Class Texturex_Fortran
 
     Private Sub Analyse_from_Xray_Cubique_GR()
         Const PCEXS = -0.01
-        Dim i, j, i1, i2, iwn, i4, i5, iexs, ipp, is2, is3, is4, is5, is7 As Integer
+        Dim i, j, i1, i2, iwn, i4, i5, iexs, is2, is3, is4, is5, is7 As Integer
         Dim xneg, xneg1, pas10 As Double
 
         ' One fewer than Nb_Iter_Max. With 0 or 1 no positivity iteration runs, and Nb_Iterations
@@ -380,7 +380,6 @@ Partial Friend Class Texturex_Fortran
         Const PCEXS = -0.01
         Dim i, ik, j, i1, i2, i5, iwn As Integer
         Dim is1, is2, is3, is4, is5, age1, is6, is7 As Integer
-        Dim ipp As Integer
         Dim Nb_Iters_Max_Local, Iexs As Integer
         Dim A, Pas125, xneg, xneg1, pas10 As Double
         Dim Arret_Anticipe As Boolean = False
