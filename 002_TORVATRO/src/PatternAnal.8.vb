@@ -469,18 +469,20 @@ Partial Public Class PatternAnal
                             Dim lepixcurrent2 As Integer
                             Dim nbavg As Integer = Nothing
                             Dim intens1D_avg() As Single
-                            Array.Clear(intens1D, 0, intens1D.Length)
                             For x = Math.Max(kx - nb_mean, 0) To Math.Min(kx + nb_mean, lo_EBSD.NbpixX - 1)
                                 For y = Math.Max(ky - nb_mean, 0) To Math.Min(ky + nb_mean, lo_EBSD.NbpixY - 1)
                                     lepixc = y * pat_nbpixX + x
                                     lepixcurrent2 = lo_EBSD.KIKU_coormap(lepixc)
                                     If lepixcurrent2 > 0 Then
                                         nbavg = nbavg + 1
-                                        intens1D_avg = Pattern___Sng1D_from_BinaryFile_EXPLICIT(i1, lepixcurrent2, j1, k1, l1)
+                                        ' The centre's pattern is already in intens1D.
+                                        If lepixc <> i Then
+                                            intens1D_avg = Pattern___Sng1D_from_BinaryFile_EXPLICIT(i1, lepixcurrent2, j1, k1, l1)
 
-                                        For k = 0 To lepix - 1
-                                            intens1D(k) = intens1D(k) + intens1D_avg(k)
-                                        Next
+                                            For k = 0 To lepix - 1
+                                                intens1D(k) = intens1D(k) + intens1D_avg(k)
+                                            Next
+                                        End If
                                     End If
                                 Next
                             Next
