@@ -234,6 +234,7 @@ Partial Public Class PROF_Strain
                 If .Contour_Pen IsNot Nothing Then .Contour_Pen.Dispose()
                 If .Ecriture_Brush IsNot Nothing Then .Ecriture_Brush.Dispose()
                 If .Wulf_Brush IsNot Nothing Then .Wulf_Brush.Dispose()
+                If .Le_graphics IsNot Nothing Then .Le_graphics.Dispose()
             End With
         End If
         FDP_Detecteur = New Pole_Figure
@@ -372,8 +373,6 @@ Partial Public Class PROF_Strain
         FDP_Detecteur.plot_Graphics()
         Application.DoEvents()
         AutosizeImagePF(Le_fond_bitmap, Pic_Box_PROF_Detecteur, PictureBoxSizeMode.Normal)
-        FDP_Detecteur.Le_graphics.Dispose()
-        Le_fond_bitmap.Dispose()
 
         Pic_Box_PROF_Detecteur.Visible = True
 

@@ -351,6 +351,7 @@ Partial Public Class Prof_Strain_Complet
                 If .Contour_Pen IsNot Nothing Then .Contour_Pen.Dispose()
                 If .Ecriture_Brush IsNot Nothing Then .Ecriture_Brush.Dispose()
                 If .Wulf_Brush IsNot Nothing Then .Wulf_Brush.Dispose()
+                If .Le_graphics IsNot Nothing Then .Le_graphics.Dispose()
             End With
         End If
         FDP_Detecteur = New Pole_Figure
@@ -483,8 +484,6 @@ Partial Public Class Prof_Strain_Complet
         Application.DoEvents()
 
         AutosizeImagePF(Image_Echelle, Pic_Box_PROF_Detecteur, PictureBoxSizeMode.Normal)
-        FDP_Detecteur.Le_graphics.Dispose()
-        Image_Echelle.Dispose()
 
         Pic_Box_PROF_Detecteur.Visible = True
         fin_PGB()
