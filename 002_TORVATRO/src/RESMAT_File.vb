@@ -129,10 +129,9 @@ Public Class RESMAT_File
 Fichier_Suivant:
                 fichier.Close()
             Catch ex As Exception
+                fichier.Close()
                 NBpolefigure -= 1
                 MsgBox("The 'HPF' file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
-            Finally
-                fichier.Close()
             End Try
         Next
     End Sub
@@ -216,10 +215,9 @@ Fichier_Suivant:
 Fichier_Suivant:
                 fichier.Close()
             Catch ex As Exception
+                fichier.Close()
                 NBpolefigure -= 1
                 MsgBox("The 'EPF' file could not be properly read, please check the format or contact the TORVATRO team", MsgBoxStyle.Information, "TORVATRO")
-            Finally
-                fichier.Close()
             End Try
         Next
     End Sub
