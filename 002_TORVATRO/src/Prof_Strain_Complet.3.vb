@@ -722,9 +722,6 @@ Partial Public Class Prof_Strain_Complet
                 Trace_Detecteur(Pic_Box_PROF_Detecteur)
         End Select
         StrainPlot = Nothing
-        ' After every mode, the line colour of series 0 goes back to the button colour, keeping the
-        ' alpha that the branch set.
-        the_chart.Series.Item(0).Color = Color.FromArgb(the_chart.Series.Item(0).Color.A, Btn_color_line.BackColor)
         the_chart.Visible = (CB_drawmode.Text <> "Detector")
     End Sub
 End Class
