@@ -258,21 +258,21 @@ Partial Public Class Raman_Form
             End If
         Next
         Indice_Raman_Select_Inf = i
-        ' The upper index is the first point past the upper edge, and the summing loop includes
-        ' it. For example, with x = 100, 101, 102..., centre 105 and width 4, Inf = 4 (x = 104)
+        ' The upper index is the first point past the upper edge, or the last point when none lies
+        ' past it, and the summing loop includes it. For example, with x = 100, 101, 102..., centre 105 and width 4, Inf = 4 (x = 104)
         ' and Sup = 8 (x = 108), so points 4 to 8 are summed.
         For i = 0 To lo_RAMA.x_profile.Length - 1
             If lo_RAMA.x_profile(i) > milieu_du_peak + largeur_du_peak / 2 Then
                 Exit For
             End If
         Next
-        Indice_Raman_Select_Sup = i
+        Indice_Raman_Select_Sup = Math.Min(i, lo_RAMA.x_profile.Length - 1)
         ReDim list_som_int_interv(lo_RAMA.Nbpix - 1)
 
         For i = 0 To lo_RAMA.Nbpix - 1
             lo_RAMA.indice_profile_courant = i
             list_som_int_interv(i) = 0
-            For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor_tous.GetLength(1) - 1)
+            For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
                 list_som_int_interv(i) += lo_RAMA.y_profile_Cor_tous(i, j)
             Next
         Next
@@ -314,7 +314,7 @@ Partial Public Class Raman_Form
                     Exit For
                 End If
             Next
-            Indice_Raman_Select_Sup = i
+            Indice_Raman_Select_Sup = Math.Min(i, lo_RAMA.x_profile.Length - 1)
             ' When the box is unchecked, toto stays Nothing when it reaches
             ' fait_une_map_single_peak_corr.
             toto = fait_un_peak_de_reference()
@@ -357,7 +357,7 @@ Partial Public Class Raman_Form
                     Exit For
                 End If
             Next
-            Indice_Raman_Select_Sup = j
+            Indice_Raman_Select_Sup = Math.Min(j, lo_RAMA.x_profile.Length - 1)
             fait_une_map_single_peak_corr(toto)
         Next
     End Sub
@@ -391,7 +391,7 @@ Partial Public Class Raman_Form
                 list_som_int_interv(i) = 0
                 ' Inclusive bounds, as in extrait_val_peak. The toto entries start at 0, so the
                 ' sum needs no reset.
-                For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor.Length - 1)
+                For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
                     toto(i) += lo_RAMA.y_profile_Cor(j)
                 Next
             Next
@@ -411,7 +411,7 @@ Partial Public Class Raman_Form
                 ' Each pixel is read and corrected again here. The values do not come from
                 ' y_profile_Cor_tous.
                 val_max = lo_RAMA.y_profile_Cor(Indice_Raman_Select_Inf)
-                For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor.Length - 1)
+                For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
                     If lo_RAMA.y_profile_Cor(j) > val_max Then
                         val_max = lo_RAMA.y_profile_Cor(j)
                     End If

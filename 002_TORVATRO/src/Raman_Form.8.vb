@@ -269,7 +269,7 @@ Partial Public Class Raman_Form
                 lo_RAMA.indice_profile_courant = i
 
                 list_som_int_interv(i) = 0
-                For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor_tous.GetLength(1) - 1)
+                For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
                     list_som_int_interv(i) += lo_RAMA.y_profile_Cor_tous(i, j)
                 Next
                 If CB_ref_Peak.Checked Then
@@ -293,7 +293,7 @@ Partial Public Class Raman_Form
             For i = 0 To lo_RAMA.Nbpix - 1
                 lo_RAMA.indice_profile_courant = i
                 Y_max = lo_RAMA.y_profile_Cor_tous(i, Indice_Raman_Select_Inf)
-                For j = Indice_Raman_Select_Inf To Math.Min(Indice_Raman_Select_Sup, lo_RAMA.y_profile_Cor_tous.GetLength(1) - 1)
+                For j = Indice_Raman_Select_Inf To Indice_Raman_Select_Sup
                     If lo_RAMA.y_profile_Cor_tous(i, j) > Y_max Then
                         Y_max = lo_RAMA.y_profile_Cor_tous(i, j)
                     End If
