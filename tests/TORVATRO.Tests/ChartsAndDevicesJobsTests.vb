@@ -347,7 +347,7 @@ Public Class ChartsAndDevicesJobsTests
         Assert.Contains("[picture " & Path.Combine(rapport, "01_Test map.png"), File.ReadAllText(Path.Combine(rapport, "essai_report.pdf")))
         Directory.Delete(dossier, True)
     End Sub
-    ' --- issue 52, instantgraph.vb ---
+    ' --- instantgraph.vb ---
     ' Copy to clipboard draws the chart in print colours (blue series) and gives the screen colours
     ' back afterwards, the series' own colour included.
     <Fact>
@@ -390,9 +390,9 @@ Public Class ChartsAndDevicesJobsTests
             g.Close()
         End Try
     End Sub
-    ' --- end issue 52, instantgraph.vb ---
+    ' --- end instantgraph.vb ---
 
-    ' --- issue 66, Orange.3.vb ---
+    ' --- Orange.3.vb ---
     ' Each mask redraw (every settings change, every camera frame) shows a new DMD preview; the
     ' preview it replaces is released instead of piling up.
     <Fact>
@@ -414,9 +414,9 @@ Public Class ChartsAndDevicesJobsTests
             End Try
         End Using
     End Sub
-    ' --- end issue 66, Orange.3.vb ---
+    ' --- end Orange.3.vb ---
 
-    ' --- issue 66, Orange.9 / Orange.10 / Orange.15 ---
+    ' --- Orange.9 / Orange.10 / Orange.15 ---
     ' The Kikuchi TIFF that Orange's scans save (Save_TIF) names its description text and 1/100
     ' resolutions by offsets that hold them, and lists its tags in ascending order.
     <Fact>
@@ -475,7 +475,7 @@ Public Class ChartsAndDevicesJobsTests
         Assert.Contains(dit, Function(s) s IsNot Nothing AndAlso s.Contains("An error occured when reading the '*.ini' file."))
         Assert.Equal("Dev1", CStr(declaration.GetValue(Nothing)))
     End Sub
-    ' --- end issue 66, Orange.9 / Orange.10 / Orange.15 ---
+    ' --- end Orange.9 / Orange.10 / Orange.15 ---
 
     ' Rolling at the window's defaults (1000 rpm): the power is the torque times the roll's
     ' angular speed, 1000 x 2 pi / 60 rad/s, not the surface speed over the flattened radius.

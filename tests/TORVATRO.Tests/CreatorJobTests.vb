@@ -1,7 +1,7 @@
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Job 97: the "Microstructures Textures Creator" window (Creator), shown as MAIN's btn_Generate shows
+' The "Microstructures Textures Creator" window (Creator), shown as MAIN's btn_Generate shows
 ' it, with its phase table and the microstructure generator run from their own controls.
 ' OdfClmnJobTests' timer answers the modal dialogs.
 <Collection("Fenetres modales")>

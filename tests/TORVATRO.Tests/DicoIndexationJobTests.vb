@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 
-' Jobs 12 and 53: MAIN's version label opens Dico_Indexation on the loaded map's Kikuchi patterns;
+' MAIN's version label opens Dico_Indexation on the loaded map's Kikuchi patterns;
 ' a phase goes in, the dictionary is made and the point's pattern is indexed.
 Public Class DicoIndexationJobTests
     Private Const Tous As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
@@ -57,7 +57,7 @@ Public Class DicoIndexationJobTests
         End Try
     End Sub
 
-    ' ---- Issue 48 (Dico_Indexation.4, .5 and .8 mends): phases, reflector families and dictionary ----
+    ' ---- Dico_Indexation.4, .5 and .8: phases, reflector families and dictionary ----
 
     ' A 2 x 1 map opened from dir/map.h5atex, with one 160 x 120 8-bit pattern per point in the
     ' map.kiku.torvatro file next to it (blank at first), and the window opened on it from MAIN.
@@ -222,9 +222,9 @@ Public Class DicoIndexationJobTests
             FermeDico(f, dir)
         End Try
     End Sub
-    ' ---- end of issue 48 block ----
+    ' ---- end ----
 
-    ' Indexation.6 mend: a phase chosen in the Indexation window lists each atom once, with its
+    ' Indexation.6: a phase chosen in the Indexation window lists each atom once, with its
     ' own X/Y/Z under it.
     <Fact>
     Public Sub IndexationPhaseTreeGivesEachAtomOneCoordinateLine()
@@ -239,7 +239,7 @@ Public Class DicoIndexationJobTests
         End Using
     End Sub
 
-    ' Indexation.6 mend: calibrating before any phase is chosen only says so; the map's
+    ' Indexation.6: calibrating before any phase is chosen only says so; the map's
     ' calibration file is left as it was.
     <Fact>
     Public Sub IndexationCalibrationWithoutAPhaseKeepsTheCalibrationFile()

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Runtime.Serialization
 Imports System.Windows.Forms
 
-' Jobs 33 and 34 on a 16 x 10 map opened from MAIN in EBSD_Interface: a bcc matrix M holding a bcc
+' CSL and orientation-relationship detection on a 16 x 10 map opened from MAIN in EBSD_Interface: a bcc matrix M holding a bcc
 ' grain T twinned to it (60 degrees about <111>, in the top-left corner) and, on the bottom rows, a
 ' bcc grain C (x 4 to 7) against an fcc grain E (x 8 to 11) in exact Kurdjumov-Sachs relation.
 <Collection("Fenetres modales")>
@@ -101,7 +101,7 @@ Public Class EbsdBoundaryRelationsTests
             End Sub)
     End Sub
 
-    ' --- issue 48, CSL_Detection.6.vb: the type loop and the AXIS best match ---
+    ' --- CSL_Detection.6.vb: the type loop and the AXIS best match ---
     ' Adds each relation for its phase, in order, with the axis tolerance given, runs "Do Map" in
     ' AXIS mode and reads the length fractions (%) of the grid's first row.
     Private Shared Function PartsCsl(dossier As String, tolerance As Integer, ParamArray types() As String) As Double()
@@ -135,9 +135,9 @@ Public Class EbsdBoundaryRelationsTests
                 Assert.Equal({0, 42.86}, PartsCsl(dossier, 40, "2|33c - 59° / [110]", "2|3 - 60° / [111]"))
             End Sub)
     End Sub
-    ' --- end issue 48, CSL_Detection.6.vb ---
+    ' --- end CSL_Detection.6.vb ---
 
-    ' --- issue 58, group G6: EBSD_Orientation_Relationship.6.vb ---
+    ' --- EBSD_Orientation_Relationship.6.vb ---
     ' Runs "Do Map" on the O.R. window with the relations given as "name|phase1|phase2|plane1|
     ' plane2|dir1|dir2" (indices as "h k l") and returns grid row "row" (%).
     Private Shared Function PartsOr(carte As Form, row As Integer, ParamArray relations() As String) As Double()
@@ -182,7 +182,7 @@ Public Class EbsdBoundaryRelationsTests
                 Assert.Equal({33.33}, PartsOr(plan, 1, "K-S|1|2|1 1 1|1 1 0|1 -1 0|1 -1 1"))
             End Sub)
     End Sub
-    ' --- end issue 58, group G6 ---
+    ' --- end ---
 
     ' Grain detection on a map of bcc only, whose fcc phase 1 has no grain: that phase's average
     ' grain sizes are 0 (0 grains gave 0 / 0, NaN).

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
 
-' Jobs 20, 57, 72 and 73: EBSD maps read from the import window's other text formats, and the map
+' EBSD maps read from the import window's other text formats, and the map
 ' window's statistics and exports.
 Public Class EbsdImportsExportsJobTests
 
@@ -84,7 +84,7 @@ Public Class EbsdImportsExportsJobTests
         Return path
     End Function
 
-    ' Job 20: an EDAX .ang map read by the import window, made a TORVATRO file and opened again.
+    ' An EDAX .ang map read by the import window, made a TORVATRO file and opened again.
     <Fact>
     Public Sub AngMapIsImportedSavedAndReopened()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -115,7 +115,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' Job 73: the map exported to .ctf from the Save/Exports tab reads back as the same map.
+    ' The map exported to .ctf from the Save/Exports tab reads back as the same map.
     <Fact>
     Public Sub MapExportedToCtfReadsBack()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -151,7 +151,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' Job 57: Statistics > Distributions opens on the current map and tabulates its histogram.
+    ' Statistics > Distributions opens on the current map and tabulates its histogram.
     <Fact>
     Public Sub DistributionOfThePlottedMap()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -183,7 +183,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' Job 72: "Export Several Maps Values..." per grain writes one line per detected grain.
+    ' "Export Several Maps Values..." per grain writes one line per detected grain.
     <Fact>
     Public Sub MapValuesExportedPerGrain()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -216,7 +216,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' Job 20: a custom tab-separated .txt map, its columns, grid and phase typed in the import window.
+    ' A custom tab-separated .txt map, its columns, grid and phase typed in the import window.
     ' Its pixels come X first, the window's default, which had been read as if Y came first.
     <Fact>
     Public Sub CustomTxtMapIsImportedFromTheColumnsChosen()
@@ -267,7 +267,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' Job 73: the pixel orientations of phase 1 saved as an h5atex orientation list.
+    ' The pixel orientations of phase 1 saved as an h5atex orientation list.
     <Fact>
     Public Sub PixelOrientationsSavedAsOrientationList()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -299,7 +299,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' Job 20: an Oxford Channel 5 map, its .cpr description and its 9-field binary .crc records.
+    ' An Oxford Channel 5 map, its .cpr description and its 9-field binary .crc records.
     <Fact>
     Public Sub CprCrcMapIsReadIntoAnEbsdMap()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -340,7 +340,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' Issue 38: a .ctf imported from MAIN ("Create TORVATRO file", then opened) keeps its header's
+    ' A .ctf imported from MAIN ("Create TORVATRO file", then opened) keeps its header's
     ' KV, tilt angle and tilt axis in the .h5atex (they were saved as 0, 0 and the Y axis).
     <Fact>
     Public Sub CtfHeaderVoltageAndTiltReachTheImportedMap()
@@ -365,7 +365,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' ---- Issue 48, the same fault in EBSD_Imports.13.vb (Extract_Single_Texte / Extract_Integer_Texte) ----
+    ' ---- the same fault in EBSD_Imports.13.vb (Extract_Single_Texte / Extract_Integer_Texte) ----
     ' The .cpr of CprCrcMapIsReadIntoAnEbsdMap with its coverage left empty ("Coverage="): the
     ' header is still read, and the map with it.
     <Fact>
@@ -394,9 +394,9 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
-    ' ---- end of issue 48 block (EBSD_Imports.13.vb) ----
+    ' ---- end (EBSD_Imports.13.vb) ----
 
-    ' ---- Issue 56, EBSD_Imports.10.vb ----
+    ' ---- EBSD_Imports.10.vb ----
     ' A hexagonal .ang of 3 rows (3, 2 and 3 points, 8 data lines): the last line is read too (it was
     ' left out, CInt(1.5) taking 2 short rows), and a phase colour set before the import is kept.
     <Fact>
@@ -425,9 +425,9 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' ---- end of issue 56 block (EBSD_Imports.10.vb) ----
+    ' ---- end (EBSD_Imports.10.vb) ----
 
-    ' Job 20: a .MES map with a data row cut short fails to read but lets its file go, so the
+    ' A .MES map with a data row cut short fails to read but lets its file go, so the
     ' corrected file is read next (the file stayed open and locked, and the next read could not
     ' open it).
     <Fact>
@@ -452,7 +452,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' ---- Issue 56, EBSD_Imports.3/4/8/11.vb (and the same faults in EBSD_Imports.9.vb) ----
+    ' ---- EBSD_Imports.3/4/8/11.vb (and the same faults in EBSD_Imports.9.vb) ----
     ' A .ctf of iron (Laue group 11) and titanium (Laue group 9, a 40-character name), after a .ctf
     ' whose YCells line has no value: the failed header frees file number 44, each phase keeps its
     ' own Laue group from read_CTF_header and from the batch reader (oklis), names keep 30
@@ -560,9 +560,9 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
-    ' ---- end of issue 56 block ----
+    ' ---- end ----
 
-    ' ---- issue 58, group G7 (EBSD_imports.5.vb) ----
+    ' ---- EBSD_imports.5.vb ----
 
     ' An .ang holding only its header, no data line yet: the header is read without a fault (the
     ' second pass read past the end of the file and split Nothing).

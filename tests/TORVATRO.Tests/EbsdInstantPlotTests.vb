@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Runtime.Serialization
 Imports System.Windows.Forms
 
-' Issue 23 (job 58): EBSD_Interface ▸ Statistics ▸ Instant Plots, a line drawn with two clicks on a
+' EBSD_Interface ▸ Statistics ▸ Instant Plots, a line drawn with two clicks on a
 ' map of two grains opened as MAIN opens a TORVATRO file. The save dialogs and the program's
 ' messages are answered by OdfClmnJobTests' timer, so these tests run with the modal-window tests.
 <Collection("Fenetres modales")>
@@ -147,7 +147,7 @@ Public Class EbsdInstantPlotTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' Issue 52 (instantplot.5.vb): with only "Disorientation Point to Point" checked, ticking "Plot
+    ' instantplot.5.vb: with only "Disorientation Point to Point" checked, ticking "Plot
     ' Disorientation Axis" keeps that one curve alone under On Pixels.
     <Fact>
     Public Sub DisorientationAxisBoxKeepsTheOneCheckedCurve()

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
 
-' Job 20: an Oxford .ctf map read by the import window's own header and data routines.
+' An Oxford .ctf map read by the import window's own header and data routines.
 Public Class EbsdJobTests
 
     ' What MAIN's start-up sets: the data folder, the phase colours and, in the unlicensed
@@ -50,7 +50,7 @@ Public Class EbsdJobTests
             Assert.Equal("Iron bcc", map.les_phases(0).Nom.Trim())
             Assert.Equal(229, map.les_phases(0).Spatial_Grp)
 
-            ' Job 23: the phase map, one image pixel per map point.
+            ' The phase map, one image pixel per map point.
             TORVATRO.ModulepublicDeclarations.lo_EBSD = map
             TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
             map.findminmax()
@@ -66,7 +66,7 @@ Public Class EbsdJobTests
         Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & moduleName, True).GetMethod(method).Invoke(Nothing, args)
     End Function
 
-    ' Jobs 15 and 28: the imported map saved as .h5atex, opened again, and its IPF map drawn.
+    ' The imported map saved as .h5atex, opened again, and its IPF map drawn.
     <Fact>
     Public Sub SavedCtfMapReopensAndDrawsItsIpfMap()
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -92,7 +92,7 @@ Public Class EbsdJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
-    ' Jobs 36 and 43: grain detection finds the two grains of the map (its per-grain pixel counts
+    ' Grain detection finds the two grains of the map (its per-grain pixel counts
     ' had shared a name with the pixel list), and the cell detection reads back the pixel lists it
     ' wrote (PixInCell2.Bin, named alike by writer and reader on a case-sensitive disk).
     <Fact>
@@ -124,7 +124,7 @@ Public Class EbsdJobTests
         End Try
     End Sub
 
-    ' Job 39: GND densities of a map whose orientation turns by a degree a pixel. The 33 term stays
+    ' GND densities of a map whose orientation turns by a degree a pixel. The 33 term stays
     ' the sum of the 11 and 22 terms once they are scaled to the step.
     <Fact>
     Public Sub GndThirtyThreeTermIsTheSumOfElevenAndTwentyTwo()
@@ -408,7 +408,7 @@ Public Class EbsdJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
-    ' Job 28: the IPF map drawn for all phases without band contrast is titled for all phases (the
+    ' The IPF map drawn for all phases without band contrast is titled for all phases (the
     ' title named phase 1 whatever the option).
     <Fact>
     Public Sub IpfMapWithoutBandContrastIsTitledForAllPhases()

@@ -1,6 +1,6 @@
 Imports System.Windows.Forms
 
-' Issues 32 and 41 on a 40 x 30 iron map, four grains, 0.5 µm step, written and opened from MAIN by
+' On a 40 x 30 iron map, four grains, 0.5 µm step, written and opened from MAIN by
 ' EbsdMapFaultsTests' helpers, then the map window's own handlers.
 <Collection("Fenetres modales")>
 Public Class EbsdMapWindowTests

@@ -1,7 +1,7 @@
 Imports System.Threading
 Imports System.Windows.Forms
 
-' Issue 13: ORIENTATION_LIST's Sections button opens Euler_Sections on an orientation list written
+' ORIENTATION_LIST's Sections button opens Euler_Sections on an orientation list written
 ' by the program's own .h5atex writer; the sections are drawn, a fibre component shows, and two
 ' left clicks on a section give the profile in the open instantgraph window.
 Public Class EulerSectionsJobTests
@@ -101,7 +101,7 @@ Public Class EulerSectionsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' Issue 50: reference frame drawing.
+    ' Reference frame drawing.
     ' A sample name wider than the zoomed-out reference tile at any size is drawn at the writing
     ' size; the shrinking font must not reach size 0, whose Font fails into the plotting error box.
     <Fact>
@@ -130,7 +130,7 @@ Public Class EulerSectionsJobTests
         Assert.DoesNotContain(dit, Function(s) s.Contains("Error during plotting"))
     End Sub
 
-    ' Issue 50: the gradient of a uniform section has no largest norm; its arrows came out NaN
+    ' The gradient of a uniform section has no largest norm; its arrows came out NaN
     ' long and the drawing stopped on the integer conversion, keeping the old pictures.
     <Fact>
     Public Sub GradientOfAUniformSectionIsDrawn()
@@ -164,7 +164,7 @@ Public Class EulerSectionsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' Issue 50: a Phi of 180° whose cosine rounds just below -1 gave NaN Euler angles.
+    ' A Phi of 180° whose cosine rounds just below -1 gave NaN Euler angles.
     <Fact>
     Public Sub EulerAnglesOfAPhiOf180WithRoundingAreDefined()
         Dim conversion = GetType(TORVATRO.Une_Euler_Section).GetMethod("MatToEul_local", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -173,7 +173,7 @@ Public Class EulerSectionsJobTests
         Assert.Equal(Math.PI, angles.fi, 5)
     End Sub
 
-    ' Issue 60: the mean section of the fixed-Phi2 cuts counted its Phi1 points with the Phi2 step;
+    ' The mean section of the fixed-Phi2 cuts counted its Phi1 points with the Phi2 step;
     ' a finer Phi2 step ran it past the end of fgt.
     <Fact>
     Public Sub MeanSectionAtFixedPhi2CountsPhi1WithItsOwnStep()
@@ -189,7 +189,7 @@ Public Class EulerSectionsJobTests
         Assert.Equal(10.0F, moyenne.F_de_G(3, 4))
     End Sub
 
-    ' Issue 60: moving over a section while the profile window was never opened must not create
+    ' Moving over a section while the profile window was never opened must not create
     ' that window unseen.
     <Fact>
     Public Sub MovingOverASectionDoesNotCreateTheProfileWindow()
@@ -260,7 +260,7 @@ Public Class EulerSectionsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' Issue 64: at a Phi of 0 the first Euler angle came back mirrored, 330 degrees for 30.
+    ' At a Phi of 0 the first Euler angle came back mirrored, 330 degrees for 30.
     <Fact>
     Public Sub EulerAnglesOfAPhiOfZeroKeepTheFirstAngle()
         Dim conversion = GetType(TORVATRO.Une_Euler_Section).GetMethod("MatToEul_local", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)

@@ -43,7 +43,7 @@ Public Class FileMarkersTests
         End Using
     End Sub
 
-    ' Job 108: an image imported into Tools for Images and listed is saved as .opti.torvatro, then
+    ' An image imported into Tools for Images and listed is saved as .opti.torvatro, then
     ' opened again by the window's Open button, and by MAIN's Open TORVATRO files, which takes it
     ' as a legacy OPTI file (and offers to convert it).
     <Fact>
@@ -74,7 +74,7 @@ Public Class FileMarkersTests
             End Sub)
     End Sub
 
-    ' Job 15: a tensile-test project saved by the tensile module, opened by MAIN's Open TORVATRO
+    ' A tensile-test project saved by the tensile module, opened by MAIN's Open TORVATRO
     ' files: its header's format version reaches the dataset chooser.
     <Fact>
     Public Sub Tensile_file_header_gives_MAIN_its_format_version()

@@ -109,7 +109,7 @@ Public Class HDF5Tests
         End Try
     End Sub
 
-    ' ---- Issue 56, EBSD_Imports.12.vb ----
+    ' ---- EBSD_Imports.12.vb ----
     ' A Bruker .h5 whose only scan is "Scan 2" (a 2 x 1 map): the import reads that scan, not the
     ' absent "Scan 1", and the map keeps "Scan 2" as the path of its patterns.
     <Fact>
@@ -137,9 +137,9 @@ Public Class HDF5Tests
             File.Delete(path)
         End Try
     End Sub
-    ' ---- end of issue 56 block (EBSD_Imports.12.vb) ----
+    ' ---- end (EBSD_Imports.12.vb) ----
 
-    ' ---- issue 58, group G7 (EBSD_imports_H5oina.vb) ----
+    ' ---- EBSD_imports_H5oina.vb ----
     ' An .h5oina whose only project is group "2" (a 2 x 1 map): the import reads group 2, not the
     ' absent group 1, and the three specimen orientation angles go to their own fields (all three
     ' went to the first).
@@ -170,7 +170,7 @@ Public Class HDF5Tests
         End Try
     End Sub
 
-    ' ---- Issue 70, TORVATRO_HDF5_Functions.vb and TORVATRO_HDF5.8.vb ----
+    ' ---- TORVATRO_HDF5_Functions.vb and TORVATRO_HDF5.8.vb ----
     ' A profile of one scan taken at 40 kV and 30 mA, with its sum scan at khi 12.5, saved to an
     ' .h5atex file and read back: the scan keeps its tube voltage and current, and the profile
     ' keeps its sum scan.
@@ -213,6 +213,6 @@ Public Class HDF5Tests
             File.Delete(path)
         End Try
     End Sub
-    ' ---- end of issue 70 block ----
+    ' ---- end ----
 
 End Class

@@ -66,7 +66,7 @@ Public Class ImageToolsFaultsTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' Job 108: a dark diamond indent of 5101 px (diagonals of 101 px) is thresholded (Otsu, then
+    ' A dark diamond indent of 5101 px (diagonals of 101 px) is thresholded (Otsu, then
     ' Invert, an 8 bpp indexed image) and Detect measures its diagonal at the image's pixel size.
     <Fact>
     Public Sub Hardness_indent_is_measured_on_the_thresholded_image()

@@ -109,7 +109,7 @@ Partial Public Class ImageToolsJobTests
         Assert.False(vus.Any(Function(v) v.Contains("rror") OrElse v.Contains("could not")), String.Join(" | ", vus))
     End Sub
 
-    ' Job 112: an image of period 16 px, 256 px wide, opened and computed: the rotationally
+    ' An image of period 16 px, 256 px wide, opened and computed: the rotationally
     ' averaged spectrum peaks (beyond the lowest frequencies) at 1/16 px⁻¹.
     <Fact>
     Public Sub Longueur_interne_d_une_image_periodique()
@@ -147,7 +147,7 @@ Partial Public Class ImageToolsJobTests
         Assert.Equal(12 + nb, ctl.Length)
     End Sub
 
-    ' Job 99: the rolling flow lines with the window's values, written to a .vel file for VPSC.
+    ' The rolling flow lines with the window's values, written to a .vel file for VPSC.
     <Fact>
     Public Sub Gradients_de_vitesse_du_laminage()
         Dim f = Ouvre("btn_flowlines_Click", "Flowlines")
@@ -164,7 +164,7 @@ Partial Public Class ImageToolsJobTests
         Assert.Equal(0.0, L(2) + L(6) + L(10), 8)
     End Sub
 
-    ' Job 11: three images become an mp4 of three frames.
+    ' Three images become an mp4 of three frames.
     <Fact>
     Public Sub Film_de_trois_images()
         Dim f = Ouvre("btn_Movie_Click", "Video_Maker")
@@ -181,7 +181,7 @@ Partial Public Class ImageToolsJobTests
     End Sub
 End Class
 
-' --- issue 48, DIC.vb: the trim window typed before an image is loaded ---
+' --- DIC.vb: the trim window typed before an image is loaded ---
 Partial Public Class ImageToolsJobTests
     ' With no image the width and height left beside X1 = 5 and Y1 = 5 are none: the window's
     ' size boxes fall to 0 and no error is raised.
@@ -197,9 +197,9 @@ Partial Public Class ImageToolsJobTests
         Assert.Equal({0D, 0D}, {Ctrl(Of NumericUpDown)(f, "NUD_trim_X2").Value, Ctrl(Of NumericUpDown)(f, "NUD_trim_Y2").Value})
     End Sub
 End Class
-' --- end issue 48, DIC.vb ---
+' --- end DIC.vb ---
 
-' --- issue 54, selectionuser.vb and tab_control_custom.vb ---
+' --- selectionuser.vb and tab_control_custom.vb ---
 Partial Public Class ImageToolsJobTests
     ' The selection (10, 10, 100, 100) dragged by its left handle 15 px past the box's left edge
     ' stops at the edge, and its right edge stays at 110.
@@ -259,7 +259,7 @@ Partial Public Class ImageToolsJobTests
         Assert.True(CDbl(etroit) > 40, etroit)
         Assert.Equal(etroit, Ctrl(Of Label)(f, "lbl_rayondef").Text)
     End Sub
-    ' Issue 62: in a 256 px image the 64 x 64 area picked from the size list is centred in the
+    ' In a 256 px image the 64 x 64 area picked from the size list is centred in the
     ' image; toggling the absolute value then offers every size up to the image's again.
     <Fact>
     Public Sub Longueur_interne_zone_choisie_dans_la_liste_des_tailles()
@@ -273,7 +273,7 @@ Partial Public Class ImageToolsJobTests
         PasDeFaute()
     End Sub
 
-    ' Issue 62: a JPEG 250 px wide (rows padded to 752 bytes), dark left half, bright right half,
+    ' A JPEG 250 px wide (rows padded to 752 bytes), dark left half, bright right half,
     ' is read unsheared: row 200 is still dark at x 10 and bright at x 240.
     <Fact>
     Public Sub Longueur_interne_d_un_JPEG_de_largeur_non_multiple_de_quatre()
@@ -288,7 +288,7 @@ Partial Public Class ImageToolsJobTests
         Assert.InRange(lu(10, 200), 0, 80)
         Assert.InRange(lu(240, 200), 170, 255)
     End Sub
-    ' Issue 64: the three-point bilinear rescale the binning filter uses, 2 x 2 to 4 x 4 over a
+    ' The three-point bilinear rescale the binning filter uses, 2 x 2 to 4 x 4 over a
     ' ramp 0 at y 0 and 10 at y 1: the samples half-way between the rows are 5.
     <Fact>
     Public Sub Reechantillonnage_trois_points_entre_deux_lignes()
@@ -298,7 +298,7 @@ Partial Public Class ImageToolsJobTests
         Assert.Equal(5.0, sortie(1, 1), 3)
     End Sub
 
-    ' Issue 64: a red map one pixel high (a line scan) fitted into a 200 x 100 box comes out
+    ' A red map one pixel high (a line scan) fitted into a 200 x 100 box comes out
     ' 200 x 1 and red, instead of failing on a bitmap zero pixels high.
     <Fact>
     Public Sub Carte_d_une_seule_ligne_ajustee_a_sa_boite()
@@ -312,4 +312,4 @@ Partial Public Class ImageToolsJobTests
         End Using
     End Sub
 End Class
-' --- end issue 54 ---
+' --- end ---

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports System.Windows.Forms
 
-' Issue 33: EBSD_Interface ▸ Instant Plots, "All on the same axis" ticked, a line across the
+' EBSD_Interface ▸ Instant Plots, "All on the same axis" ticked, a line across the
 ' boundary saved with "Save to Excel" through the Excel stand-in. The map, its Instant Plots
 ' window and the line come from EbsdInstantPlotTests; the dialogs are answered by OdfClmnJobTests'
 ' timer.
@@ -34,7 +34,7 @@ Public Class InstantPlotExcelTests
         End Using
     End Sub
 
-    ' Issue 39: Integration Mode (column means) with the common axis: one Y axis titled by the first
+    ' Integration Mode (column means) with the common axis: one Y axis titled by the first
     ' quantity, one X axis, and each saved Y column headed by that title.
     <Fact>
     Public Sub SameAxisIntegrationHasOneTitledYAxisAndSavesItsTitle()
@@ -59,7 +59,7 @@ Public Class InstantPlotExcelTests
         End Using
     End Sub
 
-    ' Issue 45: Integration Mode with Phases ticked after Band Contrast (separate axes): the phase
+    ' Integration Mode with Phases ticked after Band Contrast (separate axes): the phase
     ' curve, its column and its axis title take their own place, after Band Contrast's.
     <Fact>
     Public Sub PhasesAfterAnotherMapKeepsItsOwnCurveColumnAndAxis()

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Job 52: Kikuchi patterns loaded from the map window's "Import Patterns" (import_patterns) into the
+' Kikuchi patterns loaded from the map window's "Import Patterns" (import_patterns) into the
 ' map's .kiku.torvatro file, and shown by "Show Patterns" (ShowKiku) through the pattern filters.
 <Collection("Fenetres modales")>
 Public Class KikuchiPatternsTests

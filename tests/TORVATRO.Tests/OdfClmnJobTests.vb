@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Jobs 103 and 104: a KU Velvitec .pvh file of C(l,m,n) coefficients imported from MAIN's
+' A KU Velvitec .pvh file of C(l,m,n) coefficients imported from MAIN's
 ' "Orientation Density Function" button into an .h5atex file and opened in ODF_CLMN, which exports,
 ' rotates and plots it. The program's dialogs are modal: a timer answers them (the next file name
 ' for a file dialog, Yes to "do you want to open it", No otherwise) and keeps their text.
@@ -148,7 +148,7 @@ Public Class OdfClmnJobTests
             End Sub)
     End Sub
 
-    ' Issue 54: the texture index of a uniform ODF on the orthotropic grid (phi1 0 to 360, Phi and
+    ' The texture index of a uniform ODF on the orthotropic grid (phi1 0 to 360, Phi and
     ' phi2 0 to 90 degrees by 5) is 1, whichever of the accepted spellings of ORTH is given.
     <Theory>
     <InlineData("ORTH")>
@@ -177,7 +177,7 @@ Public Class OdfClmnJobTests
         Assert.Equal(1.0, CDbl(tf.GetType().GetField("TIndex", Tous).GetValue(tf)), 6)
     End Sub
 
-    ' Issue 70: 13 grains with room for 10 are subsampled with a stride of 2, which gives grains 1,
+    ' 13 grains with room for 10 are subsampled with a stride of 2, which gives grains 1,
     ' 3, ..., 13: seven orientations, the last one the 13th grain.
     <Fact>
     Public Sub GrainsAboveTheLimitAreSubsampledIntoArraysThatHoldThem()
@@ -194,7 +194,7 @@ Public Class OdfClmnJobTests
         Assert.Equal(0.13, CType(tf.GetType().GetField("Phi1", Tous).GetValue(tf), Double())(7), 9)
     End Sub
 
-    ' Issue 70: axial sample symmetry about Z keeps the n = 0 coefficients of a monoclinic (C2)
+    ' Axial sample symmetry about Z keeps the n = 0 coefficients of a monoclinic (C2)
     ' grain and clears the others, so the n = 0 column of degree 2 is that of the unsymmetrised set.
     <Fact>
     Public Sub AxialSampleSymmetryKeepsTheZeroSampleOrder()
@@ -214,7 +214,7 @@ Public Class OdfClmnJobTests
         Assert.Equal(triclinique, colonne("AXIZ"))
     End Sub
 
-    ' Issue 70: a phi2 fibre from 0 to 120 degrees in a box whose phi1 limit is 90 keeps its 121-point
+    ' A phi2 fibre from 0 to 120 degrees in a box whose phi1 limit is 90 keeps its 121-point
     ' profile, and a uniform ODF has a mean density of 1 along it.
     <Fact>
     Public Sub Phi2FibreLongerThanThePhi1LimitIsProfiled()

@@ -2,9 +2,9 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Issues 18, 25 and 26: an orientation list exported twice to text (job 102), an orientation-list
-' import whose column settings are wrong (job 101), texture components of X-ray pole figures
-' (job 80) and the ODF import from MAIN (job 103). OdfClmnJobTests' timer answers the dialogs.
+' An orientation list exported twice to text, an orientation-list
+' import whose column settings are wrong, texture components of X-ray pole figures
+' and the ODF import from MAIN. OdfClmnJobTests' timer answers the dialogs.
 <Collection("Fenetres modales")>
 Public Class OrientationFaultsTests
 
@@ -46,7 +46,7 @@ Public Class OrientationFaultsTests
         Return Application.OpenForms(fenetre).Controls.Find(nom, True).Single()
     End Function
 
-    ' Issue 18: "Export TXT" used to convert the list in memory to degrees, so the second export
+    ' "Export TXT" used to convert the list in memory to degrees, so the second export
     ' differed from the first and later pole figures were wrong.
     <Fact>
     Public Sub ExportingAnOrientationListTwiceWritesTheSameFileAndKeepsTheList()
@@ -79,7 +79,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 25: a file whose lines don't split into the chosen columns gave its message and was then
+    ' A file whose lines don't split into the chosen columns gave its message and was then
     ' deleted. Here the header count is left at 0, so the title line sets one column count and the
     ' data another; importing it again with the right header works.
     <Fact>
@@ -116,7 +116,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 26: X-ray pole figures open with TORVATRO_TYPE "EXPF" (MAIN.5.vb); once XRAY_PF has
+    ' X-ray pole figures open with TORVATRO_TYPE "EXPF" (MAIN.5.vb); once XRAY_PF has
     ' computed their ODF, its components window used to evaluate nothing for them.
     <Fact>
     Public Sub ComponentsOfXrayPoleFiguresAreEvaluatedFromTheirOdf()
@@ -140,7 +140,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 26: the ODF import announced a never-written .codf.torvatro and, answered Yes, closed
+    ' The ODF import announced a never-written .codf.torvatro and, answered Yes, closed
     ' the ODF_CLMN window it had just opened.
     <Fact>
     Public Sub AnImportedOdfNamesOnlyTheFileWrittenAndStaysOpen()
@@ -159,7 +159,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 48 (job 80, Components_XIPF): texture components typed in the window's own boxes.
+    ' Components_XIPF: texture components typed in the window's own boxes.
     Private Shared Sub Composantes_D_Une_Liste(phi1 As Single, phi0 As Single, phi2 As Single)
         Dim phase As New TORVATRO.Structure_Phase With {.Nom = "Ferrite", .SystemCrist = "Cubic", .Spatial_Grp = 229,
             .latt_a = 2.866F, .Latt_b = 2.866F, .latt_c = 2.866F, .latt_al = 90, .latt_be = 90, .latt_ga = 90}
@@ -177,7 +177,7 @@ Public Class OrientationFaultsTests
         Next
     End Sub
 
-    ' Issue 48: the Euler angles of (-1 1 0)[1 1 0] came out as those of (1 1 0)[1 -1 0].
+    ' The Euler angles of (-1 1 0)[1 1 0] came out as those of (1 1 0)[1 -1 0].
     <Fact>
     Public Sub MillerIndicesWithANegativeHGiveTheirOwnEulerAngles()
         Dans_Un_Dossier(
@@ -190,7 +190,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 48: a fibre typed with an empty or non-numeric angle left the component count one
+    ' A fibre typed with an empty or non-numeric angle left the component count one
     ' ahead of the list, so the next fibre could not be added.
     <Fact>
     Public Sub AFibreIsAddedAfterAFibreWithAWrongAngleWasRefused()
@@ -210,7 +210,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 48: saving a fibre whose start angle is not a number stopped Modify with an exception.
+    ' Saving a fibre whose start angle is not a number stopped Modify with an exception.
     <Fact>
     Public Sub AFibreWithANonNumericAngleIsNotSavedAndTheUserIsTold()
         Dans_Un_Dossier(
@@ -231,7 +231,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 48: with Monoclinic / X sample symmetry an Euler fibre was compared only with its
+    ' With Monoclinic / X sample symmetry an Euler fibre was compared only with its
     ' mirrored variant, so an orientation lying on the fibre itself was not counted.
     <Fact>
     Public Sub AnOrientationOnAMonoclinicFibreCountsForIt()
@@ -254,7 +254,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 66: a half-turn typed as Euler angles took its axis from the rounding noise of the
+    ' A half-turn typed as Euler angles took its axis from the rounding noise of the
     ' Euler matrix, so (300, 90, 240) turned the list about Z instead of about its own axis.
     <Fact>
     Public Sub AHalfTurnTypedAsEulerAnglesTurnsTheListAboutItsOwnAxis()
@@ -281,7 +281,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 66: the crystal rotation of a list, saved, wrote the unrotated angles into the file it
+    ' The crystal rotation of a list, saved, wrote the unrotated angles into the file it
     ' named _ROTATED. (0, 0, 0) turned by 30° about its [001] is (330, 0, 0).
     <Fact>
     Public Sub TheSavedCrystalRotationOfAListHoldsTheRotatedAngles()
@@ -310,7 +310,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 66: "Export ODF" of a list divided by a count of 0 for an order with no imaginary
+    ' "Export ODF" of a list divided by a count of 0 for an order with no imaginary
     ' coefficient above the threshold (l = 0 has none), and saved NaN in its spectrum.
     <Fact>
     Public Sub TheOdfExportedFromAListHasNoNaNInItsSpectrum()

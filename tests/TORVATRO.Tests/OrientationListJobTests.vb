@@ -1,7 +1,7 @@
 Imports System.Threading
 Imports System.Windows.Forms
 
-' Issue 13: an orientation list written to .h5atex by the program's own writer, opened as MAIN opens
+' An orientation list written to .h5atex by the program's own writer, opened as MAIN opens
 ' a dataset, shows in ORIENTATION_LIST, whose Pole Figures button then computes its first figure.
 Public Class OrientationListJobTests
 

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Issue 35: the pattern windows' data panel shows the maker and the depth of the patterns of the
+' The pattern windows' data panel shows the maker and the depth of the patterns of the
 ' map's .kiku.torvatro file. The map and its patterns are made and imported with
 ' KikuchiPatternsTests' helpers; the test stays in a class of its own (each class runs in a test host
 ' of its own), as KikuchiPatternsTests' import, run after it in one host, wrote no file.

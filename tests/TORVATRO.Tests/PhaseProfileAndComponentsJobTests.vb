@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Job 95, the simulated diffraction profile of a phase (Phase_Plan_Param), and the ideal texture
+' The simulated diffraction profile of a phase (Phase_Plan_Param), and the ideal texture
 ' components of an EBSD map (Components_EBSD), run through the windows' own controls. A timer answers
 ' the save dialog and the program's messages, so these tests run with the other modal-window tests.
 <Collection("Fenetres modales")>
@@ -123,7 +123,7 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' ---- Issue 48, mends of Components_EBSD.2, .5 and .8 (added cases) ----
+    ' ---- Components_EBSD.2, .5 and .8 ----
 
     ' The 40 x 30 map of Carte, opened as GossAndCubeComponentsGiveTheirAreaFractions does, with
     ' columns 25 to 39 of a second phase (copper, cube orientation); the components window is shown.
@@ -199,9 +199,9 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' ---- end of issue 48 added cases ----
+    ' ---- end Components_EBSD.2, .5 and .8 ----
 
-    ' ---- Issue 48, the same fault in Components_EBSD.8.vb (Miller fibre angle) ----
+    ' ---- the same fault in Components_EBSD.8.vb (Miller fibre angle) ----
     ' The copper pixels of FenetreSurDeuxPhases have the cube orientation, so their [0 2 3]
     ' direction lies on the sample axis [0 2 3]: a direction fibre [0 2 3] // [0 2 3] of copper
     ' holds them all, 37.5 % of the map.
@@ -221,7 +221,7 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.Equal(37.5F, CSng(Ctrl(Of DataGridView)(fenetre, "DataGridView1").Rows(0).Cells(0).Value), 3)
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
-    ' ---- end of issue 48 block (Components_EBSD.8.vb) ----
+    ' ---- end (Components_EBSD.8.vb) ----
 
     ' Components map on the M. A. D. background, Goss only: the cube pixels are in no component and
     ' show the MAD grey over the whole MAD range, white at the largest (they got the raw MAD, black).

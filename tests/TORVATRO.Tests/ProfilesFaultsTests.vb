@@ -180,7 +180,7 @@ Public Class ProfilesFaultsTests
         Return o.Elements().Single(Function(e) If(CStr(e.Attribute("item")), e.Name.LocalName) = nom)
     End Function
 
-    ' Issue 17, 1: on the .xrdml scans (goniometer radius 240 mm) the austenite window opens and
+    ' On the .xrdml scans (goniometer radius 240 mm) the austenite window opens and
     ' goes on to its own check of the phases, where it ended the program before.
     <Fact>
     Public Sub AusteniteWindowOpensOnXrdmlScans()
@@ -190,7 +190,7 @@ Public Class ProfilesFaultsTests
         Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
     End Sub
 
-    ' Issue 17, 2 and 3: "Export sum and current profile" on the .xrdml scans writes a _PROF.JSON
+    ' "Export sum and current profile" on the .xrdml scans writes a _PROF.JSON
     ' (header and five scans) and a _SUM.JSON (the summed scan) that a JSON reader takes, and a
     ' _SUM.txt whose header names the summed profiles and the one in its third column.
     <Fact>
@@ -207,7 +207,7 @@ Public Class ProfilesFaultsTests
         Assert.Equal({"Sum from profile 1 to 5", "2theta(°)  /  Sum  /  Profile n°: 3"}, File.ReadLines(Directory.GetFiles(dossier, "*_SUM.txt").Single()).Take(2))
     End Sub
 
-    ' Issue 28: the (422) peaks of the RAW file, Gauss-fitted on every scan, give the lattice
+    ' The (422) peaks of the RAW file, Gauss-fitted on every scan, give the lattice
     ' parameter of aluminium (about 0.405 nm, as from .xrdml or text), not a tenth of it; the
     ' sin²ψ slope, hence the stress, is that of σ = −200 MPa.
     <Fact>
@@ -229,7 +229,7 @@ Public Class ProfilesFaultsTests
         Assert.True(Defaut("PROF_Strain_Sin2").Visible)
     End Sub
 
-    ' Issue 34: the scans fitted with ferrite and austenite give the austenite share of each scan
+    ' The scans fitted with ferrite and austenite give the austenite share of each scan
     ' (raw intensities); with the phase count then set to 1, the austenite window says two phases
     ' are needed and the program goes on.
     <Fact>
@@ -264,7 +264,7 @@ Public Class ProfilesFaultsTests
         Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
     End Sub
 
-    ' Issue 40: the phases are set for the scan shown only; with scan 2 looked at while one phase
+    ' The phases are set for the scan shown only; with scan 2 looked at while one phase
     ' was set, then two phases (ferrite and austenite) set on scan 1, the austenite window says two
     ' phases are needed and the program goes on.
     <Fact>
@@ -281,7 +281,7 @@ Public Class ProfilesFaultsTests
         Assert.Contains("Two phases should be present (ferrite and austenite), only one is listed. The austenite fraction cannot be calculated.", dit)
     End Sub
 
-    ' Issue 66: a rhombohedral cell (code 4) has d = a·√(1 − 3cos²α + 2cos³α) / √(...): the
+    ' A rhombohedral cell (code 4) has d = a·√(1 − 3cos²α + 2cos³α) / √(...): the
     ' primitive cell of aluminium (a = 0.40495/√2 nm, α = 60°) puts its (100) where the cubic cell
     ' puts (111), at 38.47° with Cu Kα1.
     <Fact>

@@ -116,7 +116,7 @@ Public Class ProfilesJobTests
         Assert.False(vus.Any(Function(v) v.Contains("rror") OrElse v.Contains("could not") OrElse v.Contains("went wrong")), String.Join(" | ", vus))
     End Sub
 
-    ' Job 89: a Cu scan of aluminium ((111) and (200) peaks) opens in PROFILES with its 601 points
+    ' A Cu scan of aluminium ((111) and (200) peaks) opens in PROFILES with its 601 points
     ' and the Cu wave lengths.
     <Fact>
     Public Sub DatScanIsImportedAndOpensInProfiles()
@@ -130,7 +130,7 @@ Public Class ProfilesJobTests
         Assert.Equal(1020.0F, lu.les_scans(0).X_intensTOUT(169), 0)
     End Sub
 
-    ' Job 90: find peaks puts (111) and (200) of the aluminium phase in the first two peak rows;
+    ' Find peaks puts (111) and (200) of the aluminium phase in the first two peak rows;
     ' with the two rows, the fitting method and the region of interest set, the Gauss fit and then
     ' the Lorentz fit give back a = 0.405 nm; Advanced shows the fit settings.
     <Fact>
@@ -154,7 +154,7 @@ Public Class ProfilesJobTests
         Assert.Equal(5000D, Ctrl(Of NumericUpDown)(Defaut("PROF_Param_Fit"), "NUD_Nb_calls").Value)
     End Sub
 
-    ' Job 90: on a scan where the phase has no reflection (aluminium, Cu, 20 to 30°), find peaks
+    ' On a scan where the phase has no reflection (aluminium, Cu, 20 to 30°), find peaks
     ' leaves the ten peak rows as they were, instead of filling them all with plane 0 of phase 0
     ' and a 0 to 1.25° window.
     <Fact>
@@ -167,7 +167,7 @@ Public Class ProfilesJobTests
         Assert.Equal(avant, noms.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value).ToArray())
     End Sub
 
-    ' Job 92: with a Cr tube, a ferrite (211) and an austenite (220) peak fitted in two phases (the
+    ' With a Cr tube, a ferrite (211) and an austenite (220) peak fitted in two phases (the
     ' lattice boxes set to 0.2866 and 0.3593 nm), the austenite window gives the austenite share.
     <Fact>
     Public Sub AusteniteWindowOpensOnFerriteAndAustenitePeaks()
@@ -200,7 +200,7 @@ Public Class ProfilesJobTests
         Assert.InRange(CDbl(Text.RegularExpressions.Regex.Match(texte, "[0-9.]+").Value), 25, 29)
     End Sub
 
-    ' Job 93: two scans to one map (all_scans.bmp, a row per scan) and to the multi-profile graph,
+    ' Two scans to one map (all_scans.bmp, a row per scan) and to the multi-profile graph,
     ' whose series go to a csv file and which is saved as png.
     <Fact>
     Public Sub AllScansGoToOneMapAndToTheMultiProfileGraph()
@@ -222,7 +222,7 @@ Public Class ProfilesJobTests
         Assert.True(File.Exists(aSauver))
     End Sub
 
-    ' Job 94: the sum and current scan go to _SUM.txt / JSON, the graph to png, and the profile is
+    ' The sum and current scan go to _SUM.txt / JSON, the graph to png, and the profile is
     ' saved to a new .h5atex that MAIN opens again in PROFILES.
     <Fact>
     Public Sub ProfileIsExportedAndSavedToH5Again()
@@ -243,7 +243,7 @@ Public Class ProfilesJobTests
         Assert.True(Application.OpenForms.Cast(Of Form).Single(Function(f) f.Name = "PROFILES").Visible)
     End Sub
 
-    ' Job 91: a PULSETEC ring (cos α) file, 36 scans of a ferrite (211) peak whose 2θ follows
+    ' A PULSETEC ring (cos α) file, 36 scans of a ferrite (211) peak whose 2θ follows
     ' 156.1 + 0.3 cos α, is imported, fitted on all scans (Gauss) and opens the strain window.
     <Fact>
     Public Sub PulstecRingIsFittedAndOpensTheStrainWindow()
@@ -295,7 +295,7 @@ Public Class ProfilesJobTests
         Assert.True(Defaut("PROF_Strain").Visible)
     End Sub
 
-    ' Job 91, sin²ψ: five scans of the aluminium (111) peak at ψ = 0 to 60°, the peak 0.3° higher
+    ' sin²ψ: five scans of the aluminium (111) peak at ψ = 0 to 60°, the peak 0.3° higher
     ' at sin²ψ = 1, are fitted (one scan, applied to all, all scans) and the sin²ψ window opens on
     ' them. The .dat reader gives no ψ: the profile gets the sin²ψ type and ψ a sin²ψ set carries.
     <Fact>
@@ -328,7 +328,7 @@ Public Class ProfilesJobTests
         Assert.InRange(lu.Les_Strains.Regress_Lin_a(0), -0.008F, -0.007F)
     End Sub
 
-    ' Issue 66, PROFILES.9: five scans of the aluminium (111) peak at ψ = 0 to 60° (φ = 0),
+    ' PROFILES.9: five scans of the aluminium (111) peak at ψ = 0 to 60° (φ = 0),
     ' integrated on the regular 5° grid, put into each ψ cell the counts summed over the peak
     ' window, the last scan's cell too, and a cell that one scan falls in is not halved.
     <Fact>
@@ -358,7 +358,7 @@ Public Class ProfilesJobTests
         Assert.All(psis, Sub(p) Assert.Equal(aire, pf.intensite_reg(p \ 5 + 1, 1), 0))
     End Sub
 
-    ' Issue 66, PROFILES.4: one peak (44 to 46°) in the middle of the region of interest (30 to
+    ' PROFILES.4: one peak (44 to 46°) in the middle of the region of interest (30 to
     ' 60°) leaves two free gaps of the same width: Auto background puts one zone in each of them
     ' (2° in from their edges), not twice the same one.
     <Fact>
@@ -375,7 +375,7 @@ Public Class ProfilesJobTests
         Assert.Equal({48D, 58D, 32D, 42D}, {"NUD_bgd_sta_0", "NUD_bgd_end_0", "NUD_bgd_sta_1", "NUD_bgd_end_1"}.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value))
     End Sub
 
-    ' Issue 66, PROFILES.8: four scans of one peak at 39.7° (ψ = 0 to 60°), the second of them
+    ' PROFILES.8: four scans of one peak at 39.7° (ψ = 0 to 60°), the second of them
     ' measured from 34.5° and the others from 34°, integrated to a CRM pole figure over 37 to 40°:
     ' the two scans after the shifted one are summed over their own 37 to 40° window, not over the
     ' shifted scan's indices, so they give the first scan's intensity.
@@ -404,7 +404,7 @@ Public Class ProfilesJobTests
         Assert.Equal({pf.Int_crm(0), pf.Int_crm(0)}, {pf.Int_crm(2), pf.Int_crm(3)})
     End Sub
 
-    ' Issue 68, PROF_Imports.7: a scan shorter than 500 lines (101 points from 30 to 35°) keeps
+    ' PROF_Imports.7: a scan shorter than 500 lines (101 points from 30 to 35°) keeps
     ' its first point: the empty slot after its last line is no header line.
     <Fact>
     Public Sub ShortDatScanKeepsItsFirstPoint()
@@ -415,7 +415,7 @@ Public Class ProfilesJobTests
         Assert.Equal(30.0F, sc.Deux_theta(0), 3)
     End Sub
 
-    ' Issue 68, PROF_Imports.7: two scans of different lengths (601 and 801 points) are each
+    ' PROF_Imports.7: two scans of different lengths (601 and 801 points) are each
     ' counted on their own file and read whole.
     <Fact>
     Public Sub DatScansOfDifferentLengthsAreReadWhole()
@@ -426,7 +426,7 @@ Public Class ProfilesJobTests
         Assert.Equal(801, lu.les_scans(1).Nb_Donnees_lu)
     End Sub
 
-    ' Issue 68, PROF_Imports.8: a wave length outside the listed tubes (1.0 Å) is kept for Ka1, Ka2
+    ' PROF_Imports.8: a wave length outside the listed tubes (1.0 Å) is kept for Ka1, Ka2
     ' and Kb, not replaced by the import window's default Cu one.
     <Fact>
     Public Sub UnlistedWaveLengthIsKeptForKa1Ka2AndKb()
@@ -438,7 +438,7 @@ Public Class ProfilesJobTests
         Assert.Equal(1.0, sc.Long_Onde_Kb, 6)
     End Sub
 
-    ' Issue 68, PROF_Multi_Graph: a custom list naming one scan past the last ("1;3" of two scans)
+    ' PROF_Multi_Graph: a custom list naming one scan past the last ("1;3" of two scans)
     ' draws scan 1 alone, and in 2D Image mode a list repeating the scans ("1-2;1-2") gives one
     ' image row per entry; both stopped the redraw with an index out of range.
     <Fact>
@@ -457,7 +457,7 @@ Public Class ProfilesJobTests
         Assert.Equal(4, Ctrl(Of PictureBox)(multi, "PictureBox_2D_Image").BackgroundImage.Height)
     End Sub
 
-    ' Issue 68, PROF_Strain_Sin2.3: on the five sin²ψ scans of job 91, the Epsilon(Psi) view plots
+    ' PROF_Strain_Sin2.3: on the five sin²ψ scans of SinSquarePsiScansOpenTheSin2Window, the Epsilon(Psi) view plots
     ' the strain of each scan against ψ, not its peak width.
     <Fact>
     Public Sub SinSquarePsiEpsilonViewShowsTheStrains()

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Issue 20 on the issue's HORIBA map (8 x 6 points, left half peaks at 465 and 206 cm-1, right
+' On a HORIBA map (8 x 6 points, left half peaks at 465 and 206 cm-1, right
 ' half at 1086 and 712, sloping background, a small fixed ripple) opened in Raman_Form as MAIN
 ' opens it: the map calculator and the mixing map on the maps their lists offer, "Add all maps
 ' to Powerpoint" after a PCA clustering, and the order-1 Savitzky-Golay smoothing.
@@ -165,7 +165,7 @@ Public Class RamanFaultsTests
                 Assert.InRange(TORVATRO.ModulepublicDeclarations.currentmap_raman.lesdonneesdelamap(3, 2), somme / 10 - 0.01, somme / 10 + 0.01)
             End Sub)
     End Sub
-    ' Issue 68: a map whose values all lie far below zero (-100 to -90, step 1) gets its inner
+    ' A map whose values all lie far below zero (-100 to -90, step 1) gets its inner
     ' ticks: the ends plus -98 to -91 are drawn across the bar's left edge, 10 ticks in all.
     <Fact>
     Public Sub AllNegativeMapLegendHasItsInnerTicks()
@@ -184,7 +184,7 @@ Public Class RamanFaultsTests
             End Sub)
     End Sub
 
-    ' Issue 68: with the mask around the 465 cm-1 peak (17 points) every point is claimed after
+    ' With the mask around the 465 cm-1 peak (17 points) every point is claimed after
     ' a few passes; the slots left get the first two profile points, 102 and 105.
     <Fact>
     Public Sub PeakSearchInANarrowWindowFillsTheSlotsLeft()
@@ -197,7 +197,7 @@ Public Class RamanFaultsTests
                 Assert.Equal(105D, Controle(Of NumericUpDown)(fenetre, "NUD_pic_end_15").Value)
             End Sub)
     End Sub
-    ' Issue 68: moving the start of peak 5 past its end moves the end on, as for peaks 0 to 3.
+    ' Moving the start of peak 5 past its end moves the end on, as for peaks 0 to 3.
     <Fact>
     Public Sub PeakFiveStartMovedPastItsEndMovesTheEnd()
         Avec_La_Carte(

@@ -53,7 +53,7 @@ Public Class RamanMoreJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
         Assert.True(fenetre.Visible)
         Assert.Equal(1, TORVATRO.ModulepublicDeclarations.lo_RAMA.NbpixX * TORVATRO.ModulepublicDeclarations.lo_RAMA.NbpixY)
-        ' The profile chart goes to Excel (job 127) with each series found in its chart area.
+        ' The profile chart goes to Excel with each series found in its chart area.
         Dim excel = Path.Combine(dir, "profil.xlsx")
         GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Chart_to_Excel", True).GetMethod("ExportChartToExcel").Invoke(Nothing, {fenetre.Controls.Find("Chart1", True)(0), excel})
         Assert.Contains("Profile Intensity - Y", File.ReadAllText(excel))
@@ -117,7 +117,7 @@ Public Class RamanMoreJobTests
         Directory.Delete(dir, True)
     End Sub
 
-    ' --- issue 48, the same fault in Raman_Form.19.vb (readout of the first profile point) ---
+    ' --- the same fault in Raman_Form.19.vb (readout of the first profile point) ---
     ' The pointer on the first point of the spectrum shows its number in the status bar.
     <Fact>
     Public Sub FirstProfilePointGetsAReadout()
@@ -140,8 +140,8 @@ Public Class RamanMoreJobTests
         fenetre.Close()
         Directory.Delete(dir, True)
     End Sub
-    ' --- end issue 48, Raman_Form.19 ---
-    ' --- issue 68, RAMA.vb (K-means spike removal) ---
+    ' --- end Raman_Form.19 ---
+    ' --- RAMA.vb (K-means spike removal) ---
     ' A RRUFF spectrum whose last point is a cosmic-ray spike, treated with the K-means spike
     ' removal and no background or smoothing: the spike goes, and the profile is drawn.
     <Fact>
@@ -165,5 +165,5 @@ Public Class RamanMoreJobTests
         fenetre.Close()
         Directory.Delete(dir, True)
     End Sub
-    ' --- end issue 68, RAMA.vb ---
+    ' --- end RAMA.vb ---
 End Class

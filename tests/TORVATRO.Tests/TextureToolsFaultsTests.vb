@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Jobs 105 and 107 from MAIN's Tools: the "Textures Correlation" window answering a file that lacks
+' From MAIN's Tools: the "Textures Correlation" window answering a file that lacks
 ' the chosen data type and saving its chart from the chart's menu, and the Calculator's Miller,
 ' axis-angle and Miller-Bravais conversions. TextureToolsJobTests writes the orientation lists and
 ' OdfClmnJobTests' timer answers the dialogs.
@@ -100,7 +100,7 @@ Public Class TextureToolsFaultsTests
         Assert.Equal({0.5, 0.866, 0.471}, r)
     End Sub
 
-    ' --- issue 48, COMPARE.3.vb: two coefficient sets of different ranks ---
+    ' --- COMPARE.3.vb: two coefficient sets of different ranks ---
     ' The same coefficients saved twice, with odd ranks 7 and 5: the rank message alone, and no
     ' correlation is computed or shown.
     <Fact>
@@ -139,9 +139,9 @@ Public Class TextureToolsFaultsTests
                 Assert.Equal(indice, TextureToolsJobTests.Controle("COMPARE", "Label332").Text)
             End Sub)
     End Sub
-    ' --- end issue 48, COMPARE.3.vb ---
+    ' --- end COMPARE.3.vb ---
 
-    ' --- issue 68, PROF_Fit_Param.3.vb ---
+    ' --- PROF_Fit_Param.3.vb ---
     ' The quaternion (0, 1, 0, 0), a half-turn about x, gives the axis (1, 0, 0) and 180 degrees,
     ' not a zero axis and angle.
     <Fact>

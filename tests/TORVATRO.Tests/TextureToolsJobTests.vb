@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' Jobs 101, 105 and 106: an orientation list imported from a text file through MAIN's "Orientation
+' An orientation list imported from a text file through MAIN's "Orientation
 ' List" button, and two orientation lists merged ("Textures Merging") and correlated ("Textures
 ' Correlation"). OdfClmnJobTests' timer answers the modal dialogs.
 <Collection("Fenetres modales")>

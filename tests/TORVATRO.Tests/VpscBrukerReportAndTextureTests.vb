@@ -2,10 +2,10 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Serialization
 
-' The rest of issue 9: VPSC hardening and twinning, Bruker XML maps, the session report and the
+' VPSC hardening and twinning, Bruker XML maps, the session report and the
 ' cubic X-ray texture analysis, through the program's own code. (HR_EBSD holds WPF fields, so it
 ' cannot load under Mono.)
-Public Class Issue9RestTests
+Public Class VpscBrukerReportAndTextureTests
 
     Private Const Tout As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance Or BindingFlags.Static
 

@@ -2,10 +2,10 @@ Imports System.Drawing
 Imports System.Reflection
 Imports System.Windows.Forms
 
-' The jobs that use the names added for issue 9: 3-D EBSD data, boundaries painted on EBSD maps,
+' 3-D EBSD data, boundaries painted on EBSD maps,
 ' triple points of a grain map and window settings kept as XML. The program's modules are Friend,
 ' so they are reached by reflection.
-Public Class MissingNamesTests
+Public Class Ebsd3DBoundariesAndSettingsTests
 
     Private Shared ReadOnly Prog As Assembly = GetType(TORVATRO.ModulepublicDeclarations).Assembly
 
