@@ -1,4 +1,0 @@
-Partial Class EVP_FFT
-    Inherits System.Windows.Forms.Form
-
-End Class

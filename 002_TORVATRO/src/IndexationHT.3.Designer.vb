@@ -1,4 +1,0 @@
-Partial Class IndexationHT
-    Inherits System.Windows.Forms.Form
-
-End Class

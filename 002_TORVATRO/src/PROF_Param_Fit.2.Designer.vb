@@ -1,4 +1,0 @@
-Partial Class PROF_Param_Fit
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class PROF_Strain
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Public Class Phases_Definition
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class Raman_Form
-    Inherits System.Windows.Forms.Form
-
-End Class

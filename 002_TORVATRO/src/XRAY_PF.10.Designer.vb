@@ -1,4 +1,0 @@
-Partial Class XRAY_PF
-    Inherits System.Windows.Forms.Form
-
-End Class
