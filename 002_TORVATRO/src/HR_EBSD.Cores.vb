@@ -2,7 +2,7 @@ Partial Public Class HR_EBSD
     Inherits System.Windows.Forms.Form
 
     ' Exit handlers of the calculator cores 1 to 55, the same as those of cores 56 to 64
-    ' (HR_EBSD.27.vb): the core is marked free and, unless the run is being aborted, queued
+    ' (HR_EBSD.CoreExitAndTimeSum.vb): the core is marked free and, unless the run is being aborted, queued
     ' again for the next task.
     Friend Sub TORVATRO_CC_Core_01_ProcessExited(sender As Object, e As EventArgs)
         Dim PARA_ID As Integer = 1

@@ -392,7 +392,7 @@ Public Class ChartsAndDevicesJobsTests
     End Sub
     ' --- end instantgraph.vb ---
 
-    ' --- Orange.3.vb ---
+    ' --- Orange.FormLoadAndDmdRedraw.vb ---
     ' Each mask redraw (every settings change, every camera frame) shows a new DMD preview; the
     ' preview it replaces is released instead of piling up.
     <Fact>
@@ -414,9 +414,9 @@ Public Class ChartsAndDevicesJobsTests
             End Try
         End Using
     End Sub
-    ' --- end Orange.3.vb ---
+    ' --- end Orange.FormLoadAndDmdRedraw.vb ---
 
-    ' --- Orange.9 / Orange.10 / Orange.15 ---
+    ' --- Orange.TiffExportAndNiDevices / Orange.TkdCameraControls / Orange.ViewModesAndIniSettings ---
     ' The Kikuchi TIFF that Orange's scans save (Save_TIF) names its description text and 1/100
     ' resolutions by offsets that hold them, and lists its tags in ascending order.
     <Fact>
@@ -475,7 +475,7 @@ Public Class ChartsAndDevicesJobsTests
         Assert.Contains(dit, Function(s) s IsNot Nothing AndAlso s.Contains("An error occured when reading the '*.ini' file."))
         Assert.Equal("Dev1", CStr(declaration.GetValue(Nothing)))
     End Sub
-    ' --- end Orange.9 / Orange.10 / Orange.15 ---
+    ' --- end Orange.TiffExportAndNiDevices / Orange.TkdCameraControls / Orange.ViewModesAndIniSettings ---
 
     ' Rolling at the window's defaults (1000 rpm): the power is the torque times the roll's
     ' angular speed, 1000 x 2 pi / 60 rad/s, not the surface speed over the flattened radius.

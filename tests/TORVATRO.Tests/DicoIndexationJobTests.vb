@@ -57,7 +57,7 @@ Public Class DicoIndexationJobTests
         End Try
     End Sub
 
-    ' ---- Dico_Indexation.4, .5 and .8: phases, reflector families and dictionary ----
+    ' ---- Dico_Indexation.OptionsAndInputReading, Dico_Indexation.HexagonalPlaneFamilies and Dico_Indexation.DictionaryBuildAndIndexing: phases, reflector families and dictionary ----
 
     ' A 2 x 1 map opened from dir/map.h5atex, with one 160 x 120 8-bit pattern per point in the
     ' map.kiku.torvatro file next to it (blank at first), and the window opened on it from MAIN.

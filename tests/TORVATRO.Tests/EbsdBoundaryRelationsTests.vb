@@ -101,7 +101,7 @@ Public Class EbsdBoundaryRelationsTests
             End Sub)
     End Sub
 
-    ' --- CSL_Detection.6.vb: the type loop and the AXIS best match ---
+    ' --- CSL_Detection.CslBoundaryDetection.vb: the type loop and the AXIS best match ---
     ' Adds each relation for its phase, in order, with the axis tolerance given, runs "Do Map" in
     ' AXIS mode and reads the length fractions (%) of the grid's first row.
     Private Shared Function PartsCsl(dossier As String, tolerance As Integer, ParamArray types() As String) As Double()
@@ -135,7 +135,7 @@ Public Class EbsdBoundaryRelationsTests
                 Assert.Equal({0, 42.86}, PartsCsl(dossier, 40, "2|33c - 59° / [110]", "2|3 - 60° / [111]"))
             End Sub)
     End Sub
-    ' --- end CSL_Detection.6.vb ---
+    ' --- end CSL_Detection.CslBoundaryDetection.vb ---
 
     ' --- EBSD_Orientation_Relationship.6.vb ---
     ' Runs "Do Map" on the O.R. window with the relations given as "name|phase1|phase2|plane1|

@@ -404,7 +404,7 @@ Public Class ProfilesJobTests
         Assert.Equal({pf.Int_crm(0), pf.Int_crm(0)}, {pf.Int_crm(2), pf.Int_crm(3)})
     End Sub
 
-    ' PROF_Imports.7: a scan shorter than 500 lines (101 points from 30 to 35°) keeps
+    ' PROF_Imports.TextAndDesyReaders: a scan shorter than 500 lines (101 points from 30 to 35°) keeps
     ' its first point: the empty slot after its last line is no header line.
     <Fact>
     Public Sub ShortDatScanKeepsItsFirstPoint()
@@ -415,7 +415,7 @@ Public Class ProfilesJobTests
         Assert.Equal(30.0F, sc.Deux_theta(0), 3)
     End Sub
 
-    ' PROF_Imports.7: two scans of different lengths (601 and 801 points) are each
+    ' PROF_Imports.TextAndDesyReaders: two scans of different lengths (601 and 801 points) are each
     ' counted on their own file and read whole.
     <Fact>
     Public Sub DatScansOfDifferentLengthsAreReadWhole()
@@ -426,7 +426,7 @@ Public Class ProfilesJobTests
         Assert.Equal(801, lu.les_scans(1).Nb_Donnees_lu)
     End Sub
 
-    ' PROF_Imports.8: a wave length outside the listed tubes (1.0 Å) is kept for Ka1, Ka2
+    ' PROF_Imports.DatAndRawReaders: a wave length outside the listed tubes (1.0 Å) is kept for Ka1, Ka2
     ' and Kb, not replaced by the import window's default Cu one.
     <Fact>
     Public Sub UnlistedWaveLengthIsKeptForKa1Ka2AndKb()
