@@ -365,7 +365,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' ---- the same fault in EBSD_Imports.13.vb (Extract_Single_Texte / Extract_Integer_Texte) ----
+    ' ---- the same fault in EBSD_Imports.ReadBcfControlEvents.vb (Extract_Single_Texte / Extract_Integer_Texte) ----
     ' The .cpr of CprCrcMapIsReadIntoAnEbsdMap with its coverage left empty ("Coverage="): the
     ' header is still read, and the map with it.
     <Fact>
@@ -394,9 +394,9 @@ Public Class EbsdImportsExportsJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
-    ' ---- end (EBSD_Imports.13.vb) ----
+    ' ---- end (EBSD_Imports.ReadBcfControlEvents.vb) ----
 
-    ' ---- EBSD_Imports.10.vb ----
+    ' ---- EBSD_Imports.ReadAngNdfCrc.vb ----
     ' A hexagonal .ang of 3 rows (3, 2 and 3 points, 8 data lines): the last line is read too (it was
     ' left out, CInt(1.5) taking 2 short rows), and a phase colour set before the import is kept.
     <Fact>
@@ -425,7 +425,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' ---- end (EBSD_Imports.10.vb) ----
+    ' ---- end (EBSD_Imports.ReadAngNdfCrc.vb) ----
 
     ' A .MES map with a data row cut short fails to read but lets its file go, so the
     ' corrected file is read next (the file stayed open and locked, and the next read could not
@@ -452,7 +452,7 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
-    ' ---- EBSD_Imports.3/4/8/11.vb (and the same faults in EBSD_Imports.9.vb) ----
+    ' ---- EBSD_Imports.ReadCsvChannelHeader/EBSD_Imports.ReadCtfHeader/EBSD_Imports.ReadCprHeader/EBSD_Imports.ReadMesFile.vb (and the same faults in EBSD_Imports.ReadTxtCtfFiles.vb) ----
     ' A .ctf of iron (Laue group 11) and titanium (Laue group 9, a 40-character name), after a .ctf
     ' whose YCells line has no value: the failed header frees file number 44, each phase keeps its
     ' own Laue group from read_CTF_header and from the batch reader (oklis), names keep 30
@@ -562,7 +562,7 @@ Public Class EbsdImportsExportsJobTests
     End Sub
     ' ---- end ----
 
-    ' ---- EBSD_imports.5.vb ----
+    ' ---- EBSD_Imports.ReadAngHeader.vb ----
 
     ' An .ang holding only its header, no data line yet: the header is read without a fault (the
     ' second pass read past the end of the file and split Nothing).

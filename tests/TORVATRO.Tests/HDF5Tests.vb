@@ -109,7 +109,7 @@ Public Class HDF5Tests
         End Try
     End Sub
 
-    ' ---- EBSD_Imports.12.vb ----
+    ' ---- EBSD_Imports.ReadHdf5File.vb ----
     ' A Bruker .h5 whose only scan is "Scan 2" (a 2 x 1 map): the import reads that scan, not the
     ' absent "Scan 1", and the map keeps "Scan 2" as the path of its patterns.
     <Fact>
@@ -137,7 +137,7 @@ Public Class HDF5Tests
             File.Delete(path)
         End Try
     End Sub
-    ' ---- end (EBSD_Imports.12.vb) ----
+    ' ---- end (EBSD_Imports.ReadHdf5File.vb) ----
 
     ' ---- EBSD_imports_H5oina.vb ----
     ' An .h5oina whose only project is group "2" (a 2 x 1 map): the import reads group 2, not the

@@ -57,7 +57,7 @@ Public Class TemEcciJobTests
         fenetre.Close()
     End Sub
 
-    ' ---- ECCI_Diffraction_Condition.5.vb and .6.vb ----
+    ' ---- ECCI_Diffraction_Condition.PhaseUpdateAndSymmetry.vb and ECCI_Diffraction_Condition.KikuchiPatternSimulation.vb ----
     ' Ferrite stretched to a tetragonal cell (c = 0.35 nm, I4/mmm, 139), as a user phase would be.
     Private Shared Function FenetreTetragonale() As TORVATRO.ECCI_Diffraction_Condition
         Dim fenetre As New TORVATRO.ECCI_Diffraction_Condition
@@ -107,7 +107,7 @@ Public Class TemEcciJobTests
         fenetre.Close()
     End Sub
 
-    ' ---- TEM_Condition_2_Ondes.26.vb ----
+    ' ---- TEM_Condition_2_Ondes.SpotBandClassesDrawing.vb ----
     ' Two white spots on a black pattern: Otsu's level 0 is the top of the black class, so only the
     ' two spots are objects (not the whole image as one blob).
     <Fact>
@@ -124,7 +124,7 @@ Public Class TemEcciJobTests
         End Using
     End Sub
 
-    ' ---- TEM_Condition_2_Ondes.17.vb ----
+    ' ---- TEM_Condition_2_Ondes.UniqueDirections.vb ----
     ' The zone axes equivalent to [1 2 3] in point group 222 are its images by the three two-fold axes.
     <Fact>
     Public Sub TemZoneAxesOfA222PhaseAreItsTwoFoldImages()
@@ -134,7 +134,7 @@ Public Class TemEcciJobTests
         End Using
     End Sub
 
-    ' ---- TEM_Condition_2_Ondes.5.vb and .6.vb ----
+    ' ---- TEM_Condition_2_Ondes.PoleFigureMouseMove.vb and TEM_Condition_2_Ondes.BraggAngle.vb ----
     ' Under the default double tilt (3 3 1) is reached by one tilt alone: the rotation and tilt it
     ' cannot use stay "-". They were shown as 0°, a stage position the user could not set.
     <Fact>
@@ -160,7 +160,7 @@ Public Class TemEcciJobTests
         fenetre.Dispose()
     End Sub
 
-    ' ---- ECCI_Diffraction_Condition.5.vb (as TEM_Condition_2_Ondes.24.vb) ----
+    ' ---- ECCI_Diffraction_Condition.PhaseUpdateAndSymmetry.vb (as TEM_Condition_2_Ondes.SymmetryEulerMath.vb) ----
     ' A cell with a, b, c all different, alpha = gamma = 90 and beta = 120 is monoclinic.
     <Fact>
     Public Sub EcciCellWithBeta120IsMonoclinic()
