@@ -147,7 +147,7 @@ Public Class EbsdInstantPlotTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' instantplot.5.vb: with only "Disorientation Point to Point" checked, ticking "Plot
+    ' instantplot.HistogramAndExcelExport.vb: with only "Disorientation Point to Point" checked, ticking "Plot
     ' Disorientation Axis" keeps that one curve alone under On Pixels.
     <Fact>
     Public Sub DisorientationAxisBoxKeepsTheOneCheckedCurve()

@@ -116,7 +116,7 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
-    ' X-ray pole figures open with TORVATRO_TYPE "EXPF" (MAIN.5.vb); once XRAY_PF has
+    ' X-ray pole figures open with TORVATRO_TYPE "EXPF" (MAIN.OpenH5Dataset.vb); once XRAY_PF has
     ' computed their ODF, its components window used to evaluate nothing for them.
     <Fact>
     Public Sub ComponentsOfXrayPoleFiguresAreEvaluatedFromTheirOdf()

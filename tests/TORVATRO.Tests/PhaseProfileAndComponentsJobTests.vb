@@ -123,7 +123,7 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' ---- Components_EBSD.2, .5 and .8 ----
+    ' ---- Components_EBSD.EulerMillerConversion, Components_EBSD.ComponentSetPresets and Components_EBSD.ComponentMapCalculation ----
 
     ' The 40 x 30 map of Carte, opened as GossAndCubeComponentsGiveTheirAreaFractions does, with
     ' columns 25 to 39 of a second phase (copper, cube orientation); the components window is shown.
@@ -199,9 +199,9 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' ---- end Components_EBSD.2, .5 and .8 ----
+    ' ---- end Components_EBSD.EulerMillerConversion, Components_EBSD.ComponentSetPresets and Components_EBSD.ComponentMapCalculation ----
 
-    ' ---- the same fault in Components_EBSD.8.vb (Miller fibre angle) ----
+    ' ---- the same fault in Components_EBSD.ComponentMapCalculation.vb (Miller fibre angle) ----
     ' The copper pixels of FenetreSurDeuxPhases have the cube orientation, so their [0 2 3]
     ' direction lies on the sample axis [0 2 3]: a direction fibre [0 2 3] // [0 2 3] of copper
     ' holds them all, 37.5 % of the map.
@@ -221,7 +221,7 @@ Public Class PhaseProfileAndComponentsJobTests
         Assert.Equal(37.5F, CSng(Ctrl(Of DataGridView)(fenetre, "DataGridView1").Rows(0).Cells(0).Value), 3)
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
-    ' ---- end (Components_EBSD.8.vb) ----
+    ' ---- end (Components_EBSD.ComponentMapCalculation.vb) ----
 
     ' Components map on the M. A. D. background, Goss only: the cube pixels are in no component and
     ' show the MAD grey over the whole MAD range, white at the largest (they got the raw MAD, black).

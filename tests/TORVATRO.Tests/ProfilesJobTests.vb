@@ -328,7 +328,7 @@ Public Class ProfilesJobTests
         Assert.InRange(lu.Les_Strains.Regress_Lin_a(0), -0.008F, -0.007F)
     End Sub
 
-    ' PROFILES.9: five scans of the aluminium (111) peak at ψ = 0 to 60° (φ = 0),
+    ' PROFILES.RegularGridPoleFigures: five scans of the aluminium (111) peak at ψ = 0 to 60° (φ = 0),
     ' integrated on the regular 5° grid, put into each ψ cell the counts summed over the peak
     ' window, the last scan's cell too, and a cell that one scan falls in is not halved.
     <Fact>
@@ -358,7 +358,7 @@ Public Class ProfilesJobTests
         Assert.All(psis, Sub(p) Assert.Equal(aire, pf.intensite_reg(p \ 5 + 1, 1), 0))
     End Sub
 
-    ' PROFILES.4: one peak (44 to 46°) in the middle of the region of interest (30 to
+    ' PROFILES.InitAndProfileDrawing: one peak (44 to 46°) in the middle of the region of interest (30 to
     ' 60°) leaves two free gaps of the same width: Auto background puts one zone in each of them
     ' (2° in from their edges), not twice the same one.
     <Fact>
@@ -375,7 +375,7 @@ Public Class ProfilesJobTests
         Assert.Equal({48D, 58D, 32D, 42D}, {"NUD_bgd_sta_0", "NUD_bgd_end_0", "NUD_bgd_sta_1", "NUD_bgd_end_1"}.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value))
     End Sub
 
-    ' PROFILES.8: four scans of one peak at 39.7° (ψ = 0 to 60°), the second of them
+    ' PROFILES.PoleFigureCalculation: four scans of one peak at 39.7° (ψ = 0 to 60°), the second of them
     ' measured from 34.5° and the others from 34°, integrated to a CRM pole figure over 37 to 40°:
     ' the two scans after the shifted one are summed over their own 37 to 40° window, not over the
     ' shifted scan's indices, so they give the first scan's intensity.
