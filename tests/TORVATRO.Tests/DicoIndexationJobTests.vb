@@ -224,7 +224,7 @@ Public Class DicoIndexationJobTests
     End Sub
     ' ---- end ----
 
-    ' Indexation.6: a phase chosen in the Indexation window lists each atom once, with its
+    ' Indexation.BandsAndDataTree: a phase chosen in the Indexation window lists each atom once, with its
     ' own X/Y/Z under it.
     <Fact>
     Public Sub IndexationPhaseTreeGivesEachAtomOneCoordinateLine()
@@ -239,7 +239,7 @@ Public Class DicoIndexationJobTests
         End Using
     End Sub
 
-    ' Indexation.6: calibrating before any phase is chosen only says so; the map's
+    ' Indexation.BandsAndDataTree: calibrating before any phase is chosen only says so; the map's
     ' calibration file is left as it was.
     <Fact>
     Public Sub IndexationCalibrationWithoutAPhaseKeepsTheCalibrationFile()

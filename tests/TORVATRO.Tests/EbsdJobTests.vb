@@ -153,7 +153,7 @@ Public Class EbsdJobTests
         End Try
     End Sub
 
-    ' Piezoelectric map (properties_ebsd.7) of a file with a short name. On the first grain
+    ' Piezoelectric map (properties_ebsd.PiezoelectricMaps) of a file with a short name. On the first grain
     ' (orientation 0, 0, 0) the chosen component PE12 is the entered coefficient (TB_PE10), and the
     ' label of that component shows the map's mean, not the last pixel.
     <Fact>
@@ -198,7 +198,7 @@ Public Class EbsdJobTests
         End Try
     End Sub
 
-    ' Elastic maps (properties_ebsd.8) of a file with a short name, Young's modulus and Poisson's
+    ' Elastic maps (properties_ebsd.ElasticStiffnessMaps) of a file with a short name, Young's modulus and Poisson's
     ' ratio ticked, no grain boundaries drawn: the progress counts the two passes over the pixels
     ' and the two maps, and ends at its last step.
     <Fact>

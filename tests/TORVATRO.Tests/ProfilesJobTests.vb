@@ -457,7 +457,7 @@ Public Class ProfilesJobTests
         Assert.Equal(4, Ctrl(Of PictureBox)(multi, "PictureBox_2D_Image").BackgroundImage.Height)
     End Sub
 
-    ' PROF_Strain_Sin2.3: on the five sin²ψ scans of SinSquarePsiScansOpenTheSin2Window, the Epsilon(Psi) view plots
+    ' PROF_Strain_Sin2.ReplotStrainChart: on the five sin²ψ scans of SinSquarePsiScansOpenTheSin2Window, the Epsilon(Psi) view plots
     ' the strain of each scan against ψ, not its peak width.
     <Fact>
     Public Sub SinSquarePsiEpsilonViewShowsTheStrains()

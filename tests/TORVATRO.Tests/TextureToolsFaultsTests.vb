@@ -100,7 +100,7 @@ Public Class TextureToolsFaultsTests
         Assert.Equal({0.5, 0.866, 0.471}, r)
     End Sub
 
-    ' --- COMPARE.3.vb: two coefficient sets of different ranks ---
+    ' --- COMPARE.OdfComparison.vb: two coefficient sets of different ranks ---
     ' The same coefficients saved twice, with odd ranks 7 and 5: the rank message alone, and no
     ' correlation is computed or shown.
     <Fact>
@@ -139,7 +139,7 @@ Public Class TextureToolsFaultsTests
                 Assert.Equal(indice, TextureToolsJobTests.Controle("COMPARE", "Label332").Text)
             End Sub)
     End Sub
-    ' --- end COMPARE.3.vb ---
+    ' --- end COMPARE.OdfComparison.vb ---
 
     ' --- PROF_Fit_Param.3.vb ---
     ' The quaternion (0, 1, 0, 0), a half-turn about x, gives the axis (1, 0, 0) and 180 degrees,
