@@ -170,7 +170,7 @@ Public Class HDF5Tests
         End Try
     End Sub
 
-    ' ---- TORVATRO_HDF5_Functions.vb and TORVATRO_HDF5.8.vb ----
+    ' ---- TORVATRO_HDF5_Functions.vb and TORVATRO_HDF5.ProfileScanReadWrite.vb ----
     ' A profile of one scan taken at 40 kV and 30 mA, with its sum scan at khi 12.5, saved to an
     ' .h5atex file and read back: the scan keeps its tube voltage and current, and the profile
     ' keeps its sum scan.

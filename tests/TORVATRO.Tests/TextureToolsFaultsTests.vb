@@ -141,7 +141,7 @@ Public Class TextureToolsFaultsTests
     End Sub
     ' --- end COMPARE.OdfComparison.vb ---
 
-    ' --- PROF_Fit_Param.3.vb ---
+    ' --- PROF_Fit_Param.QuatRodriguesMatrixConversions.vb ---
     ' The quaternion (0, 1, 0, 0), a half-turn about x, gives the axis (1, 0, 0) and 180 degrees,
     ' not a zero axis and angle.
     <Fact>
