@@ -137,7 +137,7 @@ Public Class EbsdBoundaryRelationsTests
     End Sub
     ' --- end CSL_Detection.CslBoundaryDetection.vb ---
 
-    ' --- EBSD_Orientation_Relationship.6.vb ---
+    ' --- EBSD_Orientation_Relationship.PlaneDirectionOrSearch.vb ---
     ' Runs "Do Map" on the O.R. window with the relations given as "name|phase1|phase2|plane1|
     ' plane2|dir1|dir2" (indices as "h k l") and returns grid row "row" (%).
     Private Shared Function PartsOr(carte As Form, row As Integer, ParamArray relations() As String) As Double()

@@ -117,7 +117,7 @@ Public Class RamanMoreJobTests
         Directory.Delete(dir, True)
     End Sub
 
-    ' --- the same fault in Raman_Form.19.vb (readout of the first profile point) ---
+    ' --- the same fault in Raman_Form.MixingMapAndFileSave.vb (readout of the first profile point) ---
     ' The pointer on the first point of the spectrum shows its number in the status bar.
     <Fact>
     Public Sub FirstProfilePointGetsAReadout()
@@ -140,7 +140,7 @@ Public Class RamanMoreJobTests
         fenetre.Close()
         Directory.Delete(dir, True)
     End Sub
-    ' --- end Raman_Form.19 ---
+    ' --- end Raman_Form.MixingMapAndFileSave ---
     ' --- RAMA.vb (K-means spike removal) ---
     ' A RRUFF spectrum whose last point is a cosmic-ray spike, treated with the K-means spike
     ' removal and no background or smoothing: the spike goes, and the profile is drawn.
