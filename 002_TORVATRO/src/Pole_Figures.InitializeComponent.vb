@@ -792,7 +792,7 @@ Partial Public Class Pole_Figures
         ' The figures are drawn into the picture boxes of FlowLayoutPanel1, one per pole, in order.
         Me.FlowLayoutPanel1.Controls.AddRange(New Control() {Me.Pict_PF_1, Me.Pict_PF_2, Me.Pict_PF_3, Me.Pict_PF_4, Me.Pict_PF_5, Me.Pict_PF_6, Me.Pict_PF_7, Me.Pict_PF_8, Me.Pict_PF_9, Me.Pict_PF_10, Me.Pict_PF_11, Me.Pict_PF_12, Me.Pict_PF_13, Me.Pict_PF_14, Me.Pict_PF_15, Me.Pict_PF_16, Me.Pict_PF_17, Me.Pict_PF_18})
         ' Geometry and background as in the sibling windows IPF and Euler_Sections, whose figures are
-        ' sized from FlowLayoutPanel1 as here (Pole_Figures.7.vb) and labelled in light colours: the
+        ' sized from FlowLayoutPanel1 as here (Pole_Figures.FigurePlottingAndGrid.vb) and labelled in light colours: the
         ' tool strip down the left of Panel15, FlowLayoutPanel1 beside it.
         Me.Panel15.Controls.AddRange(New Control() {Me.FlowLayoutPanel1, Me.ToolStrip2})
         Me.Panel15.SetBounds(334, 12, 929, 705)

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-' Cubic counterparts of the X-ray analysis routines of Texturex_Fortran.13.vb: the same steps,
+' Cubic counterparts of the X-ray analysis routines of Texturex_Fortran.LowSymXrayCoefficients.vb: the same steps,
 ' with the cubic harmonics (degrees from 4, MdL(l) of them per degree, stored in XK(l/2 - 1, ...)
 ' as CKLMHi fills them).
 Partial Friend Class Texturex_Fortran

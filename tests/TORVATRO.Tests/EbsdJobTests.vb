@@ -251,7 +251,7 @@ Public Class EbsdJobTests
         Return Run("TORVATRO_HDF5", "read_torvatro_hdf5_EBSD", IO.Path.Combine(dir, "grains__.h5atex"), "1_EBSD")
     End Function
 
-    ' Noise corrections (EBSD_Corrections_noise.4 and .6) at the left edge of the map. The pixel
+    ' Noise corrections (EBSD_Corrections_noise.SpikeRemoval and EBSD_Corrections_noise.NoiseReductionPass) at the left edge of the map. The pixel
     ' left of column 0 is not the last pixel of the row before: an unindexed pixel of the left
     ' grain is filled from that grain, not from the grain on the right edge, and a pixel of the
     ' left edge has five neighbours, too few to reach the spike count of 7.

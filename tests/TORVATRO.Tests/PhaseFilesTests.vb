@@ -31,7 +31,7 @@ Public Class PhaseFilesTests
         Assert.Equal(5 / 12, m(2, 3), 3)
     End Sub
 
-    ' --- Phases_IO.2.vb (hexagonal families) ---
+    ' --- Phases_IO.PlaneFamilies.vb (hexagonal families) ---
     ' Magnesium, hexagonal (P6_3/mmc): the {10-11} family, stored as (0,1,1), holds its twelve
     ' planes, those with l = -1 as well, so (1,0,-1) is listed.
     <Fact>
@@ -46,6 +46,6 @@ Public Class PhaseFilesTests
         Assert.Equal(12, f011.les_plans.Count)
         Assert.Contains(f011.les_plans, Function(pl) pl.h = 1 AndAlso pl.k = 0 AndAlso pl.l = -1)
     End Sub
-    ' --- end Phases_IO.2.vb ---
+    ' --- end Phases_IO.PlaneFamilies.vb ---
 
 End Class
