@@ -45,7 +45,7 @@ Public Class TensileTestJobsTests
     End Function
 
     <Fact>
-    Public Sub Job1_OpenWorkspaceFromMain()
+    Public Sub OpenWorkspaceFromMain()
         Using m As New TensileTestModule(Nothing)
             m.Show()
             Assert.Empty(m.Project.TensileTestList)
@@ -55,7 +55,7 @@ Public Class TensileTestJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job2_LoaderMapsColumnsAndUnits()
+    Public Sub LoaderMapsColumnsAndUnits()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), "tt_loader.txt")
         File.WriteAllLines(path, {"Machine X", "Time" & vbTab & "Disp" & vbTab & "Load", "0" & vbTab & "0" & vbTab & "0",
                                   "1" & vbTab & "0.5" & vbTab & "1.5", "2" & vbTab & "1" & vbTab & "2.5"})
@@ -97,7 +97,7 @@ Public Class TensileTestJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job3_CleanCurve()
+    Public Sub CleanCurve()
         Dim project As New TENS
         project.TensileTestList.Add(NewMetal())
         Using m As New TensileTestModule(project)
@@ -116,7 +116,7 @@ Public Class TensileTestJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job4_FitHardeningLaws()
+    Public Sub FitHardeningLaws()
         Dim metal = NewMetal()
         Dim project As New TENS
         project.TensileTestList.Add(metal)
@@ -135,7 +135,7 @@ Public Class TensileTestJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job5_PlotsAndExports()
+    Public Sub PlotsAndExports()
         Dim project As New TENS
         project.TensileTestList.Add(NewMetal())
         Using m As New TensileTestModule(project), t = AnswerDialogs()
@@ -151,7 +151,7 @@ Public Class TensileTestJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_SaveAndReopenProject()
+    Public Sub SaveAndReopenProject()
         Dim path = IO.Path.Combine(IO.Path.GetTempPath(), $"tt_{Guid.NewGuid}.h5atex")
         Dim project As New TENS With {.Name = "Steel", .H5FilePath = path}
         Dim metal = NewMetal()
