@@ -75,7 +75,7 @@ Public Class Ebsd3DBoundariesAndSettingsTests
         Global_("igrain").SetValue(Nothing, igrain)
         Global_("nbgrain").SetValue(Nothing, 3)
 
-        Run("Missing_Functions", "triple")
+        Run("Common_Functions", "triple")
 
         Assert.Equal(1, CInt(Global_("nbtriple").GetValue(Nothing)))
         Assert.Equal(1, CType(Global_("itripleplot").GetValue(Nothing), Integer(,))(0, 0))

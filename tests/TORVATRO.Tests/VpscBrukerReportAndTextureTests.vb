@@ -264,7 +264,7 @@ Public Class VpscBrukerReportAndTextureTests
         Dim deg = Math.PI / 180
         ' phi1, Phi, phi2 of the matrix, then the phi1 read back with phi2 = 0.
         For Each cas In {({30.0, 0.0, 0.0, 30.0}), ({40.0, 180.0, 10.0, 30.0})}
-            Dim g = Programme("Missing_Functions").GetMethod("EULER_DP").Invoke(Nothing, New Object() {cas(0) * deg, cas(1) * deg, cas(2) * deg})
+            Dim g = Programme("Common_Functions").GetMethod("EULER_DP").Invoke(Nothing, New Object() {cas(0) * deg, cas(1) * deg, cas(2) * deg})
             Dim args As Object() = {g, 0.0, 0.0, 0.0}
             tf.GetType().GetMethod("MatToEuler_rad", Tout).Invoke(tf, args)
             Assert.Equal(cas(3), CDbl(args(1)) / deg, 6)

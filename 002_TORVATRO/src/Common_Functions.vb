@@ -4,7 +4,7 @@ Imports System.Globalization
 ''' Shared helpers of the maps, statistics and orientation code: text formatting, file names,
 ''' statistics, colour scales and small vector/matrix operations.
 ''' </summary>
-Module Missing_Functions
+Module Common_Functions
 
 #Region "Text and file names"
 
