@@ -11,7 +11,7 @@ Namespace Accord
         End Sub
 
         Friend Function DistanceTo(other As IntPoint) As Single
-            Return CSng(System.Math.Sqrt(CDbl(X - other.X) ^ 2 + CDbl(Y - other.Y) ^ 2))
+            Return CSng(System.Math.Sqrt((X - other.X) ^ 2 + (Y - other.Y) ^ 2))
         End Function
     End Structure
 

@@ -135,8 +135,7 @@ Namespace Accord.Imaging.Filters
     Public Class BinaryErosion3x3
         Inherits BaseUsingCopyPartialFilter
         Friend Overrides Function Process(planes As Byte()(,)) As Byte()(,)
-            Dim m = ImageIO.Foreground(planes)
-            Return {ImageIO.MaskToPlane(Morph3x3(m, False))}
+            Return {ImageIO.MaskToPlane(Morph3x3(ImageIO.Foreground(planes), False))}
         End Function
 
         Friend Shared Function Morph3x3(m As Boolean(,), anySet As Boolean) As Boolean(,)
@@ -217,7 +216,7 @@ Namespace Accord.Imaging.Filters
             Dim k(Kernel.GetLength(0) - 1, Kernel.GetLength(1) - 1) As Double
             For i = 0 To k.GetLength(0) - 1
                 For j = 0 To k.GetLength(1) - 1
-                    k(i, j) = Kernel(i, j) / CDbl(Divisor)
+                    k(i, j) = Kernel(i, j) / Divisor
                 Next
             Next
             Return ImageIO.PerPlane(planes, Function(p) Neighbourhood.ToPlane(Neighbourhood.Correlate(p, k)))

@@ -27,8 +27,7 @@ Namespace Accord.MachineLearning
         Public Function Learn(x As Double()()) As KMeansClusterCollection
             If x Is Nothing OrElse x.Length = 0 Then Throw New ArgumentException("No data to cluster.", "x")
             If x.Length < K Then Throw New ArgumentException("There are fewer points than clusters.", "x")
-            Dim rnd = Accord.Math.Random.Generator.Random
-            Dim centroids = Seed(x, rnd)
+            Dim centroids = Seed(x, Accord.Math.Random.Generator.Random)
             Dim labels(x.Length - 1) As Integer
             Dim iterations = 0
             Do
@@ -167,7 +166,7 @@ Namespace Accord.MachineLearning
                     Next
                 Next
                 _clusters.Add(New KMeansCluster With {.Centroid = centroids(c), .Covariance = cov,
-                                                      .Proportion = members.Count / CDbl(x.Length)})
+                                                      .Proportion = members.Count / x.Length})
             Next
         End Sub
 

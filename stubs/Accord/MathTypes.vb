@@ -142,7 +142,7 @@ Namespace Accord.Math.Wavelets
     ''' <summary>Orthonormal Haar wavelet. One level stores the pair averages (a + b) / sqrt 2 in
     ''' the first half and the differences (a - b) / sqrt 2 in the second half.</summary>
     Public Class Haar
-        Private Shared ReadOnly s As Double = System.Math.Sqrt(2)
+        Private Shared ReadOnly Sqrt2 As Double = System.Math.Sqrt(2)
         Private ReadOnly Levels As Integer
 
         Public Sub New(levels As Integer)
@@ -154,26 +154,26 @@ Namespace Accord.Math.Wavelets
             Dim n = data.Length
             For level = 1 To Levels
                 If n < 2 Then Exit For
-                Step1(data, n, True)
+                OneLevel(data, n, True)
                 n \= 2
             Next
         End Sub
 
         ''' <summary>Inverse of one level (FWT) over the whole array.</summary>
         Public Shared Sub IWT(data As Double())
-            Step1(data, data.Length, False)
+            OneLevel(data, data.Length, False)
         End Sub
 
-        Private Shared Sub Step1(data As Double(), n As Integer, forward As Boolean)
+        Private Shared Sub OneLevel(data As Double(), n As Integer, forward As Boolean)
             Dim half = n \ 2
             Dim temp(2 * half - 1) As Double
             For i = 0 To half - 1
                 If forward Then
-                    temp(i) = (data(2 * i) + data(2 * i + 1)) / s
-                    temp(half + i) = (data(2 * i) - data(2 * i + 1)) / s
+                    temp(i) = (data(2 * i) + data(2 * i + 1)) / Sqrt2
+                    temp(half + i) = (data(2 * i) - data(2 * i + 1)) / Sqrt2
                 Else
-                    temp(2 * i) = (data(i) + data(half + i)) / s
-                    temp(2 * i + 1) = (data(i) - data(half + i)) / s
+                    temp(2 * i) = (data(i) + data(half + i)) / Sqrt2
+                    temp(2 * i + 1) = (data(i) - data(half + i)) / Sqrt2
                 End If
             Next
             Array.Copy(temp, data, 2 * half)

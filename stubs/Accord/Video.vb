@@ -281,7 +281,7 @@ Namespace Accord.Controls
             Using pen As New Pen(Color)
                 For i = 0 To _values.Length - 1
                     Dim x = CInt(i * (Width - 1) / System.Math.Max(1, _values.Length - 1))
-                    e.Graphics.DrawLine(pen, x, Height - 1, x, CInt(Height - 1 - CDbl(_values(i)) / top * (Height - 1)))
+                    e.Graphics.DrawLine(pen, x, Height - 1, x, CInt(Height - 1 - _values(i) / top * (Height - 1)))
                 Next
             End Using
         End Sub
