@@ -185,7 +185,7 @@ Namespace LiveCharts.WinForms
             If TypeOf brush Is Color Then Return CType(brush, Color)
             If TypeOf brush Is SolidBrush Then Return CType(brush, SolidBrush).Color
             Try
-                Dim c As Object = CObj(brush).Color
+                Dim c As Object = brush.Color
                 Return Color.FromArgb(CInt(c.A), CInt(c.R), CInt(c.G), CInt(c.B))
             Catch ex As Exception
                 Return fallback
@@ -200,7 +200,7 @@ Namespace LiveCharts.WinForms
                     Return New PointF(CSng(p.X), CSng(p.Y))
                 End If
                 If TypeOf v Is IConvertible Then Return New PointF(i, Convert.ToSingle(v))
-                Return New PointF(CSng(CObj(v).X), CSng(CObj(v).Y))
+                Return New PointF(CSng(v.X), CSng(v.Y))
             Catch ex As Exception
                 Return Nothing
             End Try

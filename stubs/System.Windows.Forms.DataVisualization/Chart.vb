@@ -433,7 +433,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Next
             ax.Shown = ax.Enabled = AxisEnabled.True OrElse (ax.Enabled = AxisEnabled.Auto AndAlso (Not ax.IsSecondary OrElse onAxis.Count > 0))
             If onAxis.Count = 0 AndAlso primary IsNot Nothing AndAlso Double.IsNaN(ax.MinimumSet) AndAlso Double.IsNaN(ax.MaximumSet) Then
-                ax.ScaleMin = primary.ScaleMin : ax.ScaleMax = primary.ScaleMax : ax.Interval2 = primary.Interval2
+                ax.ScaleMin = primary.ScaleMin : ax.ScaleMax = primary.ScaleMax : ax.ScaleInterval = primary.ScaleInterval
                 Return
             End If
             Dim ok As List(Of Double) = vals.Where(Function(v) Not Double.IsNaN(v) AndAlso Not Double.IsInfinity(v) AndAlso (Not ax.IsLogarithmic OrElse v > 0)).Select(Function(v) ax.Scale(v)).ToList()
@@ -447,8 +447,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim interval As Double = If(ax.IsLogarithmic, 1, If(ax.Interval > 0, ax.Interval, NiceStep((hi - lo) / target)))
             If Double.IsNaN(ax.MinimumSet) Then lo = Math.Floor(lo / interval + 0.000000001) * interval
             If Double.IsNaN(ax.MaximumSet) Then hi = Math.Ceiling(hi / interval - 0.000000001) * interval
-            ax.ScaleMin = lo : ax.ScaleMax = hi : ax.Interval2 = interval
-            If ax.ScaleView.Zoomed AndAlso ax.Interval <= 0 AndAlso Not ax.IsLogarithmic Then ax.Interval2 = NiceStep((ax.ScaleView.ZoomMax - ax.ScaleView.ZoomMin) / target)
+            ax.ScaleMin = lo : ax.ScaleMax = hi : ax.ScaleInterval = interval
+            If ax.ScaleView.Zoomed AndAlso ax.Interval <= 0 AndAlso Not ax.IsLogarithmic Then ax.ScaleInterval = NiceStep((ax.ScaleView.ZoomMax - ax.ScaleView.ZoomMin) / target)
         End Sub
 
         Private Shared Function NiceStep(raw As Double) As Double
@@ -502,7 +502,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     If ax.Horizontal Then
                         labelSize = ax.LabelStyle.Font.GetHeight(g)
                     Else
-                        labelSize = Ticks(ax, ax.Interval2).Select(Function(v) g.MeasureString(LabelOf(ax, v), ax.LabelStyle.Font).Width).DefaultIfEmpty(0).Max()
+                        labelSize = Ticks(ax, ax.ScaleInterval).Select(Function(v) g.MeasureString(LabelOf(ax, v), ax.LabelStyle.Font).Width).DefaultIfEmpty(0).Max()
                     End If
                     Dim size As Single = If(ax.LabelStyle.Enabled, labelSize, 0) + 6 + If(ax.Title = "", 0, ax.TitleFont.GetHeight(g) + 4)
                     m(If(ax.Horizontal, If(ax.IsSecondary, 1, 3), If(ax.IsSecondary, 2, 0))) = size
@@ -557,7 +557,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Private Shared Sub PaintGrid(g As Graphics, ax As Axis, plot As RectangleF)
             For Each grid As Grid In {ax.MinorGrid, ax.MajorGrid}
                 If Not grid.Enabled Then Continue For
-                Dim interval As Double = If(grid.Interval > 0, grid.Interval, If(grid Is ax.MinorGrid, ax.Interval2 / 5, ax.Interval2))
+                Dim interval As Double = If(grid.Interval > 0, grid.Interval, If(grid Is ax.MinorGrid, ax.ScaleInterval / 5, ax.ScaleInterval))
                 Using p As Pen = MakePen(grid.LineColor, grid.LineWidth, grid.LineDashStyle)
                     For Each v As Double In Ticks(ax, interval)
                         Dim px As Single = CSng(ax.ValueToPixelPosition(ax.Unscale(v)))
@@ -583,7 +583,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Next
                 Next
             End If
-            If labels.Count = 0 Then labels = Ticks(ax, ax.Interval2).Select(Function(v) Tuple.Create(v, LabelOf(ax, v))).ToList()
+            If labels.Count = 0 Then labels = Ticks(ax, ax.ScaleInterval).Select(Function(v) Tuple.Create(v, LabelOf(ax, v))).ToList()
             Dim tick As Single = If(ax.MajorTickMark.Enabled, 5, 0)
             Dim extent As Single = 0
             Using p As New Pen(ax.MajorTickMark.LineColor), br As New SolidBrush(ax.LabelStyle.ForeColor)
@@ -627,7 +627,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim c As New PointF(plot.X + plot.Width / 2, plot.Y + plot.Height / 2)
             Dim rmax As Double = a.AxisY.ScaleMax
             Using p As New Pen(a.AxisY.MajorGrid.LineColor), br As New SolidBrush(a.AxisY.LabelStyle.ForeColor)
-                For Each v As Double In Ticks(a.AxisY, a.AxisY.Interval2).Where(Function(t) t > 0)
+                For Each v As Double In Ticks(a.AxisY, a.AxisY.ScaleInterval).Where(Function(t) t > 0)
                     Dim rr As Single = CSng(v / rmax * plot.Width / 2)
                     g.DrawEllipse(p, c.X - rr, c.Y - rr, 2 * rr, 2 * rr)
                     g.DrawString(LabelOf(a.AxisY, v), a.AxisY.LabelStyle.Font, br, c.X + 2, c.Y - rr)

@@ -180,7 +180,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Friend ReadOnly IsX As Boolean
         Friend ReadOnly IsSecondary As Boolean
         ' Set by each painting: the range shown and the pixels it spans (for Y, PixelMin is the bottom).
-        Friend ScaleMin As Double = 0, ScaleMax As Double = 1, Interval2 As Double = 1
+        Friend ScaleMin As Double = 0, ScaleMax As Double = 1, ScaleInterval As Double = 1
         Friend PixelMin As Single, PixelMax As Single
         Friend Shown As Boolean
         ' Whether the axis runs along the bottom/top (X, unless a Bar chart turns the area).
