@@ -1,7 +1,7 @@
-' The designer layout of this form is not in the sources: every control declared for it is created and
-' named after its field, then placed as in its sibling window Components_XIPF, which holds the same
-' controls under the same names (Panel19 and Panel6 stand where Components_XIPF has Panel1 and
-' Panel_EBSD); the component lists hold the entries the selection code handles.
+' Every control declared for this form is created and named after its field, then placed as in its
+' sibling window Components_XIPF, which holds the same controls under the same names (Panel19 and
+' Panel6 stand where Components_XIPF has Panel1 and Panel_EBSD); the component lists hold the entries
+' the selection code handles.
 Partial Public Class Components_EBSD
     Inherits System.Windows.Forms.Form
 

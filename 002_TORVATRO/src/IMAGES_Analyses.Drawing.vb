@@ -88,8 +88,8 @@ Partial Public Class IMAGES_Analyses
         Dim SizeOfString As SizeF
         SizeOfString = G.MeasureString(Label_scale_bar, MyFont)
         x_label = xStartPadding + Max_width_scale_bar / 2 - SizeOfString.Width / 2
-        ' yStart is now 12 px above the bar, so the label sits one font height plus 4 px above the
-        ' bar and is centred on it.
+        ' Here yStart is Add_Text_Size (12 px) above the bar, so the label sits one font height plus
+        ' 4 px above the bar and is centred on it.
         y_label = yStart + Add_Text_Size - MyFont.Height - Add_Text_Size \ 3
         G.DrawString(Label_scale_bar, MyFont, My_Font_Brush, New Point(x_label, y_label))
     End Sub

@@ -1,6 +1,6 @@
-' The designer layout of this form is not in the sources: every control declared for it is created,
-' named after its field and put in the form, row after row; the numeric boxes take the ranges of
-' the fit settings Claque_dans_les_NUD shows (calls, tolerances, wave lengths).
+' Every control declared for this form is created, named after its field and put in the form, row
+' after row; the numeric boxes take the ranges of the fit settings Claque_dans_les_NUD shows (calls,
+' tolerances, wave lengths).
 Partial Public Class PROF_Param_Fit
     Inherits System.Windows.Forms.Form
 

@@ -1,8 +1,8 @@
-' The designer layout of this form is not in the sources: every control declared for it is created and
-' named after its field; the controls the code uses are laid out in rows in the panels and tab pages
-' they belong to, with the captions of the sibling windows (phases_test's phase details,
-' ECCI_Diffraction_Condition's plane thresholds). The fitting boxes copied from X2_D_Param, which
-' this form's code never reads, stay together in Panel81, hidden.
+' Every control declared for this form is created and named after its field; the controls the code
+' uses are laid out in rows in the panels and tab pages they belong to, with the captions of the
+' sibling windows (phases_test's phase details, ECCI_Diffraction_Condition's plane thresholds). The
+' fitting boxes that X2_D_Param also has, which this form's code never reads, are together in Panel81,
+' hidden.
 Partial Public Class Phase_Plan_Param
     Inherits System.Windows.Forms.Form
 

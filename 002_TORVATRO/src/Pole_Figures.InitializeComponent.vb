@@ -1,6 +1,6 @@
-' The designer layout of this form is not in the sources: every control declared for it is created,
-' named after its field and put in the form (tab pages in the first tab control, tool-strip items in
-' the first tool strip, menu items in the first context menu, grid columns in the first grid).
+' Every control declared for this form is created, named after its field and put in the form (tab
+' pages in the first tab control, tool-strip items in the first tool strip, menu items in the first
+' context menu, grid columns in the first grid).
 Partial Public Class Pole_Figures
     Inherits System.Windows.Forms.Form
 
