@@ -382,7 +382,7 @@ Partial Friend Class Texturex_Fortran
         Dim cpa, cpc, FDPI, FDPI2 As Double
         Dim VAPFR, VAPFI, VAPFRI, VAPFRI2 As Double
         Dim KMAX, KMIN, IMAX, IMIN As Integer
-        Dim IN_Renamed, JK, JMAX, JMIN As Integer
+        Dim JMAX, JMIN As Integer
         Dim ALPPN, VAMAX, VAMIN, VAMAX1, VAMAX2, VAMI1, VAMI2 As Double
         Dim piI180 As Double
         Dim cspj, CSPJC, spj, spjc As Double
@@ -521,8 +521,8 @@ Partial Friend Class Texturex_Fortran
         For K = 1 To ML1
         Next
 
-        IN_Renamed = 1
-        JK = 1
+        KMAX = 1
+        KMIN = 1
         JMAX = 1
         JMIN = 1
         ' If no value exceeds 0, the maximum is reported as 0 at the first cell. If none is below
@@ -536,22 +536,22 @@ Partial Friend Class Texturex_Fortran
                 If VAPLN > VAMAX Then
                     VAMAX = VAPLN
                     JMAX = J
-                    IN_Renamed = K
+                    KMAX = K
                 End If
 
                 If VAPLN < VAMIN Then
                     VAMIN = VAPLN
                     JMIN = J
-                    JK = K
+                    KMIN = K
                 End If
             Next
         Next
         ' With IW_Case = 0 the angle is shifted by half a step, for example a 5° step and J=3 give
         ' 12.5°. With IW_Case = 1 it is the cell's start angle.
         VAMAX1 = (JMAX - 1) * Pas_Azimuth_deg + (1 - IW_Case) * Pas_Azimuth_deg / 2.0
-        VAMAX2 = (IN_Renamed - 1) * Pas_Decli_deg + (1 - IW_Cour) * Pas_Decli_deg / 2.0
+        VAMAX2 = (KMAX - 1) * Pas_Decli_deg + (1 - IW_Cour) * Pas_Decli_deg / 2.0
         VAMI1 = (JMIN - 1) * Pas_Azimuth_deg + (1 - IW_Case) * Pas_Azimuth_deg / 2.0
-        VAMI2 = (JK - 1) * Pas_Decli_deg + (1 - IW_Cour) * Pas_Decli_deg / 2.0
+        VAMI2 = (KMIN - 1) * Pas_Decli_deg + (1 - IW_Cour) * Pas_Decli_deg / 2.0
         FDP_Max(JFP) = VAMAX
         FDP_Min(JFP) = VAMIN
 
@@ -568,7 +568,7 @@ Partial Friend Class Texturex_Fortran
             For J = 1 To Nb_Couronne_Exp
                 ' Only the first and last rings and the rings holding the maximum and minimum are
                 ' printed, 12 values per line. The ring label appears only on the first line.
-                If J = 1 Or J = ML1 Or J = IN_Renamed Or J = JK Then
+                If J = 1 Or J = ML1 Or J = KMAX Or J = KMIN Then
                     For I = 1 To Nb_Case_Exp Step 12
                         If I = 1 Then
                             Dummy_txt = CFI(J).ToString("F2") + " * "
