@@ -259,8 +259,8 @@ Partial Public Class Raman_Form
         Next
         Indice_Raman_Select_Inf = i
         ' The upper index is the first point past the upper edge, or the last point when none lies
-        ' past it, and the summing loop includes it. For example, with x = 100, 101, 102..., centre 105 and width 4, Inf = 4 (x = 104)
-        ' and Sup = 8 (x = 108), so points 4 to 8 are summed.
+        ' past it, and the summing loop includes it. For example, with x = 100, 101, 102...,
+        ' centre 105 and width 4, Inf = 4 (x = 104) and Sup = 8 (x = 108), so points 4 to 8 are summed.
         For i = 0 To lo_RAMA.x_profile.Length - 1
             If lo_RAMA.x_profile(i) > milieu_du_peak + largeur_du_peak / 2 Then
                 Exit For
