@@ -82,7 +82,8 @@ Partial Public Class Components_XIPF
                 comp.Couleur = Btn_color.BackColor
                 comp.Nom = TB_NAME.Text
                 comp.Symbole = CB_Symbol.SelectedItem
-                comp.Fibre = CB_fibre.Checked
+                ' Each preset row is a single orientation of the discretized fibre.
+                comp.Fibre = False
                 comp.Num_Phase = NUDPhase.Value
                 comp.Checked = True
                 comp.Spread = NUD_Spread.Value

@@ -473,12 +473,14 @@ Partial Public Class Components_XIPF
 
                 cp.Nom = _beta + "f"
                 cp.Fibre = 1
-                cp.min(0) = 0
-                cp.max(0) = 0
-                cp.min(1) = 0
-                cp.max(1) = 0
+                ' phi2 runs from 0 to 90 between the path's ends (35.3, 45, 0) and (35.3, 45, 90);
+                ' btn_Add adds the path itself point by point.
+                cp.min(0) = 35.3
+                cp.max(0) = 35.3
+                cp.min(1) = 45
+                cp.max(1) = 45
                 cp.min(2) = 0
-                cp.max(2) = 0
+                cp.max(2) = 90
 
             Case "Gamma-fibre"
                 'fibre
