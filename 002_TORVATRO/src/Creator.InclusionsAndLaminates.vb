@@ -359,10 +359,10 @@ Partial Public Class Creator
                 Else
                     chgtperiode = nbpixX
                 End If
-                ' This is the estimated count of band instances that sizes the grain tables and
-                ' the random texture. For example, nbpixX 100, inclination 0, ep3 10 and two
-                ' layers give 21.
-                nbno = (chgtperiode) / (ep3) * nblay + 1
+                ' This is the count of band instances the loop below numbers, up to the map
+                ' diagonal; it sizes the grain tables and the random texture. For example,
+                ' 100x100 pixels, ep3 10 and two layers give 30.
+                nbno = (epaisseuracarte / ep3 + 1) * nblay
 
                 'generate the texture if needed to be random
                 If CB_ran_lay1.Checked = True Or CB_ran_lay2.Checked = True Or CB_ran_lay3.Checked = True Then randomtexture(nbno)
