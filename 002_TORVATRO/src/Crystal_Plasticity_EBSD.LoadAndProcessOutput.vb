@@ -200,8 +200,8 @@ Partial Public Class Crystal_Plasticity_EBSD
 
                         For key_e = 0 To les_param_SC.Nb_G_Sys - 1
                             ' The absolute value is taken at load time, so toggling CB_gam_pos
-                            ' later does not change maps already built. It applies to shear stress
-                            ' as well as slip.
+                            ' later does not change maps already built. CB_tau_pos does the same
+                            ' for shear stress.
                             If CB_gam_pos.Checked Then
                                 CP_EBSD_GAMMA_S(NumeroPixelCarto, key_e) = Math.Abs(CP_Gamma_S_bin(key_n, key_e))
                             Else
@@ -209,7 +209,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                             End If
                         Next
                         For key_e = 0 To les_param_SC.Nb_G_Sys - 1
-                            If CB_gam_pos.Checked Then
+                            If CB_tau_pos.Checked Then
                                 CP_EBSD_TAU_S(NumeroPixelCarto, key_e) = Math.Abs(CP_Tau_S_bin(key_n, key_e))
                             Else
                                 CP_EBSD_TAU_S(NumeroPixelCarto, key_e) = CP_Tau_S_bin(key_n, key_e)

@@ -155,9 +155,9 @@ Partial Public Class Crystal_Plasticity_EBSD
                      summean_depsp(1, 0) ^ 2 + summean_depsp(1, 1) ^ 2 + summean_depsp(1, 2) ^ 2 +
                      summean_depsp(2, 0) ^ 2 + summean_depsp(2, 1) ^ 2 + summean_depsp(2, 2) ^ 2
 
-        NORM_macro_for_stress = mymacro(0, 0) ^ 2 + mymacro(0, 1) ^ 2 + mymacro(0, 2) ^ 2 +
-                                mymacro(1, 0) ^ 2 + mymacro(1, 1) ^ 2 + mymacro(1, 2) ^ 2 +
-                                mymacro(2, 0) ^ 2 + mymacro(2, 1) ^ 2 + mymacro(2, 2) ^ 2
+        NORM_macro_for_stress = mymacro_for_stress(0, 0) ^ 2 + mymacro_for_stress(0, 1) ^ 2 + mymacro_for_stress(0, 2) ^ 2 +
+                                mymacro_for_stress(1, 0) ^ 2 + mymacro_for_stress(1, 1) ^ 2 + mymacro_for_stress(1, 2) ^ 2 +
+                                mymacro_for_stress(2, 0) ^ 2 + mymacro_for_stress(2, 1) ^ 2 + mymacro_for_stress(2, 2) ^ 2
 
         ' Equivalent strain is sqrt(2/3 × sum of squares), and equivalent stress is sqrt(3/2 × sum
         ' of squares).
@@ -400,8 +400,8 @@ Partial Public Class Crystal_Plasticity_EBSD
             CP_EBSD_PLAST_SPIN(indice) = ldsp(i)
 
             For j = 0 To les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys - 1
-                ' When checked, both slip and resolved shear are stored as magnitudes, so the sign
-                ' is lost in the maps.
+                ' When checked, slip (CB_gam_pos) or resolved shear (CB_tau_pos) is stored as a
+                ' magnitude, so the sign is lost in the maps.
                 If CB_gam_pos.Checked = True Then
                     CP_EBSD_GAMMA_S(indice, j) = Abs(Gamma_s(i, j))
                 Else
@@ -409,7 +409,7 @@ Partial Public Class Crystal_Plasticity_EBSD
                 End If
             Next
             For j = 0 To les_param_SC.Nb_G_Sys + les_param_SC.Nb_T_Sys - 1
-                If CB_gam_pos.Checked = True Then
+                If CB_tau_pos.Checked = True Then
                     CP_EBSD_TAU_S(indice, j) = Abs(tau_s(i, j))
                 Else
                     CP_EBSD_TAU_S(indice, j) = tau_s(i, j)
