@@ -339,7 +339,7 @@ Partial Public Class Detect2D
                 .Y_max = CInt(NUD_DeadPix_Y_Max_0.Value)
             End With
         End If
-        If CB_DeadPixel_0.Checked Then
+        If CB_DeadPixel_1.Checked Then
             With Lo_X_2D.le_Detecteur.Dead_Pixels(1)
                 .checked = True
                 .X_min = CInt(NUD_DeadPix_X_Min_1.Value)
@@ -349,7 +349,7 @@ Partial Public Class Detect2D
             End With
         End If
 
-        If CB_DeadPixel_0.Checked Then
+        If CB_DeadPixel_2.Checked Then
             With Lo_X_2D.le_Detecteur.Dead_Pixels(2)
                 .checked = True
                 .X_min = CInt(NUD_DeadPix_X_Min_2.Value)
@@ -359,7 +359,7 @@ Partial Public Class Detect2D
             End With
         End If
 
-        If CB_DeadPixel_0.Checked Then
+        If CB_DeadPixel_3.Checked Then
             With Lo_X_2D.le_Detecteur.Dead_Pixels(3)
                 .checked = True
                 .X_min = CInt(NUD_DeadPix_X_Min_3.Value)
@@ -369,7 +369,7 @@ Partial Public Class Detect2D
             End With
         End If
 
-        If CB_DeadPixel_0.Checked Then
+        If CB_DeadPixel_4.Checked Then
             With Lo_X_2D.le_Detecteur.Dead_Pixels(4)
                 .checked = True
                 .X_min = CInt(NUD_DeadPix_X_Min_4.Value)
