@@ -180,8 +180,8 @@ Partial Public Class Dico_Indexation
                     plan_h(nbplan_to_plot - 1) = CSng(st(1))
                     plan_k(nbplan_to_plot - 1) = CSng(st(2))
                     plan_l(nbplan_to_plot - 1) = CSng(st(3))
-                    plan_dhkl(nbplan_to_plot - 1) = les_phases(0).famille(nbplan_to_plot - 1).d_hkl
-                    plan_Fact_Struct(nbplan_to_plot - 1) = les_phases(0).famille(nbplan_to_plot - 1).Struct_Fact
+                    plan_dhkl(nbplan_to_plot - 1) = les_phases(an - 1).famille(leplan.index).d_hkl
+                    plan_Fact_Struct(nbplan_to_plot - 1) = les_phases(an - 1).famille(leplan.index).Struct_Fact
                     plan_couleur(nbplan_to_plot - 1) = leplan.forecolor
                     plan_phase(nbplan_to_plot - 1) = an
 
