@@ -380,9 +380,9 @@ Partial Public Class EBSD
                 Phi1(i, j) = 0
                 Phi0(i, j) = 0
                 Phi2(i, j) = 0
-                ' MAD receives the ipfx values and BS the TRTREMHeader values. All three Euler
+                ' MAD receives the MADMap values and BS the TRTREMHeader values. All three Euler
                 ' angles are set to zero.
-                MAD(i, j) = ipfx(l)
+                MAD(i, j) = MADMap(l)
                 BC(i, j) = PQMap(l)
                 BS(i, j) = BandSlope(l)
             Next
