@@ -47,11 +47,11 @@ Partial Public Class EBSD_Interface
         End If
         ' ReDim Preserve keeps the averages already computed, and the added entries are 0. Each
         ' MAX array is resized together with its partner.
-        If avdesoaver.Length < nbgrain Then
+        If avdesoaver.Length <= nbgrain Then
             ReDim Preserve avdesoaver(0 To nbgrain)
             ReDim Preserve avdesoaverMAX(0 To nbgrain)
         End If
-        If avdesograv.Length < nbgrain Then
+        If avdesograv.Length <= nbgrain Then
             ReDim Preserve avdesograv(0 To nbgrain)
             ReDim Preserve avdesogravMAX(0 To nbgrain)
         End If
@@ -77,7 +77,7 @@ Partial Public Class EBSD_Interface
                 Dim voisins(vs - 1) As Integer
                 FileGet(66, voisins)
                 vois = "," & voisins(0).ToString
-                For iv = 0 To vs - 1
+                For iv = 1 To vs - 1
                     vois = vois & "/" & voisins(iv).ToString
                 Next
             End If
