@@ -273,7 +273,7 @@ Partial Public Class EBSD_Interface
         Try
 
 
-            If RB_export_to_smt.Checked = True Then
+            If RB_export_to_txt.Checked = True Then
                 NUD_export_nbor.Enabled = True
                 NUD_export_nbor.Minimum = 1
                 NUD_export_nbor.Maximum = lo_EBSD.nbpix
