@@ -84,10 +84,10 @@ Partial Public Class EBSD_Interface
             Chart_intercepts_X.ChartAreas(0).AxisX.Minimum = 0
             ' The span is divided into five ticks rounded to whole µm. Example: a 100 µm span
             ' gives an interval of 20.
-            Chart_intercepts_X.ChartAreas(0).AxisX.Maximum = lo_EBSD.NbpixY * lo_EBSD.stepX
+            Chart_intercepts_X.ChartAreas(0).AxisX.Maximum = lo_EBSD.NbpixY * lo_EBSD.stepY
 
             'ajoute une position a la line et axis des abscisses
-            Chart_intercepts_X.ChartAreas(0).AxisX.Interval = (Math.Round(lo_EBSD.NbpixY * lo_EBSD.stepX / 5, 0))
+            Chart_intercepts_X.ChartAreas(0).AxisX.Interval = (Math.Round(lo_EBSD.NbpixY * lo_EBSD.stepY / 5, 0))
 
 
             Chart_intercepts_X.ChartAreas(0).AxisY.Title = "Intercepts (µm)"
@@ -136,10 +136,10 @@ Partial Public Class EBSD_Interface
 
             'ajoute une position a la line et axis des abscisses
             Chart_intercepts_Y.ChartAreas(0).AxisX.Minimum = 0
-            Chart_intercepts_Y.ChartAreas(0).AxisX.Maximum = lo_EBSD.NbpixX * lo_EBSD.stepY
+            Chart_intercepts_Y.ChartAreas(0).AxisX.Maximum = lo_EBSD.NbpixX * lo_EBSD.stepX
 
             'ajoute une position a la line et axis des abscisses
-            Chart_intercepts_Y.ChartAreas(0).AxisX.Interval = (Math.Round(lo_EBSD.NbpixX * lo_EBSD.stepY / 5, 0))
+            Chart_intercepts_Y.ChartAreas(0).AxisX.Interval = (Math.Round(lo_EBSD.NbpixX * lo_EBSD.stepX / 5, 0))
 
             ' Only the vertical chart gets a legend here, docked below the plot area.
             Chart_intercepts_Y.Legends.Clear() ' effacer les precedentes
@@ -210,7 +210,7 @@ Partial Public Class EBSD_Interface
             ' Columns are separated by two spaces. ToString follows the current culture, so the
             ' decimal separator may be a comma. The loop reads indices 0 to NbpixY − 1 from all
             ' eight arrays.
-            infos1.WriteLine((i * lo_EBSD.stepX).ToString & "  " & Somline3X_H(i).ToString & "  " & somline5X_H(i).ToString & "  " & somline10X_H(i).ToString & "  " & somline15X_H(i).ToString & "  " &
+            infos1.WriteLine((i * lo_EBSD.stepY).ToString & "  " & Somline3X_H(i).ToString & "  " & somline5X_H(i).ToString & "  " & somline10X_H(i).ToString & "  " & somline15X_H(i).ToString & "  " &
                              ecart_nc3X_H(i).ToString & "  " & ecart_nc5X_H(i).ToString & "  " & ecart_nc10X_H(i).ToString & "  " & ecart_nc15X_H(i).ToString)
         Next i
 
@@ -230,7 +230,7 @@ Partial Public Class EBSD_Interface
 
         ' The loop reads indices 0 to NbpixX − 1 from all eight vertical arrays.
         For i = 0 To lo_EBSD.NbpixX - 1
-            infos1.WriteLine((i * lo_EBSD.stepY).ToString & "  " &
+            infos1.WriteLine((i * lo_EBSD.stepX).ToString & "  " &
             Somline3Y_V(i).ToString & "  " & somline5Y_V(i).ToString & "  " & somline10Y_V(i).ToString & "  " & somline15Y_V(i).ToString & "  " &
                              ecart_nc3Y_V(i).ToString & "  " & ecart_nc5Y_V(i).ToString & "  " & ecart_nc10Y_V(i).ToString & "  " & ecart_nc15Y_V(i).ToString)
         Next i
