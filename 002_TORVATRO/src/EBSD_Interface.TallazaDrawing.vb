@@ -100,7 +100,8 @@ Partial Public Class EBSD_Interface
 
     ''' <summary>
     ''' Same edge selection as draw_TALLAZA, but each segment is coloured by projecting its
-    ''' misorientation axis with projection_IPF_couleur_NEW under the phase's symmetry operators.
+    ''' misorientation axis with projection_IPF_couleur_NEW under the phase's symmetry operators,
+    ''' so an edge whose pixel (i, j) has phase 0 (no symmetry table) is skipped.
     ''' </summary>
     Private Sub draw_TALLAZA_AXES_COLOR(ByVal g As Graphics, ByVal pos_X As Single, ByVal pos_Y As Single, ByVal scale As Integer, ByVal lacouleur As Color, Optional PGB As Boolean = False, Optional i_step As Integer = 0, Optional n_step As Integer = 0)
         Dim k As Integer
@@ -154,7 +155,7 @@ Partial Public Class EBSD_Interface
                     If (lo_EBSD.ttheta(k, 0) >= seuil_min And lo_EBSD.ttheta(k, 0) < seuil_max) Then
                         If i + 1 < lo_EBSD.NbpixX Then
                             If igrain(i + 1, j) <> igrain(i, j) Then
-                                If lo_EBSD.Phase(i + 1, j) <> 0 Or lo_EBSD.Phase(i, j) <> 0 Then
+                                If lo_EBSD.Phase(i, j) <> 0 Then
                                     ' The colour uses the symmetry of pixel (i, j)'s phase. Phases
                                     ' are numbered from 1, so phase p reads table p - 1.
                                     For ksys2 = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(i, j) - 1).Rows.Count - 1
@@ -182,7 +183,7 @@ Partial Public Class EBSD_Interface
                     If (lo_EBSD.ttheta(k, 1) >= seuil_min And lo_EBSD.ttheta(k, 1) < seuil_max) Then
                         If j + 1 < lo_EBSD.NbpixY Then
                             If igrain(i, j + 1) <> igrain(i, j) Then
-                                If lo_EBSD.Phase(i, j + 1) <> 0 Or lo_EBSD.Phase(i, j) <> 0 Then
+                                If lo_EBSD.Phase(i, j) <> 0 Then
                                     For ksys3 = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(i, j) - 1).Rows.Count - 1
                                         les_sys_sym1(ksys3) = tsyms1(ksys3, lo_EBSD.Phase(i, j) - 1)
                                         les_sys_sym2(ksys3) = tsyms2(ksys3, lo_EBSD.Phase(i, j) - 1)
@@ -206,7 +207,7 @@ Partial Public Class EBSD_Interface
                 Else
                     If (lo_EBSD.ttheta(k, 0) >= seuil_min And lo_EBSD.ttheta(k, 0) < seuil_max) Then
                         If i + 1 < lo_EBSD.NbpixX Then
-                            If lo_EBSD.Phase(i + 1, j) <> 0 Or lo_EBSD.Phase(i, j) <> 0 Then
+                            If lo_EBSD.Phase(i, j) <> 0 Then
                                 For ksys2 = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(i, j) - 1).Rows.Count - 1
                                     les_sys_sym1(ksys2) = tsyms1(ksys2, lo_EBSD.Phase(i, j) - 1)
                                     les_sys_sym2(ksys2) = tsyms2(ksys2, lo_EBSD.Phase(i, j) - 1)
@@ -233,7 +234,7 @@ Partial Public Class EBSD_Interface
                     End If
                     If (lo_EBSD.ttheta(k, 1) >= seuil_min And lo_EBSD.ttheta(k, 1) < seuil_max) Then
                         If j + 1 < lo_EBSD.NbpixY Then
-                            If lo_EBSD.Phase(i, j + 1) <> 0 Or lo_EBSD.Phase(i, j) <> 0 Then
+                            If lo_EBSD.Phase(i, j) <> 0 Then
                                 For ksys3 = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(i, j) - 1).Rows.Count - 1
                                     les_sys_sym1(ksys3) = tsyms1(ksys3, lo_EBSD.Phase(i, j) - 1)
                                     les_sys_sym2(ksys3) = tsyms2(ksys3, lo_EBSD.Phase(i, j) - 1)
