@@ -338,13 +338,13 @@ Partial Public Class EBSD_Interface
                             ' The conversion is chosen from the selected phase iphase, not
                             ' from the pixel's own phase. With all phases checked, the
                             ' selected phase's rule applies to every pixel.
-                            If (lo_EBSD.LesSyms(iphase - 1) = "Hexagonal") Then
-                                ' Three-index hexagonal [hkl] is turned into Cartesian
-                                ' components. For example, h=1, k=0 gives a=2 and b=1. With x
-                                ' along a this becomes (3, 2*sqrt(3), l*c/a) before
-                                ' normalisation. l is scaled by latt_c/latt_a.
-                                Dim a As Single = 2 * Vh + Vk
-                                Dim b As Single = 2 * Vk + Vh
+                            If (lo_EBSD.LesSyms(iphase - 1) = "HEXAGONAL") Then
+                                ' Three-index hexagonal [hkl] is turned into the four-index u
+                                ' and v, then into Cartesian components. For example, h=1, k=0
+                                ' gives a=2/3 and b=-1/3. With x along a this becomes (1, 0,
+                                ' l*c/a) before normalisation. l is scaled by latt_c/latt_a.
+                                Dim a As Single = (2 * Vh - Vk) / 3
+                                Dim b As Single = (2 * Vk - Vh) / 3
                                 Dim c As Single = Vl
                                 If (RB_x_in_a.Checked = True) Then
                                     Vh = 1.5 * a
