@@ -201,7 +201,7 @@ Partial Public Class EBSD_Orientation_Relationship
         ReDim resul_phasefrac(lo_EBSD.Nbphase, lo_EBSD.Nbphase)
         For y = 1 To nbgrain
             active_PGB(y, lo_EBSD.NbpixX - 1, 0, 0)
-            mat_gr = EULERtrans(GrEul(nbgrain).fi1, GrEul(nbgrain).fi, GrEul(nbgrain).fi2)
+            mat_gr = EULERtrans(GrEul(y).fi1, GrEul(y).fi, GrEul(y).fi2)
             For kol = 0 To nbcsl - 1
 
                 Ms_g1s = csl_pha1(kol)
