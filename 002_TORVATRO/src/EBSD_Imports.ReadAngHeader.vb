@@ -607,6 +607,7 @@ L100:
                 .les_phases(i).latt_be = DGW_Phases.Rows(4).Cells(i).Value  'Beta
                 .les_phases(i).latt_ga = DGW_Phases.Rows(5).Cells(i).Value  'Gamma
                 .les_phases(i).Spatial_Grp = DGW_Phases.Rows(6).Cells(i).Value 'spat grp
+                iT = .les_phases(i).LaueNum_from_SpcGrp(.les_phases(i).Spatial_Grp)
                 .les_phases(i).Laue_Grp = iT 'Laue grp
 
 
