@@ -316,6 +316,7 @@ Partial Public Class ECCI_Diffraction_Condition
         Struct_Fact = 0
 
         TreeView_reflectors.Nodes.Add("( " + NUD_H.Value.ToString + " " + NUD_K.Value.ToString + " " + NUD_L.Value.ToString + " )" + " - Struct Fact : " + Struct_Fact.ToString("#0.000") + " - d_hkl : " + dhkl.ToString("#0.000"))
+        TreeView_reflectors.Nodes(TreeView_reflectors.Nodes.Count - 1).Tag = dhkl
         TreeView_reflectors.Nodes(TreeView_reflectors.Nodes.Count - 1).Checked = True
     End Sub
 
@@ -363,10 +364,15 @@ Partial Public Class ECCI_Diffraction_Condition
                 plan_k(nbplan_to_plot - 1) = coupe(2)
                 plan_l(nbplan_to_plot - 1) = coupe(3)
 
-                ' d_hkl and the structure factor come from the phase's famille list, indexed by
-                ' the count of checked nodes, not from the node text.
-                plan_dhkl(nbplan_to_plot - 1) = les_phases(0).famille(nbplan_to_plot - 1).d_hkl
-                plan_Fact_Struct(nbplan_to_plot - 1) = les_phases(0).famille(nbplan_to_plot - 1).Struct_Fact
+                ' d_hkl and the structure factor come from the family of the same node index. A
+                ' node added by btn_add_to_list has no family and carries its d_hkl in Tag.
+                If tn.Tag Is Nothing Then
+                    plan_dhkl(nbplan_to_plot - 1) = les_phases(0).famille(tn.Index).d_hkl
+                    plan_Fact_Struct(nbplan_to_plot - 1) = les_phases(0).famille(tn.Index).Struct_Fact
+                Else
+                    plan_dhkl(nbplan_to_plot - 1) = tn.Tag
+                    plan_Fact_Struct(nbplan_to_plot - 1) = 0
+                End If
             End If
         Next
 
