@@ -265,6 +265,12 @@ Partial Public Class Grain_Detection
                                     YG_cell(IndexCell) = GY / surface_cell(IndexCell)
 
 
+                                    ' Slots 0..n_point of the queue hold the cell's pixels; their quaternions are
+                                    ' summed, then normalised below into the mean orientation.
+                                    For i = 0 To n_point
+                                        Dim qp As Weldetec = EulToQuat(lo_EBSD.Phi1(PtsXY(i) Mod lo_EBSD.NbpixX, PtsXY(i) \ lo_EBSD.NbpixX), lo_EBSD.Phi0(PtsXY(i) Mod lo_EBSD.NbpixX, PtsXY(i) \ lo_EBSD.NbpixX), lo_EBSD.Phi2(PtsXY(i) Mod lo_EBSD.NbpixX, PtsXY(i) \ lo_EBSD.NbpixX))
+                                        ux += qp.q1 : uy += qp.q2 : uz += qp.q3 : uw += qp.q4
+                                    Next
                                     TempArctan = Math.Sqrt(ux * ux + uy * uy + uz * uz + uw * uw)
                                     Qmoyen.q1 = ux / TempArctan
                                     Qmoyen.q2 = uy / TempArctan
