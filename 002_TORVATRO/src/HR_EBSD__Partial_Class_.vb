@@ -58,6 +58,11 @@ Partial Public Class HR_EBSD
 
                     'First: Read the calibration file
                     HR_EBSD___Read_CALI(fichinfo.fullpath, erreur, lavrg_projgeo, lPCx, lPCy, lDD, True)
+                    ' A file whose map holds fewer points than the opened map cannot fill it.
+                    If erreur = False And lPCx.Length < Map_NbpixX * Map_NbpixY Then
+                        MsgBox___Fail_OK("CALIBRATION FILE: its map holds fewer points than the opened map.")
+                        erreur = True
+                    End If
 
                     'Note: The * file might not be loaded yet. Can't check if both * and CALI are associated on ID
                     'In order to do so we'll wait that the  *  file is loaded. (not at all map not loaded yet !)
@@ -68,9 +73,9 @@ Partial Public Class HR_EBSD
                         TAB_Config_PCX = lavrg_projgeo(0)
                         TAB_Config_PCY = lavrg_projgeo(1)
                         TAB_Config_DD = lavrg_projgeo(2)
-                        ' The copy runs over the current map size, Map_NbpixX * Map_NbpixY. It
-                        ' relies on the calibration maps, sized from the file's own nx and ny,
-                        ' holding at least that many points.
+                        ' The copy runs over the current map size, Map_NbpixX * Map_NbpixY. The
+                        ' calibration maps, sized from the file's own nx and ny, hold at least
+                        ' that many points, since a smaller file was refused above.
                         ReDim TAB_Config_PCx_Local(Map_NbpixX * Map_NbpixY - 1)
                         ReDim TAB_Config_PCy_Local(Map_NbpixX * Map_NbpixY - 1)
                         ReDim TAB_Config_DD__Local(Map_NbpixX * Map_NbpixY - 1)
