@@ -321,7 +321,7 @@ Partial Public Class IMAGES_Analyses
                     Lbl_Result_Durete.Text = "Diameter is out of range (too small), " & vbCrLf & " decrease the ball diameter or increase the load."
                 Else
                     Hardness = 0.204 * NUD_Charge_Durete.Value / (PI) /
-                    Diam_Bille * (Diam_Bille - Sqrt(Diam_Bille * Diam_Bille - Diam_Durete * Diam_Durete))
+                    Diam_Bille / (Diam_Bille - Sqrt(Diam_Bille * Diam_Bille - Diam_Durete * Diam_Durete))
                     Lbl_Result_Durete.Text = "Hardness: " & Hardness.ToString("#.0") & "HB"
                 End If
             End If
