@@ -50,9 +50,7 @@ Friend Module MOD_Statistic
     End Function
 
     Function Max_from_Int2D(ByVal int2d(,) As Integer) As Integer
-        ' Needs at least one element. With none, the Single.MinValue seed reaches CInt and raises
-        ' an OverflowException.
-        Dim Max_from_Int2D_float As Single = Single.MinValue
+        Dim Max_from_Int2D_float As Integer = Integer.MinValue
         For Each Item As Integer In int2d
             If Item > Max_from_Int2D_float Then
                 Max_from_Int2D_float = Item
