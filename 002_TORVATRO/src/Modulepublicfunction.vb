@@ -1331,14 +1331,14 @@ Module Modulepublicfunction
         ' la table des symétries qui est en cours d'utilisation
         ' le nombre de point dans cette table
         '========================================================================
-        Dim TabSym As DataTable = lo_E_3D.LesMatSyms(laphase - 1)
-        Dim nbsym As Integer = TabSym.Rows.Count
         If laphase = 0 Then
             jetIPF = Color.FromArgb(255, 0, 0, 0)
         Else
             If laphasechoisie <> laphase Then
                 jetIPF = Color.FromArgb(255, 255, 255, 255)
             Else
+                Dim TabSym As DataTable = lo_E_3D.LesMatSyms(laphase - 1)
+                Dim nbsym As Integer = TabSym.Rows.Count
                 '=============================================================================
                 ' Calcul de la figure inverse ici
                 ' on défini la position de la figure inverse en effectuant une rotations 
