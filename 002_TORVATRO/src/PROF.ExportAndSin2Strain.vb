@@ -236,7 +236,7 @@ Partial Public Class PROF
         End Select
         '----------------------------------------------
         '--Effectue le lissage ------------------------
-        n = CInt(Largeur / 2)
+        n = Largeur \ 2
         ' Only centre points are smoothed, so the window never leaves the array.
         For i = n To les_scans(le_scan).Nb_Donnees_lu - 1 - n
             Norm = 0
