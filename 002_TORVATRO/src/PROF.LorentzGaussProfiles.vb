@@ -416,6 +416,7 @@ Partial Public Class PROF
                     h_fin = Math.Min(k, .Nb_Donnees_lu - 1)
 
                     Rap_err_Intens_mid = VMax(h_deb)
+                    max = h_deb
 
                     For k = h_deb To h_fin
                         Y_obs = VMax(k)
