@@ -109,6 +109,28 @@ Public Class CreatorJobTests
             End Sub)
     End Sub
 
+    ' Laminates on a map taller than wide, and on a square map with thin layers inclined at 25
+    ' degrees, are built with every band and colour the map up to its last row.
+    <Fact>
+    Public Sub LaminatesAreBuiltOnATallMapAndWithInclinedThinLayers()
+        Avec_Creator(
+            Sub(f, fichiers, dit)
+                Controle(Of Button)(f, "btn_menu_lam").PerformClick()
+                Application.DoEvents()
+                Controle(Of NumericUpDown)(f, "NUD_NbpixX").Value = 40
+                Controle(Of NumericUpDown)(f, "NUD_NbpixY").Value = 120
+                Controle(Of Button)(f, "btn_laminates").PerformClick()
+                Assert.NotEqual(0, CType(Champ(f, "tabpixcolor"), Drawing.Color(,))(0, 119).ToArgb)
+                Controle(Of NumericUpDown)(f, "NUD_NbpixX").Value = 100
+                Controle(Of NumericUpDown)(f, "NUD_NbpixY").Value = 100
+                Controle(Of NumericUpDown)(f, "NUD_lam_th1").Value = 5
+                Controle(Of NumericUpDown)(f, "NUD_lam_th2").Value = 5
+                Controle(Of NumericUpDown)(f, "NUD_lam_inc").Value = 25
+                Assert.NotEqual(0, CType(Champ(f, "tabpixcolor"), Drawing.Color(,))(99, 99).ToArgb)
+                Assert.Empty(dit)
+            End Sub)
+    End Sub
+
     ' A laminate's layer 1 first given a cut .orli.torvatro file (the read fails), then a whole one
     ' written by the window's own writer: the second load succeeds.
     <Fact>

@@ -167,6 +167,31 @@ Public Class DicoIndexationJobTests
         End Try
     End Sub
 
+    ' A plane ticked alone, the second one under the second phase, gets that family's d_hkl and
+    ' structure factor, not those of a family of the first phase.
+    <Fact>
+    Public Sub ATickedPlaneGetsTheDSpacingOfItsOwnFamily()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim f As TORVATRO.Dico_Indexation = Nothing
+        Try
+            f = OuvreDico(dir)
+            MetLesPhases(f, {"TORVATRO_Fe_alpha.xml", "TORVATRO_Fe_gamma.xml"}, {2, 2})
+            Dim reflecteurs As Windows.Forms.TreeView = Membre(f, "TreeView_reflectors")
+            For Each phase As Windows.Forms.TreeNode In reflecteurs.Nodes
+                For Each plan As Windows.Forms.TreeNode In phase.Nodes
+                    plan.Checked = (phase.Index = 1 And plan.Index = 1)
+                Next
+            Next
+            Appelle(f, "read_donnees")
+            Dim famille = CType(Membre(f, "les_phases"), TORVATRO.Structure_Phase())(1).famille(1)
+            Assert.Equal(famille.d_hkl, CType(Membre(f, "plan_dhkl"), Single())(0))
+            Assert.Equal(famille.Struct_Fact, CType(Membre(f, "plan_Fact_Struct"), Single())(0))
+        Finally
+            FermeDico(f, dir)
+        End Try
+    End Sub
+
     ' With zone boxes of 40 pixels on a 160 x 120 pattern, few band crossings fall inside the
     ' margin; the dictionary is still made and keeps the crossings found.
     <Fact>

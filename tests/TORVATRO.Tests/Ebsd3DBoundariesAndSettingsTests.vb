@@ -45,6 +45,23 @@ Public Class Ebsd3DBoundariesAndSettingsTests
         Assert.Equal(0.0, CDbl(e3d.ttheta3DZ(0, 0, 0)), 3)
     End Sub
 
+    ' The IPF colour of a 3-D point: a point of phase 0 is black, one of another phase than the
+    ' chosen one white.
+    <Fact>
+    Public Sub E3D_IpfColourOfPhaseZeroIsBlack()
+        Dim e3d = Activator.CreateInstance(Prog.GetType("TORVATRO.E_3D", True))
+        Dim cubic = Run("Modulepublicfunction", "SymMatLoad_3d", "Cubic")
+        Dim tables = Array.CreateInstance(cubic.GetType(), 1)
+        tables.SetValue(cubic, 0)
+        e3d.LesMatSyms = tables
+        Global_("lo_E_3D").SetValue(Nothing, e3d)
+
+        Dim noir = CType(Run("Modulepublicfunction", "jetIPF", 0.0F, 1.0F, 0.1F, 0.2F, 0.3F, 0.0F, 0.0F, 1.0F, "Cubic"), Color)
+        Dim blanc = CType(Run("Modulepublicfunction", "jetIPF", 1.0F, 2.0F, 0.1F, 0.2F, 0.3F, 0.0F, 0.0F, 1.0F, "Cubic"), Color)
+        Assert.Equal(Color.Black.ToArgb(), noir.ToArgb())
+        Assert.Equal(Color.White.ToArgb(), blanc.ToArgb())
+    End Sub
+
     ' A 4 x 3 map drawn 2 pixels per point, with a 20 degree boundary between columns 1 and 2
     ' and a 2 degree one under point (3, 0).
     <Fact>

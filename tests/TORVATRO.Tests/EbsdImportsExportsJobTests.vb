@@ -582,6 +582,28 @@ Public Class EbsdImportsExportsJobTests
         End Try
     End Sub
 
+    ' An .ang of cubic iron and hexagonal titanium: each phase of the header gets the Laue group of
+    ' its space group (m-3m is 11, 6/mmm is 9).
+    <Fact>
+    Public Sub AngPhasesGetTheLaueGroupOfTheirSpaceGroup()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim ang = IO.Path.Combine(dir, "deux.ang")
+            File.WriteAllLines(ang, {"# TEM_PIXperUM          1.000000", "#", "# Phase 1", "# MaterialName  " & vbTab & "Iron",
+                "# LatticeConstants      2.870 2.870 2.870  90.000  90.000  90.000", "#", "# Phase 2", "# MaterialName  " & vbTab & "Titanium",
+                "# LatticeConstants      2.950 2.950 4.680  90.000  90.000  120.000", "#", "# GRID: SqrGrid", "# XSTEP: 1.000000", "# YSTEP: 1.000000",
+                "# NCOLS_ODD: 2", "# NCOLS_EVEN: 2", "# NROWS: 1", "#", "  0.1 0.2 0.3  0.00000  0.00000 100.0  0.900  1  0  0.500",
+                "  0.1 0.2 0.3  1.00000  0.00000 100.0  0.900  2  0  0.500"})
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = ang
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = dir
+            Dim import As New TORVATRO.EBSD_Imports
+            import.read_ANG_header(ang, dir, "deux____")
+            Assert.Equal({11, 9}, import.LEBSD.les_phases.Select(Function(p) p.Laue_Grp).ToArray())
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     ' An .ang whose phase has no MaterialName line: the header reader shows its "Error NbPhase"
     ' and ends without a fault (the phase count was kept, and the phase loop read the empty name).
     <Fact>

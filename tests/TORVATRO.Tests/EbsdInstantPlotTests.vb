@@ -158,4 +158,36 @@ Public Class EbsdInstantPlotTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
+    ' Choosing the TXT export after the CTF one enables the orientation count and sets it to every
+    ' pixel of the map, as the other formats that use it do.
+    <Fact>
+    Public Sub TextExportEnablesTheOrientationCount()
+        Ctrl(Of RadioButton)(carte, "RB_export_to_ctf").Checked = True
+        Ctrl(Of RadioButton)(carte, "RB_export_to_txt").Checked = True
+        Dim nbor = Ctrl(Of NumericUpDown)(carte, "NUD_export_nbor")
+        Assert.True(nbor.Enabled)
+        Assert.Equal(200D, nbor.Value)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' The grain CSV lists each neighbour once, and it is written in full when the disorientation
+    ' averages were computed for one grain less (entries 0 to nbgrain - 1).
+    <Fact>
+    Public Sub GrainCsvListsEachNeighbourOnceAndIsWrittenWhenTheAveragesHoldOneGrainLess()
+        Dim csv = Path.Combine(dossier, "TORVATRO_OUT_InfosGrains.csv")
+        Using t = OdfClmnJobTests.Repond(New Queue(Of String), New List(Of String))
+            carte.GetType().GetMethod("btn_writeout_grainfile_Click", Tous).Invoke(carte, {Nothing, EventArgs.Empty})
+        End Using
+        Dim n = TORVATRO.ModulepublicDeclarations.nbgrain
+        Assert.Equal(2, n)
+        Assert.Equal({"1", "2"}, File.ReadAllLines(csv)(1).Split(","c).Skip(33))
+        TORVATRO.ModulepublicDeclarations.avdesoaver = New Single(n - 1) {}
+        TORVATRO.ModulepublicDeclarations.avdesoaverMAX = New Single(n - 1) {}
+        TORVATRO.ModulepublicDeclarations.avdesograv = New Single(n - 1) {}
+        TORVATRO.ModulepublicDeclarations.avdesogravMAX = New Single(n - 1) {}
+        carte.GetType().GetMethod("writeinfosgrains2", Tous).Invoke(carte, {0, 0})
+        Assert.Equal(n + 1, File.ReadAllLines(csv).Length)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
 End Class

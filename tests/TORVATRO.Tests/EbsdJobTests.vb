@@ -62,6 +62,28 @@ Public Class EbsdJobTests
             Directory.Delete(dir, True)
         End Try
     End Sub
+    ' A map read by the XML map reader (100 x 75 points): MAD takes the MADMap values, not the
+    ' IPF ones.
+    <Fact>
+    Public Sub XmlMapReaderTakesMadFromTheMadMap()
+        Dim dir = Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        Try
+            Dim carte = Function(f As Func(Of Integer, Single)) Convert.ToBase64String(Enumerable.Range(0, 7500).SelectMany(Function(k) BitConverter.GetBytes(f(k))).ToArray())
+            Dim xml = IO.Path.Combine(dir, "carte.xml")
+            File.WriteAllText(xml, "<Map><TRTREMHeader>" & carte(Function(k) 200) & "</TRTREMHeader><PhaseMap>" & carte(Function(k) 1) & "</PhaseMap><PQMap>" &
+                carte(Function(k) 150) & "</PQMap><NIndexedMap>" & carte(Function(k) 8) & "</NIndexedMap><MADMap>" & carte(Function(k) k / 1000.0F) &
+                "</MADMap><ipfx>" & Convert.ToBase64String(Enumerable.Repeat(CByte(77), 7500).ToArray()) & "</ipfx></Map>")
+            TORVATRO.ModulepublicDeclarations.datafilefull_TORVATRO = xml
+            Dim map As New TORVATRO.EBSD With {.les_phases = {New TORVATRO.Structure_Phase With {.SYM = "O"}}}
+            map.Read_EBSD_BCF(0)
+            Assert.Equal(203 / 1000.0F, map.MAD(3, 2))
+            Assert.Equal(1.0F, map.Phase(3, 2))
+            Assert.Equal(150.0F, map.BC(3, 2))
+        Finally
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
     Private Shared Function Run(moduleName As String, method As String, ParamArray args() As Object) As Object
         Return GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO." & moduleName, True).GetMethod(method).Invoke(Nothing, args)
     End Function

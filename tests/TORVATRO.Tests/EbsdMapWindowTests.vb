@@ -110,4 +110,74 @@ Public Class EbsdMapWindowTests
             Assert.Equal({h, k, l}, CType(p.Vect_to_Miller_IPF(x, y, z), Integer()))
         End Using
     End Sub
+
+    ' Line intercepts on a map whose rows are twice as far apart as its columns: the horizontal
+    ' chart spans the rows at the row step and the vertical chart the columns at the column step,
+    ' and the exported distances from top and from left use the same steps (the steps were
+    ' swapped, cutting off or squeezing the points).
+    <Fact>
+    Public Sub LineInterceptChartsAndFileUseTheRowStepForRowsAndTheColumnStepForColumns()
+        EbsdMapFaultsTests.Sur_La_Carte(
+            Sub(dossier, fichiers, dit)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim e = TORVATRO.ModulepublicDeclarations.lo_EBSD
+                e.stepY = 2 * e.stepX
+                EbsdMapFaultsTests.Clique(f, "btn_intercetps_Click")
+                Assert.Equal(CDbl(e.NbpixY * e.stepY), EbsdMapFaultsTests.Champ(Of DataVisualization.Charting.Chart)(f, "Chart_intercepts_X").ChartAreas(0).AxisX.Maximum, 3)
+                Assert.Equal(CDbl(e.NbpixX * e.stepX), EbsdMapFaultsTests.Champ(Of DataVisualization.Charting.Chart)(f, "Chart_intercepts_Y").ChartAreas(0).AxisX.Maximum, 3)
+                EbsdMapFaultsTests.Clique(f, "btn_export_line_intercepts_Click")
+                Dim lignes = IO.File.ReadAllLines(IO.Path.Combine(dossier, "TORVATRO_OUT_LINE_INTERCEPTS.txt"))
+                Dim vertical = Array.FindIndex(lignes, Function(l) l.Contains("VERTICAL INTEGRATION"))
+                Assert.StartsWith((3 * e.stepY).ToString & "  ", lignes(10 + 3))
+                Assert.StartsWith((3 * e.stepX).ToString & "  ", lignes(vertical + 10 + 3))
+            End Sub, 40, 30, 0.5)
+    End Sub
+
+    ' Boundaries coloured by their disorientation axis, after the pixel left of the Goss / cube
+    ' boundary became unindexed (phase 0) with its boundary angle kept: the layer is drawn, the
+    ' rest of that boundary with it (the phase-0 pixel looked up symmetry table -1 and the
+    ' drawing stopped).
+    <Fact>
+    Public Sub AxisColouredBoundariesSkipAnUnindexedPixelAndDrawTheRest()
+        Sur_La_Carte(
+            Sub(dossier)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim e = TORVATRO.ModulepublicDeclarations.lo_EBSD
+                If e.ttheta Is Nothing Then e.desoaxecarte(False)
+                EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_GB_only").Checked = False
+                Assert.InRange(e.ttheta(5 * e.NbpixX + 19, 0), 40 * Math.PI / 180, 50 * Math.PI / 180)
+                e.Phase(19, 5) = 0
+                Dim fond = EbsdMapFaultsTests.Champ(Of PictureBox)(f, "PictureBox1").BackgroundImage
+                Dim pas = fond.Width / e.NbpixX
+                Using image As New Drawing.Bitmap(fond.Width, fond.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
+                    f.GetType().GetMethod("draw_TALLAZA_AXES_COLOR", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Drawing.Graphics.FromImage(image), 0.0F, 0.0F, 1, Drawing.Color.Black, False, 0, 0})
+                    Assert.True(image.GetPixel(CInt(20 * pas), CInt(6.5 * pas)).A > 0)
+                End Using
+            End Sub)
+    End Sub
+
+    ' Sample X against the hexagonal directions [1 0 0] and [0 1 0] (a1 and a2) with x along a, on
+    ' the pixels of unrotated orientation: both angles are 0° (the loaded HEXAGONAL phase missed
+    ' the hexagonal conversion, and the conversion put [1 0 0] 49° off x).
+    <Fact>
+    Public Sub AngleOfSampleXToAHexagonalAAxisIsZeroWithXAlongA()
+        Sur_La_Carte(
+            Sub(dossier)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim e = TORVATRO.ModulepublicDeclarations.lo_EBSD
+                e.LesSyms(0) = "HEXAGONAL"
+                e.LesMatSyms(0) = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Modulepublicfunction", True).GetMethod("SymMatLoad_3d").Invoke(Nothing, {"Hexagonal"})
+                Assert.True(EbsdMapFaultsTests.Champ(Of RadioButton)(f, "RB_x_in_a").Checked)
+                EbsdMapFaultsTests.Champ(Of NumericUpDown)(f, "NUD_angleaxis_X").Value = 1
+                EbsdMapFaultsTests.Champ(Of NumericUpDown)(f, "NUD_angleaxis_Y").Value = 0
+                EbsdMapFaultsTests.Champ(Of NumericUpDown)(f, "NUD_angleaxis_Z").Value = 0
+                EbsdMapFaultsTests.Champ(Of NumericUpDown)(f, "NUD_angleaxis_W").Value = 0
+                For Each uv In {New Integer() {1, 0}, New Integer() {0, 1}}
+                    EbsdMapFaultsTests.Champ(Of NumericUpDown)(f, "NUD_angleaxis_U").Value = uv(0)
+                    EbsdMapFaultsTests.Champ(Of NumericUpDown)(f, "NUD_angleaxis_V").Value = uv(1)
+                    EbsdMapFaultsTests.Clique(f, "btn_plot_AngleAxis_Click")
+                    Assert.InRange(TORVATRO.ModulepublicDeclarations.currentmap.lesdonneesdelamap(30, 5), 0.0F, 0.5F)
+                Next
+            End Sub)
+    End Sub
 End Class

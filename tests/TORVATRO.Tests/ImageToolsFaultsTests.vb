@@ -313,4 +313,18 @@ Public Class ImageToolsFaultsTests
             Assert.Equal(0, ecarts)
         End Using
     End Sub
+
+    ' Image Analyses, Brinell with a 10 mm ball, 5000 N and a 3 mm indent:
+    ' HB = 0.204·F / (π·D·(D − √(D² − d²))) = 70.5.
+    <Fact>
+    Public Sub Image_analyses_Brinell_hardness_of_a_3_mm_indent()
+        Using f As New TORVATRO.IMAGES_Analyses()
+            Coche(f, "RdB_Brinell")
+            Ctrl(Of NumericUpDown)(f, "NUD_Diam_Brinell").Value = 10
+            Ctrl(Of NumericUpDown)(f, "NUD_Charge_Durete").Value = 5000
+            Ctrl(Of NumericUpDown)(f, "NUD_Lg_Durete_X").Value = 3
+            f.GetType().GetMethod("Calcul_Durete", Tous).Invoke(f, Nothing)
+            Assert.Equal(70.49, CDbl(CSng(f.GetType().GetField("Hardness", Tous).GetValue(f))), 2)
+        End Using
+    End Sub
 End Class

@@ -254,6 +254,20 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
+    ' Picking the Beta-fibre fills the angle boxes with its range: phi2 from 0 to 90 between the
+    ' path's ends (35.3, 45, 0) and (35.3, 45, 90).
+    <Fact>
+    Public Sub TheBetaFibreFillsTheBoxesWithItsRange()
+        Dans_Un_Dossier(
+            Sub(dossier)
+                Composantes_D_Une_Liste(0, 0, 0)
+                CType(Controle("Components_XIPF", "CB_Ideal"), ComboBox).SelectedItem = "Beta-fibre"
+                Assert.True(CType(Controle("Components_XIPF", "CB_fibre"), CheckBox).Checked)
+                Assert.Equal({35.3F, 35.3F, 45.0F, 45.0F, 0.0F, 90.0F},
+                             {"TB_P1", "TB_P1max", "TB_P0", "TB_P0max", "TB_P2", "TB_P2max"}.Select(Function(n) CSng(Controle("Components_XIPF", n).Text)))
+            End Sub)
+    End Sub
+
     ' A half-turn typed as Euler angles took its axis from the rounding noise of the
     ' Euler matrix, so (300, 90, 240) turned the list about Z instead of about its own axis.
     <Fact>

@@ -290,4 +290,41 @@ Public Class ProfilesFaultsTests
         Assert.Equal(38.47F, New TORVATRO.PROF().Fonct_Dtheta(0.15406F, a, a, a, al, al, al, 4, 1, 0, 0), 1)
     End Sub
 
+    ' Savitzky-Golay smoothing of a parabola gives the parabola back at every centre point, for
+    ' each degree and width the chart offers (widths 5, 7 and 9).
+    <Fact>
+    Public Sub SavitzkyGolayKeepsAParabolaAtEveryWidth()
+        Dim lu As New TORVATRO.PROF()
+        lu.les_scans.Add(New TORVATRO.Scan With {.Nb_Donnees_lu = 21, .X_intensTOUT = Enumerable.Range(0, 21).Select(Function(i) CSng(i * i)).ToArray()})
+        For Each r In {({2, 5}), ({2, 7}), ({2, 9}), ({4, 7}), ({4, 9})}
+            lu.Savitzky_Golay(0, r(0), r(1))
+            For i = r(1) \ 2 To 20 - r(1) \ 2
+                Assert.Equal(i * i, lu.I_Smooth(i), 2)
+            Next
+        Next
+    End Sub
+
+    ' Lorentz fit of a Cr-tube steel scan (901 points from 120 to 165 degrees) with a weak
+    ' austenite (220) peak of 4 counts listed first and a ferrite (211) peak whose window starts
+    ' at its top: the ferrite window is centred on that top and gives the ferrite lattice
+    ' parameter, rather than being moved onto the austenite peak.
+    <Fact>
+    Public Sub LorentzFitCentresAWindowStartingAtItsPeakTop()
+        Dim lu As New TORVATRO.PROF With {.Nb_Donnees_lu = 901, .Long_Onde_Moy = 2.291}
+        Dim sc As New TORVATRO.Scan With {.Nb_Donnees_lu = 901, .Long_Onde_Moy = 2.291, .Fit_nb_phase = 2, .BkGd_intens = New Single(900) {},
+            .Deux_theta = Enumerable.Range(0, 901).Select(Function(n) CSng(120 + n * 0.05)).ToArray()}
+        sc.X_intensTOUT = sc.Deux_theta.Select(Function(t) CSng(4 / (1 + ((t - 128.78) / 0.4) ^ 2) + 1000 / (1 + ((t - 156.49) / 0.4) ^ 2))).ToArray()
+        For Each r In {({0, 0.3593, 2, 2, 0, 127, 130.4}), ({1, 0.2866, 2, 1, 1, 156.5, 159})}
+            Dim i = CInt(r(0))
+            sc.Code_Phase(i) = 7 : sc.Fit_nb_planParPhase(i) = 1 : sc.Fit_param_a(i) = CSng(r(1))
+            sc.Fit_hkl(i, 0, 0) = CInt(r(2)) : sc.Fit_hkl(i, 0, 1) = CInt(r(3)) : sc.Fit_hkl(i, 0, 3) = CInt(r(4))
+            sc.Fit_peak_deb(i, 0) = CSng(r(5)) : sc.Fit_peak_fin(i, 0) = CSng(r(6))
+            sc.Fit_FWHM(i, 0) = 0.8F : sc.Fit_intens(i, 0) = 500
+        Next
+        lu.les_scans.Add(sc)
+        lu.Fit_Lorentz(0)
+        Assert.InRange((sc.Fit_peak_deb(1, 0) + sc.Fit_peak_fin(1, 0)) / 2, 156.3F, 156.7F)
+        Assert.InRange(sc.Fit_param_a(1), 0.2862F, 0.287F)
+    End Sub
+
 End Class

@@ -87,6 +87,15 @@ Public Class PublicFunctionsTests
         Assert.Equal(Color.White.ToArgb, at(rev, 0))
     End Sub
 
+    ' MOD_Statistic's maximum of a 2D integer array returns the largest element exactly, also above
+    ' 2^24 and at Integer.MaxValue.
+    <Fact>
+    Public Sub MaximumOfA2DIntegerArrayIsExact()
+        Dim maxi = Prog.GetType("TORVATRO.MOD_Statistic", True).GetMethod("Max_from_Int2D")
+        Assert.Equal(16777217, CInt(maxi.Invoke(Nothing, {New Integer(,) {{1, 16777217}, {3, 4}}})))
+        Assert.Equal(Integer.MaxValue, CInt(maxi.Invoke(Nothing, {New Integer(,) {{Integer.MaxValue, 0}}})))
+    End Sub
+
     ' Total-variation denoising (Public_Denoising) as the EBSD map's TVD filter runs it on Phi1, Phi0
     ' and Phi2, with the window's lambda, tau and iteration count: a lone high pixel on a flat map is
     ' pulled down toward its neighbours, not raised.

@@ -42,6 +42,32 @@ Public Class TemEcciJobTests
         fenetre.Close()
     End Sub
 
+    ' With the first reflector unticked, the second one gets its own family's d_hkl and structure
+    ' factor; a plane added to the list keeps the d_hkl worked out for it, with no family of its own.
+    <Fact>
+    Public Sub EcciTickedAndAddedPlanesGetTheirOwnDSpacing()
+        Dim fenetre As New TORVATRO.ECCI_Diffraction_Condition
+        fenetre.Show()
+        Application.DoEvents()
+        Dim prive = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each n As TreeNode In Ctrl(Of TreeView)(fenetre, "TreeView_reflectors").Nodes
+            n.Checked = (n.Index = 1)
+        Next
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_H").Value = 1
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_K").Value = 1
+        Ctrl(Of NumericUpDown)(fenetre, "NUD_L").Value = 2
+        GetType(TORVATRO.ECCI_Diffraction_Condition).GetMethod("btn_add_to_list_Click", prive).Invoke(fenetre, {fenetre, EventArgs.Empty})
+        GetType(TORVATRO.ECCI_Diffraction_Condition).GetMethod("read_donnees", prive).Invoke(fenetre, Nothing)
+        Dim d = CType(GetType(TORVATRO.ECCI_Diffraction_Condition).GetField("plan_dhkl", prive).GetValue(fenetre), Single())
+        Dim f = CType(GetType(TORVATRO.ECCI_Diffraction_Condition).GetField("plan_Fact_Struct", prive).GetValue(fenetre), Single())
+        Dim famille = TORVATRO.Declaration_indexation.les_phases(0).famille(1)
+        Assert.Equal(famille.d_hkl, d(0))
+        Assert.Equal(famille.Struct_Fact, f(0))
+        Assert.Equal(CDbl(Ctrl(Of NumericUpDown)(fenetre, "NUD_aa").Value) / Math.Sqrt(6), d(1), 5)
+        Assert.Equal(0.0F, f(1))
+        fenetre.Close()
+    End Sub
+
     ' (3 3 1) of CoCrV (a = 0.359 nm): d = a / √19, Bragg angle 0.87° at 200 kV, 18.43° of one tilt.
     <Fact>
     Public Sub TemTwoBeamConditionsOfCoCrV331UnderTheMouse()
