@@ -268,7 +268,9 @@ Partial Public Class Grain_Detection
                                     ' Slots 0..n_point of the queue hold the cell's pixels; their quaternions are
                                     ' summed, then normalised below into the mean orientation.
                                     For i = 0 To n_point
-                                        Dim qp As Weldetec = EulToQuat(lo_EBSD.Phi1(PtsXY(i) Mod lo_EBSD.NbpixX, PtsXY(i) \ lo_EBSD.NbpixX), lo_EBSD.Phi0(PtsXY(i) Mod lo_EBSD.NbpixX, PtsXY(i) \ lo_EBSD.NbpixX), lo_EBSD.Phi2(PtsXY(i) Mod lo_EBSD.NbpixX, PtsXY(i) \ lo_EBSD.NbpixX))
+                                        pointc = PtsXY(i) Mod lo_EBSD.NbpixX
+                                        iend = PtsXY(i) \ lo_EBSD.NbpixX
+                                        Dim qp As Weldetec = EulToQuat(lo_EBSD.Phi1(pointc, iend), lo_EBSD.Phi0(pointc, iend), lo_EBSD.Phi2(pointc, iend))
                                         ux += qp.q1 : uy += qp.q2 : uz += qp.q3 : uw += qp.q4
                                     Next
                                     TempArctan = Math.Sqrt(ux * ux + uy * uy + uz * uz + uw * uw)
