@@ -328,7 +328,7 @@ Partial Public Class Creator
                 tabpixgrainID = New Integer(nbpixX - 1, nbpixY - 1) {}
                 inclination = system.Convert.ToDouble(NUD_lam_inc.Value) * Math.PI / 180.0
 
-                Dim ep1, ep2, ep3, chgtperiode As Single
+                Dim ep1, ep2, ep3 As Single
                 ep1 = system.Convert.ToSingle(NUD_lam_th1.Value)
                 ' ep1, ep2 and ep3 are cumulative band ends within one period. For example,
                 ' thicknesses 5, 3 and 2 give 5, 8 and 10, and one period spans 10.
@@ -352,13 +352,6 @@ Partial Public Class Creator
                 ' corner. For example, 100x100 gives about 141.4.
                 epaisseuracarte = Math.Sqrt(nbpixX ^ 2 + nbpixY ^ 2)
 
-                ' Only a positive inclination stretches the period. Zero or negative values use
-                ' nbpixX as it stands.
-                If inclination > 0 Then
-                    chgtperiode = nbpixX / Math.Cos(inclination)
-                Else
-                    chgtperiode = nbpixX
-                End If
                 ' This is the count of band instances the loop below numbers, up to the map
                 ' diagonal; it sizes the grain tables and the random texture. For example,
                 ' 100x100 pixels, ep3 10 and two layers give 30.
