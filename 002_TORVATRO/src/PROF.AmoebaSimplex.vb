@@ -74,8 +74,6 @@ Partial Public Class PROF
                         iter = iter + ndim
                         Exit Do
                     End If
-                Else
-                    iter = iter - 1
                 End If
             Loop
         Loop
