@@ -278,14 +278,22 @@ Partial Public Class PROF_Fit_Param
     End Sub
 
     ''' <summary>
-    ''' Keeps i = -(h + k) whenever h or k loses focus. There is no Try here, so both boxes must
-    ''' hold numbers CSng accepts.
+    ''' Keeps i = -(h + k) whenever h or k loses focus. While either box holds no number CSng
+    ''' accepts, i keeps its old value.
     ''' </summary>
     Private Sub tb_calc_h_Validated(sender As Object, e As EventArgs) Handles tb_calc_k.Validated, tb_calc_h.Validated
-        tb_calc_i.Text = -CSng(tb_calc_h.Text) - CSng(tb_calc_k.Text)
+        Try
+            tb_calc_i.Text = -CSng(tb_calc_h.Text) - CSng(tb_calc_k.Text)
+        Catch ex As Exception
+
+        End Try
     End Sub
     Private Sub tb_calc_u_Validated(sender As Object, e As EventArgs) Handles tb_calc_v.Validated, tb_calc_u.Validated
-        tb_calc_t.Text = -CSng(tb_calc_u.Text) - CSng(tb_calc_v.Text)
+        Try
+            tb_calc_t.Text = -CSng(tb_calc_u.Text) - CSng(tb_calc_v.Text)
+        Catch ex As Exception
+
+        End Try
     End Sub
 
     Private Sub Panel1_MouseDown(sender As Object, e As MouseEventArgs) Handles Label4.MouseDown
