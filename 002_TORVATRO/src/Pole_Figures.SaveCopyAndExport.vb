@@ -488,7 +488,9 @@ Partial Public Class Pole_Figures
         For i = Lo_xipf_trace.Les_figure_pole.Count To 1 Step -1
             If Lo_xipf_trace.Les_figure_pole.Item(i - 1).PF_Type = "REC" Then
                 index_pf += 1
-                With Lo_xipf_trace.Les_figure_pole.Item(i - 1)
+                ' A copy is saved, so the figures on screen keep their own arrays and stay REC.
+                Dim la_copie As Pole_Figure = CType(Lo_xipf_trace.Les_figure_pole.Item(i - 1).Clone(), Pole_Figure)
+                With la_copie
                     ' With VB upper bounds, each array has Nbe_Cour+1 by Nbe_Cases+1 cells, and
                     ' the loops set indices 0 to N-1. New Single arrays start at 0.
                     .bdf_inf_reg = New Single(.Nbe_Cour, .Nbe_Cases) {}
@@ -504,7 +506,7 @@ Partial Public Class Pole_Figures
                     Next i1
                     .la_phase = Lo_xipf_trace.Lo_Sample.la_Phase
                 End With
-                un_exptf.List_PF.Add(Lo_xipf_trace.Les_figure_pole.Item(i - 1))
+                un_exptf.List_PF.Add(la_copie)
             End If
         Next
         ' The count is the number of REC figures found, not the size of Les_figure_pole.
