@@ -524,9 +524,8 @@ Public Class Scan
             FileGet(Num_Fichier, ROI_Indice_fin)
 
             FileGet(Num_Fichier, Fit_nb_phase)
-            ' When Fit_nb_phase is 0 or less, no phase slot is read and every fit array keeps its
-            ' current values.
-            If Fit_nb_phase > 0 Then
+            ' write_bin always writes all 4 phase slots, so all 4 are read whatever Fit_nb_phase
+            ' holds.
                 For i = 0 To 3
                     FileGet(Num_Fichier, Fit_param_a(i))
                     FileGet(Num_Fichier, fit_delta_param_a(i))
@@ -563,7 +562,6 @@ Public Class Scan
                         FileGet(Num_Fichier, fit_delta_FWHM(i, j))
                     Next j
                 Next i
-            End If
 
             FileGet(Num_Fichier, Fit_Wrp)
             FileGet(Num_Fichier, Fit_Wrp_bas)
