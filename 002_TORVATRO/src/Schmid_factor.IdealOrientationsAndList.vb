@@ -244,7 +244,7 @@ Partial Public Class Schmid_factor
 
 
         'maj de l orientation si elle existe
-        If Lattice3D IsNot Nothing And Lattice3D.IsHandleCreated = True Then
+        If My.Forms.m_Lattice3D IsNot Nothing AndAlso Lattice3D.IsHandleCreated = True Then
 
             ' Reached only when the lattice window exists and has a handle, so the view is not
             ' updated before it is shown.
@@ -260,14 +260,14 @@ Partial Public Class Schmid_factor
             largR = PRM_comp_color(i).R
             largG = PRM_comp_color(i).G
             largB = PRM_comp_color(i).B
-            lparam1 = lo_EBSD.les_phases(CInt(NUDPhase.Value)).latt_a
-            lparam2 = lo_EBSD.les_phases(CInt(NUDPhase.Value)).Latt_b
-            lparam3 = lo_EBSD.les_phases(CInt(NUDPhase.Value)).latt_c
-            lparam4 = lo_EBSD.les_phases(CInt(NUDPhase.Value)).latt_al
-            lparam5 = lo_EBSD.les_phases(CInt(NUDPhase.Value)).latt_be
-            lparam6 = lo_EBSD.les_phases(CInt(NUDPhase.Value)).latt_ga
-            lsyms = lo_EBSD.LesSyms(CInt(NUDPhase.Value))
-            la_phase_courante = lo_EBSD.les_phases(CInt(NUDPhase.Value))
+            lparam1 = lo_EBSD.les_phases(CInt(NUDPhase.Value - 1)).latt_a
+            lparam2 = lo_EBSD.les_phases(CInt(NUDPhase.Value - 1)).Latt_b
+            lparam3 = lo_EBSD.les_phases(CInt(NUDPhase.Value - 1)).latt_c
+            lparam4 = lo_EBSD.les_phases(CInt(NUDPhase.Value - 1)).latt_al
+            lparam5 = lo_EBSD.les_phases(CInt(NUDPhase.Value - 1)).latt_be
+            lparam6 = lo_EBSD.les_phases(CInt(NUDPhase.Value - 1)).latt_ga
+            lsyms = lo_EBSD.LesSyms(CInt(NUDPhase.Value - 1))
+            la_phase_courante = lo_EBSD.les_phases(CInt(NUDPhase.Value - 1))
             Lattice3D.change_Orientation(lphi1, lphi, lphi2, la_phase_courante, PRM_comp_color(i))
         End If
     End Sub
