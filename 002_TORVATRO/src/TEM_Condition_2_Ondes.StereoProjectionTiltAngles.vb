@@ -328,7 +328,7 @@ Partial Public Class TEM_Condition_2_Ondes
 
                 ' la_dir_ZA must gain its element here before the lines below read la_dir_ZA(aaa).
                 ' This depends on the list having been cleared above.
-                la_dir_ZA.Add(Miller_To_Ortho_DIRECTION(la_dir_ZA_integer.Item(aaa).X, la_dir_ZA_integer.Item(aaa).Y, la_dir_ZA_integer.Item(aaa).Z, lesplans.Item(aaa).laphasefull, le_type_de_groupe))
+                la_dir_ZA.Add(Miller_To_Ortho_DIRECTION(la_dir_ZA_integer.Item(aaa).X, la_dir_ZA_integer.Item(aaa).Y, la_dir_ZA_integer.Item(aaa).Z, les_phases(0), le_type_de_groupe))
 
 
                 'application de la matrice de rotation
