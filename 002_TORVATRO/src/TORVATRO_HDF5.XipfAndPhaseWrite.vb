@@ -188,7 +188,7 @@ Partial Module TORVATRO_HDF5
             Dim subgroup_odf_info As Int64 = H5G.create(subgroupe_id_couranth5, "ODF", 0, 0, 0)
             hdf5_write_integer_H5T_NATIVE_INT32(subgroup_odf_info, "Lmaxp", L_XIPF.l_ODF.Lmaxp)
             hdf5_write_integer_H5T_NATIVE_INT32(subgroup_odf_info, "Lmaxpp", L_XIPF.l_ODF.lmaxpp)
-            hdf5_write_integer_H5T_NATIVE_INT32(subgroup_odf_info, "Lmaxp", L_XIPF.l_ODF.lmaxi)
+            hdf5_write_integer_H5T_NATIVE_INT32(subgroup_odf_info, "lmaxi", L_XIPF.l_ODF.lmaxi)
             hdf5_write_boolean_H5T_NATIVE_HBOOL(subgroup_odf_info, "Boxing", L_XIPF.l_ODF.Boxing)
             hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Box_Size", L_XIPF.l_ODF.Box_Size)
             hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Isotropic_Part", L_XIPF.l_ODF.Isotropic_Part)
