@@ -607,8 +607,8 @@ Partial Module TORVATRO_HDF5
     End Function
 
     ''' <summary>
-    ''' Accepts only variable-length string datasets and reads only the first element. Room for a
-    ''' single pointer is allocated to receive it.
+    ''' Accepts only variable-length string datasets and returns only the first element. The read
+    ''' covers the whole dataspace, so room for one pointer per element is allocated to receive it.
     ''' </summary>
     Public Function ReadStringFromDataset(fileId As Long, datasetPath As String) As String
         ' Ouvrir le dataset
@@ -626,7 +626,7 @@ Partial Module TORVATRO_HDF5
             Dim spaceId As Long = H5D.get_space(datasetId)
 
             ' Préparer un buffer pour les données
-            Dim buffer As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(IntPtr)))
+            Dim buffer As IntPtr = Marshal.AllocHGlobal(Marshal.SizeOf(GetType(IntPtr)) * CInt(H5S.get_simple_extent_npoints(spaceId)))
 
             ' Lire les données
             Dim status As Integer = H5D.read(datasetId, typeId, 0, 0, 0, buffer)
