@@ -282,7 +282,7 @@ Partial Friend Class Texturex_Fortran
                 KN = ((N + 1) \ 2) * 2
             End If
             NP1 = N + 1
-            NO2JP = N / 2   ' NO2JP=INTEGER PART DE (N/2)
+            NO2JP = N \ 2   ' NO2JP=INTEGER PART DE (N/2)
             FN = (-1.0) ^ NO2JP
             For JP = KN To Lmaxp Step 2    ' FACTORISATION par JP / 2.....ICI AVEC LE CUMUL
                 ' DE LI2 DANS LE TABLOEAU A DE SOUS
@@ -462,7 +462,7 @@ Partial Friend Class Texturex_Fortran
                 KN = ((N + 1) \ 2) * 2
             End If
             NP1 = N + 1
-            NO2JP = N / 2   ' NO2JP=INTEGER PART DE (N/2)
+            NO2JP = N \ 2   ' NO2JP=INTEGER PART DE (N/2)
             FN = (-1.0) ^ NO2JP
             For JP = KN To Lmaxp Step 2    ' FACTORISATION par JP / 2.....ICI AVEC LE CUMUL
                 ' DE LI2 DANS LE TABLOEAU A DE SOUS
