@@ -53,9 +53,11 @@ Partial Friend Class Texturex_Fortran
                             Texturex_Succes = False
                     End Select
 
-                    ' Whatever the dialog returns, the next attempt writes texture_1.log and
-                    ' Continue Do retries the open. No and Cancel only clear Texturex_Succes; they
-                    ' do not leave this loop.
+                    ' No and Cancel leave with Texturex_Succes False and IMP unset, and so does a
+                    ' failure of texture_1.log itself. Otherwise the next attempt writes
+                    ' texture_1.log and Continue Do retries the open.
+                    If nom_new = DirName_TORVATRO & "\texture_1.log" Then Texturex_Succes = False
+                    If Texturex_Succes = False Then Exit Sub
                     nom_new = DirName_TORVATRO & "\texture_1.log"
                     Continue Do
                 End Try
