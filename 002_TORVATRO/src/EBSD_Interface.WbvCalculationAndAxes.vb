@@ -253,6 +253,7 @@ Partial Public Class EBSD_Interface
                             wbv_dir(nbpointok - 1).Z = valeur_pixel.z
                             wbv_dir(nbpointok - 1).phase = CInt(lo_EBSD.Phase(wbv_x, wbv_y))
                             wbv_dir(nbpointok - 1).col = resa.lacouleur
+                            wbv_dir(nbpointok - 1).pixel = i
 
                             couleurcurrent(wbv_x, wbv_y) = resa.lacouleur
 

@@ -1374,6 +1374,7 @@ Public Module ModulepublicDeclarations
         Dim Z As Single
         Dim col As Color
         Dim phase As Integer
+        Dim pixel As Integer ' row-major index of the map pixel the vector comes from
     End Structure
 
     ''' <summary>

@@ -70,6 +70,7 @@ Partial Public Class WBV_IPF
         ReDim AxeDesoX(lenwbv)
         ReDim AxeDesoY(lenwbv)
         ReDim AxeDesoZ(lenwbv)
+        ReDim tabphi1(lenwbv), tabphi2(lenwbv), tabphi3(lenwbv)
 
         Dim nb_selected As Integer = 0
 
@@ -82,6 +83,10 @@ Partial Public Class WBV_IPF
                 AxeDesoX(nb_selected) = wbv_dir(k).X
                 AxeDesoY(nb_selected) = wbv_dir(k).Y
                 AxeDesoZ(nb_selected) = wbv_dir(k).Z
+                ' The orientation of the direction's pixel, which the sample-frame plot turns it back by.
+                tabphi1(nb_selected) = lo_EBSD.Phi1(wbv_dir(k).pixel Mod lo_EBSD.NbpixX, wbv_dir(k).pixel \ lo_EBSD.NbpixX)
+                tabphi2(nb_selected) = lo_EBSD.Phi0(wbv_dir(k).pixel Mod lo_EBSD.NbpixX, wbv_dir(k).pixel \ lo_EBSD.NbpixX)
+                tabphi3(nb_selected) = lo_EBSD.Phi2(wbv_dir(k).pixel Mod lo_EBSD.NbpixX, wbv_dir(k).pixel \ lo_EBSD.NbpixX)
                 nb_selected += 1
             End If
 
