@@ -162,6 +162,8 @@ Partial Public Class XIPF
                                     ' the range, inside the ring loop.
                                     If s > 1 Or s < -1 Then
                                         MsgBox(" Impossible to determine Acos of = " & s & ", took the default value")
+                                        ' s is taken at its bound, so s > 1 gives Acos 0 and a coefficient of 1.
+                                        s = Math.Max(-1, Math.Min(1, s))
                                         Acos = (s - 1) / 2 * Math.PI
 
                                     Else
@@ -174,7 +176,7 @@ Partial Public Class XIPF
                                     ' Worked numbers: s = 0.5 gives 1 − 2/3 + 0.5·0.866/π ≈ 0.471,
                                     ' so that ring is multiplied by about 2.12. s = 1 gives 1,
                                     ' leaving the ring unchanged.
-                                    Iti.Coef_Defocalisation(Ih) = 1 - 2 * Acos / Math.PI + Iti.Fentes_Largeur / Math.PI / L * Math.Sqrt(1 - (Iti.Fentes_Largeur / L) ^ 2)
+                                    Iti.Coef_Defocalisation(Ih) = 1 - 2 * Acos / Math.PI + s / Math.PI * Math.Sqrt(1 - s ^ 2)
                                 Else
                                     Iti.Coef_Defocalisation(Ih) = 1
                                 End If
