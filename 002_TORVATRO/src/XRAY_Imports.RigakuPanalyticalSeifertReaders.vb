@@ -332,11 +332,11 @@ Partial Public Class XRAY_Imports
     Private Sub read_KU_Velvitec_plf()
         Dim Khi_min As Single
         Dim Khi_max As Single
-        ' Both Khi boxes must hold numbers CSng can parse in the current culture. These
-        ' conversions run before the Try, so a failure here is not reported by the message below.
-        Khi_min = CSng(TB_Khi_Min.Text)
-        Khi_max = CSng(TB_Khi_Max.Text)
         Try
+            ' Both Khi boxes must hold numbers CSng can parse in the current culture. A failure
+            ' here ends in the message below.
+            Khi_min = CSng(TB_Khi_Min.Text)
+            Khi_max = CSng(TB_Khi_Max.Text)
             Dim read_KU_Velvitec_file As New KU_Velvitec_File
             With read_KU_Velvitec_file
                 .read_plf(DataFileFullXray, Khi_min, Khi_max)
