@@ -308,6 +308,7 @@ Partial Module Phases_IO
         'Pas de permutations
         Dim signs = {1, -1}
 
+        ' Only the plane and its full negation are equivalent, so the three signs change together.
         For Each sA In signs
             For Each sB In signs
                 For Each sC In signs
@@ -316,7 +317,7 @@ Partial Module Phases_IO
                         .Y = sB * k,
                         .Z = sC * l
                     }
-                    AddUnique(fam, v)
+                    If sA = sB AndAlso sB = sC Then AddUnique(fam, v)
                 Next
             Next
         Next
@@ -391,9 +392,11 @@ Partial Module Phases_IO
     End Function
     ' Forme canonique pour la maille triclinique : 
     ' Aucune permutation n'est équivalente
-    ' => on prend (|h|,|k|,|l|) tel quel.
+    ' => only the triple and its negation share a key, the one whose first non-zero index is
+    ' positive, so a non-negative triple is its own key.
     Private Function Canonical_Triclinic(h As Integer, k As Integer, l As Integer) As String
-        Return $"{Math.Abs(h)}_{Math.Abs(k)}_{Math.Abs(l)}"
+        Dim s As Integer = If(h < 0 OrElse h = 0 AndAlso (k < 0 OrElse k = 0 AndAlso l < 0), -1, 1)
+        Return $"{s * h}_{s * k}_{s * l}"
     End Function
     ' Forme canonique pour la maille hexagonale / trigonale :
     ' On prend (h,k) et l'indice i = -(h+k),

@@ -150,13 +150,18 @@ Partial Module Phases_IO
                 Dim index_of_families = -1
                 ' Only non-negative indices from 0 to maxindex inclusive are enumerated, and the
                 ' other members come from GetPlaneFamily. With maxindex = 3 that is 4³ - 1 = 63
-                ' triples. With maxindex = 0 no family is created, the sort gets Nothing and
-                ' throws, and the load returns Nothing.
+                ' triples. A triclinic family is only a plane and its negation, so there k and l
+                ' run from -maxindex as well. With maxindex = 0 no family is created, the sort
+                ' gets Nothing and throws, and the load returns Nothing.
+                Dim premier_indice As Integer = If(Read_phase.SystemCrist = "Triclinic", -maxindex, 0)
                 For h As Integer = 0 To maxindex
-                    For k As Integer = 0 To maxindex
-                        For l As Integer = 0 To maxindex
+                    For k As Integer = premier_indice To maxindex
+                        For l As Integer = premier_indice To maxindex
                             ' Ignorer tous les cas où (h, k, l) = (0, 0, 0)
                             If h = 0 AndAlso k = 0 AndAlso l = 0 Then Continue For
+                            ' A triclinic triple whose first non-zero index is negative is left to
+                            ' its negation, which is enumerated too.
+                            If h = 0 AndAlso (k < 0 OrElse k = 0 AndAlso l < 0) Then Continue For
                             ' The key is a canonical form, so all triples of one family share it.
                             ' The first triple that reaches a key, in h, then k, then l order,
                             ' becomes the family's stored (h,k,l). An unmatched SystemCrist keeps
