@@ -51,6 +51,9 @@ Partial Public Class EBSD_Interface
       ReDim Preserve Components_EBSD.PRM_comp_phase(nbSS - 1)
       ReDim Preserve Components_EBSD.prm_comp_check(nbSS - 1)
       ReDim Preserve Components_EBSD.PRM_comp_misor(nbSS - 1)
+      ReDim Preserve Components_EBSD.PRM_comp_sample_sim(nbSS - 1)
+      ReDim Preserve Components_EBSD.PRM_comp_fibre(nbSS - 1)
+      ReDim Preserve Components_EBSD.PRM_comp_milfibre(nbSS - 1)
       Dim twincol(nbSS - 1) As Color
       twincol(0) = Color.FromArgb(255, 0, 255, 0)
       twincol(1) = Color.FromArgb(255, 0, 255, 255)
@@ -61,13 +64,13 @@ Partial Public Class EBSD_Interface
 
       With Components_EBSD
 
-         ' PRM_comp_sample_sim is not resized here, so it must already hold at least nbSS entries.
          For i = 1 To nbSS
             .PRM_comp_color(i - 1) = twincol(i - 1)
             .PRM_comp_name(i - 1) = "T" & i.ToString
             .PRM_comp_phase(i - 1) = 1
             .prm_comp_check(i - 1) = True
             .PRM_comp_misor(i - 1) = 35
+            .PRM_comp_sample_sim(i - 1) = "Triclinic"
 
             ' Columns 0, 1 and 3 of sg4 and sn4 are copied and column 2 is skipped, so both arrays
             ' need at least four columns.
@@ -95,10 +98,11 @@ Partial Public Class EBSD_Interface
       Components_EBSD.Show()
    End Sub
    ''' <summary>
-   ''' Reads one record per twinned grain from PixInGrainTwins.Bin and appends nbSS components for
-   ''' each, so nbcomp ends at nbSS * nbgrainTwins.
+   ''' Reads one record per twinned grain from PixInGrainTwins.Bin and, in a new Components_EBSD
+   ''' window, lists nbSS components for each, so nbcomp ends at nbSS * nbgrainTwins.
    ''' </summary>
    Public Sub genere_twin_variant_fullmap()
+      Components_EBSD.Close()
       FileOpen(44, mypath & "\PixInGrainTwins.Bin", OpenMode.Binary)
       ' ReDim without Preserve clears every previous twin flag.
       ReDim Flag_Gr_Twin(nbgrain)
@@ -173,6 +177,9 @@ Partial Public Class EBSD_Interface
          ReDim Preserve Components_EBSD.PRM_comp_phase(Components_EBSD.nbcomp - 1)
          ReDim Preserve Components_EBSD.prm_comp_check(Components_EBSD.nbcomp - 1)
          ReDim Preserve Components_EBSD.PRM_comp_misor(Components_EBSD.nbcomp - 1)
+         ReDim Preserve Components_EBSD.PRM_comp_sample_sim(Components_EBSD.nbcomp - 1)
+         ReDim Preserve Components_EBSD.PRM_comp_fibre(Components_EBSD.nbcomp - 1)
+         ReDim Preserve Components_EBSD.PRM_comp_milfibre(Components_EBSD.nbcomp - 1)
          Dim twincol(nbSS - 1) As Color
          twincol(0) = Color.FromArgb(255, 0, 255, 0)
          twincol(1) = Color.FromArgb(255, 0, 255, 255)
@@ -189,6 +196,7 @@ Partial Public Class EBSD_Interface
                .PRM_comp_phase(i - 1 + (y * nbSS)) = 1
                .prm_comp_check(i - 1 + (y * nbSS)) = True
                .PRM_comp_misor(i - 1 + (y * nbSS)) = 8
+               .PRM_comp_sample_sim(i - 1 + (y * nbSS)) = "Triclinic"
 
                .PRM_comp_uvw(0, i - 1 + (y * nbSS)) = sg4(i - 1, 0)
                .PRM_comp_uvw(1, i - 1 + (y * nbSS)) = sg4(i - 1, 1)
@@ -216,6 +224,7 @@ Partial Public Class EBSD_Interface
          End With
 
       Next y
+      FileClose(44)
       ' The progress bar is closed only after the last global step, or when no step count was set.
       If I_Step_G = N_Step_G Or N_Step_G = 0 Then
          fin_PGB()
