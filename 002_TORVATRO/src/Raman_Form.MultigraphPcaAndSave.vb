@@ -86,14 +86,14 @@ Partial Public Class Raman_Form
                     Next
                 End If
                 If x1 = x2 Then
-                    For ye = y1 To y2
+                    For ye = Math.Min(y1, y2) To Math.Max(y1, y2)
                         xe = x1
                         t = ye * lo_RAMA.NbpixX + xe
                         Raman_Multigraph.lemask(t) = 1
                     Next
                 End If
                 If y1 = y2 Then
-                    For xe = x1 To x2
+                    For xe = Math.Min(x1, x2) To Math.Max(x1, x2)
                         ye = y1
                         t = ye * lo_RAMA.NbpixX + xe
                         Raman_Multigraph.lemask(t) = 1
