@@ -25,11 +25,16 @@ Partial Public Class Raman_Form
     ''' <summary>
     ''' Finds up to 16 peaks as successive minima of the Savitzky-Golay second derivative inside the
     ''' open window (NuD_Masq_Draw_Inf, NuD_Masq_Draw_Sup). Each peak is widened from its minimum
-    ''' using fixed first- and second-derivative thresholds. Any exception ends the sub silently
-    ''' through the empty Catch, and fields after the failing assignment keep their old values. A
-    ''' NumericUpDown throws when given a value outside its Minimum to Maximum range.
+    ''' using fixed first- and second-derivative thresholds. Any exception ends the sub: the plot
+    ''' checkboxes are restored and its message is shown, and fields after the failing assignment
+    ''' keep their old values. A NumericUpDown throws when given a value outside its Minimum to
+    ''' Maximum range.
     ''' </summary>
     Private Sub trouvelespics_Deriv_2()
+        ' The user's plot checkboxes are saved here, forced for each Correction pass, and restored
+        ' after the second pass or on a failure.
+        Dim ChkB_flag_First As Boolean = ChkB_Plot_Deriv_First.Checked
+        Dim ChkB_flag_Secd As Boolean = ChkB_Plot_Deriv_Secd.Checked
         Try
             Dim Le_max_max As Single = lo_RAMA.Le_max_max
 
@@ -61,10 +66,6 @@ Partial Public Class Raman_Form
             lo_RAMA.Derive_param(0) = 1
             lo_RAMA.Derive_param(1) = Convert.ToSingle(NUD_Deriv_Sav_Gol_Deg.Value)
             lo_RAMA.Derive_param(2) = Convert.ToSingle(NUD_Deriv_Sav_Gol_Size.Value)
-            ' The user's plot checkboxes are saved, forced for each Correction pass, and restored
-            ' after the second pass.
-            Dim ChkB_flag_First As Boolean = ChkB_Plot_Deriv_First.Checked
-            Dim ChkB_flag_Secd As Boolean = ChkB_Plot_Deriv_Secd.Checked
             ChkB_Plot_Deriv_First.Checked = True
             Correction()
             Dim y_schift_cor() As Single = lo_RAMA.y_profile_Cor.Clone
@@ -255,6 +256,9 @@ Partial Public Class Raman_Form
                 NUD_FWHM_15.Value = Math.Round(pic_ending(15) - pic_starting(15), 0)
             End With
         Catch ex As Exception
+            ChkB_Plot_Deriv_First.Checked = ChkB_flag_First
+            ChkB_Plot_Deriv_Secd.Checked = ChkB_flag_Secd
+            MsgBox(ex.Message)
         End Try
     End Sub
 
