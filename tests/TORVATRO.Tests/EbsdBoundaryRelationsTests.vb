@@ -196,4 +196,32 @@ Public Class EbsdBoundaryRelationsTests
             End Sub)
     End Sub
 
+    ' Twin variants of (10.2)<10.1> hcp, of the orientation in the spin boxes (0, 0, 0: grain E),
+    ' then of every parent grain, twice (the second run opens PixInGrainTwins.Bin again as file 44).
+    ' Each set fills a new components window, whose map takes them as single orientations: one
+    ' variant of E lies within its spread of E, which is 10% of the map.
+    <Fact>
+    Public Sub TwinVariantsCanBeMadeAgainAndMapped()
+        TextureToolsJobTests.Dans_Un_Dossier(
+            Sub(dossier)
+                Dim f = Carte(dossier)
+                Dim parts = Function()
+                                Dim compo = Application.OpenForms("Components_EBSD")
+                                CType(compo.Controls.Find("btn_createmapideal", True).Single(), Button).PerformClick()
+                                Dim ligne = CType(compo.Controls.Find("DataGridView1", True).Single(), DataGridView).Rows(0)
+                                Return {CInt(compo.GetType().GetField("nbcomp", Tous).GetValue(compo)), CInt(ligne.Cells.Cast(Of DataGridViewCell).Sum(Function(c) CDbl(c.Value)))}
+                            End Function
+                For Each angle In {"NUD_Twin_Var_phi1", "NUD_Twin_Var_phi0", "NUD_Twin_Var_phi2"}
+                    CType(f.Controls.Find(angle, True).Single(), NumericUpDown).Value = 0
+                Next
+                CType(f.Controls.Find("CB_Ideal", True).Single(), ComboBox).SelectedIndex = 0
+                f.GetType().GetMethod("Button25_Click", Tous).Invoke(f, {Nothing, EventArgs.Empty})
+                Assert.Equal({6, 10}, parts())
+                CType(f.Controls.Find("CB_Twin_Variant_Fullmap", True).Single(), ComboBox).SelectedIndex = 0
+                f.GetType().GetMethod("twin_detection").Invoke(f, {True, True})
+                f.GetType().GetMethod("genere_twin_variant_fullmap").Invoke(f, Nothing)
+                Assert.Equal({6 * TORVATRO.ModulepublicDeclarations.nbgrainTwins, 10}, parts())
+            End Sub)
+    End Sub
+
 End Class

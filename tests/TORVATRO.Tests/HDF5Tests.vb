@@ -215,4 +215,59 @@ Public Class HDF5Tests
     End Sub
     ' ---- end ----
 
+    ' ---- TORVATRO_HDF5.XipfAndPhaseWrite.vb ----
+    ' An XIPF measurement whose ODF has Lmaxp 34 and lmaxi 22: the ODF group keeps both values.
+    <Fact>
+    Public Sub XipfOdfKeepsItsLmaxpAndLmaxi()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim fileId = NewH5atex(path)
+            Dim mesure As New TORVATRO.XIPF
+            mesure.Lo_Sample.Nom = "sample"
+            mesure.Lo_Sample.Sample_Symmetry = "Triclinic"
+            mesure.Lo_Sample.la_Phase = Ferrite()
+            mesure.l_ODF.Lmaxp = 34
+            mesure.l_ODF.lmaxi = 22
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_XIPF", fileId, mesure, 1)
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            fileId = CLng(Run("HDF5Compat", "H5FOpenUTF8", path, 0UL, 0L))
+            Assert.Equal(34, CInt(Run("TORVATRO_HDF5", "hdf5_read_integer_H5T_NATIVE_INT", fileId, "/1_XIPF/ODF/Lmaxp")))
+            Assert.Equal(22, CInt(Run("TORVATRO_HDF5", "hdf5_read_integer_H5T_NATIVE_INT", fileId, "/1_XIPF/ODF/lmaxi")))
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+
+    ' ---- TORVATRO_HDF5.ArrayWritesGroupListing.vb ----
+    ' A variable-length string dataset of 64 labels: the first label is read, and the read stays
+    ' inside the buffer it is given.
+    <Fact>
+    Public Sub FirstOfManyVariableLengthStringsIsRead()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5")
+        Dim Hdf = Function(classe As String, methode As String, args() As Object) Type.GetType("HDF.PInvoke." & classe & ", HDF.PInvoke", True).GetMethod(methode).Invoke(Nothing, args)
+        Dim labels = Enumerable.Range(1, 64).Select(Function(n) Runtime.InteropServices.Marshal.StringToHGlobalAnsi("label " & n)).ToArray()
+        Dim pin = Runtime.InteropServices.GCHandle.Alloc(labels, Runtime.InteropServices.GCHandleType.Pinned)
+        Try
+            Dim fileId As Long = CLng(Run("HDF5Compat", "H5FCreateUTF8", path, 2UL, 0L, 0L))
+            Dim typeId As Long = Hdf("H5T", "copy", {Type.GetType("HDF.PInvoke.H5T, HDF.PInvoke", True).GetProperty("C_S1").GetValue(Nothing)})
+            Hdf("H5T", "set_size", {typeId, New IntPtr(-1)})
+            Dim spaceId As Long = Hdf("H5S", "create_simple", {1, New ULong() {64}, Nothing})
+            Dim dataId As Long = Hdf("H5D", "create", {fileId, "Labels", typeId, spaceId, 0L, 0L, 0L})
+            Hdf("H5D", "write", {dataId, typeId, 0L, 0L, 0L, pin.AddrOfPinnedObject()})
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            fileId = CLng(Run("HDF5Compat", "H5FOpenUTF8", path, 0UL, 0L))
+            Assert.Equal("label 1", Run("TORVATRO_HDF5", "ReadStringFromDataset", fileId, "/Labels"))
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+        Finally
+            pin.Free()
+            For Each p In labels
+                Runtime.InteropServices.Marshal.FreeHGlobal(p)
+            Next
+            File.Delete(path)
+        End Try
+    End Sub
+
 End Class

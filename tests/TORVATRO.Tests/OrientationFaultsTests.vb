@@ -346,4 +346,40 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
+    ' Schmid factor window: picking a family in its list while the lattice window was never opened
+    ' leaves that window unmade (asking whether it existed made it, and here making it failed).
+    <Fact>
+    Public Sub PickingASchmidFamilyDoesNotMakeTheLatticeWindow()
+        EbsdMapFaultsTests.Sur_La_Carte(
+            Sub(dossier, fichiers, dit)
+                EbsdMapFaultsTests.Clique(EbsdMapFaultsTests.Carte(), "btn_schmid_fam_Click")
+                Dim f = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Name = "Schmid_factor")
+                EbsdMapFaultsTests.Champ(Of ComboBox)(f, "CB_Ideal").SelectedItem = "(111)<110>"
+                EbsdMapFaultsTests.Clique(f, "btn_Add_Click")
+                EbsdMapFaultsTests.Champ(Of ListView)(f, "ListView1").Items(0).Selected = True
+                Dim formes = GetType(TORVATRO.MAIN).Assembly.GetType("TORVATRO.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+                Assert.Null(formes.GetType().GetField("m_Lattice3D").GetValue(formes))
+            End Sub)
+    End Sub
+
+    ' Burgers vector directions plotted in the sample frame (in-sample ticked, no integration): the
+    ' figure is drawn (the Euler angles it turns each direction by were never set: null reference).
+    <Fact>
+    Public Sub BurgersVectorDirectionsAreDrawnInTheSampleFrame()
+        EbsdMapFaultsTests.Sur_La_Carte(
+            Sub(dossier, fichiers, dit)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim dans_l_echantillon = CType(Defaut("instantplot").Controls.Find("CB_in_sample", True).Single(), CheckBox)
+                dans_l_echantillon.Checked = True
+                Try
+                    EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_WBV_plot_WBV_arrows").Checked = False
+                    EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_WBV_plot_WBV_IPF").Checked = True
+                    EbsdMapFaultsTests.Clique(f, "btn_WBV_Click")
+                    Assert.NotNull(CType(Controle("WBV_IPF", "PictureBox_IPF"), PictureBox).Image)
+                Finally
+                    dans_l_echantillon.Checked = False
+                End Try
+            End Sub)
+    End Sub
+
 End Class

@@ -46,6 +46,30 @@ Public Class PhaseFilesTests
         Assert.Equal(12, f011.les_plans.Count)
         Assert.Contains(f011.les_plans, Function(pl) pl.h = 1 AndAlso pl.k = 0 AndAlso pl.l = -1)
     End Sub
+
+    ' A triclinic phase (space group 2, no atoms): a family holds only a plane and its negation, and
+    ' (1,-1,0), of another spacing than (1,1,0), is a family of its own.
+    <Fact>
+    Public Sub TriclinicFamilyHoldsOnlyThePlaneAndItsNegation()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = New Drawing.Color(23) {}
+        Dim xml = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
+        File.WriteAllText(xml, "<material><general><name>P-1</name></general><crystallographic_info><space_groupe>2</space_groupe>" &
+                          "<lattice_parameters><a>0.5</a><b>0.6</b><c>0.7</c><alpha>80</alpha><beta>95</beta><gamma>105</gamma></lattice_parameters>" &
+                          "<number_of_kind_of_atome>0</number_of_kind_of_atome></crystallographic_info></material>")
+        Try
+            Dim lire = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml")
+            Dim p = lire.Invoke(Nothing, New Object() {xml, 1})
+            Assert.NotNull(p)
+            Dim familles = CType(p.les_familles_de_plans, IEnumerable(Of TORVATRO.phases_test.une_famille_de_plan))
+            Dim f110 = familles.Single(Function(f) f.h = 1 AndAlso f.k = 1 AndAlso f.l = 0)
+            Assert.Equal({"1 1 0", "-1 -1 0"}, f110.les_plans.Select(Function(pl) pl.h & " " & pl.k & " " & pl.l))
+            Dim f1m10 = familles.Single(Function(f) f.h = 1 AndAlso f.k = -1 AndAlso f.l = 0)
+            Assert.NotEqual(f110.dhkl, f1m10.dhkl)
+        Finally
+            File.Delete(xml)
+        End Try
+    End Sub
     ' --- end Phases_IO.PlaneFamilies.vb ---
 
 End Class

@@ -297,4 +297,26 @@ Public Class PoleFigureIpfJobTests
         Assert.Contains("figures_PF_REC_111.png", noms)
     End Sub
 
+    ' Recalculated figures saved as measured are written as EXP copies: the figures on screen stay
+    ' recalculated, so a second save still finds them.
+    <Fact>
+    Public Sub RecalculatedFiguresSavedAsMeasuredStayRecalculated()
+        Dim h5 = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName, "mesurees.h5atex")
+        Dim types As String() = Nothing
+        Dim fautes = Dans_La_Fenetre(229, 2.866F, 2.866F, 90, "btn_PolFig", "Pole_Figures",
+            Sub(figures)
+                Dim affichees = TORVATRO.ModulepublicDeclarations.Lo_xipf_trace.Les_figure_pole.ToList()
+                Using t = Repond(h5)
+                    Controle(Of PictureBox)(figures, "Pict_PF_1").ContextMenuStrip.Items("Save_As_Measured_PF").PerformClick()
+                End Using
+                types = affichees.Select(Function(f) f.PF_Type).ToArray()
+            End Sub)
+        Dim ecrits = Directory.GetFiles(Path.GetDirectoryName(h5), "*.h5atex").Length
+        Directory.Delete(Path.GetDirectoryName(h5), True)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+        Assert.Equal(1, ecrits)
+        Assert.NotEmpty(types)
+        Assert.All(types, Sub(t) Assert.Equal("REC", t))
+    End Sub
+
 End Class

@@ -327,4 +327,52 @@ Public Class ProfilesFaultsTests
         Assert.InRange(sc.Fit_param_a(1), 0.2862F, 0.287F)
     End Sub
 
+    ' Clearing the h (or u) box of the hexagonal index calculator and leaving it keeps i (or t)
+    ' as it was, rather than throwing out of the Validated event.
+    <Fact>
+    Public Sub ClearedHexagonalIndexKeepsItsSum()
+        Using f As New TORVATRO.PROF_Fit_Param()
+            For Each r In {({"tb_calc_h", "tb_calc_k", "tb_calc_i"}), ({"tb_calc_u", "tb_calc_v", "tb_calc_t"})}
+                Dim quitte = Sub() GetType(Control).GetMethod("OnValidated", Tous).Invoke(Ctrl(Of TextBox)(f, r(0)), {EventArgs.Empty})
+                Ctrl(Of TextBox)(f, r(0)).Text = "1"
+                Ctrl(Of TextBox)(f, r(1)).Text = "2"
+                quitte()
+                Ctrl(Of TextBox)(f, r(0)).Text = ""
+                quitte()
+                Assert.Equal("-3", Ctrl(Of TextBox)(f, r(2)).Text)
+            Next
+        End Using
+    End Sub
+
+    ' A scan saved before any fit (Fit_nb_phase 0) reads back with its points and its Wrp:
+    ' read_bin takes the four phase slots that write_bin always writes. FileOpen keeps its file
+    ' numbers per assembly, so the test's open file is handed to the program's table.
+    <Fact>
+    Public Sub UnfittedScanReadsBackItsPoints()
+        Dim vb = GetType(FileSystem).Assembly
+        Dim cache = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim projet = vb.GetType("Microsoft.VisualBasic.CompilerServices.ProjectData").GetMethod("GetProjectData", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
+        Dim donnees = Function(a As Assembly) projet.GetType().GetMethod("GetAssemblyData", cache).Invoke(projet, {a})
+        Dim table = vb.GetType("Microsoft.VisualBasic.CompilerServices.AssemblyData")
+        Dim f = Path.Combine(dossier, "scan.bin")
+        Dim sc As New TORVATRO.Scan With {.Nb_Donnees_lu = 451, .Fit_Wrp = 12.5F,
+            .Deux_theta = Enumerable.Range(0, 451).Select(Function(n) CSng(133 + n * 0.02)).ToArray()}
+        sc.X_intensTOUT = sc.Deux_theta.Select(Function(t) Coups(t, 20)).ToArray()
+        Dim lu As New TORVATRO.Scan
+        For Each etape As Action(Of Integer) In {Sub(n As Integer) sc.write_bin(n), Sub(n As Integer) lu.read_bin(n)}
+            FileOpen(78, f, OpenMode.Binary)
+            Try
+                table.GetMethod("SetChannelObj", cache).Invoke(donnees(GetType(TORVATRO.Scan).Assembly), {78, table.GetMethod("GetChannelObj", cache).Invoke(donnees(GetType(ProfilesFaultsTests).Assembly), {78})})
+                etape(78)
+            Finally
+                table.GetMethod("SetChannelObj", cache).Invoke(donnees(GetType(TORVATRO.Scan).Assembly), {78, Nothing})
+                FileClose(78)
+            End Try
+        Next
+        Assert.Equal(12.5F, lu.Fit_Wrp)
+        Assert.Equal(451L, lu.Nb_Donnees_lu)
+        Assert.Equal(sc.X_intensTOUT, lu.X_intensTOUT)
+        Assert.Equal(sc.Deux_theta, lu.Deux_theta)
+    End Sub
+
 End Class

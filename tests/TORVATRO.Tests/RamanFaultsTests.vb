@@ -291,4 +291,39 @@ Public Class RamanFaultsTests
                 End Using
             End Sub)
     End Sub
+
+    ' A line drawn upwards in one column (column 2, rows 4 to 1) or leftwards in one row (row 3,
+    ' columns 5 to 1) puts every pixel it crosses in the multigraph's mask: 4, then 5.
+    <Fact>
+    Public Sub MultigraphLineDrawnBackwardsTakesItsPixels()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of CheckBox)(fenetre, "CB_multiplot").Checked = True
+                Controle(Of RadioButton)(fenetre, "RBtnLine").Checked = True
+                For Each ligne In {({2, 4, 2, 1}, 4), ({5, 3, 1, 3}, 5)}
+                    For k = 0 To 3
+                        Controle(Of NumericUpDown)(fenetre, {"NUD_trim_X1_CC", "NUD_trim_Y1_CC", "NUD_trim_X2_CC", "NUD_trim_Y2_CC"}(k)).Value = ligne.Item1(k)
+                    Next
+                    Clique(fenetre, "btn_multigrph_Click")
+                    Assert.Equal(ligne.Item2, Application.OpenForms.OfType(Of TORVATRO.Raman_Multigraph).Single().lemask.Sum())
+                Next
+            End Sub)
+    End Sub
+
+    ' With the variance normalisation, the "Show fit" peak search finds values that the peak
+    ' fields cannot take: the failure is shown to the user, not dropped.
+    <Fact>
+    Public Sub FitPeakSearchThatFailsSaysSo()
+        Avec_La_Carte(
+            Sub(fenetre, dir)
+                Controle(Of RadioButton)(fenetre, "RdB_Norm_Variance").Checked = True
+                Controle(Of CheckBox)(fenetre, "ChkB_Show_Fit").Checked = True
+                Dim dit As New List(Of String)
+                Using t = OdfClmnJobTests.Repond(New Queue(Of String)(), dit)
+                    Clique(fenetre, "Btn_Find_Peaks_Click")
+                End Using
+                Assert.Contains(dit, Function(s) s.Contains("Maximum"))
+            End Sub)
+    End Sub
+
 End Class

@@ -160,6 +160,26 @@ Public Class TemEcciJobTests
         End Using
     End Sub
 
+    ' ---- TEM_Condition_2_Ondes.StereoProjectionTiltAngles.vb ----
+    ' Zone-axis mode with every reflector unticked: the plane list is empty, yet each direction of
+    ' the [1 1 1] family is still marked on the pole figure.
+    <Fact>
+    Public Sub TemZoneAxesAreMarkedWithNoReflectorTicked()
+        Dim fenetre As New TORVATRO.TEM_Condition_2_Ondes
+        fenetre.Show()
+        Application.DoEvents()
+        For Each item As ListViewItem In Ctrl(Of ListView)(fenetre, "ListView_reflectors").Items
+            item.Checked = False
+        Next
+        Ctrl(Of RadioButton)(fenetre, "RB_ZONES_AXIS").Checked = True
+        Dim prive = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim points = CType(GetType(TORVATRO.TEM_Condition_2_Ondes).GetField("la_dir_ZA_PF", prive).GetValue(fenetre), List(Of Drawing.PointF))
+        Dim directions = CType(GetType(TORVATRO.TEM_Condition_2_Ondes).GetField("la_dir_ZA_integer", prive).GetValue(fenetre), List(Of TORVATRO.vecteur))
+        Assert.NotEmpty(directions)
+        Assert.Equal(directions.Count, points.Count)
+        fenetre.Close()
+    End Sub
+
     ' ---- TEM_Condition_2_Ondes.PoleFigureMouseMove.vb and TEM_Condition_2_Ondes.BraggAngle.vb ----
     ' Under the default double tilt (3 3 1) is reached by one tilt alone: the rotation and tilt it
     ' cannot use stay "-". They were shown as 0°, a stage position the user could not set.

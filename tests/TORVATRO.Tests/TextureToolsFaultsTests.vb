@@ -150,4 +150,40 @@ Public Class TextureToolsFaultsTests
         Assert.Equal({1.0, 0, 0, 180}, r)
     End Sub
 
+    ' --- Texturex_Fortran.LogInputAndSymmetries.vb ---
+    ' Logging on and a log folder that does not exist: texture.log and then texture_1.log fail,
+    ' each with its message answered OK, and the calculation stops there. (A third message would
+    ' make the folder, so that a retry loop ends.)
+    <Fact>
+    Public Sub TextureLogThatCannotBeOpenedStopsAfterTheAlternativeName()
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(dossier, "user"))
+        File.WriteAllText(Path.Combine(dossier, "user", "Texture_Options.xml"), "<Log_File>1</Log_File>")
+        Dim chemin = TORVATRO.ModulepublicDeclarations.mypath, logs = TORVATRO.ModulepublicDeclarations.DirName_TORVATRO
+        TORVATRO.ModulepublicDeclarations.mypath = dossier
+        TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = Path.Combine(dossier, "log")
+        Dim messages = 0
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.OfType(Of TORVATRO.MessageBox)().ToArray()
+                                   messages += 1
+                                   If messages = 3 Then Directory.CreateDirectory(Path.Combine(dossier, "log"))
+                                   CType(f.Controls.Find("btn_OK", True).Single(), Button).PerformClick()
+                               Next
+                           End Sub
+        Dim tf = Activator.CreateInstance(GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Texturex_Fortran", True), True)
+        t.Start()
+        Try
+            tf.GetType().GetMethod("Ouvrir_Fichier_Log", Tous).Invoke(tf, Nothing)
+        Finally
+            t.Dispose()
+            CType(tf.GetType().GetField("IMP", Tous).GetValue(tf), StreamWriter)?.Close()
+            TORVATRO.ModulepublicDeclarations.mypath = chemin
+            TORVATRO.ModulepublicDeclarations.DirName_TORVATRO = logs
+            Directory.Delete(dossier, True)
+        End Try
+        Assert.Equal(2, messages)
+        Assert.False(TORVATRO.ModulepublicDeclarations.Texturex_Succes)
+    End Sub
+
 End Class
