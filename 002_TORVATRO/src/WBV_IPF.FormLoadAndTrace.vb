@@ -84,9 +84,11 @@ Partial Public Class WBV_IPF
                 AxeDesoY(nb_selected) = wbv_dir(k).Y
                 AxeDesoZ(nb_selected) = wbv_dir(k).Z
                 ' The orientation of the direction's pixel, which the sample-frame plot turns it back by.
-                tabphi1(nb_selected) = lo_EBSD.Phi1(wbv_dir(k).pixel Mod lo_EBSD.NbpixX, wbv_dir(k).pixel \ lo_EBSD.NbpixX)
-                tabphi2(nb_selected) = lo_EBSD.Phi0(wbv_dir(k).pixel Mod lo_EBSD.NbpixX, wbv_dir(k).pixel \ lo_EBSD.NbpixX)
-                tabphi3(nb_selected) = lo_EBSD.Phi2(wbv_dir(k).pixel Mod lo_EBSD.NbpixX, wbv_dir(k).pixel \ lo_EBSD.NbpixX)
+                Dim pix_x As Integer = wbv_dir(k).pixel Mod lo_EBSD.NbpixX
+                Dim pix_y As Integer = wbv_dir(k).pixel \ lo_EBSD.NbpixX
+                tabphi1(nb_selected) = lo_EBSD.Phi1(pix_x, pix_y)
+                tabphi2(nb_selected) = lo_EBSD.Phi0(pix_x, pix_y)
+                tabphi3(nb_selected) = lo_EBSD.Phi2(pix_x, pix_y)
                 nb_selected += 1
             End If
 
