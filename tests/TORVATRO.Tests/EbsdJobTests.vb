@@ -383,7 +383,7 @@ Public Class EbsdJobTests
 
     ' FileOpen keeps its file numbers per assembly: the test's open file number is handed to the
     ' program's table (f), or taken out of it again (Nothing).
-    Private Shared Sub CanalDuProgramme(numero As Integer, f As String)
+    Friend Shared Sub CanalDuProgramme(numero As Integer, f As String)
         Dim vb = GetType(FileSystem).Assembly
         Dim cache = BindingFlags.NonPublic Or BindingFlags.Instance
         Dim projet = vb.GetType("Microsoft.VisualBasic.CompilerServices.ProjectData").GetMethod("GetProjectData", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)

@@ -349,11 +349,6 @@ Public Class ProfilesFaultsTests
     ' numbers per assembly, so the test's open file is handed to the program's table.
     <Fact>
     Public Sub UnfittedScanReadsBackItsPoints()
-        Dim vb = GetType(FileSystem).Assembly
-        Dim cache = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim projet = vb.GetType("Microsoft.VisualBasic.CompilerServices.ProjectData").GetMethod("GetProjectData", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, Nothing)
-        Dim donnees = Function(a As Assembly) projet.GetType().GetMethod("GetAssemblyData", cache).Invoke(projet, {a})
-        Dim table = vb.GetType("Microsoft.VisualBasic.CompilerServices.AssemblyData")
         Dim f = Path.Combine(dossier, "scan.bin")
         Dim sc As New TORVATRO.Scan With {.Nb_Donnees_lu = 451, .Fit_Wrp = 12.5F,
             .Deux_theta = Enumerable.Range(0, 451).Select(Function(n) CSng(133 + n * 0.02)).ToArray()}
@@ -362,10 +357,10 @@ Public Class ProfilesFaultsTests
         For Each etape As Action(Of Integer) In {Sub(n As Integer) sc.write_bin(n), Sub(n As Integer) lu.read_bin(n)}
             FileOpen(78, f, OpenMode.Binary)
             Try
-                table.GetMethod("SetChannelObj", cache).Invoke(donnees(GetType(TORVATRO.Scan).Assembly), {78, table.GetMethod("GetChannelObj", cache).Invoke(donnees(GetType(ProfilesFaultsTests).Assembly), {78})})
+                EbsdJobTests.CanalDuProgramme(78, f)
                 etape(78)
             Finally
-                table.GetMethod("SetChannelObj", cache).Invoke(donnees(GetType(TORVATRO.Scan).Assembly), {78, Nothing})
+                EbsdJobTests.CanalDuProgramme(78, Nothing)
                 FileClose(78)
             End Try
         Next
