@@ -403,13 +403,14 @@ Partial Public Class Components_EBSD
                             ' through each symmetry operator and then through the orientation
                             ' matrix. Its angle to the sample axis is then measured.
                             ODF_k = EULER1Dtrans(lo_EBSD.Phi1(ix, iy), lo_EBSD.Phi0(ix, iy), lo_EBSD.Phi2(ix, iy))
-                            If EBSD_Interface.RB_y_in_a.Checked = True And lo_EBSD.LesSyms(lo_EBSD.Phase(ix, iy) - 1) = "HEXAGONAL" Then
+                            If EBSD_Interface.RB_x_in_a.Checked = True And lo_EBSD.LesSyms(lo_EBSD.Phase(ix, iy) - 1) = "HEXAGONAL" Then
                                 ODF_k = EULER1Dtrans(lo_EBSD.Phi1(ix, iy), lo_EBSD.Phi0(ix, iy), lo_EBSD.Phi2(ix, iy) + math.PI / 6)
                             End If
                             ' A direction is only normalised. A plane (hkl) is normalised and then
                             ' turned into a Cartesian normal for this pixel's phase, with sym 1 or
-                            ' 2 following the x-in-a convention. An all-zero vector divides 0 by 0
-                            ' and gives NaN.
+                            ' 2 following the x-in-a convention. A hexagonal orientation, turned
+                            ' above when x is along a, is in the y-along-a frame of sym 1 either
+                            ' way. An all-zero vector divides 0 by 0 and gives NaN.
                             If RB_mil_fibre_direction.Checked Then
                                 melp0 = PRM_comp_uvw_or_hkl(0, k)
                                 melp1 = PRM_comp_uvw_or_hkl(1, k)
@@ -427,7 +428,7 @@ Partial Public Class Components_EBSD
                                 melp1 = melp1 / normtemp
                                 melp2 = melp2 / normtemp
                                 Dim sym As Integer = 2
-                                If EBSD_Interface.RB_x_in_a.Checked = True Then
+                                If EBSD_Interface.RB_x_in_a.Checked = True Or lo_EBSD.LesSyms(lo_EBSD.Phase(ix, iy) - 1) = "HEXAGONAL" Then
                                     sym = 1
                                 End If
                                 Dim direct_cart_synth As vecteur = calculnormal(melp0, melp1, melp2, lo_EBSD.les_phases(lo_EBSD.Phase(ix, iy) - 1), sym)
