@@ -189,17 +189,17 @@ Partial Public Class Creator
                     If (CSng(Math.Sqrt((xo - i) ^ 2 + (yo - j) ^ 2)) <= rayon) Or (i = nbpixX / 2 And j = nbpixY / 2) Then
 
                         tabpixcolor(i, j) = Color.FromArgb(255, 240, 255, 240)
-                        phi1(i, j) = CSng(system.Convert.ToDouble(NUD_Tricrystal_phi1_Gr1.Value) * Math.PI / 180)
-                        phi0(i, j) = CSng(system.Convert.ToDouble(NUD_Tricrystal_phi1_Gr1.Value) * Math.PI / 180)
-                        phi2(i, j) = CSng(system.Convert.ToDouble(NUD_Tricrystal_phi1_Gr1.Value) * Math.PI / 180)
+                        phi1(i, j) = CSng(system.Convert.ToDouble(NUD_Incl_phi1.Value) * Math.PI / 180)
+                        phi0(i, j) = CSng(system.Convert.ToDouble(NUD_Incl_phi0.Value) * Math.PI / 180)
+                        phi2(i, j) = CSng(system.Convert.ToDouble(NUD_Incl_phi2.Value) * Math.PI / 180)
                         ' Phase numbers in the controls count from 1, while tabphasetrier counts
                         ' from 0.
                         phase(i, j) = tabphasetrier(system.Convert.ToInt32(NUD_Incl_phase.Value - 1)) 'circle
                     Else
                         tabpixcolor(i, j) = Color.FromArgb(255, 30, 144, 255)
-                        phi1(i, j) = CSng(system.Convert.ToDouble(NUD_Tricrystal_phi1_Gr2.Value) * Math.PI / 180)
-                        phi0(i, j) = CSng(system.Convert.ToDouble(NUD_Tricrystal_phi1_Gr2.Value) * Math.PI / 180)
-                        phi2(i, j) = CSng(system.Convert.ToDouble(NUD_Tricrystal_phi1_Gr2.Value) * Math.PI / 180)
+                        phi1(i, j) = CSng(system.Convert.ToDouble(NUD_mat_phi1.Value) * Math.PI / 180)
+                        phi0(i, j) = CSng(system.Convert.ToDouble(NUD_mat_phi0.Value) * Math.PI / 180)
+                        phi2(i, j) = CSng(system.Convert.ToDouble(NUD_mat_phi2.Value) * Math.PI / 180)
                         phase(i, j) = tabphasetrier(system.Convert.ToInt32(NUD_mat_phase.Value - 1)) 'square
                     End If
 
