@@ -318,6 +318,7 @@ Partial Public Class Crystal_Plasticity_EBSD
         leorli.C3 = volfrac
         leorli.C4 = volfrac
         leorli.C5 = volfrac
+        lo_ORLI = leorli
 
         Finally
         mystream.Close()
