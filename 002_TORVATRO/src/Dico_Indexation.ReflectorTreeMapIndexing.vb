@@ -80,12 +80,13 @@ Partial Public Class Dico_Indexation
                         vec2.z = les_phases(i).famille(k).l / normeMax
 
                         Dim theangle As Single = Math.Abs(Prod_Scal_Norm(vec1, vec2))
-                        ' A later family is unchecked when its scaled vector has the same length
-                        ' as an earlier one's (difference under 1e-5). For example, (2 0 0) and (1
-                        ' 0 0) both give length 1, and (1 1 0) and (1 0 1) both give about 1.414.
-                        ' Only unchecking happens here, so the first family of each equal-length
+                        ' A later family is unchecked when its scaled vector is parallel to an
+                        ' earlier one's and has the same length (difference under 1e-5). For
+                        ' example, (2 0 0) and (1 0 0) both give (1,0,0); (1 1 0) and (1 0 1) have
+                        ' the same length, about 1.414, but are not parallel, so both stay.
+                        ' Only unchecking happens here, so the first family of each parallel
                         ' group keeps its earlier state.
-                        If Math.Abs(Norm_vect(vec1) - Norm_vect(vec2)) < 0.00001 Then
+                        If Math.Abs(theangle - 1) < 0.001 And Math.Abs(Norm_vect(vec1) - Norm_vect(vec2)) < 0.00001 Then
                             ' Nodes(k) matches famille(k) because exactly one child node is added
                             ' per family, in the same order.
                             un_node.Nodes(k).Checked = False
