@@ -1384,9 +1384,9 @@ Module Common_Functions
 
     ''' <summary>
     ''' Draws one arrow per point: from lespoints(i) along lesvecteurs(i) ("cartesien": dx, dy;
-    ''' otherwise length and angle in radians), both in background-image pixels, on a layer
-    ''' lescale times larger, shifted by (x0, y0). The head is two strokes at 25 degrees, a
-    ''' quarter of the arrow long.
+    ''' otherwise length and angle in radians), both already in layer pixels (background-image
+    ''' pixels times lescale), shifted by (x0, y0); lescale only sets the pen width. The head is
+    ''' two strokes at 25 degrees, a quarter of the arrow long.
     ''' </summary>
     Private Sub dessine_fleches(ByVal lespoints As IList, ByVal letype As String, ByVal lesvecteurs As IList, ByVal lescouleurs As IList, ByVal g As Graphics, ByVal x0 As Single, ByVal y0 As Single, ByVal lescale As Single)
         g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -1396,8 +1396,8 @@ Module Common_Functions
                 Dim longueur As Single = dx
                 dx = CSng(longueur * Math.Cos(dy)) : dy = CSng(longueur * Math.Sin(dy))
             End If
-            Dim xa As Single = x0 + lespoints(i).X * lescale, ya As Single = y0 + lespoints(i).Y * lescale
-            Dim xb As Single = xa + dx * lescale, yb As Single = ya + dy * lescale
+            Dim xa As Single = x0 + lespoints(i).X, ya As Single = y0 + lespoints(i).Y
+            Dim xb As Single = xa + dx, yb As Single = ya + dy
             Dim couleur As Color = If(lescouleurs IsNot Nothing AndAlso i < lescouleurs.Count, CType(lescouleurs(i), Color), Color.White)
             Using crayon As New Pen(couleur, Math.Max(1, lescale / 2))
                 g.DrawLine(crayon, xa, ya, xb, yb)

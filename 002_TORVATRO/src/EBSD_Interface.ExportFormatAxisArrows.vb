@@ -354,11 +354,12 @@ Partial Public Class EBSD_Interface
                 ' phase number is not checked.
                 If lo_EBSD.Phase(x, y) = Convert.ToSingle(NUD_ph_deso_axes_IPF.Value) Or CB_all_phase_internal_axes_deso.Checked = True Then
 
+                    Dim lacouleur As Color = couleurIPFaxes(x, y)
                     If combo_arrows_axes_color.SelectedItem = "Custom Color..." Then
 
-                        ' This writes into couleurIPFaxes itself. After a custom-colour pass the
-                        ' stored IPF colours are replaced, and later calls keep the custom colour.
-                        couleurIPFaxes(x, y) = ColorDialog_proj_axis.Color
+                        ' Only this arrow takes the custom colour; the stored IPF colours in
+                        ' couleurIPFaxes are kept for later calls.
+                        lacouleur = ColorDialog_proj_axis.Color
                     End If
 
                     ' position du carré
@@ -378,7 +379,7 @@ Partial Public Class EBSD_Interface
                     LesVecteurs.Add(lapos)
 
                     'couleur du carré IPF
-                    lacouleurdeslfleches.Add(couleurIPFaxes(x, y))
+                    lacouleurdeslfleches.Add(lacouleur)
 
                 End If
 
