@@ -166,10 +166,10 @@ Partial Public Class EBSD_Interface
                         'borne inf (minseuilb) <= angle a l horizontal <borne sup (maxseuil)
                         If ii + 1 < lo_EBSD.NbpixX Then
                             If (igrain(ii + 1, j) <> igrain(ii, j)) Then  'si elle existe et une frontiere se trouve a droite
-                                ' The pair is skipped only when both pixels have phase 0. The
-                                ' symmetry table and colour are then taken from the current pixel
+                                ' The pair is skipped when pixel (ii, j) has phase 0: the
+                                ' symmetry table and colour are taken from the current pixel
                                 ' (ii, j), not from its neighbour.
-                                If lo_EBSD.Phase(ii + 1, j) <> 0 Or lo_EBSD.Phase(ii, j) <> 0 Then
+                                If lo_EBSD.Phase(ii, j) <> 0 Then
 
                                     For mm = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(ii, j) - 1).Rows.Count - 1 ' conversion des tableaux de symétries du type variant de cristal en type double
                                         tab_phaseA(mm) = h(mm, lo_EBSD.Phase(ii, j) - 1)
@@ -224,7 +224,7 @@ Partial Public Class EBSD_Interface
                         'borne inf (minseuilb) <= angle a l horizontal <borne sup (maxseuil)
                         If j + 1 < lo_EBSD.NbpixY Then
                             If (igrain(ii, j + 1) <> igrain(ii, j)) Then
-                                If lo_EBSD.Phase(ii, j + 1) <> 0 Or lo_EBSD.Phase(ii, j) <> 0 Then
+                                If lo_EBSD.Phase(ii, j) <> 0 Then
 
                                     For mm = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(ii, j) - 1).Rows.Count - 1 ' conversion des tableaux de symétries du type variant de cristal en type double
                                         tab_phaseA(mm) = h(mm, lo_EBSD.Phase(ii, j) - 1)
@@ -275,7 +275,7 @@ Partial Public Class EBSD_Interface
                     If lo_EBSD.ttheta(ipix, 0) >= minseuilb And lo_EBSD.ttheta(ipix, 0) < maxseuilb Then
                         'borne inf (minseuilb) <= angle a l horizontal <borne sup (maxseuil)
                         If ii + 1 < lo_EBSD.NbpixX Then
-                            If lo_EBSD.Phase(ii + 1, j) <> 0 Or lo_EBSD.Phase(ii, j) <> 0 Then
+                            If lo_EBSD.Phase(ii, j) <> 0 Then
 
 
                                 For mm = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(ii, j) - 1).Rows.Count - 1 ' conversion des tableaux de symétries du type variant de cristal en type double
@@ -334,7 +334,7 @@ Partial Public Class EBSD_Interface
                     If lo_EBSD.ttheta(ipix, 1) >= minseuilb And lo_EBSD.ttheta(ipix, 1) < maxseuilb Then
                         'borne inf (minseuilb) <= angle a l horizontal < borne sup (maxseuil)
                         If j + 1 < lo_EBSD.NbpixY Then
-                            If lo_EBSD.Phase(ii, j + 1) <> 0 Or lo_EBSD.Phase(ii, j) <> 0 Then
+                            If lo_EBSD.Phase(ii, j) <> 0 Then
 
                                 For mm = 0 To lo_EBSD.LesMatSyms(lo_EBSD.Phase(ii, j) - 1).Rows.Count - 1 ' conversion des tableaux de symétries du type variant de cristal en type double
                                     tab_phaseA(mm) = h(mm, lo_EBSD.Phase(ii, j) - 1)

@@ -169,6 +169,8 @@ Partial Public Class EBSD_Interface
                                         les_sys_sym8(ksys2) = tsyms8(ksys2, lo_EBSD.Phase(i, j) - 1)
                                         les_sys_sym9(ksys2) = tsyms9(ksys2, lo_EBSD.Phase(i, j) - 1)
                                     Next
+                                    klt1 = Sqrt((lo_EBSD.AxeDeso1(k, 0)) ^ 2 + (lo_EBSD.AxeDeso2(k, 0)) ^ 2 + (lo_EBSD.AxeDeso3(k, 0)) ^ 2)
+                                    lo_EBSD.AxeDeso1(k, 0) = lo_EBSD.AxeDeso1(k, 0) / klt1 : lo_EBSD.AxeDeso2(k, 0) = lo_EBSD.AxeDeso2(k, 0) / klt1 : lo_EBSD.AxeDeso3(k, 0) = lo_EBSD.AxeDeso3(k, 0) / klt1
                                     laphase1 = lo_EBSD.Phase(i, j)
                                     Dim result = projection_IPF_couleur_NEW(lo_EBSD.AxeDeso1(k, 0), lo_EBSD.AxeDeso2(k, 0), lo_EBSD.AxeDeso3(k, 0), lo_EBSD.les_phases(laphase1 - 1), les_sys_sym1, les_sys_sym2, les_sys_sym3, les_sys_sym4, les_sys_sym5, les_sys_sym6, les_sys_sym7, les_sys_sym8, les_sys_sym9, lo_EBSD.LesMatSyms(laphase1 - 1).Rows.Count)
                                     ' One pen is recoloured before every segment, so the lacouleur
@@ -195,6 +197,8 @@ Partial Public Class EBSD_Interface
                                         les_sys_sym8(ksys3) = tsyms8(ksys3, lo_EBSD.Phase(i, j) - 1)
                                         les_sys_sym9(ksys3) = tsyms9(ksys3, lo_EBSD.Phase(i, j) - 1)
                                     Next
+                                    klt2 = Sqrt((lo_EBSD.AxeDeso1(k, 1)) ^ 2 + (lo_EBSD.AxeDeso2(k, 1)) ^ 2 + (lo_EBSD.AxeDeso3(k, 1)) ^ 2)
+                                    lo_EBSD.AxeDeso1(k, 1) = lo_EBSD.AxeDeso1(k, 1) / klt2 : lo_EBSD.AxeDeso2(k, 1) = lo_EBSD.AxeDeso2(k, 1) / klt2 : lo_EBSD.AxeDeso3(k, 1) = lo_EBSD.AxeDeso3(k, 1) / klt2
                                     laphase1 = lo_EBSD.Phase(i, j)
                                     Dim result = projection_IPF_couleur_NEW(lo_EBSD.AxeDeso1(k, 1), lo_EBSD.AxeDeso2(k, 1), lo_EBSD.AxeDeso3(k, 1), lo_EBSD.les_phases(laphase1 - 1), les_sys_sym1, les_sys_sym2, les_sys_sym3, les_sys_sym4, les_sys_sym5, les_sys_sym6, les_sys_sym7, les_sys_sym8, les_sys_sym9, lo_EBSD.LesMatSyms(laphase1 - 1).Rows.Count)
                                     mypen_full.Color = result.lacouleur
