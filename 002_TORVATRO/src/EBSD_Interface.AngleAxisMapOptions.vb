@@ -470,7 +470,7 @@ labelx:
     End Sub
 
     Private Sub btn_ellipse_intcolor_samecolor_Click(sender As Object, e As EventArgs) Handles btn_ellipse_intcolor_samecolor.Click
-        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_ellipse_bordercolor.BackColor = ColorDialog1.Color
+        If ColorDialog1.ShowDialog() = DialogResult.OK Then btn_ellipse_intcolor_samecolor.BackColor = ColorDialog1.Color
     End Sub
 
     Private Sub CB_ellipse_customthickness_CheckedChanged(sender As Object, e As EventArgs) Handles CB_ellipse_customthickness.CheckedChanged
