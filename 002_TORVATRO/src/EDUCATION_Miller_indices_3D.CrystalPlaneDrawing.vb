@@ -276,7 +276,7 @@ Partial Public Module EDUCATION_Miller_indices_3D
 
             ' FIN AJOUT ENORME CE 4 JAN 2021
 
-            ' le point le plus proche de B == face opposée à ABC c[“est PP(1)
+            ' le point le plus proche de B == face opposée à ABC c[“est PPP(1)
             Dim pp111 As Point3D
             Dim pp222 As Point3D
             Dim pp333 As Point3D
@@ -284,24 +284,24 @@ Partial Public Module EDUCATION_Miller_indices_3D
 
 
             If (Math.Abs(hh) > 0) And (kk = 0) And (ll = 0) Then
-                pp111 = PP(1)
-                pp222 = PP(2)
-                pp333 = PP(6)
-                pp666 = PP(5)
+                pp111 = PPP(1)
+                pp222 = PPP(2)
+                pp333 = PPP(6)
+                pp666 = PPP(5)
 
             End If
 
             If (hh = 0) And (Math.Abs(kk) > 0) And (ll = 0) Then
-                pp111 = PP(4)
-                pp222 = PP(5)
-                pp333 = PP(6)
-                pp666 = PP(7)
+                pp111 = PPP(4)
+                pp222 = PPP(5)
+                pp333 = PPP(6)
+                pp666 = PPP(7)
             End If
             If (hh = 0) And (kk = 0) And (Math.Abs(ll) > 0) Then
-                pp111 = PP(2)
-                pp222 = PP(3)
-                pp333 = PP(7)
-                pp666 = PP(6)
+                pp111 = PPP(2)
+                pp222 = PPP(3)
+                pp333 = PPP(7)
+                pp666 = PPP(6)
             End If
 
             ' C’est sur la grille, donc ça tolère qu’un point 
@@ -483,6 +483,9 @@ fin_grossissement:
                 ' With fewer than three points, nothing is drawn.
                 ' Points after the fourth are not drawn, so a five- or six-sided section shows
                 ' only the quadrilateral of its first four points.
+                ' With two zero indices the points are only edge start corners, so the cell face
+                ' chosen above is drawn instead.
+                If (hh = 0 And kk = 0) Or (kk = 0 And ll = 0) Or (hh = 0 And ll = 0) Then list_points_in_range = New List(Of Point3D) From {pp111, pp222, pp333, pp666}
                 pp111 = list_points_in_range(0)
                 pp111 -= Icentre
                 pp222 = list_points_in_range(1)
