@@ -313,6 +313,14 @@ Partial Public Class Grain_Detection
                             If (ic = 0 And Not (firstpix = 1)) Or (Lap = lo_EBSD.nbpix - nbpixnonindex - 1 And Not (firstpix = 1)) Then
                                 XG(NumEll) = XGsum / surface(NumEll)
                                 YG(NumEll) = YGsum / surface(NumEll)
+                                ' Slot 0 (the seed) and slots 1..pos of PixList hold the grain's pixels;
+                                ' their quaternions are summed, then normalised below into the mean.
+                                For ipos = 0 To pos
+                                    jx = PixList(ipos) Mod lo_EBSD.NbpixX
+                                    jy = PixList(ipos) \ lo_EBSD.NbpixX
+                                    qGG = EulToQuat(lo_EBSD.Phi1(jx, jy), lo_EBSD.Phi0(jx, jy), lo_EBSD.Phi2(jx, jy))
+                                    sumq1 += qGG.q1 : sumq2 += qGG.q2 : sumq3 += qGG.q3 : sumq4 += qGG.q4
+                                Next
                                 normq = System.Math.Sqrt(sumq1 * sumq1 + sumq2 * sumq2 + sumq3 * sumq3 + sumq4 * sumq4)
                                 qGG.q1 = sumq1 / normq
                                 qGG.q2 = sumq2 / normq

@@ -285,6 +285,15 @@ Partial Public Class Grain_Detection
                                 XG(numGr) = Xcentro / surface(numGr)
                                 YG(numGr) = Ycentro / surface(numGr)
                                 Dim divid As Single
+                                ' The seed and queue slots 1..nbquat hold the grain's pixels; their
+                                ' quaternions are summed here.
+                                For lol = 0 To nbquat
+                                    ijlg = If(lol = 0, ij2 * lo_EBSD.NbpixX + ij1, grainlistj(lol))
+                                    ix = ijlg Mod lo_EBSD.NbpixX
+                                    iy = ijlg \ lo_EBSD.NbpixX
+                                    Qb = EulToQuat(lo_EBSD.Phi1(ix, iy), lo_EBSD.Phi0(ix, iy), lo_EBSD.Phi2(ix, iy))
+                                    Q0 += Qb.q1 : Q1 += Qb.q2 : Q2 += Qb.q3 : Q3 += Qb.q4
+                                Next
                                 ' The summed quaternion is scaled to unit length before it is
                                 ' turned into a rotation matrix and Euler angles.
                                 divid = Math.Sqrt(Q0 * Q0 + Q1 * Q1 + Q2 * Q2 + Q3 * Q3)
