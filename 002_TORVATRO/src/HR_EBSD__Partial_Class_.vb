@@ -332,14 +332,18 @@ Partial Public Class HR_EBSD
 
         Dim lcurrentphaseid As Int32 = TAB_Sol_Material_Current_PhaseID
         Dim lNom As String = CBox_TAB_Sol_Material_Name.SelectedItem
-        ' The name and filename for this phase are stored before its properties are read.
-        TAB_Sol_Material_List_Names(lcurrentphaseid) = lNom
         Dim lFich As String = Material___Get_Filename_from_Material_Name(lNom, True)
-        TAB_Sol_Material_List_Filename_with_Ext(lcurrentphaseid) = lFich
 
-        ' For a missing or unreadable file, Material___Read_File has already shown a message and
-        ' returns Nothing.
+        ' For a missing or unreadable file, Material___Read_File returns Nothing: the phase keeps
+        ' its former material, which the panel shows again.
         Dim lprop As Structure_properties = Material___Read_File(Path_Folder_Material & lFich, False)
+        If lprop Is Nothing Then
+            TAB_Sol___Update_GUI___Panel_Material()
+            Exit Sub
+        End If
+        ' The name, filename and properties for this phase are stored together.
+        TAB_Sol_Material_List_Names(lcurrentphaseid) = lNom
+        TAB_Sol_Material_List_Filename_with_Ext(lcurrentphaseid) = lFich
         TAB_Sol_Material_List_Propert(lcurrentphaseid) = lprop
         TAB_Sol___Update_GUI___Material___TB_Cijkl(lprop.Cijkl)
     End Sub
