@@ -155,10 +155,14 @@ Partial Public Class IMAGES_Analyses
         'ETAPE 1 : DETERMINATION DU POINT DE DEPART---------------------------------------------------------------
         Ti = X0
         ' Moves right along row Y0 to the first pixel at or below 0.5; that pixel is where the
-        ' trace starts.
-        While (Tablo(Y0 * NbpixX + Ti) > 0.5)
+        ' trace starts. A row with none there gives an empty map.
+        While (Ti < NbpixX AndAlso Tablo(Y0 * NbpixX + Ti) > 0.5)
             Ti += 1
         End While
+        If Ti >= NbpixX Then
+            Tablo = Tablf.Clone
+            Exit Sub
+        End If
         Dim x_start As Integer = Ti
         Dim y_start As Integer = Y0
         ' Tablf doubles as the visited mask, so no pixel is taken twice and the walk cannot circle
@@ -177,35 +181,35 @@ Partial Public Class IMAGES_Analyses
             Not_Ok = False
             'suivant quel voisin est à zéro'-----------------------------
             N_Tablo = YTI * NbpixX + Ti + 1
-            If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+            If N_Tablo < npt AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                 Tablf(N_Tablo) = 1
                 Not_Ok = True
                 y_p = YTI
                 x_p = Ti + 1
             Else
                 N_Tablo = YTI * NbpixX + Ti + NbpixX + 1
-                If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+                If N_Tablo < npt AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                     Tablf(N_Tablo) = 1
                     Not_Ok = True
                     y_p = YTI + 1
                     x_p = Ti + 1
                 Else
                     N_Tablo = YTI * NbpixX + Ti + NbpixX
-                    If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+                    If N_Tablo < npt AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                         Tablf(N_Tablo) = 1
                         Not_Ok = True
                         y_p = YTI + 1
                         x_p = Ti
                     Else
                         N_Tablo = YTI * NbpixX + Ti + NbpixX - 1
-                        If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+                        If N_Tablo < npt AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                             Tablf(N_Tablo) = 1
                             Not_Ok = True
                             y_p = YTI + 1
                             x_p = Ti - 1
                         Else
                             N_Tablo = YTI * NbpixX + Ti - 1
-                            If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+                            If N_Tablo >= 0 AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                                 Tablf(N_Tablo) = 1
                                 Not_Ok = True
                                 y_p = YTI
@@ -213,21 +217,21 @@ Partial Public Class IMAGES_Analyses
 
                             Else
                                 N_Tablo = YTI * NbpixX + Ti - NbpixX - 1
-                                If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+                                If N_Tablo >= 0 AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                                     Tablf(N_Tablo) = 1
                                     Not_Ok = True
                                     y_p = YTI - 1
                                     x_p = Ti - 1
                                 Else
                                     N_Tablo = YTI * NbpixX + Ti - NbpixX
-                                    If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+                                    If N_Tablo >= 0 AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                                         Tablf(N_Tablo) = 1
                                         Not_Ok = True
                                         y_p = YTI - 1
                                         x_p = Ti
                                     Else
                                         N_Tablo = YTI * NbpixX + Ti - NbpixX + 1
-                                        If Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0 Then
+                                        If N_Tablo >= 0 AndAlso (Tablo(N_Tablo) < 0.5 And Tablf(N_Tablo) = 0) Then
                                             Tablf(N_Tablo) = 1
                                             Not_Ok = True
                                             y_p = YTI - 1
