@@ -19,9 +19,7 @@ Partial Public Class IMAGES_Analyses
         If image_actuelle Is Nothing Then
         ElseIf lo_OPTI Is Nothing Then
         Else
-            ' This local hides the image_origine field, which stays unchanged. The measure tool's
-            ' redraw(image_origine) still shows the image from before binning.
-            Dim image_origine As Bitmap
+            ' The binned image also becomes image_origine, which the measure tool redraws.
 
             If RdB_Pre_Max.Checked Then
                 image_origine = lo_OPTI.Binning_Max
