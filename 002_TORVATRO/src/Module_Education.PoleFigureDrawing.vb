@@ -443,7 +443,8 @@ Partial Public Class Module_Education
                                 Dim la_rot_draw(2, 2) As Single
 
 
-                                la_rotEuler_to_Che_1 = EULER(lf1, lf0, lf2)
+                                ' The second orientation's matrix, taken back from the pole frame.
+                                la_rotEuler_to_Che_1 = matmul(matmul(lc_rot_GLOB_long1_long2, la_rot_lattice, 2), matmul(la_rot_unit_to_O2, mattrans(matmul(lc_rot_GLOB_long1_long2, la_rot_lattice, 2), 2), 2), 2)
 
                                 lr_rot_axis_x = 1
                                 lr_rot_axis_y = 0
@@ -461,8 +462,8 @@ Partial Public Class Module_Education
 
                                 leTripletEuler_loc = MatToEul(la_rot_draw)
 
-                                'draw the first unit cell in the pole figure
-                                drawunitcell_local_info(-1, -1, lf1, lf0, lf2, g_fig, la_PicBox.Width / 4, la_PicBox.Width / 2, la_PicBox.Width / 2, 64, Color.OrangeRed)
+                                'draw the second unit cell in the pole figure
+                                drawunitcell_local_info(-1, -1, leTripletEuler_loc.fi1, leTripletEuler_loc.fi, leTripletEuler_loc.fi2, g_fig, la_PicBox.Width / 4, la_PicBox.Width / 2, la_PicBox.Width / 2, 64, Color.OrangeRed)
 
 
                             End If
