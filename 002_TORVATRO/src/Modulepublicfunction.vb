@@ -167,8 +167,16 @@ Module Modulepublicfunction
                     vv = ((array(i, j) - minscale) * 254.99999 / maxscale) * lacouleur.B / 255
                     If vv > 255 Then vv = 255
                     If vv < 0 Then vv = 0
-                    ' The phase index here uses the Z-plane layout for every typePlan.
-                    n = i + j * lo_E_3D.NbpixX + lacoupe * lo_E_3D.NbpixX * lo_E_3D.NbpixY
+                    ' The phase index follows typePlan, as in Jettrans above.
+                    If typePlan = "X" Then
+                        n = lacoupe + i * lo_E_3D.NbpixX + j * lo_E_3D.NbpixX * lo_E_3D.NbpixY
+                    End If
+                    If typePlan = "Y" Then
+                        n = i + lacoupe * lo_E_3D.NbpixX + j * lo_E_3D.NbpixX * lo_E_3D.NbpixY
+                    End If
+                    If typePlan = "Z" Then
+                        n = i + j * lo_E_3D.NbpixX + lacoupe * lo_E_3D.NbpixX * lo_E_3D.NbpixY
+                    End If
                     If lo_E_3D.phas(n) > 0 Then
                         Bytes(octet) = CByte(vv)
                         Bytes(octet + 1) = CByte(vv)
@@ -359,7 +367,7 @@ Module Modulepublicfunction
                     octet += 4
 
                     If (lo_E_3D.ttheta3DY(lacoupe, lix, liy) > tmin And lo_E_3D.ttheta3DY(lacoupe, lix, liy) < tmax) Then
-                        If (Int(j Mod ifois) = 0 And liy < lo_E_3D.NbpixY - 1) Then
+                        If (Int(j Mod ifois) = 0 And lix < lo_E_3D.NbpixY - 1) Then
                             Select Case lacoul
                                 Case "Rainbow"
                                     c = jetcolorbar_3D(tmin, tmax, lo_E_3D.ttheta3DY(lacoupe, lix, liy), 1)
