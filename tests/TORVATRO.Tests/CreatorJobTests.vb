@@ -131,6 +131,27 @@ Public Class CreatorJobTests
             End Sub)
     End Sub
 
+    ' An inclusion of angles 10, 20, 30 in a matrix of 40, 50, 60, typed on the inclusion tab: the
+    ' map's centre and corner pixels carry those three angles.
+    <Fact>
+    Public Sub InclusionMapTakesTheAnglesOfItsTab()
+        Avec_Creator(
+            Sub(f, fichiers, dit)
+                Controle(Of Button)(f, "btn_menu_inc").PerformClick()
+                Application.DoEvents()
+                Dim valeurs = {10, 20, 30, 40, 50, 60}
+                Dim noms = {"NUD_Incl_phi1", "NUD_Incl_phi0", "NUD_Incl_phi2", "NUD_mat_phi1", "NUD_mat_phi0", "NUD_mat_phi2"}
+                For k = 0 To 5
+                    Controle(Of NumericUpDown)(f, noms(k)).Value = valeurs(k)
+                Next
+                Controle(Of Button)(f, "btn_inclusion").PerformClick()
+                Assert.Empty(dit)
+                Dim x = CInt(Controle(Of NumericUpDown)(f, "NUD_NbpixX").Value) \ 2, y = CInt(Controle(Of NumericUpDown)(f, "NUD_NbpixY").Value) \ 2
+                Dim lu = {"phi1", "phi0", "phi2"}.SelectMany(Function(a) {CType(Champ(f, a), Single(,))(x, y), CType(Champ(f, a), Single(,))(0, 0)}).Select(Function(v) Math.Round(v * 180 / Math.PI)).ToArray()
+                Assert.Equal(New Double() {10, 40, 20, 50, 30, 60}, lu)
+            End Sub)
+    End Sub
+
     ' A laminate's layer 1 first given a cut .orli.torvatro file (the read fails), then a whole one
     ' written by the window's own writer: the second load succeeds.
     <Fact>

@@ -192,6 +192,28 @@ Public Class DicoIndexationJobTests
         End Try
     End Sub
 
+    ' Of the families (1 1 0), (1 0 1) and (2 2 0) of a non-cubic phase, only (2 2 0), parallel
+    ' to (1 1 0), is unticked in the tree; (1 0 1) has the same scaled length but stays ticked.
+    <Fact>
+    Public Sub OnlyParallelFamiliesAreUntickedInTheReflectorTree()
+        Dim dir = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim f As TORVATRO.Dico_Indexation = Nothing
+        Try
+            f = OuvreDico(dir)
+            MetLesPhases(f, {"TORVATRO_Fe_alpha.xml"}, {1})
+            CType(Membre(f, "les_phases"), TORVATRO.Structure_Phase())(0).famille = {
+                New TORVATRO.Declaration_indexation.plan_famille With {.h = 1, .k = 1, .d_hkl = 2, .Struct_Fact = 1},
+                New TORVATRO.Declaration_indexation.plan_famille With {.h = 1, .l = 1, .d_hkl = 2, .Struct_Fact = 0.8},
+                New TORVATRO.Declaration_indexation.plan_famille With {.h = 2, .k = 2, .d_hkl = 1, .Struct_Fact = 0.5}}
+            Appelle(f, "actualise_treeview_reflectors")
+            Dim plans = CType(Membre(f, "TreeView_reflectors"), Windows.Forms.TreeView).Nodes(0).Nodes
+            Assert.Equal({True, True, False}, plans.Cast(Of Windows.Forms.TreeNode).Select(Function(n) n.Checked).ToArray())
+        Finally
+            FermeDico(f, dir)
+        End Try
+    End Sub
+
     ' With zone boxes of 40 pixels on a 160 x 120 pattern, few band crossings fall inside the
     ' margin; the dictionary is still made and keeps the crossings found.
     <Fact>

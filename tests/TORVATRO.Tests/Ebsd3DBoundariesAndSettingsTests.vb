@@ -85,6 +85,25 @@ Public Class Ebsd3DBoundariesAndSettingsTests
         Assert.False(painted(2, 0) OrElse painted(5, 5) OrElse painted(6, 1) OrElse painted(7, 2))
     End Sub
 
+    ' An X-plane slice of a 1 x 2 x 3 volume, one pixel per voxel, with a 30 degree boundary
+    ' between Y 0 and Y 1 in the top layer (Z 2): its pixel is painted black.
+    <Fact>
+    Public Sub E3D_XPlaneSliceDrawsTheYBoundaryOfTheTopLayer()
+        Dim e3d = Activator.CreateInstance(Prog.GetType("TORVATRO.E_3D", True))
+        e3d.NbpixX = 1 : e3d.NbpixY = 2 : e3d.NbpixZ = 3
+        Dim tx(0, 1, 2), ty(0, 1, 2), tz(0, 1, 2) As Single
+        ty(0, 0, 2) = CSng(30 * Math.PI / 180)
+        e3d.ttheta3DX = tx : e3d.ttheta3DY = ty : e3d.ttheta3DZ = tz
+        Global_("lo_E_3D").SetValue(Nothing, e3d)
+
+        Dim buf = Enumerable.Repeat(CByte(255), 2 * 3 * 4).ToArray()
+        Dim args As Object() = {buf, 2, 3, 1, "Black", "X", 0}
+        Run("Modulepublicfunction", "plotlesTALLAZA2D", args)
+        buf = CType(args(0), Byte())
+
+        Assert.Equal(0, CInt(buf((2 * 2 + 0) * 4)))
+    End Sub
+
     ' Grains 1, 2 and 3 meet at the corner between the four upper-left points.
     <Fact>
     Public Sub TriplePoints_FoundWhereThreeGrainsMeet()

@@ -190,4 +190,71 @@ Public Class EbsdInstantPlotTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
+    ' EBSD_Interface.ExportFormatAxisArrows.vb: drawing the disorientation-axis arrows in a custom
+    ' colour leaves the stored IPF colours as they were, for when I. P. F. is chosen again.
+    <Fact>
+    Public Sub CustomColourArrowsKeepTheStoredIpfColours()
+        Dim ipf = Drawing.Color.FromArgb(255, 10, 200, 30)
+        TORVATRO.ModulepublicDeclarations.couleurIPFaxes = New Drawing.Color(19, 9) {}
+        TORVATRO.ModulepublicDeclarations.quiverX = New Single(19, 9) {}
+        TORVATRO.ModulepublicDeclarations.quiverY = New Single(19, 9) {}
+        For x = 0 To 19
+            For y = 0 To 9
+                TORVATRO.ModulepublicDeclarations.couleurIPFaxes(x, y) = ipf
+                TORVATRO.ModulepublicDeclarations.quiverX(x, y) = 0.5F
+            Next
+        Next
+        Dim fond = Ctrl(Of PictureBox)(carte, "PictureBox1").BackgroundImage
+        Dim couche As New TORVATRO.LAYER With {.limage = New Drawing.Bitmap(fond.Width, fond.Height)}
+        couche.legraphic = Drawing.Graphics.FromImage(couche.limage)
+        TORVATRO.ModulepublicDeclarations.layer_desoaxis = couche
+        Try
+            Ctrl(Of CheckBox)(carte, "CB_all_phase_internal_axes_deso").Checked = True
+            Using t = OdfClmnJobTests.Repond(New Queue(Of String), New List(Of String))
+                Ctrl(Of ComboBox)(carte, "combo_arrows_axes_color").SelectedItem = "Custom Color..."
+            End Using
+            CType(carte.GetType().GetProperty("ColorDialog_proj_axis", Tous).GetValue(carte), ColorDialog).Color = Drawing.Color.Blue
+            carte.GetType().GetMethod("plot_deso_axis_as_arrows", Tous).Invoke(carte, {couche.legraphic, 0F, 0F, 1})
+            Assert.All(TORVATRO.ModulepublicDeclarations.couleurIPFaxes.Cast(Of Drawing.Color), Sub(c) Assert.Equal(ipf, c))
+        Finally
+            TORVATRO.ModulepublicDeclarations.layer_desoaxis = Nothing
+            couche.libere()
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' Common_Functions.vb dessine_fleches: the callers give arrow starts and vectors in layer pixels,
+    ' already times layer_scale, so the last map pixel's arrow starts at its centre on the layer.
+    <Fact>
+    Public Sub AxisArrowsStartAtTheirPixelCentresOnTheLayer()
+        Dim ipf = Drawing.Color.FromArgb(255, 10, 200, 30)
+        TORVATRO.ModulepublicDeclarations.couleurIPFaxes = New Drawing.Color(19, 9) {}
+        TORVATRO.ModulepublicDeclarations.quiverX = New Single(19, 9) {}
+        TORVATRO.ModulepublicDeclarations.quiverY = New Single(19, 9) {}
+        For x = 0 To 19
+            For y = 0 To 9
+                TORVATRO.ModulepublicDeclarations.couleurIPFaxes(x, y) = ipf
+                TORVATRO.ModulepublicDeclarations.quiverX(x, y) = 0.5F
+            Next
+        Next
+        Dim fond = Ctrl(Of PictureBox)(carte, "PictureBox1").BackgroundImage
+        Dim ancien = TORVATRO.ModulepublicDeclarations.layer_scale
+        TORVATRO.ModulepublicDeclarations.layer_scale = 4
+        Dim couche As New TORVATRO.LAYER With {.limage = New Drawing.Bitmap(fond.Width * 4, fond.Height * 4)}
+        couche.legraphic = Drawing.Graphics.FromImage(couche.limage)
+        TORVATRO.ModulepublicDeclarations.layer_desoaxis = couche
+        Try
+            Ctrl(Of CheckBox)(carte, "CB_all_phase_internal_axes_deso").Checked = True
+            carte.GetType().GetMethod("plot_deso_axis_as_arrows", Tous).Invoke(carte, {couche.legraphic, 0F, 0F, 4})
+            Dim t = fond.Width / 20 * 4
+            Dim p = CType(couche.limage, Drawing.Bitmap).GetPixel(CInt(19.5 * t) + 2, CInt(9.5 * t))
+            Assert.Equal(ipf.ToArgb(), p.ToArgb())
+        Finally
+            TORVATRO.ModulepublicDeclarations.layer_scale = ancien
+            TORVATRO.ModulepublicDeclarations.layer_desoaxis = Nothing
+            couche.libere()
+        End Try
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
 End Class

@@ -180,4 +180,80 @@ Public Class EbsdMapWindowTests
                 Next
             End Sub)
     End Sub
+
+    ' A colour picked (red) with the ellipses' "Same color" interior button colours that button
+    ' and leaves the border button's colour (the pick went to the border button).
+    <Fact>
+    Public Sub EllipseInteriorColourPickColoursTheInteriorButtonAndKeepsTheBorder()
+        Sur_La_Carte(
+            Sub(dossier)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim bord = EbsdMapFaultsTests.Champ(Of Button)(f, "btn_ellipse_bordercolor").BackColor
+                CType(f.GetType().GetProperty("ColorDialog1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), ColorDialog).Color = Drawing.Color.Red
+                Dim t As New Timer With {.Interval = 100}
+                AddHandler t.Tick,
+                    Sub()
+                        For Each d In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToArray()
+                            OdfClmnJobTests.Descendants(d).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()
+                        Next
+                    End Sub
+                t.Start()
+                Try
+                    EbsdMapFaultsTests.Clique(f, "btn_ellipse_intcolor_samecolor_Click")
+                Finally
+                    t.Stop()
+                End Try
+                Assert.Equal(Drawing.Color.Red.ToArgb(), EbsdMapFaultsTests.Champ(Of Button)(f, "btn_ellipse_intcolor_samecolor").BackColor.ToArgb())
+                Assert.Equal(bord, EbsdMapFaultsTests.Champ(Of Button)(f, "btn_ellipse_bordercolor").BackColor)
+            End Sub)
+    End Sub
+
+    ' The disorientation-axis layer named, drawn at scale 1 on a picture the size of the map's.
+    Private Shared Function Trace_Axes(f As Form, nom As String) As Drawing.Bitmap
+        Dim fond = EbsdMapFaultsTests.Champ(Of PictureBox)(f, "PictureBox1").BackgroundImage
+        Dim image As New Drawing.Bitmap(fond.Width, fond.Height, Drawing.Imaging.PixelFormat.Format32bppArgb)
+        TORVATRO.ModulepublicDeclarations.layer_scale = 1
+        f.GetType().GetMethod(nom, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Drawing.Graphics.FromImage(image), 0.0F, 0.0F, 1, Drawing.Color.Black, False, 0, 0})
+        Return image
+    End Function
+
+    ' The disorientation-axis arrows, after the pixel left of the Goss / cube boundary became
+    ' unindexed (phase 0) with its boundary angle kept: the layer is drawn, the arrow of the pixel
+    ' below with it (the phase-0 pixel looked up symmetry table -1 and the drawing stopped).
+    <Fact>
+    Public Sub AxisArrowsSkipAnUnindexedPixelAndDrawTheRest()
+        Sur_La_Carte(
+            Sub(dossier)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim e = TORVATRO.ModulepublicDeclarations.lo_EBSD
+                If e.ttheta Is Nothing Then e.desoaxecarte(False)
+                EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_GB_only").Checked = False
+                e.Phase(19, 5) = 0
+                Using image = Trace_Axes(f, "draw_TALLAZA_AXES_PROJ")
+                    Dim pas = image.Width / e.NbpixX
+                    Assert.True(image.GetPixel(CInt(19.5 * pas), CInt(6.5 * pas)).A > 0)
+                End Using
+            End Sub)
+    End Sub
+
+    ' On this map every edge in the angle band parts two grains, so the axis-coloured boundaries
+    ' come out the same with "GB only" ticked as without (with it, the stored axis, 2 sin(angle)
+    ' long, was coloured without being made a unit vector).
+    <Fact>
+    Public Sub AxisColouredBoundariesAreTheSameWithGrainBoundariesOnly()
+        Sur_La_Carte(
+            Sub(dossier)
+                Dim f = EbsdMapFaultsTests.Carte()
+                TORVATRO.ModulepublicDeclarations.lo_EBSD.desoaxecarte(False)
+                Dim png = Function(avec As Boolean)
+                              EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_GB_only").Checked = avec
+                              Using image = Trace_Axes(f, "draw_TALLAZA_AXES_COLOR"), flux As New IO.MemoryStream()
+                                  image.Save(flux, Drawing.Imaging.ImageFormat.Png)
+                                  Return Convert.ToBase64String(flux.ToArray())
+                              End Using
+                          End Function
+                Dim avecGB = png(True)
+                Assert.True(avecGB = png(False))
+            End Sub)
+    End Sub
 End Class

@@ -26,8 +26,9 @@ Public Class ImageToolsFaultsTests
     End Sub
 
     ' Opens Tools for Images from MAIN, imports a grey BMP whose level at (x, y) is niveau(x, y), runs
-    ' job on the window and fails on any fault the windows raise.
-    Private Shared Sub Avec_Image(l As Integer, h As Integer, niveau As Func(Of Integer, Integer, Integer), job As Action(Of Form))
+    ' job on the window and fails on any fault the windows raise. With analyses, Image Analyses is
+    ' opened beside it and given the image and the job instead.
+    Private Shared Sub Avec_Image(l As Integer, h As Integer, niveau As Func(Of Integer, Integer, Integer), job As Action(Of Form), Optional analyses As Boolean = False)
         TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
         TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = Enumerable.Repeat(Color.OrangeRed, 24).ToArray()
         Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
@@ -50,6 +51,10 @@ Public Class ImageToolsFaultsTests
             main.GetType().GetMethod("btn_Optical_Microscopy_Click", Tous).Invoke(main, {Nothing, EventArgs.Empty})
             Application.DoEvents()
             Dim f = Application.OpenForms("Microscope_Optique")
+            If analyses Then
+                f = New TORVATRO.IMAGES_Analyses()
+                f.Show()
+            End If
             ' Mono's file dialog starts in a Desktop folder that does not exist here: it is sent to
             ' the folder first, then given the file.
             Using t = OdfClmnJobTests.Repond(New Queue(Of String)({dossier, image}), New List(Of String))
@@ -260,6 +265,25 @@ Public Class ImageToolsFaultsTests
             End Sub)
     End Sub
 
+    ' A 200 x 100 image binned (Max) to 100 x 50, in Tools for Images and in Image Analyses: the
+    ' measure tool's first click redraws the binned image, so the view keeps the binned image's scale.
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub Measure_after_binning_redraws_the_binned_image(analyses As Boolean)
+        Avec_Image(200, 100, Function(x, y) x,
+            Sub(f)
+                If Not analyses Then Clique(f, "Btn_Add_to_List")
+                Clique(f, "Btn_menu_Sample")
+                Coche(f, "RdB_Pre_Max") : Clique(f, "Btn_Binning_Apply")
+                Dim echelle = f.GetType().GetField("divideBy", Tous)
+                Dim binnee = CDbl(echelle.GetValue(f))
+                CType(f.GetType().GetProperty("ToolStripMeasure", Tous).GetValue(f), ToolStripButton).Checked = True
+                f.GetType().GetMethod("PictureBox1_MouseDown", Tous).Invoke(f, {Nothing, New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0)})
+                Assert.Equal(binnee, CDbl(echelle.GetValue(f)))
+            End Sub, analyses)
+    End Sub
+
     ' MAIN ▸ Optical Microscopy (Optical_Microscopy_Interface): the black-and-white conversion
     ' thresholds the mean of R, G and B at 128, so a grey of 100 turns black and a grey of 200 white.
     <Fact>
@@ -325,6 +349,22 @@ Public Class ImageToolsFaultsTests
             Ctrl(Of NumericUpDown)(f, "NUD_Lg_Durete_X").Value = 3
             f.GetType().GetMethod("Calcul_Durete", Tous).Invoke(f, Nothing)
             Assert.Equal(70.49, CDbl(CSng(f.GetType().GetField("Hardness", Tous).GetValue(f))), 2)
+        End Using
+    End Sub
+
+    ' Image Analyses' grain-boundary trace on a 5 x 4 map whose boundary is its first column: from
+    ' (0, 0) it marks the whole column, from the first row to the last; from (1, 3), with no
+    ' boundary right of it on the last row, it marks nothing.
+    <Fact>
+    Public Sub Image_analyses_boundary_trace_along_the_map_edges()
+        Using f As New TORVATRO.IMAGES_Analyses()
+            Dim trace = Function(x0 As Integer, y0 As Integer)
+                            Dim args As Object() = {Enumerable.Range(0, 20).Select(Function(i) If(i Mod 5 = 0, 0.0, 1.0)).ToArray(), 5, 4, x0, y0}
+                            f.GetType().GetMethod("Suivre_Joint_Grain", Tous).Invoke(f, args)
+                            Return CType(args(0), Double())
+                        End Function
+            Assert.Equal(Enumerable.Range(0, 20).Select(Function(i) If(i Mod 5 = 0, 1.0, 0.0)), trace(0, 0))
+            Assert.Equal(New Double(19) {}, trace(1, 3))
         End Using
     End Sub
 End Class

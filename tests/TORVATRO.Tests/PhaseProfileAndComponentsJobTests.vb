@@ -126,17 +126,19 @@ Public Class PhaseProfileAndComponentsJobTests
     ' ---- Components_EBSD.EulerMillerConversion, Components_EBSD.ComponentSetPresets and Components_EBSD.ComponentMapCalculation ----
 
     ' The 40 x 30 map of Carte, opened as GossAndCubeComponentsGiveTheirAreaFractions does, with
-    ' columns 25 to 39 of a second phase (copper, cube orientation); the components window is shown.
-    Private Function FenetreSurDeuxPhases() As TORVATRO.Components_EBSD
+    ' columns 25 to 39 of a second phase (copper, cube orientation, unless phase2 and euler2 give
+    ' another); the components window is shown.
+    Private Function FenetreSurDeuxPhases(Optional phase2 As String = "3.615;3.615;3.615" & vbTab & "90;90;90" & vbTab & "Copper" & vbTab & "11" & vbTab & "225",
+                                          Optional euler2 As String = "0" & vbTab & "0" & vbTab & "0") As TORVATRO.Components_EBSD
         Dim lignes As New List(Of String) From {"Channel Text File", "Prj" & vbTab & "test.cpr", "Author" & vbTab & "[Unknown]", "JobMode" & vbTab & "Grid",
             "XCells" & vbTab & "40", "YCells" & vbTab & "30", "XStep" & vbTab & "1", "YStep" & vbTab & "1", "AcqE1" & vbTab & "0", "AcqE2" & vbTab & "0", "AcqE3" & vbTab & "0",
             "Euler angles refer to Sample Coordinate system (CS0)!" & vbTab & "Mag" & vbTab & "100" & vbTab & "KV" & vbTab & "20",
             "Phases" & vbTab & "2", "2.866;2.866;2.866" & vbTab & "90;90;90" & vbTab & "Iron bcc" & vbTab & "11" & vbTab & "229",
-            "3.615;3.615;3.615" & vbTab & "90;90;90" & vbTab & "Copper" & vbTab & "11" & vbTab & "225",
+            phase2,
             "Phase" & vbTab & "X" & vbTab & "Y" & vbTab & "Bands" & vbTab & "Error" & vbTab & "Euler1" & vbTab & "Euler2" & vbTab & "Euler3" & vbTab & "MAD" & vbTab & "BC" & vbTab & "BS"}
         For y = 0 To 29
             For x = 0 To 39
-                lignes.Add(String.Join(vbTab, If(x < 25, "1", "2"), x, y, "8", "0", If(x < 25, "0" & vbTab & "45" & vbTab & "0", "0" & vbTab & "0" & vbTab & "0"), "0.5", "150", "200"))
+                lignes.Add(String.Join(vbTab, If(x < 25, "1", "2"), x, y, "8", "0", If(x < 25, "0" & vbTab & "45" & vbTab & "0", euler2), "0.5", "150", "200"))
             Next
         Next
         Dim ctf = Path.Combine(dossier, "deux.ctf")
@@ -219,6 +221,36 @@ Public Class PhaseProfileAndComponentsJobTests
         Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
         Ctrl(Of Button)(fenetre, "btn_createmapideal").PerformClick()
         Assert.Equal(37.5F, CSng(Ctrl(Of DataGridView)(fenetre, "DataGridView1").Rows(0).Cells(0).Value), 3)
+        Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
+    End Sub
+
+    ' A second phase of titanium (hexagonal) at phi1 = 30°. With x along a (the default) its a axis
+    ' is 30° from X, so a normal of its (1 0 0) prism planes lies on X and a plane fibre (1 0 0) // X
+    ' holds all its pixels, 37.5 % of the map; with y along a that normal is 30° from X and the
+    ' fibre holds none. (The 30° turn of phi2 was made under y along a: x along a found none. Made
+    ' under x along a alone, y along a still took the normals of sym 2 and found them all.)
+    <Fact>
+    Public Sub APrismPlaneFibreOfAHexagonalPhaseFollowsTheAxisConvention()
+        Dim fenetre = FenetreSurDeuxPhases("2.95;2.95;4.68" & vbTab & "90;90;120" & vbTab & "Titanium" & vbTab & "9" & vbTab & "194", "30" & vbTab & "0" & vbTab & "0")
+        Ctrl(Of CheckBox)(fenetre, "CB_fibre").Checked = True
+        Ctrl(Of RadioButton)(fenetre, "RB_Miller").Checked = True
+        Ctrl(Of RadioButton)(fenetre, "RB_mil_fibre_plane").Checked = True
+        Ctrl(Of RadioButton)(fenetre, "RB_parallele").Checked = True
+        Ctrl(Of NumericUpDown)(fenetre, "NUDPhase").Value = 2
+        For Each boite In {"TB_NAME:P", "TB_hu_fibre:1", "TB_kv_fibre:0", "TB_lw_fibre:0", "TB_SA_X:1", "TB_SA_Y:0", "TB_SA_Z:0"}
+            Ctrl(Of TextBox)(fenetre, boite.Split(":"c)(0)).Text = boite.Split(":"c)(1)
+        Next
+        Ctrl(Of Button)(fenetre, "btn_Add").PerformClick()
+        Dim carte = EbsdMapFaultsTests.Carte()
+        Try
+            For Each cas In {"RB_x_in_a:37.5", "RB_y_in_a:0"}
+                Ctrl(Of RadioButton)(carte, cas.Split(":"c)(0)).Checked = True
+                Ctrl(Of Button)(fenetre, "btn_createmapideal").PerformClick()
+                Assert.Equal(CSng(cas.Split(":"c)(1)), CSng(Ctrl(Of DataGridView)(fenetre, "DataGridView1").Rows(0).Cells(0).Value), 3)
+            Next
+        Finally
+            Ctrl(Of RadioButton)(carte, "RB_x_in_a").Checked = True
+        End Try
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
     ' ---- end (Components_EBSD.ComponentMapCalculation.vb) ----

@@ -292,6 +292,32 @@ Public Class VpscBrukerReportAndTextureTests
         Directory.Delete(dossier, True)
     End Sub
 
+    ' The plasticity window reading a two-orientation temp.smt back: the program's orientation
+    ' list then holds both orientations, in radians.
+    <Fact>
+    Public Sub PlasticitySmtReadBack_BecomesTheOrientationList()
+        Dim dossier = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(dossier, "vpsc"))
+        TORVATRO.ModulepublicDeclarations.mypath = dossier
+        File.WriteAllLines(Path.Combine(dossier, "vpsc", "temp.smt"), {"head", "", "", "B  2", "10  20  30  1", "90  45  60  1"})
+        Dim avant = TORVATRO.ModulepublicDeclarations.lo_ORLI
+        TORVATRO.ModulepublicDeclarations.lo_ORLI = Nothing
+        Try
+            ' The window's own constructor needs an EBSD map; the Form part alone is built here.
+            Dim cp = FormatterServices.GetUninitializedObject(Programme("Crystal_Plasticity_EBSD"))
+            GetType(Windows.Forms.Form).GetConstructor(Type.EmptyTypes).Invoke(cp, Nothing)
+            Appelle(cp, "writeorli")
+            Dim lu = TORVATRO.ModulepublicDeclarations.lo_ORLI
+            Assert.NotNull(lu)
+            Assert.Equal(2, lu.nbpoint_orli)
+            Assert.Equal(Math.PI / 2, lu.phi1(1), 5)
+            Assert.Equal(Math.PI / 3, lu.phi2(1), 5)
+        Finally
+            TORVATRO.ModulepublicDeclarations.lo_ORLI = avant
+            Directory.Delete(dossier, True)
+        End Try
+    End Sub
+
     ' A Jalrotec components file that ends inside its first component: the read fails, the file
     ' is closed again and the components already loaded stay.
     <Fact>
