@@ -441,10 +441,12 @@ Partial Public Class Module_Education
                                 Dim i_loc_draw As Integer
                                 Dim j_loc_draw As Integer
                                 Dim la_rot_draw(2, 2) As Single
+                                Dim la_rot_pole_frame(2, 2) As Single
 
 
                                 ' The second orientation's matrix, taken back from the pole frame.
-                                la_rotEuler_to_Che_1 = matmul(matmul(lc_rot_GLOB_long1_long2, la_rot_lattice, 2), matmul(la_rot_unit_to_O2, mattrans(matmul(lc_rot_GLOB_long1_long2, la_rot_lattice, 2), 2), 2), 2)
+                                la_rot_pole_frame = matmul(lc_rot_GLOB_long1_long2, la_rot_lattice, 2)
+                                la_rotEuler_to_Che_1 = matmul(la_rot_pole_frame, matmul(la_rot_unit_to_O2, mattrans(la_rot_pole_frame, 2), 2), 2)
 
                                 lr_rot_axis_x = 1
                                 lr_rot_axis_y = 0
