@@ -190,10 +190,9 @@ Public Class EbsdInstantPlotTests
         Assert.True(fautes.Count = 0, String.Join(vbLf, fautes))
     End Sub
 
-    ' EBSD_Interface.ExportFormatAxisArrows.vb: drawing the disorientation-axis arrows in a custom
-    ' colour leaves the stored IPF colours as they were, for when I. P. F. is chosen again.
-    <Fact>
-    Public Sub CustomColourArrowsKeepTheStoredIpfColours()
+    ' Every pixel of the 20 x 10 map gets the same IPF colour, returned, and an arrow half a pixel
+    ' long along x.
+    Private Shared Function Fleches_IPF() As Drawing.Color
         Dim ipf = Drawing.Color.FromArgb(255, 10, 200, 30)
         TORVATRO.ModulepublicDeclarations.couleurIPFaxes = New Drawing.Color(19, 9) {}
         TORVATRO.ModulepublicDeclarations.quiverX = New Single(19, 9) {}
@@ -204,6 +203,14 @@ Public Class EbsdInstantPlotTests
                 TORVATRO.ModulepublicDeclarations.quiverX(x, y) = 0.5F
             Next
         Next
+        Return ipf
+    End Function
+
+    ' EBSD_Interface.ExportFormatAxisArrows.vb: drawing the disorientation-axis arrows in a custom
+    ' colour leaves the stored IPF colours as they were, for when I. P. F. is chosen again.
+    <Fact>
+    Public Sub CustomColourArrowsKeepTheStoredIpfColours()
+        Dim ipf = Fleches_IPF()
         Dim fond = Ctrl(Of PictureBox)(carte, "PictureBox1").BackgroundImage
         Dim couche As New TORVATRO.LAYER With {.limage = New Drawing.Bitmap(fond.Width, fond.Height)}
         couche.legraphic = Drawing.Graphics.FromImage(couche.limage)
@@ -227,16 +234,7 @@ Public Class EbsdInstantPlotTests
     ' already times layer_scale, so the last map pixel's arrow starts at its centre on the layer.
     <Fact>
     Public Sub AxisArrowsStartAtTheirPixelCentresOnTheLayer()
-        Dim ipf = Drawing.Color.FromArgb(255, 10, 200, 30)
-        TORVATRO.ModulepublicDeclarations.couleurIPFaxes = New Drawing.Color(19, 9) {}
-        TORVATRO.ModulepublicDeclarations.quiverX = New Single(19, 9) {}
-        TORVATRO.ModulepublicDeclarations.quiverY = New Single(19, 9) {}
-        For x = 0 To 19
-            For y = 0 To 9
-                TORVATRO.ModulepublicDeclarations.couleurIPFaxes(x, y) = ipf
-                TORVATRO.ModulepublicDeclarations.quiverX(x, y) = 0.5F
-            Next
-        Next
+        Dim ipf = Fleches_IPF()
         Dim fond = Ctrl(Of PictureBox)(carte, "PictureBox1").BackgroundImage
         Dim ancien = TORVATRO.ModulepublicDeclarations.layer_scale
         TORVATRO.ModulepublicDeclarations.layer_scale = 4
