@@ -266,8 +266,8 @@ Partial Public Class Orange
                 ' Each pixel arrives as two bytes. The first byte gives the high 8 bits and the
                 ' top nibble of the second byte gives the low 4 bits, for a 12-bit value of 0 to
                 ' 4095. For example, bytes 171 and 192 give 171*16 + 192/16 = 2736 + 12 = 2748.
-                ' The loop covers 1392 x 1040 pixels, two bytes each.
-                For index_octets = 0 To 1392 * 1040 * 2 - 1 Step 2
+                ' The loop covers Format.Width x Format.Height pixels, two bytes each.
+                For index_octets = 0 To Format.Width * Format.Height * 2 - 1 Step 2
                     ' "/" yields a Double, so the sum is rounded to the nearest Integer, with ties
                     ' going to even. For example, bytes 171 and 200 give 2736 + 12.5 = 2748.5,
                     ' which is stored as 2748.
