@@ -655,7 +655,7 @@ Public Class Scan
                 If BkGd_type > 0 And Nb_Val > 2 Then
                     Dim Imini As Single = System.Linq.ParallelEnumerable.Min(System.Linq.ParallelEnumerable.AsParallel(Of Single)(X_intensTOUT))
                     Imini = X_intensTOUT(ROI_Indice_debut)
-                    For i = ROI_Indice_debut - 1 To ROI_Indice_fin - 1
+                    For i = Math.Max(ROI_Indice_debut - 1, 0) To ROI_Indice_fin - 1
                         If X_intensTOUT(i) < Imini Then
                             Imini = X_intensTOUT(i)
                         End If
