@@ -37,13 +37,13 @@ Partial Public Class PROFILES
                     ind_prec = ind_prec + 1
                     If ind_prec > UBound(larg_bande) Then ReDim Preserve larg_bande(ind_prec + 100), ind_raie(ind_prec + 100), ind_phase(ind_prec + 100)
                     larg_bande(ind_prec) = lo_PROF.les_Phases(m).plans(n).Largeur_bande
-                    ind_raie(ind_prec) = n
+                    lo_PROF.les_Phases(m).plans(i_phase - 1) = lo_PROF.les_Phases(m).plans(n)
+                    ind_raie(ind_prec) = i_phase - 1
                     ind_phase(ind_prec) = m
                 End If
             Next
-            ' Nb_Plans becomes the in-range count, but the plans array is not compacted. ind_raie
-            ' keeps the original plane index n, and a later call only scans the first i_phase
-            ' planes.
+            ' Nb_Plans becomes the in-range count. The kept planes were moved to the front of the
+            ' plans array, and ind_raie holds their new index, so a later call scans them.
             lo_PROF.les_Phases(m).Nb_Plans = i_phase
         Next
         ' This is a bubble sort by ascending 2θ. ind_raie and ind_phase are swapped in step so
