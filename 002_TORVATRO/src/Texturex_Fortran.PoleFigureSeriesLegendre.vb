@@ -194,7 +194,7 @@ Partial Class Texturex_Fortran
                     k2(0) = ibp
                     k2(1) = ibc
                 End If
-                PF_Index(JFP) = (+PF_Index(JFP) + vint * vint * Pas_Azimuth_rad * Pas_Decli_rad * Sin(((ibc - 1) * Pas_Decli_rad) + ((1 - IW_Case) * Pas_Decli_rad / 2)))
+                PF_Index(JFP) = (+PF_Index(JFP) + vint * vint * Pas_Azimuth_rad * Pas_Decli_rad * Sin(((ibc - 1) * Pas_Decli_rad) + ((1 - IW_Cour) * Pas_Decli_rad / 2)))
             Next ibp
         Next ibc
 
@@ -346,7 +346,7 @@ Partial Class Texturex_Fortran
                     k2(0) = ibp
                     k2(1) = ibc
                 End If
-                PF_Index(JFP) = (+PF_Index(JFP) + vint * vint * Pas_Azimuth_rad * Pas_Decli_rad * Sin(((ibc - 1) * Pas_Decli_rad) + ((1 - IW_Case) * Pas_Decli_rad / 2)))
+                PF_Index(JFP) = (+PF_Index(JFP) + vint * vint * Pas_Azimuth_rad * Pas_Decli_rad * Sin(((ibc - 1) * Pas_Decli_rad) + ((1 - IW_Cour) * Pas_Decli_rad / 2)))
             Next ibp
         Next ibc
 
@@ -550,7 +550,7 @@ Partial Class Texturex_Fortran
                     k2(0) = ibp
                     k2(1) = ibc
                 End If
-                PF_Index(JFP) = (+PF_Index(JFP) + vint * vint * Pas_Azimuth_rad * Pas_Decli_rad * Sin(((ibc - 1) * Pas_Decli_rad) + ((1 - IW_Case) * Pas_Decli_rad / 2)))
+                PF_Index(JFP) = (+PF_Index(JFP) + vint * vint * Pas_Azimuth_rad * Pas_Decli_rad * Sin(((ibc - 1) * Pas_Decli_rad) + ((1 - IW_Cour) * Pas_Decli_rad / 2)))
             Next ibp
         Next ibc
         FDPMAX(JFP) = FDPMaxi
