@@ -125,8 +125,8 @@ Partial Friend Class Texturex_Fortran
             lmin = 2
             MulZ = 4
 
-            nbsym(I0) = 16
-            xKc = 16
+            nbsym(I0) = 8
+            xKc = 8
 
             If Phi1_limite < 0 And Phi_limite < 0 And Phi2_limite < 0 Then
                 Phi1_limite = Abs(Phi1_limite)
@@ -210,7 +210,7 @@ Partial Friend Class Texturex_Fortran
                 Phi_limite = 90
                 Phi2_limite = 360
             End If
-            Angle_Deso_Max = CSng(1800)
+            Angle_Deso_Max = CSng(180)
             For i = 0 To nbsym(I0) - 1
                 For j = 0 To 2
                     For k = 0 To 2

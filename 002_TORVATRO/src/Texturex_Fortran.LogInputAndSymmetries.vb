@@ -397,8 +397,8 @@ Partial Friend Class Texturex_Fortran
                 lmin = 2
                 MulZ = 4
 
-                nbsym(iph) = 16
-                xKc = 16
+                nbsym(iph) = 8
+                xKc = 8
 
                 Phi1_limite = 360
                 Phi_limite = 90
@@ -462,7 +462,7 @@ Partial Friend Class Texturex_Fortran
                 Phi1_limite = 360
                 Phi_limite = 90
                 Phi2_limite = 360.0F
-                Angle_Deso_Max = 1800
+                Angle_Deso_Max = 180
 
                 For i As Integer = 0 To nbsym(iph) - 1
                     For I2 As Integer = 0 To 2
