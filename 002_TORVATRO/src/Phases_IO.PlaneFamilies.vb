@@ -264,7 +264,7 @@ Partial Module Phases_IO
         Dim signs = {1, -1}
 
         ' This gives sign changes only, up to 8 planes, and a zero index halves the count: (1,0,0)
-        ' gives 2. Monoclinic and triclinic below build exactly the same set.
+        ' gives 2. Monoclinic and triclinic below keep only some of these sign changes.
         For Each sA In signs
             For Each sB In signs
                 For Each sC In signs
@@ -286,6 +286,7 @@ Partial Module Phases_IO
         'Pas de permutations
         Dim signs = {1, -1}
 
+        ' 2/m with b unique: h and l change sign together, k on its own, so up to 4 planes.
         For Each sA In signs
             For Each sB In signs
                 For Each sC In signs
@@ -294,7 +295,7 @@ Partial Module Phases_IO
                         .Y = sB * k,
                         .Z = sC * l
                     }
-                    AddUnique(fam, v)
+                    If sA = sC Then AddUnique(fam, v)
                 Next
             Next
         Next
@@ -386,9 +387,10 @@ Partial Module Phases_IO
         Return $"{Math.Abs(h)}_{Math.Abs(k)}_{Math.Abs(l)}"
     End Function
     ' Forme canonique pour la maille monoclinique
-    ' Dans une approche simple, on retourne juste (|h|,|k|,|l|)
+    ' On retourne (h,|k|,l), h et l changés de signe ensemble pour que h, ou sinon l, soit positif
     Private Function Canonical_Monoclinic(h As Integer, k As Integer, l As Integer) As String
-        Return $"{Math.Abs(h)}_{Math.Abs(k)}_{Math.Abs(l)}"
+        Dim s As Integer = If(h < 0 OrElse h = 0 AndAlso l < 0, -1, 1)
+        Return $"{s * h}_{Math.Abs(k)}_{s * l}"
     End Function
     ' Forme canonique pour la maille triclinique : 
     ' Aucune permutation n'est équivalente

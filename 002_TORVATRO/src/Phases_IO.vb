@@ -151,12 +151,14 @@ Partial Module Phases_IO
                 ' Only non-negative indices from 0 to maxindex inclusive are enumerated, and the
                 ' other members come from GetPlaneFamily. With maxindex = 3 that is 4³ - 1 = 63
                 ' triples. A triclinic family is only a plane and its negation, so there k and l
-                ' run from -maxindex as well. With maxindex = 0 no family is created, the sort
-                ' gets Nothing and throws, and the load returns Nothing.
+                ' run from -maxindex as well. A monoclinic (2/m) or trigonal (-3) family does not
+                ' hold (h,k,-l) with (h,k,l), so there l runs from -maxindex. With maxindex = 0 no
+                ' family is created, the sort gets Nothing and throws, and the load returns Nothing.
                 Dim premier_indice As Integer = If(Read_phase.SystemCrist = "Triclinic", -maxindex, 0)
+                Dim premier_l As Integer = If(Read_phase.SystemCrist = "Monoclinic" OrElse Read_phase.SystemCrist = "Trigonal", -maxindex, premier_indice)
                 For h As Integer = 0 To maxindex
                     For k As Integer = premier_indice To maxindex
-                        For l As Integer = premier_indice To maxindex
+                        For l As Integer = premier_l To maxindex
                             ' Ignorer tous les cas où (h, k, l) = (0, 0, 0)
                             If h = 0 AndAlso k = 0 AndAlso l = 0 Then Continue For
                             ' A triclinic triple whose first non-zero index is negative is left to
@@ -177,7 +179,7 @@ Partial Module Phases_IO
                                 Case "Hexagonal"
                                     key = Canonical_Hexagonal(h, k, l)
                                 Case "Trigonal"
-                                    key = Canonical_Triclinic(h, k, l)
+                                    key = String.Join("|", GetFamily_Trigonal(h, k, l).Select(Function(v) $"{v.X}_{v.Y}_{v.Z}").OrderBy(Function(x) x))
                                 Case "Monoclinic"
                                     key = Canonical_Monoclinic(h, k, l)
                                 Case "Triclinic"
