@@ -56,7 +56,7 @@ Partial Module TORVATRO_HDF5
         End If
 
         If all_header Then
-            Dim subgroup_pfs_info As Int64 = H5G.create(subgroupe_id_couranth5, "POLE FIGURES", 0, 0, 0)
+            Dim subgroup_pfs_list As Int64 = H5G.create(subgroupe_id_couranth5, "POLE FIGURES", 0, 0, 0)
 
             Dim i As Integer
             For Each pf As Pole_Figure In L_XIPF.Les_figure_pole
@@ -64,6 +64,8 @@ Partial Module TORVATRO_HDF5
                 ' entirely.
                 If pf.PF_Type = "EXP" Then
                     i = i + 1
+                    ' Each figure gets its own subgroup "_1", "_2", ... so its datasets keep their names.
+                    Dim subgroup_pfs_info As Int64 = H5G.create(subgroup_pfs_list, "_" + i.ToString, 0, 0, 0)
 
                     hdf5_write_boolean_H5T_NATIVE_HBOOL(subgroup_pfs_info, "Regular Grid", pf.Regular_Grid)
                     hdf5_write_string_H5T_STRING(subgroup_pfs_info, "PF_Type", pf.PF_Type)
@@ -180,9 +182,10 @@ Partial Module TORVATRO_HDF5
                             End If
                         End If
                     End If
+                    H5G.close(subgroup_pfs_info)
                 End If
             Next
-            H5G.close(subgroup_pfs_info)
+            H5G.close(subgroup_pfs_list)
         End If
         If all_header Then
             Dim subgroup_odf_info As Int64 = H5G.create(subgroupe_id_couranth5, "ODF", 0, 0, 0)
@@ -232,13 +235,13 @@ Partial Module TORVATRO_HDF5
             ' Nb_Fig_Exp entries, or the loop throws IndexOutOfRangeException.
             If L_XIPF.l_ODF.Nb_Fig_Exp > 0 Then
                 For i = 0 To L_XIPF.l_ODF.Nb_Fig_Exp - 1
-                    hdf5_write_string_H5T_STRING(subgroup_odf_info, "Miller", L_XIPF.l_ODF.hkl(i))
-                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Exp_Max", L_XIPF.l_ODF.Exp_Max(i))
-                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Exp_Min", L_XIPF.l_ODF.Exp_Min(i))
-                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Rec_Max", L_XIPF.l_ODF.Rec_Max(i))
-                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Rec_Min", L_XIPF.l_ODF.Rec_Min(i))
-                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Rp", L_XIPF.l_ODF.Rp(i))
-                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "RP1", L_XIPF.l_ODF.RP1(i))
+                    hdf5_write_string_H5T_STRING(subgroup_odf_info, "Miller_" + (i + 1).ToString, L_XIPF.l_ODF.hkl(i))
+                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Exp_Max_" + (i + 1).ToString, L_XIPF.l_ODF.Exp_Max(i))
+                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Exp_Min_" + (i + 1).ToString, L_XIPF.l_ODF.Exp_Min(i))
+                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Rec_Max_" + (i + 1).ToString, L_XIPF.l_ODF.Rec_Max(i))
+                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Rec_Min_" + (i + 1).ToString, L_XIPF.l_ODF.Rec_Min(i))
+                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "Rp_" + (i + 1).ToString, L_XIPF.l_ODF.Rp(i))
+                    hdf5_write_single_H5T_NATIVE_FLOAT(subgroup_odf_info, "RP1_" + (i + 1).ToString, L_XIPF.l_ODF.RP1(i))
                 Next
             End If
             H5G.close(subgroup_odf_info)
