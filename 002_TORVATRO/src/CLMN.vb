@@ -1128,5 +1128,10 @@ su:
         End If
     End Sub
 
+    ' MemberwiseClone copies fields one level deep, so arrays stay shared until one is ReDim'd.
+    Public Function Clone() As CLMN
+        Return CType(MemberwiseClone(), CLMN)
+    End Function
+
 
 End Class

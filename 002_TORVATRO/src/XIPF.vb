@@ -338,11 +338,11 @@ Partial Public Class XIPF
                 For Each lo_pole_fig In lo_XIPF_1.Les_figure_pole
                     ' Figures are appended, so the indices used below line up with the inputs only
                     ' when this list was empty before the merge.
-                    Les_figure_pole.Add(lo_pole_fig)
+                    Les_figure_pole.Add(lo_pole_fig.Clone())
                 Next
 
                 ' Copy of the ODF data.
-                l_ODF = lo_XIPF_1.l_ODF
+                l_ODF = lo_XIPF_1.l_ODF.Clone()
                 ' The ODF settings are reset to fixed orders, 22 even and 21 odd, with one
                 ' iteration.
                 l_ODF.Lmaxp = 22
@@ -360,6 +360,10 @@ Partial Public Class XIPF
 
                 ' The next step is to merge the pole figures
                 For il_PF As Integer = 0 To NBpolefigure - 1
+                    ' The merged figure gets its own arrays, so the sums leave the first set's data as it is.
+                    Les_figure_pole(il_PF).intensite_reg = CType(Les_figure_pole(il_PF).intensite_reg?.Clone(), Single(,))
+                    Les_figure_pole(il_PF).bdf_inf_reg = CType(Les_figure_pole(il_PF).bdf_inf_reg?.Clone(), Single(,))
+                    Les_figure_pole(il_PF).bdf_sup_reg = CType(Les_figure_pole(il_PF).bdf_sup_reg?.Clone(), Single(,))
                     ' Grid indices start at 1 and run to Nbe_Cour for Chi and Nbe_Cases for Phi.
                     ' The bounds come from the figures taken from the first set. The second set's
                     ' figures are indexed with the same counts, since their counts were checked
