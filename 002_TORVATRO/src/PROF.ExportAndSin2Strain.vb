@@ -203,7 +203,7 @@ Partial Public Class PROF
                 Exit Sub
         End Select
 
-        If Largeur < 5 Or Largeur > 9 Then
+        If Largeur < 5 Or Largeur > 9 Or Largeur Mod 2 = 0 Then
             MsgBox("The width of the Savitzky-Golay smoothing Is out of range.")
             Exit Sub
         End If
@@ -219,6 +219,7 @@ Partial Public Class PROF
             Case 5
                 Val_a(0, 0) = -3 : Val_a(0, 1) = 12 : Val_a(0, 2) = 17 : Val_a(0, 3) = 12
                 Val_a(0, 4) = -3 : Val_a(0, 9) = 35
+                Val_a(1, 2) = 1 : Val_a(1, 9) = 1
             Case 7
                 Val_a(0, 0) = -2 : Val_a(0, 1) = 3 : Val_a(0, 2) = 6 : Val_a(0, 3) = 7
                 Val_a(0, 4) = 6 : Val_a(0, 5) = 3 : Val_a(0, 6) = -2 : Val_a(0, 9) = 21
