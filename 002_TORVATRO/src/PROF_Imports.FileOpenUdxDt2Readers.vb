@@ -70,11 +70,11 @@ Partial Public Class PROF_Imports
                 Case "DT2", "dt2", "Dt2"
 
 
-                    Me.Close()
-                    Me.Dispose()
                     Me.Cursor = Cursors.WaitCursor
                     readprofil_DT2()
                     Me.Cursor = Cursors.Default
+                    Me.Close()
+                    Me.Dispose()
 
                 Case "DAT", "dat", "Dat"
                     Try_read_texte_simple()
