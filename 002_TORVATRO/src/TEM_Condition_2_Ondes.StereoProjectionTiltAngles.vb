@@ -558,15 +558,15 @@ Partial Public Class TEM_Condition_2_Ondes
         ' Calcul de gamma en radians
         gamma_rad = gamma * PI / 180.0
 
-        ' The scaled components are not unit length. A product outside -1..1 makes Acos return
-        ' NaN, and that NaN is returned.
+        ' The scaled components are not unit length, so the product is divided by the vector's
+        ' length D_i below to give the cosine.
         scalaire = x * Cos(gamma_rad) + y * Sin(gamma_rad)
 
         sin_alpha = Sin(gamma_rad)
         cos_alpha = Cos(gamma_rad)
 
         ' Calcul de alpha en radians
-        alpha_rad = Acos(scalaire / 1)
+        alpha_rad = Acos(scalaire / D_i)
 
         'on repasse en degree
         alpha_deg = alpha_rad * 180.0 / PI
