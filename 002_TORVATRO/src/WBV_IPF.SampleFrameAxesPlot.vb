@@ -116,6 +116,8 @@ Partial Public Class WBV_IPF
 
             Dim finlespoint As Double = lttheta.Length - 1
 
+            ' The axes hold only the chosen phase's directions, so their colours are taken in the same order.
+            Dim couleurs_phase() As Color = wbv_dir.Where(Function(d) d.phase = phaseselect).Select(Function(d) d.col).ToArray()
             'Parcours de toutes les lignes X
             Dim pas As Double = Math.Sqrt(NUD_oneover.Value)
             ' The step is the square root of NUD_oneover: 4 visits every 2nd point, 9 every 3rd. A
@@ -212,7 +214,7 @@ Partial Public Class WBV_IPF
                                 ' The map colour is used only when the current map has colours;
                                 ' otherwise the colour from ColorDialog1 is used.
                                 If ComboBoxColoringProj.SelectedItem = "Current Map" And Not (flagnocolormap) Then
-                                    lacouleur = wbv_dir(index).col
+                                    lacouleur = couleurs_phase(index)
                                 Else
                                     lacouleur = ColorDialog1.Color
 
