@@ -422,16 +422,18 @@ Public Class Raman_Export_to_TXT
                             End If
                         Next
                     Else
-                        For Each amap In listmap
+                        For Each amap In listmap_raman
                             If amap.titre = item.Text Then
                                 ' Each grain gets the plain mean over its pixels. A grain with
                                 ' zero pixels gives 0 / 0, which is NaN for Single.
                                 Dim toto2 As Single = 0
+                                ' Raman maps hold their values at the drawn scale; grid pixels are read at the ratio, as for pixels.
+                                Dim r As Integer = CInt(amap.lesdonneesdelamap.GetLength(0) / lo_RAMA.NbpixX)
                                 For k1 As Integer = 0 To nbpixgrain - 1
                                     Dim toto As Integer = tabpix(k1)
                                     Dim covertpix2x As Integer = Int(toto Mod lo_EBSD.NbpixX)
                                     Dim covertpix2y As Integer = Int(toto / lo_EBSD.NbpixX)
-                                    toto2 += amap.lesdonneesdelamap(covertpix2x, covertpix2y)
+                                    toto2 += amap.lesdonneesdelamap(covertpix2x * r, covertpix2y * r)
                                 Next k1
                                 toto2 = toto2 / nbpixgrain
                                 astr &= sep & toto2.ToString
