@@ -56,4 +56,26 @@ Public Class DevicesTests
         Assert.Contains(" X 'Data'!C2:C4 Y 'Data'!D2:D4;", lines(8))
     End Sub
 
+    ' A constant background (degree 0) on a scan whose ROI indices are still 0, as the Pulstec
+    ' reader leaves them: zone 0..4 selects 120, 95 and 110, so 95 fills the background. The timer
+    ' closes the error box that a failed calculation shows.
+    <Fact>
+    Public Sub ConstantBackgroundOfAScanWithoutRoiIsTheLowestZoneIntensity()
+        Dim minuterie As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler minuterie.Tick, Sub()
+                                       For Each f In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form).ToList()
+                                           f.Close()
+                                       Next
+                                   End Sub
+        minuterie.Start()
+        Dim s As New TORVATRO.Scan With {.Nb_Donnees_lu = 6, .BkGd_type = 1, .BkGd_degree = 0,
+            .Deux_theta = {10, 11, 12, 13, 14, 15}, .X_intensTOUT = {50, 120, 95, 110, 40, 60},
+            .BkGd_zones_debut = {0, -1, -1, -1, -1}, .BkGd_zones_fin = {4, -1, -1, -1, -1}}
+
+        s.Fit_Bgd()
+
+        minuterie.Dispose()
+        Assert.Equal(Enumerable.Repeat(95.0F, 6), s.BkGd_intens)
+    End Sub
+
 End Class

@@ -240,6 +240,35 @@ Public Class HDF5Tests
         End Try
     End Sub
 
+    ' A measurement of two experimental figures, 19 and 17 rings, with an ODF fitted on both: the
+    ' second figure and its ODF scale are kept next to the first.
+    <Fact>
+    Public Sub XipfWithTwoMeasuredFiguresKeepsTheSecond()
+        Dim path = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".h5atex")
+        Try
+            Dim fileId = NewH5atex(path)
+            Dim mesure As New TORVATRO.XIPF
+            mesure.Lo_Sample.Nom = "sample"
+            mesure.Lo_Sample.Sample_Symmetry = "Triclinic"
+            mesure.Lo_Sample.la_Phase = Ferrite()
+            For Each anneaux In {19, 17}
+                mesure.Les_figure_pole.Add(New TORVATRO.Pole_Figure With {.PF_Type = "EXP", .Regular_Grid = True, .Nbe_Cour = anneaux, .Nbe_Cases = 72})
+            Next
+            mesure.NBpolefigure = 2
+            mesure.l_ODF = New TORVATRO.CLMN With {.Nb_Fig_Exp = 2, .hkl = {"110", "200"}, .Exp_Max = {3, 5}, .Exp_Min = {0, 0},
+                .Rec_Max = {3, 5}, .Rec_Min = {0, 0}, .Rp = {1, 1}, .RP1 = {1, 1}}
+            Run("TORVATRO_HDF5", "write_torvatro_hdf5_XIPF", fileId, mesure, 1)
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+
+            fileId = CLng(Run("HDF5Compat", "H5FOpenUTF8", path, 0UL, 0L))
+            Assert.Equal(17, CInt(Run("TORVATRO_HDF5", "hdf5_read_integer_H5T_NATIVE_INT", fileId, "/1_XIPF/POLE FIGURES/_2/Nbe_Cour")))
+            Assert.Equal(5.0F, CSng(Run("TORVATRO_HDF5", "hdf5_read_single_H5T_NATIVE_FLOAT", fileId, "/1_XIPF/ODF/Exp_Max_2")))
+            Run("h5_function_viewer", "H5_CloseAllObjects", fileId)
+        Finally
+            File.Delete(path)
+        End Try
+    End Sub
+
     ' ---- TORVATRO_HDF5.ArrayWritesGroupListing.vb ----
     ' A variable-length string dataset of 64 labels: the first label is read, and the read stays
     ' inside the buffer it is given.

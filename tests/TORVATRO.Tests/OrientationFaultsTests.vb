@@ -382,4 +382,33 @@ Public Class OrientationFaultsTests
             End Sub)
     End Sub
 
+    ' Burgers vector directions of two phases, dots coloured by the current map: the dots of phase 1,
+    ' in the sample frame and in the crystal frame, take their own directions' colours (the list
+    ' filtered to one phase was read in the whole list, so a dot took another direction's colour).
+    <Fact>
+    Public Sub BurgersVectorDotsOfOnePhaseTakeTheirOwnColours()
+        EbsdMapFaultsTests.Sur_La_Carte(
+            Sub(dossier, fichiers, dit)
+                Dim f = EbsdMapFaultsTests.Carte()
+                Dim dans_l_echantillon = CType(Defaut("instantplot").Controls.Find("CB_in_sample", True).Single(), CheckBox)
+                EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_WBV_plot_WBV_arrows").Checked = False
+                EbsdMapFaultsTests.Champ(Of CheckBox)(f, "CB_WBV_plot_WBV_IPF").Checked = True
+                EbsdMapFaultsTests.Clique(f, "btn_WBV_Click")
+                ' The last but one direction lies in a grain of a second phase, with a colour of its own.
+                Dim dirs = TORVATRO.ModulepublicDeclarations.wbv_dir
+                dirs(dirs.Length - 2).phase = 2
+                dirs(dirs.Length - 2).col = Drawing.Color.Magenta
+                Try
+                    For Each echantillon In {True, False}
+                        dans_l_echantillon.Checked = echantillon
+                        CType(Controle("WBV_IPF", "btn_play"), Button).PerformClick()
+                        Dim image = CType(CType(Controle("WBV_IPF", "PictureBox_IPF"), PictureBox).Image, Drawing.Bitmap)
+                        Assert.DoesNotContain(Drawing.Color.Magenta.ToArgb(), Enumerable.Range(0, image.Width * image.Height).Select(Function(p) image.GetPixel(p Mod image.Width, p \ image.Width).ToArgb()))
+                    Next
+                Finally
+                    dans_l_echantillon.Checked = False
+                End Try
+            End Sub)
+    End Sub
+
 End Class

@@ -70,6 +70,43 @@ Public Class PhaseFilesTests
             File.Delete(xml)
         End Try
     End Sub
+
+    ' Reads a phase of space group sg with no atoms from a temporary file; the families by name.
+    Private Function FamillesDe(sg As Integer, a As String, c As String, al As Integer, be As Integer, ga As Integer) As IEnumerable(Of TORVATRO.phases_test.une_famille_de_plan)
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        TORVATRO.ModulepublicDeclarations.labels_clusters_couleurs = New Drawing.Color(23) {}
+        Dim xml = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".xml")
+        File.WriteAllText(xml, "<material><general><name>X</name></general><crystallographic_info><space_groupe>" & sg & "</space_groupe>" &
+                          "<lattice_parameters><a>" & a & "</a><b>0.6</b><c>" & c & "</c><alpha>" & al & "</alpha><beta>" & be & "</beta><gamma>" & ga & "</gamma></lattice_parameters>" &
+                          "<number_of_kind_of_atome>0</number_of_kind_of_atome></crystallographic_info></material>")
+        Try
+            Dim lire = GetType(TORVATRO.ModulepublicDeclarations).Assembly.GetType("TORVATRO.Phases_IO", True).GetMethod("phase_from_fichier_xml")
+            Dim p = lire.Invoke(Nothing, New Object() {xml, 2})
+            Assert.NotNull(p)
+            Return CType(p.les_familles_de_plans, IEnumerable(Of TORVATRO.phases_test.une_famille_de_plan))
+        Finally
+            File.Delete(xml)
+        End Try
+    End Function
+
+    ' A trigonal phase (R-3, hexagonal axes): (0,1,0) belongs to the family of (1,0,0), so no plane
+    ' is listed in two families, and the family of (1,1,-1), which holds (2,-1,1), is there.
+    <Fact>
+    Public Sub TrigonalPlanesEachInOneFamily()
+        Dim plans = FamillesDe(148, "0.5", "1.4", 90, 90, 120).SelectMany(Function(f) f.les_plans.Select(Function(pl) pl.h & " " & pl.k & " " & pl.l)).ToList()
+        Assert.Equal(plans.Count, plans.Distinct().Count)
+        Assert.Contains("2 -1 1", plans)
+    End Sub
+
+    ' A monoclinic phase (P2_1/c, beta = 100): (1,0,-1) is not of the family of (1,0,1), whose
+    ' spacing differs; it is a family of its own.
+    <Fact>
+    Public Sub MonoclinicFamilyKeepsTheSignOfHWithL()
+        Dim familles = FamillesDe(14, "0.5", "0.7", 90, 100, 90)
+        Dim f101 = familles.Single(Function(f) f.h = 1 AndAlso f.k = 0 AndAlso f.l = 1)
+        Assert.Equal({"1 0 1", "-1 0 -1"}, f101.les_plans.Select(Function(pl) pl.h & " " & pl.k & " " & pl.l))
+        Assert.NotEqual(f101.dhkl, familles.Single(Function(f) f.h = 1 AndAlso f.k = 0 AndAlso f.l = -1).dhkl)
+    End Sub
     ' --- end Phases_IO.PlaneFamilies.vb ---
 
 End Class

@@ -319,4 +319,25 @@ Public Class PoleFigureIpfJobTests
         Assert.All(types, Sub(t) Assert.Equal("REC", t))
     End Sub
 
+    ' Two cube (200) sets on the same 5° grid merged with weights 1 and 1: the first set keeps its
+    ' own intensities and ODF orders, so it can be merged again.
+    <Fact>
+    Public Sub MergingTwoPoleFigureSetsLeavesTheFirstAsItWas()
+        TORVATRO.ModulepublicDeclarations.mypath = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c)
+        Dim jeu = Function(nom As String)
+                      Dim f = Path.Combine(Path.GetTempPath(), nom)
+                      File.WriteAllLines(f, {"Synthetic cube Cu", "(200) 2 0 0 5 19 0 73 3.615 3.615 3.615 90 90 90"}.Concat(Enumerable.Repeat(String.Join(" ", Enumerable.Repeat("10", 73)), 19)))
+                      Dim resmat As New TORVATRO.RESMAT_File
+                      resmat.Read_HPF({f})
+                      Return resmat.Convert_to_TORVATRO()
+                  End Function
+        Dim premier = jeu("merge_a.hpf"), second = jeu("merge_b.hpf")
+        Dim avant = premier.Les_figure_pole(0).intensite_reg(1, 1), ordre = premier.l_ODF.Lmaxp
+        Dim reussi As Boolean
+        Call New TORVATRO.XIPF().Merge_2_XIPF(premier, second, 1.0F, 1.0F, reussi)
+        Assert.True(reussi)
+        Assert.Equal(avant, premier.Les_figure_pole(0).intensite_reg(1, 1))
+        Assert.Equal(ordre, premier.l_ODF.Lmaxp)
+    End Sub
+
 End Class

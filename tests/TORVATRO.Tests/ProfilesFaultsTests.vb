@@ -304,6 +304,19 @@ Public Class ProfilesFaultsTests
         Next
     End Sub
 
+    ' Degree 4 on five points keeps each point (a quartic through five points is the points), and
+    ' an even width is refused with the program's message, rather than dividing by a zero row.
+    <Fact>
+    Public Sub SavitzkyGolayQuarticOfFivePointsAndEvenWidths()
+        Dim lu As New TORVATRO.PROF()
+        lu.les_scans.Add(New TORVATRO.Scan With {.Nb_Donnees_lu = 21, .X_intensTOUT = Enumerable.Range(0, 21).Select(Function(i) CSng(i * i)).ToArray()})
+        lu.Savitzky_Golay(0, 4, 5)
+        Assert.Equal(100.0F, lu.I_Smooth(10))
+        lu.Savitzky_Golay(0, 2, 6)
+        Assert.Contains("The width of the Savitzky-Golay smoothing Is out of range.", dit)
+        Assert.Equal(0F, lu.I_Smooth(10))
+    End Sub
+
     ' Lorentz fit of a Cr-tube steel scan (901 points from 120 to 165 degrees) with a weak
     ' austenite (220) peak of 4 counts listed first and a ferrite (211) peak whose window starts
     ' at its top: the ferrite window is centred on that top and gives the ferrite lattice

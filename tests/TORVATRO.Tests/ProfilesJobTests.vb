@@ -167,6 +167,17 @@ Public Class ProfilesJobTests
         Assert.Equal(avant, noms.Select(Function(n) Ctrl(Of NumericUpDown)(pr, n).Value).ToArray())
     End Sub
 
+    ' PROFILES.TiffExport3DViewer: on a scan that holds (200) and (220) of aluminium but not
+    ' (111), find peaks run a second time still puts both in the first two peak rows.
+    <Fact>
+    Public Sub FindPeaksTwiceKeepsTheReflectionsOfTheScan()
+        Dim pr = Importe(1, Scan("al.dat", 1.5406, 40, 70, {44.7, 480, 0.3}, {65.1, 300, 0.3}))
+        Clique(pr, "btn_find_peaks")
+        Clique(pr, "btn_find_peaks")
+        PasDeFaute()
+        Assert.Equal({2D, 0D, 0D, 1D, 2D, 2D, 0D, 1D}, {"h_0", "k_0", "l_0", "Ph_0", "h_1", "k_1", "l_1", "Ph_1"}.Select(Function(n) Ctrl(Of NumericUpDown)(pr, "NUD_" & n).Value))
+    End Sub
+
     ' With a Cr tube, a ferrite (211) and an austenite (220) peak fitted in two phases (the
     ' lattice boxes set to 0.2866 and 0.3593 nm), the austenite window gives the austenite share.
     <Fact>

@@ -326,4 +326,31 @@ Public Class RamanFaultsTests
             End Sub)
     End Sub
 
+    ' With the 8 x 6 iron map open (four quarter grains), grain values of the peak map: each
+    ' grain's column is its mean over the grain's pixels of the Raman map, read at the drawn scale.
+    <Fact>
+    Public Sub GrainExportAveragesTheRamanMapOverEachGrain()
+        EbsdMapFaultsTests.Sur_La_Carte(
+            Sub(dossier, fichiers, dit)
+                Dim fenetre = Ouvre(dossier)
+                Clique(fenetre, "Btn_Find_Peaks_Click")
+                Clique(fenetre, "Btn_Map_Max_Single_Peak_Click")
+                Clique(fenetre, "btn_EXport_Several_Maps_Values_Click")
+                Dim export = Application.OpenForms.OfType(Of TORVATRO.Raman_Export_to_TXT).Single()
+                Controle(Of RadioButton)(export, "RB_On_grains").Checked = True
+                Controle(Of TreeView)(export, "TreeView_Export_file").Nodes.Cast(Of TreeNode).First(Function(n) n.Text = Carte("Peak_____1").titre).Checked = True
+                Dim apercu = Controle(Of TextBox)(export, "TB_preview").Text.Split({vbCrLf}, StringSplitOptions.None)
+                Dim valeurs = Carte("Peak_____1").lesdonneesdelamap, r = valeurs.GetLength(0) \ 8
+                Dim grains = TORVATRO.ModulepublicDeclarations.igrain
+                For g = 1 To 4
+                    Dim n = g
+                    Dim pixels = Enumerable.Range(0, 48).Where(Function(p) grains(p Mod 8, p \ 8) = n).ToList()
+                    Dim ligne = apercu(Array.IndexOf(apercu, "DATA BEGIN") + g).Split(vbTab(0))
+                    Dim attendu = pixels.Average(Function(p) valeurs((p Mod 8) * r, (p \ 8) * r))
+                    Assert.Equal(2, ligne.Length)
+                    Assert.InRange(CSng(ligne(1)), attendu * 0.9999 - 0.01, attendu * 1.0001 + 0.01)
+                Next
+            End Sub)
+    End Sub
+
 End Class

@@ -197,6 +197,19 @@ Public Class TemEcciJobTests
         fenetre.Close()
     End Sub
 
+    ' A rotation-tilt holder: the tilt that brings each plane in Bragg condition is swept over the
+    ' rotation, and every step gives a number (the dot product of the scaled normal gave NaN).
+    <Fact>
+    Public Sub TemRotationTiltSweepGivesNoNaN()
+        Dim fenetre As New TORVATRO.TEM_Condition_2_Ondes
+        fenetre.Show()
+        Application.DoEvents()
+        Ctrl(Of RadioButton)(fenetre, "RB_Condition_ROTATION_TILT").Checked = True
+        Dim tilt = CType(GetType(TORVATRO.TEM_Condition_2_Ondes).GetField("tilt", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(fenetre), Single())
+        Assert.DoesNotContain(tilt, Function(v) Single.IsNaN(v))
+        fenetre.Close()
+    End Sub
+
     ' Monoclinic (1 0 0) with a = 0.5 nm and beta = 120°: d = a sin(beta) = 0.433 nm, so at 200 kV
     ' the Bragg angle is 0.1659°, not the 0.1437° of d = a.
     <Fact>
