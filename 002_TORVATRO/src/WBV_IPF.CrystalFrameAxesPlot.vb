@@ -208,8 +208,6 @@ Partial Public Class WBV_IPF
             ' The step is the square root of NUD_oneover, never below 1. For example, 16 plots
             ' every 4th index, and 0 or 1 plots all of them.
             Dim pas_indice As Double = Math.Max(1.0, Math.Sqrt(Convert.ToDouble(NUD_oneover.Value)))
-            ' The axes hold only the chosen phase's directions, so their colours are taken in the same order.
-            Dim couleurs_phase() As Color = wbv_dir.Where(Function(d) d.phase = PROJ_NUDPhase.Value).Select(Function(d) d.col).ToArray()
 
             For pointnb = 0 To maxpointity Step pas_indice
 

@@ -39,6 +39,9 @@ Partial Public Class WBV_IPF
         vazytrace()
 
     End Sub
+    ' The colours of the chosen phase's directions, in the order of AxeDesoX/Y/Z, for dots
+    ' coloured by the current map.
+    Private couleurs_phase() As Color
     ''' <summary>
     ''' Collects the directions of the chosen phase, each with a 3° radius, and redraws the figure
     ''' into imagesave.
@@ -71,6 +74,7 @@ Partial Public Class WBV_IPF
         ReDim AxeDesoY(lenwbv)
         ReDim AxeDesoZ(lenwbv)
         ReDim tabphi1(lenwbv), tabphi2(lenwbv), tabphi3(lenwbv)
+        ReDim couleurs_phase(lenwbv)
 
         Dim nb_selected As Integer = 0
 
@@ -83,6 +87,7 @@ Partial Public Class WBV_IPF
                 AxeDesoX(nb_selected) = wbv_dir(k).X
                 AxeDesoY(nb_selected) = wbv_dir(k).Y
                 AxeDesoZ(nb_selected) = wbv_dir(k).Z
+                couleurs_phase(nb_selected) = wbv_dir(k).col
                 ' The orientation of the direction's pixel, which the sample-frame plot turns it back by.
                 Dim pix_x As Integer = wbv_dir(k).pixel Mod lo_EBSD.NbpixX
                 Dim pix_y As Integer = wbv_dir(k).pixel \ lo_EBSD.NbpixX

@@ -116,8 +116,6 @@ Partial Public Class WBV_IPF
 
             Dim finlespoint As Double = lttheta.Length - 1
 
-            ' The axes hold only the chosen phase's directions, so their colours are taken in the same order.
-            Dim couleurs_phase() As Color = wbv_dir.Where(Function(d) d.phase = phaseselect).Select(Function(d) d.col).ToArray()
             'Parcours de toutes les lignes X
             Dim pas As Double = Math.Sqrt(NUD_oneover.Value)
             ' The step is the square root of NUD_oneover: 4 visits every 2nd point, 9 every 3rd. A
